@@ -1,0 +1,11 @@
+namespace IPAddressControlLib
+{
+    /// <summary>
+    /// The direction in which focus moves between the fields.
+    /// </summary>
+    internal enum Direction
+    {
+        Forward,
+        Reverse
+    }
+}

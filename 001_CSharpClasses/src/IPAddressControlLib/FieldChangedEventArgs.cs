@@ -1,0 +1,7 @@
+namespace IPAddressControlLib
+{
+    /// <summary>
+    /// Handler for changes to one field's value.
+    /// </summary>
+    public delegate void FieldChangedEventHandler(object sender, FieldChangedEventArgs e);
+}

@@ -1,0 +1,7 @@
+Partial Public Class frmDigiInterface : Inherits MyBaseForm
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmExtraMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ckbPrintDeviceVersion As System.Windows.Forms.CheckBox
+    Friend WithEvents lblXAxisDesc As System.Windows.Forms.Label
+    Friend WithEvents cbXAxisDesc As System.Windows.Forms.ComboBox
+    Friend WithEvents CkBxPic As System.Windows.Forms.CheckBox
+    Friend WithEvents LLblRoller As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblRoller As System.Windows.Forms.Label
+    Friend WithEvents LLblSelect As System.Windows.Forms.LinkLabel
+    Friend WithEvents LblSelect As System.Windows.Forms.Label
+    Friend WithEvents CBx8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CBx2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CBx1 As System.Windows.Forms.CheckBox
+    Friend WithEvents LLblColor As System.Windows.Forms.LinkLabel
+    Friend WithEvents PnlOut As System.Windows.Forms.Panel
+    Friend WithEvents PnlIn As System.Windows.Forms.Panel
+    Friend WithEvents Graph24 As System.Windows.Forms.Label
+    Friend WithEvents Graph23 As System.Windows.Forms.Label
+    Friend WithEvents Graph22 As System.Windows.Forms.Label
+    Friend WithEvents Graph21 As System.Windows.Forms.Label
+    Friend WithEvents Graph20 As System.Windows.Forms.Label
+    Friend WithEvents Graph19 As System.Windows.Forms.Label
+    Friend WithEvents Graph18 As System.Windows.Forms.Label
+    Friend WithEvents Graph17 As System.Windows.Forms.Label
+    Friend WithEvents Graph16 As System.Windows.Forms.Label
+    Friend WithEvents Graph15 As System.Windows.Forms.Label
+    Friend WithEvents Graph14 As System.Windows.Forms.Label
+    Friend WithEvents Graph13 As System.Windows.Forms.Label
+    Friend WithEvents Graph12 As System.Windows.Forms.Label
+    Friend WithEvents Graph11 As System.Windows.Forms.Label
+    Friend WithEvents Graph10 As System.Windows.Forms.Label
+    Friend WithEvents Graph9 As System.Windows.Forms.Label
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+End Class

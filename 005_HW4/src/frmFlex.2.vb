@@ -1,0 +1,18 @@
+#Region "Option, Imports"
+Imports HW4.clsDriver
+Imports System.Math
+Imports System.IO.StreamWriter
+
+#End Region
+
+Partial Public Class frmFlex
+    Inherits MyBaseForm
+
+#Region "1a) Hauptfenster: Display-Elements"
+#End Region
+
+#Region "1b) Dialogfenster: Display-Elements"
+
+#End Region
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmFlex
+    Inherits HW4.MyBaseForm
+
+    Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem100 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem110 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem111 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem120 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem600 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem610 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem650 As System.Windows.Forms.MenuItem
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents lblInfoProg As System.Windows.Forms.Label
+    Friend WithEvents Panel1h0 As System.Windows.Forms.Panel
+    Friend WithEvents txbUsertext As System.Windows.Forms.TextBox
+    Friend WithEvents pnlReserve3 As System.Windows.Forms.Panel
+    Friend WithEvents pnlOut As System.Windows.Forms.Panel
+    Friend WithEvents Lbl1High2 As System.Windows.Forms.Label
+    Friend WithEvents CBx1dHigh2 As System.Windows.Forms.ComboBox
+    Friend WithEvents lbl1gDBit As System.Windows.Forms.Label
+    Friend WithEvents lblOutTitle As System.Windows.Forms.Label
+    Friend WithEvents lblPressConst As System.Windows.Forms.Label
+    Friend WithEvents lblBG As System.Windows.Forms.Label
+    Friend WithEvents txtPressConst As System.Windows.Forms.TextBox
+    Friend WithEvents cbBG As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlFomula As System.Windows.Forms.Panel
+    Friend WithEvents txtUnit As System.Windows.Forms.TextBox
+    Friend WithEvents txtFormula As System.Windows.Forms.TextBox
+    Friend WithEvents lblFormulaTitle As System.Windows.Forms.Label
+    Friend WithEvents lblAlertLow As System.Windows.Forms.Label
+    Friend WithEvents lblAlertHigh As System.Windows.Forms.Label
+    Friend WithEvents lblAlertHyst As System.Windows.Forms.Label
+    Friend WithEvents ckbAlertF As System.Windows.Forms.CheckBox
+    Friend WithEvents txtAlertHyst As System.Windows.Forms.TextBox
+    Friend WithEvents txtAlertHigh As System.Windows.Forms.TextBox
+    Friend WithEvents txtAlertLow As System.Windows.Forms.TextBox
+    Friend WithEvents ckbFormulaEnable As System.Windows.Forms.CheckBox
+    Friend WithEvents rbLanguageIntern As System.Windows.Forms.RadioButton
+    Friend WithEvents rbLanguageExtern As System.Windows.Forms.RadioButton
+    Friend WithEvents cbBaudrate As System.Windows.Forms.ComboBox
+    Friend WithEvents lblInterfaceType As System.Windows.Forms.Label
+    Friend WithEvents Lbl1gRS As System.Windows.Forms.Label
+    Friend WithEvents lblFormulaHelp As System.Windows.Forms.Label
+    Friend WithEvents lblFormulaUnit As System.Windows.Forms.Label
+    Friend WithEvents llDeviceLock As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblDeviceLockStatus As System.Windows.Forms.Label
+    Friend WithEvents lblDeviceLock As System.Windows.Forms.Label
+End Class

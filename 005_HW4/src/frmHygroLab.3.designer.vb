@@ -1,0 +1,4 @@
+Partial Class frmHygroLab
+    Inherits MyBaseForm
+
+End Class

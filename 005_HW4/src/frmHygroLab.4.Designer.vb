@@ -1,0 +1,4 @@
+Partial Class frmHygroLab
+    Inherits HW4.MyBaseForm
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuItem5_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitterY As System.Windows.Forms.Splitter
+    Friend WithEvents PanelMainT As System.Windows.Forms.Panel
+    Friend WithEvents PanelMainL As System.Windows.Forms.Panel
+    Friend WithEvents MenuItemA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem110 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem120 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem400 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem600 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents MenuItem430 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem610 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem650 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem450 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TmrComportAll As System.Windows.Forms.Timer
+    Friend WithEvents MenuItem460 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ofd As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents MenuItem660 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageListTrv As System.Windows.Forms.ImageList
+    Friend WithEvents ToolBar1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
+    Friend WithEvents FileOpen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenUser As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenOption As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OpenCalc As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Separator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Separator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tbbChartDefaultView As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tbbChartShowRoller As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MenuItem455 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGenerateCRC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuItem200 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem300 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAddGroup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDeleteGroup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDeleteUnit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmViewName As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmViewType As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmViewAddress As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmViewSerialnumber As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmExpandAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmShrinkAll As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmRename As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem240 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem250 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem260 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem310 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Layout and the docked unit-conversion control come from InitializeComponent.
+''' </summary>
+Public Class frmUnitConvert
+
+
+End Class

@@ -1,0 +1,27 @@
+#Region " References "
+
+Imports HW4.GlobalDeclarations
+Imports System
+Imports System.Data.OleDb
+Imports System.Drawing.Printing
+Imports System.Windows.Forms
+Imports PdfSharp
+Imports PdfSharp.Drawing
+Imports PdfSharp.Pdf
+Imports RoChart
+Imports IxlaVia.RoAlarmControl
+Imports RoUtils.Classes.Exceptions
+Imports System.Drawing
+Imports System.Runtime.Serialization.Formatters.Binary
+Imports System.Xml.Serialization
+Imports ZedGraph
+
+#End Region
+
+Partial Public Class frmViewData
+    Inherits System.Windows.Forms.Form
+
+#Region "DesignerStuff"
+#End Region
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmsys
+    Inherits MyBaseForm
+
+    Friend WithEvents CBxCalc_3 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxBKonst_3 As System.Windows.Forms.TextBox
+    Friend WithEvents lblFjus_3_Answere As System.Windows.Forms.Label
+    Friend WithEvents lblFjus_3 As System.Windows.Forms.Label
+    Friend WithEvents lblFSnr_3_Answere As System.Windows.Forms.Label
+    Friend WithEvents lblFSnr_3 As System.Windows.Forms.Label
+    Friend WithEvents lblFtype_3_Answere As System.Windows.Forms.Label
+    Friend WithEvents lblFtype_3 As System.Windows.Forms.Label
+    Friend WithEvents CBxPress_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents CBxCalc_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxBKonst_1 As System.Windows.Forms.TextBox
+    Friend WithEvents LblLo_3 As System.Windows.Forms.Label
+    Friend WithEvents lbl_Hi_3 As System.Windows.Forms.Label
+    Friend WithEvents lblHy_3 As System.Windows.Forms.Label
+    Friend WithEvents TxBHyC_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHyT_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHyH_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHC_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHT_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHH_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBLC_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBLT_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBLH_3 As System.Windows.Forms.TextBox
+    Friend WithEvents lblFConst_2 As System.Windows.Forms.Label
+    Friend WithEvents LblLo_2 As System.Windows.Forms.Label
+    Friend WithEvents CBxC_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CBxT_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CBxH_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents TxBLC_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBLT_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBLH_2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblFPress_2 As System.Windows.Forms.Label
+    Friend WithEvents lblFCalc_2 As System.Windows.Forms.Label
+    Friend WithEvents CBxPress_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents CBxCalc_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxBKonst_2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblFjus_2_Answere As System.Windows.Forms.Label
+    Friend WithEvents lblFjus_2 As System.Windows.Forms.Label
+    Friend WithEvents lblFSnr_2_Answere As System.Windows.Forms.Label
+    Friend WithEvents lblFSnr_2 As System.Windows.Forms.Label
+    Friend WithEvents lblFtype_2_Answere As System.Windows.Forms.Label
+    Friend WithEvents lblFtype_2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_Hi_2 As System.Windows.Forms.Label
+    Friend WithEvents lblHy_2 As System.Windows.Forms.Label
+    Friend WithEvents TxBHyC_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHyT_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHyH_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHC_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHT_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxBHH_2 As System.Windows.Forms.TextBox
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents pnlReseve4 As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,66 @@
+Partial Class uCtrlAlarmConfig
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents CheckBox15 As System.Windows.Forms.CheckBox
+    Friend WithEvents DateTimePicker5 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents uxEmailGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents uxEmailCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents uxPrintCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents uxSoundCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents uxPrintGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents bsProbeAlarm As System.Windows.Forms.BindingSource
+    Friend WithEvents cbPrinters As System.Windows.Forms.ComboBox
+    Friend WithEvents ckbNightMode As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents bsMail As System.Windows.Forms.BindingSource
+    Friend WithEvents llTestAlarm As System.Windows.Forms.LinkLabel
+    Friend WithEvents gbCommonSettings As System.Windows.Forms.GroupBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents bsAlarmSettings As System.Windows.Forms.BindingSource
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TextBox10 As System.Windows.Forms.TextBox
+    Friend WithEvents llTestEmail As System.Windows.Forms.LinkLabel
+    Friend WithEvents CollumnAlarm As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents CollumnPriority As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents CollumnTime As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents CollumnEvent As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents uxTestPrinter As System.Windows.Forms.LinkLabel
+    Friend WithEvents uxTestEmail As System.Windows.Forms.LinkLabel
+    Friend WithEvents uxTestSound As System.Windows.Forms.LinkLabel
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents FlowLayoutPanel2 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents uxUserAlarmPanel As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents gbDevice As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents DataGridViewComboBoxColumn2 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents uxAppCheck As System.Windows.Forms.CheckBox
+    Friend WithEvents uxAppGroup As System.Windows.Forms.GroupBox
+    Friend WithEvents llTestApplication As System.Windows.Forms.LinkLabel
+    Friend WithEvents txtApplicationName As System.Windows.Forms.TextBox
+    Friend WithEvents btnOpenApplication As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents uxSwitchRelais As System.Windows.Forms.CheckBox
+    Friend WithEvents uxRelaisGroup As System.Windows.Forms.GroupBox
+
+End Class
