@@ -50,8 +50,8 @@ Public Class AlarmPrint
             s = INI.ReadLanguageFile("[form.Alarm]", "000050") + ": " + m_currentAlarm.StartTime.ToString()
             y = CType(top + (4 * PrintFont.GetHeight(ev.Graphics)), Single)
             ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
-            ' The priority name is looked up under an offset key. Priority 3 becomes "$203".
-            s = INI.ReadLanguageFile("[form.Alarm]", "000098") + ": " + uCtrlAlarmConfig.LNG("$" + Format((CInt(m_currentAlarm.Priority) + 200), "000"))
+            ' The priority name is looked up under an offset key: 200 plus the level, HIGH (4) uses "$203".
+            s = INI.ReadLanguageFile("[form.Alarm]", "000098") + ": " + uCtrlAlarmConfig.LNG("$" + Format(IIf(m_currentAlarm.Priority = Alarm.eAlarmLevel.HIGH, 203, CInt(m_currentAlarm.Priority) + 200), "000"))
             y = CType(top + (5 * PrintFont.GetHeight(ev.Graphics)), Single)
             ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
             s = INI.ReadLanguageFile("[form.Alarm]", "000064") + ": " + m_currentAlarm.SchemaName

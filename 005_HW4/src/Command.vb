@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.ComponentModel
 Imports CSharpClasses.Enumeration
 
-Public Class Command
+Partial Public Class Command
 
 #Region "Definition"
 
@@ -258,6 +258,19 @@ Public Class Command
     ADJ_REF_INVALID
     KEY_TEST_ERROR
     PASSWORD_ERROR
+
+    ''' <summary>
+    ''' The screens name success in several ways; all of them are SUCCESS. The port errors of Cmd
+    ''' take the free numbers after UNKNOWN_ERROR.
+    ''' </summary>
+    OK = SUCCESS
+    Okay = SUCCESS
+    NO_ERROR = SUCCESS
+    NoError = SUCCESS
+    None = SUCCESS
+    PORT_BUSY = 109
+    TCP_CONNECTION_BUSY = 110
+    IP_PING_ERROR = 111
   End Enum
 
   ''' <summary>

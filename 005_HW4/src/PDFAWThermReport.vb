@@ -1,7 +1,7 @@
-Imports MigraDoc
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Styles
+Imports MigraDocCore
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Styles
 Imports System.IO
 Imports System.Drawing
 Imports ZedGraph
@@ -70,7 +70,7 @@ Public Class PDFAWThermReport
 
         ' The PdfDocument only exists after RenderDocument, so the security settings must come
         ' after rendering and before Save.
-        Dim renderer As New PdfDocumentRenderer(True, PdfSharp.Pdf.PdfFontEmbedding.Automatic)
+        Dim renderer As New PdfDocumentRenderer(True)
         renderer.Document = doc
         renderer.RenderDocument()
 

@@ -1,7 +1,7 @@
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Tables
-Imports MigraDoc.Rendering
-Imports PdfSharp.Pdf
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Tables
+Imports MigraDocCore.Rendering
+Imports PdfSharpCore.Pdf
 
 ''' <summary>
 ''' This builds the PDF report from the logger data with MigraDoc. Charts are drawn with ZedGraph,
@@ -50,7 +50,7 @@ Public Class PDFDataReport
     Private Sub CreateSingleReport()
 
         'neues PDF-Document anlegen
-        Dim pdfDoc = New MigraDoc.DocumentObjectModel.Document
+        Dim pdfDoc = New MigraDocCore.DocumentObjectModel.Document
 
         'Dokument einstellen
         pdfDoc.DefaultPageSetup.Orientation = Orientation.Landscape
@@ -161,7 +161,7 @@ Public Class PDFDataReport
         Dim tab = section.AddTable()
 
         tab.Borders.Visible = True
-        tab.Borders.Color = MigraDoc.DocumentObjectModel.Colors.Gray
+        tab.Borders.Color = MigraDocCore.DocumentObjectModel.Colors.Gray
 
         ' Column 0 holds the chart image and column 1 is a 5 pt spacer without top or bottom
         ' borders. Columns 2 and 3 hold the statistic names and values, with heavier outer
@@ -261,7 +261,7 @@ Public Class PDFDataReport
             Dim tab = section.AddTable()
 
             tab.Borders.Visible = True
-            tab.Borders.Color = MigraDoc.DocumentObjectModel.Colors.Gray
+            tab.Borders.Color = MigraDocCore.DocumentObjectModel.Colors.Gray
 
             ' The two columns of every value share the content height, not the width. For example,
             ' with a content height of 500 pt and 3 values, each of the 6 columns is about 83.3 pt
@@ -1498,7 +1498,7 @@ Public Class PDFDataReport
     Private Sub CreateCombinedReport()
 
         'neues PDF-Document anlegen
-        Dim pdfDoc = New MigraDoc.DocumentObjectModel.Document
+        Dim pdfDoc = New MigraDocCore.DocumentObjectModel.Document
 
         'Dokument einstellen
         pdfDoc.DefaultPageSetup.Orientation = Orientation.Landscape
@@ -1592,7 +1592,7 @@ Public Class PDFDataReport
         Dim tab = section.AddTable()
 
         tab.Borders.Visible = True
-        tab.Borders.Color = MigraDoc.DocumentObjectModel.Colors.Gray
+        tab.Borders.Color = MigraDocCore.DocumentObjectModel.Colors.Gray
 
         tab.AddColumn()
         tab.AddColumn()
@@ -1677,7 +1677,7 @@ Public Class PDFDataReport
             Dim tab = section.AddTable()
 
             tab.Borders.Visible = True
-            tab.Borders.Color = MigraDoc.DocumentObjectModel.Colors.Gray
+            tab.Borders.Color = MigraDocCore.DocumentObjectModel.Colors.Gray
 
             Dim colWidth As Double = cntHeight / (sumVals.Count * 2)
 
@@ -2646,7 +2646,7 @@ Public Class PDFDataReport
 
     Private Sub SaveReportToPDF(ByVal doc As Document)
         'Report rendern
-        Dim renderer2Pdf As New PdfDocumentRenderer(True, PdfSharp.Pdf.PdfFontEmbedding.Automatic)
+        Dim renderer2Pdf As New PdfDocumentRenderer(True)
         renderer2Pdf.Document = doc
         ' Rendering builds the PdfDocument; the restrictions below are set on it before Save, so
         ' they are written into the file.

@@ -1,8 +1,8 @@
 Imports System.IO
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Fields
-Imports MigraDoc.DocumentObjectModel.Styles
-Imports MigraDoc.Rendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Fields
+Imports MigraDocCore.DocumentObjectModel.Styles
+Imports MigraDocCore.Rendering
 
 
 ''' <summary>
@@ -84,7 +84,7 @@ Public Class PDFAWReport
 
         ' The Unicode flag lets translated labels and the Arial Unicode MS font show characters
         ' beyond the Latin range.
-        Dim renderer As New PdfDocumentRenderer(True, PdfSharp.Pdf.PdfFontEmbedding.Automatic)
+        Dim renderer As New PdfDocumentRenderer(True)
         renderer.Document = doc
 
         ' The PdfDocument only exists after rendering, so the security settings below must come
@@ -210,7 +210,7 @@ Public Class PDFCalibrationReport
         sect.AddParagraph(Me._Content)
 
 
-        Dim renderer As New PdfDocumentRenderer(True, PdfSharp.Pdf.PdfFontEmbedding.Automatic)
+        Dim renderer As New PdfDocumentRenderer(True)
         renderer.Document = doc
 
         renderer.RenderDocument()

@@ -1,7 +1,7 @@
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Tables
-Imports MigraDoc.DocumentObjectModel.Styles
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel.Styles
 Imports System.Math
 Imports System.Runtime.InteropServices
 Imports System.Collections.Generic

@@ -4,10 +4,8 @@ Imports System.IO
 Imports IxlaVia
 Imports IxlaVia.Communication
 Imports System.Math
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rtf
-Imports MigraDoc.Rendering.PdfDocumentRenderer
-Imports MigraDoc.RtfRendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering.PdfDocumentRenderer
 
 Imports System.Drawing
 Imports System.Drawing.Drawing2D

@@ -1,5 +1,5 @@
 Imports System.Threading
-Imports PdfSharp.Drawing
+Imports PdfSharpCore.Drawing
 Imports HW4.Command
 
 Public Class frmAdjustCRP

@@ -3,10 +3,10 @@ Imports IxlaVia
 Imports System.Net.Sockets
 Imports RoChart
 Imports GpServer
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Styles
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Styles
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Tables
 
 
 Partial Public Class frmAlarmCard2

@@ -25,10 +25,10 @@ Partial Public Class frmExtraMain
     Public Shared HW4ErrNr As StrHelpCode
 
     ''' <summary>
-    ''' The event is Private, so only this form can raise or handle it. Raising it with no handler
-    ''' attached does nothing.
+    ''' Raised by the test alarm link of the alarm page; the main window handles it. Raising it with no
+    ''' handler attached does nothing.
     ''' </summary>
-    Private Event TestAlarm As TestAlarmEventHandler
+    Public Event TestAlarm As TestAlarmEventHandler
 
     '############## BEGIN 1\3       ######################
     '*******************************************************

@@ -1,8 +1,8 @@
 Imports System.Math
 Imports System.DirectoryServices
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Tables
 
 Imports IxlaVia
 Imports CSharpClasses

@@ -6,8 +6,8 @@ Imports System.Threading
 Imports System.ComponentModel
 Imports System.Xml.Serialization
 
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel
 
 
 

@@ -222,7 +222,7 @@ Partial Friend Class frmMain
                         ' messages and the Abort button stays responsive. IsBackground keeps the
                         ' thread from holding the process open at exit.
                         Dim ip_thread As New Threading.Thread(Sub()
-                                                                  CSharpClasses.NetSearch.GetIpAddresses(IPAdresses, PInfo)
+                                                                  IPAdr = CSharpClasses.NetSearch.GetIpAddresses(IPAdresses, PInfo)
                                                               End Sub)
 
                         ip_thread.IsBackground = True

@@ -4,10 +4,10 @@ Imports System.Runtime.InteropServices
 Imports IxlaVia.HW4
 Imports IxlaVia
 Imports System.Data.SqlClient
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Tables
-Imports MigraDoc.DocumentObjectModel.Styles
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel.Styles
 
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form

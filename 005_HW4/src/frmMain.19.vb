@@ -7,8 +7,7 @@ Imports GlobalTypes.GlobalTypes
 Imports IniClass
 Imports Config
 Imports CSharpClasses
-Imports MigraDoc.RtfRendering
-Imports MigraDoc.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel
 Imports System.IO
 
 Partial Friend Class frmMain

@@ -1,8 +1,8 @@
 Imports HW4.Var
 Imports System.Windows.Forms
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Tables
 
 Partial Class frmMain
     Inherits System.Windows.Forms.Form

@@ -7,9 +7,9 @@ Imports IxlaVia.PF4.DeviceProperties
 Imports IxlaVia.DeviceBase
 Imports ZedGraph
 
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Tables
 Imports System.Xml.XPath
 
 Partial Public Class frmPF4

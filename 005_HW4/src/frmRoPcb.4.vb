@@ -10,8 +10,8 @@ Imports IxlaVia.Basics
 
 Imports IxlaVia.CommonDevice.Interval
 Imports HW4.Var.eUserRights
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
 Imports IxlaVia.CommonDevice
 
 Partial Public Class frmRoPcb

@@ -2,10 +2,10 @@ Imports System.Text.RegularExpressions
 Imports C1.Win.C1Chart
 Imports ZedGraph
 Imports System.Runtime.InteropServices
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Styles
-Imports MigraDoc.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Styles
+Imports MigraDocCore.DocumentObjectModel.Tables
 
 Partial Public Class frmViewData
     Inherits System.Windows.Forms.Form

@@ -1,10 +1,10 @@
 Imports System.IO
 Imports C1.Win.C1Chart
-Imports MigraDoc
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Tables
-Imports MigraDoc.DocumentObjectModel.Styles
+Imports MigraDocCore
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel.Styles
 
 Partial Public Class frmViewData
 	Inherits System.Windows.Forms.Form

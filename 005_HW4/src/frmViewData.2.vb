@@ -5,9 +5,9 @@ Imports System
 Imports System.Data.OleDb
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
-Imports PdfSharp
-Imports PdfSharp.Drawing
-Imports PdfSharp.Pdf
+Imports PdfSharpCore
+Imports PdfSharpCore.Drawing
+Imports PdfSharpCore.Pdf
 Imports RoChart
 Imports IxlaVia.RoAlarmControl
 Imports RoUtils.Classes.Exceptions

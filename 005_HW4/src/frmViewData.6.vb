@@ -6,7 +6,7 @@ Imports System.globalization
 Imports ZedGraph
 Imports System.Drawing.Printing
 Imports C1.C1Excel
-Imports MigraDoc.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel
 Partial Public Class frmViewData
     Inherits System.Windows.Forms.Form
 

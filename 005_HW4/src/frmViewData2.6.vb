@@ -3,8 +3,8 @@ Option Strict On
 
 Imports System.IO
 
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
 
 Partial Public Class frmViewData2
     Inherits System.Windows.Forms.Form
@@ -204,7 +204,7 @@ Partial Public Class frmViewData2
             Cursor = Cursors.WaitCursor
             Dim renderer As DocumentRenderer = New DocumentRenderer(d)
             renderer.PrepareDocument()
-            Dim doc As New MigraDoc.Rendering.Printing.MigraDocPrintDocument()
+            Dim doc As New MigraDocCore.Rendering.Printing.MigraDocPrintDocument()
             doc.PrinterSettings = pDialog.PrinterSettings
             doc.Renderer = renderer
             doc.Print()
@@ -275,7 +275,7 @@ Partial Public Class frmViewData2
         encoderParameters.Param(0) = encoderParameterQuality
         b.Save(tmpImgFileName, imgEncoder, encoderParameters)
 
-        Dim img As MigraDoc.DocumentObjectModel.Shapes.Image = p.AddImage(tmpImgFileName)
+        Dim img As MigraDocCore.DocumentObjectModel.Shapes.Image = p.AddImage(tmpImgFileName)
         img.LockAspectRatio = True
         img.Height = imgHeight
         p = s.AddParagraph()
@@ -287,7 +287,7 @@ Partial Public Class frmViewData2
         'And some data from the LogFile(s)
         For iIndex As Integer = 0 To logFiles.Length - 1
             Dim logfl As LogFile = logFiles(iIndex)
-            Dim tbl As MigraDoc.DocumentObjectModel.Tables.Table = s.AddTable()
+            Dim tbl As MigraDocCore.DocumentObjectModel.Tables.Table = s.AddTable()
             tbl.AddColumn().Width = "3cm"
             tbl.AddColumn().Width = "13cm"
             AddRow(tbl, New String() {Var.INI.ReadLanguageFile("[form.frmViewData]", "000021") & ":", logfl.FileName})
@@ -361,7 +361,7 @@ Partial Public Class frmViewData2
         Dim cTimestamp As String = Var.INI.ReadLanguageFile("[form.frmViewData]", "001201")
         Dim cTimeOfDay As String = Var.INI.ReadLanguageFile("[form.frmViewData]", "001202")
 
-        Dim tbl As MigraDoc.DocumentObjectModel.Tables.Table = s.AddTable()
+        Dim tbl As MigraDocCore.DocumentObjectModel.Tables.Table = s.AddTable()
         tbl.Borders.Visible = True
 
         tbl.AddColumn() ' Index
@@ -370,7 +370,7 @@ Partial Public Class frmViewData2
 
         'Units
         For Each unt As LogFile.UnitInfo In lf.UnitInfos
-            Dim newunit As MigraDoc.DocumentObjectModel.Tables.Column = tbl.AddColumn()
+            Dim newunit As MigraDocCore.DocumentObjectModel.Tables.Column = tbl.AddColumn()
             newunit.Format.Alignment = ParagraphAlignment.Center
             'Width is being set later on after calculating the length of the header strings
         Next
@@ -500,7 +500,7 @@ Partial Public Class frmViewData2
         p.AddText(Var.INI.ReadLanguageFile("[form.Programming.protocol]", "000028") & Format(IniFile.StrLiscense.ByLiscenseID, "00") & " " & Format(IniFile.StrLiscense.lLiscenseSNR, "00000000"))
     End Sub
 
-    Private Sub AddRow(ByVal tbl As MigraDoc.DocumentObjectModel.Tables.Table, ByVal ParamArray values() As String)
+    Private Sub AddRow(ByVal tbl As MigraDocCore.DocumentObjectModel.Tables.Table, ByVal ParamArray values() As String)
         Dim row As Tables.Row = tbl.AddRow
         For i As Integer = 0 To values.Length - 1
             row.Cells(i).AddParagraph(values(i))
@@ -533,7 +533,7 @@ Partial Public Class frmViewData2
         p.AddPageField()
         p.AddText("/")
         p.AddNumPagesField()
-        Dim tbl As MigraDoc.DocumentObjectModel.Tables.Table = sec.Footers.Primary.AddTable
+        Dim tbl As MigraDocCore.DocumentObjectModel.Tables.Table = sec.Footers.Primary.AddTable
         Dim colWidth As Double = sec.Document.DefaultPageSetup.PageWidth.Centimeter
         colWidth -= sec.Document.DefaultPageSetup.LeftMargin.Centimeter
         colWidth -= sec.Document.DefaultPageSetup.RightMargin.Centimeter
@@ -567,7 +567,7 @@ Partial Public Class frmViewData2
         p.AddPageField()
         p.AddText("/")
         p.AddNumPagesField()
-        Dim tbl As MigraDoc.DocumentObjectModel.Tables.Table = sec.Footers.Primary.AddTable
+        Dim tbl As MigraDocCore.DocumentObjectModel.Tables.Table = sec.Footers.Primary.AddTable
         Dim colWidth As Double = sec.Document.DefaultPageSetup.PageWidth.Centimeter
         colWidth -= sec.Document.DefaultPageSetup.LeftMargin.Centimeter
         colWidth -= sec.Document.DefaultPageSetup.RightMargin.Centimeter
@@ -599,7 +599,7 @@ Partial Public Class frmViewData2
         p.AddPageField()
         p.AddText("/")
         p.AddNumPagesField()
-        Dim tbl As MigraDoc.DocumentObjectModel.Tables.Table = sec.Footers.Primary.AddTable
+        Dim tbl As MigraDocCore.DocumentObjectModel.Tables.Table = sec.Footers.Primary.AddTable
         Dim colWidth As Double = sec.Document.DefaultPageSetup.PageWidth.Centimeter
         colWidth -= sec.Document.DefaultPageSetup.LeftMargin.Centimeter
         colWidth -= sec.Document.DefaultPageSetup.RightMargin.Centimeter

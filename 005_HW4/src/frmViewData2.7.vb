@@ -10,9 +10,9 @@ Imports System.Runtime.InteropServices
 
 Imports C1.Win.C1Chart
 
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Styles
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Styles
 
 Imports ZedGraph
 
@@ -21,7 +21,7 @@ Imports IxlaVia
 Partial Public Class frmViewData2
     Inherits System.Windows.Forms.Form
 
-    Private Sub SetSignaturePageHeaderFooter(ByVal section As MigraDoc.DocumentObjectModel.Section)
+    Private Sub SetSignaturePageHeaderFooter(ByVal section As MigraDocCore.DocumentObjectModel.Section)
         'Header
         section.Headers.Primary.Format.Alignment = ParagraphAlignment.Right
         With section.Headers.Primary.AddParagraph()

@@ -1,6 +1,6 @@
 Imports System.Net.NetworkInformation
 Imports System.DirectoryServices
-Imports MigraDoc.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel
 Imports System.Security.Cryptography
 
 Imports HW4.clsDeviceTyp

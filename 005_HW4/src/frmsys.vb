@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
-Imports MigraDoc
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Styles
-Imports MigraDoc.DocumentObjectModel.Tables
-Imports MigraDoc.DocumentObjectModel.Shading
+Imports MigraDocCore
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Styles
+Imports MigraDocCore.DocumentObjectModel.Tables
+Imports MigraDocCore.DocumentObjectModel.Shading
 Imports RoChart
 Imports System.Math
 Imports System.Windows.Forms.Form

@@ -1,8 +1,8 @@
 Imports ZedGraph
-Imports MigraDoc.DocumentObjectModel
-Imports MigraDoc.DocumentObjectModel.Tables
-Imports MigraDoc.Rendering
-Imports MigraDoc.DocumentObjectModel.Styles
+Imports MigraDocCore.DocumentObjectModel
+Imports MigraDocCore.DocumentObjectModel.Tables
+Imports MigraDocCore.Rendering
+Imports MigraDocCore.DocumentObjectModel.Styles
 Imports synolia.apps.Win32
 Imports System.ComponentModel
 

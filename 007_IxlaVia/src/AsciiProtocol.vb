@@ -51,7 +51,7 @@ Public Class AsciiProtocol
             m_Address = Address
             m_Slave = Slave
         Catch ex As Exception
-            ExceptionHandling(ex.Message, ex.StackTrace)
+            Communication.ExceptionHandling(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -141,12 +141,12 @@ Public Class AsciiProtocol
                 byteBuf(i) = CByte(Asc(stringBuf.Chars(i)))
             Next i
 
-            Write(Handle, byteBuf)
+            Communication.Write(Handle, byteBuf)
 
             WriteMessage = eCODE.SUCCESS
 
         Catch ex As Exception
-            ExceptionHandling(ex.Message, ex.StackTrace)
+            Communication.ExceptionHandling(ex.Message, ex.StackTrace)
             WriteMessage = eCODE.EXCEPTION_ERROR
         End Try
     End Function
@@ -179,7 +179,7 @@ Public Class AsciiProtocol
             For n As Integer = 0 To 250
 
                 'try receiving first byte of ASCII command
-                returnBytes = Read(Handle, byteBuf, Timeout)
+                returnBytes = Communication.Read(Handle, byteBuf, Timeout)
 
                 'stop trial if first byte of ASCII command is detected or nothing is received
                 If Not (returnBytes = 1 And Not byteBuf(0) = &H7B) Then Exit For
@@ -193,7 +193,7 @@ Public Class AsciiProtocol
                 Do
                     ' Bytes after the first "{" always use a fixed 500 ms wait, whatever Timeout
                     ' was passed in.
-                    returnBytes = Read(Handle, byteBuf, 500)
+                    returnBytes = Communication.Read(Handle, byteBuf, 500)
                     If returnBytes = 1 Then
                         ' Bytes from 0x80 to 0xFE are counted, and after 20 of them reading stops
                         ' without a CR, giving TIMEOUT_ERROR.
@@ -254,7 +254,7 @@ Public Class AsciiProtocol
             ReadMessage.Status = eCODE.EXCEPTION_ERROR
             ReadMessage.Data = ""
             ReadMessage.Command = ""
-            ExceptionHandling(ex.Message, ex.StackTrace)
+            Communication.ExceptionHandling(ex.Message, ex.StackTrace)
         End Try
     End Function
 
@@ -308,7 +308,7 @@ Public Class AsciiProtocol
                 Return Chr(result Mod 64 + 32)
             End If
         Catch ex As Exception
-            ExceptionHandling(ex.Message, ex.StackTrace)
+            Communication.ExceptionHandling(ex.Message, ex.StackTrace)
             Return "}"c
         End Try
     End Function
@@ -328,7 +328,7 @@ Public Class AsciiProtocol
                 Return CByte(result Mod 64 + 32)
             End If
         Catch ex As Exception
-            ExceptionHandling(ex.Message, ex.StackTrace)
+            Communication.ExceptionHandling(ex.Message, ex.StackTrace)
             Return 125
         End Try
     End Function

@@ -74,7 +74,7 @@ Partial Public Class HygroClip
             Unprogrammed = &HFF
         End Enum
         Public Enum eTempUnit
-            Celcius = 0
+            Celsius = 0
             Farenheit = 1
         End Enum
         ''' <summary>
@@ -94,81 +94,98 @@ Partial Public Class HygroClip
         ''' blocks and single bytes from 96. Changing a value moves the device field it addresses.
         ''' </summary>
         Public Enum eAdr
-            Bits1 = 0   ' Byte
+            CFG_Bits1 = 0   ' Byte
             ''' <summary>
             ''' "+ 1" ties the second byte of each pair to its partner, so moving the first one
             ''' moves both.
             ''' </summary>
-            Bits2 = Bits1 + 1
-            Relais1 = 2
-            Relais1Alarm = Relais1 + 1
-            Relais2 = 4
-            Relais2Alarm = Relais2 + 1
-            Out1Endstufe = 6
-            Out1Select = Out1Endstufe + 1
+            CFG_Bits2 = CFG_Bits1 + 1
+            CFG_Relais1 = 2
+            CFG_Relais1Alarm = CFG_Relais1 + 1
+            CFG_Relais2 = 4
+            CFG_Relais2Alarm = CFG_Relais2 + 1
+            CFG_AnalogOutMode = 6
+            CFG_AnalogOutSelect1 = CFG_AnalogOutMode + 1
             Out2Endstufe = 8
-            Out2Select = Out2Endstufe + 1
-            CalcSelect = 10
-            UnitTemp = 11
+            CFG_AnalogOutSelect2 = Out2Endstufe + 1
+            CFG_Calculation = 10
+            CFG_UnitTemperature = 11
             Reserve_UnitCalc = 12
             Reserve_DateFormat = Reserve_UnitCalc + 1
             Reserve_Intervall = 14
             Reserve_Baudrate = Reserve_Intervall + 1
-            LedTimeout = 16
-            LcdMode = LedTimeout + 1
-            LcdAccuracy = 18
-            Lcd_Timeout = LcdAccuracy + 1               ' Byte
-            LcdKontrast = 20
-            LCDBacklight = LcdKontrast + 1
+            CFG_BacklightTimeout = 16
+            CFG_DisplayMode = CFG_BacklightTimeout + 1
+            CFG_DisplayAccuracy = 18
+            Lcd_Timeout = CFG_DisplayAccuracy + 1               ' Byte
+            CFG_DisplayKontrast = 20
+            CFG_BacklightMode = CFG_DisplayKontrast + 1
             ''' <summary>
             ''' Evaluates to 22, leaving 23 free before the word fields, which start at 24.
             ''' </summary>
-            ByteReserve = LCDBacklight + 1
-            Out1Low = 24
-            Out1Hi = 26
-            Out2Low = 28
-            Out2Hi = 30
-            ADC1Low = 32
-            ADC1Hi = 34
-            ADC2Low = 36
-            ADC2Hi = 38
+            ByteReserve = CFG_BacklightMode + 1
+            CFG_AnalogOutLow1 = 24
+            CFG_AnalogOutHi1 = 26
+            CFG_AnalogOutLow2 = 28
+            CFG_AnalogOutHi2 = 30
+            CFG_ADC1Low = 32
+            CFG_ADC1Hi = 34
+            CFG_ADC2Low = 36
+            CFG_ADC2Hi = 38
             WordReserve = 40             ' Word
-            Fix1 = 44
-            Fix2 = 48
-            Alarm1Lo = 52
-            Alarm1Hi = 56
-            Alarm1Hy = 60
-            Alarm2Lo = 64
-            Alarm2Hi = 68
-            Alarm2Hy = 72
-            Alarm3Lo = 76
-            Alarm3Hi = 80
-            Alarm3Hy = 84
-            Relais1Hy = 88
-            Relais2Hy = 90
-            Relais1Th = 92
-            Relais2Th = 94
-            UnitHumi = 96             ' byte
+            CFG_AdrCalcData1 = 44
+            CFG_AdrCalcData2 = 48
+            CFG_Alarm1Low = 52
+            CFG_Alarm1Hi = 56
+            CFG_Alarm1Hy = 60
+            CFG_Alarm2Low = 64
+            CFG_Alarm2Hi = 68
+            CFG_Alarm2Hy = 72
+            CFG_Alarm3Low = 76
+            CFG_Alarm3Hi = 80
+            CFG_Alarm3Hy = 84
+            CFG_Hysterese1 = 88
+            CFG_Hysterese2 = 90
+            CFG_Setpoint1 = 92
+            CFG_Setpoint2 = 94
+            CFG_HumiConstUnit = 96             ' byte
             ''' <summary>
             ''' The 10-byte texts start 12 apart (98, 110, 122), and ProtocollMode follows at 134.
             ''' </summary>
-            Descrition = 98         ' 10 x Byte
-            Relais1Desc = 110       ' 10 x Byte
-            Relais2Desc = 122       ' 10 x Byte
-            ProtocollMode = 134       ' Byte
-            StartChar = 135         ' Byte
-            Stopchar = 136          ' Byte
-            UserData1 = 137         ' Byte
-            UserData2 = 138         ' Byte
-            UserData3 = 139         ' Byte
-            LockStatus = 140        ' Byte
+            CFG_Description = 98         ' 10 x Byte
+            CFG_Relais1Desc = 110       ' 10 x Byte
+            CFG_Relais2Desc = 122       ' 10 x Byte
+            CFG_ProtocollMode = 134       ' Byte
+            CFG_StartChar = 135         ' Byte
+            CFG_StopChar = 136          ' Byte
+            CFG_UserData1 = 137         ' Byte
+            CFG_UserData2 = 138         ' Byte
+            CFG_UserData3 = 139         ' Byte
+            PROTECT_ENABLE = 140        ' Byte
             ''' <summary>
             ''' The next member after this one is at 149.
             ''' </summary>
-            LockPassword = 141      ' 4 x Byte
-            UserDataSeparator = 149 ' Byte
-            QueryString = 150       ' 4 x Byte
+            PROTECT_PW = 141      ' 4 x Byte
+            CFG_UserDataSeparator = 149 ' Byte
+            CFG_QueryString = 150       ' 4 x Byte
             Reserve = 154           ' 256 - 154
+        End Enum
+
+        ''' <summary>Flag bits of CFG_Bits1.</summary>
+        <Flags()> Public Enum eBit1 As Byte
+            EnableMenu = &H1
+            EnbTrend = &H2
+            EnbCalcD1 = &H4
+            EnbCalcD2 = &H8
+            EnbLimitHumi = &H10
+            EnableMonolog = &H20
+        End Enum
+
+        ''' <summary>Flag bits of CFG_Bits2.</summary>
+        <Flags()> Public Enum eBit2 As Byte
+            Alarm1Enable = &H1
+            Alarm2Enable = &H2
+            Alarm3Enable = &H4
         End Enum
     End Class
 #End Region

@@ -19,32 +19,12 @@ Partial Public Class HygroClip
             OHNE_GEW_UND_TRIM_HRD
         End Enum
 
-        Private Const LENGTH As Integer = 1392
 
         ''' <summary>
         ''' Data(i) holds memory address 256 + i. Every offset below equals its address minus 256:
         ''' 270 - 14, 1295 - 1039, 272 - 16, 1278 - 1022, 1307 - 1051.
         ''' </summary>
         Dim Data(LENGTH - 1) As Byte
-        Private Const PART1_ADDRESS As Integer = 270
-        Private Const PART1_LENGTH As Integer = 1013        ' inkl. 2 DUMMY
-        Private Const PART1_OFFSET As Integer = 14       ' inkl. 2 DUMMY
-
-        Private Const PART2_ADDRESS As Integer = 1295
-        Private Const PART2_LENGTH As Integer = 353         ' inkl. 1 DUMMY
-        Private Const PART2_OFFSET As Integer = 1039        ' inkl. 1 DUMMY
-
-        Private Const TK_ONLY_ADDRESS As Integer = 1307
-        Private Const TK_ONLY_LENGTH As Integer = 341
-
-        Private Const DEFAULT_ADDRESS As Integer = 272
-        Private Const DEFAULT_LENGTH As Integer = 204
-        Private Const DEFAULT_OFFSET As Integer = 16  '+2 Dummys
-
-        Private Const OHNE_ERFASSTE1_LENGTH As Integer = 422
-        Private Const OHNE_ERFASSTE2_ADDRESS As Integer = 1278
-        Private Const OHNE_ERFASSTE2_LENGTH As Integer = 370
-        Private Const OHNE_ERFASSTE2_OFFSET As Integer = 1022
 
         <Category("Simulation"), System.Xml.Serialization.XmlIgnore()> _
         Public Property SimulationHub() As Single

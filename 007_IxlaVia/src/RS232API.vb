@@ -113,7 +113,7 @@ Public Class RS232API
         End Set
     End Property
 
-    Public Property Handle() As Integer
+    Public Property Handle() As Integer Implements IPortDriver.Handle
         Get
             Return m_Handle
         End Get
@@ -123,13 +123,13 @@ Public Class RS232API
         End Set
     End Property
 
-    Public ReadOnly Property Port() As Communication.ePortType
+    Public ReadOnly Property Port() As Communication.ePortType Implements IPortDriver.Port
         Get
             Return Communication.ePortType.COM_API
         End Get
     End Property
 
-    Public ReadOnly Property Address() As String
+    Public ReadOnly Property Address() As String Implements IPortDriver.Address
         Get
             Return PortNumber.ToString()
         End Get
@@ -171,7 +171,7 @@ Public Class RS232API
         End Get
     End Property
 
-    Public ReadOnly Property IsOpen() As Boolean
+    Public ReadOnly Property IsOpen() As Boolean Implements IPortDriver.IsOpen
         Get
             Return m_PortOpen
         End Get

@@ -330,6 +330,7 @@ Partial Public Class RoChart
         Week
         Month
         Year
+        Raw
     End Enum
 
     Public Enum eZoomArea
@@ -346,6 +347,7 @@ Partial Public Class RoChart
         HourMinute
         DateHourMinute
         DateOnly
+        TimeAndDate
     End Enum
 
     Public Enum eZoomSource

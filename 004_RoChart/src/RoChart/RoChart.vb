@@ -43,12 +43,17 @@ Partial Public Class RoChart
     Private ZoomStatus As eDrawRectangle
     Private RollerXPos As Integer
     Private RollerXPosDobule As Double
+    ''' <summary>
+    ''' Index of the selected curve, -1 when none.
+    ''' </summary>
     Private SelectedGraph As Integer
+    ''' <summary>
+    ''' Starts as SelectGraph in New(Mode).
+    ''' </summary>
     Private ClickEventMode As eClickEvent
 
     Private YGridAlign As Integer
 
-    Private Zoom As clZoom
     Private CurrentUtil As eUtil
     Private sOriginalData() As tsPointData
 
@@ -61,11 +66,7 @@ Partial Public Class RoChart
 #End Region
 
 #Region "Private variables"
-    ''' <summary>
-    ''' Declared WithEvents, so Handles clauses follow whatever instance is assigned here; replacing
-    ''' the object moves the handlers with it.
-    ''' </summary>
-    Private WithEvents txtLabelEditor As System.Windows.Forms.TextBox
+    ' txtLabelEditor is declared with its initialiser in TelbeDor.vb.
 
     'Labels
     Private NumberOfUserLabels As Integer
@@ -77,7 +78,6 @@ Partial Public Class RoChart
     ''' Also a public field, so callers can replace it at any time without the chart being told.
     ''' </summary>
     Public Settings As tsChartStyle
-    Private GraphSettings1() As GraphSettings
 #End Region
 
     Private Txt As tsChartText
@@ -92,44 +92,20 @@ Partial Public Class RoChart
 #End Region
 
 #Region "Yaxis Auto Range"
-    Dim WithEvents txtScaleY1Min As System.Windows.Forms.TextBox
-    Dim WithEvents txtScaleY1Max As System.Windows.Forms.TextBox
-    ''' <summary>
-    ''' A Forms timer ticks on the UI thread, so its handler can touch the text boxes and chart
-    ''' without Invoke.
-    ''' </summary>
-    Dim WithEvents tmrReScaleTimer As Windows.Forms.Timer
+    ' txtScaleY1Min, txtScaleY1Max and tmrReScaleTimer are declared with their initialisers in
+    ' TelbeDor.vb.
 #End Region
 
 
 #Region "Right click menu"
-    Private WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
-    Private WithEvents MenuItemHideGraph As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemShowExclusive As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemShowAll As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemShowRoller As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemDefaultView As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemShowAlarm As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemAddLabel As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemAttachLabel As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemEditLabel As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemDeleteLabel As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemLabelOrientation As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemLabelNorth As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemLabelNorthEast As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItemLabelEast As System.Windows.Forms.MenuItem
-    ''' <summary>
-    ''' From here on the menu items are Friend, so other code in this assembly can reach them,
-    ''' unlike the Private items above.
-    ''' </summary>
-    Friend WithEvents MenuItemLabelSouthEast As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItemLabelSouth As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItemLabelSouthWest As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItemLabelWest As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItemLabelNorthWest As System.Windows.Forms.MenuItem
+    ' ContextMenu1 and its menu items are declared with their initialisers in TelbeDor.vb.
 
 #End Region
 
+    ''' <summary>
+    ''' Also used as style index 16 in the constructor. Changing it changes which curve colour slot
+    ''' is filled.
+    ''' </summary>
     Private Const SELECT_GRAPH_DIST As Integer = 16
 
 #Region "I-Beam #44 autozones"
@@ -147,11 +123,11 @@ Partial Public Class RoChart
 #End Region
 
 #Region "ZoomXOnly"
-    Private _ZoomXOnly As Boolean
+    ' _ZoomXOnly is declared with its initialiser in TelbeDor.vb.
 #End Region
 
 #Region "ContextMenuStripDisabled"
-    Private _ContextMenuStripDisabled As Boolean
+    ' _ContextMenuStripDisabled is declared with its initialiser in TelbeDor.vb.
 #End Region
 
 #End Region

@@ -8,11 +8,11 @@ Imports System.ComponentModel
 Imports C1.Win.C1Chart
 #End Region
 
-Namespace TelbeDor
+Namespace RoChart
 ''' <summary>
 ''' The major C1Chart class
 ''' </summary>
-Partial Public Class TelbeDor
+Partial Public Class RoChart
     Inherits C1.Win.C1Chart.C1Chart
 
     ''Constructor
@@ -133,7 +133,7 @@ Partial Public Class TelbeDor
             ' Assigned last, so if any step above throws, Txt is not set.
             Txt = LanguageData
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -196,7 +196,7 @@ Partial Public Class TelbeDor
             Next ii
 
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -221,7 +221,7 @@ Partial Public Class TelbeDor
             ' Runs in both branches.
             ZoomInit()
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -335,7 +335,7 @@ Partial Public Class TelbeDor
             Loop Until Lines(LineNo).StartsWith("[#") And Lines(LineNo) > "" Or LineNo = Lines.Length - 1
 
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -344,7 +344,7 @@ Partial Public Class TelbeDor
             PrintDialogUsage = True
             MyBase.PrintChart(PrintScaleEnum.ScaleToFit)
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -362,7 +362,7 @@ Partial Public Class TelbeDor
             Data = Zoom.PopZoomData(Current)
             ScaleAxes(Data, eZoomSource.ZoomBack)
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -374,7 +374,7 @@ Partial Public Class TelbeDor
                 ScaleAxes(Data, eZoomSource.ZoomNext)
             End If
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -424,7 +424,7 @@ Partial Public Class TelbeDor
                 End If
             End If
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -482,7 +482,7 @@ Partial Public Class TelbeDor
             txtScaleY1Min.Visible = False
             txtScaleY1Max.Visible = False
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -517,7 +517,7 @@ Partial Public Class TelbeDor
             ' Reset together with the label collection so the label window starts empty.
             NumberOfUserLabels = 0
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
@@ -610,7 +610,7 @@ Partial Public Class TelbeDor
 
             Result = True
         Catch ex As Exception
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
             Result = False
         End Try
         AddGraph = Result

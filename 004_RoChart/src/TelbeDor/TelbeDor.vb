@@ -5,31 +5,19 @@ Imports System.ComponentModel
 
 Imports C1.Win.C1Chart
 
-Namespace TelbeDor
-Partial Public Class TelbeDor
+Namespace RoChart
+Partial Public Class RoChart
     Inherits C1Chart
 
-#Region " Events "
-    Public Event TelbeDorException As TelbeDorExceptionEventHandler
-#End Region
-
 #Region " Declarations "
-    Public Settings As tsChartStyle
-
     ' Zoom
-    Private ZoomStatus As eDrawRectangle        ' Status des Zoom-Rectangles
     Private Zoom As New clZoom
 
-    ''' <summary>
-    ''' Index of the selected curve, -1 when none.
-    ''' </summary>
-    Private SelectedGraph As Integer            ' Aktueller Graph
-    ''' <summary>
-    ''' Starts as SelectGraph in New(Mode).
-    ''' </summary>
-    Private ClickEventMode As eClickEvent       ' Art des Click-Ereignisses
-
     ' label-editor
+    ''' <summary>
+    ''' Declared WithEvents, so Handles clauses follow whatever instance is assigned here; replacing
+    ''' the object moves the handlers with it.
+    ''' </summary>
     Private WithEvents txtLabelEditor As New TextBox
 
     ' GraphSettings
@@ -37,10 +25,11 @@ Partial Public Class TelbeDor
 
     Private WithEvents txtScaleY1Min As New TextBox
     Private WithEvents txtScaleY1Max As New TextBox
+    ''' <summary>
+    ''' A Forms timer ticks on the UI thread, so its handler can touch the text boxes and chart
+    ''' without Invoke.
+    ''' </summary>
     Private WithEvents tmrReScaleTimer As New Timer
-
-    ' Aktuelles Werkzeug
-    Private CurrentUtil As eUtil
 #End Region
 
 #Region " Interface "
@@ -104,8 +93,6 @@ Partial Public Class TelbeDor
             End If
         End Set
     End Property
-
-    Public WorkingMode As eWorkingMode
 #End Region
 
 #Region " ctor... "
@@ -123,14 +110,14 @@ Partial Public Class TelbeDor
     Public Sub New(ByVal Mode As eWorkingMode)
         MyBase.New()
 
-        ' A failure here is reported through TelbeDorException instead of propagating. The object
+        ' A failure here is reported through RoChartException instead of propagating. The object
         ' is still constructed, possibly only partly set up.
         Try
             m_AlarmZoneSettings = New AlarmZoneSettings()
 
             ' Upper bound 23 gives 24 slots (0..23), one default style per curve index. Curves
             ' beyond index 23 get no default from this table.
-            Settings.GraphStyle = New TelbeDor.GraphStyle(23) {}
+            Settings.GraphStyle = New RoChart.GraphStyle(23) {}
 
             Settings.GraphStyle(0).Color = System.Drawing.Color.Blue
             Settings.GraphStyle(0).LineStyle = C1.Win.C1Chart.LinePatternEnum.Solid
@@ -310,7 +297,7 @@ Partial Public Class TelbeDor
 
         Catch ex As Exception
             ' Only message and stack trace are passed on; the exception object itself is dropped.
-            RaiseEvent TelbeDorException(ex.Message, ex.StackTrace)
+            RaiseEvent RoChartException(ex.Message, ex.StackTrace)
         End Try
     End Sub
 #End Region
@@ -381,14 +368,12 @@ Partial Public Class TelbeDor
     End Property
 
 
-    Private m_AlarmZoneSettings As AlarmZoneSettings
     Public ReadOnly Property AlarmZoneSettings() As AlarmZoneSettings
         Get
             Return m_AlarmZoneSettings
         End Get
     End Property
 
-    Private _ColorOffset As Integer
     Public Property ColorOffset() As Integer
         Get
             Return _ColorOffset
@@ -398,7 +383,6 @@ Partial Public Class TelbeDor
         End Set
     End Property
 
-    Private _HideYAxisText As Boolean
     Public Property HideYAxisText() As Boolean
         Get
             Return _HideYAxisText
@@ -441,18 +425,6 @@ Partial Public Class TelbeDor
 #End Region
 
 #Region " eigene Membervariable "
-    Private SelectedLabel As Integer
-    ''' <summary>
-    ''' Also used as style index 16 in the constructor. Changing it changes which curve colour slot
-    ''' is filled.
-    ''' </summary>
-    Private Const SELECT_GRAPH_DIST As Integer = 16
-
-    ' Text-Ressourcen
-    Private Txt As tsChartText
-
-    Private YGridAlign As Integer
-
     Private WithEvents ContextMenu1 As New ContextMenu
     Private WithEvents MenuItemHideGraph As New MenuItem
     Private WithEvents MenuItemShowExclusive As New MenuItem
@@ -468,11 +440,15 @@ Partial Public Class TelbeDor
     Private WithEvents MenuItemLabelNorth As New MenuItem
     Private WithEvents MenuItemLabelNorthEast As New MenuItem
     Private WithEvents MenuItemLabelEast As New MenuItem
-    Private WithEvents MenuItemLabelSouthEast As New MenuItem
-    Private WithEvents MenuItemLabelSouth As New MenuItem
-    Private WithEvents MenuItemLabelSouthWest As New MenuItem
-    Private WithEvents MenuItemLabelWest As New MenuItem
-    Private WithEvents MenuItemLabelNorthWest As New MenuItem
+    ''' <summary>
+    ''' From here on the menu items are Friend, so other code in this assembly can reach them,
+    ''' unlike the Private items above.
+    ''' </summary>
+    Friend WithEvents MenuItemLabelSouthEast As New MenuItem
+    Friend WithEvents MenuItemLabelSouth As New MenuItem
+    Friend WithEvents MenuItemLabelSouthWest As New MenuItem
+    Friend WithEvents MenuItemLabelWest As New MenuItem
+    Friend WithEvents MenuItemLabelNorthWest As New MenuItem
 #End Region
 
 End Class

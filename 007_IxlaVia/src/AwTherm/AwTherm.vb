@@ -45,7 +45,7 @@ Namespace AwTherm
 
       Try
         ' Doubled braces are literal, so ReadCommand "01" gives "{Aw01}" followed by CR.
-        Dim cmd As String = String.Format("{{Aw{0}}}{1}", readObj.ReadCommand, vbCr)
+        Dim cmd As String = String.Format("{{Aw{0}}}{1}", CObj(readObj).ReadCommand, vbCr)
         Dim result As String = Tranceive(cmd, 800)
         If Not String.IsNullOrEmpty(result) Then
           ' Only "{Aw" plus the first two command characters are compared. Skipping 6 characters

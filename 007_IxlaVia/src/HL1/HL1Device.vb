@@ -74,7 +74,7 @@ Public Class HL1Device
 			If Port > 0 Then
 				Communication.Config(Port, 19200)
 				Communication.Write(Port, New Byte() {ResetCmd})
-				Command = PropertyObject.ReadCommand
+				Command = CObj(PropertyObject).ReadCommand
 				m_Protocol.WriteMessage(Port, Command, InfoString)
 				Response = m_Protocol.ReadMessage(Port, ReadTimeout)
 				' The port is closed before the reply is parsed. Setting Port to 0 keeps Finally
@@ -82,7 +82,7 @@ Public Class HL1Device
 				Communication.Close(Port)
 				Port = 0
 				If Response.Status = AsciiProtocol.eCODE.SUCCESS And _
-					Response.Command = PropertyObject.ReadCommand.Substring(0, 3).ToLower Then
+					Response.Command = CStr(CObj(PropertyObject).ReadCommand).Substring(0, 3).ToLower Then
 					m_DeviceAvailable = True
 					' The device answered, so it is marked available even when it rejects the
 					' request with "ERR".
