@@ -126,6 +126,52 @@ Partial Public Class frmAdjust
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
+
+    Private Sub frmAdjust_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        SetAdjust()
+        LblVis()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the current readings at once when the dialog comes to the front; Timer1 refreshes them
+    ''' every second after that.
+    ''' </summary>
+    Private Sub frmAdjust_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
+        PikData()
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        PikData()
+    End Sub
+
+    ''' <summary>
+    ''' The nodes are humidity, temperature and dew point (SetAdjust); the selected one shows its
+    ''' group box, which BtnOK_Click then adjusts.
+    ''' </summary>
+    Private Sub TrvProg_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TrvProg.AfterSelect
+        GroupBoxH.Visible = (e.Node.Index = 0)
+        GroupBoxT.Visible = (e.Node.Index = 1)
+        GroupBoxDP.Visible = (e.Node.Index = 2)
+    End Sub
+
+    ''' <summary>
+    ''' BtnOK_Click reads the reference values as numbers: a text that is none is marked.
+    ''' </summary>
+    Private Sub TxtRefH_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtRefH.TextChanged
+        TxtRefH.BackColor = If(TxtRefH.Text = "" OrElse IsNumeric(TxtRefH.Text), Color.LightBlue, Color.Salmon)
+    End Sub
+
+    Private Sub TxtRefT_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtRefT.TextChanged
+        TxtRefT.BackColor = If(TxtRefT.Text = "" OrElse IsNumeric(TxtRefT.Text), Color.LightBlue, Color.Salmon)
+    End Sub
+
+    Private Sub BtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
+        Close()
+    End Sub
+
+    Private Sub MenuItem120_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem120.Click
+        Close()
+    End Sub
 #End Region
 
 #Region "Button"

@@ -476,6 +476,31 @@ Partial Public Class frmAdjust2
 		End Try
 	End Sub
 
+	Private Sub LadenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LadenToolStripMenuItem.Click
+		Dim FDialog As New OpenFileDialog
+		Try
+			FDialog.Title = LNG("$195Datei öffnen")
+			FDialog.Filter = LNG("$192Sensordaten") & " (*.ADJ)|*.ADJ|" & LNG("$193Alles") & " (*.*)|*.*"
+			If IniFile.StrHW4Set.DirectoryAdjust = "" Then
+				FDialog.InitialDirectory = IniFile.StrHW4Set.sDefaultPathSYSFile
+			Else
+				FDialog.InitialDirectory = IniFile.StrHW4Set.DirectoryAdjust
+			End If
+			If FDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+				IniFile.StrHW4Set.DirectoryAdjust = FDialog.FileName.Substring(0, FDialog.FileName.LastIndexOf("\"))
+				Dim Data As Object = Device.SensorData
+				If DeviceBase.LoadFromXML(FDialog.FileName, Data) Then
+					Device.SensorData = DirectCast(Data, HygroClip.DeviceSensorData)
+					ShowHumiGraph()
+					ShowHumiPoints()
+					ShowTempPoints()
+				End If
+			End If
+		Catch ex As Exception
+			Var.Event_Logg(ex.Message, ex.StackTrace)
+		End Try
+	End Sub
+
 
 	Private Sub llGewichtenHumi_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llGewichtenHumi.LinkClicked
 		Try

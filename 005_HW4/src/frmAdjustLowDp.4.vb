@@ -569,4 +569,60 @@ Partial Public Class frmAdjustLowDp
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Adjusts the dew point curve with the points acquired so far (llHumiAquire), as frmAdjust2
+    ''' does for humidity, then reads the points and the measurement back for the protocol.
+    ''' </summary>
+    Private Sub llHumiAdjust_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llHumiAdjust.LinkClicked
+        Try
+            If Not CheckWriteProtection() Then Exit Sub
+
+            If DeviceInternalSensorData.AcquiredCount = 0 Then
+                ShowToolTip(LNG("$100keine Messpunkte erfasst"), txbHumiRef)
+                Exit Sub
+            End If
+
+            lblStatus.Text = LNG("$158Justiere Feuchte")
+            StatusStrip1.Refresh()
+
+            If Device.CommViaHCC Or Device.CommViaHygroLog Then
+                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.OK Then Threading.Thread.Sleep(2000)
+            End If
+
+            BeforeAdjustValue = Label32.Text
+
+            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.AdjExecute
+            Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
+            Device.Adjust.ProbeNumber = 0
+            Device.Adjust.RefValue = 0
+
+            If Device.Write(Device.Adjust) = AsciiProtocol.eCODE.OK Then
+                INI.WriteUserEvt(Now, 270, StrUnit(INI_Index).UnitTypeName & " " & Device.Measure.Serialnumber)
+                Device.FDA.HumiAdjustDate = Now
+                Device.FDA.HumiAdjustID = CInt(StrLiscense.lLiscenseSNR)
+                Device.FDA.HumiAdjustCount = DeviceInternalSensorData.AcquiredCount
+                Device.Write(Device.FDA)
+                ShowFDAInfo()
+
+                Device.Read(DeviceAquiredData)
+
+                Dim Code As AsciiProtocol.eCODE = Device.Read(Device.Measure)
+                If Code <> AsciiProtocol.eCODE.OK Then
+                    Threading.Thread.Sleep(200)
+                    Code = Device.Read(Device.Measure)
+                End If
+                AfterAdjustValue = CType(IIf(Code = AsciiProtocol.eCODE.OK, Device.Measure.Probe(0).CalcString, "--.--"), [String])
+                CheckMakeAdjustProtokoll(True)
+
+                ShowHumiPoints()
+                lblStatus.Text = LNG("$160Feuchte erfolgreich justiert")
+            Else
+                INI.WriteUserEvt(Now, 269, StrUnit(INI_Index).UnitTypeName & " " & Device.Measure.Serialnumber)
+                lblStatus.Text = LNG("$162Justierfehler")
+            End If
+        Catch ex As Exception
+            Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
 End Class

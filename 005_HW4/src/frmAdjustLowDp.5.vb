@@ -369,6 +369,29 @@ Partial Public Class frmAdjustLowDp
         End Try
     End Sub
 
+    Private Sub LadenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LadenToolStripMenuItem.Click
+        Dim ofd As New OpenFileDialog
+        Try
+            ofd.Title = LNG("$195Datei öffnen")
+            ofd.Filter = LNG("$192Sensordaten") + " (*.ADJ)|*.ADJ|" + LNG("$193Alles") + " (*.*)|*.*"
+            If StrHW4Set.DirectoryAdjust = "" Then
+                ofd.InitialDirectory = StrHW4Set.sDefaultPathSYSFile
+            Else
+                ofd.InitialDirectory = StrHW4Set.DirectoryAdjust
+            End If
+            If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                StrHW4Set.DirectoryAdjust = ofd.FileName.Substring(0, ofd.FileName.LastIndexOf("\"))
+                Dim Data As Object = DeviceSensorData
+                If IxlaVia.DeviceBase.LoadFromXML(ofd.FileName, Data) Then
+                    DeviceSensorData = DirectCast(Data, LowDp.HumiAdjustData)
+                    ShowHumiPoints()
+                End If
+            End If
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
     Protected Sub ShowHumiRef()
         Try
             ' Both cases use the unit of probe 0, and only the prefix differs.
@@ -384,7 +407,7 @@ Partial Public Class frmAdjustLowDp
         End Try
     End Sub
 
-    Protected Sub lblOriginalHumiPoints_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Protected Sub lblOriginalHumiPoints_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblOriginalHumiPoints.MouseEnter
         Try
             Dim Text As String
 
@@ -403,11 +426,11 @@ Partial Public Class frmAdjustLowDp
         End Try
     End Sub
 
-    Protected Sub lblOriginalHumiPoints_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Protected Sub lblOriginalHumiPoints_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblOriginalHumiPoints.MouseLeave
         Me.ToolTip2.Hide(lblOriginalHumiPoints)
     End Sub
 
-    Protected Sub lblHumiAdjustPoints_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Protected Sub lblHumiAdjustPoints_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblHumiAdjustPoints.MouseEnter
         Try
             Dim Text As String
 
@@ -422,7 +445,7 @@ Partial Public Class frmAdjustLowDp
         End Try
     End Sub
 
-    Protected Sub lblHumiAdjustPoints_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Protected Sub lblHumiAdjustPoints_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblHumiAdjustPoints.MouseLeave
         Me.ToolTip2.Hide(lblHumiAdjustPoints)
     End Sub
 
