@@ -25,6 +25,8 @@ Partial Public Class RoChart
         Dim Y1Min As Single
         Dim Y1Max As Single
         Dim YScales As String
+        Dim ShowLegend As eLegend
+        Dim UseY2Axis As Boolean
     End Structure
 
     Public Structure tsChartText
