@@ -14,8 +14,8 @@ Partial Public Class frmExtraMain
     ''' </summary>
     Private Function LevelToIndex(Level As clAlarm.eAlarmLevel) As Integer
         Try
-            ' NONE maps to -1, which is outside the 0-based range used for the other levels.
-            If Level = clAlarm.eAlarmLevel.NONE Then LevelToIndex = -1
+            ' NO_LEVEL maps to -1, which is outside the 0-based range used for the other levels.
+            If Level = clAlarm.eAlarmLevel.NO_LEVEL Then LevelToIndex = -1
             If Level = clAlarm.eAlarmLevel.LOW Then LevelToIndex = 0
             If Level = clAlarm.eAlarmLevel.MEDIUM Then LevelToIndex = 1
             If Level = clAlarm.eAlarmLevel.HIGH Then LevelToIndex = 2

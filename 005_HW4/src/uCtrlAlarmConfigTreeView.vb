@@ -1,7 +1,7 @@
 Imports System.Drawing
 Imports System.Runtime.InteropServices
 Imports System.Windows.Forms
-Imports Alarm
+Imports HW4.Alarm
 Imports System.Collections.Generic
 
 ''' <summary>

@@ -1,4 +1,4 @@
-Imports RoDataBaseII.Logic.Alarm
+Imports HW4.Alarm
 
 Partial Public Class uCtrlAlarmConfig
 
@@ -185,7 +185,7 @@ Partial Public Class uCtrlAlarmConfig
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAlarm.Click
 
         ' AlarmID 0 is the "-" entry of the alarm lists.
-        Dim NewEntry As New AlarmEntry With {.AlarmID = 0, .TimeProfil = 0, .EventProfil = 0, .AlarmPriority = 2}
+        Dim NewEntry As New Alarm.AlarmEntry With {.AlarmID = 0, .TimeProfil = 0, .EventProfil = 0, .AlarmPriority = 2}
         For Each schema As AlarmSchema In Settings.AlarmSchemas
             ' The schema is found by reference: its Alarms list is the one currently bound. If no
             ' schema is bound, nothing is added.
