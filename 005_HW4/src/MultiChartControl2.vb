@@ -147,15 +147,15 @@ Public Class MultiChartControl2
                     ' description stays empty, so the title is only the kind.
                     If tmpSel.ProbeIdx <= 8 Then
                         ' Ganz normaler Sensor
-                        l_probeDescription = Var.StrMyUnitDB.Item(tmpSel.DeviceIdx).MyData.Probe(tmpSel.ProbeIdx).Description
+                        l_probeDescription = Var.StrMyUnitDB(tmpSel.DeviceIdx).MyData.Probe(tmpSel.ProbeIdx).Description
                     ElseIf tmpSel.ProbeIdx >= 9 And tmpSel.ProbeIdx <= 12 Then
                         ' Ein Relay:
                         l_probeDescription = String.Format("Relay {0}", tmpSel.ProbeIdx - 8)
                         ' Without a Relais array or a long enough one, the title keeps the generic
                         ' "Relay n" text.
-                        If Var.StrMyUnitDB.Item(tmpSel.DeviceIdx).MyData.Relais IsNot Nothing AndAlso _
-                           Var.StrMyUnitDB.Item(tmpSel.DeviceIdx).MyData.Relais.Length > tmpSel.ProbeIdx - 9 Then
-                            l_probeDescription = Var.StrMyUnitDB.Item(tmpSel.DeviceIdx).MyData.Relais(tmpSel.ProbeIdx - 9).Name
+                        If Var.StrMyUnitDB(tmpSel.DeviceIdx).MyData.Relais IsNot Nothing AndAlso _
+                           Var.StrMyUnitDB(tmpSel.DeviceIdx).MyData.Relais.Length > tmpSel.ProbeIdx - 9 Then
+                            l_probeDescription = Var.StrMyUnitDB(tmpSel.DeviceIdx).MyData.Relais(tmpSel.ProbeIdx - 9).Name
                         End If
                     End If
                     ' An empty description adds no " / " suffix.

@@ -90,13 +90,13 @@ Public Class MultiChartControlLogFile
     End Sub
 
     ''' <summary>
-    ''' The first chart's mode stands for all charts. OFF is returned when there are none.
+    ''' The first chart's mode stands for all charts. None is returned when there are none.
     ''' </summary>
     Public Function GetUtil() As RoChart.RoChart.eUtil
         For Each ch In _Charts.Values
             Return ch.Chart.Util
         Next
-        Return RoChart.RoChart.eUtil.OFF
+        Return RoChart.RoChart.eUtil.None
     End Function
 
     Public Function GetRollerXPosition() As DateTime

@@ -57,7 +57,7 @@ Public Class PDFAWThermReport
             My.Resources.AW_Report_Header.Save(logo)
         End If
 
-        Dim i As Shapes.Image = sec.AddImage(logo)
+        Dim i As Shapes.Image = sec.AddImage(ReportImage.FromFile(logo))
         i.LockAspectRatio = True
 
         ' Sets the logo to the printable width. LockAspectRatio then scales its height to match.
@@ -127,7 +127,7 @@ Public Class PDFAWThermReport
         p.Format.Font.Bold = True
         p.Format.Font.Size = 16
         sec.AddParagraph().Format.Font.Size = 6
-        Dim i As Shapes.Image = sec.AddImage(fn1)
+        Dim i As Shapes.Image = sec.AddImage(ReportImage.FromFile(fn1))
         i.Width = imageWidth * 1.0
         i.Height = imageHeight * 1.0
         i.Left = Shapes.ShapePosition.Center
@@ -137,7 +137,7 @@ Public Class PDFAWThermReport
         p2.Format.Font.Bold = True
         p2.Format.Font.Size = 16
         sec.AddParagraph().Format.Font.Size = 6
-        Dim i2 As Shapes.Image = sec.AddImage(fn2)
+        Dim i2 As Shapes.Image = sec.AddImage(ReportImage.FromFile(fn2))
         i2.Width = imageWidth * 1.0
         i2.Height = imageHeight * 1.0
         i2.Left = Shapes.ShapePosition.Center
@@ -236,7 +236,7 @@ Public Class PDFAWThermReport
             plist.Add(entry.TimeStamp.ToOADate(), entry.Value)
         Next
 
-        Dim crv As ZedGraph.CurveItem = outputGraph.GraphPane.AddCurve(title, plist, col, ZedGraph.SymbolType.None)
+        Dim crv As ZedGraph.LineItem = outputGraph.GraphPane.AddCurve(title, plist, col, ZedGraph.SymbolType.None)
         crv.Line.Width = 5
 
         outputGraph.GraphPane.Fill = New Fill(System.Drawing.Color.White, System.Drawing.Color.LightGray, 45.0F)

@@ -409,7 +409,7 @@ Public Class PDFDataReport
 
 
                 'und später auch gleich mal einfügen...
-                Dim custLogoImage = headerTab(0, 1).AddParagraph().AddImage(_Options.CustomLogoPath)
+                Dim custLogoImage = headerTab(0, 1).AddParagraph().AddImage(ReportImage.FromFile(_Options.CustomLogoPath))
                 headerTab(0, 1).Format.Alignment = ParagraphAlignment.Center
                 headerTab(0, 1).VerticalAlignment = VerticalAlignment.Center
                 ' Scaling to 95 % leaves a small border inside the cell.
@@ -453,7 +453,7 @@ Public Class PDFDataReport
         Dim logoFile = System.IO.Path.Combine(System.IO.Path.GetTempPath, "ragrmslogo.jpg")
         ' The built-in logo is written to the temp folder only once; an existing file with that
         ' name is reused as it is.
-        If Not IO.File.Exists(logoFile) Then My.Resources.Logo_sollenia_m_solutions.Save(logoFile)
+        If Not System.IO.File.Exists(logoFile) Then My.Resources.Logo_sollenia_m_solutions.Save(logoFile)
         ' A logo that cannot be read leaves the footer without an image.
         Try
 
@@ -478,7 +478,7 @@ Public Class PDFDataReport
 
 
             'und später auch gleich mal einfügen...
-            Dim footerLogoImage = footerTab(0, 1).AddParagraph().AddImage(logoFile)
+            Dim footerLogoImage = footerTab(0, 1).AddParagraph().AddImage(ReportImage.FromFile(logoFile))
             footerTab(0, 1).Format.Alignment = ParagraphAlignment.Center
             footerTab(0, 1).VerticalAlignment = VerticalAlignment.Center
             footerLogoImage.Width = wzelle * 0.95
@@ -1378,7 +1378,7 @@ Public Class PDFDataReport
         End If
 
         If Not String.IsNullOrEmpty(imgFile) Then
-            Dim imgSum = starRow(baseColumn).AddParagraph().AddImage(imgFile)
+            Dim imgSum = starRow(baseColumn).AddParagraph().AddImage(ReportImage.FromFile(imgFile))
             ' The image is placed at the same box it was rendered in by SaveZedGraphToImage. The
             ' Integer parameters hold those sizes rounded to whole points.
             imgSum.Width = imgWidth * 1
@@ -1788,7 +1788,7 @@ Public Class PDFDataReport
 
 
                 'und später auch gleich mal einfügen...
-                Dim custLogoImage = headerTab(0, 1).AddParagraph().AddImage(_Options.CustomLogoPath)
+                Dim custLogoImage = headerTab(0, 1).AddParagraph().AddImage(ReportImage.FromFile(_Options.CustomLogoPath))
                 headerTab(0, 1).Format.Alignment = ParagraphAlignment.Center
                 headerTab(0, 1).VerticalAlignment = VerticalAlignment.Center
                 custLogoImage.Width = wZelle * 0.95
@@ -1825,7 +1825,7 @@ Public Class PDFDataReport
 
         'Logo laden bzw. aus Ressourcen extrahieren
         Dim logoFile = System.IO.Path.Combine(System.IO.Path.GetTempPath, "ragrmslogo.jpg")
-        If Not IO.File.Exists(logoFile) Then My.Resources.Logo_sollenia_m_solutions.Save(logoFile)
+        If Not System.IO.File.Exists(logoFile) Then My.Resources.Logo_sollenia_m_solutions.Save(logoFile)
         Try
             Dim roLogo As Drawing.Image = Drawing.Image.FromFile(logoFile)
             Dim rowidth As Integer = roLogo.Width
@@ -1848,7 +1848,7 @@ Public Class PDFDataReport
 
 
             'und später auch gleich mal einfügen...
-            Dim footerLogoImage = footerTab(0, 1).AddParagraph().AddImage(logoFile)
+            Dim footerLogoImage = footerTab(0, 1).AddParagraph().AddImage(ReportImage.FromFile(logoFile))
             footerTab(0, 1).Format.Alignment = ParagraphAlignment.Center
             footerTab(0, 1).VerticalAlignment = VerticalAlignment.Center
             footerLogoImage.Width = wzelle * 0.95
@@ -2357,7 +2357,7 @@ Public Class PDFDataReport
 
 
         If Not String.IsNullOrEmpty(imgFile) Then
-            Dim imgSum = starRow(baseColumn).AddParagraph().AddImage(imgFile)
+            Dim imgSum = starRow(baseColumn).AddParagraph().AddImage(ReportImage.FromFile(imgFile))
             imgSum.Width = imgWidth * 1.0
             imgSum.Height = imgHeight * 1.0
             table.Columns(baseColumn).Width = imgWidth

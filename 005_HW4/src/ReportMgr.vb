@@ -70,7 +70,7 @@ Public Class PDFAWReport
         If File.Exists(jpgPath) = False Then
             My.Resources.AW_Report_Header.Save(jpgPath)
         End If
-        Dim logo As Shapes.Image = sect.AddImage(jpgPath)
+        Dim logo As Shapes.Image = sect.AddImage(ReportImage.FromFile(jpgPath))
         logo.LockAspectRatio = True
         ' The logo fills the text width, and the locked aspect ratio scales its height to match.
         ' For example, a 595 pt page with 70 pt margins gives a 455 pt wide logo.
@@ -200,7 +200,7 @@ Public Class PDFCalibrationReport
         If File.Exists(jpgPath) = False Then
             My.Resources.Calibration_Report_Header.Save(jpgPath)
         End If
-        Dim logo As Shapes.Image = sect.AddImage(jpgPath)
+        Dim logo As Shapes.Image = sect.AddImage(ReportImage.FromFile(jpgPath))
         logo.LockAspectRatio = True
         logo.Width = sect.Document.DefaultPageSetup.PageWidth.Point - (
              sect.Document.DefaultPageSetup.LeftMargin.Point + sect.Document.DefaultPageSetup.RightMargin.Point

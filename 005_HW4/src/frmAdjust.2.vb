@@ -1,4 +1,4 @@
-Imports GpServer
+Imports HW4
 Imports CSharpClasses
 
 Partial Public Class frmAdjust

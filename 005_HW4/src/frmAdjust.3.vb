@@ -1,7 +1,7 @@
 Imports CSharpClasses
 Imports GlobalErr
 Imports GlobalForms
-Imports GpServer
+Imports HW4
 
 Partial Public Class frmAdjust
 	Inherits MyBaseForm

@@ -11,7 +11,7 @@ Partial Public Class frmAdjustLowDp
             If MsgBox(LNG("$308Soll die Taupunktkennlinie auf die Werkseinstellung zurückgesetzt werden?"), MsgBoxStyle.YesNo, LNG("$309Taupunktkennlinie zurücksetzen")) = MsgBoxResult.Yes Then
                 ' Logged before any device command, so the event is recorded even when the reset
                 ' fails.
-                INI.WriteUserEvt(Now, 350, StrUnit.Item(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
+                INI.WriteUserEvt(Now, 350, StrUnit(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
                 ' Over HCC or HygroLog a measurement read is made first. A failed read is followed
                 ' by a 2 second pause before writing, while a successful read goes on at once.
                 If Device.CommViaHCC Or Device.CommViaHygroLog Then
@@ -99,7 +99,7 @@ Partial Public Class frmAdjustLowDp
             ' The text boxes and DevicePT1000Data change only when the device accepted the
             ' defaults.
             If werror = IxlaVia.AsciiProtocol.eCODE.NONE Then
-                INI.WriteUserEvt(Now, 334, StrUnit.Item(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
+                INI.WriteUserEvt(Now, 334, StrUnit(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
                 ' For example, 0.0039083 is shown as "3.9083e-03". A positive exponent is shown
                 ' without a sign.
                 txbKoeffizientA.Text = Format$(TempKoeff.A, "0.0000e-00")
@@ -135,7 +135,7 @@ Partial Public Class frmAdjustLowDp
                 ShowToolTip(LNG("$174Ungültige Eingabe"), Me.txbKoeffizientC)
             Else
                 ' Logged before the write, unlike the reset, which logs only on success.
-                INI.WriteUserEvt(Now, 333, StrUnit.Item(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
+                INI.WriteUserEvt(Now, 333, StrUnit(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
                 lblStatus.Text = LNG("$172Temperaturkennlinie akualisieren")
                 StatusStrip1.Refresh()
                 TempKoeff = New IxlaVia.LowDp.PT1000Quoeff
@@ -268,7 +268,7 @@ Partial Public Class frmAdjustLowDp
                     Device.Write(Device.FDA)
                     ShowFDAInfo()
                     '</20070109>
-                    INI.WriteUserEvt(Now, 351, StrUnit.Item(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
+                    INI.WriteUserEvt(Now, 351, StrUnit(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
                     lblStatus.Text = LNG("$002OK")
                     ' Hides the bar in case no progress event above MaxIndex arrived.
                     pbProgress.Visible = False

@@ -1195,7 +1195,7 @@ Partial Class frmAdjustPF4
         Me.RoChart1.PropBag = resources.GetString("RoChart1.PropBag")
         Me.RoChart1.Size = New System.Drawing.Size(506, 296)
         Me.RoChart1.TabIndex = 0
-        Me.RoChart1.Util = RoChart.RoChart.eUtil.NoUtil
+        Me.RoChart1.Util = RoChart.RoChart.eUtil.None
         '
         'pnlPressureInfo
         '

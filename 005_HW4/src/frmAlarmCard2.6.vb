@@ -2,7 +2,7 @@ Imports JaldaTro
 Imports IxlaVia
 Imports System.Net.Sockets
 Imports RoChart
-Imports GpServer
+Imports HW4
 Imports MigraDocCore.DocumentObjectModel
 Imports MigraDocCore.DocumentObjectModel.Styles
 Imports MigraDocCore.Rendering

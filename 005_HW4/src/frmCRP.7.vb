@@ -5,7 +5,6 @@ Option Compare Binary
 Partial Public Class frmCRP
     Inherits MyBaseForm
 
-    Private Property _Device As IxlaVia.CRP
 
 
     ''' <summary>

@@ -1,5 +1,5 @@
 Imports IxlaVia
-Imports GpServer
+Imports HW4
 Imports System.ComponentModel
 Imports System.Net.Sockets
 Imports System.Xml.Serialization

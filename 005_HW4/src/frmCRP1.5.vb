@@ -1,4 +1,4 @@
-Imports GpServer
+Imports HW4
 Imports IxlaVia
 Imports HW4.Var
 

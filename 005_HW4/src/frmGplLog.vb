@@ -44,8 +44,8 @@ Public Class frmGplLog
     Private Sub ReadData()
         Try
             ' Every device access in this form is preceded by AbortMonitoring.
-            AbortMonitoring()
-            If ReadParameter(_Serial) Then
+            DalreFen.AbortMonitoring()
+            If DalreFen.ReadParameter(_Serial) Then
                 Me.CommunicationStatus = eStatus.Success
             Else
                 Me.CommunicationStatus = eStatus.Failed
@@ -64,15 +64,15 @@ Public Class frmGplLog
 
     Private Sub InitForm()
         Try
-            If Devices.ContainsKey(_Serial) Then
+            If DalreFen.Devices.ContainsKey(_Serial) Then
                 'Datei Grösse
-                Dim percent As Integer = CInt(Devices(_Serial).FlashUsed / Devices(_Serial).FlashSize * 100)
+                Dim percent As Integer = CInt(DalreFen.Devices(_Serial).FlashUsed / DalreFen.Devices(_Serial).FlashSize * 100)
                 ' Example: 250,000 of 1,000,000 used is shown as 25 %.
-                lblFileSize.Text = Format(Devices(_Serial).FlashUsed, "#,###,###") & "/"
-                lblFileSize.Text &= Format(Devices(_Serial).FlashSize, "#,###,###") & " (" & percent & "%)"
+                lblFileSize.Text = Format(DalreFen.Devices(_Serial).FlashUsed, "#,###,###") & "/"
+                lblFileSize.Text &= Format(DalreFen.Devices(_Serial).FlashSize, "#,###,###") & " (" & percent & "%)"
 
                 'Intervall
-                dtpInterval.Value = New Date(2000, 1, 1, 0, 0, 0, 0).AddSeconds(Devices(_Serial).Interval)
+                dtpInterval.Value = New Date(2000, 1, 1, 0, 0, 0, 0).AddSeconds(DalreFen.Devices(_Serial).Interval)
                 ' The handler is attached only after the picker holds the device interval (600 s
                 ' shows as 00:10:00), so loading does not run the clamp and preview logic.
                 AddHandler dtpInterval.ValueChanged, AddressOf dtpInterval_ValueChanged
@@ -184,8 +184,8 @@ Public Class frmGplLog
     Private Sub DownloadWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _DownloadWorker.DoWork
         Try
             'Flash auslesen
-            AbortMonitoring()
-            Dim Items = DownloadData(_Serial)
+            DalreFen.AbortMonitoring()
+            Dim Items = DalreFen.DownloadData(_Serial)
             e.Result = Items
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
@@ -213,7 +213,7 @@ Public Class frmGplLog
                 frmViewData2.Show()
                 frmViewData2.LoadFiles(New String() {_DownloadFileName})
 
-                INI.WriteUserEvt(Date.Now, 314, Devices(_Serial).Name & "/" & Format(_Serial, "X") & " " & _DownloadFileName)
+                INI.WriteUserEvt(Date.Now, 314, DalreFen.Devices(_Serial).Name & "/" & Format(_Serial, "X") & " " & _DownloadFileName)
             Else
                 _DownloadTimer.Stop()
                 MsgBox(INI.ReadLanguageFile("[form.HP23Log]", "000114"), MsgBoxStyle.OkOnly, INI.ReadLanguageFile("[form.HP23Log]", "000113"))
@@ -274,18 +274,18 @@ Public Class frmGplLog
             '[#D]
 
             LogFile.WriteLine("[#I]" & LNG("$200Gerätebeschreibung"))
-            LogFile.WriteLine(Devices(serial).Description)
+            LogFile.WriteLine(DalreFen.Devices(serial).Description)
             LogFile.WriteLine()
 
             LogFile.WriteLine("[#S]" & LNG("$201Geräte Info"))
 
-            LogFile.WriteLine(LNG("$202Version") & " = " & Devices(serial).Version)
+            LogFile.WriteLine(LNG("$202Version") & " = " & DalreFen.Devices(serial).Version)
             ' Here the serial is written as eight decimal digits (17000000), while user events use
             ' hex.
             LogFile.WriteLine(LNG("$203Serienummmer") & " = " & Format(serial, "00000000"))
             LogFile.WriteLine(LNG("$204Dateiname") & " = " & fileName1)
 
-            Dim ts As TimeSpan = TimeSpan.FromSeconds(Devices(serial).Interval)
+            Dim ts As TimeSpan = TimeSpan.FromSeconds(DalreFen.Devices(serial).Interval)
             ' Example: 600 s is written as 00:10:00.
             LogFile.WriteLine(LNG("$205Intervall") & " = " & ts.ToString())
 
@@ -293,32 +293,32 @@ Public Class frmGplLog
             ' Columns are Date, Time, humidity (not for PT1000), temperature, then CO2 (CO2
             ' devices only). The device-type tests here and in GenerateData must stay in step, or
             ' the text columns shift.
-            If Not Devices(serial).Typ = DeviceInfo.DeviceType.PT1000 Then
+            If Not DalreFen.Devices(serial).Typ = DalreFen.DeviceInfo.DeviceType.PT1000 Then
 
                 LogFile.WriteLine("[#1]")
                 LogFile.WriteLine(LNG("$206Feuchte") & " = %" & IniFile.StrHW4Set.sUnitH)
-                LogFile.WriteLine(LNG("$207Alarm unten") & " = " & IIf(Devices(serial).AlarmHumiEnable, Devices(serial).AlarmHumiLo, "-.-"))
-                LogFile.WriteLine(LNG("$208Alarn oben") & " = " & IIf(Devices(serial).AlarmHumiEnable, Devices(serial).AlarmHumiHi, "-.-"))
+                LogFile.WriteLine(LNG("$207Alarm unten") & " = " & IIf(DalreFen.Devices(serial).AlarmHumiEnable, DalreFen.Devices(serial).AlarmHumiLo, "-.-"))
+                LogFile.WriteLine(LNG("$208Alarn oben") & " = " & IIf(DalreFen.Devices(serial).AlarmHumiEnable, DalreFen.Devices(serial).AlarmHumiHi, "-.-"))
                 LogFile.WriteLine()
             End If
 
             LogFile.WriteLine("[#2]")
             LogFile.WriteLine(LNG("$209Temperatur") & " = " & IIf(IniFile.StrHW4Set.bUnitTemperature = 0, "°C", "°F"))
-            LogFile.WriteLine(LNG("$207Alarm unten") & " = " & IIf(Devices(serial).AlarmTempEnable, Devices(serial).AlarmTempLo, "-.-"))
-            LogFile.WriteLine(LNG("$208Alarn oben") & " = " & IIf(Devices(serial).AlarmTempEnable, Devices(serial).AlarmTempHi, "-.-"))
+            LogFile.WriteLine(LNG("$207Alarm unten") & " = " & IIf(DalreFen.Devices(serial).AlarmTempEnable, DalreFen.Devices(serial).AlarmTempLo, "-.-"))
+            LogFile.WriteLine(LNG("$208Alarn oben") & " = " & IIf(DalreFen.Devices(serial).AlarmTempEnable, DalreFen.Devices(serial).AlarmTempHi, "-.-"))
             LogFile.WriteLine()
 
-            If Devices(serial).Typ = DeviceInfo.DeviceType.CO2 Then
+            If DalreFen.Devices(serial).Typ = DalreFen.DeviceInfo.DeviceType.CO2 Then
                 LogFile.WriteLine("[#3]")
                 LogFile.WriteLine(LNG("$258CO2") & " = ppm")
-                LogFile.WriteLine(LNG("$207Alarm unten") & " = " & IIf(Devices(serial).AlarmCO2Enable, Devices(serial).AlarmCO2Lo, "-.-"))
-                LogFile.WriteLine(LNG("$208Alarn oben") & " = " & IIf(Devices(serial).AlarmCO2Enable, Devices(serial).AlarmCO2Hi, "-.-"))
+                LogFile.WriteLine(LNG("$207Alarm unten") & " = " & IIf(DalreFen.Devices(serial).AlarmCO2Enable, DalreFen.Devices(serial).AlarmCO2Lo, "-.-"))
+                LogFile.WriteLine(LNG("$208Alarn oben") & " = " & IIf(DalreFen.Devices(serial).AlarmCO2Enable, DalreFen.Devices(serial).AlarmCO2Hi, "-.-"))
                 LogFile.WriteLine()
             End If
 
             LogFile.WriteLine("[#H]")
             Dim HeaderData As String = LNG("$210Datum") & Chr(&H9) & LNG("$211Zeit") & Chr(&H9)
-            If Not Devices(serial).Typ = DeviceInfo.DeviceType.PT1000 Then
+            If Not DalreFen.Devices(serial).Typ = DalreFen.DeviceInfo.DeviceType.PT1000 Then
                 HeaderData &= LNG("$206Feuchte") & Chr(&H9)
             End If
             HeaderData &= LNG("$209Temperatur") & Chr(&H9)
@@ -367,7 +367,7 @@ Public Class frmGplLog
     End Function
 
     'Tempraure und CO2 Werte geloggt
-    Public Shared Function GenerateData(ByVal serial As UInteger, ByVal FileName As String, ByVal logData As List(Of DateHumiTempCO2)) As Boolean
+    Public Shared Function GenerateData(ByVal serial As UInteger, ByVal FileName As String, ByVal logData As List(Of DalreFen.DateHumiTempCO2)) As Boolean
         Try
             '[#D]
             '3.4      4.83      3     32768     32768   4      32768   4
@@ -383,7 +383,7 @@ Public Class frmGplLog
             If FileName.ToUpper.EndsWith("XLS") Then
                 Dim LogFile As StreamWriter = IO.File.AppendText(FileName)
                 Dim line As String
-                For Each Item As DateHumiTempCO2 In logData
+                For Each Item As DalreFen.DateHumiTempCO2 In logData
                     ' Short Date and Long Time follow the current regional settings, so the file
                     ' text depends on the PC's culture.
                     line = Format(Item.DateStamp, "Short Date")
@@ -393,7 +393,7 @@ Public Class frmGplLog
 
                     ' Same PT1000 test as in GenerateHeader, so the data columns line up with the
                     ' header line.
-                    If Not Devices(serial).Typ = DeviceInfo.DeviceType.PT1000 Then
+                    If Not DalreFen.Devices(serial).Typ = DalreFen.DeviceInfo.DeviceType.PT1000 Then
                         'Humidity
                         If Single.IsNaN(Item.Humi) Then
                             line &= "--.-"
@@ -416,7 +416,7 @@ Public Class frmGplLog
                     End If
 
                     'CO2
-                    If Devices(serial).Typ = DeviceInfo.DeviceType.CO2 Then
+                    If DalreFen.Devices(serial).Typ = DalreFen.DeviceInfo.DeviceType.CO2 Then
                         'CO2
                         line &= Chr(&H9)
                         If Single.IsNaN(Item.CO2) Then
@@ -442,7 +442,7 @@ Public Class frmGplLog
                 Dim lLogItem(20) As Byte
                 Dim LogCRC As Integer
 
-                For Each Item As DateHumiTempCO2 In logData
+                For Each Item As DalreFen.DateHumiTempCO2 In logData
                     ' The timestamp is the number of seconds since 2000-01-01 00:00:00, divided by
                     ' 5 and rounded down, so each unit is 5 s. DateDiff returns a Long, so
                     ' GetBytes yields 8 bytes, and only the first 4 (the low half, little-endian)
@@ -506,7 +506,7 @@ Public Class frmGplLog
             End If
             ' Progress is the temporary file size as a percentage of 110 % of the used flash,
             ' capped at 100. Example: 55,000 bytes against FlashUsed 100,000 gives 50.
-            Dim Process As Single = CType(Math.Min((100 * tempFileSize) / (Devices(_Serial).FlashUsed * 1.1), 100), Single)
+            Dim Process As Single = CType(Math.Min((100 * tempFileSize) / (DalreFen.Devices(_Serial).FlashUsed * 1.1), 100), Single)
             ' Until the temporary file has grown, nothing is shown. This also keeps the
             ' remaining-time formula below from dividing by zero.
             If Process = 0 Then Exit Sub
@@ -543,7 +543,7 @@ Public Class frmGplLog
         Try
             ' The estimate assumes 4,000 units of used flash per second. Example: 500,000 gives
             ' 125 s, shown as "2m 05s".
-            Dim temp As Integer = Devices(_Serial).FlashUsed \ 4000
+            Dim temp As Integer = DalreFen.Devices(_Serial).FlashUsed \ 4000
             If temp < 60 Then
                 lblDownloadTime.Text = CStr(temp) & "s"
             Else
@@ -559,10 +559,10 @@ Public Class frmGplLog
     Private Sub EraseFlash()
         Try
             'User aufragen
-            If Devices(_Serial).FlashUsed > 0 Then
+            If DalreFen.Devices(_Serial).FlashUsed > 0 Then
                 If MsgBox(LNG("$250Wirklich löschen?"), MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 
-                    AbortMonitoring()
+                    DalreFen.AbortMonitoring()
 
                     Me.Cursor = Cursors.WaitCursor
                     ' The flag is reset before the thread starts, so an earlier success is not
@@ -595,10 +595,10 @@ Public Class frmGplLog
                     Me.Cursor = Cursors.Default
 
                     If _ClearFlashStatus Then
-                        Devices(_Serial).FlashUsed = 0
-                        lblFileSize.Text = CStr(Devices(_Serial).FlashUsed)
+                        DalreFen.Devices(_Serial).FlashUsed = 0
+                        lblFileSize.Text = CStr(DalreFen.Devices(_Serial).FlashUsed)
                         SetupDownloadTime()
-                        INI.WriteUserEvt(Date.Now, 311, Devices(_Serial).Name & " " & Format(_Serial, "X"))
+                        INI.WriteUserEvt(Date.Now, 311, DalreFen.Devices(_Serial).Name & " " & Format(_Serial, "X"))
                         MsgBox(LNG("$070erfolgreich"), MsgBoxStyle.Information)
                     Else
                         MsgBox(INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical)
@@ -615,24 +615,24 @@ Public Class frmGplLog
     End Sub
 
     Private Sub DoClearFlash(ByVal serial As String)
-        _ClearFlashStatus = ClearFlash(CUInt(serial))
+        _ClearFlashStatus = DalreFen.ClearFlash(CUInt(serial))
     End Sub
 
     Private Sub DoProgrammIntervall(ByVal newInterval As Integer)
         ' As above, the interval goes into the device record before ProgramParameter is called
         ' with the serial.
-        Devices(_Serial).Interval = newInterval
+        DalreFen.Devices(_Serial).Interval = newInterval
 
-        AbortMonitoring()
-        _ProgramIntervalStatus = ProgramParameter(_Serial)
+        DalreFen.AbortMonitoring()
+        _ProgramIntervalStatus = DalreFen.ProgramParameter(_Serial)
     End Sub
 
     Private Sub ApplyLogSettings()
-        lblStatus.Text = IIf(Devices(_Serial).StopMode = 123, LNG("$252"), LNG("$253"))
-        UpdateStatusText(Devices(_Serial).StopMode <> 123)
+        lblStatus.Text = IIf(DalreFen.Devices(_Serial).StopMode = 123, LNG("$252"), LNG("$253"))
+        UpdateStatusText(DalreFen.Devices(_Serial).StopMode <> 123)
 
         'Aufzeichnung aktive?
-        If Devices(_Serial).StopMode = 123 Then
+        If DalreFen.Devices(_Serial).StopMode = 123 Then
             ' StopMode 123 means recording is stopped. Any other value means it is running. Flash
             ' may be erased only while stopped, and only with the delete right.
             btDelFlash.Enabled = meRight(Var.eUserRights.DeleteLoggFiles)
@@ -650,7 +650,7 @@ Public Class frmGplLog
             lblStatus.Text = LNG("$253")
 
             'Zeigt ende datum
-            lblFlashFullTime.Text = Format(Devices(_Serial).CalcFlashFullTime, "d")
+            lblFlashFullTime.Text = Format(DalreFen.Devices(_Serial).CalcFlashFullTime, "d")
             lblFlashFullTime.Visible = True
             Label1.Visible = True
         End If
@@ -681,7 +681,7 @@ Public Class frmGplLog
             Me.Cursor = Cursors.Default
 
             If _ProgramIntervalStatus Then
-                INI.WriteUserEvt(Date.Now, 263, Devices(_Serial).Name & " " & Format(_Serial, "X"))
+                INI.WriteUserEvt(Date.Now, 263, DalreFen.Devices(_Serial).Name & " " & Format(_Serial, "X"))
                 MsgBox(LNG("$070erfolgreich"), MsgBoxStyle.Information, LNG("$071Zeit programmieren"))
             Else
                 MsgBox(INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical)
@@ -701,10 +701,10 @@ Public Class frmGplLog
             ' A correct password is remembered for the life of this form. An empty entry
             ' (including a cancelled box) returns False with no message, as do a wrong password
             ' and an exception.
-            If Not _PasswordEntered And Devices(_Serial).WriteProtection Then
+            If Not _PasswordEntered And DalreFen.Devices(_Serial).WriteProtection Then
                 Dim pwd As String = ProtectionInputBox.InputBox(INI.ReadLanguageFile("[form.GPL]", "000068"), INI.ReadLanguageFile("[form.GPL]", "000067"), 8, False).Trim()
                 If pwd > "" Then
-                    If CheckAccessCode(_Serial, pwd) Then
+                    If DalreFen.CheckAccessCode(_Serial, pwd) Then
                         CheckWriteProtection = True
                         _PasswordEntered = True
                     Else
@@ -742,16 +742,16 @@ Public Class frmGplLog
             ' This toggles the mode: stopped (123) becomes 0, and anything else becomes 123.
             Dim stopMode As Integer = 123
 
-            If Devices(_Serial).StopMode = 123 Then stopMode = 0
+            If DalreFen.Devices(_Serial).StopMode = 123 Then stopMode = 0
 
             'Write updated information
-            Devices(_Serial).StopMode = stopMode
+            DalreFen.Devices(_Serial).StopMode = stopMode
 
             ' ProgramParameter receives only the serial, so the new StopMode is placed in the
             ' device record before the call. On failure, ApplyLogSettings is skipped and the
             ' controls keep their old state.
-            AbortMonitoring()
-            If Not ProgramParameter(_Serial) Then
+            DalreFen.AbortMonitoring()
+            If Not DalreFen.ProgramParameter(_Serial) Then
                 MsgBox(INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical)
                 Exit Sub
             End If
@@ -840,7 +840,7 @@ Public Class frmGplLog
 
     Private Sub dtpInterval_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         'Apply rules
-        Dim prevInterval As Integer = Devices(_Serial).Interval
+        Dim prevInterval As Integer = DalreFen.Devices(_Serial).Interval
         ' The interval is kept between 60 s and 12 h (43,200 s). Setting Value here raises
         ' ValueChanged again, but the nested call sees a value inside the range and sets it no
         ' further.
@@ -853,12 +853,12 @@ Public Class frmGplLog
 
         ' The record takes the picked interval only long enough to compute the preview date, and
         ' is then restored. The device itself changes only through btChangeIntervall.
-        Devices(_Serial).Interval = CInt(dtpInterval.Value.TimeOfDay.TotalSeconds)
+        DalreFen.Devices(_Serial).Interval = CInt(dtpInterval.Value.TimeOfDay.TotalSeconds)
 
-        lblFlashFullTime.Text = Format(Devices(_Serial).CalcFlashFullTime, "d")
+        lblFlashFullTime.Text = Format(DalreFen.Devices(_Serial).CalcFlashFullTime, "d")
 
         'Restore prev value
-        Devices(_Serial).Interval = prevInterval
+        DalreFen.Devices(_Serial).Interval = prevInterval
     End Sub
 
 #End Region
@@ -1049,17 +1049,17 @@ Public Class frmGplLog
             LogFile.WriteLine(LNG("$193Zeit") & " : " & Format(Now, "Long time"))
 
             'Geräte Name und Serial Nummer
-            If Devices.ContainsKey(_Serial) Then
+            If DalreFen.Devices.ContainsKey(_Serial) Then
                 LogFile.WriteLine(Zeile1)
                 LogFile.WriteLine(LNG("$220SystemInfo"))
-                LogFile.WriteLine(LNG("$221Gerät") & " : " & Devices(_Serial).Name)
-                LogFile.WriteLine(LNG("$222Version") & " : " & Devices(_Serial).Version)
-                LogFile.WriteLine(LNG("$223Serienummer") & " : " & Devices(_Serial).Serial)
+                LogFile.WriteLine(LNG("$221Gerät") & " : " & DalreFen.Devices(_Serial).Name)
+                LogFile.WriteLine(LNG("$222Version") & " : " & DalreFen.Devices(_Serial).Version)
+                LogFile.WriteLine(LNG("$223Serienummer") & " : " & DalreFen.Devices(_Serial).Serial)
                 LogFile.WriteLine(Zeile1)
                 LogFile.WriteLine(LNG("$229Einstellungen"))
-                Dim ValStatus As Object = IIf(Devices(_Serial).StopMode = 123, LNG("$252"), LNG("$253"))
+                Dim ValStatus As Object = IIf(DalreFen.Devices(_Serial).StopMode = 123, LNG("$252"), LNG("$253"))
                 LogFile.WriteLine(LNG("$251Status") & " : " & ValStatus)
-                Dim ts As TimeSpan = TimeSpan.FromSeconds(Devices(_Serial).Interval)
+                Dim ts As TimeSpan = TimeSpan.FromSeconds(DalreFen.Devices(_Serial).Interval)
                 LogFile.WriteLine(LNG("$064Intervall") & " : " & ts.ToString())
             End If
             LogFile.WriteLine(Zeile1)

@@ -1,6 +1,6 @@
 Imports System.Collections.Generic
 Imports JaldaTro.Model
-Imports GpServer
+Imports HW4
 
 ''' <summary>
 ''' Dialog to readout the logfile of a GPL
@@ -178,7 +178,7 @@ Partial Public Class frmGplLogFG2
     Private Sub DownloadWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _DownloadWorker.DoWork
         Try
             DalreFenFG2.AbortMonitoring()
-            Dim data As LogFile = GpServer.DalreFenFG2.DownloadData(_Serial, New Action(Of Integer)(AddressOf OnDownloadProgress))
+            Dim data As LogFile = DalreFenFG2.DownloadData(_Serial, New Action(Of Integer)(AddressOf OnDownloadProgress))
             e.Result = data
 
         Catch ex As Exception

@@ -5,7 +5,6 @@ Partial Public Class frmHM77 : Inherits MyBaseForm
 #Region " Declarations "
 
     Private WithEvents ThreadWorker As New System.ComponentModel.BackgroundWorker
-    Private Property Device As IxlaVia.HM77
     Private PasswordEntered As Boolean = False
 
     Private NewAddress As Integer = -1

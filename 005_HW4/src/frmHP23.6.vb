@@ -4,7 +4,6 @@ Imports IxlaVia.AsciiProtocol
 Partial Public Class frmHP23
     Inherits HW4.MyBaseForm
 
-    Private Property Device As IxlaVia.HP23
 
 #Region "Menustrip"
     Private Sub tsmOpen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmOpen.Click

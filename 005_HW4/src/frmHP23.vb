@@ -6,7 +6,7 @@ Imports MigraDocCore.DocumentObjectModel.Tables
 
 Imports IxlaVia
 Imports CSharpClasses
-Imports GpServer
+Imports HW4
 
 Imports HW4.My
 

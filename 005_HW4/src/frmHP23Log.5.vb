@@ -4,7 +4,6 @@ Imports System.ComponentModel
 Partial Public Class frmHP23Log
     Inherits MyBaseForm
 
-    Private Property Device As HP23
 
 #Region "FileDialog"
 

@@ -17,7 +17,7 @@ Imports IxlaVia
 Imports RoChart
 Imports System.Windows.Forms
 Imports GpServer.FG2
-Imports GpServer
+Imports HW4
 
 Partial Class frmMain
     Inherits System.Windows.Forms.Form

@@ -7,7 +7,7 @@ Imports JaldaTro
 Imports System.Text
 Imports IxlaVia
 Imports ZedGraph
-Imports GpServer
+Imports HW4
 Imports OPC_HW40.Globals
 
 Partial Friend Class frmMain

@@ -137,7 +137,7 @@ Partial Friend Class frmMain
     Private Sub GeräteKonfigurationstoolToolStripMenuItem_Click(ByVal sender As System.Object, _
                                     ByVal e As System.EventArgs) Handles GeräteKonfigurationstoolToolStripMenuItem.Click
         Dim sApp As String = String.Format("{0}\SW21\SW21.exe", Application.StartupPath)
-        If IO.File.Exists(sApp) Then
+        If System.IO.File.Exists(sApp) Then
             Process.Start(sApp)
         End If
     End Sub
@@ -302,7 +302,7 @@ Partial Friend Class frmMain
             End SyncLock
             If bEntered = True Then Exit Sub
 
-            Dim lsPorts As List(Of String) = Global.Cmd.GetUSBPorts()
+            Dim lsPorts As List(Of String) = Cmd.GetUSBPorts()
             Dim ldSerials As New List(Of String)
 
             For Each sPort As String In lsPorts
@@ -317,9 +317,9 @@ Partial Friend Class frmMain
                 Next
 
                 If liAvailable = False Then
-                    Dim data As New Global.Command.tsInstrument
-                    Dim comData As New Global.Protocol.tsCommSettings
-                    comData.InterfaceType = Global.Protocol.eInterface.USB
+                    Dim data As New Command.tsInstrument
+                    Dim comData As New Protocol.tsCommSettings
+                    comData.InterfaceType = Protocol.eInterface.USB
                     comData.Baudrate() = 19200
                     comData.USB_ID = sPort
 
@@ -373,7 +373,7 @@ Partial Friend Class frmMain
         End Try
     End Sub
 
-    Private Sub CheckFoundDevice(ByVal comData As Protocol.tsCommSettings, ByVal data As Global.Command.tsInstrument)
+    Private Sub CheckFoundDevice(ByVal comData As Protocol.tsCommSettings, ByVal data As Command.tsInstrument)
         Dim bSearched As Boolean = False
         ' A known serial never prompts. For a unit with interface type 1, only its USB address is
         ' updated to the new port.
@@ -500,10 +500,10 @@ Partial Friend Class frmMain
             For Each sFileName As String In dlg.FileNames
                 ' The extension match ignores case. Other files, files that fail to open, and
                 ' files without data are skipped.
-                If IO.Path.GetExtension(sFileName).ToLower.Equals(".xls") Then
+                If System.IO.Path.GetExtension(sFileName).ToLower.Equals(".xls") Then
                     Dim res As frmViewData2.OpenLogfileResult = frmViewData2.OpenXLSCSVFile(sFileName)
                     If res.OpenOkay AndAlso res.Data.Count > 0 Then logs.AddRange(res.Data)
-                ElseIf IO.Path.GetExtension(sFileName).ToLower.Equals(".log") Then
+                ElseIf System.IO.Path.GetExtension(sFileName).ToLower.Equals(".log") Then
                     Dim res As frmViewData2.OpenLogfileResult = frmViewData2.OpenBinaryFile(sFileName)
                     If res.OpenOkay AndAlso res.Data.Count > 0 Then logs.AddRange(res.Data)
                 End If

@@ -136,7 +136,7 @@ Partial Friend Class frmMain
             End If
 
             If Not IniFile.StrUnit Is Nothing Then
-                For Each item1 As IxlaVia.DeviceSettings In IniFile.StrUnit
+                For Each item1 As DeviceSettings In IniFile.StrUnit
                     ' Units on interface 4 are registered with DalreFen and units on interface
                     ' 5 with DalreFenFG2. Both are keyed by the numeric serial number.
                     If Not item1 Is Nothing AndAlso item1.iUnitInterface = 4 Then

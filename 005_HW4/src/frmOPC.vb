@@ -1554,7 +1554,7 @@ Public Class frmOPC
 #End Region
 
 #Region "SlikServer1_OnRead"
-    Private Sub SlikServer1_OnRead(ByVal sender As System.Object, ByVal eventArgs As NDI.SLIKDA.Interop.SLIKServer.OnReadEventArgs)
+    Private Sub SlikServer1_OnRead(ByVal sender As System.Object, ByVal eventArgs As NDI.SLIKDA.Interop.SLIKServer.OnReadEventArgs) Handles SlikServer1.OnRead
 
         For Index As Integer = 0 To eventArgs.Count - 1
             eventArgs.Errors(Index) = CInt(NDI.SLIKDA.Interop.SLIKServerResult.slikNoError)
@@ -1568,7 +1568,7 @@ Public Class frmOPC
 
 #Region "SlikServer1_OnWrite"
 
-    Private Sub SlikServer1_OnWrite(ByVal sender As System.Object, ByVal eventArgs As NDI.SLIKDA.Interop.SLIKServer.OnWriteEventArgs)
+    Private Sub SlikServer1_OnWrite(ByVal sender As System.Object, ByVal eventArgs As NDI.SLIKDA.Interop.SLIKServer.OnWriteEventArgs) Handles SlikServer1.OnWrite
 
         Try
             WriteTags(eventArgs.Count, eventArgs.Tags, eventArgs.Values, eventArgs.Errors, eventArgs.Result)

@@ -3,7 +3,7 @@ Option Strict On
 Imports System.Math
 Imports IxlaViaClass
 Imports CSharpClasses
-Imports GpServer
+Imports HW4
 
 Imports IxlaVia
 

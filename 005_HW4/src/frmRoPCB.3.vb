@@ -5,7 +5,6 @@ Imports IxlaVia
 Partial Public Class frmRoPcb
     Inherits MyBaseForm
 
-    Private Property Device As HygroClip
 
 #Region "Thread Worker"
     ''' <summary>

@@ -2,7 +2,7 @@
 
 Imports C1.Win.C1Chart
 Imports RoChart
-Imports GpServer.Command
+Imports HW4.Command
 
 #End Region
 
@@ -111,10 +111,10 @@ Partial Public Class frmViewData
 #Region "Menu Range"
 
     Private Sub mnuNextRange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNextRange.Click
-        Me.Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.ScrollRight)
+        Me.Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.RIGHT)
     End Sub
     Private Sub mnuPreviousRange_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPreviousRange.Click
-        Me.Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.ScrollLeft)
+        Me.Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.LEFT)
     End Sub
 
 #End Region

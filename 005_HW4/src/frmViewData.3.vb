@@ -642,7 +642,7 @@ Partial Public Class frmViewData
 				tbbPointer.Pushed = True
 				tbbLupe.Pushed = False
 				tbbShowRoller.Pushed = False
-				Chart1.Util = RoChart.RoChart.eUtil.Pointer
+				Chart1.Util = RoChart.RoChart.eUtil.Selector
 				AskToSaveCurrentFile = True
 				For Each filename In OpenFileDialog1.FileNames
 					' Extensions are compared upper-cased, so ".xls" also matches; files of any

@@ -375,7 +375,7 @@ Partial Public Class frmViewData
          If e.Button.Pushed = True Then
             tbbLupe.Pushed = False
             tbbShowRoller.Pushed = False
-            Chart1.Util = RoChart.RoChart.eUtil.DefaultPointer
+            Chart1.Util = RoChart.RoChart.eUtil.Selector
          Else
             tbbPointer.Pushed = True
          End If
@@ -384,20 +384,20 @@ Partial Public Class frmViewData
          If e.Button.Pushed = True Then
             tbbPointer.Pushed = False
             tbbLupe.Pushed = False
-            Chart1.Util = RoChart.RoChart.eUtil.ScrollRoller
+            Chart1.Util = RoChart.RoChart.eUtil.Roller
          Else
             tbbPointer.Pushed = True
-            Chart1.Util = RoChart.RoChart.eUtil.DefaultPointer
+            Chart1.Util = RoChart.RoChart.eUtil.Selector
          End If
       End If
       If e.Button.Tag = "tbbLupe" Then
          If e.Button.Pushed = True Then
             tbbPointer.Pushed = False
             tbbShowRoller.Pushed = False
-            Chart1.Util = RoChart.RoChart.eUtil.ZoomArea
+            Chart1.Util = RoChart.RoChart.eUtil.Magnifier
          Else
             tbbPointer.Pushed = True
-            Chart1.Util = RoChart.RoChart.eUtil.DefaultPointer
+            Chart1.Util = RoChart.RoChart.eUtil.Selector
          End If
       End If
       If e.Button.Tag = "tbbDefaultView" Then
@@ -411,10 +411,10 @@ Partial Public Class frmViewData
       ' the scroll buttons are ignored.
       If Chart1.PreviousViewCount > 0 Then
          If e.Button.Tag = "tbbScrollLeft" Then
-            Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.ToLeft)
+            Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.LEFT)
          End If
          If e.Button.Tag = "tbbScrollRight" Then
-            Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.ToRight)
+            Chart1.ScrollArea(RoChart.RoChart.eScrollDirection.RIGHT)
          End If
       End If
 

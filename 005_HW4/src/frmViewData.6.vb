@@ -6,7 +6,6 @@ Imports System.globalization
 Imports ZedGraph
 Imports System.Drawing.Printing
 Imports C1.C1Excel
-Imports MigraDocCore.DocumentObjectModel
 Partial Public Class frmViewData
     Inherits System.Windows.Forms.Form
 

@@ -285,7 +285,7 @@ Partial Public Class frmViewData
             Else
                 ' Only VisibleState is set for a hidden graph. Name, Unit and YAxis keep whatever
                 ' the previous series set.
-                GraphDefine.VisibleState = RoChart.GraphSettings.eVisibleState.Hidden
+                GraphDefine.VisibleState = RoChart.GraphSettings.eVisibleState.Unvisible
                 Chart1.AddGraph(GraphDefine, dXAxis, YArray1)
             End If
 
@@ -302,7 +302,7 @@ Partial Public Class frmViewData
                 GraphDefine.YAxis = 1
                 Chart1.AddGraph(GraphDefine, YArray, Y2Value)
             Else
-                GraphDefine.VisibleState = RoChart.GraphSettings.eVisibleState.Hidden
+                GraphDefine.VisibleState = RoChart.GraphSettings.eVisibleState.Unvisible
                 Chart1.AddGraph(GraphDefine, dXAxis, YArray1)
             End If
 
@@ -319,7 +319,7 @@ Partial Public Class frmViewData
                 GraphDefine.YAxis = 1
                 Chart1.AddGraph(GraphDefine, YArray, Y2Array)
             Else
-                GraphDefine.VisibleState = RoChart.GraphSettings.eVisibleState.Hidden
+                GraphDefine.VisibleState = RoChart.GraphSettings.eVisibleState.Unvisible
                 Chart1.AddGraph(GraphDefine, dXAxis, YArray1)
             End If
 
@@ -414,7 +414,7 @@ Partial Public Class frmViewData
 
             ' At most one legend item gets checked. A value outside these five leaves all of them
             ' unchecked.
-            If IniFile.StrViewData.ChartData.ShowLegend = RoChart.RoChart.eLegend.Hide Then
+            If IniFile.StrViewData.ChartData.ShowLegend = RoChart.RoChart.eLegend.Unvisible Then
                 mnuLegendHide.Checked = True
             ElseIf IniFile.StrViewData.ChartData.ShowLegend = RoChart.RoChart.eLegend.Top Then
                 mnuLegendTop.Checked = True
@@ -422,7 +422,7 @@ Partial Public Class frmViewData
                 mnuLegendBottom.Checked = True
             ElseIf IniFile.StrViewData.ChartData.ShowLegend = RoChart.RoChart.eLegend.Left Then
                 mnuLegendLeft.Checked = True
-            ElseIf IniFile.StrViewData.ChartData.ShowLegend = RoChart.RoChart.eLegend.Right Then
+            ElseIf IniFile.StrViewData.ChartData.ShowLegend = RoChart.RoChart.eLegend.Rigth Then
                 mnuLegendRight.Checked = True
             End If
 

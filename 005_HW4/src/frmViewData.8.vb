@@ -1,7 +1,6 @@
 Partial Public Class frmViewData
     Inherits System.Windows.Forms.Form
 
-    Private PrintRangePageCount As Integer
 
     ''' <summary>
     ''' Prints the chart on one page: an optional centred title, the rotated chart image, all footer

@@ -455,7 +455,7 @@ Partial Public Class frmViewData
     End Sub
 
     Private Sub mnuSynchHour_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynchHour.Click
-        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Hours)
+        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Hour)
         mnuSynchHour.Checked = True
         mnuSynchFirst.Enabled = False
         mnuSynchHour.Enabled = False
@@ -467,7 +467,7 @@ Partial Public Class frmViewData
     End Sub
 
     Private Sub mnuSynchDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynchDay.Click
-        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Days)
+        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Day)
         mnuSynchDay.Checked = True
         mnuSynchFirst.Enabled = False
         mnuSynchHour.Enabled = False
@@ -479,7 +479,7 @@ Partial Public Class frmViewData
     End Sub
 
     Private Sub mnuSynchWeek_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynchWeek.Click
-        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Weeks)
+        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Week)
         mnuSynchWeek.Checked = True
         mnuSynchFirst.Enabled = False
         mnuSynchHour.Enabled = False
@@ -491,7 +491,7 @@ Partial Public Class frmViewData
     End Sub
 
     Private Sub mnuSynchMonth_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynchMonth.Click
-        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Months)
+        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Month)
         mnuSynchMonth.Checked = True
         mnuSynchFirst.Enabled = False
         mnuSynchHour.Enabled = False
@@ -503,7 +503,7 @@ Partial Public Class frmViewData
     End Sub
 
     Private Sub mnuSynchYear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSynchYear.Click
-        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Years)
+        Chart1.SynchGraph(RoChart.RoChart.eSynchMode.Year)
         mnuSynchYear.Checked = True
         mnuSynchFirst.Enabled = False
         mnuSynchHour.Enabled = False

@@ -275,7 +275,7 @@ Partial Public Class frmViewData2
         encoderParameters.Param(0) = encoderParameterQuality
         b.Save(tmpImgFileName, imgEncoder, encoderParameters)
 
-        Dim img As MigraDocCore.DocumentObjectModel.Shapes.Image = p.AddImage(tmpImgFileName)
+        Dim img As MigraDocCore.DocumentObjectModel.Shapes.Image = p.AddImage(ReportImage.FromFile(tmpImgFileName))
         img.LockAspectRatio = True
         img.Height = imgHeight
         p = s.AddParagraph()
@@ -405,10 +405,10 @@ Partial Public Class frmViewData2
         Next
 
         'Autowidth, die Breiten berechnen...
-        Dim width As Single
+        Dim width As Double
         ' Each fixed column gets the wider of its heading and a sample text, plus 20%. For
         ' example, 2.00 cm becomes 2.40 cm.
-        Dim tm As New TextMeasurement(doc.Styles("Normal").Font)
+        Dim tm As New TextMeasurement(PdfSharpCore.Drawing.XGraphics.CreateMeasureContext(New PdfSharpCore.Drawing.XSize(2000, 2000), PdfSharpCore.Drawing.XGraphicsUnit.Point, PdfSharpCore.Drawing.XPageDirection.Downwards), doc.Styles("Normal").Font)
         width = tm.MeasureString(cIndex, UnitType.Centimeter).Width
         width = Math.Max(width, tm.MeasureString(lf.Data.Count.ToString, UnitType.Centimeter).Width)
         'Add 20% space

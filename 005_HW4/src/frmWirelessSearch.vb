@@ -1,6 +1,6 @@
 Imports System.IO
 Imports IxlaVia
-Imports GpServer
+Imports HW4
 Imports JaldaTro
 Imports JaldaTro.Discovery
 Imports JaldaTro.Model

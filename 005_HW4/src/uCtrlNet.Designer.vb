@@ -27,9 +27,9 @@ Partial Class UCtrlNet
   Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
   Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
   Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
-  Friend WithEvents UCtrlLogConfig1 As mother_src_hw3.uCtrlLogConfig
+  Friend WithEvents UCtrlLogConfig1 As HW4.uCtrlLogConfig
   Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
-  Friend WithEvents UCtrlAw1 As mother_src_hw3.uCtrlAw
+  Friend WithEvents UCtrlAw1 As HW4.uCtrlAw
   Friend WithEvents ImageListTrv As System.Windows.Forms.ImageList
 
   'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
@@ -48,9 +48,9 @@ Partial Class UCtrlNet
     Me.TabPage2 = New System.Windows.Forms.TabPage
     Me.TabPage3 = New System.Windows.Forms.TabPage
     Me.TabPage4 = New System.Windows.Forms.TabPage
-    Me.UCtrlLogConfig1 = New mother_src_hw3.uCtrlLogConfig
+    Me.UCtrlLogConfig1 = New HW4.uCtrlLogConfig
     Me.TabPage5 = New System.Windows.Forms.TabPage
-    Me.UCtrlAw1 = New mother_src_hw3.uCtrlAw
+    Me.UCtrlAw1 = New HW4.uCtrlAw
     Me.ImageListTrv = New System.Windows.Forms.ImageList(Me.components)
     Me.PanelMain.SuspendLayout()
     Me.TabControl1.SuspendLayout()

@@ -22,8 +22,8 @@ Public Class UCtrlNet
   Dim mySelectedInfo() As RoListView.tsSelectedInfo
   Dim meActuallyNet As Integer = -1
 
-  Friend WithEvents UCtrlGroupAdjust1 As mother_src_hw3.uctrlGroupAdjust
-  Friend WithEvents UCtrlRoomLayout1 As mother_src_hw3.uCtrlRoomLayout
+  Friend WithEvents UCtrlGroupAdjust1 As HW4.uctrlGroupAdjust
+  Friend WithEvents UCtrlRoomLayout1 As HW4.uCtrlRoomLayout
   Friend CurrentNet As Integer = -1
 
   Dim NetSettings As StrNetzGroupHW4

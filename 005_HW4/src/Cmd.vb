@@ -1,0 +1,949 @@
+Imports System.IO
+Imports System.Reflection
+Imports IxlaVia
+Imports HW4.Command
+
+''' <summary>
+''' The command set of the binary HygroLog protocol (HygroLog NT, alarm card, digital interface,
+''' HygroStat, Flex probes) as the screens call it: each command takes the port settings, the
+''' device ID and the bus address, sends one command through IxlaVia's port drivers and
+''' BinaryProtocol, and decodes the answer into the Command.ts* structure of the caller. The
+''' HygroLog NT block layouts are those of IxlaVia.HygroLogNT, whose answers are copied field by
+''' field into the structures of Command. Results are Command.eCode (= Protocol.eCODE).
+''' As a module its commands are also called without the prefix (frmMain: DetectInstrument,
+''' ReadMeasurementData, CloseComPorts).
+''' </summary>
+Public Module Cmd
+
+  ''' <summary>Result of the property reads; NoError is SUCCESS of eCode.</summary>
+  Public Enum eCommError
+    NoError = eCode.SUCCESS
+  End Enum
+
+  ''' <summary>Wire codes of the commands that IxlaVia.HygroLogNT does not send itself.</summary>
+  Private Enum eCommand As Byte
+    ReadProbes = 2
+    DeviceLock = 8
+    ReadFDA = 14
+    UpdateTime = 15
+    ReadFile = 20
+    DeleteFile = 30
+    ReadServiceInfo = 33
+    WriteServiceInfo = 34
+    SearchRS485Device = 41
+    ProgramNewAdress = 42
+    AlarmReadEvent = 52
+    SetVirtualKey = 57
+    AlarmCardSetTime = 60
+  End Enum
+
+  ''' <summary>Test numbers of the Test command used here (see IxlaVia.HygroLogNT.eTest).</summary>
+  Private Const TEST_KONTRAST As Integer = 13
+
+  ''' <summary>Bytes asked for per ReadFile frame.</summary>
+  Private Const FILE_BLOCK As Integer = 512
+
+  Private m_DownloadProgress As Integer
+  Private m_AbortDownload As Boolean
+  Private ReadOnly m_UsedPorts As New List(Of KeyValuePair(Of Communication.ePortType, String))
+
+#Region "Link to the device"
+
+  ''' <summary>
+  ''' One instrument as IxlaVia addresses it. It opens the protected frame layer of
+  ''' HygroLogBase to the commands of Cmd.
+  ''' </summary>
+  Private Class Link
+    Inherits HygroLogNT
+
+    Public Sub New(ByVal Port As Communication.ePortType, ByVal PortAddress As String, ByVal ID As Char, ByVal Baudrate As Integer, ByVal Address As Integer, ByVal Slave As Boolean)
+      MyBase.New(Port, PortAddress, ID, Baudrate, Address, Slave)
+    End Sub
+
+    Public Function Send(ByVal Command As Byte, ByVal Param As Byte, ByVal Data() As Byte, ByRef Answer As BinaryProtocol.tsProtocol, ByVal Timeout As Integer) As Global.HW4.Command.eCode
+      Dim Result As BinaryProtocol.eCODE
+      If Data Is Nothing Then
+        Result = Read(Command, Param, Answer, Timeout)
+      Else
+        Result = Write(Command, Param, Data, Answer, Timeout)
+      End If
+      ' A frame that arrives with a non-zero answer code is the device's own error code.
+      If Result = BinaryProtocol.eCODE.SUCCESS AndAlso Answer.Code > 0 Then Return CType(Answer.Code, Global.HW4.Command.eCode)
+      Return CType(Result, Global.HW4.Command.eCode)
+    End Function
+
+    Public Shared Function Text(ByVal Data() As Byte, ByVal Index As Integer, ByVal Length As Integer) As String
+      Return ByteToString(Data, Index, Length).TrimEnd
+    End Function
+
+    Public Shared Sub PutText(ByVal Value As String, ByVal Data() As Byte, ByVal Index As Integer, ByVal Length As Integer)
+      StringToArray(Value, Data, Index, Length)
+    End Sub
+
+    Public Shared Sub PutLong(ByVal Value As Long, ByVal Data() As Byte, ByVal Index As Integer)
+      LongToArray(Value, Data, Index)
+    End Sub
+
+    Public Shared Function GetLong(ByVal Data() As Byte, ByVal Index As Integer) As Long
+      Return ByteToLong(Data, Index)
+    End Function
+
+    Public Shared Sub PutTime(ByVal Value As Date, ByVal Data() As Byte, ByVal Index As Integer)
+      DateToArray(Value, Data, Index)
+    End Sub
+
+    Public Shared Function GetTime(ByVal Data() As Byte, ByVal Index As Integer) As Date
+      Return ByteToTime(Data, Index)
+    End Function
+
+    Public Shared Function GetID(ByVal Data() As Byte, ByVal Index As Integer) As String
+      Return GetHW4ID(Data, Index)
+    End Function
+
+    Public Shared Sub PutID(ByVal Id As String, ByVal Data() As Byte, ByVal Index As Integer)
+      PutHW4ID(Id, Data, Index)
+    End Sub
+  End Class
+
+  ''' <summary>
+  ''' Port of the settings as in frmNetSearch.GetPortType/GetPortAddress: the COM port number, the
+  ''' USB ID or the IP address (with ":port" when one is set). MasterOnly talks to the instrument
+  ''' on the port, otherwise to the slave at Address on its bus.
+  ''' </summary>
+  Private Function Connect(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte) As Link
+    Dim Port As Communication.ePortType
+    Dim PortAddress As String = ""
+    Select Case Settings.InterfaceType
+      Case Protocol.eINTERFACE.USB
+        Port = Communication.ePortType.USB
+        PortAddress = Settings.USB_ID
+      Case Protocol.eINTERFACE.ETHERNET
+        Port = Communication.ePortType.TCP
+        PortAddress = Settings.IP_Address
+        If Settings.IP_Port > 0 Then PortAddress &= ":" & CStr(Settings.IP_Port)
+      Case Protocol.eINTERFACE.UART_API
+        Port = Communication.ePortType.COM_API
+        PortAddress = Settings.IP_Address
+      Case Else
+        Port = Communication.ePortType.COM
+        PortAddress = Settings.CommPort
+    End Select
+    SyncLock m_UsedPorts
+      Dim Key As New KeyValuePair(Of Communication.ePortType, String)(Port, PortAddress)
+      If Not m_UsedPorts.Contains(Key) Then m_UsedPorts.Add(Key)
+    End SyncLock
+    Dim Baudrate As Integer = CInt(Val(Settings.Baudrate))
+    If Baudrate = 0 Then Baudrate = 19200
+    Return New Link(Port, PortAddress, ID, Baudrate, Address, Not Settings.MasterOnly)
+  End Function
+
+  ''' <summary>Sends a command, once more after a timeout when the settings ask for a retry.</summary>
+  Friend Function SendCommand(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Command As Byte, ByVal Param As Byte, ByVal Data() As Byte, ByRef Answer As BinaryProtocol.tsProtocol, ByVal Timeout As Integer) As eCode
+    Dim Device As Link = Connect(Settings, ID, Address)
+    Dim Result As eCode = Device.Send(Command, Param, Data, Answer, Timeout)
+    If Result = eCode.TIMEOUT_ERROR AndAlso Settings.Retry Then Result = Device.Send(Command, Param, Data, Answer, Timeout)
+    Return Result
+  End Function
+
+  ''' <summary>Runs a HygroLogNT command, once more after a timeout when the settings ask for a retry.</summary>
+  Private Function Run(ByVal Settings As Protocol.tsCommSettings, ByVal Command As Func(Of Integer)) As eCode
+    Dim Result As eCode = CType(Command(), eCode)
+    If Result = eCode.TIMEOUT_ERROR AndAlso Settings.Retry Then Result = CType(Command(), eCode)
+    Return Result
+  End Function
+
+  ''' <summary>
+  ''' Copies a value into the type Target: members of the same name (fields or properties), arrays
+  ''' element by element, enums by number. The structures of Command and the classes of
+  ''' IxlaVia.HygroLogNT carry the same names, so this turns one into the other.
+  ''' </summary>
+  Private Function CopyAs(ByVal Source As Object, ByVal Target As Type) As Object
+    If Source Is Nothing Then
+      If Target.IsValueType Then Return Activator.CreateInstance(Target)
+      Return Nothing
+    End If
+    If Target.IsArray Then
+      Dim Items As Array = DirectCast(Source, Array)
+      Dim Result As Array = Array.CreateInstance(Target.GetElementType, Items.Length)
+      For i As Integer = 0 To Items.Length - 1
+        Result.SetValue(CopyAs(Items.GetValue(i), Target.GetElementType), i)
+      Next
+      Return Result
+    End If
+    If Target.IsEnum Then Return [Enum].ToObject(Target, System.Convert.ToInt64(Source))
+    If Target.IsPrimitive OrElse Target Is GetType(String) OrElse Target Is GetType(Date) OrElse Target Is GetType(Decimal) Then
+      Return System.Convert.ChangeType(Source, Target)
+    End If
+    ' A structure is filled through a ValueType variable: VB would copy a boxed value held in an
+    ' Object variable at each call, and the fields would be set on the copy.
+    Dim Copy As Object = Activator.CreateInstance(Target)
+    Dim Box As ValueType = TryCast(Copy, ValueType)
+    Dim Flags As BindingFlags = BindingFlags.Public Or BindingFlags.Instance
+    For Each Member As MemberInfo In Target.GetMembers(Flags)
+      Dim Dest As FieldInfo = TryCast(Member, FieldInfo)
+      Dim DestProperty As PropertyInfo = TryCast(Member, PropertyInfo)
+      If Dest Is Nothing AndAlso (DestProperty Is Nothing OrElse Not DestProperty.CanWrite OrElse DestProperty.GetIndexParameters.Length > 0) Then Continue For
+      Dim SourceProperty As PropertyInfo = Source.GetType.GetProperty(Member.Name, Flags)
+      Dim SourceField As FieldInfo = Source.GetType.GetField(Member.Name, Flags)
+      Dim Value As Object
+      If SourceProperty IsNot Nothing AndAlso SourceProperty.GetIndexParameters.Length = 0 Then
+        Value = SourceProperty.GetValue(Source, Nothing)
+      ElseIf SourceField IsNot Nothing Then
+        Value = SourceField.GetValue(Source)
+      Else
+        Continue For
+      End If
+      If Dest IsNot Nothing AndAlso Box IsNot Nothing Then
+        Dest.SetValue(Box, CopyAs(Value, Dest.FieldType))
+      ElseIf Dest IsNot Nothing Then
+        Dest.SetValue(Copy, CopyAs(Value, Dest.FieldType))
+      ElseIf Box IsNot Nothing Then
+        DestProperty.SetValue(Box, CopyAs(Value, DestProperty.PropertyType), Nothing)
+      Else
+        DestProperty.SetValue(Copy, CopyAs(Value, DestProperty.PropertyType), Nothing)
+      End If
+    Next
+    If Box IsNot Nothing Then Return Box
+    Return Copy
+  End Function
+
+  ''' <summary>Pads a file name of the directory ("NAME.EXT") to the 12 bytes the commands carry.</summary>
+  Private Function FileNameBlock(ByVal FileName As String, ByVal Extra As Integer) As Byte()
+    Dim Data(11 + Extra) As Byte
+    Link.PutText(FileName, Data, 0, 12)
+    Return Data
+  End Function
+
+#End Region
+
+#Region "Instrument"
+
+  ''' <summary>
+  ''' Asks the instrument at Address (255 the one on the port, 254 the first slave) who it is.
+  ''' </summary>
+  Public Function DetectInstrument(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Data As Command.tsInstrument) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Result As eCode = Run(Settings, Function() Device.DetectInstrument())
+      If Result = eCode.SUCCESS Then
+        Data.ID = Device.DeviceDetect.ID
+        Data.DeviceType = Device.DeviceDetect.DeviceType
+        Data.Address = Device.DeviceDetect.Address
+        Data.SerialNumber = Device.DeviceDetect.SerialNumber
+        Data.InstrumentName = Device.DeviceDetect.InstrumentName
+        Data.Baudrate = Settings.Baudrate
+      End If
+      Return Result
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>Reads the property block and, with it, the status block of a HygroLog NT.</summary>
+  Public Function ReadProperties(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Properties As Command.tsProperties, ByRef Status As Command.tsStatus) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Result As eCode = Run(Settings, Function() Device.ReadProperties())
+      If Result = eCode.SUCCESS Then
+        Properties = DirectCast(CopyAs(Device.Properties, GetType(Command.tsProperties)), Command.tsProperties)
+        Status = DirectCast(CopyAs(Device.StatusInfo, GetType(Command.tsStatus)), Command.tsStatus)
+      End If
+      Return Result
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>Writes the properties to a file in the format of HygroLogNT.WritePropertiesToFile.</summary>
+  Public Function WritePropertiesToFile(ByVal FileName As String, ByRef Properties As Command.tsProperties) As Boolean
+    Try
+      Dim Device As New HygroLogNT()
+      Dim Data As HygroLogNT.tsProperties = DirectCast(CopyAs(Properties, GetType(HygroLogNT.tsProperties)), HygroLogNT.tsProperties)
+      Return Device.WritePropertiesToFile(FileName, Data)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return False
+    End Try
+  End Function
+
+  Public Function ReadMFG(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef MFG As Command.tsMFG) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Result As eCode = Run(Settings, Function() Device.ReadMFG())
+      If Result = eCode.SUCCESS Then MFG = DirectCast(CopyAs(Device.MFG, GetType(Command.tsMFG)), Command.tsMFG)
+      Return Result
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>The service note kept in the instrument, as text.</summary>
+  Public Function ReadServiceInfo(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Text As String) As eCode
+    Try
+      Dim Answer As BinaryProtocol.tsProtocol
+      Dim Result As eCode = SendCommand(Settings, ID, Address, eCommand.ReadServiceInfo, 0, Nothing, Answer, 1000)
+      If Result = eCode.SUCCESS Then Text = Link.Text(Answer.Data, 0, Answer.Data.Length)
+      Return Result
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  Public Function WriteServiceInfo(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Text As String) As eCode
+    Try
+      Dim Data(Math.Max((Text & "").Length, 1) - 1) As Byte
+      Link.PutText(Text, Data, 0, Data.Length)
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.WriteServiceInfo, 0, Data, Answer, 1000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>
+  ''' Sets the clock to now. The data are the time (4 bytes), the HW4 ID of the licence (9 bytes)
+  ''' and the user name (20 bytes), which the instrument keeps as the last time change.
+  ''' </summary>
+  Public Function UpdateTime(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal HW4ID As String, ByVal UserName As String) As eCode
+    Try
+      Dim Data(32) As Byte
+      Link.PutTime(Now, Data, 0)
+      Link.PutID(HW4ID, Data, 4)
+      Link.PutText(UserName, Data, 13, 20)
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.UpdateTime, 0, Data, Answer, 1000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>Runs test number Test of the instrument (see IxlaVia.HygroLogNT.eTest).</summary>
+  Public Function Test(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal TestNumber As Integer) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Parameter As New HygroLogNT.TestCommand With {.TestNumber = CType(TestNumber, HygroLogNT.eTest)}
+      Return Run(Settings, Function() Device.WriteTest(Parameter))
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  Public Function UpdateDisplayContrast(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Contrast As Byte) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Parameter As New HygroLogNT.TestCommand With {.TestNumber = CType(TEST_KONTRAST, HygroLogNT.eTest), .Kontrast = Contrast}
+      Return Run(Settings, Function() Device.WriteTest(Parameter))
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  Public Function WriteLanguage(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Return Run(Settings, Function() Device.WriteLanguage(FileName))
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  Public Function WriteLogo(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Return Run(Settings, Function() Device.WriteLogo(FileName))
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>
+  ''' Locks (sub-code 1) or unlocks (0) the keys and the writing of the instrument; the data are
+  ''' the password of 8 characters.
+  ''' </summary>
+  Public Function SetDeviceLock(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Lock As Boolean, ByVal Password As String) As eCode
+    Try
+      Dim Data(7) As Byte
+      Link.PutText(Password, Data, 0, 8)
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.DeviceLock, CByte(If(Lock, 1, 0)), Data, Answer, 1000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>Adjusts one probe to the reference value (HygroLogBase.AdjustProbe).</summary>
+  Public Function Adjust(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal AdjustData As Command.tsAdjust) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Data As HygroLogBase.tsAdjust = DirectCast(CopyAs(AdjustData, GetType(HygroLogBase.tsAdjust)), HygroLogBase.tsAdjust)
+      Return Run(Settings, Function() Device.AdjustProbe(Data))
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+#End Region
+
+#Region "Measurement"
+
+  Private Const MEASURE_PROBES As Integer = 8
+  Private Const MEASURE_PROBE_SIZE As Integer = 61
+
+  ''' <summary>
+  ''' Reads the current values (command 2). Per probe 0..7, 61 bytes: type, calculation, humidity,
+  ''' temperature and calculated value as Singles (2..13), a status byte per value (14..16: 0
+  ''' valid, 1 not updated, 2 not visible, 3 not valid, +64 alert, +128 logging), the prefix of the
+  ''' calculation (4), the units of the three values (3 x 6), description (12) and serial (10)
+  ''' as text. Then the two relays (488, 489), the device alerts as bits (490: measurement, FDA,
+  ''' low battery, flash card, power supply) and the battery voltage as Single (491..494).
+  ''' </summary>
+  Public Function ReadMeasurementData(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Measurement As Command.tsMeasurement) As eCode
+    Try
+      Dim Answer As BinaryProtocol.tsProtocol
+      Dim Result As eCode = SendCommand(Settings, ID, Address, eCommand.ReadProbes, 0, Nothing, Answer, 1000)
+      If Result <> eCode.SUCCESS Then Return Result
+      Dim Data() As Byte = Answer.Data
+      If Data.Length < MEASURE_PROBES * MEASURE_PROBE_SIZE + 7 Then Return eCode.LENGTH_ERROR
+      ReDim Measurement.Probe(MEASURE_PROBES - 1)
+      For i As Integer = 0 To MEASURE_PROBES - 1
+        Dim p As Integer = i * MEASURE_PROBE_SIZE
+        With Measurement.Probe(i)
+          .Type = CType(Data(p), eProbeType)
+          .Calculation = CType(Data(p + 1), eCalculations)
+          .Value1 = BitConverter.ToSingle(Data, p + 2)
+          .Value2 = BitConverter.ToSingle(Data, p + 6)
+          .CalcValue = BitConverter.ToSingle(Data, p + 10)
+          .Value1Status = ValueStatus(Data(p + 14))
+          .Value2Status = ValueStatus(Data(p + 15))
+          .CalcStatus = ValueStatus(Data(p + 16))
+          .CalcPrefix = Link.Text(Data, p + 17, 4)
+          .Value1Unit = Link.Text(Data, p + 21, 6)
+          .Value2Unit = Link.Text(Data, p + 27, 6)
+          .CalcUnit = Link.Text(Data, p + 33, 6)
+          .Description = Link.Text(Data, p + 39, 12)
+          .SerialNumber = Link.Text(Data, p + 51, 10)
+          .HumiMetric = .Value1
+          .TempMetric = .Value2
+          .CalcMetric = .CalcValue
+          .ProbeId = ID
+        End With
+      Next
+      Dim q As Integer = MEASURE_PROBES * MEASURE_PROBE_SIZE
+      ReDim Measurement.Relais(1)
+      Measurement.Relais(0).Value = Data(q)
+      Measurement.Relais(1).Value = Data(q + 1)
+      Measurement.Alert.DeviceMeasureAlert = (Data(q + 2) And 1) <> 0
+      Measurement.Alert.DeviceFDAAlert = (Data(q + 2) And 2) <> 0
+      Measurement.Alert.DeviceLowBattAlert = (Data(q + 2) And 4) <> 0
+      Measurement.Alert.DeviceFlashAlert = (Data(q + 2) And 8) <> 0
+      Measurement.Alert.DevicePowerSupplyAlert = (Data(q + 2) And 16) <> 0
+      Measurement.Battery = BitConverter.ToSingle(Data, q + 3)
+      Measurement.DeviceID = ID
+      Measurement.Address = Answer.Address
+      Return eCode.SUCCESS
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  Private Function ValueStatus(ByVal Code As Byte) As Command.tsValueStatus
+    Dim Status As Command.tsValueStatus
+    Status.Value = CType(Code And 3, eValueStatus)
+    Status.DeviceAlert = (Code And eValueStatus.ALERT) <> 0
+    Status.Logging = (Code And eValueStatus.LOGGING) <> 0
+    Return Status
+  End Function
+
+#End Region
+
+#Region "RS485 bus"
+
+  ''' <summary>
+  ''' Gives the instrument with serial number SerialNumber, reached at Address (0 while it has
+  ''' none), the bus address NewAddress. The data are the serial (10 bytes) and the new address.
+  ''' </summary>
+  Public Function ProgramNetAddress(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal SerialNumber As String, ByVal NewAddress As Byte) As eCode
+    Try
+      Dim Data(10) As Byte
+      Link.PutText(SerialNumber, Data, 0, 10)
+      Data(10) = NewAddress
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.ProgramNewAdress, 0, Data, Answer, 1000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>
+  ''' Asks every instrument without a bus address for its serial number; Mode is the sub-code of
+  ''' the search. Devices holds the serials that answered, or Nothing when none did. Answers that
+  ''' collide on the bus arrive broken: then the result is that error, and the caller searches
+  ''' again.
+  ''' </summary>
+  Public Function SearchRS485Devices(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Mode As Integer, ByRef Devices() As String) As eCode
+    Devices = Nothing
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Handle As Integer = Communication.Open(Device.PortType, Device.PortAddress, 1000)
+      If Handle <= 0 Then Return eCode.COMPORT_ERROR
+      Dim Result As BinaryProtocol.eCODE
+      Dim Serials As New List(Of String)
+      Try
+        Communication.Config(Handle, CStr(Device.DeviceBaudrate))
+        Dim Frames As New BinaryProtocol(ID, Address, Not Settings.MasterOnly)
+        Frames.WriteMessage(Handle, eCommand.SearchRS485Device, CByte(Mode))
+        Dim Answer As BinaryProtocol.tsProtocol
+        Do
+          Result = Frames.ReadMessage(Handle, 1000, Answer)
+          If Result = BinaryProtocol.eCODE.SUCCESS Then Serials.Add(Link.Text(Answer.Data, 0, 10))
+        Loop While Result = BinaryProtocol.eCODE.SUCCESS
+      Finally
+        Communication.Close(Handle)
+      End Try
+      If Serials.Count > 0 Then Devices = Serials.ToArray
+      If Result = BinaryProtocol.eCODE.TIMEOUT_ERROR Then Return eCode.SUCCESS
+      Return CType(Result, eCode)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>The USB interfaces attached (IxlaVia.USB port names).</summary>
+  Public Function GetUSBPorts() As List(Of String)
+    Try
+      Return USB.GetPortNamesAuto()
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return Nothing
+    End Try
+  End Function
+
+  ''' <summary>Closes and forgets the port drivers that the commands of Cmd opened.</summary>
+  Public Sub CloseComPorts()
+    SyncLock m_UsedPorts
+      For Each Port As KeyValuePair(Of Communication.ePortType, String) In m_UsedPorts
+        Communication.DeletePortDriver(Port.Key, Port.Value)
+      Next
+      m_UsedPorts.Clear()
+    End SyncLock
+  End Sub
+
+#End Region
+
+#Region "Files on the flash card"
+
+  ''' <summary>The log and event files on the flash card (HygroLogNT.ReadDirectory).</summary>
+  Public Function ReadDirectory(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Directory() As Command.DirectoryEntry) As eCode
+    Try
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Dim Entries() As HygroLogNT.tsDirectoryEntry = Nothing
+      Dim Result As eCode = Run(Settings, Function() Device.ReadDirectory(Entries))
+      If Result = eCode.SUCCESS Then Directory = DirectCast(CopyAs(Entries, GetType(Command.DirectoryEntry())), Command.DirectoryEntry())
+      Return Result
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>Size and times of one file, taken from the directory.</summary>
+  Public Function GetFileInfo(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String, ByRef Info As Command.DirectoryEntry) As eCode
+    Dim Directory() As Command.DirectoryEntry = Nothing
+    Dim Result As eCode = ReadDirectory(Settings, ID, Address, Directory)
+    If Result <> eCode.SUCCESS Then Return Result
+    For Each Entry As Command.DirectoryEntry In Directory
+      If String.Equals(Entry.FileName, FileName, StringComparison.OrdinalIgnoreCase) Then
+        Info = Entry
+        Return eCode.SUCCESS
+      End If
+    Next
+    Return eCode.FILE_NOT_FOUND
+  End Function
+
+  ''' <summary>
+  ''' The user text of a log file: the "Usertext" line of its text header, which ends at "[#D]".
+  ''' Only the first block of the file is read.
+  ''' </summary>
+  Public Function ReadDescriptionOfFile(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String, ByVal Size As Long, ByRef UserText As String) As eCode
+    Dim Block As New MemoryStream()
+    Dim Result As eCode = ReadFile(Settings, ID, Address, FileName, Math.Min(Size, FILE_BLOCK), Block)
+    If Result <> eCode.SUCCESS Then Return Result
+    Dim Header As String = System.Text.Encoding.Default.GetString(Block.ToArray)
+    If Header.Contains("[#D]") Then Header = Header.Substring(0, Header.IndexOf("[#D]"))
+    For Each Line As String In Header.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+      If Line.StartsWith("Usertext", StringComparison.OrdinalIgnoreCase) AndAlso Line.Contains("=") Then
+        UserText = Line.Substring(Line.IndexOf("=") + 1).Trim
+      End If
+    Next
+    Return eCode.SUCCESS
+  End Function
+
+  ''' <summary>
+  ''' Reads Size bytes of a file into Target, FILE_BLOCK bytes per frame: the data are the file
+  ''' name (12 bytes) and the offset (4 bytes), the answer holds the bytes from there. Progress
+  ''' follows in GetDownloadProgress; AbortDownloadProcess stops it with WARNING_LEVEL.
+  ''' </summary>
+  Private Function ReadFile(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String, ByVal Size As Long, ByVal Target As Stream) As eCode
+    Try
+      m_AbortDownload = False
+      m_DownloadProgress = 0
+      Dim Offset As Long = 0
+      Do While Offset < Size
+        If m_AbortDownload Then Return eCode.WARNING_LEVEL
+        Dim Data() As Byte = FileNameBlock(FileName, 4)
+        Link.PutLong(Offset, Data, 12)
+        Dim Answer As BinaryProtocol.tsProtocol
+        Dim Result As eCode = SendCommand(Settings, ID, Address, eCommand.ReadFile, 0, Data, Answer, 2000)
+        If Result <> eCode.SUCCESS Then Return Result
+        If Answer.Data.Length = 0 Then Return eCode.END_OF_FILE
+        Dim Count As Integer = CInt(Math.Min(Answer.Data.Length, Size - Offset))
+        Target.Write(Answer.Data, 0, Count)
+        Offset += Count
+        m_DownloadProgress = CInt(Offset * 100 \ Size)
+      Loop
+      m_DownloadProgress = 100
+      Return eCode.SUCCESS
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>Downloads a file as text (system code page); DeleteAfterDownload removes it from the card.</summary>
+  Public Function DownloadData(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String, ByVal Size As Long, ByVal DeleteAfterDownload As Boolean, ByRef Text As String) As eCode
+    Dim Data As New MemoryStream()
+    Dim Result As eCode = DownloadData2(Settings, ID, Address, FileName, Size, DeleteAfterDownload, Data)
+    If Result = eCode.SUCCESS Then Text = System.Text.Encoding.Default.GetString(Data.ToArray)
+    Return Result
+  End Function
+
+  ''' <summary>Downloads a file into Data; DeleteAfterDownload removes it from the card.</summary>
+  Public Function DownloadData2(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String, ByVal Size As Long, ByVal DeleteAfterDownload As Boolean, ByVal Data As MemoryStream) As eCode
+    Dim Result As eCode = ReadFile(Settings, ID, Address, FileName, Size, Data)
+    If Result = eCode.SUCCESS AndAlso DeleteAfterDownload Then Result = DeleteFile(Settings, ID, Address, FileName, Size)
+    Return Result
+  End Function
+
+  ''' <summary>Percent of the running download.</summary>
+  Public Function GetDownloadProgress() As Integer
+    Return m_DownloadProgress
+  End Function
+
+  Public Sub AbortDownloadProcess()
+    m_AbortDownload = True
+  End Sub
+
+  ''' <summary>Deletes a file; its size (4 bytes after the name) guards against a file of the same name.</summary>
+  Public Function DeleteFile(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal FileName As String, ByVal Size As Long) As eCode
+    Try
+      Dim Data() As Byte = FileNameBlock(FileName, 4)
+      Link.PutLong(Size, Data, 12)
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.DeleteFile, 0, Data, Answer, 3000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+#End Region
+
+#Region "Event memory (FDA)"
+
+  ''' <summary>
+  ''' Reads the event memory: sub-code 0 gives the events, 6 bytes each as in the FDA files (code,
+  ''' info, time in 5-second steps since 1 Jan 2000), sub-code 1 the users of the last changes,
+  ''' 33 bytes each (time 4, HW4 ID 9, user name 20).
+  ''' </summary>
+  Public Function ReadFDA(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef FDA() As Command.tsFDA, ByRef UserID() As Command.tsUserID) As eCode
+    Return ReadEvents(Settings, ID, Address, eCommand.ReadFDA, FDA, UserID)
+  End Function
+
+  Private Function ReadEvents(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Command As Byte, ByRef FDA() As Command.tsFDA, ByRef UserID() As Command.tsUserID) As eCode
+    Try
+      Dim Answer As BinaryProtocol.tsProtocol
+      Dim Result As eCode = SendCommand(Settings, ID, Address, Command, 0, Nothing, Answer, 3000)
+      If Result <> eCode.SUCCESS Then Return Result
+      FDA = DecodeFDA(Answer.Data, Answer.Data.Length)
+      Result = SendCommand(Settings, ID, Address, Command, 1, Nothing, Answer, 3000)
+      If Result <> eCode.SUCCESS Then Return Result
+      ReDim UserID(Answer.Data.Length \ 33 - 1)
+      For i As Integer = 0 To UserID.Length - 1
+        UserID(i).TimeStamp = Link.GetTime(Answer.Data, i * 33)
+        UserID(i).HW4ID = Link.GetID(Answer.Data, i * 33 + 4)
+        UserID(i).UserName = Link.Text(Answer.Data, i * 33 + 13, 20)
+      Next
+      Return eCode.SUCCESS
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>
+  ''' After Test 27 (SaveFDA) the instrument has written its event memory to the card as
+  ''' EVENTS.FDA; that file holds the same 6-byte records. The users are read as in ReadFDA.
+  ''' </summary>
+  Public Function ReadFDAFromFlash(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef FDA() As Command.tsFDA, ByRef UserID() As Command.tsUserID) As eCode
+    Dim Info As New Command.DirectoryEntry
+    Dim Result As eCode = GetFileInfo(Settings, ID, Address, "EVENTS.FDA", Info)
+    If Result <> eCode.SUCCESS Then Return Result
+    Dim Data As New MemoryStream()
+    Result = ReadFile(Settings, ID, Address, Info.FileName, Info.Size, Data)
+    If Result <> eCode.SUCCESS Then Return Result
+    Dim Events() As Command.tsFDA = DecodeFDA(Data.ToArray, CInt(Data.Length))
+    Result = ReadFDA(Settings, ID, Address, FDA, UserID)
+    FDA = Events
+    Return Result
+  End Function
+
+  Private Function DecodeFDA(ByVal Data() As Byte, ByVal Length As Integer) As Command.tsFDA()
+    Dim FDA(Length \ 6 - 1) As Command.tsFDA
+    For i As Integer = 0 To FDA.Length - 1
+      FDA(i).Code = CType(Data(i * 6), eFDA)
+      FDA(i).Info = Data(i * 6 + 1)
+      FDA(i).TimeStamp = New Date(2000, 1, 1).AddSeconds(BitConverter.ToUInt32(Data, i * 6 + 2) * 5.0)
+    Next
+    Return FDA
+  End Function
+
+#End Region
+
+#Region "Configuration files"
+
+  ''' <summary>
+  ''' Saves a configuration structure (alarm card, HygroStat, digital interface) as XML: the
+  ''' fields of the structure by name.
+  ''' </summary>
+  Private Function SaveConfig(Of T)(ByVal FileName As String, ByVal Data As T) As Boolean
+    Try
+      Using Writer As New StreamWriter(FileName, False, System.Text.Encoding.UTF8)
+        Dim Serializer As New Xml.Serialization.XmlSerializer(GetType(T))
+        Serializer.Serialize(Writer, Data)
+      End Using
+      Return True
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return False
+    End Try
+  End Function
+
+  ''' <summary>Loads a configuration saved by SaveConfig; False when the file is missing or not one.</summary>
+  Private Function LoadConfig(Of T)(ByVal FileName As String, ByRef Data As T) As Boolean
+    Try
+      If Not File.Exists(FileName) Then Return False
+      Using Reader As New StreamReader(FileName, System.Text.Encoding.UTF8)
+        Dim Serializer As New Xml.Serialization.XmlSerializer(GetType(T))
+        Data = DirectCast(Serializer.Deserialize(Reader), T)
+      End Using
+      Return True
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return False
+    End Try
+  End Function
+
+  Public Function ReadAlarmConfigFromFile(ByVal FileName As String, ByRef Config As frmAlarmCard2.tsAlarmConfig) As Boolean
+    Return LoadConfig(FileName, Config)
+  End Function
+
+  Public Function WriteAlarmConfigToFile(ByVal FileName As String, ByVal Config As frmAlarmCard2.tsAlarmConfig) As Boolean
+    Return SaveConfig(FileName, Config)
+  End Function
+
+  Public Function LoadHygroStat(ByVal FileName As String, ByRef Config As frmHygroStat.tsIM_Config) As Boolean
+    Return LoadConfig(FileName, Config)
+  End Function
+
+  Public Function SaveHygroStat(ByVal FileName As String, ByVal Config As frmHygroStat.tsIM_Config) As Boolean
+    Return SaveConfig(FileName, Config)
+  End Function
+
+  Public Function LoadDigiInterface(ByVal FileName As String, ByRef Properties As frmDigiInterface.tsProperties) As Boolean
+    Return LoadConfig(FileName, Properties)
+  End Function
+
+  Public Function SaveDigiInterface(ByVal FileName As String, ByVal Properties As frmDigiInterface.tsProperties) As Boolean
+    Return SaveConfig(FileName, Properties)
+  End Function
+
+#End Region
+
+#Region "Digital interface"
+
+  ''' <summary>Reads properties and status of a digital interface (IxlaVia.HygroClipDI).</summary>
+  Public Function ReadDigiInterface(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Properties As frmDigiInterface.tsProperties, ByRef Status As frmDigiInterface.tsStatus) As eCode
+    Try
+      Dim Probe As Link = Connect(Settings, ID, Address)
+      Dim Device As New HygroClipDI(Probe.PortType, Probe.PortAddress, ID, Probe.DeviceBaudrate, Address, Probe.Slave)
+      Dim Config As HygroClipDI.tsProperties
+      Dim SysStatus As HygroClipDI.tsStatus
+      Dim Result As eCode = Run(Settings, Function() Device.ReadProperties(Config, SysStatus))
+      If Result = eCode.SUCCESS Then
+        Properties = DirectCast(CopyAs(Config, GetType(frmDigiInterface.tsProperties)), frmDigiInterface.tsProperties)
+        Status = DirectCast(CopyAs(SysStatus, GetType(frmDigiInterface.tsStatus)), frmDigiInterface.tsStatus)
+      End If
+      Return Result
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+#End Region
+
+#Region "Alarm card"
+
+  ''' <summary>Presses virtual key KeyNumber of the alarm card (the key is the sub-code).</summary>
+  Public Function SetVirtualKey(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal KeyNumber As Integer) As eCode
+    Try
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.SetVirtualKey, CByte(KeyNumber), Nothing, Answer, 1000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>Sets the clock of the alarm card to now (4 bytes, seconds since 1 Jan 1980).</summary>
+  Public Function WriteAlarmTime(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte) As eCode
+    Try
+      Dim Data(3) As Byte
+      Link.PutTime(Now, Data, 0)
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.AlarmCardSetTime, 0, Data, Answer, 1000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>The event memory of the alarm card, in the records of ReadFDA.</summary>
+  Public Function ReadAlarmEvents(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Events() As Command.tsFDA, ByRef UserIDs() As Command.tsUserID) As eCode
+    Return ReadEvents(Settings, ID, Address, eCommand.AlarmReadEvent, Events, UserIDs)
+  End Function
+
+#End Region
+
+#Region "Modem"
+
+  ''' <summary>Sends one AT command to the modem and waits for an answer that holds Expected.</summary>
+  Private Function ModemCommand(ByVal Settings As Protocol.tsCommSettings, ByVal Text As String, ByVal Expected As String, ByVal Timeout As Integer) As Boolean
+    Dim Probe As Link = Connect(Settings, " "c, 0)
+    Dim Handle As Integer = Communication.Open(Probe.PortType, Probe.PortAddress, 1000)
+    If Handle <= 0 Then Return False
+    Try
+      Communication.Config(Handle, CStr(Probe.DeviceBaudrate))
+      Dim Data() As Byte = System.Text.Encoding.ASCII.GetBytes(Text)
+      Communication.Write(Handle, Data)
+      Dim Deadline As Date = Now.AddMilliseconds(Timeout)
+      Dim Answer As String = ""
+      Do
+        Answer &= Communication.ReadString(Handle, ChrW(10), Timeout)
+        If Answer.Contains(Expected) Then Return True
+        If Answer.Contains("ERROR") OrElse Answer.Contains("NO CARRIER") OrElse Answer.Contains("BUSY") Then Return False
+      Loop While Now < Deadline
+      Return False
+    Finally
+      Communication.Close(Handle)
+    End Try
+  End Function
+
+  ''' <summary>True when a modem on the port answers "AT" with OK.</summary>
+  Public Function ModemDetect(ByVal Settings As Protocol.tsCommSettings) As Boolean
+    Return ModemCommand(Settings, "AT" & vbCr, "OK", 1000)
+  End Function
+
+  ''' <summary>Dials Number and waits up to a minute for CONNECT.</summary>
+  Public Function ModemDial(ByVal Settings As Protocol.tsCommSettings, ByVal Number As String) As Boolean
+    Return ModemCommand(Settings, "ATD" & Number & vbCr, "CONNECT", 60000)
+  End Function
+
+  ''' <summary>Leaves the data mode ("+++" after a pause) and hangs up.</summary>
+  Public Function ModemDisconnect(ByVal Settings As Protocol.tsCommSettings) As Boolean
+    Threading.Thread.Sleep(1000)
+    ModemCommand(Settings, "+++", "OK", 2000)
+    Return ModemCommand(Settings, "ATH" & vbCr, "OK", 2000)
+  End Function
+
+  ''' <summary>
+  ''' Sets up the modem at the instrument for calls: factory settings, no echo, answer on the
+  ''' first ring, store. Returns the number of commands the modem acknowledged, 4 when all did.
+  ''' </summary>
+  Public Function ModemConfig(ByVal Settings As Protocol.tsCommSettings) As Integer
+    Dim Count As Integer = 0
+    For Each Text As String In New String() {"AT&F", "ATE0", "ATS0=1", "AT&W"}
+      If ModemCommand(Settings, Text & vbCr, "OK", 2000) Then Count += 1
+    Next
+    Return Count
+  End Function
+
+#End Region
+
+#Region "Log files"
+
+  ''' <summary>
+  ''' Turns one 21-byte record of a binary log file into text: Text(0) the date, Text(1) the time,
+  ''' then one value for each channel whose unit is set, in channel order. The record holds the
+  ''' time in 5-second steps since 1 Jan 2000 (bytes 0-3), three Singles (4, 8, 12), a flag per
+  ''' value (16-18, 3 = no value, shown as "-.-") and the CRC16 of bytes 0-18 (19-20, low byte
+  ''' first). The device logs metric values; they are shown in the units of the file header.
+  ''' False for a record whose CRC does not match.
+  ''' </summary>
+  Public Function BinaryEntryToText(ByVal Entry() As Byte, ByRef Text() As String, ByVal Unit1 As eUnit, ByVal Unit2 As eUnit, ByVal Unit3 As eUnit) As Boolean
+    Try
+      If Protocol.CRC16(Entry, 19) <> Entry(19) + Entry(20) * 256 Then Return False
+      Dim Time As Date = New Date(2000, 1, 1).AddSeconds(BitConverter.ToUInt32(Entry, 0) * 5.0)
+      Text(0) = Time.ToShortDateString
+      Text(1) = Time.ToLongTimeString
+      Dim Column As Integer = 2
+      Dim Units() As eUnit = {Unit1, Unit2, Unit3}
+      For Channel As Integer = 0 To 2
+        If Units(Channel) <> eUnit.UNIT_NONE Then
+          If Entry(16 + Channel) = 3 Then
+            Text(Column) = "-.-"
+          Else
+            Text(Column) = Format(ToUnit(BitConverter.ToSingle(Entry, 4 + Channel * 4), Units(Channel)), "0.00")
+          End If
+          Column += 1
+        End If
+      Next
+      Return True
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return False
+    End Try
+  End Function
+
+  ''' <summary>A metric value in the given unit, with the factors of HygroLogNT.ConvertToEnglish.</summary>
+  Private Function ToUnit(ByVal Value As Single, ByVal Unit As eUnit) As Double
+    Select Case Unit
+      Case eUnit.UNIT_HUMI_AW : Return Value / 100
+      Case eUnit.UNIT_F : Return Value * 1.8 + 32
+      Case eUnit.UNIT_InHG : Return Value / 33.8638
+      Case eUnit.UNIT_PSI : Return Value * 0.0145037
+      Case eUnit.UNIT_BTUlb : Return Value * 0.4299 + 7.68
+      Case eUnit.UNIT_grft3 : Return Value * 0.437
+      Case eUnit.UNIT_grlb : Return Value * 7
+      Case Else : Return Value
+    End Select
+  End Function
+
+#End Region
+
+End Module

@@ -1,0 +1,134 @@
+''' <summary>
+''' Password prompt. In log-in mode (myMod False) a typed user name and password are checked
+''' against the user list, and a match becomes the current user. With myMod True only the
+''' password of the current user is asked, and nothing about the log-in changes. OK is returned
+''' only for a right password.
+''' </summary>
+Public Class frmCheckKey
+
+    ''' <summary>
+    ''' True: check the password of the current user only (the name is shown, not changed).
+    ''' </summary>
+    Public myMod As Boolean = False
+    ''' <summary>
+    ''' True: the title set by the caller is kept on load.
+    ''' </summary>
+    Public KeepTitle As Boolean = False
+    ''' <summary>
+    ''' Failed attempts so far. At MaxLogging the dialog closes with Cancel; a caller that resets
+    ''' it after each click allows any number of attempts.
+    ''' </summary>
+    Public Logging As Integer = 0
+    Private Const MaxLogging As Integer = 3
+    ''' <summary>
+    ''' Index in StrUser of the user whose password matched, -1 while none did.
+    ''' </summary>
+    Public UserIndex As Integer = -1
+
+    Private Sub frmCheckKey_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            InitLanguage()
+            lblError.Text = ""
+            If myMod Then
+                TxBName.Text = Var.sMeName
+                ActiveControl = TxBPW
+            Else
+                ActiveControl = TxBName
+            End If
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
+    Private Sub InitLanguage()
+        Try
+            LblName.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000002") '$Benutzer Name
+            LblPW.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000003") '$Passwort
+            BtnOK.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000201")
+            BtnC.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000512") '$abbrechen
+            If Not KeepTitle Then Me.Text = "HW4"
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
+    Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
+        Try
+            If CheckKey() Then
+                If Not myMod Then LogIn(UserIndex)
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
+                Me.Close()
+            Else
+                Logging += 1
+                If Logging >= MaxLogging Then
+                    Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+                    Me.Close()
+                End If
+            End If
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Looks up the typed name from index 1 and tests the password of the first match. Deleted
+    ''' ("0") and disabled ("-1") users are refused.
+    ''' </summary>
+    Public Function CheckKey() As Boolean
+        UserIndex = -1
+        Var.PwOK = False
+        Dim sName As String = TxBName.Text
+        If IniFile.StrUser Is Nothing Then Return False
+        For i As Integer = 1 To UBound(IniFile.StrUser)
+            If IniFile.StrUser(i).sName = sName Then
+                If IniFile.StrUser(i).lCode = "0" Or IniFile.StrUser(i).lCode = "-1" Then
+                    lblError.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000505") '$Benutzer gesperrt
+                    TxBName.BackColor = System.Drawing.Color.Red
+                    Return False
+                End If
+                If Var.CheckPassword(i, TxBPW.Text) Then
+                    UserIndex = i
+                    Var.PwOK = True
+                    Return True
+                End If
+                lblError.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000006") '$Kennwort falsch
+                TxBPW.BackColor = System.Drawing.Color.Red
+                TxBPW.SelectAll()
+                Return False
+            End If
+        Next
+        lblError.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000007") '$Benutzername ist nicht bekannt
+        TxBName.BackColor = System.Drawing.Color.Red
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Makes user i the current user, as frmUserDetails does after its password check.
+    ''' </summary>
+    Private Sub LogIn(ByVal i As Integer)
+        Var.sMeName = IniFile.StrUser(i).sName
+        Var.sUserID = IniFile.StrUser(i).lCode
+        Var.sMeDescript = IniFile.StrUser(i).sBeschreibung
+        Var.bAdministrator = IniFile.StrUser(i).bAdministrator
+        Var.Administrator = CBool(IniFile.StrUser(i).bAdministrator)
+        Var.sUserright = IniFile.StrUser(i).Userright
+        Var.UserOK = True
+        IniFile.StrHW4Set.iUserNr = i
+        If Var.INI.ReadOnlyMode Then
+            Var.bAdministrator = CStr(False)
+            Var.sUserright = "0000000000"
+        End If
+        Var.SettingHasChanged = True
+    End Sub
+
+    Private Sub TxBName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxBName.TextChanged
+        TxBName.BackColor = System.Drawing.SystemColors.Window
+        lblError.Text = ""
+    End Sub
+
+    Private Sub TxBPW_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxBPW.TextChanged
+        TxBPW.BackColor = System.Drawing.SystemColors.Window
+        lblError.Text = ""
+    End Sub
+
+End Class

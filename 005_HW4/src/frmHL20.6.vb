@@ -1,0 +1,82 @@
+Imports IxlaVia
+
+Partial Public Class frmHL20
+    Inherits MyBaseForm
+
+    ''' <summary>
+    ''' User events of this dialog (the numbers of the user event list): language file written,
+    ''' protocol created, its checksum, firmware update.
+    ''' </summary>
+    Private Enum eEvtID
+        evt_UserProtokollPrinted = 264
+        evt_1056ProtokollCheckSum = 266
+        evt_MsgXXX = 277
+        evt_FirmwareUpdate = 344
+    End Enum
+
+    ''' <summary>
+    ''' Shared by OK (closeAfter True) and Adopt (False), as in the sibling device dialogs: the
+    ''' properties, the simulation values of a probe with simulator, then the FDA info; the local
+    ''' alarm and name records and the protocol follow on success.
+    ''' </summary>
+    Private Sub WriteDeviceData(ByVal closeAfter As Boolean)
+        Try
+            ' With nothing changed, OK just closes and Adopt does nothing.
+            If DataIsChanged = False Then
+                If closeAfter Then Me.Close()
+                Exit Sub
+            End If
+            If CheckWriteProtection() = False Then Exit Sub
+
+            GetUnboundData()
+
+            ' Stamped before writing so the FDA record carries the current licence serial and time.
+            Device.FDAInfo.PropertyID = IniFile.StrLiscense.lLiscenseSNR
+            Device.FDAInfo.PropertyDate = Now
+
+            Dim eRet As AsciiProtocol.eCODE = Device.Write(Device.Properties, -1)
+            If eRet = AsciiProtocol.eCODE.OK And CType(Device, IxlaVia.HygroClip).MFG.Simulator Then
+                eRet = Device.Write(CType(Device, IxlaVia.HygroClip).SensorQuality, -1)
+            End If
+            If eRet = AsciiProtocol.eCODE.OK Then
+                eRet = Device.Write(Device.FDAInfo, -1)
+            End If
+
+            If eRet = AsciiProtocol.eCODE.OK Then
+                Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_DeviceOpt, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
+                ' Element 0 holds the three alarm channels of this device.
+                If Var.StrMyUnitDB(INI_Index).AlarmSettings Is Nothing Then
+                    ReDim Var.StrMyUnitDB(INI_Index).AlarmSettings(0)
+                End If
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).Low1 = Device.Properties.Alarm1Low
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).High1 = Device.Properties.Alarm1Hi
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).Enable1 = Device.Properties.Alarm1Enable
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).Low2 = Device.Properties.Alarm2Low
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).High2 = Device.Properties.Alarm2Hi
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).Enable2 = Device.Properties.Alarm2Enable
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).Low3 = Device.Properties.Alarm3Low
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).High3 = Device.Properties.Alarm3Hi
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).Enable3 = Device.Properties.Alarm3Enable
+                Var.StrMyUnitDB(INI_Index).AlarmSettings(0).SerialNumber = Device.Measure.Probe(0).ProbeSerialnumber
+                IniFile.StrUnit(INI_Index).sUnitsName = Device.Properties.Description
+                CheckMakeProtokoll()
+                ' Cleared only after a successful write, so Adopt can retry after an error.
+                DataIsChanged = False
+                Me.btAdopt.Enabled = False
+                Me.pbProgress.Visible = False
+                Me.lblStatus.Text = LNG("$002OK")
+                If closeAfter Then
+                    Me.DialogResult = DialogResult.OK
+                    Var.refeshTreeView = True
+                    Me.Close()
+                End If
+            Else
+                pbProgress.Visible = False
+                Me.lblStatus.Text = LNG("$006Fehler")
+            End If
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
+End Class
