@@ -131,6 +131,66 @@ Partial Public Class frmsys
         End Try
     End Sub
 
+    Private Sub frmsys_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        Try
+            Var.LastFocusTreeView = True
+        Catch ex As Exception
+            Call Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the page of the selected node (tree built in SetSys), matched by its language text.
+    ''' Inferred from the pages' contents, as no text names the nodes: 000004 is the user info start
+    ''' page, Werte the display, Grundfunktionen the country settings, Alarme the sounds; the probe
+    ''' node has the overview page and its children Out1-3 the probe groups; the module children
+    ''' and the relay nodes show one control each of the option page.
+    ''' </summary>
+    Private Sub trvSYS_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TrvSYS.AfterSelect
+        Try
+            ' The pages fill the same area and the groups of Panel1h and Panel1L lie on each other,
+            ' so all are hidden first.
+            For Each Ctl As Control In New Control() {Panel1a, Panel1b, Panel1c, Panel1d, Panel1e, Panel1f, Panel1g, Panel1h, Panel1h0, Panel1i, Panel1j, Panel1k, Panel1L, _
+                                                       GrpBF1, GrpBF2, GrpBF3, GrpBFD, OptionProbe(0), OptionProbe(1), OptionProbe(2), OptionProbe(3), Relais1, Relais2}
+                Ctl.Visible = False
+            Next
+
+            Dim Page As Panel = Nothing
+            Dim Group As Control = Nothing
+            Dim Title As Label = Nothing
+            Select Case e.Node.Text
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000001") : Page = Panel1b
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000002") : Page = Panel1k
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000003") : Page = Panel1d
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000004") : Page = Panel1a
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000049") : Page = Panel1h0 : Title = lbl1h0_title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000016") : Page = Panel1h : Group = GrpBF1 : Title = Lbl1h_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000017") : Page = Panel1h : Group = GrpBF2 : Title = Lbl1h_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000018") : Page = Panel1h : Group = GrpBF3 : Title = Lbl1h_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000006") : Page = Panel1e
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000007") : Page = Panel1f
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000008") : Page = Panel1j
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000009") : Page = Panel1i
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000010") : Page = Panel1g
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000011") : Page = Panel1c
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000012") : Page = Panel1L : Title = lbl1L_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000019") : Page = Panel1L : Group = OptionProbe(0) : Title = lbl1L_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000020") : Page = Panel1L : Group = OptionProbe(1) : Title = lbl1L_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000021") : Page = Panel1L : Group = OptionProbe(2) : Title = lbl1L_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000022") : Page = Panel1L : Group = OptionProbe(3) : Title = lbl1L_Title
+                Case Var.INI.ReadLanguageFile("[form.sys]", "000023") : Page = Panel1L : Group = GrpBFD : Title = lbl1L_Title
+                Case Var.INI.ReadLanguageFile("[form.sys1r]", "000031") : Page = Panel1L : Group = Relais1 : Title = lbl1L_Title
+                Case Var.INI.ReadLanguageFile("[form.sys1r]", "000032") : Page = Panel1L : Group = Relais2 : Title = lbl1L_Title
+            End Select
+
+            If Page IsNot Nothing Then Page.Visible = True
+            If Group IsNot Nothing Then Group.Visible = True
+            If Title IsNot Nothing Then Title.Text = e.Node.Text
+        Catch ex As Exception
+            Call Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
     ''' <summary>
     ''' This parameter hides the form field of the same name.
     ''' </summary>
