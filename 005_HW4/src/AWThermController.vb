@@ -119,16 +119,16 @@ Public Class AWThermController
     Private Sub SetupNextPoint(ByVal pt As AWThermPoint, ByVal tempUnit As String)
         Dim setpoint As New IxlaVia.AwTherm.AwThermSetpoint()
         setpoint.TempSetpoint = pt.TempSetpoint
-        Dim unit As IxlaVia.AwTherm.AwThermInfo.eTempUnit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.degC
+        Dim unit As IxlaVia.AwTherm.AwThermInfo.eTempUnit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.Celcius
         ' A Nothing or empty unit fails the > "" test. Otherwise any unit with an uppercase F
         ' selects degF, and everything else stays degC.
         If (tempUnit > "" AndAlso tempUnit.Contains("F")) Then
-            unit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.degF
+            unit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.Fahrenheit
         End If
         setpoint.TempUnit = unit
         ' There is one retry after 500 ms. The retry's reply is not checked, and the point moves
         ' to WaitingTempStability either way.
-        If (_AWThermDriver.Write(setpoint) <> IxlaVia.AsciiProtocol.eCODE.Ack) Then
+        If (_AWThermDriver.Write(setpoint) <> IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
             Threading.Thread.Sleep(500)
             _AWThermDriver.Write(setpoint)
         End If
@@ -179,12 +179,12 @@ Public Class AWThermController
                 Dim setpoint As New IxlaVia.AwTherm.AwThermSetpoint()
                 Dim tempUnit As String = Var.StrMyUnitDB(Me.IniIndex).MyData.Probe(0).Value2Unit
                 setpoint.TempSetpoint = pt.TempSetpoint
-                Dim unit As IxlaVia.AwTherm.AwThermInfo.eTempUnit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.degC
+                Dim unit As IxlaVia.AwTherm.AwThermInfo.eTempUnit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.Celcius
                 If (tempUnit > "" AndAlso tempUnit.Contains("F")) Then
-                    unit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.degF
+                    unit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.Fahrenheit
                 End If
                 setpoint.TempUnit = unit
-                If (_AWThermDriver.Write(setpoint) <> IxlaVia.AsciiProtocol.eCODE.Ack) Then
+                If (_AWThermDriver.Write(setpoint) <> IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
                     Threading.Thread.Sleep(500)
                     _AWThermDriver.Write(setpoint)
                 End If

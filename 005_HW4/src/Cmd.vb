@@ -15,9 +15,28 @@ Imports HW4.Command
 ''' </summary>
 Public Module Cmd
 
+  ''' <summary>The acknowledge of a command: it succeeded.</summary>
+  Public Const ACK As eCode = eCode.SUCCESS
+
   ''' <summary>Result of the property reads; NoError is SUCCESS of eCode.</summary>
   Public Enum eCommError
     NoError = eCode.SUCCESS
+  End Enum
+
+  ''' <summary>
+  ''' The device screens (frmFlex, frmHygroStat) ask by these names whether they show the
+  ''' instrument itself rather than a settings file: their ePropertyMode.Online (0).
+  ''' </summary>
+  Public Enum eMODE
+    REALTIME = 0
+    IsDeviceSettings = REALTIME
+    Handhold = REALTIME
+  End Enum
+
+  ''' <summary>Result of the measurement read and of adding a unit (frmMain.AddUnit).</summary>
+  Public Enum eError
+    None = eCode.SUCCESS
+    UNKNOWN = eCode.UNKNOWN_ERROR
   End Enum
 
   ''' <summary>Wire codes of the commands that IxlaVia.HygroLogNT does not send itself.</summary>
@@ -27,14 +46,19 @@ Public Module Cmd
     ReadFDA = 14
     UpdateTime = 15
     ReadFile = 20
+    WriteDigiInt = 24
     DeleteFile = 30
     ReadServiceInfo = 33
     WriteServiceInfo = 34
     SearchRS485Device = 41
     ProgramNewAdress = 42
+    WriteAlarmCard = 50
+    ReadAlarmCard = 51
     AlarmReadEvent = 52
     SetVirtualKey = 57
     AlarmCardSetTime = 60
+    WriteIMConfig = 63
+    ReadIMConfig = 64
   End Enum
 
   ''' <summary>Test numbers of the Test command used here (see IxlaVia.HygroLogNT.eTest).</summary>
@@ -83,10 +107,6 @@ Public Module Cmd
     Public Shared Sub PutLong(ByVal Value As Long, ByVal Data() As Byte, ByVal Index As Integer)
       LongToArray(Value, Data, Index)
     End Sub
-
-    Public Shared Function GetLong(ByVal Data() As Byte, ByVal Index As Integer) As Long
-      Return ByteToLong(Data, Index)
-    End Function
 
     Public Shared Sub PutTime(ByVal Value As Date, ByVal Data() As Byte, ByVal Index As Integer)
       DateToArray(Value, Data, Index)
@@ -533,6 +553,14 @@ Public Module Cmd
     End Try
   End Function
 
+  ''' <summary>Closes and forgets the driver of serial port CommPort (a lost Bluetooth link).</summary>
+  Public Sub CloseComPort(ByVal CommPort As String)
+    SyncLock m_UsedPorts
+      Communication.DeletePortDriver(Communication.ePortType.COM, CommPort)
+      m_UsedPorts.Remove(New KeyValuePair(Of Communication.ePortType, String)(Communication.ePortType.COM, CommPort))
+    End SyncLock
+  End Sub
+
   ''' <summary>Closes and forgets the port drivers that the commands of Cmd opened.</summary>
   Public Sub CloseComPorts()
     SyncLock m_UsedPorts
@@ -784,6 +812,141 @@ Public Module Cmd
 
 #End Region
 
+#Region "Configuration blocks"
+
+  ''' <summary>
+  ''' The block of a configuration structure as the HygroStat and the alarm card exchange it:
+  ''' the fields in their order of declaration, low byte first; Boolean, Byte, Char and enums
+  ''' 1 byte, Short 2, Integer, Long and Single 4, Date 4 (seconds since 1 Jan 1980), String 16
+  ''' bytes, structures in place, arrays as a count byte followed by the elements.
+  ''' </summary>
+  Friend Sub EncodeBlock(ByVal Value As Object, ByVal Block As List(Of Byte))
+    Dim Kind As Type = Value.GetType
+    If Kind.IsEnum OrElse Kind Is GetType(Boolean) OrElse Kind Is GetType(Byte) Then
+      Block.Add(CByte(System.Convert.ToInt64(Value) And &HFF))
+    ElseIf Kind Is GetType(Char) Then
+      Block.Add(CByte(AscW(CChar(Value)) And &HFF))
+    ElseIf Kind Is GetType(Short) Then
+      Block.AddRange(BitConverter.GetBytes(CShort(Value)))
+    ElseIf Kind Is GetType(Integer) OrElse Kind Is GetType(Long) Then
+      Block.AddRange(BitConverter.GetBytes(CInt(Value)))
+    ElseIf Kind Is GetType(Single) Then
+      Block.AddRange(BitConverter.GetBytes(CSng(Value)))
+    ElseIf Kind Is GetType(Date) Then
+      Block.AddRange(BitConverter.GetBytes(CUInt(Math.Max(0, (CDate(Value) - New Date(1980, 1, 1)).TotalSeconds))))
+    ElseIf Kind Is GetType(String) Then
+      Dim Text(15) As Byte
+      Link.PutText(CStr(Value), Text, 0, 16)
+      Block.AddRange(Text)
+    ElseIf Kind.IsArray Then
+      Dim Items As Array = DirectCast(Value, Array)
+      Block.Add(CByte(Items.Length))
+      For Each Item As Object In Items
+        EncodeBlock(If(Item, Activator.CreateInstance(Kind.GetElementType)), Block)
+      Next
+    Else
+      For Each Field As FieldInfo In BlockFields(Kind)
+        Dim Item As Object = Field.GetValue(Value)
+        If Item Is Nothing Then
+          If Field.FieldType.IsArray Then
+            Block.Add(0)
+            Continue For
+          End If
+          Item = If(Field.FieldType Is GetType(String), "", Activator.CreateInstance(Field.FieldType))
+        End If
+        EncodeBlock(Item, Block)
+      Next
+    End If
+  End Sub
+
+  ''' <summary>Reads a value of type Target from Data at Index (see EncodeBlock) and moves Index on.</summary>
+  Friend Function DecodeBlock(ByVal Data() As Byte, ByRef Index As Integer, ByVal Target As Type) As Object
+    Dim Value As Object
+    If Target.IsEnum Then
+      Value = [Enum].ToObject(Target, Data(Index)) : Index += 1
+    ElseIf Target Is GetType(Boolean) Then
+      Value = Data(Index) <> 0 : Index += 1
+    ElseIf Target Is GetType(Byte) Then
+      Value = Data(Index) : Index += 1
+    ElseIf Target Is GetType(Char) Then
+      Value = ChrW(Data(Index)) : Index += 1
+    ElseIf Target Is GetType(Short) Then
+      Value = BitConverter.ToInt16(Data, Index) : Index += 2
+    ElseIf Target Is GetType(Integer) Then
+      Value = BitConverter.ToInt32(Data, Index) : Index += 4
+    ElseIf Target Is GetType(Long) Then
+      Value = CLng(BitConverter.ToInt32(Data, Index)) : Index += 4
+    ElseIf Target Is GetType(Single) Then
+      Value = BitConverter.ToSingle(Data, Index) : Index += 4
+    ElseIf Target Is GetType(Date) Then
+      Value = New Date(1980, 1, 1).AddSeconds(BitConverter.ToUInt32(Data, Index)) : Index += 4
+    ElseIf Target Is GetType(String) Then
+      Value = Link.Text(Data, Index, 16) : Index += 16
+    ElseIf Target.IsArray Then
+      Dim Items As Array = Array.CreateInstance(Target.GetElementType, Data(Index))
+      Index += 1
+      For i As Integer = 0 To Items.Length - 1
+        Items.SetValue(DecodeBlock(Data, Index, Target.GetElementType), i)
+      Next
+      Value = Items
+    Else
+      Dim Box As ValueType = DirectCast(Activator.CreateInstance(Target), ValueType)
+      For Each Field As FieldInfo In BlockFields(Target)
+        Field.SetValue(Box, DecodeBlock(Data, Index, Field.FieldType))
+      Next
+      Value = Box
+    End If
+    Return Value
+  End Function
+
+  Private Function BlockFields(ByVal Kind As Type) As IEnumerable(Of FieldInfo)
+    Return Kind.GetFields(BindingFlags.Public Or BindingFlags.Instance).OrderBy(Function(f) f.MetadataToken)
+  End Function
+
+  Private Function ReadBlock(Of T)(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Command As Byte, ByRef Value As T) As eCode
+    Try
+      Dim Answer As BinaryProtocol.tsProtocol
+      Dim Result As eCode = SendCommand(Settings, ID, Address, Command, 0, Nothing, Answer, 2000)
+      If Result = eCode.SUCCESS Then Value = DirectCast(DecodeBlock(Answer.Data, 0, GetType(T)), T)
+      Return Result
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.DATA_ERROR
+    End Try
+  End Function
+
+  Private Function WriteBlock(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Command As Byte, ByVal Value As Object) As eCode
+    Try
+      Dim Block As New List(Of Byte)
+      EncodeBlock(Value, Block)
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, Command, 0, Block.ToArray, Answer, 2000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>The configuration of a HygroStat (IM config, command 64).</summary>
+  Public Function ReadHygroStat(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Config As frmHygroStat.tsIM_Config) As eCode
+    Return ReadBlock(Settings, ID, Address, eCommand.ReadIMConfig, Config)
+  End Function
+
+  Public Function WriteHygroStat(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Config As frmHygroStat.tsIM_Config) As eCode
+    Return WriteBlock(Settings, ID, Address, eCommand.WriteIMConfig, Config)
+  End Function
+
+  ''' <summary>The configuration of the alarm card (command 51).</summary>
+  Public Function ReadAlarmConfig(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Config As frmAlarmCard2.tsAlarmConfig) As eCode
+    Return ReadBlock(Settings, ID, Address, eCommand.ReadAlarmCard, Config)
+  End Function
+
+  Public Function WriteAlarmConfig(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Config As frmAlarmCard2.tsAlarmConfig) As eCode
+    Return WriteBlock(Settings, ID, Address, eCommand.WriteAlarmCard, Config)
+  End Function
+
+#End Region
+
 #Region "Digital interface"
 
   ''' <summary>Reads properties and status of a digital interface (IxlaVia.HygroClipDI).</summary>
@@ -803,6 +966,100 @@ Public Module Cmd
       Var.Event_Logg(ex.Message, ex.StackTrace)
       Return eCode.UNKNOWN_ERROR
     End Try
+  End Function
+
+  ''' <summary>
+  ''' Writes the properties of a digital interface (command 24) in the 240-byte block that
+  ''' IxlaVia.HygroClipDI.ReadProperties reads: interval, baud rate, units, the two 60-byte probe
+  ''' blocks from 10, user text at 130, the kept bytes 160..211, HW4 user, ID and programming
+  ''' date. The limits go back to the metric units the instrument keeps.
+  ''' </summary>
+  Public Function WriteDigiInterface(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Properties As frmDigiInterface.tsProperties) As eCode
+    Try
+      Dim Data(239) As Byte
+      With Properties
+        Data(0) = .Interval
+        Data(1) = .UartBaudrate
+        Data(2) = CByte(.UnitTemperature)
+        Data(3) = CByte(.UnitHumidity)
+        Link.PutText(.UnitHumidityString, Data, 4, 2)
+        Data(6) = CByte(.UnitPressure)
+        Data(7) = CByte(.UnitEnthalpie)
+        Data(8) = CByte(.UnitConcentration)
+        Data(9) = CByte(.UnitAbsHumi)
+        For i As Integer = 0 To Math.Min(1, If(.Probe Is Nothing, -1, .Probe.Length - 1))
+          Dim p As Integer = 10 + i * 60
+          Dim Probe As frmDigiInterface.tsProbeSettings = .Probe(i)
+          Data(p) = CByte(Probe.ProbeType)
+          Link.PutText(Probe.Description, Data, p + 1, 12)
+          Data(p + 13) = CByte(If(Probe.Alert1Enable, 1, 0) Or If(Probe.Alert2Enable, 2, 0) Or If(Probe.Alert3Enable, 4, 0))
+          Dim Unit1 As eUnit = .UnitHumidity
+          Dim Unit2 As eUnit = .UnitTemperature
+          Dim Unit3 As eUnit = Alert3Unit(Probe.Calc, .UnitTemperature, .UnitPressure, .UnitEnthalpie)
+          Dim Limits() As Single = {ToMetric(Probe.Alert1Low, Unit1, False), ToMetric(Probe.Alert1High, Unit1, False), ToMetric(Probe.Alert1Hysterese, Unit1, True),
+                                    ToMetric(Probe.Alert2Low, Unit2, False), ToMetric(Probe.Alert2High, Unit2, False), ToMetric(Probe.Alert2Hysterese, Unit2, True),
+                                    ToMetric(Probe.Alert3Low, Unit3, False), ToMetric(Probe.Alert3High, Unit3, False), ToMetric(Probe.Alert3Hysterese, Unit3, True)}
+          For n As Integer = 0 To 8
+            Array.Copy(BitConverter.GetBytes(Limits(n)), 0, Data, p + 14 + n * 4, 4)
+          Next
+          Data(p + 50) = CByte(Probe.Calc)
+          Data(p + 51) = Probe.Unused1
+          Array.Copy(BitConverter.GetBytes(ToMetric(Probe.PressureConst, .UnitPressure, False)), 0, Data, p + 52, 4)
+          Data(p + 56) = Probe.Unused2
+          Data(p + 57) = Probe.Unused3
+          Data(p + 58) = Probe.Unused4
+          Data(p + 59) = Probe.Unused5
+        Next
+        Link.PutText(.Usertext, Data, 130, 30)
+        If .Unused IsNot Nothing Then Array.Copy(.Unused, 0, Data, 160, Math.Min(52, .Unused.Length))
+        Link.PutText(.HW4UserName, Data, 212, 15)
+        Link.PutID(.HW4ID, Data, 227)
+        Link.PutTime(.ProgramingDate, Data, 236)
+      End With
+      Dim Answer As BinaryProtocol.tsProtocol
+      Return SendCommand(Settings, ID, Address, eCommand.WriteDigiInt, 0, Data, Answer, 2000)
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return eCode.UNKNOWN_ERROR
+    End Try
+  End Function
+
+  ''' <summary>
+  ''' The unit of alert 3, which follows the calculation as in HygroClipDI: dew point, frost point
+  ''' and wet bulb the temperature, enthalpy its own unit, the others the pressure setting.
+  ''' </summary>
+  Private Function Alert3Unit(ByVal Calc As eCalculations, ByVal Temperature As eUnit, ByVal Pressure As eUnit, ByVal Enthalpie As eUnit) As eUnit
+    Select Case Calc
+      Case eCalculations.CALC_DEWPOINT_DP, eCalculations.CALC_FROSTPOINT_FP, eCalculations.CALC_WETBULB_Tw
+        Return Temperature
+      Case eCalculations.CALC_ENTHALPY_H
+        Return Enthalpie
+      Case eCalculations.CALC_PARTIAL_PR_E, eCalculations.CALC_SATURATION_PR_Ew
+        Return If(Pressure = eUnit.UNIT_InHG OrElse Pressure = eUnit.UNIT_PSI, Pressure, eUnit.UNIT_NONE)
+      Case eCalculations.CALC_VAPOR_CONC_Dv, eCalculations.CALC_CONC_AT_SAT_Dvs
+        Return If(Pressure = eUnit.UNIT_grft3, Pressure, eUnit.UNIT_NONE)
+      Case eCalculations.CALC_SPEC_HUMI_Q, eCalculations.CALC_MIXING_RATIO_R
+        Return If(Pressure = eUnit.UNIT_grlb, Pressure, eUnit.UNIT_NONE)
+      Case Else
+        Return eUnit.UNIT_NONE
+    End Select
+  End Function
+
+  ''' <summary>
+  ''' A value shown in Unit back in the metric unit the instrument keeps (the inverse of ToUnit);
+  ''' a hysteresis is a difference and takes no offset.
+  ''' </summary>
+  Private Function ToMetric(ByVal Value As Single, ByVal Unit As eUnit, ByVal Difference As Boolean) As Single
+    Select Case Unit
+      Case eUnit.UNIT_HUMI_AW : Return Value * 100
+      Case eUnit.UNIT_F : Return CSng(If(Difference, Value / 1.8, (Value - 32) / 1.8))
+      Case eUnit.UNIT_InHG : Return CSng(Value * 33.8638)
+      Case eUnit.UNIT_PSI : Return CSng(Value / 0.0145037)
+      Case eUnit.UNIT_BTUlb : Return CSng(If(Difference, Value / 0.4299, (Value - 7.68) / 0.4299))
+      Case eUnit.UNIT_grft3 : Return CSng(Value / 0.437)
+      Case eUnit.UNIT_grlb : Return Value / 7
+      Case Else : Return Value
+    End Select
   End Function
 
 #End Region

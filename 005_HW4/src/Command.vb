@@ -30,6 +30,7 @@ Partial Public Class Command
     VALID
     NOT_ENABLED
     NOT_PRESENT
+    NORMAL = VALID
   End Enum
 
   Public Enum eBattType
@@ -68,6 +69,7 @@ Partial Public Class Command
     GPFG2_CO2
     GP_CO2
     AWTHERM_TEMPSETPOINT
+    STS
   End Enum
 
 
@@ -123,11 +125,26 @@ Partial Public Class Command
     CALC_HUMI
   End Enum
 
+  ''' <summary>eCalculations under its short name; noCalc is CALC_NONE.</summary>
+  Public Enum eCalculation
+    noCalc = eCalculations.CALC_NONE
+  End Enum
+
   Public Enum eTrend
     NO_TREND
     TREND_DOWN
     TREND_UP
     TREND_STABLE
+    TREND_NONE = NO_TREND
+  End Enum
+
+  ''' <summary>
+  ''' User events of the screens, as the numbers of [Event.Messages]: a protocol file was written
+  ''' (264) and its checksum (266), as the other adjust screens log them.
+  ''' </summary>
+  Public Enum eFormsName
+    EXPORT_ADJ_PROTOCOOL = 264
+    EXPORT_ADJ_PROTOCOOL_CHK = 266
   End Enum
 
   Public Enum eMenu
@@ -260,16 +277,16 @@ Partial Public Class Command
     PASSWORD_ERROR
 
     ''' <summary>
-    ''' The screens name success in several ways; all of them are SUCCESS. The port errors of Cmd
-    ''' take the free numbers after UNKNOWN_ERROR.
+    ''' The screens name success in several ways; all of them are SUCCESS. The port errors take
+    ''' the numbers that IxlaVia's protocols give them, after UNKNOWN_ERROR.
     ''' </summary>
     OK = SUCCESS
     Okay = SUCCESS
     NO_ERROR = SUCCESS
     NoError = SUCCESS
     None = SUCCESS
-    PORT_BUSY = 109
-    TCP_CONNECTION_BUSY = 110
+    TCP_CONNECTION_BUSY = 109
+    PORT_BUSY = 110
     IP_PING_ERROR = 111
   End Enum
 

@@ -344,9 +344,9 @@ Public Class DalreFenFG2
         'Neue Funktion seit 23.01.2015
         Public Shared Function GetDeviceNameByType(type As Model.IdentifyEntry.DeviceType) As String
             Select Case type
-                Case Model.IdentifyEntry.DeviceType.DT_HL_RC_B
+                Case Model.IdentifyEntry.DeviceType.HLRCB
                     Return "HL-RC-B"
-                Case Model.IdentifyEntry.DeviceType.DT_HL_RC_T
+                Case Model.IdentifyEntry.DeviceType.HLRCT
                     Return "HL-RC-T"
                 Case Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD,
                     Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_Q
@@ -367,17 +367,17 @@ Public Class DalreFenFG2
         Public Shared Function GetDeviceTypeBySerial(serial As UInteger) As Model.IdentifyEntry.DeviceType
             Dim sSer As String = Format(serial, "X")
             If sSer.StartsWith("C1") Then
-                Return Model.IdentifyEntry.DeviceType.DT_HL_RC_B
+                Return Model.IdentifyEntry.DeviceType.HLRCB
             ElseIf sSer.StartsWith("C2") Then
-                Return Model.IdentifyEntry.DeviceType.DT_HL_RC_B
+                Return Model.IdentifyEntry.DeviceType.HLRCB
             ElseIf sSer.StartsWith("C3") Then
-                Return Model.IdentifyEntry.DeviceType.DT_HL_RC_T
+                Return Model.IdentifyEntry.DeviceType.HLRCT
             ElseIf sSer.StartsWith("C4") Then
-                Return Model.IdentifyEntry.DeviceType.DT_HL_RC_T
+                Return Model.IdentifyEntry.DeviceType.HLRCT
             ElseIf sSer.StartsWith("C5") Then
-                Return Model.IdentifyEntry.DeviceType.DT_HL_RC_T
+                Return Model.IdentifyEntry.DeviceType.HLRCT
             ElseIf sSer.StartsWith("C6") Then
-                Return Model.IdentifyEntry.DeviceType.DT_HL_RC_T
+                Return Model.IdentifyEntry.DeviceType.HLRCT
             ElseIf sSer.StartsWith("CA") Then
                 Return Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_XL 'Neocloud Midi
             ElseIf sSer.StartsWith("CD") Then
@@ -820,7 +820,7 @@ Public Class DalreFenFG2
     ''' "_", for example "Lab_1234_yyyyMMdd.xls". Extension 0 gives ".xls", anything else ".log".
     ''' Returns "" on error.
     ''' </summary>
-    Private Shared Function GetAutoDownloadFileName(deviceIndex As Integer) As String
+    Friend Shared Function GetAutoDownloadFileName(deviceIndex As Integer) As String
         Try
             Dim index As Integer = 0
             'Erzeuge den Dateinamen
@@ -868,7 +868,7 @@ Public Class DalreFenFG2
     ''' LastDownloadDate is stored in minutes since the 2000 base, NextDownloadDate in days. Other
     ''' Intervall values leave NextDownloadDate unchanged.
     ''' </summary>
-    Private Shared Sub SetNextDownloadTime(Index As Integer)
+    Friend Shared Sub SetNextDownloadTime(Index As Integer)
         Try
             'Number of Days vom 01.01.2000
             Dim NumberOfDaysInt1() As Integer = {1, 7, 6, 5, 4, 3, 2}
@@ -1285,7 +1285,7 @@ Public Class DalreFenFG2
         If String.IsNullOrEmpty(_NetDongleProcessOutput) Then
             Return Model.InterfaceEntry.EInterfaceFreq.NOTDEFINED
         ElseIf _NetDongleProcessOutput.Contains("DBOOT_868_915") Or _NetDongleProcessOutput.Contains("$DUSER 905MHz") Then
-            Return Model.InterfaceEntry.EInterfaceFreq.FREQ_915MHZ
+            Return Model.InterfaceEntry.EInterfaceFreq.F915MHz
         Else
             Return Model.InterfaceEntry.EInterfaceFreq.NOTDEFINED
         End If

@@ -6,7 +6,7 @@ Imports IxlaVia
 ''' three analog outputs and a formula channel) over the binary HygroLog protocol. Protocol.Flex
 ''' is the same class under its older name.
 '''
-''' The property block (command 11, sub-code 0) holds, in this order, low byte first:
+''' The property block (read with command 11, sub-code 0, written with command 10) holds, in this order, low byte first:
 ''' system 0..7 (RS_ID, Bits1, Bits2, DAC, DIO, ADC, Calc, bus address), then per probe 0..3 an
 ''' ADC block of 59 bytes (type, unit type, unit type 2, voltage/range low/high and voltage2/
 ''' range2 low/high as Singles, unit 8, prefix 4, description 12 characters), a calculation block
@@ -164,6 +164,7 @@ Public Class Flex
   Private Const OUTPUTS As Integer = 3
   Private Const BLOCK_LENGTH As Integer = 8 + PROBES * (59 + 2 + 39) + OUTPUTS * 9 + 9
 
+  Private Const WRITE_PROPERTIES As Byte = 10
   Private Const READ_PROPERTIES As Byte = 11
   Private Const READ_STATUS As Byte = 3
   Private Const WRITE_LANGUAGE As Byte = 18
@@ -275,6 +276,71 @@ Public Class Flex
     Data.sFormula.AlertHigh = BitConverter.ToSingle(Block, p + 5)
     Return Data
   End Function
+
+  ''' <summary>Writes the property block (command 10) back to the instrument.</summary>
+  Public Shared Function WriteProperties(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Data As tsFlexProperties) As Command.eCode
+    Dim Answer As BinaryProtocol.tsProtocol
+    Return Cmd.SendCommand(Settings, ID, Address, WRITE_PROPERTIES, 0, Encode(Data), Answer, 2000)
+  End Function
+
+  ''' <summary>The property block of Data, in the layout that Decode reads.</summary>
+  Private Shared Function Encode(ByVal Data As tsFlexProperties) As Byte()
+    Dim Block(BLOCK_LENGTH - 1) As Byte
+    With Data.sSys.sSysConf
+      Block(0) = CByte(AscW(.RS_ID) And &HFF)
+      Block(1) = .Bits1
+      Block(2) = .Bits2
+      Block(3) = .DAC
+      Block(4) = .DIO
+      Block(5) = .ADC
+      Block(6) = .Calc
+    End With
+    Block(7) = Data.sSysIni.Address
+    Dim p As Integer = 8
+    For i As Integer = 0 To PROBES - 1
+      Dim ADC As tsADCConfig = If(Data.sADC Is Nothing, New tsADCConfig, Data.sADC(i))
+      Block(p) = CByte(ADC.ProbeTyp)
+      Block(p + 1) = CByte(ADC.UnitType)
+      Block(p + 2) = CByte(ADC.Unit2Type)
+      PutSingles(Block, p + 3, ADC.Voltage_Low, ADC.Voltage_High, ADC.Range_Low, ADC.Range_High, ADC.Voltage2_Low, ADC.Voltage2_High, ADC.Range2_Low, ADC.Range2_High)
+      PutText(Block, p + 35, ADC.Unit, 8)
+      PutText(Block, p + 43, ADC.Prefix, 4)
+      PutText(Block, p + 47, ADC.Description, 12)
+      p += 59
+      Dim Calc As tsCalc = If(Data.sCalc Is Nothing, New tsCalc, Data.sCalc(i))
+      Block(p) = CByte(Calc.Calculation)
+      Block(p + 1) = CByte(Calc.PressureChannel)
+      p += 2
+      Dim Alert As tsAlert = If(Data.sAlert Is Nothing, New tsAlert, Data.sAlert(i))
+      Block(p) = CByte(If(Alert.HumiEnable, 1, 0))
+      PutSingles(Block, p + 1, Alert.HumiLow, Alert.HumiHigh, Alert.HumiHysterese)
+      Block(p + 13) = CByte(If(Alert.TempEnable, 1, 0))
+      PutSingles(Block, p + 14, Alert.TempLow, Alert.TempHigh, Alert.TempHysterese)
+      Block(p + 26) = CByte(If(Alert.CalcEnable, 1, 0))
+      PutSingles(Block, p + 27, Alert.CalcLow, Alert.CalcHigh, Alert.CalcHysterese)
+      p += 39
+    Next
+    For i As Integer = 0 To OUTPUTS - 1
+      Dim DAC As tsDACConfig = If(Data.sDAC Is Nothing, New tsDACConfig, Data.sDAC(i))
+      Block(p) = CByte(DAC.DataChannel)
+      PutSingles(Block, p + 1, DAC.Range_Low, DAC.Range_High)
+      p += 9
+    Next
+    Block(p) = CByte(If(Data.sFormula.AlertEnable, 1, 0))
+    PutSingles(Block, p + 1, Data.sFormula.AlertLow, Data.sFormula.AlertHigh)
+    Return Block
+  End Function
+
+  Private Shared Sub PutSingles(ByVal Block() As Byte, ByVal Index As Integer, ByVal ParamArray Values() As Single)
+    For i As Integer = 0 To Values.Length - 1
+      Array.Copy(BitConverter.GetBytes(Values(i)), 0, Block, Index + i * 4, 4)
+    Next
+  End Sub
+
+  Private Shared Sub PutText(ByVal Block() As Byte, ByVal Index As Integer, ByVal Text As String, ByVal Length As Integer)
+    Dim Bytes() As Byte = System.Text.Encoding.Default.GetBytes(If(Text, ""))
+    Array.Copy(Bytes, 0, Block, Index, Math.Min(Length, Bytes.Length))
+  End Sub
 
   ''' <summary>Text of Length bytes; a zero byte ends it.</summary>
   Private Shared Function TextOf(ByVal Block() As Byte, ByVal Index As Integer, ByVal Length As Integer) As String

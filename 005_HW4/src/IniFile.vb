@@ -604,6 +604,18 @@ Partial Public Class IniFile
     End Function
 
     ''' <summary>
+    ''' As ReadLanguageFile(Section, Key), from the named language file (InetForm passes the one in
+    ''' use).
+    ''' </summary>
+    Public Function ReadLanguageFile(ByVal FileName As String, ByVal Section As String, ByVal Key As String) As String
+        If String.Equals(FileName, Languagefile, StringComparison.OrdinalIgnoreCase) Then Return ReadLanguageFile(Section, Key)
+        Dim table As Dictionary(Of String, String) = LoadLanguageTable(Path.Combine(Path.Combine(Var.AppDirectory, "language"), FileName & ".txt"))
+        Dim text As String = Nothing
+        If table.TryGetValue(LanguageKey(Section, Key), text) Then Return text
+        Return ""
+    End Function
+
+    ''' <summary>
     ''' Loads AppDirectory\language\Languagefile.txt: "[section]" lines, then "key=text" lines
     ''' ("\n" in a text is a line break); the file ends with "[SIGNATURE]" and its CRC32. Without a
     ''' chosen language the first file of the folder is used.
@@ -616,19 +628,7 @@ Partial Public Class IniFile
             If (Languagefile = "" OrElse Not File.Exists(fileName)) AndAlso Directory.Exists(folder) Then
                 fileName = Directory.GetFiles(folder, "*.txt").OrderBy(Function(f) f).FirstOrDefault()
             End If
-            If fileName IsNot Nothing AndAlso File.Exists(fileName) Then
-                Dim section As String = ""
-                For Each raw As String In File.ReadAllLines(fileName, Encoding.Default)
-                    Dim line As String = raw.TrimEnd(ChrW(13))
-                    If line.StartsWith("[") AndAlso line.TrimEnd.EndsWith("]") Then
-                        section = line.Trim
-                        If section = "[SIGNATURE]" Then Exit For
-                    ElseIf section <> "" AndAlso line.IndexOf("="c) > 0 Then
-                        Dim pos As Integer = line.IndexOf("="c)
-                        table(LanguageKey(section, line.Substring(0, pos).Trim)) = line.Substring(pos + 1).Replace("\n", vbCrLf)
-                    End If
-                Next
-            End If
+            table = LoadLanguageTable(fileName)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -636,6 +636,50 @@ Partial Public Class IniFile
             m_Language = table
         End SyncLock
     End Sub
+
+    Private Shared Function LoadLanguageTable(ByVal FileName As String) As Dictionary(Of String, String)
+        Dim table As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Try
+            If FileName Is Nothing OrElse Not File.Exists(FileName) Then Return table
+            Dim section As String = ""
+            For Each raw As String In File.ReadAllLines(FileName, Encoding.Default)
+                Dim line As String = raw.TrimEnd(ChrW(13))
+                If line.StartsWith("[") AndAlso line.TrimEnd.EndsWith("]") Then
+                    section = line.Trim
+                    If section = "[SIGNATURE]" Then Exit For
+                ElseIf section <> "" AndAlso line.IndexOf("="c) > 0 Then
+                    Dim pos As Integer = line.IndexOf("="c)
+                    table(LanguageKey(section, line.Substring(0, pos).Trim)) = line.Substring(pos + 1).Replace("\n", vbCrLf)
+                End If
+            Next
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' Checks the signature of the language file in use: the line after "[SIGNATURE]" must be the
+    ''' CRC32 of all text before it, as the menu "generate CRC" writes it. True when the file was
+    ''' changed after signing, has no signature or cannot be read.
+    ''' </summary>
+    Public Shared Function CheckLanguageFile() As Boolean
+        Try
+            Dim fileName As String = Path.Combine(Path.Combine(Var.AppDirectory, "language"), Languagefile & ".txt")
+            Dim text As String
+            Using reader As New StreamReader(fileName, Encoding.Default, True)
+                text = reader.ReadToEnd()
+            End Using
+            Dim marker As Integer = text.IndexOf("[SIGNATURE]")
+            If marker < 0 Then Return True
+            Dim lines() As String = text.Substring(marker).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
+            If lines.Length < 2 Then Return True
+            Return lines(1).Trim <> Protocol.CRC32(text.Substring(0, marker))
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+            Return True
+        End Try
+    End Function
 
     Private Shared Function LanguageKey(ByVal Section As String, ByVal Key As String) As String
         Return Section.Trim & "|" & Key.Trim
@@ -863,6 +907,18 @@ Partial Public Class IniFile
     End Sub
 
     ''' <summary>
+    ''' SetMember for a boxed structure. The box is typed ValueType, because Visual Basic passes a
+    ''' copy of a boxed structure held as Object, and the change would be lost.
+    ''' </summary>
+    Private Shared Sub SetMemberOfBox(ByVal M As MemberInfo, ByVal Box As ValueType, ByVal Value As Object)
+        If TypeOf M Is FieldInfo Then
+            CType(M, FieldInfo).SetValue(Box, Value)
+        Else
+            CType(M, PropertyInfo).SetValue(Box, Value, Nothing)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' A structure, or a class that can be made anew.
     ''' </summary>
     Private Shared Function CanCreate(ByVal T As Type) As Boolean
@@ -934,6 +990,17 @@ Partial Public Class IniFile
             Next
             Return items
         ElseIf CanCreate(T) AndAlso HasKeys(Section, Key) Then
+            If T.IsValueType Then
+                Dim box As ValueType = CType(If(Current, Activator.CreateInstance(T)), ValueType)
+                For Each m As MemberInfo In Members(T)
+                    Try
+                        SetMemberOfBox(m, box, ReadValue(Section, JoinKey(Key, m.Name), MemberType(m), GetMember(m, box)))
+                    Catch ex As Exception
+                        Var.Event_Logg(ex.Message, ex.StackTrace)
+                    End Try
+                Next
+                Return box
+            End If
             Dim obj As Object = Current
             If obj Is Nothing Then obj = Activator.CreateInstance(T)
             For Each m As MemberInfo In Members(T)
@@ -954,9 +1021,13 @@ Partial Public Class IniFile
     ''' </summary>
     Private Shared Function FillEmptyStrings(ByVal Obj As Object) As Object
         If Obj Is Nothing Then Return Nothing
+        Dim box As ValueType = TryCast(Obj, ValueType)
         For Each m As MemberInfo In Members(Obj.GetType)
-            If MemberType(m) Is GetType(String) AndAlso GetMember(m, Obj) Is Nothing Then SetMember(m, Obj, "")
+            If MemberType(m) Is GetType(String) AndAlso GetMember(m, Obj) Is Nothing Then
+                If box IsNot Nothing Then SetMemberOfBox(m, box, "") Else SetMember(m, Obj, "")
+            End If
         Next
+        If box IsNot Nothing Then Return box
         Return Obj
     End Function
 

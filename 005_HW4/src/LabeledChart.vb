@@ -11,7 +11,7 @@ Public Class LabeledChart
         ' Add any initialization after the InitializeComponent() call.
         If Me.DesignMode = False Then
             Me.Controls.Remove(Chart)
-            Chart = New RoChart.RoChart(RoChart.RoChart.eWorkingMode.ViewOldData, IniFile.StrViewData.ChartData, lngData)
+            Chart = New RoChart.RoChart(RoChart.RoChart.eWorkingMode.LogFileMode, IniFile.StrViewData.ChartData, lngData)
             Chart.ColorOffset = colorOffset
             Chart.HideYAxisText = True
             Chart.Footer.Visible = False

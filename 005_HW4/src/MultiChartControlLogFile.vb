@@ -354,7 +354,7 @@ Public Class MultiChartControlLogFile
 
     Private Sub AddLabeledChart(ByVal key As String, ByVal unitInfo As frmViewData2.LogFile.UnitInfo)
         Dim lch As New LabeledChart(LngData, _Charts.Count)
-        lch.Chart.WorkingMode = RoChart.RoChart.eWorkingMode.ChartViewer
+        lch.Chart.WorkingMode = RoChart.RoChart.eWorkingMode.LogFileMode
         lch.Chart.Util = RoChart.RoChart.eUtil.OnBoard
         lch.lblTitle.Text = If(CombinedMode, "", unitInfo.Name)
         lch.Dock = DockStyle.Fill

@@ -16,8 +16,10 @@ Public Class Protocol
     SERIAL = COM
     SERIALPORT = COM
     COM_PORT = COM
+    RS232 = COM
     USB = 1
     ETHERNET = 2
+    LAN = ETHERNET
     UART_API = 3
     UDP_CLIENT = 4
     UDP_SERVER = 5

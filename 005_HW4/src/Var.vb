@@ -301,6 +301,10 @@ Public Module Var
         End Try
     End Sub
 
+    Public Sub Event_Logg(ByVal ex As Exception)
+        If ex IsNot Nothing Then Event_Logg(ex.Message, ex.StackTrace)
+    End Sub
+
     ''' <summary>
     ''' Writes a trace line when the INI option Debug is set.
     ''' </summary>

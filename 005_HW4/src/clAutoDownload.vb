@@ -538,38 +538,38 @@ Public Class clAutoDownload
             ' aborts the download.
             frmHP23.SetHP23PortSettings(idx, device)
             code = device.Read(device.StatusInfo)
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Threading.Thread.Sleep(200)
                 code = device.Read(device.StatusInfo)
             End If
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Return False
             End If
 
             code = device.Read(device.Properties)
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Threading.Thread.Sleep(200)
                 code = device.Read(device.Properties)
             End If
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Return False
             End If
 
             code = device.Read(device.LoggSettings)
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Threading.Thread.Sleep(200)
                 code = device.Read(device.LoggSettings)
             End If
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Return False
             End If
 
             code = device.Read(device.Measure)
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Threading.Thread.Sleep(200)
                 code = device.Read(device.Measure)
             End If
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Return False
             End If
 
@@ -590,7 +590,7 @@ Public Class clAutoDownload
                                   End Sub
             AddHandler device.ReadDataProgress, progressHandler
             code = device.Read(device.LoggFile)
-            If code <> IxlaVia.AsciiProtocol.eCODE.[OK] Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Return False
             End If
 
@@ -609,10 +609,10 @@ Public Class clAutoDownload
                 ' The log is cleared only while logging is stopped. The status is then written
                 ' back as stopped, so the device is not left in the clear state.
                 If (strUnit(idx).AutoDownload.DeleteFileOnFlash AndAlso _
-                    device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LogStoped) Then
+                    device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_STOPPED) Then
                     device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LogClear
                     device.Write(device.LoggSettings, -1)
-                    device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LogStoped
+                    device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_STOPPED
                     device.Write(device.LoggSettings, -1)
                 End If
                 Return True

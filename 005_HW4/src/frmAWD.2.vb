@@ -111,26 +111,26 @@ Partial Public Class frmAWD
                 ' Interface codes 0, 1 and 2 select RS232, RS422 and RS485; any other value leaves
                 ' PortType unchanged.
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then
-                    HF53Ref.PortType = IxlaVia.Communication.ePortType.RS232
+                    HF53Ref.PortType = IxlaVia.Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then
-                    HF53Ref.PortType = IxlaVia.Communication.ePortType.RS422
+                    HF53Ref.PortType = IxlaVia.Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then
-                    HF53Ref.PortType = IxlaVia.Communication.ePortType.RS485
+                    HF53Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 End If
                 HF53Ref.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 ' The device has its own interface, so its own port type and address are used.
                 HF53Ref.Slave = False
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then
-                    HF53Ref.PortType = IxlaVia.Communication.ePortType.RS232
+                    HF53Ref.PortType = IxlaVia.Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then
-                    HF53Ref.PortType = IxlaVia.Communication.ePortType.RS422
+                    HF53Ref.PortType = IxlaVia.Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then
-                    HF53Ref.PortType = IxlaVia.Communication.ePortType.RS485
+                    HF53Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 End If
                 HF53Ref.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If

@@ -17,14 +17,14 @@ Partial Public Class frmAWD
                 AWDRef.Slave = True 'Boolean
                 If IniFile.StrUnit(IniIndex).iMasterInterface = IxlaVia.Communication.ePortType.USB Then AWDRef.PortType = IxlaVia.Communication.ePortType.USB 'IxlaVia.Communication.ePortType
                 If IniFile.StrUnit(IniIndex).iMasterInterface = IxlaVia.Communication.ePortType.COM Then AWDRef.PortType = IxlaVia.Communication.ePortType.COM
-                If IniFile.StrUnit(IniIndex).iMasterInterface = IxlaVia.Communication.ePortType.LPT Then AWDRef.PortType = IxlaVia.Communication.ePortType.LPT
+                If IniFile.StrUnit(IniIndex).iMasterInterface = IxlaVia.Communication.ePortType.TCP Then AWDRef.PortType = IxlaVia.Communication.ePortType.TCP
                 AWDRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 'Pseudoslave RS232 -> RS485
                 AWDRef.Slave = False 'Boolean
                 If IniFile.StrUnit(IniIndex).iUnitInterface = IxlaVia.Communication.ePortType.USB Then AWDRef.PortType = IxlaVia.Communication.ePortType.USB 'IxlaVia.Communication.ePortType
                 If IniFile.StrUnit(IniIndex).iUnitInterface = IxlaVia.Communication.ePortType.COM Then AWDRef.PortType = IxlaVia.Communication.ePortType.COM
-                If IniFile.StrUnit(IniIndex).iUnitInterface = IxlaVia.Communication.ePortType.LPT Then AWDRef.PortType = IxlaVia.Communication.ePortType.LPT
+                If IniFile.StrUnit(IniIndex).iUnitInterface = IxlaVia.Communication.ePortType.TCP Then AWDRef.PortType = IxlaVia.Communication.ePortType.TCP
                 AWDRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If
         Catch ex As Exception
@@ -55,11 +55,11 @@ Partial Public Class frmAWD
 
             ' Each later read runs only if all earlier reads succeeded, so after a failure the
             ' remaining parts keep whatever they held before.
-            If Result = IxlaVia.AsciiProtocol.eCODE.Ok Then Result = Device.Read(Device.MFG)
+            If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then Result = Device.Read(Device.MFG)
 
-            If Result = IxlaVia.AsciiProtocol.eCODE.Ok Then Result = Device.Read(Device.Measure)
+            If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then Result = Device.Read(Device.Measure)
 
-            If Result = IxlaVia.AsciiProtocol.eCODE.Ok Then Result = Device.Read(Device.Properties)
+            If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then Result = Device.Read(Device.Properties)
 
             'Übergabeargument für eRGN
             e.Result = Result
@@ -74,7 +74,7 @@ Partial Public Class frmAWD
     ''' </summary>
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         Try
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.Ok Then 'OK, gleich prüfung DeviceOK
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then 'OK, gleich prüfung DeviceOK
                 CommunicationStatus = eStatus.Success
 
                 'Statusbar
@@ -103,14 +103,14 @@ Partial Public Class frmAWD
                 If Device.Properties.Protection Then lblProtectionData.Text = LNG("$005Ein") Else lblProtectionData.Text = LNG("$004Aus")
 
                 'Feuchtemodus setzen
-                If Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.awx Then
+                If Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_HUMI_AW Then
                     ' The handler is not attached yet, so this only reflects the probe state.
                     cbAWMode.Checked = True
                 Else
                     ' Every unit other than awx is forced to relh, so the dialog works with only
                     ' these two humidity modes, and the change reaches the probe on the next
                     ' write.
-                    Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.relh
+                    Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_HUMI
                     cbAWMode.Checked = False
                 End If
 
@@ -304,8 +304,8 @@ Partial Public Class frmAWD
 
             'Einheiten Temperatur
             UnitCconverterTemperature = New List(Of Unit)
-            UnitCconverterTemperature.Add(New Unit("°C", IxlaVia.AWD.DeviceProperties.eUnit.cel))
-            UnitCconverterTemperature.Add(New Unit("°F", IxlaVia.AWD.DeviceProperties.eUnit.fah))
+            UnitCconverterTemperature.Add(New Unit("°C", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_C))
+            UnitCconverterTemperature.Add(New Unit("°F", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_F))
 
             ' ValueMember and DisplayMember are set before DataSource, as in every list below.
             cmbUnitTemperature.ValueMember = "Value"
@@ -319,9 +319,9 @@ Partial Public Class frmAWD
 
             'Einheiten Druck
             UnitCconverterPressure = New List(Of Unit)
-            UnitCconverterPressure.Add(New Unit("hPa", IxlaVia.AWD.DeviceProperties.eUnit.hpa))
-            UnitCconverterPressure.Add(New Unit("Inch hg", IxlaVia.AWD.DeviceProperties.eUnit.inhg))
-            UnitCconverterPressure.Add(New Unit("PSI", IxlaVia.AWD.DeviceProperties.eUnit.psi))
+            UnitCconverterPressure.Add(New Unit("hPa", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_hPa))
+            UnitCconverterPressure.Add(New Unit("Inch hg", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_InHG))
+            UnitCconverterPressure.Add(New Unit("PSI", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_PSI))
 
             cmbUnitPressure.ValueMember = "Value"
             cmbUnitPressure.DisplayMember = "Name"
@@ -330,8 +330,8 @@ Partial Public Class frmAWD
 
             'Einheiten Enthalpy
             UnitCconverterEnthalpie = New List(Of Unit)
-            UnitCconverterEnthalpie.Add(New Unit("kJ/kg", IxlaVia.AWD.DeviceProperties.eUnit.kjkg))
-            UnitCconverterEnthalpie.Add(New Unit("BTU/lb", IxlaVia.AWD.DeviceProperties.eUnit.btulb))
+            UnitCconverterEnthalpie.Add(New Unit("kJ/kg", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_kJkg))
+            UnitCconverterEnthalpie.Add(New Unit("BTU/lb", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_BTUlb))
 
             cmbUnitEnthalpie.ValueMember = "Value"
             cmbUnitEnthalpie.DisplayMember = "Name"
@@ -340,8 +340,8 @@ Partial Public Class frmAWD
 
             'Einheiten Konzentration 1
             UnitCconverterConcentration1 = New List(Of Unit)
-            UnitCconverterConcentration1.Add(New Unit("g/m3", IxlaVia.AWD.DeviceProperties.eUnit.gm3))
-            UnitCconverterConcentration1.Add(New Unit("gr/ft3", IxlaVia.AWD.DeviceProperties.eUnit.grft3))
+            UnitCconverterConcentration1.Add(New Unit("g/m3", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_gm3))
+            UnitCconverterConcentration1.Add(New Unit("gr/ft3", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_grft3))
 
             cmbUnitConcentration.ValueMember = "Value"
             cmbUnitConcentration.DisplayMember = "Name"
@@ -350,8 +350,8 @@ Partial Public Class frmAWD
 
             'Einheiten Konzentration 2
             UnitCconverterConcentration2 = New List(Of Unit)
-            UnitCconverterConcentration2.Add(New Unit("g/kg", IxlaVia.AWD.DeviceProperties.eUnit.gkg))
-            UnitCconverterConcentration2.Add(New Unit("gr/lb", IxlaVia.AWD.DeviceProperties.eUnit.grlb))
+            UnitCconverterConcentration2.Add(New Unit("g/kg", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_gkg))
+            UnitCconverterConcentration2.Add(New Unit("gr/lb", IxlaVia.AWD.DeviceProperties.eUnit.UNIT_grlb))
 
             cmbUnitAbsHumi.ValueMember = "Value"
             cmbUnitAbsHumi.DisplayMember = "Name"
@@ -361,17 +361,17 @@ Partial Public Class frmAWD
 
             'Berechnung
             CalcList = New List(Of Calc)
-            CalcList.Add(New Calc(LNG("$110Keine"), IxlaVia.AWD.DeviceProperties.eCalculation.NoCalculation))
-            CalcList.Add(New Calc(LNG("$111Taupunkt (Dp)"), IxlaVia.AWD.DeviceProperties.eCalculation.Dew))
-            CalcList.Add(New Calc(LNG("$112Frostpunkt (Fp)"), IxlaVia.AWD.DeviceProperties.eCalculation.Frost))
-            CalcList.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), IxlaVia.AWD.DeviceProperties.eCalculation.Wet))
-            CalcList.Add(New Calc(LNG("$114Enthalpie (H)"), IxlaVia.AWD.DeviceProperties.eCalculation.Enthalpy))
-            CalcList.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), IxlaVia.AWD.DeviceProperties.eCalculation.Moist))
-            CalcList.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), IxlaVia.AWD.DeviceProperties.eCalculation.Mix))
-            CalcList.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), IxlaVia.AWD.DeviceProperties.eCalculation.Dry))
-            CalcList.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), IxlaVia.AWD.DeviceProperties.eCalculation.VP))
-            CalcList.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), IxlaVia.AWD.DeviceProperties.eCalculation.SVP))
-            CalcList.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), IxlaVia.AWD.DeviceProperties.eCalculation.WaterVPSat))
+            CalcList.Add(New Calc(LNG("$110Keine"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_NONE))
+            CalcList.Add(New Calc(LNG("$111Taupunkt (Dp)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_DEWPOINT_DP))
+            CalcList.Add(New Calc(LNG("$112Frostpunkt (Fp)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_FROSTPOINT_FP))
+            CalcList.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_WETBULB_Tw))
+            CalcList.Add(New Calc(LNG("$114Enthalpie (H)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_ENTHALPY_H))
+            CalcList.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_VAPOR_CONC_Dv))
+            CalcList.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_SPEC_HUMI_Q))
+            CalcList.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_MIXING_RATIO_R))
+            CalcList.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_CONC_AT_SAT_Dvs))
+            CalcList.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_PARTIAL_PR_E))
+            CalcList.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), IxlaVia.AWD.DeviceProperties.eCalculation.CALC_SATURATION_PR_Ew))
 
             cbCalc.ValueMember = "Value"
             cbCalc.DisplayMember = "Name"
@@ -421,7 +421,7 @@ Partial Public Class frmAWD
     ''' mode values are shown as stored.
     ''' </summary>
     Private Sub ApplyHumiValues()
-        If Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.awx Then
+        If Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_HUMI_AW Then
             cbHumiLimit.Text = LNG("$146aW")
             txtHumiLow.Text = Device.Properties.Alarm1Low / 100
             txtHumiHigh.Text = Device.Properties.Alarm1Hi / 100
@@ -443,7 +443,7 @@ Partial Public Class frmAWD
     ''' decimals removes the floating-point residue of the multiplication.
     ''' </summary>
     Private Sub RetrieveHumiValues()
-        If Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.awx Then
+        If Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_HUMI_AW Then
             Device.Properties.Alarm1Low = CSng(Math.Round(Var.RoVal(txtHumiLow.Text) * 100, 3))
             Device.Properties.Alarm1Hi = CSng(Math.Round(Var.RoVal(txtHumiHigh.Text) * 100, 3))
             Device.Properties.Alarm1Hy = CSng(Math.Round(Var.RoVal(txtHumiHysterese.Text) * 100, 3))

@@ -21,7 +21,7 @@ Partial Public Class frmAWD
                 'änderungen an Gerät übertragen
                 'Adresse ändern
                 If NewAddress >= 0 Then
-                    If Device.WriteAddress(Device.Measure.Serialnumber, NewAddress) = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+                    If Device.WriteAddress(Device.Measure.Serialnumber, NewAddress) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                         Var.INI.WriteUserEvt(Now, SEventUserType.Unit_New_Address, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
                         IniFile.StrUnit(INI_Index).byUnitAddress = CByte(NewAddress)
                         Device.Address = NewAddress  'Neue Adresse setzen, weil sonst die alte verwendet wird
@@ -35,7 +35,7 @@ Partial Public Class frmAWD
                 Device.Properties.FDADate = Now
 
                 'properties schreiben
-                If Device.Write(Device.Properties) = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+                If Device.Write(Device.Properties) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     'Logg User
                     Var.INI.WriteUserEvt(Now, SEventUserType.Unit_Write_Properties, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
 
@@ -150,11 +150,11 @@ Partial Public Class frmAWD
     Private Sub llUnitEnglish_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitEnglish.LinkClicked
         Try
             ShowUnitChangeWarning()
-            Device.Properties.UnitTemp = IxlaVia.AWD.DeviceProperties.eUnit.Fahrenheit
-            Device.Properties.UnitEnthalpy = IxlaVia.AWD.DeviceProperties.eUnit.Grain_per_pound
-            Device.Properties.UnitPressure = IxlaVia.AWD.DeviceProperties.eUnit.PSI
-            Device.Properties.UnitConcentration1 = IxlaVia.AWD.DeviceProperties.eUnit.pounds_per_1000cubic_feet
-            Device.Properties.UnitConcentration2 = IxlaVia.AWD.DeviceProperties.eUnit.Grains_per_cubic_Feet
+            Device.Properties.UnitTemp = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_F
+            Device.Properties.UnitEnthalpy = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_BTUlb
+            Device.Properties.UnitPressure = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_PSI
+            Device.Properties.UnitConcentration1 = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_grft3
+            Device.Properties.UnitConcentration2 = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_grlb
             Me.PropertiesBinding.ResetBindings(False)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -164,11 +164,11 @@ Partial Public Class frmAWD
     Private Sub llUnitMetric_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitMetric.LinkClicked
         Try
             ShowUnitChangeWarning()
-            Device.Properties.UnitTemp = IxlaVia.AWD.DeviceProperties.eUnit.Celsius
-            Device.Properties.UnitEnthalpy = IxlaVia.AWD.DeviceProperties.eUnit.kilojoule_per_kilogramm
-            Device.Properties.UnitPressure = IxlaVia.AWD.DeviceProperties.eUnit.hectopascal
-            Device.Properties.UnitConcentration1 = IxlaVia.AWD.DeviceProperties.eUnit.kilogramm_per_cubic_meter
-            Device.Properties.UnitConcentration2 = IxlaVia.AWD.DeviceProperties.eUnit.milligrams_Per_liter
+            Device.Properties.UnitTemp = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_C
+            Device.Properties.UnitEnthalpy = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_kJkg
+            Device.Properties.UnitPressure = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_hPa
+            Device.Properties.UnitConcentration1 = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_gm3
+            Device.Properties.UnitConcentration2 = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_gkg
             Me.PropertiesBinding.ResetBindings(False)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)

@@ -159,7 +159,7 @@ Partial Public Class frmAWD
                             lblFWUpdDate.Text = Device.Properties.UpdateDate.ToShortDateString & " " & Device.Properties.UpdateDate.ToShortTimeString
                             lblFWUpdID.Text = Format(Device.Properties.Update_ID, "00000000")
 
-                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.OK Then
+                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then
                                 lblDeviceVersionData.Text = Device.Measure.Version
                             End If
                             lblStatus.Text = LNG("$060Update beendet")
@@ -283,12 +283,12 @@ Partial Public Class frmAWD
             'neue Seriennummer schreiben
             Device.MFG.SerialNumber = strNewSerial
             'Nur die Serial number schreiben und nichts anderes (MFG-Block)
-            Device.MFG.WriteMode = AWD.DeviceMFG.eWriteMode.SerialNumberOnly
+            Device.MFG.WriteMode = AWD.DeviceMFG.eWriteMode.WRITE_SERIALNUMBER
 
             ' By here the entry is 10 characters, "00" plus the digits zero-padded to 8, so "1234"
             ' becomes "0000001234". Substring(0, 8) never shortens it because the pattern allows
             ' at most 8 digits.
-            If Device.Write(Device.MFG, -1) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(Device.MFG, -1) = AsciiProtocol.eCODE.SUCCESS Then
                 MsgBox(LNG("$233Neue Serienummer geschrieben") & strNewSerial & ")")
                 ' The INI entry and label change only after the device confirmed the write, so a
                 ' failed write leaves the old serial everywhere.
@@ -338,10 +338,10 @@ Partial Public Class frmAWD
         ' Checked selects water activity ("Aw") and unchecked selects relative humidity ("rh").
         ' The enum members are used as they stand.
         If cbAWMode.Checked Then
-            Device.Properties.UnitHumi = AWD.DeviceProperties.eUnit.AtmPressure
+            Device.Properties.UnitHumi = AWD.DeviceProperties.eUnit.UNIT_HUMI_AW
             Device.Properties.UnitHumiString = "Aw"
         Else
-            Device.Properties.UnitHumi = AWD.DeviceProperties.eUnit.W
+            Device.Properties.UnitHumi = AWD.DeviceProperties.eUnit.UNIT_HUMI
             Device.Properties.UnitHumiString = "rh"
         End If
 

@@ -128,7 +128,7 @@ Public Class frmAZHL
                     Case 1 : Result = Device.Read(DeviceStatus)
                     Case 2 : Result = Device.Read(DeviceMeasure)
                 End Select
-                If Result = IxlaVia.AsciiProtocol.eCODE.None Then
+                If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(20)
                     ReadRetries = 0
                 Else
@@ -147,7 +147,7 @@ Public Class frmAZHL
 
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         Try
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.None Then
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
                 MeasurementBindingSource.DataSource = DeviceMeasure
@@ -224,13 +224,13 @@ Public Class frmAZHL
     Public Shared Sub SetAZHLPortSettings(ByVal IniIndex As Integer, ByVal DeviceRef As IxlaVia.HL1.HL1Device)
         Try
             If StrUnit(IniIndex).iUnitInterface = 0 Then ' RS232-IN
-                DeviceRef.PortType = IxlaVia.Communication.ePortType.ASync
+                DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
             End If
             If StrUnit(IniIndex).iUnitInterface = 1 Then 'USB
                 DeviceRef.PortType = IxlaVia.Communication.ePortType.Usb
             End If
             If StrUnit(IniIndex).iUnitInterface = 2 Then 'RS232-OUT
-                DeviceRef.PortType = IxlaVia.Communication.ePortType.Serial
+                DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
             End If
             DeviceRef.PortAddress = StrUnit(IniIndex).sUnitInterfaceAdr
         Catch ex As Exception
@@ -350,7 +350,7 @@ Public Class frmAZHL
             End If
 
             Dim TempUnitList As New List(Of Unit)
-            TempUnitList.Add(New Unit("°C", HL1DeviceProperties.eTempUnit.Centigrade))
+            TempUnitList.Add(New Unit("°C", HL1DeviceProperties.eTempUnit.Celcius))
             TempUnitList.Add(New Unit("°F", HL1DeviceProperties.eTempUnit.Fahrenheit))
 
             cbUnitTemperature.ValueMember = "Value"
@@ -445,7 +445,7 @@ Public Class frmAZHL
             ' These two calls show the bar at 50 % before Device.Write blocks.
             WriteDataProgress(0, 100)
             WriteDataProgress(50, 100)
-            If Device.Write(DeviceProps, -1) = IxlaVia.AsciiProtocol.eCODE.None Then
+            If Device.Write(DeviceProps, -1) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
 
 
                 INI.WriteUserEvt(Now, 267, DeviceProps.Description & " " & DeviceMeasure.Serialnumber)
@@ -701,7 +701,7 @@ Public Class frmAZHL
             If CheckWriteProtection() = False Then Exit Sub
             ' Time is not assigned here; the value sent is whatever HL1DeviceTimeInfo starts with.
             Dim TimeInfo As New HL1DeviceTimeInfo
-            If Device.Write(TimeInfo, -1) = IxlaVia.AsciiProtocol.eCODE.None Then
+            If Device.Write(TimeInfo, -1) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 System.Threading.Thread.Sleep(1500)
                 ' The status is read back after 1.5 s so the label shows the device's own clock.
                 Device.Read(DeviceStatus)
@@ -826,7 +826,7 @@ Public Class frmAZHL
     ''' The label follows DeviceProps.UnitTemp, not the combo text.
     ''' </summary>
     Private Sub cmbUnitTemperature_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbUnitTemperature.SelectedIndexChanged
-        If DeviceProps.UnitTemp = HL1DeviceProperties.eTempUnit.Centigrade Then
+        If DeviceProps.UnitTemp = HL1DeviceProperties.eTempUnit.Celcius Then
             Label6.Text = "°C"
         Else
             Label6.Text = "°F"
@@ -893,13 +893,13 @@ Public Class frmAZHL
         Dim Time As New HL1DeviceTimeInfo
         Time.Time = Date.Now
         Dim Result As IxlaVia.AsciiProtocol.eCODE = Device.Write(Time, -1)
-        If Result <> IxlaVia.AsciiProtocol.eCODE.None Then 'Retry due device busy.
+        If Result <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then 'Retry due device busy.
             System.Threading.Thread.Sleep(2000)
             Result = Device.Write(Time, -1)
         End If
-        If Result = IxlaVia.AsciiProtocol.eCODE.None Then
+        If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             DeviceProps.Description = "Brasatra"
-            DeviceProps.UnitTemp = HL1DeviceProperties.eTempUnit.Centigrade
+            DeviceProps.UnitTemp = HL1DeviceProperties.eTempUnit.Celcius
             DeviceProps.Alarm1Enable = True
             DeviceProps.Alarm1Low = 20
             DeviceProps.Alarm1Hi = 80
@@ -910,40 +910,40 @@ Public Class frmAZHL
             DeviceProps.Alarm2Hy = 3
             DeviceProps.MenuKeyOnlyMode = False
             Result = Device.Write(DeviceProps, -1)
-            If Result <> IxlaVia.AsciiProtocol.eCODE.None Then 'Retry due device busy.
+            If Result <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then 'Retry due device busy.
                 System.Threading.Thread.Sleep(2000)
                 Result = Device.Write(DeviceProps, -1)
             End If
         End If
         'DateLimit
         If Val(DeviceMeasure.Version.Replace("V", "")) > 1 Then
-            If Result = IxlaVia.AsciiProtocol.eCODE.None Then
+            If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Dim AirSettings As New HL1DeviceLogAutoStartStopConfig
                 AirSettings.AutoStartEnable = False
                 AirSettings.AutoStopEnable = False
                 AirSettings.AutoStartTime = Date.Now
                 AirSettings.AutoStopTime = Date.Now
                 Result = Device.Write(AirSettings, -1)
-                If Result <> IxlaVia.AsciiProtocol.eCODE.None Then 'Retry due device busy.
+                If Result <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then 'Retry due device busy.
                     System.Threading.Thread.Sleep(2000)
                     Result = Device.Write(AirSettings, -1)
                 End If
             End If
         End If
         'Log Settings
-        If Result = IxlaVia.AsciiProtocol.eCODE.None Then
+        If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             Dim LogSettings As New HL1DeviceLogConfig
             LogSettings.LoggingEnabled = True
             ' 30 seconds, matching TimeSpan.FromSeconds(30) in the confirmation text.
             LogSettings.LoggingInterval = 30
-            LogSettings.LoggingMode = HL1DeviceLogConfig.eLogMode.Endless
+            LogSettings.LoggingMode = HL1DeviceLogConfig.eLogMode.Loop
             Result = Device.Write(LogSettings, -1)
-            If Result <> IxlaVia.AsciiProtocol.eCODE.None Then 'Retry due device busy.
+            If Result <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then 'Retry due device busy.
                 System.Threading.Thread.Sleep(2000)
                 Result = Device.Write(LogSettings, -1)
             End If
         End If
-        EndWriteFactoryDefaults(Result = IxlaVia.AsciiProtocol.eCODE.None)
+        EndWriteFactoryDefaults(Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS)
 
     End Sub
     Private Sub EndWriteFactoryDefaults(ByVal result As Boolean)

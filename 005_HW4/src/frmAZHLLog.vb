@@ -31,7 +31,7 @@ Public Class frmAZHLLog
             INI_Index = index
             CommunicationStatus = eStatus.InProgress
 
-            Device = New HL1.HL1Device(Communication.ePortType.RS232, "")
+            Device = New HL1.HL1Device(Communication.ePortType.COM, "")
             DeviceProps = New HL1.HL1DeviceProperties
             DeviceStatus = New HL1.HL1DeviceStatus
             DeviceMeasure = New HL1.HL1DeviceMeasurement
@@ -112,7 +112,7 @@ Public Class frmAZHLLog
 
     Private Sub backgroundWorker1_completed(sender As Object, e As RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         Try
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.NoError Then
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 ShowData()
                 ' One-shot timer: a period of -1 fires once after 5 s. UpdateTimer_Tick re-arms it
@@ -509,14 +509,14 @@ Public Class frmAZHLLog
             ' Writes in a fixed order: log config, then auto start/stop if present, then device
             ' properties. Each write runs only if the previous one succeeded.
             Result = Device.Write(DeviceLogCfg, -1)
-            If Result = AsciiProtocol.eCODE.NoError AndAlso DeviceAutoLogCfg IsNot Nothing Then
+            If Result = AsciiProtocol.eCODE.SUCCESS AndAlso DeviceAutoLogCfg IsNot Nothing Then
                 Result = Device.Write(DeviceAutoLogCfg, -1)
             End If
-            If Result = AsciiProtocol.eCODE.NoError Then
+            If Result = AsciiProtocol.eCODE.SUCCESS Then
                 DeviceProps.MenuKeyOnlyMode = cbLockKey.Checked
                 Result = Device.Write(DeviceProps, -1)
             End If
-            If Result = AsciiProtocol.eCODE.NoError Then
+            If Result = AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, 337, DeviceProps.Description & " " & DeviceMeasure.Serialnumber)
                 ' The read-back results are not checked. The start time shown comes from the
                 ' device clock read here.
@@ -542,14 +542,14 @@ Public Class frmAZHLLog
 
             Dim Result As AsciiProtocol.eCODE
             Result = Device.Write(DeviceLogCfg, -1)
-            If Result = AsciiProtocol.eCODE.NoError AndAlso DeviceAutoLogCfg IsNot Nothing Then
+            If Result = AsciiProtocol.eCODE.SUCCESS AndAlso DeviceAutoLogCfg IsNot Nothing Then
                 Result = Device.Write(DeviceAutoLogCfg, -1)
             End If
-            If Result = AsciiProtocol.eCODE.NoError Then
+            If Result = AsciiProtocol.eCODE.SUCCESS Then
                 DeviceProps.MenuKeyOnlyMode = cbLockKey.Checked
                 Result = Device.Write(DeviceProps, -1)
             End If
-            If Result = AsciiProtocol.eCODE.NoError Then
+            If Result = AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, 338, DeviceProps.Description & " " & DeviceMeasure.Serialnumber)
                 ' Waits 1.5 s before reading the new state back from the device.
                 Thread.Sleep(1500)
@@ -572,14 +572,14 @@ Public Class frmAZHLLog
             GetData()
             Dim Result As AsciiProtocol.eCODE
             Result = Device.Write(DeviceLogCfg, -1)
-            If Result = AsciiProtocol.eCODE.NoError AndAlso DeviceAutoLogCfg IsNot Nothing Then
+            If Result = AsciiProtocol.eCODE.SUCCESS AndAlso DeviceAutoLogCfg IsNot Nothing Then
                 Result = Device.Write(DeviceAutoLogCfg, -1)
             End If
-            If Result = AsciiProtocol.eCODE.NoError Then
+            If Result = AsciiProtocol.eCODE.SUCCESS Then
                 DeviceProps.MenuKeyOnlyMode = cbLockKey.Checked
                 Result = Device.Write(DeviceProps, -1)
             End If
-            If Result = AsciiProtocol.eCODE.NoError Then
+            If Result = AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, 337, DeviceProps.Description & " " & DeviceMeasure.Serialnumber)
                 Thread.Sleep(1500)
                 Result = Device.Read(DeviceLogCfg)
@@ -649,7 +649,7 @@ Public Class frmAZHLLog
             Dim dev As New HL1.HL1DeviceClearLog
             Dim Result As AsciiProtocol.eCODE
             Result = Device.Write(dev, -1)
-            If Result = AsciiProtocol.eCODE.NoError Then
+            If Result = AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, 348, DeviceProps.Description & " " & DeviceMeasure.Serialnumber)
                 Thread.Sleep(1500)
                 Device.Read(DeviceLogCfg)
@@ -702,7 +702,7 @@ Public Class frmAZHLLog
                 ' The header is written first because it creates the file; the data is then
                 ' appended to it.
                 GenerateHeader(DownloadFileName, CInt(Val(IniFile.StrUnit(INI_Index).sUnitType)), DeviceMeasure, DeviceProps, DeviceLogCfg)
-                GenerateData(DownloadFileName, (DeviceProps.UnitTemp = HL1.HL1DeviceProperties.eTempUnit.Celsius), CInt(Val(IniFile.StrUnit(INI_Index).sUnitType)), DeviceLogFile)
+                GenerateData(DownloadFileName, (DeviceProps.UnitTemp = HL1.HL1DeviceProperties.eTempUnit.Celcius), CInt(Val(IniFile.StrUnit(INI_Index).sUnitType)), DeviceLogFile)
                 Dim frm As New frmViewData2
                 frm.Show()
                 frm.LoadFiles(New String() {DownloadFileName})
@@ -1081,10 +1081,10 @@ Public Class frmAZHLLog
             ' Read Devicestatus asynchron
             Dim Response As AsciiProtocol.eCODE
             Response = Device.Read(DeviceStatus)
-            If Response = AsciiProtocol.eCODE.NoError Then Response = Device.Read(DeviceLogCfg)
+            If Response = AsciiProtocol.eCODE.SUCCESS Then Response = Device.Read(DeviceLogCfg)
             ' This runs on a thread-pool thread, so the controls are updated through BeginInvoke.
             ' The form refreshes only when both reads succeed.
-            If Response = AsciiProtocol.eCODE.NoError Then BeginInvoke(New MethodInvoker(AddressOf UpdateStatus))
+            If Response = AsciiProtocol.eCODE.SUCCESS Then BeginInvoke(New MethodInvoker(AddressOf UpdateStatus))
         Catch ex As Exception
             Event_Logg(ex)
         Finally

@@ -161,8 +161,8 @@ Partial Public Class frmAdjust2
 
         'Set Port type USB, RS232 or GPIB
         If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then RoPCBRef.PortType = ePortType.USB
-        If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then RoPCBRef.PortType = ePortType.RS232
-        If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then RoPCBRef.PortType = ePortType.GPIB
+        If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then RoPCBRef.PortType = ePortType.COM
+        If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then RoPCBRef.PortType = ePortType.TCP
 
         'Master
         RoPCBRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
@@ -171,8 +171,8 @@ Partial Public Class frmAdjust2
 
         'Set Port type USB, RS232 or GPIB
         If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then RoPCBRef.PortType = ePortType.USB
-        If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then RoPCBRef.PortType = ePortType.RS232
-        If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then RoPCBRef.PortType = ePortType.GPIB
+        If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then RoPCBRef.PortType = ePortType.COM
+        If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then RoPCBRef.PortType = ePortType.TCP
 
         'Slave
         RoPCBRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
@@ -215,10 +215,10 @@ Partial Public Class frmAdjust2
         ' A probe that returns NaN for both humidity and temperature is treated as not responding,
         ' so the measure read is retried even though the protocol reported OK.
         If loop1 = 0 AndAlso Single.IsNaN(Device.Measure.Probe(0).Humi) And Single.IsNaN(Device.Measure.Probe(0).Temp) Then
-          eCode = AsciiProtocol.eCODE.Device_Not_Responding
+          eCode = AsciiProtocol.eCODE.TIMEOUT_ERROR
         End If
 
-        If eCode = AsciiProtocol.eCODE.OK Then
+        If eCode = AsciiProtocol.eCODE.SUCCESS Then
           Thread.Sleep(20)
           Errors = 0
         Else
@@ -236,7 +236,7 @@ Partial Public Class frmAdjust2
 
       ' eCode holds the result of the last step tried, so it is OK only when all six reads
       ' succeeded. After three failures it reports 99 instead.
-      If eCode = AsciiProtocol.eCODE.OK Then
+      If eCode = AsciiProtocol.eCODE.SUCCESS Then
         ThreadWorker.ReportProgress(1)
 
         ' The handler is attached only for the SensorData read, so only progress events from that
@@ -252,7 +252,7 @@ Partial Public Class frmAdjust2
 
         RemoveHandler Device.ReadDataProgress, AddressOf ReadTimerTick
 
-        If eCode = AsciiProtocol.eCODE.OK Then
+        If eCode = AsciiProtocol.eCODE.SUCCESS Then
           ThreadWorker.ReportProgress(2)
         Else
           ThreadWorker.ReportProgress(99)
@@ -273,7 +273,7 @@ Partial Public Class frmAdjust2
             ElseIf SplitContainer1.Panel2.Tag = "pnlSimulation" Then
               Device.Test.TestNumber = 10  ' 10 Abruf der TP100
 
-              If Device.TestCommand(Device.Test, 0) = AsciiProtocol.eCODE.OK Then
+              If Device.TestCommand(Device.Test, 0) = AsciiProtocol.eCODE.SUCCESS Then
                 ThreadWorker.ReportProgress(4)
               End If
             End If

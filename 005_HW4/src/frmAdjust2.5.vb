@@ -13,18 +13,18 @@ Partial Public Class frmAdjust2
             ' Over HCC or HygroLog, a measurement is read first to refresh the device data; a
             ' failed read only adds a 2 s pause and does not stop the delete.
             If Device.CommViaHCC = True Or Device.CommViaHygroLog = True Then
-                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.OK Then
+                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(2000)
                 End If
             End If
 
             ' The result is True only if the device accepted the delete.
             DeleteHumiAquired = False
-            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.AdjDelete
-            Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.AdjRH
+            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.ClearAquired
+            Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
             Device.Adjust.ProbeNumber = 0
             Device.Adjust.RefValue = 0
-            If Device.Write(Device.Adjust, -1) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(Device.Adjust, -1) = AsciiProtocol.eCODE.SUCCESS Then
                 ' The local count is reset only after the device confirmed the delete.
                 Device.SensorData.AquireCount = 0
                 Me.ShowHumiPoints()
@@ -37,7 +37,7 @@ Partial Public Class frmAdjust2
     Private Function DeleteTempAquired() As Boolean
         Try
             If Device.CommViaHCC = True Or Device.CommViaHygroLog = True Then
-                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.OK Then
+                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(2000)
                 End If
             End If
@@ -45,7 +45,7 @@ Partial Public Class frmAdjust2
             ' The count is cleared locally before the write, so it stays zero even if the device
             ' rejects the write.
             Me.TempAquire.AquireCount = 0
-            If Device.Write(Me.TempAquire, -1) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(Me.TempAquire, -1) = AsciiProtocol.eCODE.SUCCESS Then
                 DeleteTempAquired = True
                 Me.ShowTempPoints()
             End If
@@ -216,11 +216,11 @@ Partial Public Class frmAdjust2
                 ' The device is written in Celsius; for example, 212 °F becomes 100 °C.
                 vReturn = CSng((vReturn - 32) / 1.8)
             End If
-            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.AdjAdjust
-            Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.AdjT1
+            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Adjust
+            Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Temp
             Device.Adjust.ProbeNumber = 0
             Device.Adjust.RefValue = vReturn
-            If Device.Write(Device.Adjust, -1) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(Device.Adjust, -1) = AsciiProtocol.eCODE.SUCCESS Then
                 ' This path logs the unit serial number from the INI entry, while the coefficient
                 ' path logs the serial number from the measurement.
                 Var.INI.WriteUserEvt(Now(), IniFile.eINILogType.AdjustTemp, IniFile.StrUnit(INI_Index).UnitTypeName & " " & IniFile.StrUnit(INI_Index).sUnitSerialNumber)
@@ -267,7 +267,7 @@ Partial Public Class frmAdjust2
             'eine Messung durchführen und die IxlaVias updaten (ist wichtig wenn wir über Netzwerk kommunizieren)
             If Device.CommViaHCC = True Or Device.CommViaHygroLog = True Then
                 sStatus = Device.Read(Device.Measure)
-                If sStatus <> AsciiProtocol.eCODE.OK Then
+                If sStatus <> AsciiProtocol.eCODE.SUCCESS Then
                     System.Threading.Thread.Sleep(2000)
                 End If
             End If
@@ -299,7 +299,7 @@ Partial Public Class frmAdjust2
                 sStatus = Device.Write(Temp, -1)
             End If
 
-            If sStatus = AsciiProtocol.eCODE.OK Then
+            If sStatus = AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now(), IniFile.eINILogType.AdjustTemp, IniFile.StrUnit(INI_Index).UnitTypeName & " " & Device.Measure.Serialnumber)
 
                 Me.lblStatus.Text = LNG("$153Temperatur erfolgreich justiert")
@@ -327,12 +327,12 @@ Partial Public Class frmAdjust2
                 System.Threading.Thread.Sleep(1000)
                 'eine Messung durchführen und die IxlaVias updaten
                 sStatus = Device.Read(Device.Measure)
-                If sStatus <> AsciiProtocol.eCODE.OK Then
+                If sStatus <> AsciiProtocol.eCODE.SUCCESS Then
                     'hier mal einen zweiten Versuch starten!
                     System.Threading.Thread.Sleep(200)
                     sStatus = Device.Read(Device.Measure)
                 End If
-                AfterAdjustValue = CStr(IIf(sStatus = AsciiProtocol.eCODE.OK, Device.Measure.Probe(0).TempString, "--.--"))
+                AfterAdjustValue = CStr(IIf(sStatus = AsciiProtocol.eCODE.SUCCESS, Device.Measure.Probe(0).TempString, "--.--"))
 
                 CheckMakeAdjustProtokoll(False)
                 ' Acquired points are cleared only after a successful adjust, so after a failure
@@ -389,7 +389,7 @@ Partial Public Class frmAdjust2
                 Device.Read(Device.Measure)
                 Threading.Thread.Sleep(2000)
             End If
-            If Device.Write(TempAquire, -1) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(TempAquire, -1) = AsciiProtocol.eCODE.SUCCESS Then
                 Me.ShowTempPoints()
                 Me.txbTempCali.Text = ""
                 Me.lblStatus.Text = LNG("$002OK")

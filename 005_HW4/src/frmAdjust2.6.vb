@@ -85,10 +85,10 @@ Partial Public Class frmAdjust2
         Me.Device.Adjust.RefValueResolution = CInt(IIf(Me.Device.MFG.AwUnit, 4, 2))
 
         Me.Device.Adjust.Action = Ixlavia.Devicebase.DeviceAdjust.eAdjAction.Aquire
-        Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.Humidity
+        Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.Humi
         Me.Device.Adjust.ProbeNumber = 0
         result = Me.Device.Write(Me.Device.Adjust, -1)
-        If result = eCODE.OK Then
+        If result = eCODE.SUCCESS Then
           With Me.Device
             ' The count and date change only after the device accepts the point. The date feeds
             ' the 7-day check above.
@@ -114,16 +114,16 @@ Partial Public Class frmAdjust2
 
           Dim TempPoints As New HygroClip.AquiredPoints
           TempPoints.Count = Me.Device.SensorData.AquireCount
-          TempPoints.ReadMode = HygroClip.AquiredPoints.eReadMode.RH
+          TempPoints.ReadMode = HygroClip.AquiredPoints.eReadMode.AdjValues
 
           result = Me.Device.Read(TempPoints)
           ' On a failed read the previous raw and temperature arrays are kept.
-          If result = eCODE.OK Then Me.Device.SensorData.RawValues = TempPoints.RawValues
+          If result = eCODE.SUCCESS Then Me.Device.SensorData.RawValues = TempPoints.RawValues
 
           'Daten für neuen Punkt zurücklesen. Wird für Anzeige in Hygroview benötigt
-          TempPoints.ReadMode = HygroClip.AquiredPoints.eReadMode.Temp
+          TempPoints.ReadMode = HygroClip.AquiredPoints.eReadMode.TempValues
           result = Me.Device.Read(TempPoints)
-          If result = eCODE.OK Then Me.Device.SensorData.TemperatureValues = TempPoints.TempValues
+          If result = eCODE.SUCCESS Then Me.Device.SensorData.TemperatureValues = TempPoints.TempValues
 
           '... end
           '*******************************************
@@ -283,7 +283,7 @@ Partial Public Class frmAdjust2
       'write points
       ProgramAdjustRange = Me.Device.Write(hpts, -1)
     Catch Oex As OverflowException
-      Return eCODE.E108_Not_Valid_INT_Slope
+      Return eCODE.DATA_ERROR
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
     End Try
@@ -318,7 +318,7 @@ Partial Public Class frmAdjust2
         'Ask for new TempValue
         If Me.Device.CommViaHCC Or Me.Device.CommViaHygroLog Then
           result = Me.Device.Read(Me.Device.Measure)
-          If result <> eCODE.OK Then
+          If result <> eCODE.SUCCESS Then
             ' Unlike acquisition, this path waits only when the refresh read fails.
             System.Threading.Thread.Sleep(2000)
           End If
@@ -330,7 +330,7 @@ Partial Public Class frmAdjust2
           If Not Me.CheckAdjustRange Then Me.lblStatus.Text = "" : Exit Sub
 
           'do setting
-          If Me.ProgramAdjustRange <> eCODE.OK Then _
+          If Me.ProgramAdjustRange <> eCODE.SUCCESS Then _
               Me.lblStatus.Text = LNG("$162Justierfehler") : Exit Sub
 
           'save to inifile for next adjust process
@@ -342,11 +342,11 @@ Partial Public Class frmAdjust2
         Me.BeforeAdjustValue = Me.Label32.Text
 
         Me.Device.Adjust.Action = Ixlavia.Devicebase.DeviceAdjust.eAdjAction.Adjust
-        Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.Humidity
+        Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.Humi
 
         'einstellen des Offsets im Sensor, Wizzard und Datei.
         If IniFile.StrHW4Set.RoPCBAdjustRHS Then _
-            Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.Offset
+            Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.HumiRHS
 
         Me.Device.Adjust.ProbeNumber = 0
         Me.Device.Adjust.RefValue = 0
@@ -358,7 +358,7 @@ Partial Public Class frmAdjust2
         result = Me.Device.AdjustHumiWithDynDelay(Me.lwHumi.Items.Count)
         RemoveHandler Me.Device.ReadDataProgress, AddressOf ReadTimerTick
 
-        If result = eCODE.OK Then
+        If result = eCODE.SUCCESS Then
           Var.INI.WriteUserEvt(Now, 270, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
           Me.Device.FDAInfo.HumiAdjustDate = Now
           Me.Device.FDAInfo.HumiAdjustID = CInt(IniFile.StrLiscense.lLiscenseSNR)
@@ -389,14 +389,14 @@ Partial Public Class frmAdjust2
 
           'ask for new value
           result = Me.Device.Read(Me.Device.Measure)
-          If result <> eCODE.OK Then
+          If result <> eCODE.SUCCESS Then
             '----------- maybe phase adjust is running -------------------------------
             System.Threading.Thread.Sleep(200)
             ' A single retry after 200 ms. If both reads fail, the protocol records "--.--".
             result = Me.Device.Read(Me.Device.Measure)
           End If
 
-          Me.AfterAdjustValue = CStr(IIf(result = eCODE.OK, Me.Device.Measure.Probe(0).HumiString, "--.--"))
+          Me.AfterAdjustValue = CStr(IIf(result = eCODE.SUCCESS, Me.Device.Measure.Probe(0).HumiString, "--.--"))
           Me.CheckMakeAdjustProtokoll(True)
           Me.ShowHumiGraph()
 
@@ -427,18 +427,18 @@ Partial Public Class frmAdjust2
         '---------------------- HB -------------------
         'Ask for new TempValue
         If Me.Device.CommViaHCC Or Me.Device.CommViaHygroLog Then
-          If Me.Device.Read(Me.Device.Measure) <> eCODE.OK Then
+          If Me.Device.Read(Me.Device.Measure) <> eCODE.SUCCESS Then
             System.Threading.Thread.Sleep(2000)
           End If
         End If
         '-----------------------------------------------
 
-        Me.Device.Adjust.Action = Ixlavia.Devicebase.DeviceAdjust.eAdjAction.Reset
-        Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.Humidity
+        Me.Device.Adjust.Action = Ixlavia.Devicebase.DeviceAdjust.eAdjAction.SetFactoryDefaults
+        Me.Device.Adjust.Parameter = Ixlavia.Devicebase.DeviceAdjust.eAdjParameter.Humi
         Me.Device.Adjust.ProbeNumber = 0
         Me.Device.Adjust.RefValue = 0.0
 
-        If Me.Device.Write(Me.Device.Adjust, -1) = eCODE.OK Then
+        If Me.Device.Write(Me.Device.Adjust, -1) = eCODE.SUCCESS Then
           ' The adjust count is cleared only after the device confirms the reset.
           Me.Device.FDAInfo.HumiAdjustCount = 0
           Me.Device.Write(Me.Device.FDAInfo, -1)
@@ -491,13 +491,13 @@ Partial Public Class frmAdjust2
 
       'Ask for new TempValue
       If Me.Device.CommViaHCC Or Me.Device.CommViaHygroLog Then
-        If Me.Device.Read(Me.Device.Measure) <> eCODE.OK Then
+        If Me.Device.Read(Me.Device.Measure) <> eCODE.SUCCESS Then
           System.Threading.Thread.Sleep(2000)
         End If
       End If
 
       result = Me.Device.Write(PT, -1)
-      If result = eCODE.OK Then
+      If result = eCODE.SUCCESS Then
         Me.Device.FDAInfo.TempAdjustCount = 0
         Me.Device.Write(Me.Device.FDAInfo, -1)
         Me.ShowFDAInfo()

@@ -48,14 +48,14 @@ Partial Public Class frmAdjust2
 
 			If Device.CommViaHCC Or Device.CommViaHygroLog Then
 				' A failed read does not stop the write; it only adds a 2 s wait before it.
-				If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.ACK Then
+				If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then
 					Thread.Sleep(2000)
 				End If
 			End If
 			eError = Device.Write(ww, -1)
 			Thread.Sleep(400)
 
-			If eError = AsciiProtocol.eCODE.ACK Then
+			If eError = AsciiProtocol.eCODE.SUCCESS Then
 				lblStatus.Text = LNG("$173Temperaturkennlinie aktualisiert")
 				fNewValues(0) = ww.CoefficientA
 				fNewValues(1) = ww.CoefficientB
@@ -223,14 +223,14 @@ Partial Public Class frmAdjust2
 					End If
 				End If
 				If Device.CommViaHCC Or Device.CommViaHygroLog Then
-					If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.ACK Then
+					If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then
 						Thread.Sleep(2000)
 					End If
 				End If
 				' The whole capture record is written back, so the device sees the new count and
 				' the moved values together.
 				eError = Device.Write(TempAquire, -1)
-				If eError = AsciiProtocol.eCODE.ACK Then
+				If eError = AsciiProtocol.eCODE.SUCCESS Then
 					lblStatus.Text = LNG("$168Messwerte gelöscht")
 					ShowTempPoints()
 				Else
@@ -334,7 +334,7 @@ Partial Public Class frmAdjust2
 						Exit Sub
 					End If
 					If Device.CommViaHCC Or Device.CommViaHygroLog Then
-						If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.ACK Then
+						If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then
 							Thread.Sleep(2000)
 						End If
 					End If
@@ -539,8 +539,8 @@ Partial Public Class frmAdjust2
 				Thread.Sleep(2000)	   'Warte 2 Sekunden
 			End If
 
-			Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.SET
-			Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.HUMI_2P
+			Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Adjust
+			Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
 			Device.Adjust.ProbeNumber = DeviceBase.DeviceAdjust.eAdjProbeNumber.PROBE_1
 			Device.Adjust.RefValue = Var.RoVal(txtHumiRef.Text)
 
@@ -551,7 +551,7 @@ Partial Public Class frmAdjust2
 
 			eError = Device.Write(Device.Adjust, -1)
 
-			If eError = AsciiProtocol.eCODE.ACK Then
+			If eError = AsciiProtocol.eCODE.SUCCESS Then
 
 				Device.FDAInfo.OriginalHumiDate = Now()
 				Device.FDAInfo.OriginalHumiID = IniFile.StrLiscense.lLiscenseSNR

@@ -38,15 +38,15 @@ Partial Public Class frmAdjust2
                 End If
 
                 'erst mal nullen
-                Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Reset
-                Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.ToZero
+                Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.SetFactoryDefaults
+                Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.GewichtungTemp
                 Device.Adjust.ProbeNumber = 0
                 Device.Adjust.RefValue = 0
                 ret = Device.Write(Device.Adjust)
                 'dann mit referenzwert justieren
-                If ret = AsciiProtocol.eCODE.NoError Then
-                    Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.NewValue
-                    Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.ToRef
+                If ret = AsciiProtocol.eCODE.SUCCESS Then
+                    Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Adjust
+                    Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.GewichtungTemp
                     Device.Adjust.ProbeNumber = 0
                     Device.Adjust.RefValue = RoVal(txtTempRef.Text)
                     ' The range check above applies to the value as typed. The device always
@@ -54,7 +54,7 @@ Partial Public Class frmAdjust2
                     If IsFarenheit Then Device.Adjust.RefValue = (Device.Adjust.RefValue - 32) / 1.8
                     ret = Device.Write(Device.Adjust)
                 End If
-                If ret = AsciiProtocol.eCODE.NoError Then
+                If ret = AsciiProtocol.eCODE.SUCCESS Then
                     lblStatus.Text = LNG("$153Temperatur erfolgreich justiert")
                     StatusStrip1.Refresh()
                     ' A successful adjustment starts a new original record. The offset and adjust
@@ -206,13 +206,13 @@ Partial Public Class frmAdjust2
                     Thread.Sleep(2000)
                 End If
 
-                Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.NewValue
-                Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.HumidityRef
+                Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Adjust
+                Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.GewichtungFeuchte
                 Device.Adjust.ProbeNumber = 0
                 Device.Adjust.RefValue = RoVal(txtSensorRef.Text)
                 ret = Device.Write(Device.Adjust)
 
-                If ret = AsciiProtocol.eCODE.NoError Then
+                If ret = AsciiProtocol.eCODE.SUCCESS Then
                     Device.FDAInfo.OriginalHumiDate = Now
                     Device.FDAInfo.OriginalHumiID = IniFile.StrLiscense.lLiscenseSNR
                     Device.FDAInfo.OriginalHumiCount = 1
@@ -316,10 +316,10 @@ Partial Public Class frmAdjust2
                 Thread.Sleep(2000)
             End If
             Dim AqReq As New HygroClip.AquiredPoints
-            AqReq.WriteMode = HygroClip.AquiredPoints.eWriteMode.AdjustPCB
+            AqReq.WriteMode = HygroClip.AquiredPoints.eWriteMode.All
             AqReq.Count = AdjustCount
             ret = Device.Write(AqReq)
-            If ret = AsciiProtocol.eCODE.NoError Then
+            If ret = AsciiProtocol.eCODE.SUCCESS Then
                 ' The local AquireCount is set without reading it back from the device.
                 Device.SensorData.AquireCount = AdjustCount
                 ShowHumiPoints()

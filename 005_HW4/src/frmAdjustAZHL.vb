@@ -39,7 +39,7 @@ Public Class frmAdjustAZHL
             Me.INI_Index = index
             Me.CommunicationStatus = eStatus.InProgress
 
-            Me.Device = New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.None, "")
+            Me.Device = New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.COM, "")
             Me.DeviceMeasure = New IxlaVia.HL1.HL1DeviceMeasurement
             Me.DeviceProps = New IxlaVia.HL1.HL1DeviceProperties
             Me.DeviceStatus = New IxlaVia.HL1.HL1DeviceStatus

@@ -219,7 +219,7 @@ Public Class frmAdjustCRP
                     Case 4
                         cErr = InitZugang()
                 End Select
-                If (cErr = IxlaVia.AsciiProtocol.eCODE.NO_ERROR) Then
+                If (cErr = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
                     Thread.Sleep(20)
                     countErr = 0
                 Else
@@ -236,7 +236,7 @@ Public Class frmAdjustCRP
 
             ' cErr holds the result of the last attempt, so a loop that ended after three failures
             ' reports 99 and the form shows the read error.
-            If cErr = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If cErr = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ThreadWorker.ReportProgress(1)
             Else
                 ThreadWorker.ReportProgress(99)
@@ -599,12 +599,12 @@ Public Class frmAdjustCRP
 
     Private Sub SwitchZugang(ByVal calModeOn As Boolean, ByVal zugangValue As Zugang)
         Dim Test As New IxlaVia.CRP.DeviceTest
-        Test.Test = IxlaVia.CRP.DeviceTest.eTest.TestCalibMode
+        Test.Test = IxlaVia.CRP.DeviceTest.eTest.StartStopCalibration
         ' Sends "<cal>;<input>;" with 1 or 0 for each, e.g. calibration mode on with the front
         ' input gives "1;1;". The Zugang values 0 and 1 match these flags.
         Test.Parameter = String.Format("{0};{1};", IIf(calModeOn, "1", "0"), IIf(zugangValue = Zugang.Front, "1", "0"))
         Dim res As IxlaVia.AsciiProtocol.eCODE = Device.TestCommand(Test, 0)
-        If res <> IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+        If res <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             ' One retry after 500 ms. The stored selection below follows the request whatever
             ' either attempt returned.
             Thread.Sleep(500)
@@ -710,10 +710,10 @@ Public Class frmAdjustCRP
             If Not answer = MsgBoxResult.Yes Then Return
 
             Dim Test As New IxlaVia.CRP.DeviceTest
-            Test.Test = IxlaVia.CRP.DeviceTest.eTest.Reset_FDAAdjustment_Offset_Gain
+            Test.Test = IxlaVia.CRP.DeviceTest.eTest.ResetAdjust
             Test.Parameter = String.Format("{0};", 2)
             Dim curError As IxlaVia.AsciiProtocol.eCODE = Device.TestCommand(Test, 0)
-            If curError = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If curError = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, eUserEvents.UnitRestoreFactoryCalibrationSuccess, _
                                  String.Concat(StrUnit(INI_Index).UnitTypeName, " ", Device.Measure.Serialnumber))
 
@@ -1007,7 +1007,7 @@ Public Class frmAdjustCRP
             pnlProgress.Visible = False
             Application.DoEvents()
 
-            If _OffsetAdjustResult = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If _OffsetAdjustResult = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, eUserEvents.UnitSetupOffsetOK, _
                                  String.Format("{0} {1}", StrUnit(INI_Index).UnitTypeName, Device.Measure.Serialnumber))
 
@@ -1066,7 +1066,7 @@ Public Class frmAdjustCRP
             pnlProgress.Visible = False
             Application.DoEvents()
 
-            If _GainAdjustResult = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If _GainAdjustResult = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, eUserEvents.UnitSetupOffsetOK, _
                                 String.Format("{0} {1}", StrUnit(INI_Index).UnitTypeName, Device.Measure.Serialnumber))
 
@@ -1094,12 +1094,12 @@ Public Class frmAdjustCRP
     ''' These fields are written only by the adjust threads and read by the Start methods after
     ''' those threads end.
     ''' </summary>
-    Private _OffsetAdjustResult As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.AdjustmentModeErr
-    Private _GainAdjustResult As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.AdjustmentModeErr
+    Private _OffsetAdjustResult As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.UNDEFINED
+    Private _GainAdjustResult As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.UNDEFINED
 
     Private Sub DoOffsetAdjust(ByVal delay As Integer)
         Dim Test As New IxlaVia.CRP.DeviceTest
-        Test.Test = IxlaVia.CRP.DeviceTest.eTest.Adjust_Sensor_Offset
+        Test.Test = IxlaVia.CRP.DeviceTest.eTest.OffsetAdjust
         ' With the delay of 20 passed by StartOffsetAdjust, the parameter reads "2;20;20;".
         Test.Parameter = String.Format("{0};{1};{2};", 2, 20, delay)
         ' Adjust the zero point with diff. press.null
@@ -1108,7 +1108,7 @@ Public Class frmAdjustCRP
 
     Private Sub DoGainAdjust(ByVal refValue As Single)
         Dim Test As New IxlaVia.CRP.DeviceTest
-        Test.Test = IxlaVia.CRP.DeviceTest.eTest.Adjust_Sensor_Gain
+        Test.Test = IxlaVia.CRP.DeviceTest.eTest.GainAdjust
         ' refValue is formatted with the current culture, so its decimal separator follows the
         ' system settings, e.g. "2;20;12,5;" under a German culture.
         Test.Parameter = String.Format("{0};{1};{2};", 2, 20, refValue)

@@ -50,15 +50,15 @@ Public Class frmAdjustHM77
       ' PortType unchanged.
       If (IniFile.StrUnit(IniIndex).sUnitInterfaceAdr = "") Then
         DeviceRef.Slave = True
-        If (IniFile.StrUnit(IniIndex).iMasterInterface = 0) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.SER
+        If (IniFile.StrUnit(IniIndex).iMasterInterface = 0) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
         If (IniFile.StrUnit(IniIndex).iMasterInterface = 1) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.USB
-        If (IniFile.StrUnit(IniIndex).iMasterInterface = 2) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.NET
+        If (IniFile.StrUnit(IniIndex).iMasterInterface = 2) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP
         DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
       Else
         DeviceRef.Slave = False
-        If (IniFile.StrUnit(IniIndex).iUnitInterface = 0) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.SER
+        If (IniFile.StrUnit(IniIndex).iUnitInterface = 0) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
         If (IniFile.StrUnit(IniIndex).iUnitInterface = 1) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.USB
-        If (IniFile.StrUnit(IniIndex).iUnitInterface = 2) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.NET
+        If (IniFile.StrUnit(IniIndex).iUnitInterface = 2) Then DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP
         DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
       End If
     Catch ex As Exception
@@ -96,9 +96,9 @@ Public Class frmAdjustHM77
         ' A probe reading with both humidity and temperature NaN counts as a failed read, so this
         ' step is retried like a communication error.
         If (i = 3 AndAlso Single.IsNaN(HMDevice.Measure.Probe(0).Humi) And Single.IsNaN(HMDevice.Measure.Probe(0).Temp)) Then
-          Code = IxlaVia.AsciiProtocol.eCODE.PROTOCOL_NO_DATA
+          Code = IxlaVia.AsciiProtocol.eCODE.DATA_ERROR
         End If
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Call System.Threading.Thread.Sleep(20)
           Retry = 0
         Else
@@ -113,12 +113,12 @@ Public Class frmAdjustHM77
 
       ' Code still holds the result of the last step. It is OK only when all eight reads
       ' succeeded.
-      If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+      If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
         Me.ThreadWorker.ReportProgress(1)
         AddHandler Device.ReadDataProgress, AddressOf ReadTimerTick
         Code = Device.Read(Device.SensorData)
         RemoveHandler Device.ReadDataProgress, AddressOf ReadTimerTick
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Me.ThreadWorker.ReportProgress(2)
         Else
           Me.ThreadWorker.ReportProgress(99)
@@ -379,19 +379,19 @@ Public Class frmAdjustHM77
         ' A single point is computed by the device, so the coefficients are read back afterwards.
         ' With two points the coefficients are computed here and written back as a whole set.
         If (Me.HMDevice.TempAcquire.AquireCount = 1) Then
-          Me.HMDevice.Adjust.Action = IxlaVia.HM77.DeviceAdjust.eAdjAction.TempSinglePointAdjust
+          Me.HMDevice.Adjust.Action = IxlaVia.HM77.DeviceAdjust.eAdjAction.Adjust
           Me.HMDevice.Adjust.Parameter = IxlaVia.HM77.DeviceAdjust.eAdjParameter.TEMP
           Me.HMDevice.Adjust.ProbeNumber = 0
           Me.HMDevice.Adjust.RefValue = Me.HMDevice.TempAcquire.RefValue1
           Code = Me.HMDevice.Write(Me.HMDevice.Adjust)
-          If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+          If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
             Me.HMDevice.Read(Me.HMDevice.Coefficients)
           End If
         Else
           Call Me.AdjustTemp2P()
           Code = Me.HMDevice.Write(Me.HMDevice.Coefficients)
         End If
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Var.INI.WriteUserEvt(Now, 270, IniFile.StrUnit(INI_Index).UnitTypeName & " " & Me.Device.Measure.Serialnumber)
           Me.lblStatus.Text = LNG("$153Temperatur erfolgreich justiert")
           Me.StatusStrip1.Refresh()
@@ -432,7 +432,7 @@ Public Class frmAdjustHM77
     Try
       Me.HMDevice.TempAcquire.AquireCount = 0
       Code = Me.HMDevice.Write(Me.HMDevice.TempAcquire)
-      If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+      If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
         DeleteTempAquired = True
         Call ShowTempPoints()
       End If
@@ -476,9 +476,9 @@ Public Class frmAdjustHM77
         ' Resets the temperature curve to defaults first, so the single-point adjustment below
         ' starts from the default coefficients.
         Call Me.tsmResetTemp_Click(Me, Nothing)
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
-          Me.HMDevice.Adjust.Action = IxlaVia.HM77.DeviceAdjust.eAdjAction.TempSinglePointAdjust
-          Me.HMDevice.Adjust.Parameter = IxlaVia.HM77.DeviceAdjust.eAdjParameter.GEWICHTEN
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
+          Me.HMDevice.Adjust.Action = IxlaVia.HM77.DeviceAdjust.eAdjAction.Adjust
+          Me.HMDevice.Adjust.Parameter = IxlaVia.HM77.DeviceAdjust.eAdjParameter.GewichtungTemp
           Me.HMDevice.Adjust.ProbeNumber = 0
           Me.HMDevice.Adjust.RefValue = Var.RoVal(Me.txtTempRef.Text)
           If (Me.IsFarenheit) Then
@@ -486,7 +486,7 @@ Public Class frmAdjustHM77
           End If
           Code = Me.HMDevice.Write(Me.HMDevice.Adjust)
         End If
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Me.lblStatus.Text = LNG("$153Temperatur erfolgreich justiert")
           Me.StatusStrip1.Refresh()
           ' A successful adjustment here is stored as the original temperature point, with one
@@ -530,7 +530,7 @@ Public Class frmAdjustHM77
         ' fields keep the device's values.
         Temp = New IxlaVia.HM77.HM77Coefficients
         Code = Me.HMDevice.Read(Temp)
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Koeff(0) = Var.RoVal(Me.txbKoeffizientA.Text)
           Koeff(1) = Var.RoVal(Me.txbKoeffizientB.Text)
           Koeff(2) = Var.RoVal(Me.txbKoeffizientC.Text)
@@ -538,7 +538,7 @@ Public Class frmAdjustHM77
           Code = Me.HMDevice.Write(Temp)
           System.Threading.Thread.Sleep(400)
         End If
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Me.lblStatus.Text = LNG("$173Temperaturkennlinie aktualisiert")
           Call Me.ShowTempGraph()
         Else
@@ -580,7 +580,7 @@ Public Class frmAdjustHM77
         Me.HMDevice.TempAcquire.AquireDate = Now
         Me.HMDevice.TempAcquire.AquireCount += 1
         Code = Me.HMDevice.Write(Me.HMDevice.TempAcquire)
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Call ShowTempPoints()
           Me.txbTempCali.Text = ""
           Me.lblStatus.Text = LNG("$002OK")
@@ -832,14 +832,14 @@ Public Class frmAdjustHM77
       Me.StatusStrip1.Refresh()
       Coff = New IxlaVia.HM77.HM77Coefficients()
       Code = Me.HMDevice.Read(Coff)
-      If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+      If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
         ' Defaults are applied to a freshly read full set and written back. The text boxes below
         ' then show the default coefficients.
         Coff.SetToDefault()
         Code = Me.HMDevice.Write(Coff)
         System.Threading.Thread.Sleep(400)
       End If
-      If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+      If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
         ' Clears the user temperature history to match the reset curve.
         Me.HMDevice.FDAInfo.TempAdjustCount = 0
         Code = Me.HMDevice.Write(Me.HMDevice.FDAInfo)
@@ -1154,7 +1154,7 @@ Public Class frmAdjustHM77
         ' Writes the acquisition object with the new count. Slot 2 keeps its old values, but they
         ' are ignored once the count is 1.
         Dim Code As IxlaVia.AsciiProtocol.eCODE = Me.HMDevice.Write(Me.TempAquire)
-        If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+        If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Me.lblStatus.Text = LNG("$168Messwerte gelöscht")
           Call Me.ShowTempPoints()
         Else
@@ -1172,18 +1172,18 @@ Public Class frmAdjustHM77
     ' RefValue is set once and used by both writes. The humidity adjustment is reset first, so the
     ' single point is applied to the unadjusted state.
     Device.Adjust.RefValue = refValue
-    Device.Adjust.Action = IxlaVia.HygroClip.DeviceAdjust.eAdjAction.HumiReset
-    Device.Adjust.Parameter = IxlaVia.HygroClip.DeviceAdjust.eAdjParameter.REFERENZ
+    Device.Adjust.Action = IxlaVia.HygroClip.DeviceAdjust.eAdjAction.SetFactoryDefaults
+    Device.Adjust.Parameter = IxlaVia.HygroClip.DeviceAdjust.eAdjParameter.Humi
     Device.Adjust.ProbeNumber = 0
     Code = Me.Device.Write(Device.Adjust)
-    If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
-      Device.Adjust.Action = IxlaVia.HygroClip.DeviceAdjust.eAdjAction.HumiSinglePointAdjust
-      Device.Adjust.Parameter = IxlaVia.HygroClip.DeviceAdjust.eAdjParameter.REFERENZ
+    If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
+      Device.Adjust.Action = IxlaVia.HygroClip.DeviceAdjust.eAdjAction.Adjust
+      Device.Adjust.Parameter = IxlaVia.HygroClip.DeviceAdjust.eAdjParameter.Humi
       Device.Adjust.ProbeNumber = 0
       Code = Me.Device.Write(Device.Adjust)
     End If
     ' If either write fails, the function returns its default value of False.
-    If (Code = IxlaVia.AsciiProtocol.eCODE.OK) Then
+    If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
       Me.Device.FDAInfo.HumiAdjustDate = Now
       Me.Device.FDAInfo.HumiAdjustID = IniFile.StrLiscense.lLiscenseSNR
       Me.Device.FDAInfo.HumiAdjustCount = 1

@@ -110,15 +110,15 @@ Partial Class frmAdjustLowDp
                 LowDpRef.Slave = True
                 ' Only the codes 0, 1 and 2 set a port type; any other code leaves PortType
                 ' unchanged.
-                If StrUnit(IniIndex).iMasterInterface = 0 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.RS232_ComPort
-                If StrUnit(IniIndex).iMasterInterface = 1 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.USB_PowerNet
-                If StrUnit(IniIndex).iMasterInterface = 2 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.CAN
+                If StrUnit(IniIndex).iMasterInterface = 0 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.COM
+                If StrUnit(IniIndex).iMasterInterface = 1 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.USB
+                If StrUnit(IniIndex).iMasterInterface = 2 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.TCP
                 LowDpRef.PortAddress = StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 LowDpRef.Slave = False
-                If StrUnit(IniIndex).iUnitInterface = 0 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.RS232_ComPort
-                If StrUnit(IniIndex).iUnitInterface = 1 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.USB_PowerNet
-                If StrUnit(IniIndex).iUnitInterface = 2 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.CAN
+                If StrUnit(IniIndex).iUnitInterface = 0 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.COM
+                If StrUnit(IniIndex).iUnitInterface = 1 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.USB
+                If StrUnit(IniIndex).iUnitInterface = 2 Then LowDpRef.PortType = IxlaVia.Communication.ePortType.TCP
                 LowDpRef.PortAddress = StrUnit(IniIndex).sUnitInterfaceAdr
             End If
         Catch ex As Exception
@@ -160,7 +160,7 @@ Partial Class frmAdjustLowDp
                         MyCode = 107 - 5 'Communication error
                     End If
                 End If
-                If MyCode = IxlaVia.AsciiProtocol.eCODE.OK_Reply Then
+                If MyCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(20)
                     iErrCount = 0
                 Else
@@ -176,14 +176,14 @@ Partial Class frmAdjustLowDp
 
             ' After the loop MyCode is OK only when all eight reads succeeded, because the loop
             ' ends either after a successful step 7 or with a failed code after three errors.
-            If MyCode = IxlaVia.AsciiProtocol.eCODE.OK_Reply Then
+            If MyCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ThreadWorker.ReportProgress(1)
                 ' ReadDataProgress drives ReadTimerTick only while the sensor data is being read;
                 ' the handler is detached straight after.
                 AddHandler Device.ReadDataProgress, AddressOf ReadTimerTick
                 MyCode = Device.Read(DeviceSensorData)
                 RemoveHandler Device.ReadDataProgress, AddressOf ReadTimerTick
-                If MyCode = IxlaVia.AsciiProtocol.eCODE.OK_Reply Then
+                If MyCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     ThreadWorker.ReportProgress(2)
                 Else
                     ThreadWorker.ReportProgress(99)

@@ -11,18 +11,18 @@ Partial Public Class frmAdjustLowDp
             If Device.CommViaHCC Or Device.CommViaHygroLog Then
                 ' Via HCC or HygroLog, a measurement is read before the reset command. The 2 s
                 ' pause only happens when that read fails.
-                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.OK Then Threading.Thread.Sleep(2000)
+                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then Threading.Thread.Sleep(2000)
             End If
 
             ' The function returns False unless the device confirms the reset. An exception is
             ' logged and also leaves it False.
             DeleteHumiAquired = False
-            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Reset
-            Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Taupunkt
+            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.ClearAquired
+            Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
             Device.Adjust.ProbeNumber = 0
             Device.Adjust.RefValue = 0.0
 
-            If Device.Write(Device.Adjust) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(Device.Adjust) = AsciiProtocol.eCODE.SUCCESS Then
                 ' The point count is only cleared after the device has accepted the reset.
                 DeviceInternalSensorData.AcquiredCount = 0
 
@@ -413,7 +413,7 @@ Partial Public Class frmAdjustLowDp
 
                 Code = Device.Write(Device.Adjust)
 
-                If Code = AsciiProtocol.eCODE.OK Then
+                If Code = AsciiProtocol.eCODE.SUCCESS Then
                     INI.WriteUserEvt(Now, eUSER_EVENT.Adjust_Temp_Succeed, StrUnit(INI_Index).UnitTypeName & " " & Device.Measure.Serialnumber)
 
                     lblStatus.Text = LNG("$153Temperatur erfolgreich justiert")
@@ -436,12 +436,12 @@ Partial Public Class frmAdjustLowDp
                     Threading.Thread.Sleep(1000)
                     Code = Device.Read(Device.Measure)
 
-                    If Code <> AsciiProtocol.eCODE.OK Then
+                    If Code <> AsciiProtocol.eCODE.SUCCESS Then
                         Threading.Thread.Sleep(200)
                         Code = Device.Read(Device.Measure)
                     End If
 
-                    AfterAdjustValue = CType(IIf(Code = AsciiProtocol.eCODE.OK, Device.Measure.Probe(0).TempString, "--.--"), [String])
+                    AfterAdjustValue = CType(IIf(Code = AsciiProtocol.eCODE.SUCCESS, Device.Measure.Probe(0).TempString, "--.--"), [String])
                     ' False selects the temperature section of the report.
                     CheckMakeAdjustProtokoll(False)
                 Else
@@ -534,10 +534,10 @@ Partial Public Class frmAdjustLowDp
 
                 Device.Adjust.RefValueResolution = 3
 
-                Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.AquirePoint
-                Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Taupunkt
+                Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Aquire
+                Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
                 Device.Adjust.ProbeNumber = 0
-                If Device.Write(Device.Adjust) = AsciiProtocol.eCODE.OK Then
+                If Device.Write(Device.Adjust) = AsciiProtocol.eCODE.SUCCESS Then
                     ' The local count only goes up after the device accepts the point, so it stays
                     ' in step with the device.
                     DeviceInternalSensorData.AcquiredCount += 1
@@ -586,17 +586,17 @@ Partial Public Class frmAdjustLowDp
             StatusStrip1.Refresh()
 
             If Device.CommViaHCC Or Device.CommViaHygroLog Then
-                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.OK Then Threading.Thread.Sleep(2000)
+                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then Threading.Thread.Sleep(2000)
             End If
 
             BeforeAdjustValue = Label32.Text
 
-            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.AdjExecute
+            Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Adjust
             Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
             Device.Adjust.ProbeNumber = 0
             Device.Adjust.RefValue = 0
 
-            If Device.Write(Device.Adjust) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(Device.Adjust) = AsciiProtocol.eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, 270, StrUnit(INI_Index).UnitTypeName & " " & Device.Measure.Serialnumber)
                 Device.FDA.HumiAdjustDate = Now
                 Device.FDA.HumiAdjustID = CInt(StrLiscense.lLiscenseSNR)
@@ -607,11 +607,11 @@ Partial Public Class frmAdjustLowDp
                 Device.Read(DeviceAquiredData)
 
                 Dim Code As AsciiProtocol.eCODE = Device.Read(Device.Measure)
-                If Code <> AsciiProtocol.eCODE.OK Then
+                If Code <> AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(200)
                     Code = Device.Read(Device.Measure)
                 End If
-                AfterAdjustValue = CType(IIf(Code = AsciiProtocol.eCODE.OK, Device.Measure.Probe(0).CalcString, "--.--"), [String])
+                AfterAdjustValue = CType(IIf(Code = AsciiProtocol.eCODE.SUCCESS, Device.Measure.Probe(0).CalcString, "--.--"), [String])
                 CheckMakeAdjustProtokoll(True)
 
                 ShowHumiPoints()

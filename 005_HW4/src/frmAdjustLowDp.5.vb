@@ -15,22 +15,22 @@ Partial Public Class frmAdjustLowDp
                 ' Over HCC or HygroLog a measurement read is made first. A failed read is followed
                 ' by a 2 second pause before writing, while a successful read goes on at once.
                 If Device.CommViaHCC Or Device.CommViaHygroLog Then
-                    If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.NONE Then
+                    If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                         System.Threading.Thread.Sleep(2000)
                     End If
                 End If
-                Device.Adjust.Action = IxlaVia.DeviceBase.DeviceAdjust.eAdjAction.AdjExecute
+                Device.Adjust.Action = IxlaVia.DeviceBase.DeviceAdjust.eAdjAction.Adjust
                 Device.Adjust.Parameter = IxlaVia.DeviceBase.DeviceAdjust.eAdjParameter.Humi
                 Device.Adjust.ProbeNumber = 0
                 Device.Adjust.RefValue = 0
                 ' The count reset and ClearAdjust only run when AdjExecute was accepted. Their own
                 ' return codes do not change what is shown.
-                If Device.Write(Device.Adjust) = IxlaVia.AsciiProtocol.eCODE.NONE Then
+                If Device.Write(Device.Adjust) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     Device.FDA.HumiAdjustCount = 0
                     Device.Write(Device.FDA)
                     ShowFDAInfo()
 
-                    Device.Adjust.Action = IxlaVia.DeviceBase.DeviceAdjust.eAdjAction.ClearAdjust
+                    Device.Adjust.Action = IxlaVia.DeviceBase.DeviceAdjust.eAdjAction.ClearAquired
                     Device.Adjust.Parameter = IxlaVia.DeviceBase.DeviceAdjust.eAdjParameter.Humi
                     Device.Adjust.ProbeNumber = 0
                     Device.Adjust.RefValue = 0
@@ -83,7 +83,7 @@ Partial Public Class frmAdjustLowDp
             ' ignored.
             TempKoeff.SetToDefault()
             If Device.CommViaHCC Or Device.CommViaHygroLog Then
-                If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.NONE Then
+                If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     System.Threading.Thread.Sleep(2000)
                 End If
             End If
@@ -98,7 +98,7 @@ Partial Public Class frmAdjustLowDp
             Device.TestCommand(cmd)
             ' The text boxes and DevicePT1000Data change only when the device accepted the
             ' defaults.
-            If werror = IxlaVia.AsciiProtocol.eCODE.NONE Then
+            If werror = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, 334, StrUnit(INI_Index).UnitTypeName + " " + Device.Measure.Serialnumber)
                 ' For example, 0.0039083 is shown as "3.9083e-03". A positive exponent is shown
                 ' without a sign.
@@ -143,7 +143,7 @@ Partial Public Class frmAdjustLowDp
                 TempKoeff.B = RoVal(Me.txbKoeffizientB.Text)
                 TempKoeff.C = RoVal(Me.txbKoeffizientC.Text)
                 If Device.CommViaHCC Or Device.CommViaHygroLog Then
-                    If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.NONE Then
+                    If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                         System.Threading.Thread.Sleep(2000)
                     End If
                 End If
@@ -153,7 +153,7 @@ Partial Public Class frmAdjustLowDp
                 cmd = New IxlaVia.LowDp.DeviceTest
                 cmd.Test = IxlaVia.LowDp.DeviceTest.eTest.PTUpdate
                 Device.TestCommand(cmd)
-                If werror = IxlaVia.AsciiProtocol.eCODE.NONE Then
+                If werror = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     lblStatus.Text = LNG("$173Temperaturkennlinie aktualisiert")
                     DevicePT1000Data = TempKoeff
                 Else
@@ -180,7 +180,7 @@ Partial Public Class frmAdjustLowDp
                 ' order of the acquired points. The local copy already lacks the point if the
                 ' write then fails.
                 DeviceAquiredData.DeletePoint(lwHumi.SelectedIndices(0))
-                If Device.Write(DeviceAquiredData) = IxlaVia.AsciiProtocol.eCODE.NONE Then
+                If Device.Write(DeviceAquiredData) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     ' The local count is taken from the written data only after the device
                     ' accepted it.
                     DeviceInternalSensorData.AcquiredCount = DeviceAquiredData.AcquiredCount
@@ -248,7 +248,7 @@ Partial Public Class frmAdjustLowDp
                     ' Repaints the form before the blocking write.
                     Refresh()
                     If Device.CommViaHCC Or Device.CommViaHygroLog Then
-                        If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.NONE Then
+                        If Device.Read(Device.Measure) <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                             System.Threading.Thread.Sleep(2000)
                         End If
                     End If

@@ -102,7 +102,7 @@ Partial Public Class frmAdjustPF4
                         eCode = Device.Read(Device.MFG)
                 End Select
 
-                If eCode = AsciiProtocol.eCODE.LF Then
+                If eCode = AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(20)
                     iCommErrorCounter = 0
                 Else
@@ -118,7 +118,7 @@ Partial Public Class frmAdjustPF4
 
             ' Progress 1 means all four blocks were read and 99 means they were not.
             ' ProgressChanged tests only for 1.
-            If eCode = AsciiProtocol.eCODE.LF Then
+            If eCode = AsciiProtocol.eCODE.SUCCESS Then
                 ThreadWorker.ReportProgress(1)
             Else
                 ThreadWorker.ReportProgress(99)

@@ -30,7 +30,7 @@ Partial Public Class frmAdjustPF4
     Private Sub btnAdjustPressureNull_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdjustPressureNull.Click
         ' Nothing is sent to the device when CheckWriteProtection returns False.
         If (CheckWriteProtection()) Then
-            Me.Device.TestData.Test = PF4.DeviceTest.eTest.DpOffsetStart
+            Me.Device.TestData.Test = PF4.DeviceTest.eTest.OffsetAdjustPressureUser
             ' Every adjustment follows the same order: run the test command, and only on NONE
             ' stamp the FDA date and licence serial, write FDA to the device, refresh the display,
             ' write the protocol and take a new OldFDAInfo copy. On failure FDA is left untouched.
@@ -65,7 +65,7 @@ Partial Public Class frmAdjustPF4
                 Exit Sub
             End If
 
-            Me.Device.TestData.Test = PF4.DeviceTest.eTest.DpCalibStart
+            Me.Device.TestData.Test = PF4.DeviceTest.eTest.GainAdjustPressureUser
             ' The reference is sent as typed with ";" appended, so a comma decimal separator
             ' reaches the device unchanged. Only its form was checked above, not its range.
             Me.Device.TestData.Parameter = Me.txbPressureRefGain.Text + ";"
@@ -92,7 +92,7 @@ Partial Public Class frmAdjustPF4
             If (MsgBox(LNG("$160Soll die Originaljustierung wiederhergestellt werden?"), CType((MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question), MsgBoxStyle)) = MsgBoxResult.Yes) Then
                 'Alle Calibrierpunkte löschen 
                 'delete all calib points 
-                Me.Device.TestData.Test = PF4.DeviceTest.eTest.DpRestore
+                Me.Device.TestData.Test = PF4.DeviceTest.eTest.ResetPressureUserAdjust
                 If (Me.Device.TestCommand(Device.TestData, 0) = CommDevice.eCODE.NONE) Then
                     Var.INI.WriteUserEvt(Now, 346, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
                     Me.Device.FDA.PressureAdjustDate = Now()
@@ -134,7 +134,7 @@ Partial Public Class frmAdjustPF4
                 Exit Sub
             End If
 
-            Me.Device.TestData.Test = PF4.DeviceTest.eTest.TempStart
+            Me.Device.TestData.Test = PF4.DeviceTest.eTest.OffsetAdjustTempUser
             ' The range check above parses the text with RoVal, but the raw text is what is sent,
             ' followed by ";".
             Me.Device.TestData.Parameter = Me.txbTempRef.Text + ";"
@@ -160,7 +160,7 @@ Partial Public Class frmAdjustPF4
             If (MsgBox(LNG("$160Soll die Originaljustierung wiederhergestellt werden?"), CType((MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question), MsgBoxStyle)) = MsgBoxResult.Yes) Then
                 'Alle Calibrierpunkte löschen 
                 'delete all calibration points 
-                Me.Device.TestData.Test = PF4.DeviceTest.eTest.TempRestore
+                Me.Device.TestData.Test = PF4.DeviceTest.eTest.ResetTempUserAdjust
                 If (Me.Device.TestCommand(Device.TestData, 0) = CommDevice.eCODE.NONE) Then
                     Var.INI.WriteUserEvt(Now, 334, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
                     Me.Device.FDA.PT100AdjustDate = Now()

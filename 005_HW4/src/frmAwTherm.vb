@@ -137,7 +137,7 @@ Public Class frmAwTherm
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
-            e.Result = IxlaVia.AsciiProtocol.eCODE.WRONG_ANSWER
+            e.Result = IxlaVia.AsciiProtocol.eCODE.DATA_ERROR
         End Try
 
     End Sub
@@ -167,7 +167,7 @@ Public Class frmAwTherm
         'e.Result on cancel - so no sneaky errors appear...
         'Allways executes on foreground thread
 
-        If CType(e.Result, IxlaVia.AsciiProtocol.eCODE) = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+        If CType(e.Result, IxlaVia.AsciiProtocol.eCODE) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             ' On success the combo boxes are built and bound only now, after the device data is
             ' present.
             CommunicationStatus = MyBaseForm.eStatus.Success
@@ -243,7 +243,7 @@ Public Class frmAwTherm
 
             ' The port driver is removed only after the device accepted the power-off. The 5 s
             ' sleep blocks the UI thread before the form closes.
-            If _Device.Write(Cmd) = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If _Device.Write(Cmd) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Me.Cursor = Cursors.WaitCursor
                 IxlaVia.Communication.DeletePortDriver(_Device.PortType, _Device.PortAddress)
                 Threading.Thread.Sleep(5000)
@@ -295,7 +295,7 @@ Public Class frmAwTherm
             ts.TempUnit = _DeviceInfo.TempUnit
             ts.TempSetpoint = val
 
-            If _Device.Write(ts) = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If _Device.Write(ts) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ' The stored setpoint is changed only after the device accepted the write.
                 _DeviceInfo.TempSetpoint = val
                 UpdateUnboundDeviceData()
@@ -319,13 +319,13 @@ Public Class frmAwTherm
         ' The date is written only if the time write succeeded. The stored DeviceDateTime takes
         ' the value sent with the time command.
         Dim st As IxlaVia.AsciiProtocol.eCODE = _Device.Write(dn)
-        If st = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+        If st = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             Dim dd As New IxlaVia.AwTherm.AwThermDate()
             dd.DeviceDate = Date.Now
             st = _Device.Write(dd)
         End If
 
-        If st = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+        If st = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             _DeviceInfo.DeviceDateTime = dn.DeviceTime
 
             UpdateUnboundDeviceData()
@@ -875,9 +875,9 @@ Public Class frmAwTherm
         Try
             ' Interface 0, 1 and 2 map to RS232, USB and LAN. Any other value leaves PortType as
             ' it was.
-            If StrUnit(iniIndex).iMasterInterface = 0 Then device.PortType = IxlaVia.Communication.ePortType.RS232Port
-            If StrUnit(iniIndex).iMasterInterface = 1 Then device.PortType = IxlaVia.Communication.ePortType.USBPort
-            If StrUnit(iniIndex).iMasterInterface = 2 Then device.PortType = IxlaVia.Communication.ePortType.LanPort
+            If StrUnit(iniIndex).iMasterInterface = 0 Then device.PortType = IxlaVia.Communication.ePortType.COM
+            If StrUnit(iniIndex).iMasterInterface = 1 Then device.PortType = IxlaVia.Communication.ePortType.USB
+            If StrUnit(iniIndex).iMasterInterface = 2 Then device.PortType = IxlaVia.Communication.ePortType.TCP
             device.PortAddress = StrUnit(iniIndex).sUnitInterfaceAdr
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -935,7 +935,7 @@ Public Class frmAwTherm
             ' from the device.
             wrres += _Device.Read(_DeviceInfo)
 
-            If wrres = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If wrres = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ' The values just read back become the new baseline, so SettingsChanged turns
                 ' false and OK and Adopt are disabled until the user edits again.
                 _DeviceInfoCopy = Tools.DeSerializeFromCompressedXML(Of IxlaVia.AwTherm.AwThermInfo)(Tools.SerializeToCompressedXML(_DeviceInfo), _DeviceInfoCopy)

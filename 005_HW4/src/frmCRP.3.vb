@@ -27,7 +27,7 @@ Partial Public Class frmCRP
                     Case 3 : ic = _Device.Read(_DeviceFDA)
                     Case Else : Exit Do
                 End Select
-                If ic = AsciiProtocol.eCODE.OK Then
+                If ic = AsciiProtocol.eCODE.SUCCESS Then
                     _ThreadWorker.ReportProgress(gi)
                     gi = gi + 1
                     counter = 0
@@ -43,7 +43,7 @@ Partial Public Class frmCRP
             e.Result = ic
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
-            e.Result = AsciiProtocol.eCODE.Unknown
+            e.Result = AsciiProtocol.eCODE.UNKNOWN_ERROR
         End Try
     End Sub
     Private Sub ThreadWorker_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles _ThreadWorker.ProgressChanged
@@ -55,7 +55,7 @@ Partial Public Class frmCRP
         If e.ProgressPercentage = 3 Then DeviceFDAInfoBindingSource.DataSource = _DeviceFDA
     End Sub
     Private Sub ThreadWorker_Completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _ThreadWorker.RunWorkerCompleted
-        If CType(e.Result, AsciiProtocol.eCODE) = AsciiProtocol.eCODE.OK Then
+        If CType(e.Result, AsciiProtocol.eCODE) = AsciiProtocol.eCODE.SUCCESS Then
             CommunicationStatus = eStatus.Success
             tslblStatus.Text = LNG(15, "OK")
             UpdateUnboundDeviceData()
@@ -77,7 +77,7 @@ Partial Public Class frmCRP
         lblNetAddress.Text = _Device.Address
 
         'Fühler
-        If _DeviceMeasure.Probe(1).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PT_RS Then
+        If _DeviceMeasure.Probe(1).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PT100 Then
             lblProbeDescVers.Text = String.Format("{0} / {1}", _Device.Measure.Probe(1).ProbeSerialnumber, _Device.Measure.Probe(1).ProbeVersion)
             lblProbeHumiUnit.Text = _Device.Measure.Probe(1).HumiUnit
             lblProbeTempUnit.Text = _Device.Measure.Probe(1).TempUnit
@@ -325,7 +325,7 @@ Partial Public Class frmCRP
             _Device.TestCommand(DevTest, 0)
             ' The cached cleaning flag changes only if the measurement can be re-read. Otherwise
             ' the labels keep the old state.
-            If _Device.Read(_Device.Measure) = AsciiProtocol.eCODE.OK Then
+            If _Device.Read(_Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then
                 StrMyUnitDB(_IniIdx).MyData.Alert.IsCleaning = _Device.Measure.IsCleaning
                 UpdateMaintenanceModeControls()
             End If

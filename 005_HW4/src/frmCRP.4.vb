@@ -97,29 +97,29 @@ Partial Public Class frmCRP
 
     Private Sub BindManualProperties()
         Dim tul As New List(Of TempUnitSelect)
-        tul.Add(New TempUnitSelect("°C", DeviceProperties.eTempUnit.Celzius))
-        tul.Add(New TempUnitSelect("°F", DeviceProperties.eTempUnit.Fahrenheit))
+        tul.Add(New TempUnitSelect("°C", DeviceProperties.eTempUnit.Unit_C))
+        tul.Add(New TempUnitSelect("°F", DeviceProperties.eTempUnit.Unit_F))
 
         Dim dpul As New List(Of DiffPressUnitSelect)
-        dpul.Add(New DiffPressUnitSelect("Pa", DeviceProperties.eDiffPressUnit.Pa))
+        dpul.Add(New DiffPressUnitSelect("Pa", DeviceProperties.eDiffPressUnit.Unit_Pa))
         ' Only the display text is shown to the user; the stored value is always the enum member.
-        dpul.Add(New DiffPressUnitSelect("Inch H20", DeviceProperties.eDiffPressUnit.Inch_H20))
-        dpul.Add(New DiffPressUnitSelect("PSI", DeviceProperties.eDiffPressUnit.PSI))
-        dpul.Add(New DiffPressUnitSelect("mBar", DeviceProperties.eDiffPressUnit.mBar))
-        dpul.Add(New DiffPressUnitSelect("mm HG", DeviceProperties.eDiffPressUnit.mmHg))
-        dpul.Add(New DiffPressUnitSelect("mm H20", DeviceProperties.eDiffPressUnit.mmH20))
-        dpul.Add(New DiffPressUnitSelect("Torr", DeviceProperties.eDiffPressUnit.Torr))
-        dpul.Add(New DiffPressUnitSelect("g/cm2", DeviceProperties.eDiffPressUnit.g_cm2))
+        dpul.Add(New DiffPressUnitSelect("Inch H20", DeviceProperties.eDiffPressUnit.Unit_inH2O))
+        dpul.Add(New DiffPressUnitSelect("PSI", DeviceProperties.eDiffPressUnit.Unit_PSI))
+        dpul.Add(New DiffPressUnitSelect("mBar", DeviceProperties.eDiffPressUnit.Unit_mBar))
+        dpul.Add(New DiffPressUnitSelect("mm HG", DeviceProperties.eDiffPressUnit.Unit_mmHG))
+        dpul.Add(New DiffPressUnitSelect("mm H20", DeviceProperties.eDiffPressUnit.Unit_mmH2O))
+        dpul.Add(New DiffPressUnitSelect("Torr", DeviceProperties.eDiffPressUnit.Unit_Torr))
+        dpul.Add(New DiffPressUnitSelect("g/cm2", DeviceProperties.eDiffPressUnit.Unit_gcm2))
 
         Dim apul As New List(Of AmbiPressUnitSelect)
-        apul.Add(New AmbiPressUnitSelect("hPa", DeviceProperties.eAmbiPressUnit.hPa))
-        apul.Add(New AmbiPressUnitSelect("InHg", DeviceProperties.eAmbiPressUnit.InHg))
-        apul.Add(New AmbiPressUnitSelect("PSI", DeviceProperties.eAmbiPressUnit.PSI))
+        apul.Add(New AmbiPressUnitSelect("hPa", DeviceProperties.eAmbiPressUnit.Unit_HPA))
+        apul.Add(New AmbiPressUnitSelect("InHg", DeviceProperties.eAmbiPressUnit.Unit_InHG))
+        apul.Add(New AmbiPressUnitSelect("PSI", DeviceProperties.eAmbiPressUnit.Unit_PSI))
 
         ' One choice set serves all three display lines, each bound to its own DisplayRow
         ' property.
         Dim DispLine123List As New List(Of DisplayLine123Select)
-        DispLine123List.Add(New DisplayLine123Select(LNG(110, "Differenzdruck"), DeviceProperties.eDisplaySel123.DiffPress))
+        DispLine123List.Add(New DisplayLine123Select(LNG(110, "Differenzdruck"), DeviceProperties.eDisplaySel123.DiffPressure))
         DispLine123List.Add(New DisplayLine123Select(LNG(111, "Feuchte"), DeviceProperties.eDisplaySel123.Humi))
         DispLine123List.Add(New DisplayLine123Select(LNG(112, "Temperatur"), DeviceProperties.eDisplaySel123.Temp))
 
@@ -133,9 +133,9 @@ Partial Public Class frmCRP
         Dim DispLine5List As New List(Of DisplayLine5Select)
         ' Text id 130 supplies the "-" entry for None in every list that allows no selection.
         DispLine5List.Add(New DisplayLine5Select(LNG(130, "-"), DeviceProperties.eDisplaySel5.None))
-        DispLine5List.Add(New DisplayLine5Select(LNG(116, "Digital In 1"), DeviceProperties.eDisplaySel5.DigIn1))
-        DispLine5List.Add(New DisplayLine5Select(LNG(117, "Digital In 2"), DeviceProperties.eDisplaySel5.DigIn2))
-        DispLine5List.Add(New DisplayLine5Select(LNG(119, "Umgebungs Druck"), DeviceProperties.eDisplaySel5.AmbientAbsolutePess))
+        DispLine5List.Add(New DisplayLine5Select(LNG(116, "Digital In 1"), DeviceProperties.eDisplaySel5.DigitalIn1))
+        DispLine5List.Add(New DisplayLine5Select(LNG(117, "Digital In 2"), DeviceProperties.eDisplaySel5.DigitalIn2))
+        DispLine5List.Add(New DisplayLine5Select(LNG(119, "Umgebungs Druck"), DeviceProperties.eDisplaySel5.AmbientPressure))
 
         Dim DigitalValueList As New List(Of DigitalValueSelect)
         ' The bound value is a Boolean: Low stores False and High stores True.
@@ -143,28 +143,28 @@ Partial Public Class frmCRP
         DigitalValueList.Add(New DigitalValueSelect(LNG(103, "High"), True))
 
         Dim AnalogInListTyp As New List(Of AnalogInTypeSelect)
-        AnalogInListTyp.Add(New AnalogInTypeSelect(LNG(162, "Spannung"), DeviceProperties.eAnalogIn.Volt))
+        AnalogInListTyp.Add(New AnalogInTypeSelect(LNG(162, "Spannung"), DeviceProperties.eAnalogIn.Voltage))
         AnalogInListTyp.Add(New AnalogInTypeSelect(LNG(163, "Strom"), DeviceProperties.eAnalogIn.Current))
 
         ' RelaisSource
         Dim RelaisSourceList As New List(Of RelaisSourceSelect)
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(130, "-"), DeviceProperties.eRelaisSource.None))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(140, "Differenzdruck Low"), DeviceProperties.eRelaisSource.DiffPressLow))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(141, "Differenzdruck High"), DeviceProperties.eRelaisSource.DiffPressHigh))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(142, "Feuchte Low"), DeviceProperties.eRelaisSource.HumiLow))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(143, "Feuchte High"), DeviceProperties.eRelaisSource.HumiHigh))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(144, "Temperatur Low"), DeviceProperties.eRelaisSource.TempLow))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(145, "Temperatur High"), DeviceProperties.eRelaisSource.TempHigh))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(146, "Berechung Low"), DeviceProperties.eRelaisSource.CalcLow))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(147, "Berechung High"), DeviceProperties.eRelaisSource.CalcHigh))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(148, "Analog Input 1 Low"), DeviceProperties.eRelaisSource.AnalogIn1Low))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(149, "Analog Input 1 High"), DeviceProperties.eRelaisSource.AnalogIn1High))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(150, "Analog Input 2 Low"), DeviceProperties.eRelaisSource.AnalogIn2Low))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(151, "Analog Input 2 High"), DeviceProperties.eRelaisSource.AnalogIn2High))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(152, "Digital Input 1 Low"), DeviceProperties.eRelaisSource.DigitalIn1Low))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(153, "Digital Input 1 High"), DeviceProperties.eRelaisSource.DigitalIn1High))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(154, "Digital Input 2 Low"), DeviceProperties.eRelaisSource.DigitalIn2Low))
-        RelaisSourceList.Add(New RelaisSourceSelect(LNG(155, "Digital Input 2 High"), DeviceProperties.eRelaisSource.DigitalIn2High))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(130, "-"), DeviceProperties.eRelaisSource.Unused))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(140, "Differenzdruck Low"), DeviceProperties.eRelaisSource.AlarmDiffPressLow))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(141, "Differenzdruck High"), DeviceProperties.eRelaisSource.AlarmDiffPressHigh))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(142, "Feuchte Low"), DeviceProperties.eRelaisSource.AlarmHumiLow))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(143, "Feuchte High"), DeviceProperties.eRelaisSource.AlarmHumiHigh))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(144, "Temperatur Low"), DeviceProperties.eRelaisSource.AlarmTempLow))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(145, "Temperatur High"), DeviceProperties.eRelaisSource.AlarmTempHigh))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(146, "Berechung Low"), DeviceProperties.eRelaisSource.AlarmCalcLow))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(147, "Berechung High"), DeviceProperties.eRelaisSource.AlarmCalcHigh))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(148, "Analog Input 1 Low"), DeviceProperties.eRelaisSource.AlarmAIn1Low))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(149, "Analog Input 1 High"), DeviceProperties.eRelaisSource.AlarmAIn1High))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(150, "Analog Input 2 Low"), DeviceProperties.eRelaisSource.AlarmAIn2Low))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(151, "Analog Input 2 High"), DeviceProperties.eRelaisSource.AlarmAIn2High))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(152, "Digital Input 1 Low"), DeviceProperties.eRelaisSource.AlarmDIn1Low))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(153, "Digital Input 1 High"), DeviceProperties.eRelaisSource.AlarmDIn1High))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(154, "Digital Input 2 Low"), DeviceProperties.eRelaisSource.AlarmDIn2Low))
+        RelaisSourceList.Add(New RelaisSourceSelect(LNG(155, "Digital Input 2 High"), DeviceProperties.eRelaisSource.AlarmDIn2High))
 
         ' Array position maps to relay number: index 0 is relay 1, up to index 5 for relay 6.
         Dim RelSourceCombos As New List(Of ComboBox)(New ComboBox() {cbRel1Source, cbRel2Source, cbRel3Source, cbRel4Source, cbRel5Source, cbRel6Source})
@@ -173,39 +173,39 @@ Partial Public Class frmCRP
         Dim CalcSel As New List(Of CalculationSourceSelect)
         ' Selection is by the enum value, so a text id can change without affecting what is
         ' written to the device.
-        CalcSel.Add(New CalculationSourceSelect(LNG(1400, "Taupunkt"), DeviceProperties.eCalculation.Taupunkt))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1401, "Frostpunkt"), DeviceProperties.eCalculation.Frostpunkt))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1402, "Feuchtkugel"), DeviceProperties.eCalculation.Feuchtkugel))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1403, "Enthalpie"), DeviceProperties.eCalculation.Enthalpie))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1404, "Wasserdampfdichte"), DeviceProperties.eCalculation.Wasserdampfdichte))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1405, "Wassdampfgehalt"), DeviceProperties.eCalculation.WasserdampfGehalt))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1406, "Mischverhältnis"), DeviceProperties.eCalculation.Mischungsverhältnis))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1407, "SättDampfDichte"), DeviceProperties.eCalculation.SättigungsdampfTemperatur))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1408, "WasserdampfpartDruck"), DeviceProperties.eCalculation.WasserdampfPartDruck))
-        CalcSel.Add(New CalculationSourceSelect(LNG(1409, "WasserdampfsätDruck"), DeviceProperties.eCalculation.WasserdampfSättigungsdruck))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1400, "Taupunkt"), DeviceProperties.eCalculation.CALC_DEWPOINT_DP))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1401, "Frostpunkt"), DeviceProperties.eCalculation.CALC_FROSTPOINT_FP))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1402, "Feuchtkugel"), DeviceProperties.eCalculation.CALC_WETBULB_Tw))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1403, "Enthalpie"), DeviceProperties.eCalculation.CALC_ENTHALPY_H))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1404, "Wasserdampfdichte"), DeviceProperties.eCalculation.CALC_VAPOR_CONC_Dv))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1405, "Wassdampfgehalt"), DeviceProperties.eCalculation.CALC_SPEC_HUMI_Q))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1406, "Mischverhältnis"), DeviceProperties.eCalculation.CALC_MIXING_RATIO_R))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1407, "SättDampfDichte"), DeviceProperties.eCalculation.CALC_CONC_AT_SAT_Dvs))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1408, "WasserdampfpartDruck"), DeviceProperties.eCalculation.CALC_PARTIAL_PR_E))
+        CalcSel.Add(New CalculationSourceSelect(LNG(1409, "WasserdampfsätDruck"), DeviceProperties.eCalculation.CALC_SATURATION_PR_Ew))
 
         ' OutEndstufen
         Dim OutEndstufeList As New List(Of OutEndstufeSelect)
         ' The label text is display only; the output range written is the eEndstufe member.
-        OutEndstufeList.Add(New OutEndstufeSelect("0..1V", DeviceProperties.eEndstufe._0_1V))
-        OutEndstufeList.Add(New OutEndstufeSelect("0..5V", DeviceProperties.eEndstufe._0_5V))
-        OutEndstufeList.Add(New OutEndstufeSelect("0..10V", DeviceProperties.eEndstufe._0_10V))
-        OutEndstufeList.Add(New OutEndstufeSelect("0..20mA", DeviceProperties.eEndstufe._0_20mA))
-        OutEndstufeList.Add(New OutEndstufeSelect("4..20mA", DeviceProperties.eEndstufe._4_20mA))
+        OutEndstufeList.Add(New OutEndstufeSelect("0..1V", DeviceProperties.eEndstufe.Endstufe0_1V))
+        OutEndstufeList.Add(New OutEndstufeSelect("0..5V", DeviceProperties.eEndstufe.Endstufe0_5V))
+        OutEndstufeList.Add(New OutEndstufeSelect("0..10V", DeviceProperties.eEndstufe.Endstufe0_10V))
+        OutEndstufeList.Add(New OutEndstufeSelect("0..20mA", DeviceProperties.eEndstufe.Endstufe0_20mA))
+        OutEndstufeList.Add(New OutEndstufeSelect("4..20mA", DeviceProperties.eEndstufe.Endstufe4_20mA))
         ' Index 0 is output 1; the loop below builds property names from this position.
         Dim OutSelectCombos As New List(Of ComboBox)(New ComboBox() {cbOut1Range, cbOut2Range, cbOut3Range, cbOut4Range})
 
         ' OutSelects
         Dim OutSelectList As New List(Of OutDataSelect)
-        OutSelectList.Add(New OutDataSelect(LNG(130, "-"), DeviceProperties.eDataSelect.None))
-        OutSelectList.Add(New OutDataSelect(LNG(110, "Differenzdruck"), DeviceProperties.eDataSelect.DiffPress))
+        OutSelectList.Add(New OutDataSelect(LNG(130, "-"), DeviceProperties.eDataSelect.Unused))
+        OutSelectList.Add(New OutDataSelect(LNG(110, "Differenzdruck"), DeviceProperties.eDataSelect.DiffPressure))
         OutSelectList.Add(New OutDataSelect(LNG(111, "Feuchte"), DeviceProperties.eDataSelect.Humi))
         OutSelectList.Add(New OutDataSelect(LNG(112, "Temperatur"), DeviceProperties.eDataSelect.Temp))
         OutSelectList.Add(New OutDataSelect(LNG(113, "Berechung"), DeviceProperties.eDataSelect.Calc))
-        OutSelectList.Add(New OutDataSelect(LNG(114, "Analog Input 1"), DeviceProperties.eDataSelect.AnalogIn1))
-        OutSelectList.Add(New OutDataSelect(LNG(115, "Analog Input 2"), DeviceProperties.eDataSelect.AnalogIn2))
-        OutSelectList.Add(New OutDataSelect(LNG(116, "Digital Input 1"), DeviceProperties.eDataSelect.DigIn1))
-        OutSelectList.Add(New OutDataSelect(LNG(117, "Digital Input 2"), DeviceProperties.eDataSelect.DigIn2))
+        OutSelectList.Add(New OutDataSelect(LNG(114, "Analog Input 1"), DeviceProperties.eDataSelect.AnalogInput1))
+        OutSelectList.Add(New OutDataSelect(LNG(115, "Analog Input 2"), DeviceProperties.eDataSelect.AnalogInput2))
+        OutSelectList.Add(New OutDataSelect(LNG(116, "Digital Input 1"), DeviceProperties.eDataSelect.DigitalInput1))
+        OutSelectList.Add(New OutDataSelect(LNG(117, "Digital Input 2"), DeviceProperties.eDataSelect.DigitalInput2))
         ' Index 0 is output 1, matching the Out{n}Select names built below.
         Dim OutSelectCombosSelect As New List(Of ComboBox)(New ComboBox() {cbOut1Select, cbOut2Select, cbOut3Select, cbOut4Select})
 
@@ -214,7 +214,7 @@ Partial Public Class frmCRP
         Dim ModBusModeList As New List(Of ModbusModeSelect)
         ModBusModeList.Add(New ModbusModeSelect(LNG(1213, "ByteSwap"), DeviceProperties.eModbusMode.Byteswap))
         ModBusModeList.Add(New ModbusModeSelect(LNG(1214, "WordSwap"), DeviceProperties.eModbusMode.Wordswap))
-        ModBusModeList.Add(New ModbusModeSelect(LNG(1215, "Byte/WordSwap"), DeviceProperties.eModbusMode.ByteandWordSwap))
+        ModBusModeList.Add(New ModbusModeSelect(LNG(1215, "Byte/WordSwap"), DeviceProperties.eModbusMode.ByteWordSwap))
         ModBusModeList.Add(New ModbusModeSelect(LNG(1216, "NoChange"), DeviceProperties.eModbusMode.NoChange))
 
 
@@ -309,7 +309,7 @@ Partial Public Class frmCRP
         ' raised during that setup don't touch the label. Volt shows "[mV]"; any other type shows
         ' "[mA]".
         AddHandler cbAIn1Type.SelectedValueChanged, Sub(s As Object, e As EventArgs)
-                                                        lblAIn1Unit.Text = IIf(cbAIn1Type.SelectedValue = DeviceProperties.eAnalogIn.Volt, "[mV]", "[mA]")
+                                                        lblAIn1Unit.Text = IIf(cbAIn1Type.SelectedValue = DeviceProperties.eAnalogIn.Voltage, "[mV]", "[mA]")
                                                     End Sub
         cbAIn2Type.DataBindings.Clear()
         cbAIn2Type.DataSource = New List(Of AnalogInTypeSelect)(AnalogInListTyp)
@@ -319,7 +319,7 @@ Partial Public Class frmCRP
         ' Same rule as input 1: attached after setup, Volt gives "[mV]", anything else "[mA]".
         ' Every call of this method attaches another handler to both type combos.
         AddHandler cbAIn2Type.SelectedValueChanged, Sub(s As Object, e As EventArgs)
-                                                        lblAIn2Unit.Text = IIf(cbAIn2Type.SelectedValue = DeviceProperties.eAnalogIn.Volt, "[mV]", "[mA]")
+                                                        lblAIn2Unit.Text = IIf(cbAIn2Type.SelectedValue = DeviceProperties.eAnalogIn.Voltage, "[mV]", "[mA]")
                                                     End Sub
         ' Relais-Sources
         For rc As Integer = 0 To RelSourceCombos.Count - 1

@@ -43,7 +43,7 @@ Partial Public Class frmCRP
         Try
             ' Any result other than eCODE.OK, and any exception, reports failure; exceptions are
             ' also logged.
-            If _Device.WriteAddress(_DeviceMeasure.Serialnumber, newAddr) = eCODE.OK Then
+            If _Device.WriteAddress(_DeviceMeasure.Serialnumber, newAddr) = eCODE.SUCCESS Then
                 Return True
             Else
                 Return False
@@ -87,23 +87,23 @@ Partial Public Class frmCRP
     Private Function GetSensorRange() As Integer()
         Dim result(1) As Integer
         Select Case _DeviceMFG.PressSensorTyp
-            Case DeviceMFG.CRPPressureSensorType.DPSX_10
+            Case DeviceMFG.CRPPressureSensorType.LDR_10Pa
                 result(0) = -10 : result(1) = 10
-            Case DeviceMFG.CRPPressureSensorType.DPSX_25
+            Case DeviceMFG.CRPPressureSensorType.LDR_25Pa
                 result(0) = -25 : result(1) = 25
-            Case DeviceMFG.CRPPressureSensorType.DPSX_50
+            Case DeviceMFG.CRPPressureSensorType.LDR_50Pa
                 result(0) = -50 : result(1) = 50
-            Case DeviceMFG.CRPPressureSensorType.DPSX_100
+            Case DeviceMFG.CRPPressureSensorType.LDR_100Pa
                 result(0) = -100 : result(1) = 100
-            Case DeviceMFG.CRPPressureSensorType.DPSX_250
+            Case DeviceMFG.CRPPressureSensorType.LDR_250Pa
                 result(0) = -250 : result(1) = 250
-            Case DeviceMFG.CRPPressureSensorType.DPSX_500
+            Case DeviceMFG.CRPPressureSensorType.LDR_500Pa
                 result(0) = -500 : result(1) = 500
-            Case DeviceMFG.CRPPressureSensorType.DPSL_50
+            Case DeviceMFG.CRPPressureSensorType.HCLA_50Pa
                 result(0) = -50 : result(1) = 50
-            Case DeviceMFG.CRPPressureSensorType.DPSL_100
+            Case DeviceMFG.CRPPressureSensorType.HCLA_100Pa
                 result(0) = -100 : result(1) = 100
-            Case DeviceMFG.CRPPressureSensorType.DPSL_250
+            Case DeviceMFG.CRPPressureSensorType.HCLA_250Pa
                 result(0) = -250 : result(1) = 250
         End Select
         Return result
@@ -331,37 +331,37 @@ Partial Public Class frmCRP
             cbCalcUnitSelect.DataBindings.Clear()
             lblCalcUnit.DataBindings.Clear()
             Select Case DirectCast(item, CalculationSourceSelect).Value
-                Case eCalculation.Enthalpy
+                Case eCalculation.CALC_ENTHALPY_H
                     Dim list As New List(Of EnthalpyPressUnitSelect)
-                    list.Add(New EnthalpyPressUnitSelect("kJ/kg", eEnthalpyUnit.kJkg))
-                    list.Add(New EnthalpyPressUnitSelect("BTU/lb", eEnthalpyUnit.BTU_lb))
+                    list.Add(New EnthalpyPressUnitSelect("kJ/kg", eEnthalpyUnit.Unit_KJKG))
+                    list.Add(New EnthalpyPressUnitSelect("BTU/lb", eEnthalpyUnit.Unit_BTU_LB))
                     cbCalcUnitSelect.DataSource = list
                     cbCalcUnitSelect.ValueMember = "Value"
                     cbCalcUnitSelect.DisplayMember = "Name"
                     ' Bound after DataSource and members are set, so SelectedValue is taken from
                     ' the device property.
                     cbCalcUnitSelect.DataBindings.Add("SelectedValue", DevicePropertiesBindingSource, "UnitEnthalpy", False, DataSourceUpdateMode.OnPropertyChanged)
-                Case eCalculation.Concentration1, eCalculation.d_X1
+                Case eCalculation.CALC_VAPOR_CONC_Dv, eCalculation.CALC_CONC_AT_SAT_Dvs
                     Dim list As New List(Of Concentration1UnitSelect)
-                    list.Add(New Concentration1UnitSelect("g/m3", eConcVolUnit.gm3))
-                    list.Add(New Concentration1UnitSelect("gr/ft3", eConcVolUnit.grft3))
+                    list.Add(New Concentration1UnitSelect("g/m3", eConcVolUnit.Unit_G_M3))
+                    list.Add(New Concentration1UnitSelect("gr/ft3", eConcVolUnit.Unit_GR_FT3))
                     cbCalcUnitSelect.DataBindings.Clear()
                     cbCalcUnitSelect.DataSource = list
                     cbCalcUnitSelect.ValueMember = "Value"
                     cbCalcUnitSelect.DisplayMember = "Name"
                     cbCalcUnitSelect.DataBindings.Add("SelectedValue", DevicePropertiesBindingSource, "UnitConcentration1", False, DataSourceUpdateMode.OnPropertyChanged)
-                Case eCalculation.Concentration2, eCalculation.d_X2
+                Case eCalculation.CALC_SPEC_HUMI_Q, eCalculation.CALC_MIXING_RATIO_R
                     Dim list As New List(Of Concentration2UnitSelect)
-                    list.Add(New Concentration2UnitSelect("g/kg", eConcWeightUnit.gkg))
-                    list.Add(New Concentration2UnitSelect("gr/lb", eConcWeightUnit.grlb))
+                    list.Add(New Concentration2UnitSelect("g/kg", eConcWeightUnit.Unit_G_KG))
+                    list.Add(New Concentration2UnitSelect("gr/lb", eConcWeightUnit.Unit_GR_LL))
                     cbCalcUnitSelect.DataBindings.Clear()
                     cbCalcUnitSelect.DataSource = list
                     cbCalcUnitSelect.ValueMember = "Value"
                     cbCalcUnitSelect.DisplayMember = "Name"
                     cbCalcUnitSelect.DataBindings.Add("SelectedValue", DevicePropertiesBindingSource, "UnitConcentration2", False, DataSourceUpdateMode.OnPropertyChanged)
-                Case eCalculation.DewPressure, eCalculation.FrostPressure, eCalculation.PPM
+                Case eCalculation.CALC_DEWPOINT_DP, eCalculation.CALC_FROSTPOINT_FP, eCalculation.CALC_WETBULB_Tw
                     lblCalcUnit.DataBindings.Add("Text", cbTempUnit, "Text", False, DataSourceUpdateMode.OnPropertyChanged)
-                Case eCalculation.WaterLevel, eCalculation.Pressure
+                Case eCalculation.CALC_PARTIAL_PR_E, eCalculation.CALC_SATURATION_PR_Ew
                     lblCalcUnit.DataBindings.Add("Text", cbAmbiPressureUnit, "Text", False, DataSourceUpdateMode.OnPropertyChanged)
             End Select
             ' The combo is shown only when it got a binding; otherwise the label takes its place.

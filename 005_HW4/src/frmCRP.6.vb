@@ -373,20 +373,20 @@ Partial Public Class frmCRP
                 device.Slave = True
                 ' Only 0, 1 and 2 are mapped. Any other interface number leaves PortType at
                 ' whatever the device already had.
-                If IniFile.StrUnit(iniIndex).iMasterInterface = 0 Then : device.PortType = IxlaVia.Communication.ePortType.CommPort
+                If IniFile.StrUnit(iniIndex).iMasterInterface = 0 Then : device.PortType = IxlaVia.Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(iniIndex).iMasterInterface = 1 Then : device.PortType = IxlaVia.Communication.ePortType.USB
                 End If
-                If IniFile.StrUnit(iniIndex).iMasterInterface = 2 Then : device.PortType = IxlaVia.Communication.ePortType.Ethernet
+                If IniFile.StrUnit(iniIndex).iMasterInterface = 2 Then : device.PortType = IxlaVia.Communication.ePortType.TCP
                 End If
                 device.PortAddress = IniFile.StrUnit(iniIndex).sMasterInterfaceAdr
             Else
                 device.Slave = False
-                If IniFile.StrUnit(iniIndex).iUnitInterface = 0 Then : device.PortType = IxlaVia.Communication.ePortType.CommPort
+                If IniFile.StrUnit(iniIndex).iUnitInterface = 0 Then : device.PortType = IxlaVia.Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(iniIndex).iUnitInterface = 1 Then : device.PortType = IxlaVia.Communication.ePortType.USB
                 End If
-                If IniFile.StrUnit(iniIndex).iUnitInterface = 2 Then : device.PortType = IxlaVia.Communication.ePortType.Ethernet
+                If IniFile.StrUnit(iniIndex).iUnitInterface = 2 Then : device.PortType = IxlaVia.Communication.ePortType.TCP
                 End If
                 device.PortAddress = IniFile.StrUnit(iniIndex).sUnitInterfaceAdr
             End If

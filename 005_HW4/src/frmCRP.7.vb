@@ -17,7 +17,7 @@ Partial Public Class frmCRP
             Try
                 Dim Cmd As IxlaVia.CRP.DeviceTest
                 Cmd = New IxlaVia.CRP.DeviceTest
-                Cmd.Test = IxlaVia.CRP.DeviceTest.eTest.SetRelais
+                Cmd.Test = IxlaVia.CRP.DeviceTest.eTest.SetRelays
                 Cmd.Parameter = String.Format("{0};{1}", relais, state)
 
                 Call _Device.TestCommand(Cmd, 0)
@@ -62,12 +62,12 @@ Partial Public Class frmCRP
             ' The write is retried exactly once after 500 ms. Only the second result decides
             ' success, and the first error code is discarded.
             eCode = _Device.Write(_DeviceProps)
-            If eCode <> IxlaVia.AsciiProtocol.eCODE.NoError Then
+            If eCode <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 System.Threading.Thread.Sleep(500)
                 eCode = _Device.Write(_DeviceProps)
             End If
 
-            If eCode = IxlaVia.AsciiProtocol.eCODE.NoError Then
+            If eCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, Var.eUserEvt.PropertiesChange, String.Format("{0} {1}", _DeviceMFG.DeviceName, _DeviceMFG.SerialNumber))
 
                 ' Update Configdata in Maindata
@@ -282,7 +282,7 @@ Partial Public Class frmCRP
 
                         bResult = _Device.FirmwareUpdate(strOpenFileD.FileName)
 
-                        Dim eCode As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.NoError
+                        Dim eCode As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.SUCCESS
                         If bResult Then
                             Dim dtWait As DateTime
                             ' Polls the device about once a second for up to 20 seconds. The first
@@ -292,7 +292,7 @@ Partial Public Class frmCRP
 
                             Do While (Now < dtWait)
                                 eCode = _Device.Read(_DeviceMeasure)
-                                If eCode = IxlaVia.AsciiProtocol.eCODE.NoError Then
+                                If eCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                                     Exit Do
                                 Else
                                     System.Threading.Thread.Sleep(1000)
@@ -300,7 +300,7 @@ Partial Public Class frmCRP
                             Loop
                         End If
 
-                        If eCode = IxlaVia.AsciiProtocol.eCODE.NoError Then
+                        If eCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                             ' The version shown comes from the measurement read after the update,
                             ' not from the file.
                             lblSWVersion.Text = _DeviceMeasure.Version
@@ -310,7 +310,7 @@ Partial Public Class frmCRP
 
                             'fehler mit commServerR2 und DFU Update
                             eCode = _Device.Write(_DeviceFDA)
-                            If eCode <> IxlaVia.AsciiProtocol.eCODE.NoError Then
+                            If eCode <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                                 System.Threading.Thread.Sleep(500)
                                 eCode = _Device.Write(_DeviceFDA)
                             End If

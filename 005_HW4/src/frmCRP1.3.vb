@@ -123,7 +123,7 @@ Partial Public Class frmCRP1
                         Exit Do
                 End Select
 
-                If (readError = IxlaVia.AsciiProtocol.eCODE.eNO_ERROR) Then
+                If (readError = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
                     ' update visuals
                     _ThreadWorker.ReportProgress(readDataClass)
                     readDataClass += 1
@@ -140,7 +140,7 @@ Partial Public Class frmCRP1
             e.Result = readError
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
-            e.Result = IxlaVia.AsciiProtocol.eCODE.eCOMMUNICATION_ERROR
+            e.Result = IxlaVia.AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
 
@@ -161,7 +161,7 @@ Partial Public Class frmCRP1
 
     Private Sub ThreadWorker_Completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) _
         Handles _ThreadWorker.RunWorkerCompleted
-        If (CType(e.Result, IxlaVia.AsciiProtocol.eCODE) = IxlaVia.AsciiProtocol.eCODE.eNO_ERROR) Then
+        If (CType(e.Result, IxlaVia.AsciiProtocol.eCODE) = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
             CommunicationStatus = eStatus.Success
             tslblStatus.Text = LNG(15, "OK")
 
@@ -181,7 +181,7 @@ Partial Public Class frmCRP1
     Private Sub UpdateUnboundDeviceData()
         lblNetAddress.Text = CStr(_Device.Address)
         ' Serial number and version are shown only for an HW4 probe on channel 0.
-        If (_DeviceMeasure.Probe(0).Type = IxlaVia.DeviceBase.DeviceMeasurement.ProbeData.eProbeType.ePROBE_HW4) Then
+        If (_DeviceMeasure.Probe(0).Type = IxlaVia.DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL) Then
             lblProbeDescVers.Text = String.Format("{0} / {1}", _Device.Measure.Probe(0).ProbeSerialnumber, _Device.Measure.Probe(0).ProbeVersion)
         Else
             lblProbeDescVers.Text = LNG(401, "Kein Fühler")

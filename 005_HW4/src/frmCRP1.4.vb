@@ -13,8 +13,8 @@ Partial Public Class frmCRP1
     Private Sub BindManualProperties()
         ' TempUnit
         Dim Ts As List(Of TempUnitSelect) = New List(Of TempUnitSelect)()
-        Ts.Add(New TempUnitSelect("°C", IxlaVia.C1RP.DeviceProperties.eTempUnit.eTUCentrigrade))   '= 3, 
-        Ts.Add(New TempUnitSelect("°F", IxlaVia.C1RP.DeviceProperties.eTempUnit.eTUFahrenheit))  '= 4
+        Ts.Add(New TempUnitSelect("°C", IxlaVia.C1RP.DeviceProperties.eTempUnit.C))   '= 3, 
+        Ts.Add(New TempUnitSelect("°F", IxlaVia.C1RP.DeviceProperties.eTempUnit.F))  '= 4
         cbTempUnit.DataBindings.Clear()
         cbTempUnit.DataSource = Ts
         cbTempUnit.ValueMember = "Value"
@@ -23,10 +23,10 @@ Partial Public Class frmCRP1
 
         ' RelaisSource1/2
         Dim RelLst As List(Of RelaisSourceSelect) = New List(Of RelaisSourceSelect)()
-        RelLst.Add(New RelaisSourceSelect(LNG(303, "-"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.eRTNone))        ' = 0,
-        RelLst.Add(New RelaisSourceSelect(LNG(300, "Feuchte"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.eRTHumi))        ' = 1,
-        RelLst.Add(New RelaisSourceSelect(LNG(301, "Temperatur"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.eRTTemp))        ' = 2,
-        RelLst.Add(New RelaisSourceSelect(LNG(302, "Taupunkt"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.eRTDewp))        ' = 3,
+        RelLst.Add(New RelaisSourceSelect(LNG(303, "-"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.Undefined))        ' = 0,
+        RelLst.Add(New RelaisSourceSelect(LNG(300, "Feuchte"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.Humi))        ' = 1,
+        RelLst.Add(New RelaisSourceSelect(LNG(301, "Temperatur"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.Temp))        ' = 2,
+        RelLst.Add(New RelaisSourceSelect(LNG(302, "Taupunkt"), IxlaVia.C1RP.DeviceProperties.eRelaisTrigger.DewPoint))        ' = 3,
         Dim RelCombos As List(Of ComboBox) = New List(Of ComboBox)() From {cbRel1Source, cbRel2Source}
         For i As Integer = 0 To RelCombos.Count - 1
             RelCombos(i).DataBindings.Clear()
@@ -39,8 +39,8 @@ Partial Public Class frmCRP1
 
         ' OutRange1/2
         Dim OutLst As List(Of OutEndstufeSelect) = New List(Of OutEndstufeSelect)()
-        OutLst.Add(New OutEndstufeSelect("0..10V", IxlaVia.C1RP.DeviceProperties.eEndstufe.eEndstufe0_10V))        ' = 2
-        OutLst.Add(New OutEndstufeSelect("4..20mA", IxlaVia.C1RP.DeviceProperties.eEndstufe.eEndstufe4_20mA))        '= 4
+        OutLst.Add(New OutEndstufeSelect("0..10V", IxlaVia.C1RP.DeviceProperties.eEndstufe.Endstufe0_10V))        ' = 2
+        OutLst.Add(New OutEndstufeSelect("4..20mA", IxlaVia.C1RP.DeviceProperties.eEndstufe.Endstufe4_20mA))        '= 4
         Dim OutRanges As List(Of ComboBox) = New List(Of ComboBox)() From {cbOut1Range, cbOut2Range}
         For i As Integer = 0 To OutRanges.Count - 1
             OutRanges(i).DataBindings.Clear()
@@ -53,9 +53,9 @@ Partial Public Class frmCRP1
 
         ' OutSelect1/2
         Dim OutSelectLst As List(Of OutDataSelect) = New List(Of OutDataSelect)()
-        OutSelectLst.Add(New OutDataSelect(LNG(300, "Feuchte"), IxlaVia.C1RP.DeviceProperties.eDataSelect.eDSHumi))        '= 1
-        OutSelectLst.Add(New OutDataSelect(LNG(301, "Temperatur"), IxlaVia.C1RP.DeviceProperties.eDataSelect.eDSTemp))        '= 2
-        OutSelectLst.Add(New OutDataSelect(LNG(302, "Taupunkt"), IxlaVia.C1RP.DeviceProperties.eDataSelect.eDSDewPoint))        '= 3
+        OutSelectLst.Add(New OutDataSelect(LNG(300, "Feuchte"), IxlaVia.C1RP.DeviceProperties.eDataSelect.Humi))        '= 1
+        OutSelectLst.Add(New OutDataSelect(LNG(301, "Temperatur"), IxlaVia.C1RP.DeviceProperties.eDataSelect.Temp))        '= 2
+        OutSelectLst.Add(New OutDataSelect(LNG(302, "Taupunkt"), IxlaVia.C1RP.DeviceProperties.eDataSelect.DewPoint))        '= 3
         Dim OutSelects As List(Of ComboBox) = New List(Of ComboBox)() From {cbOut1Select, cbOut2Select}
         For i As Integer = 0 To OutSelects.Count - 1
             OutSelects(i).DataBindings.Clear()
@@ -68,10 +68,10 @@ Partial Public Class frmCRP1
 
         ' DisplayBacklightMode
         Dim Dsp As List(Of DisplayBacklightModeSelect) = New List(Of DisplayBacklightModeSelect)()
-        Dsp.Add(New DisplayBacklightModeSelect(LNG(503, "Ein"), IxlaVia.C1RP.DeviceProperties.eBacklight.eBacklightOn))  '= 1
-        Dsp.Add(New DisplayBacklightModeSelect(LNG(504, "Ein nach Tastendruck"), IxlaVia.C1RP.DeviceProperties.eBacklight.eBacklightKey))   '= 2
+        Dsp.Add(New DisplayBacklightModeSelect(LNG(503, "Ein"), IxlaVia.C1RP.DeviceProperties.eBacklight.AlwaysOn))  '= 1
+        Dsp.Add(New DisplayBacklightModeSelect(LNG(504, "Ein nach Tastendruck"), IxlaVia.C1RP.DeviceProperties.eBacklight.OnKeyPress))   '= 2
         ' List order is display order and does not follow the enum values; "Off" comes last.
-        Dsp.Add(New DisplayBacklightModeSelect(LNG(502, "Aus"), IxlaVia.C1RP.DeviceProperties.eBacklight.eBacklightOff)) '= 0
+        Dsp.Add(New DisplayBacklightModeSelect(LNG(502, "Aus"), IxlaVia.C1RP.DeviceProperties.eBacklight.Off)) '= 0
         cbBacklightMode.DataBindings.Clear()
         cbBacklightMode.DataSource = Dsp
         cbBacklightMode.ValueMember = "Value"
@@ -154,7 +154,7 @@ Partial Public Class frmCRP1
     Private Function ChangeDeviceAddress(ByVal newAddr As Integer) As Boolean
         Try
             Dim e As AsciiProtocol.eCODE = _Device.WriteAddress(_DeviceMeasure.Serialnumber, newAddr)
-            If e = AsciiProtocol.eCODE._OK_ Then
+            If e = AsciiProtocol.eCODE.SUCCESS Then
                 Return True
             End If
             Return False
@@ -457,15 +457,15 @@ Partial Public Class frmCRP1
 
             If IniFile.StrUnit(iniIndex).sUnitInterfaceAdr = "" Then    ' == Interface ist nicht vorhanden es wird das master interface verwendet
                 device.Slave = True
-                If IniFile.StrUnit(iniIndex).iMasterInterface = 0 Then device.PortType = Communication.ePortType.eSerial
-                If IniFile.StrUnit(iniIndex).iMasterInterface = 1 Then device.PortType = Communication.ePortType.eTcpClient
-                If IniFile.StrUnit(iniIndex).iMasterInterface = 2 Then device.PortType = Communication.ePortType.eUsb
+                If IniFile.StrUnit(iniIndex).iMasterInterface = 0 Then device.PortType = Communication.ePortType.COM
+                If IniFile.StrUnit(iniIndex).iMasterInterface = 1 Then device.PortType = Communication.ePortType.TCP
+                If IniFile.StrUnit(iniIndex).iMasterInterface = 2 Then device.PortType = Communication.ePortType.USB
                 device.PortAddress = IniFile.StrUnit(iniIndex).sMasterInterfaceAdr
             Else
                 device.Slave = False
-                If IniFile.StrUnit(iniIndex).iUnitInterface = 0 Then device.PortType = Communication.ePortType.eSerial
-                If IniFile.StrUnit(iniIndex).iUnitInterface = 1 Then device.PortType = Communication.ePortType.eTcpClient
-                If IniFile.StrUnit(iniIndex).iUnitInterface = 2 Then device.PortType = Communication.ePortType.eUsb
+                If IniFile.StrUnit(iniIndex).iUnitInterface = 0 Then device.PortType = Communication.ePortType.COM
+                If IniFile.StrUnit(iniIndex).iUnitInterface = 1 Then device.PortType = Communication.ePortType.TCP
+                If IniFile.StrUnit(iniIndex).iUnitInterface = 2 Then device.PortType = Communication.ePortType.USB
                 device.PortAddress = IniFile.StrUnit(iniIndex).sUnitInterfaceAdr
             End If
 
@@ -500,11 +500,11 @@ Partial Public Class frmCRP1
 
             ' One retry after 500 ms. Only the second result decides success or failure.
             Dim t1 As AsciiProtocol.eCODE = _Device.Write(_DeviceProps)
-            If t1 <> AsciiProtocol.eCODE._OK_ Then
+            If t1 <> AsciiProtocol.eCODE.SUCCESS Then
                 Threading.Thread.Sleep(500)
                 t1 = _Device.Write(_DeviceProps)
             End If
-            If t1 = AsciiProtocol.eCODE._OK_ Then
+            If t1 = AsciiProtocol.eCODE.SUCCESS Then
                 'change IniFile Device Description
                 IniFile.StrUnit(_IniIdx).sUnitsName = _DeviceProps.Description
                 Var.INI.WriteUserEvt(Now, 267, String.Format("{0} {1}", _DeviceMFG.DeviceName, _DeviceMFG.SerialNumber))

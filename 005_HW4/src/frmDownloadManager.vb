@@ -455,7 +455,7 @@ Public Class frmDownloadManager
       Const status4 As Integer = 203 'Done
       Const statusFail As Integer = 300 'Failed
 
-      Dim hl1 As New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.FTDI, "0")
+      Dim hl1 As New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.USB, "0")
       frmAZHL.SetAZHLPortSettings(idx, hl1)
 
       UpdateStatusBySerial(serial, LNG(status1, "init"))
@@ -465,19 +465,19 @@ Public Class frmDownloadManager
       Dim properties As New IxlaVia.HL1.HL1DeviceProperties
       Dim code As eCODE
       code = hl1.Read(log)
-      If code <> eCODE.OK Then
+      If code <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
 
       code = hl1.Read(measure)
-      If code <> eCODE.OK Then
+      If code <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
 
       code = hl1.Read(properties)
-      If code <> eCODE.OK Then
+      If code <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
@@ -488,7 +488,7 @@ Public Class frmDownloadManager
       If wasEnabled Then
         log.LoggingEnabled = False
         code = hl1.Write(log, -1)
-        If code <> eCODE.OK Then
+        If code <> eCODE.SUCCESS Then
           UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
           Exit Sub
         End If
@@ -507,7 +507,7 @@ Public Class frmDownloadManager
                             End Sub
       AddHandler hl1.ReadLogDataProgress, progressHandler
       Dim logFile As New IxlaVia.HL1.HL1DeviceLogFile
-      If hl1.ReadLogFile(logFile) <> eCODE.OK Then
+      If hl1.ReadLogFile(logFile) <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
@@ -516,7 +516,7 @@ Public Class frmDownloadManager
 
       Dim filename As String = GetLogFileName(idx)
       frmAZHLLog.GenerateHeader(filename, Val(StrUnit(idx).sUnitType), measure, properties, log)
-      frmAZHLLog.GenerateData(filename, properties.UnitTemp = IxlaVia.HL1.HL1DeviceProperties.eTempUnit.Celsius, Val(StrUnit(idx).sUnitType), logFile)
+      frmAZHLLog.GenerateData(filename, properties.UnitTemp = IxlaVia.HL1.HL1DeviceProperties.eTempUnit.Celcius, Val(StrUnit(idx).sUnitType), logFile)
       UpdateCreatedFileBySerial(serial, filename)
 
       If Not File.Exists(filename) Then
@@ -563,18 +563,18 @@ Public Class frmDownloadManager
       UpdateStatusBySerial(serial, LNG(status1, "init"))
 
       Dim code As eCODE = hl20.Read(hl20.LoggSettings)
-      If code <> eCODE.OK Then
+      If code <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
 
-      If hl20.Read(hl20.Measure) <> eCODE.OK Then
+      If hl20.Read(hl20.Measure) <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
 
       code = hl20.Read(hl20.Properties)
-      If code <> eCODE.OK Then
+      If code <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
@@ -595,7 +595,7 @@ Public Class frmDownloadManager
       ' The log file read is given the settings just read from the device.
       hl20.LoggFile.StatusInfo = hl20.LoggSettings
       code = hl20.Read(hl20.LoggFile)
-      If code <> eCODE.OK Then
+      If code <> eCODE.SUCCESS Then
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If
@@ -618,12 +618,12 @@ Public Class frmDownloadManager
       ' time. Other states are not written.
       Dim wasStatus As IxlaVia.HygroClip.DeviceLogSettings.eLogStatus = hl20.LoggSettings.Status
       If _DlOptions.DeleteAfter Then
-        If wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Running Then
-          hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.[StoppedByUser]
+        If wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started Then
+          hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Stopped
           hl20.LoggSettings.StartTime = Now
           hl20.Write(hl20.LoggSettings, -1)
-        ElseIf wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedByMemoryFull Then
-          hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Disabled
+        ElseIf wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow Then
+          hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Stopped
           hl20.LoggSettings.StartTime = Now
           hl20.Write(hl20.LoggSettings, -1)
         End If
@@ -631,8 +631,8 @@ Public Class frmDownloadManager
 
       ' Logging restarts only if it had been running or had stopped on full memory, and only when
       ' delete was also requested.
-      If _DlOptions.RestartAfter And _DlOptions.DeleteAfter And (wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Running Or wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedByMemoryFull) Then
-        hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Running
+      If _DlOptions.RestartAfter And _DlOptions.DeleteAfter And (wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started Or wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow) Then
+        hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started
         hl20.LoggSettings.StartTime = Now
         hl20.Write(hl20.LoggSettings, -1)
       End If

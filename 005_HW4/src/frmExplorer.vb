@@ -275,7 +275,7 @@ Public Class frmExplorer
             ' Each interface type sets PortType and PortAddress. Any other type leaves the
             ' previous port settings in place.
             If NewSettings.InterfaceType = Protocol.eInterface.Serial Then
-                Device.PortType = Communication.ePortType.SerialCOM
+                Device.PortType = Communication.ePortType.COM
                 Device.PortAddress = NewSettings.CommPort
             End If
             If NewSettings.InterfaceType = Protocol.eInterface.USB Then
@@ -283,7 +283,7 @@ Public Class frmExplorer
                 Device.PortAddress = NewSettings.USB_ID
             End If
             If NewSettings.InterfaceType = Protocol.eInterface.Ethernet Then
-                Device.PortType = Communication.ePortType.Ethernet
+                Device.PortType = Communication.ePortType.TCP
                 Device.PortAddress = NewSettings.IP_Address
             End If
         Catch ex As Exception
@@ -593,7 +593,7 @@ Public Class frmExplorer
 
                     ComSetting = Var.INI.GetComSettings(INI_Index)
 
-                    If Cmd.GetFileInfo(ComSetting, StrUnit(INI_Index).sUnitID, StrUnit(INI_Index).byUnitAddress, FileName, FileInfo) = Communication.eCode.SUCCESS Then
+                    If Cmd.GetFileInfo(ComSetting, StrUnit(INI_Index).sUnitID, StrUnit(INI_Index).byUnitAddress, FileName, FileInfo) = Command.eCode.SUCCESS Then
 
                         Dim strUserText As String = ""
 
@@ -777,7 +777,7 @@ Public Class frmExplorer
 
             Dim ReadErrorCode As Command.eCode = Cmd.DownloadData2(ComPortSettings, StrUnit(INI_Index).sUnitID, StrUnit(INI_Index).byUnitAddress, DownloadInfo.FileName, DownloadInfo.Size, False, ms)
 
-            If ReadErrorCode = Communication.eCode.SUCCESS Then
+            If ReadErrorCode = Command.eCode.SUCCESS Then
                 ' The file is written only after the whole download is in memory, so a failed or
                 ' aborted download writes nothing here. FileMode.Create truncates any earlier
                 ' copy.
@@ -1076,7 +1076,7 @@ Public Class frmExplorer
 
                 iErrorCode = Cmd.ReadProperties(Var.INI.GetComSettings(INI_Index), StrUnit(INI_Index).sUnitID, StrUnit(INI_Index).byUnitAddress, PropertyData, StatusData)
 
-                If iErrorCode = Communication.eCode.SUCCESS Then
+                If iErrorCode = Command.eCode.SUCCESS Then
                     Var.INI.WriteUserEvt(DateAndTime.Now, 317, String.Format("{0} {1}", StrUnit(INI_Index).sUnitsName, StrUnit(INI_Index).sUnitSerialNumber))  ' Eigenschaften gelesen
                     iErrorCode = Cmd.WritePropertiesToFile(FileName, PropertyData)
                     Dim fi As New FileInfo(FileName)
@@ -1239,7 +1239,7 @@ Public Class frmExplorer
                 ' A successful Cmd.Test selects reading the event log from flash; any other result
                 ' falls back to Cmd.ReadFDA.
                 ErrorCode = Cmd.Test(ComSettings, StrUnit(INI_Index).sUnitID, StrUnit(INI_Index).byUnitAddress, 27)
-                If ErrorCode = Communication.eCode.SUCCESS Then
+                If ErrorCode = Command.eCode.SUCCESS Then
                     ErrorCode = Cmd.ReadFDAFromFlash(ComSettings, StrUnit(INI_Index).sUnitID, StrUnit(INI_Index).byUnitAddress, FDA, UserID)
                 Else
                     ErrorCode = Cmd.ReadFDA(ComSettings, StrUnit(INI_Index).sUnitID, StrUnit(INI_Index).byUnitAddress, FDA, UserID)
@@ -1250,7 +1250,7 @@ Public Class frmExplorer
             ' port. A busy port leaves ErrorCode at UNDEFINED, and nothing is written.
             Var.ComportIsUsed = False
 
-            If ErrorCode = Communication.eCode.SUCCESS Then
+            If ErrorCode = Command.eCode.SUCCESS Then
                 Dim sDestination As String = FileName
                 FileCopy = New FileInfo(sDestination)
 
@@ -1371,7 +1371,7 @@ Public Class frmExplorer
 
                 ' If the port stayed busy, iRet is still UNDEFINED, and this shows the same
                 ' message as a failed delete.
-                If iRet = Communication.eCode.SUCCESS Then
+                If iRet = Command.eCode.SUCCESS Then
                     For i = 0 To LsVUnitDir.Items.Count - 1
                         ' Only the first item with this name is removed; _CfFiles is not changed.
                         If LsVUnitDir.Items(i).Text = FileName Then

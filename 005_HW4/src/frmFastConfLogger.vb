@@ -524,13 +524,13 @@ Public Class frmFastConfLogger
                 Return LoggerDeviceType.DalreFenFG2_HC2
             ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.PT1000 Then
                 Return LoggerDeviceType.DalreFenFG2_PT1000
-            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NC_MINI Then
+            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NEO_MINI_RHT Then
                 Return LoggerDeviceType.DalreFenFG2_NC_MINI
-            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NC_MINI_T Then
+            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NEO_MINI_T Then
                 Return LoggerDeviceType.DalreFenFG2_NC_MINI_T
-            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NC_MIDI Then
+            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NEO_MIDI Then
                 Return LoggerDeviceType.DalreFenFG2_NC_MIDI
-            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.PROB Then
+            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NEO_PROBOX Then
                 Return LoggerDeviceType.DalreFenFG2_NC_PROB
             End If
         ElseIf _Dev.sUnitID = "F" Then
@@ -557,7 +557,7 @@ Public Class frmFastConfLogger
     End Sub
 
     Private Sub WriteAZHLDevice()
-        Dim dev As New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.GPRS, "")
+        Dim dev As New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.COM, "")
         frmAZHL.SetAZHLPortSettings(_INIIdx, dev)
         ' Indexes 0, 2 and 4 must match the order the AZ read stored its objects in. Entry 4 may
         ' be Nothing, which is checked below.
@@ -577,7 +577,7 @@ Public Class frmFastConfLogger
         props.Alarm2Hi = fcs.AlarmValue2Hi
         props.Alarm2Hy = fcs.AlarmValue2Hy
         props.Alarm2Enable = fcs.AlarmValue2Enable
-        logCfg.LoggingMode = If(fcs.LogMode = FastConfigSettings.ELogMode.StartStop, IxlaVia.HL1.HL1DeviceLogConfig.eLogMode.STARTSTOP, IxlaVia.HL1.HL1DeviceLogConfig.eLogMode.ENDLESS)
+        logCfg.LoggingMode = If(fcs.LogMode = FastConfigSettings.ELogMode.StartStop, IxlaVia.HL1.HL1DeviceLogConfig.eLogMode.STARTSTOP, IxlaVia.HL1.HL1DeviceLogConfig.eLogMode.Loop)
         logCfg.LoggingInterval = Convert.ToInt32(fcs.LogInterval.TotalSeconds())
         logCfg.LoggingEnabled = fcs.DoStartLogging
         If logStartStopCfg IsNot Nothing Then
@@ -935,7 +935,7 @@ Public Class frmFastConfLogger
         Dim code = CType(0, IxlaVia.AsciiProtocol.eCODE)
 
         Select Case logCfg.Status
-            Case IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.STOPPED, IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.WAITING
+            Case IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.STOPPED, IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow
                 ' Only a logger whose status is STOPPED or WAITING, with logging requested, gets
                 ' this extra write first. It sends the matching STRT_ status and a start time of
                 ' now, ahead of the time update and the main writes. Its result code then decides
@@ -944,9 +944,9 @@ Public Class frmFastConfLogger
                     ' fix for hl20, if enabled, device will not update the time
                     ' we have to write a dummy-start-time & logsetting
                     If logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.STOPPED Then
-                        logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.STRT_STOPPED
-                    ElseIf logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.WAITING Then
-                        logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.STRT_WAITING
+                        logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started
+                    ElseIf logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow Then
+                        logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started
                     End If
                     logCfg.StartTime = Date.Now
                     code = dev.Write(logCfg)
@@ -960,7 +960,7 @@ Public Class frmFastConfLogger
         ' The status is reset after the preliminary write, so the log settings written below carry
         ' STOPPED when logging is requested and 0 otherwise.
         logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.STOPPED
-        logCfg.Mode = CType(If(fcs.LogMode = FastConfigSettings.ELogMode.StartStop, CUInt(IxlaVia.HygroClip.DeviceLogSettings.eLogMode.STARTSTOP), CUInt(IxlaVia.HygroClip.DeviceLogSettings.eLogMode.ENDLESS)), IxlaVia.HygroClip.DeviceLogSettings.eLogMode)
+        logCfg.Mode = CType(If(fcs.LogMode = FastConfigSettings.ELogMode.StartStop, CUInt(IxlaVia.HygroClip.DeviceLogSettings.eLogMode.STARTSTOP), CUInt(IxlaVia.HygroClip.DeviceLogSettings.eLogMode.RingBuffer)), IxlaVia.HygroClip.DeviceLogSettings.eLogMode)
         logCfg.Intervall = fcs.LogInterval
         logCfg.StartTime = Date.Now
         If Not fcs.DoStartLogging Then

@@ -391,10 +391,10 @@ Partial Public Class frmFlex
 
                             ' Read the probe status only if a value is in the measure database
                             Dim lExistingGin1 As Boolean
-                            lExistingGin1 = StrMyUnitDB(Index).MyData.Probe(i).Value1Status.Value = HW4sys.Command.eValueStatus.VALID
+                            lExistingGin1 = StrMyUnitDB(Index).MyData.Probe(i).Value1Status.Value = Command.eValueStatus.VALID
 
                             Dim lExistingGin2 As Boolean
-                            lExistingGin2 = StrMyUnitDB(Index).MyData.Probe(i).Value2Status.Value = HW4sys.Command.eValueStatus.VALID
+                            lExistingGin2 = StrMyUnitDB(Index).MyData.Probe(i).Value2Status.Value = Command.eValueStatus.VALID
 
                             ' The extra status request is only sent for probe type 0 with at least
                             ' one valid value in the measure database. This avoids a query to an

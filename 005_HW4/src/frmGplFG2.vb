@@ -1516,11 +1516,11 @@ Public Class frmGplFG2
                 If DalreFenFG2.Devices(_Serial).InterfaceAddress = "127.0.0.1" Or DalreFenFG2.Devices(_Serial).InterfaceAddress = "localhost" Then
                     res = DalreFenFG2.FreqFromUSBDongle()
                 End If
-                If res = InterfaceEntry.EInterfaceFreq.f433 Then
+                If res = InterfaceEntry.EInterfaceFreq.F433MHz Then
                     If fNameParts(2).ToLower <> "433" Then
                         Return False
                     End If
-                ElseIf res = InterfaceEntry.EInterfaceFreq.f915 Then
+                ElseIf res = InterfaceEntry.EInterfaceFreq.F915MHz Then
                     If fNameParts(2).ToLower <> "915" Then
                         Return False
                     End If

@@ -114,15 +114,15 @@ Partial Public Class frmHF53
             If StrUnit(IniIndex).sUnitInterfaceAdr = "" Then
                 HF53Ref.Slave = True
                 ' Only codes 0, 1 and 2 are mapped. Any other value leaves PortType as it was.
-                If StrUnit(IniIndex).iMasterInterface = 0 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.RS232
-                If StrUnit(IniIndex).iMasterInterface = 1 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.OPTO
-                If StrUnit(IniIndex).iMasterInterface = 2 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.LAN
+                If StrUnit(IniIndex).iMasterInterface = 0 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If StrUnit(IniIndex).iMasterInterface = 1 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.USB
+                If StrUnit(IniIndex).iMasterInterface = 2 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 HF53Ref.PortAddress = StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 HF53Ref.Slave = False
-                If StrUnit(IniIndex).iUnitInterface = 0 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.RS232
-                If StrUnit(IniIndex).iUnitInterface = 1 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.OPTO
-                If StrUnit(IniIndex).iUnitInterface = 2 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.LAN
+                If StrUnit(IniIndex).iUnitInterface = 0 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If StrUnit(IniIndex).iUnitInterface = 1 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.USB
+                If StrUnit(IniIndex).iUnitInterface = 2 Then HF53Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 HF53Ref.PortAddress = StrUnit(IniIndex).sUnitInterfaceAdr
             End If
         Catch ex As Exception
@@ -144,13 +144,13 @@ Partial Public Class frmHF53
             ' Each read runs only if the previous one returned NO_ERROR. The result is therefore
             ' the first failing code, and later blocks stay unread.
             ReturnCode = Device.Read(Device.StatusInfo)
-            If ReturnCode = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If ReturnCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ReturnCode = Device.Read(Device.MFG)
             End If
-            If ReturnCode = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If ReturnCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ReturnCode = Device.Read(Device.Measure)
             End If
-            If ReturnCode = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If ReturnCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ReturnCode = Device.Read(Device.Properties)
             End If
             e.Result = ReturnCode
@@ -162,7 +162,7 @@ Partial Public Class frmHF53
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         'Hier können dann wieder GUI-Elemente genutzt werden
         Try
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.NO_ERROR Then
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
                 ' The device name is appended once per successful read, so each retry adds it to

@@ -83,8 +83,8 @@ Partial Public Class frmHF53
             End If
 
             Dim ComUnit As List(Of Unit) = New List(Of Unit)()
-            ComUnit.Add(New Unit("°C", DeviceProperties.eUnit.Celsius))
-            ComUnit.Add(New Unit("°F", DeviceProperties.eUnit.Fahrenheit))
+            ComUnit.Add(New Unit("°C", DeviceProperties.eUnit.UNIT_C))
+            ComUnit.Add(New Unit("°F", DeviceProperties.eUnit.UNIT_F))
             ' ValueMember and DisplayMember are set before DataSource, so the list binds once with
             ' the right members. The SelectedValue binding uses OnPropertyChanged, so each pick is
             ' pushed to PropertiesBinding at once rather than on validation.
@@ -94,64 +94,64 @@ Partial Public Class frmHF53
             Me.cmbUnitTemperature.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitTemp", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim ComUnitPressure As List(Of Unit) = New List(Of Unit)()
-            ComUnitPressure.Add(New Unit("hPa", DeviceProperties.eUnit.Mbar))
-            ComUnitPressure.Add(New Unit("Inch hg", DeviceProperties.eUnit.InchHg))
-            ComUnitPressure.Add(New Unit("PSI", DeviceProperties.eUnit.PSI))
+            ComUnitPressure.Add(New Unit("hPa", DeviceProperties.eUnit.UNIT_hPa))
+            ComUnitPressure.Add(New Unit("Inch hg", DeviceProperties.eUnit.UNIT_InHG))
+            ComUnitPressure.Add(New Unit("PSI", DeviceProperties.eUnit.UNIT_PSI))
             Me.cmbUnitPressure.ValueMember = "Value"
             Me.cmbUnitPressure.DisplayMember = "Name"
             Me.cmbUnitPressure.DataSource = ComUnitPressure
             Me.cmbUnitPressure.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitPressure", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim ComUnitEnthalpie As List(Of Unit) = New List(Of Unit)()
-            ComUnitEnthalpie.Add(New Unit("kJ/kg", DeviceProperties.eUnit.Enthalpie))
-            ComUnitEnthalpie.Add(New Unit("BTU/lb", DeviceProperties.eUnit.BTUpoundMixture))
+            ComUnitEnthalpie.Add(New Unit("kJ/kg", DeviceProperties.eUnit.UNIT_kJkg))
+            ComUnitEnthalpie.Add(New Unit("BTU/lb", DeviceProperties.eUnit.UNIT_BTUlb))
             Me.cmbUnitEnthalpie.ValueMember = "Value"
             Me.cmbUnitEnthalpie.DisplayMember = "Name"
             Me.cmbUnitEnthalpie.DataSource = ComUnitEnthalpie
             Me.cmbUnitEnthalpie.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitEnthalpy", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim ComUnitConcentration As List(Of Unit) = New List(Of Unit)()
-            ComUnitConcentration.Add(New Unit("g/m3", DeviceProperties.eUnit.grqm))
-            ComUnitConcentration.Add(New Unit("gr/ft3", DeviceProperties.eUnit.grqf))
+            ComUnitConcentration.Add(New Unit("g/m3", DeviceProperties.eUnit.UNIT_gm3))
+            ComUnitConcentration.Add(New Unit("gr/ft3", DeviceProperties.eUnit.UNIT_grft3))
             Me.cmbUnitConcentration.ValueMember = "Value"
             Me.cmbUnitConcentration.DisplayMember = "Name"
             Me.cmbUnitConcentration.DataSource = ComUnitConcentration
             Me.cmbUnitConcentration.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitConcentration1", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim ComUnitAbsHumi As List(Of Unit) = New List(Of Unit)()
-            ComUnitAbsHumi.Add(New Unit("g/kg", DeviceProperties.eUnit.gqk))
-            ComUnitAbsHumi.Add(New Unit("gr/lb", DeviceProperties.eUnit.grql))
+            ComUnitAbsHumi.Add(New Unit("g/kg", DeviceProperties.eUnit.UNIT_gkg))
+            ComUnitAbsHumi.Add(New Unit("gr/lb", DeviceProperties.eUnit.UNIT_grlb))
             Me.cmbUnitAbsHumi.ValueMember = "Value"
             Me.cmbUnitAbsHumi.DisplayMember = "Name"
             Me.cmbUnitAbsHumi.DataSource = ComUnitAbsHumi
             Me.cmbUnitAbsHumi.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitConcentration2", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim OutSelectOutput1 As List(Of OutSelect) = New List(Of OutSelect)()
-            OutSelectOutput1.Add(New OutSelect(LNG("$100Disabled"), DeviceProperties.eDataSelect.Disabled))
-            OutSelectOutput1.Add(New OutSelect(LNG("$101Feuchte"), DeviceProperties.eDataSelect.Humidity))
-            OutSelectOutput1.Add(New OutSelect(LNG("$102Temperatur"), DeviceProperties.eDataSelect.Temperature))
-            OutSelectOutput1.Add(New OutSelect(LNG("$103Berechnung"), DeviceProperties.eDataSelect.Calculation))
+            OutSelectOutput1.Add(New OutSelect(LNG("$100Disabled"), DeviceProperties.eDataSelect.Unused))
+            OutSelectOutput1.Add(New OutSelect(LNG("$101Feuchte"), DeviceProperties.eDataSelect.Humi))
+            OutSelectOutput1.Add(New OutSelect(LNG("$102Temperatur"), DeviceProperties.eDataSelect.Temp))
+            OutSelectOutput1.Add(New OutSelect(LNG("$103Berechnung"), DeviceProperties.eDataSelect.Calc))
             Me.cbOut1.ValueMember = "Value"
             Me.cbOut1.DisplayMember = "Name"
             Me.cbOut1.DataSource = OutSelectOutput1
             Me.cbOut1.DataBindings.Add("SelectedValue", PropertiesBinding, "Out1Select", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim OutSelectOutput2 As List(Of OutSelect) = New List(Of OutSelect)()
-            OutSelectOutput2.Add(New OutSelect(LNG("$100Disabled"), DeviceProperties.eDataSelect.Disabled))
-            OutSelectOutput2.Add(New OutSelect(LNG("$101Feuchte"), DeviceProperties.eDataSelect.Humidity))
-            OutSelectOutput2.Add(New OutSelect(LNG("$102Temperatur"), DeviceProperties.eDataSelect.Temperature))
-            OutSelectOutput2.Add(New OutSelect(LNG("$103Berechnung"), DeviceProperties.eDataSelect.Calculation))
+            OutSelectOutput2.Add(New OutSelect(LNG("$100Disabled"), DeviceProperties.eDataSelect.Unused))
+            OutSelectOutput2.Add(New OutSelect(LNG("$101Feuchte"), DeviceProperties.eDataSelect.Humi))
+            OutSelectOutput2.Add(New OutSelect(LNG("$102Temperatur"), DeviceProperties.eDataSelect.Temp))
+            OutSelectOutput2.Add(New OutSelect(LNG("$103Berechnung"), DeviceProperties.eDataSelect.Calc))
             Me.cbOut2.ValueMember = "Value"
             Me.cbOut2.DisplayMember = "Name"
             Me.cbOut2.DataSource = OutSelectOutput2
             Me.cbOut2.DataBindings.Add("SelectedValue", PropertiesBinding, "Out2Select", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim Endstufe As List(Of Endstufe) = New List(Of Endstufe)()
-            Endstufe.Add(New Endstufe("0..1V", DeviceProperties.eEndstufe.Volt0to1))
-            Endstufe.Add(New Endstufe("0..5V", DeviceProperties.eEndstufe.Volt0to5))
-            Endstufe.Add(New Endstufe("0..10V", DeviceProperties.eEndstufe.Volt0to10))
-            Endstufe.Add(New Endstufe("0..20mA", DeviceProperties.eEndstufe.mA0to20))
-            Endstufe.Add(New Endstufe("4..20mA", DeviceProperties.eEndstufe.mA4to20))
+            Endstufe.Add(New Endstufe("0..1V", DeviceProperties.eEndstufe.Endstufe0_1V))
+            Endstufe.Add(New Endstufe("0..5V", DeviceProperties.eEndstufe.Endstufe0_5V))
+            Endstufe.Add(New Endstufe("0..10V", DeviceProperties.eEndstufe.Endstufe0_10V))
+            Endstufe.Add(New Endstufe("0..20mA", DeviceProperties.eEndstufe.Endstufe0_20mA))
+            Endstufe.Add(New Endstufe("4..20mA", DeviceProperties.eEndstufe.Endstufe4_20mA))
 
             Me.cbEndstufe.ValueMember = "Value"
             Me.cbEndstufe.DisplayMember = "Name"
@@ -159,15 +159,15 @@ Partial Public Class frmHF53
             Me.cbEndstufe.DataBindings.Add("SelectedValue", PropertiesBinding, "Endstufe", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim CalcSettings As List(Of Calc) = New List(Of Calc)()
-            CalcSettings.Add(New Calc(LNG("$110Keine"), DeviceProperties.eCalculation.None))
-            CalcSettings.Add(New Calc(LNG("$111Taupunkt (Dp)"), DeviceProperties.eCalculation.Dewpoint))
-            CalcSettings.Add(New Calc(LNG("$112Frostpunkt (Fp)"), DeviceProperties.eCalculation.Frostpoint))
-            CalcSettings.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), DeviceProperties.eCalculation.Wet_temp))
-            CalcSettings.Add(New Calc(LNG("$114Enthalpie (H)"), DeviceProperties.eCalculation.Enthalpy))
-            CalcSettings.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), DeviceProperties.eCalculation.Humid_void))
-            CalcSettings.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), DeviceProperties.eCalculation.Mixture))
-            CalcSettings.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), DeviceProperties.eCalculation.Rel_mixture))
-            CalcSettings.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), DeviceProperties.eCalculation.Humid_voidS))
+            CalcSettings.Add(New Calc(LNG("$110Keine"), DeviceProperties.eCalculation.CALC_NONE))
+            CalcSettings.Add(New Calc(LNG("$111Taupunkt (Dp)"), DeviceProperties.eCalculation.CALC_DEWPOINT_DP))
+            CalcSettings.Add(New Calc(LNG("$112Frostpunkt (Fp)"), DeviceProperties.eCalculation.CALC_FROSTPOINT_FP))
+            CalcSettings.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), DeviceProperties.eCalculation.CALC_WETBULB_Tw))
+            CalcSettings.Add(New Calc(LNG("$114Enthalpie (H)"), DeviceProperties.eCalculation.CALC_ENTHALPY_H))
+            CalcSettings.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), DeviceProperties.eCalculation.CALC_VAPOR_CONC_Dv))
+            CalcSettings.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), DeviceProperties.eCalculation.CALC_SPEC_HUMI_Q))
+            CalcSettings.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), DeviceProperties.eCalculation.CALC_MIXING_RATIO_R))
+            CalcSettings.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), DeviceProperties.eCalculation.CALC_CONC_AT_SAT_Dvs))
             ' The last two entries cast the plain numbers 9 and 10 to eCalculation. A device value
             ' must equal one entry's Value for the combo to show it.
             CalcSettings.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), CType(9, DeviceProperties.eCalculation)))
@@ -180,7 +180,7 @@ Partial Public Class frmHF53
             Dim backLightModes As List(Of BackLightMode) = New List(Of BackLightMode)()
             backLightModes.Add(New BackLightMode(LNG("$121Immer aus"), DeviceProperties.eBacklight.AllwaysOff))
             backLightModes.Add(New BackLightMode(LNG("$122Immer ein"), DeviceProperties.eBacklight.AllwaysOn))
-            backLightModes.Add(New BackLightMode(LNG("$123bei Tastendruck"), DeviceProperties.eBacklight.Key))
+            backLightModes.Add(New BackLightMode(LNG("$123bei Tastendruck"), DeviceProperties.eBacklight.OnAfterKeyPress))
             Me.cbBacklight.ValueMember = "Value"
             Me.cbBacklight.DisplayMember = "Name"
             Me.cbBacklight.DataSource = backLightModes
@@ -200,12 +200,12 @@ Partial Public Class frmHF53
 
             Dim AutoPowerOff As List(Of AutoPowerOff) = New List(Of AutoPowerOff)()
             AutoPowerOff.Add(New AutoPowerOff(LNG("$300_Off"), DeviceProperties.ePowerOff.Off))
-            AutoPowerOff.Add(New AutoPowerOff(LNG("$301_1min"), DeviceProperties.ePowerOff.Min1))
-            AutoPowerOff.Add(New AutoPowerOff(LNG("$302_5min"), DeviceProperties.ePowerOff.Min5))
-            AutoPowerOff.Add(New AutoPowerOff(LNG("$303_15min"), DeviceProperties.ePowerOff.Min15))
-            AutoPowerOff.Add(New AutoPowerOff(LNG("$304_30min"), DeviceProperties.ePowerOff.Min30))
-            AutoPowerOff.Add(New AutoPowerOff(LNG("$305_45min"), DeviceProperties.ePowerOff.Min45))
-            AutoPowerOff.Add(New AutoPowerOff(LNG("$306_60min"), DeviceProperties.ePowerOff.Min60))
+            AutoPowerOff.Add(New AutoPowerOff(LNG("$301_1min"), DeviceProperties.ePowerOff.Delay1min))
+            AutoPowerOff.Add(New AutoPowerOff(LNG("$302_5min"), DeviceProperties.ePowerOff.Delay5min))
+            AutoPowerOff.Add(New AutoPowerOff(LNG("$303_15min"), DeviceProperties.ePowerOff.Delay15min))
+            AutoPowerOff.Add(New AutoPowerOff(LNG("$304_30min"), DeviceProperties.ePowerOff.Delay30min))
+            AutoPowerOff.Add(New AutoPowerOff(LNG("$305_45min"), DeviceProperties.ePowerOff.Delay45min))
+            AutoPowerOff.Add(New AutoPowerOff(LNG("$306_60min"), DeviceProperties.ePowerOff.Delay60min))
             Me.cbApo.ValueMember = "Value"
             Me.cbApo.DisplayMember = "Name"
             Me.cbApo.DataSource = AutoPowerOff
@@ -286,7 +286,7 @@ Partial Public Class frmHF53
             If NewAddress >= 0 Then
                 ' If the device does not answer OK, the INI and Device.Address keep the old
                 ' address. The properties are still written to it.
-                If Device.WriteAddress(Device.Measure.Serialnumber, NewAddress) = AsciiProtocol.eCODE.OK Then
+                If Device.WriteAddress(Device.Measure.Serialnumber, NewAddress) = AsciiProtocol.eCODE.SUCCESS Then
                     ' Format with an empty pattern gives the plain number, e.g. 12 becomes
                     ' "[Adresse->12]".
                     Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_AdressOpt, _
@@ -303,7 +303,7 @@ Partial Public Class frmHF53
 
             Dim eRet As AsciiProtocol.eCODE
             eRet = Device.Write(Device.Properties, -1)
-            If eRet = AsciiProtocol.eCODE.OK Then
+            If eRet = AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_DeviceOpt, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
                 ' ReDim without Preserve runs only when the array is Nothing, so stored settings
                 ' are never cleared. Only element 0 is kept; it holds all three alarm channels.
@@ -497,7 +497,7 @@ Partial Public Class frmHF53
                 If DeviceBase.LoadFromXML(sLanguageFile, Device.Language) Then
                     Dim eRet As AsciiProtocol.eCODE
                     eRet = Device.Write(Device.Language, -1)
-                    If eRet = AsciiProtocol.eCODE.OK Then
+                    If eRet = AsciiProtocol.eCODE.SUCCESS Then
                         Me.lblStatus.Text = LNG("$002OK")
                         Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_LanguageOpt, _
                         Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & _OpenFiledialog.FileName)

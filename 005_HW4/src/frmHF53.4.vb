@@ -20,11 +20,11 @@ Partial Public Class frmHF53
         Try
             ShowUnitChangeWarning()
 
-            Device.Properties.UnitTemp = HF5.DeviceProperties.eUnit.Fahrenheit
-            Device.Properties.UnitEnthalpy = HF5.DeviceProperties.eUnit.BTUperLAbrandWasser
-            Device.Properties.UnitPressure = HF5.DeviceProperties.eUnit.PSIAbs
-            Device.Properties.UnitConcentration1 = HF5.DeviceProperties.eUnit.GrainsPerPound
-            Device.Properties.UnitConcentration2 = HF5.DeviceProperties.eUnit.GrainsPerCubicFoot
+            Device.Properties.UnitTemp = HF5.DeviceProperties.eUnit.UNIT_F
+            Device.Properties.UnitEnthalpy = HF5.DeviceProperties.eUnit.UNIT_BTUlb
+            Device.Properties.UnitPressure = HF5.DeviceProperties.eUnit.UNIT_PSI
+            Device.Properties.UnitConcentration1 = HF5.DeviceProperties.eUnit.UNIT_grft3
+            Device.Properties.UnitConcentration2 = HF5.DeviceProperties.eUnit.UNIT_grlb
 
             PropertiesBinding.ResetBindings(False)
         Catch ex As Exception
@@ -36,11 +36,11 @@ Partial Public Class frmHF53
         Try
             ShowUnitChangeWarning()
 
-            Device.Properties.UnitTemp = HF5.DeviceProperties.eUnit.Celsius
-            Device.Properties.UnitEnthalpy = HF5.DeviceProperties.eUnit.KJperKG
-            Device.Properties.UnitPressure = HF5.DeviceProperties.eUnit.mbar
-            Device.Properties.UnitConcentration1 = HF5.DeviceProperties.eUnit.G_per_KG
-            Device.Properties.UnitConcentration2 = HF5.DeviceProperties.eUnit.G_per_M3
+            Device.Properties.UnitTemp = HF5.DeviceProperties.eUnit.UNIT_C
+            Device.Properties.UnitEnthalpy = HF5.DeviceProperties.eUnit.UNIT_kJkg
+            Device.Properties.UnitPressure = HF5.DeviceProperties.eUnit.UNIT_hPa
+            Device.Properties.UnitConcentration1 = HF5.DeviceProperties.eUnit.UNIT_gm3
+            Device.Properties.UnitConcentration2 = HF5.DeviceProperties.eUnit.UNIT_gkg
 
             PropertiesBinding.ResetBindings(False)
         Catch ex As Exception

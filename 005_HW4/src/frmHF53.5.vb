@@ -204,17 +204,17 @@ Partial Public Class frmHF53
                             ' The properties are written with DeviceUpdateInProgess. The mode is
                             ' reset to None afterwards so that later property writes do not carry
                             ' it.
-                            Device.Properties.WriteMode = HF5.DeviceProperties.eWriteMode.DeviceUpdateInProgess
-                            If Device.Write(Device.Properties, -1) = AsciiProtocol.eCODE.NoError Then
+                            Device.Properties.WriteMode = HF5.DeviceProperties.eWriteMode.WRITE_UPDATE_FDA
+                            If Device.Write(Device.Properties, -1) = AsciiProtocol.eCODE.SUCCESS Then
                             Else
                                 Threading.Thread.Sleep(2000)
                                 Device.Write(Device.Properties, -1)
                             End If
-                            Device.Properties.WriteMode = HF5.DeviceProperties.eWriteMode.None
+                            Device.Properties.WriteMode = HF5.DeviceProperties.eWriteMode.WRITE_PROPERTIES
                             lblFWUpdDate.Text = Device.Properties.UpdateDate.ToShortDateString & " " & Device.Properties.UpdateDate.ToShortTimeString
                             ' Pads the ID to 8 digits, so 1234 is shown as "00001234".
                             lblFWUpdID.Text = Format(Device.Properties.Update_ID, "00000000") ' User
-                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.NoError Then
+                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then
                                 lblDeviceVersionData.Text = Device.Measure.Version
                             End If
                             lblStatus.Text = LNG("$060Update beendet")
@@ -314,7 +314,7 @@ Partial Public Class frmHF53
             NewSerial = "00" & NewSerial.PadLeft(8, "0"c).Substring(0, 8)
             Device.MFG.SerialNumber = NewSerial
             Device.MFG.WriteMode = 2
-            If Device.Write(Device.MFG, -1) = AsciiProtocol.eCODE.NoError Then
+            If Device.Write(Device.MFG, -1) = AsciiProtocol.eCODE.SUCCESS Then
                 MsgBox(LNG("$233Neue Serienummer geschrieben") & NewSerial & ")")
                 ' The INI entry and the label change only after the device has accepted the new
                 ' serial.

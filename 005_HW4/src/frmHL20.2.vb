@@ -136,9 +136,9 @@ Partial Public Class frmHL20
                 DeviceRef.Slave = True
 
                 ' Only 0, 1 and 2 map to a port type. Any other value leaves PortType as it was.
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then DeviceRef.PortType = ePortType.SERIAL
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = ePortType.VIRTUAL_COMM
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then DeviceRef.PortType = ePortType.TCP_IP
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then DeviceRef.PortType = ePortType.COM
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = ePortType.USB
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then DeviceRef.PortType = ePortType.TCP
 
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
 
@@ -148,9 +148,9 @@ Partial Public Class frmHL20
 
                 ' check for communication type until communication barrier
 
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then DeviceRef.PortType = ePortType.SERIAL
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = ePortType.VIRTUAL_COMM
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then DeviceRef.PortType = ePortType.TCP_IP
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then DeviceRef.PortType = ePortType.COM
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = ePortType.USB
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then DeviceRef.PortType = ePortType.TCP
 
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
 

@@ -13,7 +13,7 @@ Partial Public Class frmHL20
         Try
 
             ' Any result other than OK leaves the bindings unset and marks the read as failed.
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
 
                 'Abbruch Grund
                 Me.CommunicationStatus = eStatus.Success
@@ -314,8 +314,8 @@ Partial Public Class frmHL20
             ' fülle die Einheits- ComboBox
             Dim listUnits As List(Of Unit)
             listUnits = New List(Of Unit)()
-            listUnits.Add(New Unit("°C", IxlaVia.HygroClip.DeviceProperties.eTempUnit.Celcius))
-            listUnits.Add(New Unit("°F", IxlaVia.HygroClip.DeviceProperties.eTempUnit.Fahrenheit))
+            listUnits.Add(New Unit("°C", IxlaVia.HygroClip.DeviceProperties.eTempUnit.Celsius))
+            listUnits.Add(New Unit("°F", IxlaVia.HygroClip.DeviceProperties.eTempUnit.Farenheit))
             Me.cmbUnitTemperature.ValueMember = "Value"
             Me.cmbUnitTemperature.DisplayMember = "Name"
             Me.cmbUnitTemperature.DataSource = listUnits
@@ -327,9 +327,9 @@ Partial Public Class frmHL20
             ' fülle die Calculation- ComboBox
             Dim listCalcs As List(Of Calc)
             listCalcs = New List(Of Calc)
-            listCalcs.Add(New Calc(LNG("$110Keine"), IxlaVia.HygroClip.DeviceProperties.eCalculation.None))
-            listCalcs.Add(New Calc(LNG("$111Taupunkt (Dp)"), IxlaVia.HygroClip.DeviceProperties.eCalculation.DP))
-            listCalcs.Add(New Calc(LNG("$112Frostpunkt (Fp)"), IxlaVia.HygroClip.DeviceProperties.eCalculation.FP))
+            listCalcs.Add(New Calc(LNG("$110Keine"), IxlaVia.HygroClip.DeviceProperties.eCalculation.CALC_NONE))
+            listCalcs.Add(New Calc(LNG("$111Taupunkt (Dp)"), IxlaVia.HygroClip.DeviceProperties.eCalculation.CALC_DEWPOINT_DP))
+            listCalcs.Add(New Calc(LNG("$112Frostpunkt (Fp)"), IxlaVia.HygroClip.DeviceProperties.eCalculation.CALC_FROSTPOINT_FP))
             Me.cbCalc.ValueMember = "Value"
             Me.cbCalc.DisplayMember = "Name"
             Me.cbCalc.DataSource = listCalcs
@@ -338,8 +338,8 @@ Partial Public Class frmHL20
             ' fülle die Backlight- ComboBox
             Dim listModes As List(Of BackLightMode)
             listModes = New List(Of BackLightMode)
-            listModes.Add(New BackLightMode(LNG("$121Immer aus"), IxlaVia.HygroClip.DeviceProperties.eBacklight.Off))
-            listModes.Add(New BackLightMode(LNG("$123bei Tastendruck"), IxlaVia.HygroClip.DeviceProperties.eBacklight.OnKey))
+            listModes.Add(New BackLightMode(LNG("$121Immer aus"), IxlaVia.HygroClip.DeviceProperties.eBacklight.AllwaysOff))
+            listModes.Add(New BackLightMode(LNG("$123bei Tastendruck"), IxlaVia.HygroClip.DeviceProperties.eBacklight.OnAfterKeyPress))
             Me.cbBacklight.ValueMember = "Value"
             Me.cbBacklight.DisplayMember = "Name"
             Me.cbBacklight.DataSource = listModes
@@ -349,8 +349,8 @@ Partial Public Class frmHL20
             ' fülle die dipslay mode combo box
             Dim listDispModeHl20 As List(Of DisplayMode)
             listDispModeHl20 = New List(Of DisplayMode)
-            listDispModeHl20.Add(New DisplayMode(LNG("$124HumiTemp"), IxlaVia.HygroClip.DeviceProperties.eDisplayMode.HumidityTemp))
-            listDispModeHl20.Add(New DisplayMode(LNG("$125HumiCalc"), IxlaVia.HygroClip.DeviceProperties.eDisplayMode.HumidityCalc))
+            listDispModeHl20.Add(New DisplayMode(LNG("$124HumiTemp"), IxlaVia.HygroClip.DeviceProperties.eDisplayMode.HumiTemp))
+            listDispModeHl20.Add(New DisplayMode(LNG("$125HumiCalc"), IxlaVia.HygroClip.DeviceProperties.eDisplayMode.HumiCalc))
             Me.cbDisplay.ValueMember = "Value"
             Me.cbDisplay.DisplayMember = "Name"
             Me.cbDisplay.DataSource = listDispModeHl20
@@ -359,11 +359,11 @@ Partial Public Class frmHL20
             ' fülle die displayTimeout
             Dim listDispTimeout As List(Of LCDTimeout)
             listDispTimeout = New List(Of LCDTimeout)
-            listDispTimeout.Add(New LCDTimeout(LNG("$161Nie"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Never))
-            listDispTimeout.Add(New LCDTimeout(LNG("$162_1min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Min_1))
-            listDispTimeout.Add(New LCDTimeout(LNG("$163_5min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Min_5))
-            listDispTimeout.Add(New LCDTimeout(LNG("$164_10min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Min_10))
-            listDispTimeout.Add(New LCDTimeout(LNG("$165_20min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Min_20))
+            listDispTimeout.Add(New LCDTimeout(LNG("$161Nie"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.TimeoutOff))
+            listDispTimeout.Add(New LCDTimeout(LNG("$162_1min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Timeout1Min))
+            listDispTimeout.Add(New LCDTimeout(LNG("$163_5min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Timeout5min))
+            listDispTimeout.Add(New LCDTimeout(LNG("$164_10min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Timeout10Min))
+            listDispTimeout.Add(New LCDTimeout(LNG("$165_20min"), IxlaVia.HL20.HL20Properties.eDisplayTimeout.Timeout20min))
             Me.cbLCDTimeout.ValueMember = "Value"
             Me.cbLCDTimeout.DisplayMember = "Name"
             Me.cbLCDTimeout.DataSource = listDispTimeout

@@ -471,7 +471,7 @@ Partial Public Class frmHL20
                             Device.FDAInfo.UpdateID = StrLiscense.lLiscenseSNR
                             ' One retry after a further second. The second result is not checked,
                             ' and the labels below show the in-memory values either way.
-                            If Device.Write(Device.FDAInfo) <> AsciiProtocol.eCODE.OK Then
+                            If Device.Write(Device.FDAInfo) <> AsciiProtocol.eCODE.SUCCESS Then
                                 Sleep(1000)
                                 Device.Write(Device.FDAInfo)
                             End If
@@ -479,7 +479,7 @@ Partial Public Class frmHL20
                             lblFWUpdID.Text = Format(Device.FDAInfo.UpdateID, "00000000")
 
                             ' Re-read so the label shows the version reported by the new firmware.
-                            If Device.Read(Device.Measure) = IxlaVia.AsciiProtocol.eCODE.OK Then
+                            If Device.Read(Device.Measure) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                                 lblDeviceVersionData.Text = Device.Measure.Version
                             End If
                             lblStatus.Text = LNG("$060Update beendet")

@@ -248,10 +248,10 @@ Partial Public Class frmHL20
                 ' "0000000123".
                 myNr = "00" + myNr.PadLeft(8, "0"c).Substring(0, 8)
                 Device.MFG.SerialNumber = myNr
-                Device.MFG.WriteMode = HygroClip.DeviceMFG.eWriteMode.SerialNumber
+                Device.MFG.WriteMode = HygroClip.DeviceMFG.eWriteMode.WRITE_SERIALNUMBER
                 ' The serial number is written only after WriteMode is set to SerialNumber on the
                 ' same MFG object.
-                If Device.Write(Device.MFG) = AsciiProtocol.eCODE.OK Then
+                If Device.Write(Device.MFG) = AsciiProtocol.eCODE.SUCCESS Then
                     MsgBox(LNG("$233Neue Serienummer geschrieben (" + myNr + ")"))
                     ' The INI file and the unit database are updated only for a direct connection,
                     ' not when talking through HCC or HygroLog. The label is updated in every
@@ -334,12 +334,12 @@ Partial Public Class frmHL20
 
             ' A new HL20TimeInfo is written, and the logbook entry is made only when the device
             ' answers OK.
-            If Device.Write(holdsettime) = AsciiProtocol.eCODE.OK Then
+            If Device.Write(holdsettime) = AsciiProtocol.eCODE.SUCCESS Then
                 ' This blocks the UI thread for 1.5 s before the status is read back and rebound.
                 Threading.Thread.Sleep(1500)
                 Device.Read(Device.StatusInfo)
                 StatusInfoBinding.DataSource = Device.StatusInfo
-                Var.INI.WriteUserEvt(Now(), LabCnfg.LogbookEventsEnglish.DateAndTime, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
+                Var.INI.WriteUserEvt(Now(), Var.eUserEventType.TIMECHANGE, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
             End If
             ' The progress bar is hidden whether or not the write succeeded, but not when an
             ' exception is thrown.
@@ -377,8 +377,8 @@ Partial Public Class frmHL20
         ' The version text has every "V" and "B" removed and is cut at the first "-". For example,
         ' "V2.10-B3" becomes "2.10-3" and then "2.10". The device side passes 0 as the second
         ' argument and the file's MinUpdateVersion passes 100.
-        Dim myCheckVersion As Single = GetSingleFromString(Device.Measure.Version.Replace("V", "").Replace("B", "").Split(New Char() {CChar("-")})(0), 0)
-        Dim myCheckMinUpdateVersion As Single = GetSingleFromString(myFirmwareFileContainer.MinUpdateVersion, 100)
+        Dim myCheckVersion As Single = Tools.GetSingleFromString(Device.Measure.Version.Replace("V", "").Replace("B", "").Split(New Char() {CChar("-")})(0), 0)
+        Dim myCheckMinUpdateVersion As Single = Tools.GetSingleFromString(myFirmwareFileContainer.MinUpdateVersion, 100)
 
 
         If myCheckVersion < myCheckMinUpdateVersion Then

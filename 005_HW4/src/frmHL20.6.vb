@@ -16,8 +16,8 @@ Partial Public Class frmHL20
 
     ''' <summary>
     ''' Shared by OK (closeAfter True) and Adopt (False), as in the sibling device dialogs: the
-    ''' properties, the simulation values of a probe with simulator, then the FDA info; the local
-    ''' alarm and name records and the protocol follow on success.
+    ''' properties, then the FDA info; the local alarm and name records and the protocol follow on
+    ''' success.
     ''' </summary>
     Private Sub WriteDeviceData(ByVal closeAfter As Boolean)
         Try
@@ -35,14 +35,11 @@ Partial Public Class frmHL20
             Device.FDAInfo.PropertyDate = Now
 
             Dim eRet As AsciiProtocol.eCODE = Device.Write(Device.Properties, -1)
-            If eRet = AsciiProtocol.eCODE.OK And CType(Device, IxlaVia.HygroClip).MFG.Simulator Then
-                eRet = Device.Write(CType(Device, IxlaVia.HygroClip).SensorQuality, -1)
-            End If
-            If eRet = AsciiProtocol.eCODE.OK Then
+            If eRet = AsciiProtocol.eCODE.SUCCESS Then
                 eRet = Device.Write(Device.FDAInfo, -1)
             End If
 
-            If eRet = AsciiProtocol.eCODE.OK Then
+            If eRet = AsciiProtocol.eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_DeviceOpt, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
                 ' Element 0 holds the three alarm channels of this device.
                 If Var.StrMyUnitDB(INI_Index).AlarmSettings Is Nothing Then

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports IxlaVia
+Imports HW4.Protocol
 
 Public Class frmHL20Log : Inherits MyBaseForm
 
@@ -102,16 +103,16 @@ Public Class frmHL20Log : Inherits MyBaseForm
             If IniFile.StrUnit(IniIndex).sUnitInterfaceAdr = "" Then
                 DeviceRef.Slave = True
                 'InterfaceTyp bestimmen
-                If IniFile.StrUnit(IniIndex).iMasterInterface = eInterface.RS232 Then DeviceRef.PortType = IxlaVia.Communication.ePortType.Serial
+                If IniFile.StrUnit(IniIndex).iMasterInterface = eInterface.RS232 Then DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
                 If IniFile.StrUnit(IniIndex).iMasterInterface = eInterface.USB Then DeviceRef.PortType = IxlaVia.Communication.ePortType.USB
-                If IniFile.StrUnit(IniIndex).iMasterInterface = eInterface.LAN Then DeviceRef.PortType = IxlaVia.Communication.ePortType.Socket
+                If IniFile.StrUnit(IniIndex).iMasterInterface = eInterface.LAN Then DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 DeviceRef.Slave = False
                 'InterfaceTyp bestimmen
-                If IniFile.StrUnit(IniIndex).iUnitInterface = eInterface.RS232 Then DeviceRef.PortType = IxlaVia.Communication.ePortType.Serial
+                If IniFile.StrUnit(IniIndex).iUnitInterface = eInterface.RS232 Then DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
                 If IniFile.StrUnit(IniIndex).iUnitInterface = eInterface.USB Then DeviceRef.PortType = IxlaVia.Communication.ePortType.USB
-                If IniFile.StrUnit(IniIndex).iUnitInterface = eInterface.LAN Then DeviceRef.PortType = IxlaVia.Communication.ePortType.Socket
+                If IniFile.StrUnit(IniIndex).iUnitInterface = eInterface.LAN Then DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If
         Catch ex As Exception
@@ -162,7 +163,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
 
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         Try
-            If e.Result = AsciiProtocol.eCODE.W_Nothing Then
+            If e.Result = AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 ShowData()
             Else
@@ -179,7 +180,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
             'Gerät=Disconnect --> Lesefehler, gewisse Daten werden zwar noch angezeigt, aber nicht mehr aktuell!
 
             'Status
-            UpdateStatusText((Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.RunningState) Or (Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.WaitTriggerState), LNG("$006OK"))
+            UpdateStatusText((Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started) Or (Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow), LNG("$006OK"))
 
             ' Devices without internal logging get only the not-available panel, with navigation,
             ' extras and file menu disabled. Nothing below is filled in.
@@ -195,14 +196,14 @@ Public Class frmHL20Log : Inherits MyBaseForm
 
             ' Start and write are enabled only for users with WriteToDevice. Stop is enabled only
             ' while recording or waiting for a trigger.
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.EndState Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.LogStop Then
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stopped Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow Then
                 lblStatusData.Text = LNG("$101Gestoppt")
                 If meRight(eUserRights.WriteToDevice) Then btStartRecord.Enabled = True
                 If meRight(eUserRights.WriteToDevice) Then btWriteSettings.Enabled = True
                 btStopRecord.Enabled = False
             End If
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.RunningState Or _
-              Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.WaitTriggerState Then
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started Or _
+              Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow Then
                 lblStatusData.Text = LNG("$102Aktiv")
                 btStartRecord.Enabled = False
                 If meRight(eUserRights.WriteToDevice) Then btStopRecord.Enabled = True
@@ -210,7 +211,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
             End If
 
             'Mode
-            If Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.Undefined Then Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.StartStop
+            If Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.Off Then Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.StartStop
             cbMode.Items.Clear()
             cbMode.Items.Add(LNG("$103Start-Stop"))
             cbMode.Items.Add(LNG("$104Endlos"))
@@ -235,7 +236,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
             'Totaltime
             Dim TotalTime As TimeSpan = TimeSpan.FromSeconds((Device.LoggSettings.Size - 1) * Device.LoggSettings.Intervall.TotalSeconds)
             ' The start time is shown as "--" only for an empty log in EndState.
-            If Device.LoggSettings.Size = 0 And Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.EndState Then
+            If Device.LoggSettings.Size = 0 And Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stopped Then
                 lblStartTime.Text = "--"
             Else
                 lblStartTime.Text = Device.LoggSettings.StartTime.ToShortDateString & " " & Device.LoggSettings.StartTime.ToShortTimeString
@@ -445,11 +446,11 @@ Public Class frmHL20Log : Inherits MyBaseForm
                     If Password = Device.StatusInfo.Password Then
                         PasswordEntered = True
                         CheckWriteProtection = True
-                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.RunningState Or _
-                                          Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.WaitTriggerState, LNG("$006OK"))
+                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started Or _
+                                          Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow, LNG("$006OK"))
                     Else
-                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.RunningState Or _
-                                          Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.WaitTriggerState, LNG("$108Passwort falsch"))
+                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started Or _
+                                          Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow, LNG("$108Passwort falsch"))
                     End If
                 End If
             Else
@@ -465,7 +466,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
 
             ' Status is forced to RunningState because this data is written to start a recording.
             ' Saving settings to a file also stores this status.
-            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.RunningState
+            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started
             ' The combo index is 0-based and Mode is 1-based: index 0 is Start-Stop (Mode 1) and
             ' index 1 is Endless (Mode 2).
             Device.LoggSettings.Mode = cbMode.SelectedIndex + 1
@@ -543,10 +544,10 @@ Public Class frmHL20Log : Inherits MyBaseForm
 
             ' Running becomes EndState and WaitTrigger becomes LogStop. Any other status is
             ' written back unchanged.
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.RunningState Then _
-              Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.EndState
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.WaitTriggerState Then _
-              Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.LogStop
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started Then _
+              Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stopped
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow Then _
+              Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow
             Device.LoggSettings.StartTime = Now.Date.AddHours(Now.Hour).AddMinutes(Now.Minute)
             If Device.CommViaHCC = True Or Device.CommViaHygroLog Then
                 Ret = Device.Read(Device.Measure)
@@ -637,7 +638,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
     Private Sub DownloadWorker_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
         Dim bCelsius As Boolean
         Try
-            If e.Result = AsciiProtocol.eCODE.W_Nothing Then
+            If e.Result = AsciiProtocol.eCODE.SUCCESS Then
                 'Letzte 0 Sekunden Updaten um Intervall zu übergehen
                 lblDownloadTime.Text = "0s"
                 ProgressBar1.Value = ProgressBar1.Maximum
@@ -646,7 +647,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
                 Call Device.Read(Device.Properties)
                 ' The flag is true when the device unit is Fahrenheit. It is passed to
                 ' GenerateData as IsFarenheit, which triggers the conversion.
-                If Device.Properties.UnitTemp = HygroClip.DeviceProperties.eTempUnit.Degree_F Then bCelsius = True
+                If Device.Properties.UnitTemp = HygroClip.DeviceProperties.eTempUnit.Farenheit Then bCelsius = True
                 Call Device.Read(Device.Measure)
 
                 GenerateHeader(DownloadFileName, Device)

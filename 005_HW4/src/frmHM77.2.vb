@@ -129,26 +129,26 @@ Partial Public Class frmHM77 : Inherits MyBaseForm
             If IniFile.StrUnit(IniIndex).sUnitInterfaceAdr = "" Then
                 DeviceRef.Slave = True
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then
-                    DeviceRef.PortType = IxlaVia.Communication.ePortType.SERIAL
+                    DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then
-                    DeviceRef.PortType = IxlaVia.Communication.ePortType.UDP_
+                    DeviceRef.PortType = IxlaVia.Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then
-                    DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP_
+                    DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP
                 End If
 
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 DeviceRef.Slave = False
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then
-                    DeviceRef.PortType = IxlaVia.Communication.ePortType.SERIAL
+                    DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then
-                    DeviceRef.PortType = IxlaVia.Communication.ePortType.UDP_
+                    DeviceRef.PortType = IxlaVia.Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then
-                    DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP_
+                    DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP
                 End If
 
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr

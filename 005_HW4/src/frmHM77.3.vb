@@ -74,8 +74,8 @@ Partial Public Class frmHM77
 
             '------------------------
             Dim colUnit1 As New List(Of Unit)
-            colUnit1.Add(New Unit("°C", HM77Properties.eUnit.Celsius))
-            colUnit1.Add(New Unit("°F", HM77Properties.eUnit.Fahrenheit))
+            colUnit1.Add(New Unit("°C", HM77Properties.eUnit.UNIT_C))
+            colUnit1.Add(New Unit("°F", HM77Properties.eUnit.UNIT_F))
             cmbUnitTemperature.ValueMember = "Value"
             cmbUnitTemperature.DisplayMember = "Name"
             cmbUnitTemperature.DataSource = colUnit1
@@ -84,43 +84,43 @@ Partial Public Class frmHM77
             cmbUnitTemperature.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitTemp", False, DataSourceUpdateMode.OnPropertyChanged)
             '------------------------
             Dim colUnit2 As New List(Of Unit)
-            colUnit2.Add(New Unit("hPa", HM77Properties.eUnit.hPa))
-            colUnit2.Add(New Unit("Inch hg", HM77Properties.eUnit.InchHg))
-            colUnit2.Add(New Unit("PSI", HM77Properties.eUnit.PSI))
+            colUnit2.Add(New Unit("hPa", HM77Properties.eUnit.UNIT_hPa))
+            colUnit2.Add(New Unit("Inch hg", HM77Properties.eUnit.UNIT_InHG))
+            colUnit2.Add(New Unit("PSI", HM77Properties.eUnit.UNIT_PSI))
             cmbUnitPressure.ValueMember = "Value"
             cmbUnitPressure.DisplayMember = "Name"
             cmbUnitPressure.DataSource = colUnit2
             cmbUnitPressure.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitPressure", False, DataSourceUpdateMode.OnPropertyChanged)
             '------------------------
             Dim colUnit3 As New List(Of Unit)
-            colUnit3.Add(New Unit("kJ/kg", HM77Properties.eUnit.kJ_kg))
-            colUnit3.Add(New Unit("BTU/lb", HM77Properties.eUnit.btu_lb))
+            colUnit3.Add(New Unit("kJ/kg", HM77Properties.eUnit.UNIT_kJkg))
+            colUnit3.Add(New Unit("BTU/lb", HM77Properties.eUnit.UNIT_BTUlb))
             cmbUnitEnthalpie.ValueMember = "Value"
             cmbUnitEnthalpie.DisplayMember = "Name"
             cmbUnitEnthalpie.DataSource = colUnit3
             cmbUnitEnthalpie.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitEnthalpy", False, DataSourceUpdateMode.OnPropertyChanged)
             '------------------------
             Dim colUnit4 As New List(Of Unit)
-            colUnit4.Add(New Unit("g/m3", HM77Properties.eUnit.g_m3))
-            colUnit4.Add(New Unit("gr/ft3", HM77Properties.eUnit.gr_ft3))
+            colUnit4.Add(New Unit("g/m3", HM77Properties.eUnit.UNIT_gm3))
+            colUnit4.Add(New Unit("gr/ft3", HM77Properties.eUnit.UNIT_grft3))
             cmbUnitConcentration.ValueMember = "Value"
             cmbUnitConcentration.DisplayMember = "Name"
             cmbUnitConcentration.DataSource = colUnit4
             cmbUnitConcentration.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitConcentration1", False, DataSourceUpdateMode.OnPropertyChanged)
             '------------------------
             Dim colUnit5 As New List(Of Unit)
-            colUnit5.Add(New Unit("g/kg", HM77Properties.eUnit.g_kg))
-            colUnit5.Add(New Unit("gr/lb", HM77Properties.eUnit.gr_lb))
+            colUnit5.Add(New Unit("g/kg", HM77Properties.eUnit.UNIT_gkg))
+            colUnit5.Add(New Unit("gr/lb", HM77Properties.eUnit.UNIT_grlb))
             cmbUnitAbsHumi.ValueMember = "Value"
             cmbUnitAbsHumi.DisplayMember = "Name"
             cmbUnitAbsHumi.DataSource = colUnit5
             cmbUnitAbsHumi.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitConcentration2", False, DataSourceUpdateMode.OnPropertyChanged)
             '========================================
             Dim Out As New List(Of OutSelect)
-            Out.Add(New OutSelect(LNG("$100Disabled"), HM77Properties.eDataSelect.Disabled))
-            Out.Add(New OutSelect(LNG("$101Feuchte"), HM77Properties.eDataSelect.Humidity))
-            Out.Add(New OutSelect(LNG("$102Temperatur"), HM77Properties.eDataSelect.Temprature))
-            Out.Add(New OutSelect(LNG("$103Berechnung"), HM77Properties.eDataSelect.Calculation))
+            Out.Add(New OutSelect(LNG("$100Disabled"), HM77Properties.eDataSelect.Unused))
+            Out.Add(New OutSelect(LNG("$101Feuchte"), HM77Properties.eDataSelect.Humi))
+            Out.Add(New OutSelect(LNG("$102Temperatur"), HM77Properties.eDataSelect.Temp))
+            Out.Add(New OutSelect(LNG("$103Berechnung"), HM77Properties.eDataSelect.Calc))
             cbOut1.ValueMember = "Value"
             cbOut1.DisplayMember = "Name"
             cbOut1.DataSource = Out
@@ -129,48 +129,48 @@ Partial Public Class frmHM77
             Dim OutB As New List(Of OutSelect)
             ' This list is separate from cbOut1's because combos bound to one list share a
             ' CurrencyManager in the form's BindingContext and would change selection together.
-            OutB.Add(New OutSelect(LNG("$100Disabled"), HM77Properties.eDataSelect.Disabled))
-            OutB.Add(New OutSelect(LNG("$101Feuchte"), HM77Properties.eDataSelect.Humidity))
-            OutB.Add(New OutSelect(LNG("$102Temperatur"), HM77Properties.eDataSelect.Temprature))
-            OutB.Add(New OutSelect(LNG("$103Berechnung"), HM77Properties.eDataSelect.Calculation))
+            OutB.Add(New OutSelect(LNG("$100Disabled"), HM77Properties.eDataSelect.Unused))
+            OutB.Add(New OutSelect(LNG("$101Feuchte"), HM77Properties.eDataSelect.Humi))
+            OutB.Add(New OutSelect(LNG("$102Temperatur"), HM77Properties.eDataSelect.Temp))
+            OutB.Add(New OutSelect(LNG("$103Berechnung"), HM77Properties.eDataSelect.Calc))
             cbOut2.ValueMember = "Value"
             cbOut2.DisplayMember = "Name"
             cbOut2.DataSource = OutB
             cbOut2.DataBindings.Add("SelectedValue", PropertiesBinding, "Out2Select", False, DataSourceUpdateMode.OnPropertyChanged)
             '------------------------
             Dim Stufe As New List(Of Endstufe)
-            Stufe.Add(New Endstufe("0..1V", HM77Properties.eEndstufe.S0_1V))
-            Stufe.Add(New Endstufe("0..5V", HM77Properties.eEndstufe.S0_5V))
-            Stufe.Add(New Endstufe("0..10V", HM77Properties.eEndstufe.S0_10V))
-            Stufe.Add(New Endstufe("0..20mA", HM77Properties.eEndstufe.mA0_20))
-            Stufe.Add(New Endstufe("4..20mA", HM77Properties.eEndstufe.mA4_20))
+            Stufe.Add(New Endstufe("0..1V", HM77Properties.eEndstufe.Endstufe0_1V))
+            Stufe.Add(New Endstufe("0..5V", HM77Properties.eEndstufe.Endstufe0_5V))
+            Stufe.Add(New Endstufe("0..10V", HM77Properties.eEndstufe.Endstufe0_10V))
+            Stufe.Add(New Endstufe("0..20mA", HM77Properties.eEndstufe.Endstufe0_20mA))
+            Stufe.Add(New Endstufe("4..20mA", HM77Properties.eEndstufe.Endstufe4_20mA))
             cbEndstufe.ValueMember = "Value"
             cbEndstufe.DisplayMember = "Name"
             cbEndstufe.DataSource = Stufe
             cbEndstufe.DataBindings.Add("SelectedValue", PropertiesBinding, "Endstufe", False, DataSourceUpdateMode.OnPropertyChanged)
             '------------------------
             Dim humi As New List(Of Calc)
-            humi.Add(New Calc(LNG("$110Keine"), HM77Properties.eCalculation.Keine))
-            humi.Add(New Calc(LNG("$111Taupunkt (Dp)"), HM77Properties.eCalculation.Dp))
-            humi.Add(New Calc(LNG("$112Frostpunkt (Fp)"), HM77Properties.eCalculation.Fp))
-            humi.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), HM77Properties.eCalculation.Tw))
-            humi.Add(New Calc(LNG("$114Enthalpie (H)"), HM77Properties.eCalculation.H))
-            humi.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), HM77Properties.eCalculation.Dv))
-            humi.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), HM77Properties.eCalculation.Q))
-            humi.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), HM77Properties.eCalculation.R))
-            humi.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), HM77Properties.eCalculation.Dvs))
-            humi.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), HM77Properties.eCalculation.E))
-            humi.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), HM77Properties.eCalculation.Ew))
+            humi.Add(New Calc(LNG("$110Keine"), HM77Properties.eCalculation.CALC_NONE))
+            humi.Add(New Calc(LNG("$111Taupunkt (Dp)"), HM77Properties.eCalculation.CALC_DEWPOINT_DP))
+            humi.Add(New Calc(LNG("$112Frostpunkt (Fp)"), HM77Properties.eCalculation.CALC_FROSTPOINT_FP))
+            humi.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), HM77Properties.eCalculation.CALC_WETBULB_Tw))
+            humi.Add(New Calc(LNG("$114Enthalpie (H)"), HM77Properties.eCalculation.CALC_ENTHALPY_H))
+            humi.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), HM77Properties.eCalculation.CALC_VAPOR_CONC_Dv))
+            humi.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), HM77Properties.eCalculation.CALC_SPEC_HUMI_Q))
+            humi.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), HM77Properties.eCalculation.CALC_MIXING_RATIO_R))
+            humi.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), HM77Properties.eCalculation.CALC_CONC_AT_SAT_Dvs))
+            humi.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), HM77Properties.eCalculation.CALC_PARTIAL_PR_E))
+            humi.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), HM77Properties.eCalculation.CALC_SATURATION_PR_Ew))
             cbCalc.ValueMember = "Value"
             cbCalc.DisplayMember = "Name"
             cbCalc.DataSource = humi
             cbCalc.DataBindings.Add("SelectedValue", PropertiesBinding, "Calculation", False, DataSourceUpdateMode.OnPropertyChanged)
             '------------------------
             Dim coH As New List(Of Interval)
-            coH.Add(New Interval(LNG("$290Stunde"), HM77Properties.eInterval.Stunde))
-            coH.Add(New Interval(LNG("$291Tag"), HM77Properties.eInterval.Tag))
-            coH.Add(New Interval(LNG("$292Woche"), HM77Properties.eInterval.Woche))
-            coH.Add(New Interval(LNG("$293Monat"), HM77Properties.eInterval.Monat))
+            coH.Add(New Interval(LNG("$290Stunde"), HM77Properties.eInterval.Hour))
+            coH.Add(New Interval(LNG("$291Tag"), HM77Properties.eInterval.Day))
+            coH.Add(New Interval(LNG("$292Woche"), HM77Properties.eInterval.Week))
+            coH.Add(New Interval(LNG("$293Monat"), HM77Properties.eInterval.Month))
             ComboBox1.ValueMember = "Value"
             ComboBox1.DisplayMember = "Name"
             ComboBox1.DataSource = coH
@@ -178,9 +178,9 @@ Partial Public Class frmHM77
             '------------------------
             Dim coC As New List(Of IntervalC)
             ' The clean interval offers no hourly option, so it has its own item type and enum.
-            coC.Add(New IntervalC(LNG("$291Tag"), HM77Properties.eCleanInterval.Tag))
-            coC.Add(New IntervalC(LNG("$292Woche"), HM77Properties.eCleanInterval.Woche))
-            coC.Add(New IntervalC(LNG("$293Monat"), HM77Properties.eCleanInterval.Monat))
+            coC.Add(New IntervalC(LNG("$291Tag"), HM77Properties.eCleanInterval.Day))
+            coC.Add(New IntervalC(LNG("$292Woche"), HM77Properties.eCleanInterval.Week))
+            coC.Add(New IntervalC(LNG("$293Monat"), HM77Properties.eCleanInterval.Month))
             ComboBox2.ValueMember = "Value"
             ComboBox2.DisplayMember = "Name"
             ComboBox2.DataSource = coC
@@ -189,10 +189,10 @@ Partial Public Class frmHM77
             Dim coCH As New List(Of Interval)
             ' For the same reason as cbOut2, ComboBox3 needs its own list instance rather than
             ' reusing coH.
-            coCH.Add(New Interval(LNG("$290Stunde"), HM77Properties.eInterval.Stunde))
-            coCH.Add(New Interval(LNG("$291Tag"), HM77Properties.eInterval.Tag))
-            coCH.Add(New Interval(LNG("$292Woche"), HM77Properties.eInterval.Woche))
-            coCH.Add(New Interval(LNG("$293Monat"), HM77Properties.eInterval.Monat))
+            coCH.Add(New Interval(LNG("$290Stunde"), HM77Properties.eInterval.Hour))
+            coCH.Add(New Interval(LNG("$291Tag"), HM77Properties.eInterval.Day))
+            coCH.Add(New Interval(LNG("$292Woche"), HM77Properties.eInterval.Week))
+            coCH.Add(New Interval(LNG("$293Monat"), HM77Properties.eInterval.Month))
             ComboBox3.ValueMember = "Value"
             ComboBox3.DisplayMember = "Name"
             ComboBox3.DataSource = coCH
@@ -274,7 +274,7 @@ Partial Public Class frmHM77
                 ' the new address. The properties write below runs either way and replaces
                 ' writeResult.
                 writeResult = Device.WriteAddress(Device.Measure.Serialnumber, NewAddress)
-                If writeResult = AsciiProtocol.eCODE.SendComplete Then
+                If writeResult = AsciiProtocol.eCODE.SUCCESS Then
                     Var.INI.WriteUserEvt(Now, 273, "[" & LNG("$044Adresse") & "->" & Format$(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
                     ' Local records change only after the device reports SendComplete, so the
                     ' stored address never runs ahead of the device.
@@ -289,13 +289,13 @@ Partial Public Class frmHM77
             Device.FDAInfo.PropertyDate = Now
             writeResult = Device.Write(Device.Properties, -1)
             ' FDAInfo is sent only when the properties write succeeded.
-            If writeResult = AsciiProtocol.eCODE.SendComplete Then
+            If writeResult = AsciiProtocol.eCODE.SUCCESS Then
                 writeResult = Device.Write(Device.FDAInfo, -1)
             End If
 
             ' Local alarm and name records are updated only when both writes succeeded. On failure
             ' the dialog stays open and shows the error.
-            If writeResult = AsciiProtocol.eCODE.SendComplete Then
+            If writeResult = AsciiProtocol.eCODE.SUCCESS Then
                 ' ReDim(0) makes a one-element array, and only element 0 holds this device's alarm
                 ' limits.
                 If Var.StrMyUnitDB(INI_Index).AlarmSettings Is Nothing Then ReDim Var.StrMyUnitDB(INI_Index).AlarmSettings(0)
@@ -444,11 +444,11 @@ Partial Public Class frmHM77
             ShowUnitChangeWarning()
             ' All five unit fields switch at once. Each one can still be changed back in its own
             ' combo.
-            Device.Properties.UnitTemp = HM77Properties.eUnit.Fahrenheit
-            Device.Properties.UnitEnthalpy = HM77Properties.eUnit.btu_lb
-            Device.Properties.UnitPressure = HM77Properties.eUnit.InchHg
-            Device.Properties.UnitConcentration1 = HM77Properties.eUnit.gr_ft3
-            Device.Properties.UnitConcentration2 = HM77Properties.eUnit.gr_lb
+            Device.Properties.UnitTemp = HM77Properties.eUnit.UNIT_F
+            Device.Properties.UnitEnthalpy = HM77Properties.eUnit.UNIT_BTUlb
+            Device.Properties.UnitPressure = HM77Properties.eUnit.UNIT_InHG
+            Device.Properties.UnitConcentration1 = HM77Properties.eUnit.UNIT_grft3
+            Device.Properties.UnitConcentration2 = HM77Properties.eUnit.UNIT_grlb
             ' The properties were set directly rather than through the combos, so the bindings
             ' must be reset for the combos to show the new units.
             PropertiesBinding.ResetBindings(False)

@@ -7,11 +7,11 @@ Partial Public Class frmHM77
     Private Sub llUnitMetric_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitMetric.LinkClicked
         Try
             Call ShowUnitChangeWarning()
-            Device.Properties.UnitTemp = HM77Properties.eUnit.C
-            Device.Properties.UnitEnthalpy = HM77Properties.eUnit.kJkg
-            Device.Properties.UnitPressure = HM77Properties.eUnit.mbar
-            Device.Properties.UnitConcentration1 = HM77Properties.eUnit.kgm3
-            Device.Properties.UnitConcentration2 = HM77Properties.eUnit.gm3
+            Device.Properties.UnitTemp = HM77Properties.eUnit.UNIT_C
+            Device.Properties.UnitEnthalpy = HM77Properties.eUnit.UNIT_kJkg
+            Device.Properties.UnitPressure = HM77Properties.eUnit.UNIT_hPa
+            Device.Properties.UnitConcentration1 = HM77Properties.eUnit.UNIT_gm3
+            Device.Properties.UnitConcentration2 = HM77Properties.eUnit.UNIT_gkg
             PropertiesBinding.ResetBindings(False)
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
@@ -20,9 +20,9 @@ Partial Public Class frmHM77
 
     Private Sub UpdateUnits(ByVal contr As Control)
         If TypeOf contr Is Label Then
-            If Device.Properties.UnitTemp = HM77Properties.eUnit.C And contr.Text.Contains("°F") Then
+            If Device.Properties.UnitTemp = HM77Properties.eUnit.UNIT_C And contr.Text.Contains("°F") Then
                 contr.Text = contr.Text.Replace("°F", "°C")
-            ElseIf Device.Properties.UnitTemp = HM77Properties.eUnit.F And contr.Text.Contains("°C") Then
+            ElseIf Device.Properties.UnitTemp = HM77Properties.eUnit.UNIT_F And contr.Text.Contains("°C") Then
                 contr.Text = contr.Text.Replace("°C", "°F")
             End If
         End If

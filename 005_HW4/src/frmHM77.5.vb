@@ -61,17 +61,17 @@ Partial Public Class frmHM77
                 Dim fdaInfo As HM77.HM77FDAInfo = Device.FDAInfo
                 Dim readResult As eCODE
                 readResult = Device.Read(fdaInfo)
-                If readResult <> eCODE.NO_ERROR Then
+                If readResult <> eCODE.SUCCESS Then
                     System.Threading.Thread.Sleep(2000)
                     readResult = Device.Read(fdaInfo)
                 End If
-                If readResult = eCODE.NO_ERROR Then
+                If readResult = eCODE.SUCCESS Then
                     ' The update is stamped with the current time and the license serial number of
                     ' this installation.
                     fdaInfo.UpdateDate = Now()
                     fdaInfo.UpdateID = IniFile.StrLiscense.lLiscenseSNR
                     ' A failed write is repeated once after 2 s.
-                    If Device.Write(fdaInfo) <> eCODE.NO_ERROR Then
+                    If Device.Write(fdaInfo) <> eCODE.SUCCESS Then
                         System.Threading.Thread.Sleep(2000)
                         Device.Write(fdaInfo)
                     End If
@@ -81,7 +81,7 @@ Partial Public Class frmHM77
                 lblFWUpdID.Text = Format(Device.FDAInfo.UpdateID, "00000000")
 
                 ' The version label is updated only if the measure read succeeds.
-                If Device.Read(Device.Measure) = eCODE.NO_ERROR Then lblDeviceVersionData.Text = Device.Measure.Version
+                If Device.Read(Device.Measure) = eCODE.SUCCESS Then lblDeviceVersionData.Text = Device.Measure.Version
 
                 lblStatus.Text = LNG("$060Update beendet")
                 ' Logs only the file name, not the folder.
@@ -150,14 +150,14 @@ Partial Public Class frmHM77
                 Dim fdaInfo As HM77.HM77FDAInfo = Device.FDAInfo
                 Dim readResult As eCODE
                 readResult = Device.Read(fdaInfo)
-                If readResult <> eCODE.NO_ERROR Then
+                If readResult <> eCODE.SUCCESS Then
                     System.Threading.Thread.Sleep(2000)
                     readResult = Device.Read(fdaInfo)
                 End If
-                If readResult = eCODE.NO_ERROR Then
+                If readResult = eCODE.SUCCESS Then
                     fdaInfo.UpdateDate = Now()
                     fdaInfo.UpdateID = IniFile.StrLiscense.lLiscenseSNR
-                    If Device.Write(fdaInfo) <> eCODE.NO_ERROR Then
+                    If Device.Write(fdaInfo) <> eCODE.SUCCESS Then
                         System.Threading.Thread.Sleep(2000)
                         Device.Write(fdaInfo)
                     End If
@@ -279,10 +279,10 @@ Partial Public Class frmHM77
             sNR = "00" & sNR.PadLeft(8, "0"c).Substring(0, 8)
 
             Device.MFG.SerialNumber = sNR
-            Device.MFG.WriteMode = HM77.HM77MFG.eWriteMode.NUM
+            Device.MFG.WriteMode = HM77.HM77MFG.eWriteMode.WRITE_SERIALNUMBER
             ' The ini entry, the label and the FACTORYVALUES test all follow only a successful
             ' serial write.
-            If Device.Write(Device.MFG) = eCODE.NO_ERROR Then
+            If Device.Write(Device.MFG) = eCODE.SUCCESS Then
                 MsgBox(LNG("$233Neue Serienummer geschrieben") & sNR & ")")
                 IniFile.StrUnit(INI_Index).sUnitSerialNumber = sNR
                 lblDeviceSerialData.Text = sNR
@@ -352,10 +352,10 @@ Partial Public Class frmHM77
 
         '  Start test for device
         With Device.TestData
-            .Test = HM77.DeviceTest.eTest.SENSOR_STATUS
+            .Test = HM77.DeviceTest.eTest.ReadStatusValues
             .Parameter = ""
         End With
-        If Device.TestCommand(Device.TestData) = eCODE.NO_ERROR Then
+        If Device.TestCommand(Device.TestData) = eCODE.SUCCESS Then
             ' Hands the raw TestData.Result to RunWorkerCompleted. 255 marks a failed command.
             e.Result = Device.TestData.Result
         Else
@@ -387,7 +387,7 @@ Partial Public Class frmHM77
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        If Device.Read(Device.StatusInfo) = eCODE.NO_ERROR Then
+        If Device.Read(Device.StatusInfo) = eCODE.SUCCESS Then
             ' Below 15000 the supply test is refused before any test command is sent.
             If Device.StatusInfo.VccVoltage < 15000 Then
                 MsgBox(LNG("$309Nichtmöglich"), MsgBoxStyle.Exclamation)
@@ -397,7 +397,7 @@ Partial Public Class frmHM77
                 ' The parameter is sent as two values, each followed by ";".
                 Device.TestData.Parameter = TextBox11.Text & ";" & TextBox10.Text & ";"
 
-                If Device.TestCommand(Device.TestData) = eCODE.NO_ERROR Then
+                If Device.TestCommand(Device.TestData) = eCODE.SUCCESS Then
                     MsgBox(LNG("$353gestartet"), MsgBoxStyle.Information)
                 Else
                     MsgBox(LNG("$234Fehler"), MsgBoxStyle.Critical)
@@ -422,9 +422,9 @@ Partial Public Class frmHM77
         If Not Device Is Nothing Then
             ' CleanInterval uses its own enum, so it cannot go through ShowIntervalHelpLabel, but
             ' it shows the same $350 and $351 texts.
-            If Device.Properties.CleanInterval = HM77.HM77Properties.eCleanInterval.EVERY_WEEK Then
+            If Device.Properties.CleanInterval = HM77.HM77Properties.eCleanInterval.Week Then
                 lblCleanInfo.Text = LNG("$350")
-            ElseIf Device.Properties.CleanInterval = HM77.HM77Properties.eCleanInterval.EVERY_MONTH Then
+            ElseIf Device.Properties.CleanInterval = HM77.HM77Properties.eCleanInterval.Month Then
                 lblCleanInfo.Text = LNG("$351")
             Else
                 lblCleanInfo.Text = ""
@@ -442,9 +442,9 @@ Partial Public Class frmHM77
     ''' Only weekly and monthly intervals get a hint. Every other value clears the label.
     ''' </summary>
     Private Sub ShowIntervalHelpLabel(ByVal labelRef As System.Windows.Forms.Label, ByVal selectedInterval As HM77.HM77Properties.eInterval)
-        If selectedInterval = HM77.HM77Properties.eInterval.EVERY_WEEK Then
+        If selectedInterval = HM77.HM77Properties.eInterval.Week Then
             labelRef.Text = LNG("$350")
-        ElseIf selectedInterval = HM77.HM77Properties.eInterval.EVERY_MONTH Then
+        ElseIf selectedInterval = HM77.HM77Properties.eInterval.Month Then
             labelRef.Text = LNG("$351")
         Else
             labelRef.Text = ""
@@ -459,8 +459,8 @@ Partial Public Class frmHM77
 
             ' The clock is written only after a status read succeeds. The status is read again 1 s
             ' after the write and rebound. The event is logged only when the write succeeds.
-            If Device.Read(Device.StatusInfo) = eCODE.NO_ERROR Then
-                If Device.Write(DeviceTime) = eCODE.NO_ERROR Then
+            If Device.Read(Device.StatusInfo) = eCODE.SUCCESS Then
+                If Device.Write(DeviceTime) = eCODE.SUCCESS Then
                     Threading.Thread.Sleep(1000)
                     Device.Read(Device.StatusInfo)
                     Me.StatusInfoBinding.DataSource = Device.StatusInfo
@@ -486,11 +486,11 @@ Partial Public Class frmHM77
 
             '  Start test for temperature sensor
             With Device.TestData
-                .Test = HM77.DeviceTest.eTest.TEMPERATUR_CHECK
+                .Test = HM77.DeviceTest.eTest.SensorCheckTemp
                 .Parameter = ""
             End With
 
-            If Device.TestCommand(Device.TestData) = eCODE.NO_ERROR AndAlso Device.TestData.Result.Length > 0 Then
+            If Device.TestCommand(Device.TestData) = eCODE.SUCCESS AndAlso Device.TestData.Result.Length > 0 Then
                 Dim checkResult As Integer = CType(Device.TestData.Result(0), Integer)
 
                 ' 255 marks an aborted check, as in the sensor test. Other values are compared in

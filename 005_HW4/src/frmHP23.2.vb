@@ -150,20 +150,20 @@ Partial Public Class frmHP23
                 ' Gerät ist Slave
                 HP23Ref.Slave = True
                 ' Portart der MasterSend/Receive Interface einsetzen
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.V24
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
                 ' Interface codes 0, 1 and 2 map to V24, GPIB and TCPIP. Any other value leaves
                 ' PortType as it was.
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.GPIB
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCPIP
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 ' PortAdresse einsetzen
                 HP23Ref.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 ' Gerät ist Master
                 HP23Ref.Slave = False
                 ' Portart der Unit Send/Receive Interface einsetzen
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.V24
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.GPIB
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCPIP
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 ' PortAdresse einsetzen
                 HP23Ref.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If
@@ -185,16 +185,16 @@ Partial Public Class frmHP23
             retCode = Device.Read(Device.StatusInfo)
             ' Each read runs only if the previous one returned OK, so e.Result carries the first
             ' failing code.
-            If retCode = IxlaVia.AsciiProtocol.eCODE.OK Then retCode = Device.Read(Device.Measure)
-            If retCode = IxlaVia.AsciiProtocol.eCODE.OK Then retCode = Device.Read(Data)
-            If retCode = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If retCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then retCode = Device.Read(Device.Measure)
+            If retCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then retCode = Device.Read(Data)
+            If retCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ' ReadAllClass is copied into MFG, Properties and FDA only after a successful
                 ' read, so a failed read leaves them untouched.
                 Data.SetMFG(Device.MFG)
                 Data.SetProperties(Device.Properties)
                 Data.SetFDA(Device.FDA)
             End If
-            If retCode = IxlaVia.AsciiProtocol.eCODE.OK Then retCode = Device.Read(Device.FormulaInterpreter)
+            If retCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then retCode = Device.Read(Device.FormulaInterpreter)
             e.Result = retCode
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
@@ -205,7 +205,7 @@ Partial Public Class frmHP23
 #Region "ThreadWorker WorkerComplete"
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         Try
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
                 Me.Text = Me.Text & " " & Device.MFG.DeviceName

@@ -30,8 +30,8 @@ Partial Public Class frmHP23
 
 
             Dim DataSource1 As New List(Of Unit)()
-            DataSource1.Add(New Unit("°C", HP23.HP23Properties.eUnit.C))
-            DataSource1.Add(New Unit("°F", HP23.HP23Properties.eUnit.F))
+            DataSource1.Add(New Unit("°C", HP23.HP23Properties.eUnit.UNIT_C))
+            DataSource1.Add(New Unit("°F", HP23.HP23Properties.eUnit.UNIT_F))
             cmbUnitTemperature.ValueMember = "Value"
             cmbUnitTemperature.DisplayMember = "Name"
             cmbUnitTemperature.DataSource = DataSource1
@@ -41,33 +41,33 @@ Partial Public Class frmHP23
             cmbUnitTemperature.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitTemp", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim DataSource2 As New List(Of Unit)()
-            DataSource2.Add(New Unit("hPa", HP23.HP23Properties.eUnit.hPa))
-            DataSource2.Add(New Unit("Inch hg", HP23.HP23Properties.eUnit.InchHg))
-            DataSource2.Add(New Unit("PSI", HP23.HP23Properties.eUnit.PSI))
+            DataSource2.Add(New Unit("hPa", HP23.HP23Properties.eUnit.UNIT_hPa))
+            DataSource2.Add(New Unit("Inch hg", HP23.HP23Properties.eUnit.UNIT_InHG))
+            DataSource2.Add(New Unit("PSI", HP23.HP23Properties.eUnit.UNIT_PSI))
             cmbUnitPressure.ValueMember = "Value"
             cmbUnitPressure.DisplayMember = "Name"
             cmbUnitPressure.DataSource = DataSource2
             cmbUnitPressure.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitPressure", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim DataSource3 As New List(Of Unit)()
-            DataSource3.Add(New Unit("kJ/kg", HP23.HP23Properties.eUnit.kJperKg))
-            DataSource3.Add(New Unit("BTU/lb", HP23.HP23Properties.eUnit.BTUperlb))
+            DataSource3.Add(New Unit("kJ/kg", HP23.HP23Properties.eUnit.UNIT_kJkg))
+            DataSource3.Add(New Unit("BTU/lb", HP23.HP23Properties.eUnit.UNIT_BTUlb))
             cmbUnitEnthalpie.ValueMember = "Value"
             cmbUnitEnthalpie.DisplayMember = "Name"
             cmbUnitEnthalpie.DataSource = DataSource3
             cmbUnitEnthalpie.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitEnthalpie", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim DataSource4 As New List(Of Unit)()
-            DataSource4.Add(New Unit("g/m3", HP23.HP23Properties.eUnit.gperm3))
-            DataSource4.Add(New Unit("gr/ft3", HP23.HP23Properties.eUnit.grperft3))
+            DataSource4.Add(New Unit("g/m3", HP23.HP23Properties.eUnit.UNIT_gm3))
+            DataSource4.Add(New Unit("gr/ft3", HP23.HP23Properties.eUnit.UNIT_grft3))
             cmbUnitConcentration.ValueMember = "Value"
             cmbUnitConcentration.DisplayMember = "Name"
             cmbUnitConcentration.DataSource = DataSource4
             cmbUnitConcentration.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitConcVolume", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim DataSource5 As New List(Of Unit)()
-            DataSource5.Add(New Unit("g/kg", HP23.HP23Properties.eUnit.gperkg))
-            DataSource5.Add(New Unit("gr/lb", HP23.HP23Properties.eUnit.grperlb))
+            DataSource5.Add(New Unit("g/kg", HP23.HP23Properties.eUnit.UNIT_gkg))
+            DataSource5.Add(New Unit("gr/lb", HP23.HP23Properties.eUnit.UNIT_grlb))
             cmbUnitAbsHumi.ValueMember = "Value"
             cmbUnitAbsHumi.DisplayMember = "Name"
             cmbUnitAbsHumi.DataSource = DataSource5
@@ -75,22 +75,22 @@ Partial Public Class frmHP23
 
 
             Dim DataSource0 As New List(Of Endstufe)()
-            DataSource0.Add(New Endstufe("0..1V", HP23.HP23Properties.eEndstufe.V01))
-            DataSource0.Add(New Endstufe("0..5V", HP23.HP23Properties.eEndstufe.V05))
-            DataSource0.Add(New Endstufe("0..10V", HP23.HP23Properties.eEndstufe.V10))
-            DataSource0.Add(New Endstufe("0..20mA", HP23.HP23Properties.eEndstufe.mA020))
-            DataSource0.Add(New Endstufe("4..20mA", HP23.HP23Properties.eEndstufe.mA420))
+            DataSource0.Add(New Endstufe("0..1V", HP23.HP23Properties.eEndstufe.Endstufe0_1V))
+            DataSource0.Add(New Endstufe("0..5V", HP23.HP23Properties.eEndstufe.Endstufe0_5V))
+            DataSource0.Add(New Endstufe("0..10V", HP23.HP23Properties.eEndstufe.Endstufe0_10V))
+            DataSource0.Add(New Endstufe("0..20mA", HP23.HP23Properties.eEndstufe.Endstufe0_20mA))
+            DataSource0.Add(New Endstufe("4..20mA", HP23.HP23Properties.eEndstufe.Endstufe4_20mA))
             cbEndstufe.ValueMember = "Value"
             cbEndstufe.DisplayMember = "Name"
             cbEndstufe.DataSource = DataSource0
             cbEndstufe.DataBindings.Add("SelectedValue", PropertiesBinding, "Endstufe", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim DataSource6 As New List(Of OutSelect)()
-            DataSource6.Add(New OutSelect(Me.LNG("$100Disabled"), HP23.OutSettings.eDataSelect.Disabled))
-            DataSource6.Add(New OutSelect(Me.LNG("$101Feuchte/Analog") & " 1", HP23.OutSettings.eDataSelect.Probe1))
+            DataSource6.Add(New OutSelect(Me.LNG("$100Disabled"), HP23.OutSettings.eDataSelect.Unused))
+            DataSource6.Add(New OutSelect(Me.LNG("$101Feuchte/Analog") & " 1", HP23.OutSettings.eDataSelect.Humi1))
             DataSource6.Add(New OutSelect(Me.LNG("$102Temperatur") & " 1", HP23.OutSettings.eDataSelect.Temp1))
             DataSource6.Add(New OutSelect(Me.LNG("$103Berechnung") & " 1", HP23.OutSettings.eDataSelect.Calc1))
-            DataSource6.Add(New OutSelect(Me.LNG("$101Feuchte/Analog") & " 2", HP23.OutSettings.eDataSelect.Probe2))
+            DataSource6.Add(New OutSelect(Me.LNG("$101Feuchte/Analog") & " 2", HP23.OutSettings.eDataSelect.Humi2))
             DataSource6.Add(New OutSelect(Me.LNG("$102Temperatur") & " 2", HP23.OutSettings.eDataSelect.Temp2))
             DataSource6.Add(New OutSelect(Me.LNG("$103Berechnung") & " 2", HP23.OutSettings.eDataSelect.Calc2))
             cbOut1.ValueMember = "Value"
@@ -104,9 +104,9 @@ Partial Public Class frmHP23
             Call InitCalcSelect(False)
 
             Dim DataSource10 As New List(Of BackLightMode)()
-            DataSource10.Add(New BackLightMode(Me.LNG("$121Immer aus"), HP23.HP23Properties.eBacklightMode.Disabled))
-            DataSource10.Add(New BackLightMode(Me.LNG("$122Immer ein"), HP23.HP23Properties.eBacklightMode.Enabled))
-            DataSource10.Add(New BackLightMode(Me.LNG("$123bei Tastendruck"), HP23.HP23Properties.eBacklightMode.OnKeydown))
+            DataSource10.Add(New BackLightMode(Me.LNG("$121Immer aus"), HP23.HP23Properties.eBacklightMode.AllwaysOff))
+            DataSource10.Add(New BackLightMode(Me.LNG("$122Immer ein"), HP23.HP23Properties.eBacklightMode.AllwaysOn))
+            DataSource10.Add(New BackLightMode(Me.LNG("$123bei Tastendruck"), HP23.HP23Properties.eBacklightMode.AtKeyPress))
             cbBacklight.ValueMember = "Value"
             cbBacklight.DisplayMember = "Name"
             cbBacklight.DataSource = DataSource10
@@ -114,20 +114,20 @@ Partial Public Class frmHP23
 
             Dim DataSource1l As New List(Of BeeperClass)()
             DataSource1l.Add(New BeeperClass(Me.LNG("$273Disabled"), HP23.HP23Properties.eBeepMode.Disabled))
-            DataSource1l.Add(New BeeperClass(Me.LNG("$274Immer ein"), HP23.HP23Properties.eBeepMode.Enabled))
-            DataSource1l.Add(New BeeperClass(Me.LNG("$27510s"), HP23.HP23Properties.eBeepMode.mod10s))
-            DataSource1l.Add(New BeeperClass(Me.LNG("$2761min"), HP23.HP23Properties.eBeepMode.modmin1))
-            DataSource1l.Add(New BeeperClass(Me.LNG("$27710min"), HP23.HP23Properties.eBeepMode.modmin10))
+            DataSource1l.Add(New BeeperClass(Me.LNG("$274Immer ein"), HP23.HP23Properties.eBeepMode.NoTimeout))
+            DataSource1l.Add(New BeeperClass(Me.LNG("$27510s"), HP23.HP23Properties.eBeepMode.Timeout10s))
+            DataSource1l.Add(New BeeperClass(Me.LNG("$2761min"), HP23.HP23Properties.eBeepMode.Timeout1min))
+            DataSource1l.Add(New BeeperClass(Me.LNG("$27710min"), HP23.HP23Properties.eBeepMode.Timeout10min))
             cbBeeper.ValueMember = "Value"
             cbBeeper.DisplayMember = "Name"
             cbBeeper.DataSource = DataSource1l
             cbBeeper.DataBindings.Add("SelectedValue", PropertiesBinding, "BeepMode", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim DataSource11 As New List(Of IntervallClass)()
-            DataSource11.Add(New IntervallClass(Me.LNG("$126_1s"), HP23.HP23Properties.eIntervall.sec1))
-            DataSource11.Add(New IntervallClass(Me.LNG("$127_10s"), HP23.HP23Properties.eIntervall.sec10))
-            DataSource11.Add(New IntervallClass(Me.LNG("$128_1min"), HP23.HP23Properties.eIntervall.min1))
-            DataSource11.Add(New IntervallClass(Me.LNG("$129_10min"), HP23.HP23Properties.eIntervall.min10))
+            DataSource11.Add(New IntervallClass(Me.LNG("$126_1s"), HP23.HP23Properties.eIntervall.Interval_1s))
+            DataSource11.Add(New IntervallClass(Me.LNG("$127_10s"), HP23.HP23Properties.eIntervall.Interval_10s))
+            DataSource11.Add(New IntervallClass(Me.LNG("$128_1min"), HP23.HP23Properties.eIntervall.Interval_1min))
+            DataSource11.Add(New IntervallClass(Me.LNG("$129_10min"), HP23.HP23Properties.eIntervall.Interval_10min))
             cbInterval.ValueMember = "Value"
             cbInterval.DisplayMember = "Name"
             cbInterval.DataSource = DataSource11
@@ -135,8 +135,8 @@ Partial Public Class frmHP23
 
 
             Dim DataSource12 As New List(Of BattTyp)()
-            DataSource12.Add(New BattTyp(Me.LNG("$124Batt"), HP23.HP23Properties.eBattType.Batt))
-            DataSource12.Add(New BattTyp(Me.LNG("$125Akku"), HP23.HP23Properties.eBattType.Akku))
+            DataSource12.Add(New BattTyp(Me.LNG("$124Batt"), HP23.HP23Properties.eBattType.Battery))
+            DataSource12.Add(New BattTyp(Me.LNG("$125Akku"), HP23.HP23Properties.eBattType.Accu))
             cbBattery.ValueMember = "Value"
             cbBattery.DisplayMember = "Name"
             cbBattery.DataSource = DataSource12
@@ -153,8 +153,8 @@ Partial Public Class frmHP23
             cbDate.DataBindings.Add("SelectedValue", PropertiesBinding, "DateFormat", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim DataSource14 As New List(Of TimeFormat)()
-            DataSource14.Add(New TimeFormat(Me.LNG("$206_24h"), HP23.HP23Properties.eTimeFormat.tf24h))
-            DataSource14.Add(New TimeFormat(Me.LNG("$207_12h"), HP23.HP23Properties.eTimeFormat.tf12h))
+            DataSource14.Add(New TimeFormat(Me.LNG("$206_24h"), HP23.HP23Properties.eTimeFormat.H24))
+            DataSource14.Add(New TimeFormat(Me.LNG("$207_12h"), HP23.HP23Properties.eTimeFormat.H12))
             cbTime.ValueMember = "Value"
             cbTime.DisplayMember = "Name"
             cbTime.DataSource = DataSource14
@@ -162,9 +162,9 @@ Partial Public Class frmHP23
 
 
             Dim DataSource15 As New List(Of LCDFont)()
-            DataSource15.Add(New LCDFont(Me.LNG("$208Normal"), HP23.HP23Properties.eView.Normal))
-            DataSource15.Add(New LCDFont(Me.LNG("$228Berechnung"), HP23.HP23Properties.eView.Calculation))
-            DataSource15.Add(New LCDFont(Me.LNG("$209Gross"), HP23.HP23Properties.eView.Gross))
+            DataSource15.Add(New LCDFont(Me.LNG("$208Normal"), HP23.HP23Properties.eView.View_Normal))
+            DataSource15.Add(New LCDFont(Me.LNG("$228Berechnung"), HP23.HP23Properties.eView.View_Calc))
+            DataSource15.Add(New LCDFont(Me.LNG("$209Gross"), HP23.HP23Properties.eView.View_Large))
             cbFont.ValueMember = "Value"
             cbFont.DisplayMember = "Name"
             cbFont.DataSource = DataSource15
@@ -181,12 +181,12 @@ Partial Public Class frmHP23
 
             Dim DataSource17 As New List(Of AutoPowerOff)()
             DataSource17.Add(New AutoPowerOff(Me.LNG("$310_Off"), HP23.HP23Properties.ePowerOff.Off))
-            DataSource17.Add(New AutoPowerOff(Me.LNG("$311_1min"), HP23.HP23Properties.ePowerOff.mod_1min))
-            DataSource17.Add(New AutoPowerOff(Me.LNG("$312_5min"), HP23.HP23Properties.ePowerOff.mod_5min))
-            DataSource17.Add(New AutoPowerOff(Me.LNG("$313_15min"), HP23.HP23Properties.ePowerOff.mod_15min))
-            DataSource17.Add(New AutoPowerOff(Me.LNG("$314_30min"), HP23.HP23Properties.ePowerOff.mod_30min))
-            DataSource17.Add(New AutoPowerOff(Me.LNG("$315_45min"), HP23.HP23Properties.ePowerOff.mod_45min))
-            DataSource17.Add(New AutoPowerOff(Me.LNG("$316_60min"), HP23.HP23Properties.ePowerOff.mod_60min))
+            DataSource17.Add(New AutoPowerOff(Me.LNG("$311_1min"), HP23.HP23Properties.ePowerOff.Delay1min))
+            DataSource17.Add(New AutoPowerOff(Me.LNG("$312_5min"), HP23.HP23Properties.ePowerOff.Delay5min))
+            DataSource17.Add(New AutoPowerOff(Me.LNG("$313_15min"), HP23.HP23Properties.ePowerOff.Delay15min))
+            DataSource17.Add(New AutoPowerOff(Me.LNG("$314_30min"), HP23.HP23Properties.ePowerOff.Delay30min))
+            DataSource17.Add(New AutoPowerOff(Me.LNG("$315_45min"), HP23.HP23Properties.ePowerOff.Delay45min))
+            DataSource17.Add(New AutoPowerOff(Me.LNG("$316_60min"), HP23.HP23Properties.ePowerOff.Delay60min))
             cbApo.ValueMember = "Value"
             cbApo.DisplayMember = "Name"
             cbApo.DataSource = DataSource17
@@ -223,22 +223,22 @@ Partial Public Class frmHP23
         ' again to switch the formula entries on or off.
         cbCalc1.DataBindings.Clear()
         Dim DataSource22 As New List(Of Calc)()
-        DataSource22.Add(New Calc(Me.LNG("$110Keine"), HP23.ProbeSettings.eCalculation.Disabled))
-        DataSource22.Add(New Calc(Me.LNG("$111Taupunkt (Dp)"), HP23.ProbeSettings.eCalculation.Dewpoint))
-        DataSource22.Add(New Calc(Me.LNG("$112Frostpunkt (Fp)"), HP23.ProbeSettings.eCalculation.Dewpoint_ice))
-        DataSource22.Add(New Calc(Me.LNG("$113Nasstemperatur (Tw)"), HP23.ProbeSettings.eCalculation.Wet_Bulb_Temperature))
-        DataSource22.Add(New Calc(Me.LNG("$114Enthalpie (H)"), HP23.ProbeSettings.eCalculation.Enthalpy))
-        DataSource22.Add(New Calc(Me.LNG("$115Wassergehalt feucht  (Dv)"), HP23.ProbeSettings.eCalculation.Abs_Humidity))
-        DataSource22.Add(New Calc(Me.LNG("$116Wassergehalt gemischt (Q)"), HP23.ProbeSettings.eCalculation.Mix_Humidity))
-        DataSource22.Add(New Calc(Me.LNG("$117Wassergehalt trocken (R)"), HP23.ProbeSettings.eCalculation.Dry_Humidity))
-        DataSource22.Add(New Calc(Me.LNG("$118Sättigungs-Dampfdichte (Dvs)"), HP23.ProbeSettings.eCalculation.Sat_Vapour_Pressure_water))
-        DataSource22.Add(New Calc(Me.LNG("$119Sättigungs-Dampfdichte (Dvs)"), HP23.ProbeSettings.eCalculation.Sat_Vapour_Pressure_ice))
-        DataSource22.Add(New Calc(Me.LNG("$120Wasserdampf Sättigungsdruck (Ew)"), HP23.ProbeSettings.eCalculation.Vapour_Pressure))
+        DataSource22.Add(New Calc(Me.LNG("$110Keine"), HP23.ProbeSettings.eCalculation.CALC_NONE))
+        DataSource22.Add(New Calc(Me.LNG("$111Taupunkt (Dp)"), HP23.ProbeSettings.eCalculation.CALC_DEWPOINT_DP))
+        DataSource22.Add(New Calc(Me.LNG("$112Frostpunkt (Fp)"), HP23.ProbeSettings.eCalculation.CALC_FROSTPOINT_FP))
+        DataSource22.Add(New Calc(Me.LNG("$113Nasstemperatur (Tw)"), HP23.ProbeSettings.eCalculation.CALC_WETBULB_Tw))
+        DataSource22.Add(New Calc(Me.LNG("$114Enthalpie (H)"), HP23.ProbeSettings.eCalculation.CALC_ENTHALPY_H))
+        DataSource22.Add(New Calc(Me.LNG("$115Wassergehalt feucht  (Dv)"), HP23.ProbeSettings.eCalculation.CALC_VAPOR_CONC_Dv))
+        DataSource22.Add(New Calc(Me.LNG("$116Wassergehalt gemischt (Q)"), HP23.ProbeSettings.eCalculation.CALC_SPEC_HUMI_Q))
+        DataSource22.Add(New Calc(Me.LNG("$117Wassergehalt trocken (R)"), HP23.ProbeSettings.eCalculation.CALC_MIXING_RATIO_R))
+        DataSource22.Add(New Calc(Me.LNG("$118Sättigungs-Dampfdichte (Dvs)"), HP23.ProbeSettings.eCalculation.CALC_CONC_AT_SAT_Dvs))
+        DataSource22.Add(New Calc(Me.LNG("$119Sättigungs-Dampfdichte (Dvs)"), HP23.ProbeSettings.eCalculation.CALC_PARTIAL_PR_E))
+        DataSource22.Add(New Calc(Me.LNG("$120Wasserdampf Sättigungsdruck (Ew)"), HP23.ProbeSettings.eCalculation.CALC_SATURATION_PR_Ew))
         ' Formula1 and Formula2 appear only when requested. InitForm passes False, so they are
         ' hidden at start.
         If incluceFormula Then
-            DataSource22.Add(New Calc(Me.LNG("$350Formel1"), HP23.ProbeSettings.eCalculation.Formula1))
-            DataSource22.Add(New Calc(Me.LNG("$351Formel2"), HP23.ProbeSettings.eCalculation.Formula2))
+            DataSource22.Add(New Calc(Me.LNG("$350Formel1"), HP23.ProbeSettings.eCalculation.CALC_FORMULA_1))
+            DataSource22.Add(New Calc(Me.LNG("$351Formel2"), HP23.ProbeSettings.eCalculation.CALC_FORMULA_2))
         End If
         cbCalc1.ValueMember = "Value"
         cbCalc1.DisplayMember = "Name"
@@ -290,7 +290,7 @@ Partial Public Class frmHP23
 
                 ' The analog panel is hidden for a probe of type None, whatever the measurement
                 ' data says.
-                If Me.Device.Properties.Probes(0).Type = HP23.ProbeSettings.eProbeType.None Then
+                If Me.Device.Properties.Probes(0).Type = HP23.ProbeSettings.eProbeType.PROBE_DIGITAL Then
                     pnlProbe1Analog.Visible = False
                 Else
                     pnlProbe1Analog.Visible = True
@@ -318,7 +318,7 @@ Partial Public Class frmHP23
                     Me.lblProbeVersionData.Visible = True
                 End If
 
-                If Me.Device.Properties.Probes(1).Type = HP23.ProbeSettings.eProbeType.None Then
+                If Me.Device.Properties.Probes(1).Type = HP23.ProbeSettings.eProbeType.PROBE_DIGITAL Then
                     pnlProbe1Analog.Visible = False
                 Else
                     pnlProbe1Analog.Visible = True
@@ -365,7 +365,7 @@ Partial Public Class frmHP23
             ' write runs whatever the address result was.
             If Me.NewAddress >= 0 Then
                 lCode = Me.Device.WriteAddress(Me.Device.Measure.Serialnumber, Me.NewAddress)
-                If lCode = AsciiProtocol.eCODE.OK Then
+                If lCode = AsciiProtocol.eCODE.SUCCESS Then
                     ' The address change is logged only after the device has confirmed it.
                     Var.INI.WriteUserEvt(Now, Var.eUserEventType.strTyp_PropertiesChanged, "[" & Me.LNG("$044Adresse") & "->" & Format(Me.NewAddress, "") & "] " & Me.Device.Measure.Description & " " & Me.Device.Measure.Serialnumber)
                     ' CByte needs NewAddress in 0..255. A larger value throws and ends up in the
@@ -379,25 +379,25 @@ Partial Public Class frmHP23
             lCode = Me.Device.Write(Device.Properties, -1)
             ' The formula interpreter is written only after the properties were written
             ' successfully, and only when the device has one.
-            If lCode = AsciiProtocol.eCODE.OK And Me.HasFormulaInterpreter Then
+            If lCode = AsciiProtocol.eCODE.SUCCESS And Me.HasFormulaInterpreter Then
                 lCode = Me.Device.Write(Device.FormulaInterpreter, -1)
                 ' Firmware without formula support answers FunctionNotAvailable. This is an error
                 ' only if the formula is enabled; otherwise it is treated as OK so the remaining
                 ' steps still run. On the error path the properties written above stay on the
                 ' device and DataIsChanged stays True.
-                If lCode = AsciiProtocol.eCODE.FunctionNotAvailable Then 'Firmware kann keine Formel
+                If lCode = AsciiProtocol.eCODE.COMMAND_ERROR Then 'Firmware kann keine Formel
                     If Me.Device.FormulaInterpreter.Enable Then
                         'alle schreibvorgänge aufgehoben!
                         pbProgress.Visible = False
                         Me.lblStatus.Text = Me.LNG("$305Fehler") 'install firmware!
                         Exit Sub
                     Else
-                        lCode = AsciiProtocol.eCODE.OK
+                        lCode = AsciiProtocol.eCODE.SUCCESS
                     End If
                 End If
             End If
 
-            If lCode = AsciiProtocol.eCODE.OK Then
+            If lCode = AsciiProtocol.eCODE.SUCCESS Then
                 ' CInt throws if the license serial is outside the Int32 range. The Catch then
                 ' skips the database update and the status text.
                 Me.Device.FDA.PropertyID = CInt(IniFile.StrLiscense.lLiscenseSNR)
@@ -412,7 +412,7 @@ Partial Public Class frmHP23
                 '##################UPDATE DATABASE #################
                 If Var.StrMyUnitDB(Me.INI_Index).AlarmSettings Is Nothing Then ReDim Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(1)
                 'PROBE1 
-                Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(0).IsAnalogProbe = Me.Device.Properties.Probes(0).Type = HP23.ProbeSettings.eProbeType.Analog
+                Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(0).IsAnalogProbe = Me.Device.Properties.Probes(0).Type = HP23.ProbeSettings.eProbeType.PROBE_ANALOG
                 ' AlarmSettings holds exactly two entries, index 0 for probe 1 and index 1 for
                 ' probe 2. The ReDim above creates them when the array is Nothing. The limits are
                 ' copied from the properties just written to the device.
@@ -426,7 +426,7 @@ Partial Public Class frmHP23
                 Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(0).High3 = Me.Device.Properties.Probes(0).Alarm3Hi
                 Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(0).Enable3 = Me.Device.Properties.Probes(0).Alarm3Enable
                 'PROBE2
-                Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(1).IsAnalogProbe = Me.Device.Properties.Probes(1).Type = HP23.ProbeSettings.eProbeType.Analog
+                Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(1).IsAnalogProbe = Me.Device.Properties.Probes(1).Type = HP23.ProbeSettings.eProbeType.PROBE_ANALOG
                 Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(1).Low1 = Me.Device.Properties.Probes(1).Alarm1Low
                 Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(1).High1 = Me.Device.Properties.Probes(1).Alarm1Hi
                 Var.StrMyUnitDB(Me.INI_Index).AlarmSettings(1).Enable1 = Me.Device.Properties.Probes(1).Alarm1Enable

@@ -50,7 +50,7 @@ Partial Public Class frmHP23
                 resultCode = Device.TestCommand(Device.TestData, 0)
                 ' Only ADDRESS_NOT_ACTIV is retried, up to five more times with 10 ms between
                 ' them, which is six calls at most. Any other result ends the loop at once.
-                If Not (resultCode = eCODE.ADDRESS_NOT_ACTIV And ctr < 5) Then Exit Do
+                If Not (resultCode = eCODE.TIMEOUT_ERROR And ctr < 5) Then Exit Do
                 ctr += 1
                 Thread.Sleep(10)
             Loop
@@ -176,7 +176,7 @@ Partial Public Class frmHP23
                     ' The bar is hidden here whether or not a final progress event above MaxIndex
                     ' arrived.
                     pbProgress.Visible = False
-                    If resultCode = eCODE.NO_ERROR Then
+                    If resultCode = eCODE.SUCCESS Then
                         lblStatus.Text = LNG("$002OK")
                         INI.WriteUserEvt(Now, 277, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & [OF].FileName)
                     Else
@@ -213,11 +213,11 @@ Partial Public Class frmHP23
     Private Sub llUnitEnglish_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitEnglish.LinkClicked
         Try
             ShowUnitChangeWarning()
-            Device.Properties.UnitTemp = HP23.HP23Properties.eUnit.Fahrenheit
-            Device.Properties.UnitEnthalpie = HP23.HP23Properties.eUnit.BTU_lb
-            Device.Properties.UnitPressure = HP23.HP23Properties.eUnit.PSI
-            Device.Properties.UnitConcVolume = HP23.HP23Properties.eUnit.gr_cft
-            Device.Properties.UnitConcWeigth = HP23.HP23Properties.eUnit.gr_lbm
+            Device.Properties.UnitTemp = HP23.HP23Properties.eUnit.UNIT_F
+            Device.Properties.UnitEnthalpie = HP23.HP23Properties.eUnit.UNIT_BTUlb
+            Device.Properties.UnitPressure = HP23.HP23Properties.eUnit.UNIT_PSI
+            Device.Properties.UnitConcVolume = HP23.HP23Properties.eUnit.UNIT_grft3
+            Device.Properties.UnitConcWeigth = HP23.HP23Properties.eUnit.UNIT_grlb
 
             ' The properties were set directly, so the binding is reset to make the bound controls
             ' read the new units. False keeps the schema.
@@ -230,12 +230,12 @@ Partial Public Class frmHP23
     Private Sub llUnitMetric_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitMetric.LinkClicked
         Try
             ShowUnitChangeWarning()
-            Device.Properties.UnitTemp = HP23.HP23Properties.eUnit.Celsius
-            Device.Properties.UnitEnthalpie = HP23.HP23Properties.eUnit.kJ_kg
-            Device.Properties.UnitPressure = HP23.HP23Properties.eUnit.mbar
-            Device.Properties.UnitConcVolume = HP23.HP23Properties.eUnit.gr_m3
+            Device.Properties.UnitTemp = HP23.HP23Properties.eUnit.UNIT_C
+            Device.Properties.UnitEnthalpie = HP23.HP23Properties.eUnit.UNIT_kJkg
+            Device.Properties.UnitPressure = HP23.HP23Properties.eUnit.UNIT_hPa
+            Device.Properties.UnitConcVolume = HP23.HP23Properties.eUnit.UNIT_gm3
 
-            Device.Properties.UnitConcWeigth = HP23.HP23Properties.eUnit.gr_kg
+            Device.Properties.UnitConcWeigth = HP23.HP23Properties.eUnit.UNIT_gkg
             PropertiesBinding.ResetBindings(False)
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)

@@ -228,15 +228,15 @@ Partial Public Class frmHP23
                 ' WriteBool writes the same "label : on/off" form as the paired If lines above.
                 WriteBool(FileWriter, LNG("$280Beeper"), Device.Properties.AwBeepEnable)
                 WriteBool(FileWriter, LNG("$281SaveResult"), Device.Properties.AwSaveResult)
-                If Device.Properties.AWMode = HP23Properties.eAWMode.off Then FileWriter.WriteLine(LNG("$221AWQ") & " : " & LNG("$004Aus"))
-                If Device.Properties.AWMode = HP23Properties.eAWMode.mAWQ Then FileWriter.WriteLine(LNG("$221AWQ") & " : " & LNG("$005Ein"))
+                If Device.Properties.AWMode = HP23Properties.eAWMode.AWE Then FileWriter.WriteLine(LNG("$221AWQ") & " : " & LNG("$004Aus"))
+                If Device.Properties.AWMode = HP23Properties.eAWMode.AWQ Then FileWriter.WriteLine(LNG("$221AWQ") & " : " & LNG("$005Ein"))
                 FileWriter.WriteLine(LNG("$222Dwell") & " : " & Device.Properties.DwellTime)
                 FileWriter.WriteLine(LNG("$223") & " : " & Device.Properties.DeltaTQuick)
                 ' The AWE line is written as on when AWMode is off and as off when it is mAWQ.
                 ' This is the reverse of the AWQ line above. Any other AWMode value writes neither
                 ' line here nor above.
-                If Device.Properties.AWMode = HP23Properties.eAWMode.mAWQ Then FileWriter.WriteLine(LNG("$224AWE") & " : " & LNG("$004Aus"))
-                If Device.Properties.AWMode = HP23Properties.eAWMode.off Then FileWriter.WriteLine(LNG("$224AWE") & " : " & LNG("$005Ein"))
+                If Device.Properties.AWMode = HP23Properties.eAWMode.AWQ Then FileWriter.WriteLine(LNG("$224AWE") & " : " & LNG("$004Aus"))
+                If Device.Properties.AWMode = HP23Properties.eAWMode.AWE Then FileWriter.WriteLine(LNG("$224AWE") & " : " & LNG("$005Ein"))
                 FileWriter.WriteLine(LNG("$225") & " : " & Device.Properties.DeltaHAWE)
                 FileWriter.WriteLine(LNG("$223") & " : " & Device.Properties.DeltaTAWE)
                 FileWriter.WriteLine(LNG("$226") & " : " & Device.Properties.DeltaTTrend)

@@ -128,14 +128,14 @@ Partial Public Class frmHP23
                     'save the date at the update
                     Device.FDA.UpdateDate = Now
                     Device.FDA.UpdateID = CInt(IniFile.StrLiscense.lLiscenseSNR)
-                    If Device.Write(Device.FDA, -1) <> eCODE.NO_ERROR Then
+                    If Device.Write(Device.FDA, -1) <> eCODE.SUCCESS Then
                         Device.Write(Device.FDA, -1)
                         lblFWUpdDate.Text = Device.FDA.UpdateDate.ToShortDateString() & " " & Device.FDA.UpdateDate.ToShortTimeString
                         lblFWUpdID.Text = Format$(Device.FDA.UpdateID, "00000000")
                     End If
 
                     'update measure
-                    If Device.Read(Device.Measure) = eCODE.NO_ERROR Then lblDeviceVersionData.Text = Device.Measure.Version
+                    If Device.Read(Device.Measure) = eCODE.SUCCESS Then lblDeviceVersionData.Text = Device.Measure.Version
 
                     lblStatus.Text = LNG("$060Update beendet")
 
@@ -234,7 +234,7 @@ Partial Public Class frmHP23
         Dim PatternCheck As Regex = New Regex("^[0-9]{1,8}$")
 
         Try
-            SerienummerNeu = InputBox(LNG("$230Serienummer eingeben") & vbCrLf & LNG("$231Vorsicht, Garantieverlust"), Default:="")
+            SerienummerNeu = InputBox(LNG("$230Serienummer eingeben") & vbCrLf & LNG("$231Vorsicht, Garantieverlust"), DefaultResponse:="")
             ' InputBox also returns an empty string on Cancel, so cancelling ends here silently.
             If SerienummerNeu = "" Then
                 Exit Sub
@@ -248,9 +248,9 @@ Partial Public Class frmHP23
             ' example, "1234" becomes "0000001234".
             SerienummerNeu = "00" & SerienummerNeu.PadLeft(8, "0"c).Substring(0, 8)
             Device.MFG.SerialNumber = SerienummerNeu
-            Device.MFG.WriteMode = IxlaVia.HP23.DeviceMFG.eWriteMode.eFactory
+            Device.MFG.WriteMode = IxlaVia.HP23.DeviceMFG.eWriteMode.WRITE_ALL
             Dim TRR As eCODE = Device.Write(Device.MFG, -1)
-            If TRR = eCODE.NO_ERROR Then
+            If TRR = eCODE.SUCCESS Then
                 MsgBox(LNG("$233Neue Serienummer geschrieben") & " (" & SerienummerNeu & ")")
                 'update Ini
                 IniFile.StrUnit(INI_Index).sUnitSerialNumber = SerienummerNeu
@@ -283,9 +283,9 @@ Partial Public Class frmHP23
         ' The selected tree node chooses the probe. Any node other than "pnlProbe1" sets the
         ' second probe, and the same pnlProbe1Analog panel serves both.
         If TreeView1.SelectedNode.Name = "pnlProbe1" Then
-            Device.Properties.Probes(0).Type = IxlaVia.HP23.ProbeSettings.eProbeType.DigitalOutput
+            Device.Properties.Probes(0).Type = IxlaVia.HP23.ProbeSettings.eProbeType.PROBE_DIGITAL
         Else
-            Device.Properties.Probes(1).Type = IxlaVia.HP23.ProbeSettings.eProbeType.DigitalOutput
+            Device.Properties.Probes(1).Type = IxlaVia.HP23.ProbeSettings.eProbeType.PROBE_DIGITAL
         End If
         pnlProbe1Analog.Visible = False
         DataIsChanged = True
@@ -294,9 +294,9 @@ Partial Public Class frmHP23
 
     Private Sub llProbe1Analog_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llProbe1Analog.LinkClicked
         If TreeView1.SelectedNode.Name = "pnlProbe1" Then
-            Device.Properties.Probes(0).Type = IxlaVia.HP23.ProbeSettings.eProbeType.AnalogInput
+            Device.Properties.Probes(0).Type = IxlaVia.HP23.ProbeSettings.eProbeType.PROBE_ANALOG
         Else
-            Device.Properties.Probes(1).Type = IxlaVia.HP23.ProbeSettings.eProbeType.AnalogInput
+            Device.Properties.Probes(1).Type = IxlaVia.HP23.ProbeSettings.eProbeType.PROBE_ANALOG
         End If
         pnlProbe1Analog.Visible = True
         DataIsChanged = True
@@ -312,7 +312,7 @@ Partial Public Class frmHP23
 
         Try
             If CheckWriteProtection() = False Then Exit Sub
-            If Device.Read(Device.StatusInfo) = eCODE.NO_ERROR Then
+            If Device.Read(Device.StatusInfo) = eCODE.SUCCESS Then
 
                 ' Time1 records the device clock before setting it and Time2 records the PC time,
                 ' both tagged with the licence number. FDA is written only if setting the clock
@@ -322,7 +322,7 @@ Partial Public Class frmHP23
                 Device.FDA.Time2Date = Now
                 Device.FDA.Time2ID = CInt(IniFile.StrLiscense.lLiscenseSNR)
 
-                If Device.Write(Time, -1) = eCODE.NO_ERROR Then
+                If Device.Write(Time, -1) = eCODE.SUCCESS Then
 
                     Device.Write(Device.FDA, -1)
 
@@ -477,22 +477,22 @@ Partial Public Class frmHP23
             ' The test is chosen by comparing the bound object with each relay, so a relay label
             ' must have been clicked beforehand.
             If RelaisBinding.DataSource Is Device.Properties.Relais(0) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_1
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais1
             End If
             If RelaisBinding.DataSource Is Device.Properties.Relais(1) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_2
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais2
             End If
             If RelaisBinding.DataSource Is Device.Properties.Relais(2) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_3
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais3
             End If
             If RelaisBinding.DataSource Is Device.Properties.Relais(3) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_4
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais4
             End If
             ' "1;" switches the relay on and "0;" switches it off, and the trailing semicolon is
             ' part of the parameter.
             Device.TestData.Parameter = "1;"
 
-            If Device.TestCommand(Device.TestData, 0) = eCODE.NO_ERROR Then
+            If Device.TestCommand(Device.TestData, 0) = eCODE.SUCCESS Then
                 ' This logs user event 339 (340 for off) in the form "[2] Description
                 ' Serialnumber".
                 INI.WriteUserEvt(Now, 339, "[" & GetSelectedRelais() & "] " & Device.Measure.Description.Trim & " " & Device.Measure.Serialnumber)
@@ -507,20 +507,20 @@ Partial Public Class frmHP23
         Try
             If CheckWriteProtection() = False Then Exit Sub
             If RelaisBinding.DataSource Is Device.Properties.Relais(0) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_1
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais1
             End If
             If RelaisBinding.DataSource Is Device.Properties.Relais(1) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_2
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais2
             End If
             If RelaisBinding.DataSource Is Device.Properties.Relais(2) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_3
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais3
             End If
             If RelaisBinding.DataSource Is Device.Properties.Relais(3) Then
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.Relais_4
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SetRelais4
             End If
             Device.TestData.Parameter = "0;"
 
-            If Device.TestCommand(Device.TestData, 0) = eCODE.NO_ERROR Then
+            If Device.TestCommand(Device.TestData, 0) = eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, 340, "[" & GetSelectedRelais() & "] " & Device.Measure.Description.Trim & " " & Device.Measure.Serialnumber)
             End If
             pbProgress.Visible = False

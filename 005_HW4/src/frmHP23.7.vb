@@ -382,7 +382,7 @@ Partial Public Class frmHP23
     Private Sub llBeepOff_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llBeepOff.LinkClicked
         ' Parameter "0;" switches the beeper off, and "1;" in llBeepOn switches it on. The
         ' returned status is not used.
-        Device.TestData.Test = HP23.DeviceTest.eTest.sAWQ_Beeper_OnOff
+        Device.TestData.Test = HP23.DeviceTest.eTest.Beep
         Device.TestData.Parameter = "0;"
 
         Dim cmdStatus = Device.TestCommand(Device.TestData, 0)
@@ -419,7 +419,7 @@ Partial Public Class frmHP23
     End Sub
 
     Private Sub llBeepOn_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llBeepOn.LinkClicked
-        Device.TestData.Test = HP23.DeviceTest.eTest.sAWQ_Beeper_OnOff
+        Device.TestData.Test = HP23.DeviceTest.eTest.Beep
         Device.TestData.Parameter = "1;"
 
         Dim cmdStatus = Device.TestCommand(Device.TestData, 0)
@@ -432,7 +432,7 @@ Partial Public Class frmHP23
         If rbAWQ.Checked Then
             Device.Properties.AWMode = HP23.HP23Properties.eAWMode.AWQ
         Else
-            Device.Properties.AWMode = HP23.HP23Properties.eAWMode.DFT
+            Device.Properties.AWMode = HP23.HP23Properties.eAWMode.AWE
         End If
     End Sub
 
@@ -507,7 +507,7 @@ Partial Public Class frmHP23
             Dim cmdStatus = Device.TestCommand(Device.TestData, 0)
             ' Off is sent only if the on command was acknowledged. Otherwise nothing more goes to
             ' the device.
-            If cmdStatus = eCODE.eACK Then
+            If cmdStatus = eCODE.SUCCESS Then
                 Device.TestData.Parameter = "0;"
                 Thread.Sleep(1000)
                 ' Off is sent twice, 50 ms apart. The result of neither call is checked.

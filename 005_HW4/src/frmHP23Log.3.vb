@@ -34,7 +34,7 @@ Partial Public Class frmHP23Log
                     Case 4
                         Counter = Device.Read(Device.MFG)
                 End Select
-                If (Counter = IxlaVia.AsciiProtocol.eCODE.ECODE_NONE) Then
+                If (Counter = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
                     System.Threading.Thread.Sleep(20)
                     Faults = 0
                 Else
@@ -57,7 +57,7 @@ Partial Public Class frmHP23Log
 
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         Try
-            If (e.Result = IxlaVia.AsciiProtocol.eCODE.ECODE_NONE) Then
+            If (e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
                 CommunicationStatus = MyBaseForm.eStatus.Success
 
                 If (Not Device.MFG.BatchLogging) Then
@@ -79,7 +79,7 @@ Partial Public Class frmHP23Log
                     DateiToolStripMenuItem.Enabled = False
                     tsmExtras.Enabled = False
                 Else
-                    UpdateStatusText(Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.BUSY, LNG("$006OK"))
+                    UpdateStatusText(Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                     ShowData()
                     TreeView1.ExpandAll()
                     ' The first child of the first remaining group is selected. That raises
@@ -100,7 +100,7 @@ Partial Public Class frmHP23Log
             DeviceLogSettingsBindingSource.DataSource = Device.LoggSettings
             DeviceStatusInfoBindingSource.DataSource = Device.StatusInfo
 
-            If (Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.BUSY) Then
+            If (Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING) Then
                 lblStatusData.Text = LNG("$102Aktiv")
                 lblStatus2.Text = LNG("$102Aktiv")
                 btStartLog.Enabled = False
@@ -270,15 +270,15 @@ Partial Public Class frmHP23Log
             If (IniFile.StrUnit(IniIndex).sUnitInterfaceAdr = "") Then
                 HP23Ref.Slave = True
                 ' Only codes 0, 1 and 2 are mapped. Any other code leaves PortType unchanged.
-                If (IniFile.StrUnit(IniIndex).iMasterInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.SIC
-                If (IniFile.StrUnit(IniIndex).iMasterInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.RS232
-                If (IniFile.StrUnit(IniIndex).iMasterInterface = 2) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.ETHERNET
+                If (IniFile.StrUnit(IniIndex).iMasterInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
+                If (IniFile.StrUnit(IniIndex).iMasterInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If (IniFile.StrUnit(IniIndex).iMasterInterface = 2) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 HP23Ref.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 HP23Ref.Slave = False
-                If (IniFile.StrUnit(IniIndex).iUnitInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.SIC
-                If (IniFile.StrUnit(IniIndex).iUnitInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.RS232
-                If (IniFile.StrUnit(IniIndex).iUnitInterface = 2) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.ETHERNET
+                If (IniFile.StrUnit(IniIndex).iUnitInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
+                If (IniFile.StrUnit(IniIndex).iUnitInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If (IniFile.StrUnit(IniIndex).iUnitInterface = 2) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 HP23Ref.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If
         Catch ex As Exception
@@ -402,7 +402,7 @@ Partial Public Class frmHP23Log
 
             Dim ComboList As New List(Of LoggMode)
             ComboList.Add(New LoggMode(LNG("$103StartStop"), IxlaVia.HP23.DeviceLogSettings.eLogMode.StartStop))
-            ComboList.Add(New LoggMode(LNG("$104Endlos"), IxlaVia.HP23.DeviceLogSettings.eLogMode.Circular))
+            ComboList.Add(New LoggMode(LNG("$104Endlos"), IxlaVia.HP23.DeviceLogSettings.eLogMode.RingBuffer))
 
             cbMode.ValueMember = "Value"
             cbMode.DisplayMember = "Name"
@@ -464,9 +464,9 @@ Partial Public Class frmHP23Log
                     If Passwort = Device.StatusInfo.Password Then
                         PasswordEntered = True
                         CheckWriteProtection = True
-                        UpdateStatusText(Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.BUSY, "")
+                        UpdateStatusText(Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, "")
                     Else
-                        UpdateStatusText(Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.BUSY, LNG("$108Passwort falsch"))
+                        UpdateStatusText(Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$108Passwort falsch"))
                     End If
                 End If
             Else

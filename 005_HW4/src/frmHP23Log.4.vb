@@ -29,8 +29,8 @@ Partial Public Class frmHP23Log
             ProgressWorker.WorkerReportsProgress = True
             ProgressWorker.RunWorkerAsync(5)
 
-            Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Start
-            Device.LoggSettings.WriteMode = HP23.DeviceLogSettings.eWriteMode.AllwaysOverwriting
+            Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING
+            Device.LoggSettings.WriteMode = HP23.DeviceLogSettings.eWriteMode.WRITE_ALL
 
             ' At least one probe is always logged. Temperature is logged exactly for the probes
             ' whose humidity is logged, and calculated values are never logged.
@@ -53,7 +53,7 @@ Partial Public Class frmHP23Log
             End While
             pbProgress.Visible = False
 
-            If Cmdret = eCODE.DONE Then
+            If Cmdret = eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, 337, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
                 WriteFDAInfo()
                 ' The settings are read back so the display and the status text show what the
@@ -61,9 +61,9 @@ Partial Public Class frmHP23Log
                 Cmdret = Device.Read(Device.LoggSettings)
                 ShowData()
                 CheckMakeProtokoll()
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Start), LNG("$006OK"))
+                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$006OK"))
             Else
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Start), LNG("$010Error"))
+                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$010Error"))
             End If
 
         Catch ex As Exception
@@ -80,8 +80,8 @@ Partial Public Class frmHP23Log
             ProgressWorker.WorkerReportsProgress = True
             ProgressWorker.RunWorkerAsync(5)
 
-            Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Stop
-            Device.LoggSettings.WriteMode = HP23.DeviceLogSettings.eWriteMode.AllwaysOverwriting
+            Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_STOPPED
+            Device.LoggSettings.WriteMode = HP23.DeviceLogSettings.eWriteMode.WRITE_ALL
 
             Dim Cmdret As eCODE = Device.Write(Device.LoggSettings, -1)
             While ProgressWorker.IsBusy
@@ -89,15 +89,15 @@ Partial Public Class frmHP23Log
             End While
             pbProgress.Visible = False
 
-            If Cmdret = eCODE.DONE Then
+            If Cmdret = eCODE.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, 338, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
                 WriteFDAInfo()
                 Cmdret = Device.Read(Device.LoggSettings)
                 ShowData()
                 CheckMakeProtokoll()
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Start), LNG("$006OK"))
+                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$006OK"))
             Else
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Start), LNG("$010Error"))
+                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$010Error"))
             End If
 
         Catch ex As Exception
@@ -171,7 +171,7 @@ Partial Public Class frmHP23Log
 
             ' The first report shows the bar and resets it.
             If e.ProgressPercentage = 0 Then
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Start), LNG("$009Daten senden"))
+                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$009Daten senden"))
                 pbProgress.Visible = True
                 pbProgress.Value = 0
             End If
@@ -216,7 +216,7 @@ Partial Public Class frmHP23Log
             ' full bar.
             DownloadTimer.Stop()
 
-            If e.Result = eCODE.DONE Then
+            If e.Result = eCODE.SUCCESS Then
                 lblDownloadTime.Text = "0s"
                 ProgressBar1.Value = ProgressBar1.Maximum
 
@@ -279,7 +279,7 @@ Partial Public Class frmHP23Log
             Calculation = HP23.ProbeSettings.eCalculation.Tdew_1Hz Or _
             Calculation = HP23.ProbeSettings.eCalculation.Tdew_Tf Then
             Return device.Properties.UnitTemp
-        ElseIf Calculation = HP23.ProbeSettings.eCalculation.Enthaply Then
+        ElseIf Calculation = HP23.ProbeSettings.eCalculation.CALC_ENTHALPY_H Then
             Return device.Properties.UnitEnthalpie
         ElseIf Calculation = HP23.ProbeSettings.eCalculation.PressureAT Or _
             Calculation = HP23.ProbeSettings.eCalculation.PressureMB Then
@@ -298,11 +298,11 @@ Partial Public Class frmHP23Log
             ' The value is returned unchanged unless the calculation's unit is one of those below.
             ' For example, 20 becomes 68 for Fahrenheit, and 1013 becomes about 29.91 for Zoll.
             ConvertToEnglish = Value
-            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.Fahrenheit Then ConvertToEnglish = Value * 1.8 + 32
-            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.Zoll Then ConvertToEnglish = Value / 33.8638
-            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.Psi Then ConvertToEnglish = Value * 0.0145037
+            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_F Then ConvertToEnglish = Value * 1.8 + 32
+            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_InHG Then ConvertToEnglish = Value / 33.8638
+            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_PSI Then ConvertToEnglish = Value * 0.0145037
             If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.aFtHg Then ConvertToEnglish = Value * 0.4299 + 7.68
-            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.gardensPerCubicFoot Then ConvertToEnglish = Value * 0.437
+            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_grft3 Then ConvertToEnglish = Value * 0.437
             If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.pounceCubicFoot Then ConvertToEnglish = Value * 7
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)

@@ -357,7 +357,7 @@ Partial Public Class frmHP23Log
             retVal = Value
 
             ' Temp = °F convert to °C
-            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.Fahrenheit Then
+            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.UNIT_F Then
                 ' For example, 212 °F gives 100 °C.
                 retVal = CSng((Value - 32) / 1.8)
 
@@ -368,7 +368,7 @@ Partial Public Class frmHP23Log
             End If
 
             ' Press = psi convert to hPa
-            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.Psi Then
+            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.UNIT_PSI Then
                 '1 PSI = 0.06895 bar = 1hPa * 100 / 0.06895 = 0.0145037
                 retVal = CSng(Value / 0.0145037)
             End If
@@ -385,7 +385,7 @@ Partial Public Class frmHP23Log
             End If
 
             ' GPP to g/m3
-            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.Gpp Then
+            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.UNIT_grlb Then
                 retVal = Value / 7.0F
             End If
 
@@ -477,7 +477,7 @@ Partial Public Class frmHP23Log
                         ' Converts using the device-wide temperature unit, for example 68 °F to 20
                         ' °C. The status check below uses the raw value, which is NaN exactly when
                         ' the converted one is.
-                        If device.Properties.UnitTemp = HP23.HP23Properties.eUnit.Fahrenheit Then value = CSng(((value - 32) / 1.8))
+                        If device.Properties.UnitTemp = HP23.HP23Properties.eUnit.UNIT_F Then value = CSng(((value - 32) / 1.8))
 
                         Array.Copy(BitConverter.GetBytes(value), 0, BinData, 8, 4)
                         BinData(17) = 0
@@ -489,7 +489,7 @@ Partial Public Class frmHP23Log
                     '***** Set Temp 2 *****
                     If device.LoggSettings.Probe2Temp Then
                         value = Log.Values(PosTemp2)
-                        If device.Properties.UnitTemp = HP23.HP23Properties.eUnit.Fahrenheit Then value = CSng(((value - 32) / 1.8))
+                        If device.Properties.UnitTemp = HP23.HP23Properties.eUnit.UNIT_F Then value = CSng(((value - 32) / 1.8))
                         Array.Copy(BitConverter.GetBytes(value), 0, BinData, 8, 4)
                         BinData(17) = 0
                         If Single.IsNaN(Log.Values(PosTemp2)) Then BinData(17) = 3
@@ -565,9 +565,9 @@ Partial Public Class frmHP23Log
                 If DeviceBase.LoadFromXML(Filename, Device.LoggSettings) = True Then
                     DeviceLogSettingsBindingSource.DataSource = Device.LoggSettings
                     DeviceLogSettingsBindingSource.ResetBindings(False)
-                    UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Ok, LNG("$006OK"))
+                    UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                 Else
-                    UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Ok, LNG("$007Fehler in der Datei"))
+                    UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$007Fehler in der Datei"))
                 End If
             End If
 

@@ -178,7 +178,7 @@ Partial Public Class frmHP23Log
 
             ' The mode must be set before Write, because Write sends the whole LoggSettings
             ' object.
-            Device.LoggSettings.WriteMode = HP23.DeviceLogSettings.eWriteMode.BatchMode
+            Device.LoggSettings.WriteMode = HP23.DeviceLogSettings.eWriteMode.WRITE_BATCH
             ReadCode = Device.Write(Device.LoggSettings, -1)
 
             ' Messages are pumped until the worker ends, so the progress bar keeps drawing. The
@@ -191,10 +191,10 @@ Partial Public Class frmHP23Log
 
             ' A code of 0 means success. Only a success is written to the user audit trail.
             If ReadCode = 0 Then
-                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Active, LNG("$006OK"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                 Var.INI.WriteUserEvt(Now, 341, Device.MFG.DeviceName & "/" & Device.MFG.SerialNumber)
             Else
-                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Active, LNG("$010Error"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$010Error"))
             End If
 
 
@@ -265,7 +265,7 @@ Partial Public Class frmHP23Log
 
 
             If ReadCode = 0 Then
-                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Active, LNG("$006OK"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                 If FileName.ToUpper.EndsWith("XLS") Then
                     GenerateBatchXLSFile(FileName, Number)
                     Var.INI.WriteUserEvt(Now, 342, Device.MFG.DeviceName & "/" & Device.MFG.SerialNumber & " " & _
@@ -286,7 +286,7 @@ Partial Public Class frmHP23Log
                 fr_Data.LoadFiles(New String() {FileName})
 
             Else
-                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Active, LNG("$010Error"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$010Error"))
             End If
 
 
@@ -338,7 +338,7 @@ Partial Public Class frmHP23Log
             ProgressWorker.RunWorkerAsync(3)
 
             ' Deletion is sent as a test command, with the batch index as its parameter.
-            Device.TestData.Test = HP23.DeviceTest.eTest.KPBatch
+            Device.TestData.Test = HP23.DeviceTest.eTest.ClearBatch
             Device.TestData.Parameter = Number
             ReadCode = Device.TestCommand(Device.TestData, 0)
 
@@ -353,14 +353,14 @@ Partial Public Class frmHP23Log
             If ReadCode = 0 Then ReadCode = Device.Read(Device.StatusInfo)
 
             If ReadCode = 0 Then
-                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Active, LNG("$006OK"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                 DeviceStatusInfoBindingSource.DataSource = Device.StatusInfo
                 DeviceStatusInfoBindingSource.ResetBindings(False)
                 Var.INI.WriteUserEvt(Now, 343, Device.MFG.DeviceName & "/" & Device.MFG.SerialNumber & " " & _
                         Device.LoggSettings.GetBatchName(Number))
 
             Else
-                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.Active, LNG("$010Error"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$010Error"))
             End If
 
 

@@ -137,13 +137,13 @@ Partial Public Class frmHygroLab
                 HygroLabRef.Slave = True
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.COM
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.USB
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.LPT
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.TCP
                 HygroLabRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 HygroLabRef.Slave = False
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.COM
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.USB
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.LPT
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then HygroLabRef.PortType = IxlaVia.Communication.ePortType.TCP
                 HygroLabRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If
         Catch ex As Exception
@@ -184,15 +184,15 @@ Partial Public Class frmHygroLab
             ' The reads run in a fixed order. The first code that is not eOK skips all later reads
             ' and becomes the result.
             ReadResult = Device.Read(Device.StatusInfo)
-            If ReadResult = IxlaVia.AsciiProtocol.eCODE.eOK Then
+            If ReadResult = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ' Offset in seconds from the PC clock to the device clock, positive when the
                 ' device is ahead. For example, device 10:00:30 and PC 10:00:00 give 30.
                 TimeDeviation = DateDiff(DateInterval.Second, Now, Device.StatusInfo.DeviceTime)
             End If
-            If ReadResult = IxlaVia.AsciiProtocol.eCODE.eOK Then ReadResult = Device.Read(Device.Measure)
-            If ReadResult = IxlaVia.AsciiProtocol.eCODE.eOK Then ReadResult = Device.Read(Device.Properties)
-            If ReadResult = IxlaVia.AsciiProtocol.eCODE.eOK Then ReadResult = Device.Read(Device.MFG)
-            If ReadResult = IxlaVia.AsciiProtocol.eCODE.eOK Then ReadResult = Device.Read(Device.FDA)
+            If ReadResult = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then ReadResult = Device.Read(Device.Measure)
+            If ReadResult = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then ReadResult = Device.Read(Device.Properties)
+            If ReadResult = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then ReadResult = Device.Read(Device.MFG)
+            If ReadResult = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then ReadResult = Device.Read(Device.FDA)
             e.Result = ReadResult
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -206,7 +206,7 @@ Partial Public Class frmHygroLab
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         'Runs in main thread
         Try
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.eOK Then
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
                 Me.Text = Me.Text & " " & CStr(Device.MFG.DeviceName)
@@ -276,8 +276,8 @@ Partial Public Class frmHygroLab
             Dim ByteClassList As New List(Of ByteClass)
 
             'Unit Temp
-            UnitList.Add(New Unit("°C", IxlaVia.HygroLab.HygroLabProperties.eUnit.ugradC))
-            UnitList.Add(New Unit("°F", IxlaVia.HygroLab.HygroLabProperties.eUnit.ugradF))
+            UnitList.Add(New Unit("°C", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_C))
+            UnitList.Add(New Unit("°F", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_F))
             ' ValueMember and DisplayMember are set before DataSource, and the binding is added
             ' last, so SelectedValue can be matched against a filled list. OnPropertyChanged
             ' writes each selection straight into the bound property.
@@ -290,9 +290,9 @@ Partial Public Class frmHygroLab
 
             'pressure Unit
             Dim PressureUnitList As New List(Of Unit)
-            PressureUnitList.Add(New Unit("hPa", IxlaVia.HygroLab.HygroLabProperties.eUnit.uhPa))
-            PressureUnitList.Add(New Unit("Inch hg", IxlaVia.HygroLab.HygroLabProperties.eUnit.uInchhG))
-            PressureUnitList.Add(New Unit("PSI", IxlaVia.HygroLab.HygroLabProperties.eUnit.upsi))
+            PressureUnitList.Add(New Unit("hPa", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_hPa))
+            PressureUnitList.Add(New Unit("Inch hg", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_InHG))
+            PressureUnitList.Add(New Unit("PSI", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_PSI))
             cmbUnitPressure.ValueMember = "Value"
             cmbUnitPressure.DisplayMember = "Name"
             cmbUnitPressure.DataSource = PressureUnitList
@@ -300,8 +300,8 @@ Partial Public Class frmHygroLab
 
             'Enthalpie Unit
             Dim EnthalpieUnitList As New List(Of Unit)
-            EnthalpieUnitList.Add(New Unit("kJ/kg", IxlaVia.HygroLab.HygroLabProperties.eUnit.ukJkg))
-            EnthalpieUnitList.Add(New Unit("BTU/lb", IxlaVia.HygroLab.HygroLabProperties.eUnit.uBTUlb))
+            EnthalpieUnitList.Add(New Unit("kJ/kg", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_kJkg))
+            EnthalpieUnitList.Add(New Unit("BTU/lb", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_BTUlb))
             cmbUnitEnthalpie.ValueMember = "Value"
             cmbUnitEnthalpie.DisplayMember = "Name"
             cmbUnitEnthalpie.DataSource = EnthalpieUnitList
@@ -309,8 +309,8 @@ Partial Public Class frmHygroLab
 
             'Conc Volume Unit
             Dim ConcVolumeUnitList As New List(Of Unit)
-            ConcVolumeUnitList.Add(New Unit("g/m3", IxlaVia.HygroLab.HygroLabProperties.eUnit.ugm3))
-            ConcVolumeUnitList.Add(New Unit("gr/ft3", IxlaVia.HygroLab.HygroLabProperties.eUnit.ugrft3))
+            ConcVolumeUnitList.Add(New Unit("g/m3", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_gm3))
+            ConcVolumeUnitList.Add(New Unit("gr/ft3", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_grft3))
             cmbUnitConcentration.ValueMember = "Value"
             cmbUnitConcentration.DisplayMember = "Name"
             cmbUnitConcentration.DataSource = ConcVolumeUnitList
@@ -318,8 +318,8 @@ Partial Public Class frmHygroLab
 
             'Conc Weigth Unit
             Dim ConcWeigthUnitList As New List(Of Unit)
-            ConcWeigthUnitList.Add(New Unit("g/kg", IxlaVia.HygroLab.HygroLabProperties.eUnit.ugkg))
-            ConcWeigthUnitList.Add(New Unit("gr/lb", IxlaVia.HygroLab.HygroLabProperties.eUnit.ugrlb))
+            ConcWeigthUnitList.Add(New Unit("g/kg", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_gkg))
+            ConcWeigthUnitList.Add(New Unit("gr/lb", IxlaVia.HygroLab.HygroLabProperties.eUnit.UNIT_grlb))
             cmbUnitAbsHumi.ValueMember = "Value"
             cmbUnitAbsHumi.DisplayMember = "Name"
             cmbUnitAbsHumi.DataSource = ConcWeigthUnitList
@@ -327,17 +327,17 @@ Partial Public Class frmHygroLab
 
 
             'Calc1 List
-            CalcList.Add(New Calc(LNG("$110Keine"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CalcNone))
-            CalcList.Add(New Calc(LNG("$111Taupunkt (Dp)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Dp))
-            CalcList.Add(New Calc(LNG("$112Frostpunkt (Fp)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Fp))
-            CalcList.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Tw))
-            CalcList.Add(New Calc(LNG("$114Enthalpie (H)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.H))
-            CalcList.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Dv))
-            CalcList.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Q))
-            CalcList.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.R))
-            CalcList.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Dvs))
-            CalcList.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Ds))
-            CalcList.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.Ew))
+            CalcList.Add(New Calc(LNG("$110Keine"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_NONE))
+            CalcList.Add(New Calc(LNG("$111Taupunkt (Dp)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_DEWPOINT_DP))
+            CalcList.Add(New Calc(LNG("$112Frostpunkt (Fp)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_FROSTPOINT_FP))
+            CalcList.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_WETBULB_Tw))
+            CalcList.Add(New Calc(LNG("$114Enthalpie (H)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_ENTHALPY_H))
+            CalcList.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_VAPOR_CONC_Dv))
+            CalcList.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_SPEC_HUMI_Q))
+            CalcList.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_MIXING_RATIO_R))
+            CalcList.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_CONC_AT_SAT_Dvs))
+            CalcList.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_PARTIAL_PR_E))
+            CalcList.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), IxlaVia.HygroLab.ProbeSettings.eCalculation.CALC_SATURATION_PR_Ew))
             cbCalc1.ValueMember = "Value"
             cbCalc1.DisplayMember = "Name"
             cbCalc1.DataSource = CalcList
@@ -348,9 +348,9 @@ Partial Public Class frmHygroLab
 
             ''''BACKLIGHT
             'BackLight List
-            BackLightList.Add(New BackLightMode(LNG("$121Immer aus"), IxlaVia.HygroLab.HygroLabProperties.eBacklightMode.eBargraph))
-            BackLightList.Add(New BackLightMode(LNG("$122Immer ein"), IxlaVia.HygroLab.HygroLabProperties.eBacklightMode.eMeasureValue))
-            BackLightList.Add(New BackLightMode(LNG("$123bei Tastendruck"), IxlaVia.HygroLab.HygroLabProperties.eBacklightMode.eTrace))
+            BackLightList.Add(New BackLightMode(LNG("$121Immer aus"), IxlaVia.HygroLab.HygroLabProperties.eBacklightMode.AllwaysOff))
+            BackLightList.Add(New BackLightMode(LNG("$122Immer ein"), IxlaVia.HygroLab.HygroLabProperties.eBacklightMode.AllwaysOn))
+            BackLightList.Add(New BackLightMode(LNG("$123bei Tastendruck"), IxlaVia.HygroLab.HygroLabProperties.eBacklightMode.AtKeyPress))
             cbBacklight.ValueMember = "Value"
             cbBacklight.DisplayMember = "Name"
             cbBacklight.DataSource = BackLightList

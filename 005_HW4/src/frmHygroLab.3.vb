@@ -212,7 +212,7 @@ Partial Public Class frmHygroLab
 
             If CurrentProbe >= 0 Then RetrieveHumiValues(CurrentProbe)
 
-            If Device.Write(Device.Properties) = AsciiProtocol.eCODE.R_OK Then
+            If Device.Write(Device.Properties) = AsciiProtocol.eCODE.SUCCESS Then
                 Device.FDA.PropertyID = IniFile.StrLiscense.lLiscenseSNR
                 Device.FDA.PropertyDate = Now
                 Device.Write(Device.FDA)
@@ -281,7 +281,7 @@ Partial Public Class frmHygroLab
             Device.TestData.TestNumber = 12
 
             Dim iCount As Integer
-            Do While Device.TestCommand(Device.TestData) = AsciiProtocol.eCODE.R_BUSY And iCount < 5
+            Do While Device.TestCommand(Device.TestData) = AsciiProtocol.eCODE.TIMEOUT_ERROR And iCount < 5
                 iCount = iCount + 1
                 System.Threading.Thread.Sleep(10)
             Loop
@@ -318,7 +318,7 @@ Partial Public Class frmHygroLab
                     Device.Language.SlaveMode = Device.Slave
                     Dim ret As AsciiProtocol.eCODE = Device.Write(Device.Language)
                     pbProgress.Visible = False
-                    If ret = AsciiProtocol.eCODE.R_OK Then
+                    If ret = AsciiProtocol.eCODE.SUCCESS Then
                         lblStatus.Text = LNG("$002OK")
                         INI.WriteUserEvt(Now, 277, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & OpenFileDialog1.FileName)
                     Else
@@ -342,11 +342,11 @@ Partial Public Class frmHygroLab
     Private Sub llUnitEnglish_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitEnglish.LinkClicked
         Try
             ShowUnitChangeWarning()
-            Device.Properties.UnitTemp = HygroLab.HygroLabProperties.eUnit.eDegreeF
-            Device.Properties.UnitEnthalpie = HygroLab.HygroLabProperties.eUnit.ebtuLb
-            Device.Properties.UnitPressure = HygroLab.HygroLabProperties.eUnit.ePsi
-            Device.Properties.UnitConcVolume = HygroLab.HygroLabProperties.eUnit.egrMft3
-            Device.Properties.UnitConcWeigth = HygroLab.HygroLabProperties.eUnit.eGrLB
+            Device.Properties.UnitTemp = HygroLab.HygroLabProperties.eUnit.UNIT_F
+            Device.Properties.UnitEnthalpie = HygroLab.HygroLabProperties.eUnit.UNIT_BTUlb
+            Device.Properties.UnitPressure = HygroLab.HygroLabProperties.eUnit.UNIT_PSI
+            Device.Properties.UnitConcVolume = HygroLab.HygroLabProperties.eUnit.UNIT_grft3
+            Device.Properties.UnitConcWeigth = HygroLab.HygroLabProperties.eUnit.UNIT_grlb
             PropertiesBinding.ResetBindings(False)
 
         Catch ex As Exception
@@ -358,11 +358,11 @@ Partial Public Class frmHygroLab
     Private Sub llUnitMetric_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitMetric.LinkClicked
         Try
             ShowUnitChangeWarning()
-            Device.Properties.UnitTemp = HygroLab.HygroLabProperties.eUnit.eDegreC
-            Device.Properties.UnitEnthalpie = HygroLab.HygroLabProperties.eUnit.ekJkg
-            Device.Properties.UnitPressure = HygroLab.HygroLabProperties.eUnit.ehPa
-            Device.Properties.UnitConcVolume = HygroLab.HygroLabProperties.eUnit.egKgm3
-            Device.Properties.UnitConcWeigth = HygroLab.HygroLabProperties.eUnit.egKg
+            Device.Properties.UnitTemp = HygroLab.HygroLabProperties.eUnit.UNIT_C
+            Device.Properties.UnitEnthalpie = HygroLab.HygroLabProperties.eUnit.UNIT_kJkg
+            Device.Properties.UnitPressure = HygroLab.HygroLabProperties.eUnit.UNIT_hPa
+            Device.Properties.UnitConcVolume = HygroLab.HygroLabProperties.eUnit.UNIT_gm3
+            Device.Properties.UnitConcWeigth = HygroLab.HygroLabProperties.eUnit.UNIT_gkg
             PropertiesBinding.ResetBindings(False)
 
         Catch ex As Exception
@@ -562,7 +562,7 @@ Partial Public Class frmHygroLab
                                 lblFWUpdID.Text = Format(Device.FDA.UpdateID, "00000000")
                             End If
 
-                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.R_OK Then
+                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then
                                 lblDeviceVersionData.Text = Device.Measure.Version
                             End If
                             lblStatus.Text = LNG("$060Update beendet")

@@ -44,8 +44,8 @@ Partial Public Class frmHygroLab
             ' characters, so "1234" becomes "0000001234".
             Antwort = "00" & Antwort.PadLeft(8, "0"c).Substring(0, 8)
             Device.MFG.SerialNumber = Antwort
-            Device.MFG.WriteMode = IxlaVia.HygroLab.DeviceMFG.eWriteMode.BySN_Set_MFG_Data
-            If Device.Write(Device.MFG, -1) = eCODE.No_ERROR Then
+            Device.MFG.WriteMode = IxlaVia.HygroLab.DeviceMFG.eWriteMode.WRITE_SERIALNUMBER
+            If Device.Write(Device.MFG, -1) = eCODE.SUCCESS Then
                 MsgBox(LNG("$233Neue Serienummer geschrieben") & " (" & Antwort & ")")
                 ' The INI record and the label are updated only after the device accepted the new
                 ' serial, so they never show a number the device rejected.
@@ -75,7 +75,7 @@ Partial Public Class frmHygroLab
             ' Stops without touching the device when CheckWriteProtection refuses.
             If CheckWriteProtection() = False Then Exit Sub
 
-            If Device.Read(Device.StatusInfo) = eCODE.No_ERROR Then
+            If Device.Read(Device.StatusInfo) = eCODE.SUCCESS Then
                 ' Time1 holds the device clock before the change and Time2 holds the PC time. Both
                 ' are stamped with the licence serial number.
                 Device.FDA.Time1Date = Device.StatusInfo.DeviceTime
@@ -86,12 +86,12 @@ Partial Public Class frmHygroLab
 
                 ' The FDA record is written only if this time write succeeds. The result of the
                 ' FDA write itself is not checked.
-                If Device.Write(FdaData, -1) = eCODE.No_ERROR Then
+                If Device.Write(FdaData, -1) = eCODE.SUCCESS Then
                     Device.Write(Device.FDA, -1)
 
                     ' Blocks the UI thread for two seconds before reading the status back.
                     Global.System.Threading.Thread.Sleep(2000)
-                    If Device.Read(Device.StatusInfo) = eCODE.No_ERROR Then
+                    If Device.Read(Device.StatusInfo) = eCODE.SUCCESS Then
                         ' Seconds by which the device clock leads the PC clock, so device 12:00:05
                         ' against PC 12:00:00 gives 5 and a lagging device gives a negative value.
                         ' If this read fails, the previous value is kept.
@@ -124,9 +124,9 @@ Partial Public Class frmHygroLab
     Private Sub rbAWQ_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbAWQ.CheckedChanged
         ' Any state other than checked selects Extended mode.
         If rbAWQ.Checked Then
-            Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.Quick
+            Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.AWQ
         Else
-            Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.Extended
+            Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.AWE
         End If
     End Sub
     Private Sub btnCancel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCancel.MouseUp
@@ -147,7 +147,7 @@ Partial Public Class frmHygroLab
             Device.TestData.TestNumber = 9
             ' Parameter "1;" is sent first. Only if that succeeds is "0;" sent twice, one second
             ' and then 50 ms later, with those results ignored.
-            If Device.TestCommand(Device.TestData, 0) = eCODE.No_ERROR Then
+            If Device.TestCommand(Device.TestData, 0) = eCODE.SUCCESS Then
                 Device.TestData.Parameter = "0;"
                 Global.System.Threading.Thread.Sleep(1000)
                 Device.TestCommand(Device.TestData, 0)
@@ -384,13 +384,13 @@ Partial Public Class frmHygroLab
 
                 ' The AWQ and AWE lines mirror each other: Quick mode prints AWQ on and AWE off,
                 ' Extended the reverse.
-                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.Extended Then strFile.WriteLine(LNG("$221AWQ") & " : " & LNG("$004Aus"))
-                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.Quick Then strFile.WriteLine(LNG("$221AWQ") & " : " & LNG("$005Ein"))
+                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.AWE Then strFile.WriteLine(LNG("$221AWQ") & " : " & LNG("$004Aus"))
+                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.AWQ Then strFile.WriteLine(LNG("$221AWQ") & " : " & LNG("$005Ein"))
                 strFile.WriteLine(LNG("$222Dwell") & " : " & Device.Properties.DwellTime)
                 strFile.WriteLine(LNG("$223") & " : " & Device.Properties.DeltaTQuick)
 
-                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.Quick Then strFile.WriteLine(LNG("$224AWE") & " : " & LNG("$004Aus"))
-                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.Extended Then strFile.WriteLine(LNG("$224AWE") & " : " & LNG("$005Ein"))
+                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.AWQ Then strFile.WriteLine(LNG("$224AWE") & " : " & LNG("$004Aus"))
+                If Device.Properties.AWMode = IxlaVia.HygroLab.HygroLabProperties.eAWMode.AWE Then strFile.WriteLine(LNG("$224AWE") & " : " & LNG("$005Ein"))
 
                 strFile.WriteLine(LNG("$225") & " : " & Device.Properties.DeltaHAWE)
                 strFile.WriteLine(LNG("$223") & " : " & Device.Properties.DeltaTAWE)

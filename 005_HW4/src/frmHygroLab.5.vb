@@ -451,7 +451,7 @@ Partial Public Class frmHygroLab
 
             File.BatchNumber = Number
             errcode = Device.Read(File)
-            If errcode = AsciiProtocol.eCODE.NO_ERROR Then
+            If errcode = AsciiProtocol.eCODE.SUCCESS Then
                 ' Properties are re-read because the header takes the description, alarms and
                 ' batch names from them. This runs only if the batch read succeeded, and any
                 ' failure leaves no file.
@@ -465,7 +465,7 @@ Partial Public Class frmHygroLab
                 Application.DoEvents()
             End While
             pbProgress.Visible = False
-            If errcode = AsciiProtocol.eCODE.NO_ERROR Then
+            If errcode = AsciiProtocol.eCODE.SUCCESS Then
                 lblStatus.Text = LNG("$002OK")
                 ' Datei aufbereiten
                 GenerateBatchXLSFile(FN, File)
@@ -591,8 +591,8 @@ Partial Public Class frmHygroLab
                 End If
                 line &= vbTab
                 ' Modes other than AWE and AWQ leave the last column empty after its tab.
-                If entry.Mode = IxlaVia.HygroLab.DeviceBatchFile.LoggEntry.AwMode.MODE_AWE Then line &= LNG("$521AWE")
-                If entry.Mode = IxlaVia.HygroLab.DeviceBatchFile.LoggEntry.AwMode.MODE_AWQ Then line &= LNG("$522AWQ")
+                If entry.Mode = IxlaVia.HygroLab.DeviceBatchFile.LoggEntry.AwMode.AWE Then line &= LNG("$521AWE")
+                If entry.Mode = IxlaVia.HygroLab.DeviceBatchFile.LoggEntry.AwMode.AWQ Then line &= LNG("$522AWQ")
                 sw.WriteLine(line)
             Next
         Catch ex As Exception
@@ -671,12 +671,12 @@ Partial Public Class frmHygroLab
             End While
             pbProgress.Visible = False
             ' Batch gelöscht, jetzt noch Status aktualisieren
-            If errcode = AsciiProtocol.eCODE.NO_ERROR Then
+            If errcode = AsciiProtocol.eCODE.SUCCESS Then
                 ' StatusInfo is re-read only after a successful clear, so the shown batch sizes
                 ' follow the device.
                 errcode = Device.Read(Device.StatusInfo)
             End If
-            If errcode = AsciiProtocol.eCODE.NO_ERROR Then
+            If errcode = AsciiProtocol.eCODE.SUCCESS Then
                 lblStatus.Text = LNG("$002OK")
                 ' Reassigning the data source and calling ResetBindings(False) refreshes bound
                 ' controls with the new values. False means the schema is unchanged.

@@ -3,8 +3,8 @@ Imports System.IO
 Imports System.ComponentModel
 Imports C1.Win.C1Chart
 
-Imports Protocol
-Imports Command
+Imports HW4.Protocol
+Imports HW4.Command
 Imports Device
 Imports Calculations
 Imports GlobalConst

@@ -2,7 +2,7 @@ Imports System.Threading
 
 Imports RoUart.Types
 Imports Tools
-Imports Protocol
+Imports HW4.Protocol
 Imports System.Text.RegularExpressions
 Imports RoChart
 Imports RoChartAdapter

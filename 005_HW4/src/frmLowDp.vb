@@ -162,14 +162,14 @@ Public Class frmLowDp
 
             If StrUnit(IniIndex).sUnitInterfaceAdr = "" Then
                 DeviceRef.Slave = True
-                If StrUnit(IniIndex).iMasterInterface = 0 Then DeviceRef.PortType = Communication.ePortType.RS232
-                If StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = Communication.ePortType.TCPIP
+                If StrUnit(IniIndex).iMasterInterface = 0 Then DeviceRef.PortType = Communication.ePortType.COM
+                If StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = Communication.ePortType.TCP
                 If StrUnit(IniIndex).iMasterInterface = 2 Then DeviceRef.PortType = Communication.ePortType.USB
                 DeviceRef.PortAddress = StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 DeviceRef.Slave = False
-                If StrUnit(IniIndex).iUnitInterface = 0 Then DeviceRef.PortType = Communication.ePortType.RS232
-                If StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = Communication.ePortType.TCPIP
+                If StrUnit(IniIndex).iUnitInterface = 0 Then DeviceRef.PortType = Communication.ePortType.COM
+                If StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = Communication.ePortType.TCP
                 If StrUnit(IniIndex).iUnitInterface = 2 Then DeviceRef.PortType = Communication.ePortType.USB
                 DeviceRef.PortAddress = StrUnit(IniIndex).sUnitInterfaceAdr
             End If
@@ -210,7 +210,7 @@ Public Class frmLowDp
                     Case 4
                         xState = Device.Read(Device.FDA)
                 End Select
-                If xState = AsciiProtocol.eCODE.OK Then
+                If xState = AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(20)
                     FailCnt = 0
                 Else
@@ -238,7 +238,7 @@ Public Class frmLowDp
         Try
             ' e.Result holds the last read code from DoWork. Only OK binds the data and fills the
             ' labels.
-            If e.Result = AsciiProtocol.eCODE.OK Then
+            If e.Result = AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
                 PropertiesBinding.DataSource = Device.Properties
@@ -912,7 +912,7 @@ Public Class frmLowDp
                             Device.FDA.UpdateID = StrLiscense.lLiscenseSNR
 
                             Dim MyState As AsciiProtocol.eCODE = Device.Write(Device.FDA, -1)
-                            If MyState <> AsciiProtocol.eCODE.OK Then
+                            If MyState <> AsciiProtocol.eCODE.SUCCESS Then
                                 Threading.Thread.Sleep(1000)
                                 MyState = Device.Write(Device.FDA, -1)
                             End If
@@ -922,7 +922,7 @@ Public Class frmLowDp
 
                             ' The version is read again so the label shows the firmware now
                             ' running.
-                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.OK Then lblDeviceVersionData.Text = Device.Measure.Version
+                            If Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then lblDeviceVersionData.Text = Device.Measure.Version
 
                             lblStatus.Text = LNG("$060Update beendet")
                             INI.WriteUserEvt(Now, 344, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & Filename)
@@ -1118,7 +1118,7 @@ Public Class frmLowDp
                 result = "00" & result.PadLeft(8, "0"c).Substring(0, 8)
                 Device.MFG.SerialNumber = result
                 Device.MFG.WriteMode = IxlaVia.LowDp.DeviceMFG.eWriteMode.ChangeSerialNumber
-                If Device.Write(Device.MFG, -1) = AsciiProtocol.eCODE.OK Then
+                If Device.Write(Device.MFG, -1) = AsciiProtocol.eCODE.SUCCESS Then
                     MsgBox(LNG("$233Neue Serienummer geschrieben (" & result & ")"))
                     ' The stored unit data is updated only for a direct connection, not via HCC or
                     ' HygroLog.

@@ -176,7 +176,7 @@ Partial Class frmMain
                     Dim Hp23Device As New HP23(Var.StrMyUnitDB(Index).MyData.DeviceID)
                     frmHP23.SetHP23PortSettings(Index, Hp23Device)
                     With Hp23Device
-                        If .Read(.Properties) = AsciiProtocol.eCODE.NO_ERROR Then
+                        If .Read(.Properties) = AsciiProtocol.eCODE.SUCCESS Then
 
                             ReDim Var.StrMyUnitDB(Index).AlarmSettings(1)
                             Dim ProbeIndex As Integer
@@ -185,7 +185,7 @@ Partial Class frmMain
 
                                 ' ProbeIndex 0 and 1 are both refreshed. The probe node is updated
                                 ' only after all three alarm sets for that probe are stored.
-                                Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).IsAnalogProbe = (.Properties.Probes(ProbeIndex).Type = HP23.ProbeSettings.eProbeType.ANALOG)
+                                Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).IsAnalogProbe = (.Properties.Probes(ProbeIndex).Type = HP23.ProbeSettings.eProbeType.PROBE_ANALOG)
 
                                 Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Low1 = .Properties.Probes(ProbeIndex).Alarm1Low
                                 Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).High1 = .Properties.Probes(ProbeIndex).Alarm1Hi
@@ -223,7 +223,7 @@ Partial Class frmMain
                     With Hm77Device
 
 
-                        If .Read(.Properties) = AsciiProtocol.eCODE.NO_ERROR Then
+                        If .Read(.Properties) = AsciiProtocol.eCODE.SUCCESS Then
 
                             ' Three entries are created, but only entry 0 is filled, and no
                             ' hysteresis is copied for this model. Entries 1 and 2 keep their
@@ -259,7 +259,7 @@ Partial Class frmMain
                     With Hf5Device
                         ' One probe entry only. Its serial is taken from probe 0 of the measure
                         ' data, and the measure read result is not checked.
-                        If .Read(.Properties) = AsciiProtocol.eCODE.NO_ERROR Then
+                        If .Read(.Properties) = AsciiProtocol.eCODE.SUCCESS Then
 
                             ReDim Var.StrMyUnitDB(Index).AlarmSettings(0)
 
@@ -292,7 +292,7 @@ Partial Class frmMain
                     frmRoPcb.SetRoPcbPortSettings(Index, ClipDevice)
                     With ClipDevice
                         ' One entry; the serial is the device serial from the measure data.
-                        If .Read(.Properties) = AsciiProtocol.eCODE.NO_ERROR Then
+                        If .Read(.Properties) = AsciiProtocol.eCODE.SUCCESS Then
                             ReDim Var.StrMyUnitDB(Index).AlarmSettings(0)
 
 
@@ -386,11 +386,11 @@ Partial Class frmMain
                     Dim LabDevice As New HygroLab(Var.StrMyUnitDB(Index).MyData.DeviceID)
                     frmHygroLab.SetHygroLabPortSettings(Index, LabDevice)
                     With LabDevice
-                        If .Read(.Properties) = AsciiProtocol.eCODE.NO_ERROR Then
+                        If .Read(.Properties) = AsciiProtocol.eCODE.SUCCESS Then
                             ' Both reads must succeed before the cache is replaced. Because the
                             ' serials are taken from the measure data, a failed measure read keeps
                             ' the old settings.
-                            If .Read(.Measure) = AsciiProtocol.eCODE.NO_ERROR Then
+                            If .Read(.Measure) = AsciiProtocol.eCODE.SUCCESS Then
                                 ' Four probes, 0..3. Each probe takes its serial from the measure
                                 ' data at the same index.
                                 ReDim Var.StrMyUnitDB(Index).AlarmSettings(3)
@@ -430,8 +430,8 @@ Partial Class frmMain
                         ' The measure read runs only if the properties read succeeded. Result
                         ' carries the first error, so the cache is replaced only when both
                         ' succeed.
-                        If Result = AsciiProtocol.eCODE.NO_ERROR Then Result = .Read(.Measure)
-                        If Result = AsciiProtocol.eCODE.NO_ERROR Then
+                        If Result = AsciiProtocol.eCODE.SUCCESS Then Result = .Read(.Measure)
+                        If Result = AsciiProtocol.eCODE.SUCCESS Then
                             Dim ProbeLen As Integer = .Measure.Probe.Length
                             ' The array is sized from the measured probe count. A count of 0 gives
                             ' ReDim(-1), which is a valid empty array, and the loop then does
@@ -443,7 +443,7 @@ Partial Class frmMain
                                 ' Each probe type fills only its own alarm set and disables the
                                 ' others. Pressure uses set 1 and temperature uses set 2. Probes
                                 ' of any other type keep all defaults from the ReDim.
-                                If .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PressProbe Then
+                                If .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PRESSURE Then
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).IsAnalogProbe = False
                                     ' Pressure, temperature and ADC entries use the device serial.
                                     ' Only the humidity/temperature probe has its own probe
@@ -455,7 +455,7 @@ Partial Class frmMain
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Enable1 = .Properties.AlarmPEnable
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Enable2 = False
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Enable3 = False
-                                ElseIf .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.TempProbe Then
+                                ElseIf .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PT100 Then
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).IsAnalogProbe = False
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).SerialNumber = .Measure.Serialnumber
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Low2 = .Properties.AlarmTLo
@@ -464,7 +464,7 @@ Partial Class frmMain
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Enable2 = .Properties.AlarmTEnable
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Enable1 = False
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Enable3 = False
-                                ElseIf .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.AdcProbe Then
+                                ElseIf .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.ANALOG Then
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).IsAnalogProbe = True
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).SerialNumber = .Measure.Serialnumber
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Low1 = .Properties.AlarmADCLo
@@ -476,7 +476,7 @@ Partial Class frmMain
                                     ' Only ADC and humidity/temperature probes refresh their probe
                                     ' node.
                                     UpdateProbeNode(Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).IsAnalogProbe, Index, ProbeIndex)
-                                ElseIf .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.HumiTempProbe Then
+                                ElseIf .Measure.Probe(ProbeIndex).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL Then
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).IsAnalogProbe = False
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).SerialNumber = .Measure.Probe(ProbeIndex).ProbeSerialnumber
                                     Var.StrMyUnitDB(Index).AlarmSettings(ProbeIndex).Low1 = .Properties.Alarm1Low
@@ -509,7 +509,7 @@ Partial Class frmMain
                     Dim LowDpDevice As New LowDp("f"c)
                     frmLowDp.SetLowDpPortSettings(Index, LowDpDevice)
                     With LowDpDevice
-                        If .Read(.Properties) = AsciiProtocol.eCODE.NO_ERROR Then
+                        If .Read(.Properties) = AsciiProtocol.eCODE.SUCCESS Then
 
                             ReDim Var.StrMyUnitDB(Index).AlarmSettings(0)
 
@@ -546,7 +546,7 @@ Partial Class frmMain
                     frmAWD.SetAWDPortSettings(Index, AwdDevice)
                     With AwdDevice
                         ' One entry; all three alarm sets map one to one.
-                        If .Read(.Properties) = AsciiProtocol.eCODE.NO_ERROR Then
+                        If .Read(.Properties) = AsciiProtocol.eCODE.SUCCESS Then
                             ReDim Var.StrMyUnitDB(Index).AlarmSettings(0)
 
 
@@ -576,10 +576,10 @@ Partial Class frmMain
                 If (Var.StrMyUnitDB(Index).AlarmSettings Is Nothing) Or (Refresh = True) Then
                     ' The device object is created without a port. SetAZHLPortSettings supplies
                     ' the real port settings before the read.
-                    Dim Az = New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.NONE, "")
+                    Dim Az = New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.COM, "")
                     Dim AzProp = New IxlaVia.HL1.HL1DeviceProperties()
                     frmAZHL.SetAZHLPortSettings(Index, Az)
-                    If Az.Read(AzProp) = AsciiProtocol.eCODE.NO_ERROR Then
+                    If Az.Read(AzProp) = AsciiProtocol.eCODE.SUCCESS Then
                         ReDim Var.StrMyUnitDB(Index).AlarmSettings(0)
 
                         Var.StrMyUnitDB(Index).AlarmSettings(0).Low1 = AzProp.Alarm1Low
@@ -608,7 +608,7 @@ Partial Class frmMain
                     Dim CrpDevice = New CRP(Var.StrMyUnitDB(Index).MyData.DeviceID)
                     frmCRP.SetCRPPortSettings(Index, CrpDevice)
                     Dim Crp As New CRP.DeviceProperties
-                    If CrpDevice.Read(Crp) = AsciiProtocol.eCODE.NO_ERROR Then
+                    If CrpDevice.Read(Crp) = AsciiProtocol.eCODE.SUCCESS Then
                         ' The CRP layout uses these slots: 0 = differential pressure, 1 =
                         ' humidity/temperature/calculated, 2 and 3 = analog inputs 1 and 2, 5 and
                         ' 6 = digital inputs 1 and 2. Slot 4 is not assigned and keeps its

@@ -173,10 +173,10 @@ Partial Friend Class frmMain
                         If Ret = Protocol.eCODE.TIMEOUT_ERROR Then
                             Threading.Thread.Sleep(200)
                             Application.DoEvents()
-                            Ret = SearchIxlaVia(Communication.ePortType.UART, ComSet.CommPort, Instrument)
+                            Ret = SearchIxlaVia(Communication.ePortType.COM, ComSet.CommPort, Instrument)
                         End If
                         If Ret = Protocol.eCODE.TIMEOUT_ERROR Then
-                            Ret = SearchAZHLDevice(Communication.ePortType.UART, ComSet.CommPort, Instrument)
+                            Ret = SearchAZHLDevice(Communication.ePortType.COM, ComSet.CommPort, Instrument)
                         End If
                         Application.DoEvents()
                         If Ret = Protocol.eCODE.OK Then
@@ -250,7 +250,7 @@ Partial Friend Class frmMain
                             StatusStrip1.Refresh()
                             Application.DoEvents()
                             ComSet.Baudrate = "19200"
-                            Ret = SearchIxlaVia(Communication.ePortType.TCP_IP, ComSet.IP_Address, Instrument)
+                            Ret = SearchIxlaVia(Communication.ePortType.TCP, ComSet.IP_Address, Instrument)
                             If Ret = Protocol.eCODE.TIMEOUT_ERROR Then
                                 Threading.Thread.Sleep(200)
                                 Application.DoEvents()
@@ -442,7 +442,7 @@ Partial Friend Class frmMain
             If Ret = Protocol.eCODE.TIMEOUT_ERROR Then
                 Threading.Thread.Sleep(200)
                 Application.DoEvents()
-                Ret = SearchIxlaVia(Communication.ePortType.TCP_IP, ComSetting.IP_Address, Instrument)
+                Ret = SearchIxlaVia(Communication.ePortType.TCP, ComSetting.IP_Address, Instrument)
             ElseIf Ret = Protocol.eCODE.OK Then
                 Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
             End If

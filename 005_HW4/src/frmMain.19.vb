@@ -326,36 +326,36 @@ Partial Friend Class frmMain
                     ' Detection order: SearchIxlaVia, then SearchAZHLDevice, then
                     ' DetectInstrument at 19200 and at 57600. Each step runs only if the previous
                     ' ones failed.
-                    Dim eRet As eCODE = SearchIxlaVia(Global.IxlaVia.Communication.ePortType.USB_PORT, comData.USB_ID, data)
+                    Dim eRet As eCODE = SearchIxlaVia(Global.IxlaVia.Communication.ePortType.USB, comData.USB_ID, data)
                     ' If the first answer has serial "LDP", the query is repeated once after 2 s,
                     ' and the second result is used.
-                    If eRet = eCODE.NO_ERROR And data.SerialNumber = "LDP" Then
+                    If eRet = eCODE.SUCCESS And data.SerialNumber = "LDP" Then
                         Thread.Sleep(2000)
-                        eRet = SearchIxlaVia(Global.IxlaVia.Communication.ePortType.USB_PORT, comData.USB_ID, data)
+                        eRet = SearchIxlaVia(Global.IxlaVia.Communication.ePortType.USB, comData.USB_ID, data)
                     End If
 
-                    If eRet <> eCODE.NO_ERROR Then
-                        eRet = SearchAZHLDevice(Global.IxlaVia.Communication.ePortType.USB_PORT, comData.USB_ID, data)
+                    If eRet <> eCODE.SUCCESS Then
+                        eRet = SearchAZHLDevice(Global.IxlaVia.Communication.ePortType.USB, comData.USB_ID, data)
                     End If
 
-                    If eRet <> eCODE.NO_ERROR Then
+                    If eRet <> eCODE.SUCCESS Then
                         eRet = Cmd.DetectInstrument(comData, " "c, 255, data)
-                        If eRet = eCODE.NO_ERROR Then
+                        If eRet = eCODE.SUCCESS Then
                             data.DeviceTypeName = GetDefaultDeviceName(data.ID, data.DeviceType)
                         End If
 
-                        If eRet <> eCODE.NO_ERROR Then
+                        If eRet <> eCODE.SUCCESS Then
                             ' The rate is changed in comData itself, so the rate that answered
                             ' goes on to CheckFoundDevice and AddUnit.
                             comData.Baudrate() = 57600
                             eRet = Cmd.DetectInstrument(comData, " "c, 255, data)
-                            If eRet = eCODE.NO_ERROR Then
+                            If eRet = eCODE.SUCCESS Then
                                 data.DeviceTypeName = GetDefaultDeviceName(data.ID, data.DeviceType)
                             End If
                         End If
                     End If
 
-                    If eRet = eCODE.NO_ERROR Then
+                    If eRet = eCODE.SUCCESS Then
                         ' Serials are remembered for this search only. A device seen on two ports
                         ' is handled once, for the first port.
                         If Not ldSerials.Contains(data.SerialNumber) Then

@@ -112,7 +112,7 @@ Public Class frmModem
                 CommSettings.StopBits = "1"
                 CommSettings.Parity = "none"
                 CommSettings.CommPort = ComPort
-                CommSettings.InterfaceType = ixlavia.Protocol.eInterface.uart
+                CommSettings.InterfaceType = Protocol.eInterface.UART
                 CommSettings.MasterOnly = True ' Devicesuche abstellen
 
                 lblStatus.Text = INI.ReadLanguageFile("[form.frmModem]", "000011")
@@ -309,7 +309,7 @@ Public Class frmModem
                 CommSettings.StopBits = "1"
                 CommSettings.Parity = "none"
                 CommSettings.CommPort = ComPort
-                CommSettings.InterfaceType = ixlavia.Protocol.eInterface.uart
+                CommSettings.InterfaceType = Protocol.eInterface.UART
                 CommSettings.MasterOnly = True ' Devicesuche abstellen		
 
                 lblStatus.Text = INI.ReadLanguageFile("[form.frmModem]", "000019")

@@ -822,7 +822,7 @@ Public Class frmNetSearch
             ' type are all taken from its reply.
             Dim resultCode = D.Read(D.Measure)
 
-            If resultCode = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If resultCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Data.Address = D.ReceiveAddress
                 Data.ID = D.ReceiveID
                 Data.InstrumentName = D.Measure.Description
@@ -834,7 +834,7 @@ Public Class frmNetSearch
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
-            Return IxlaVia.AsciiProtocol.eCODE.NOTDEFINE_ERROR
+            Return IxlaVia.AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
 
     End Function
@@ -864,7 +864,7 @@ Public Class frmNetSearch
 
             Dim resultCode = D.DetectInstrument()
 
-            If resultCode = IxlaVia.HygroLogBase.eCode.OK Then
+            If resultCode = IxlaVia.HygroLogBase.eCode.SUCCESS Then
                 Data.Address = D.DeviceDetect.Address
                 Data.ID = D.DeviceDetect.ID
                 Data.InstrumentName = D.DeviceDetect.InstrumentName
@@ -875,7 +875,7 @@ Public Class frmNetSearch
             Return resultCode
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
-            Return IxlaVia.BinaryProtocol.eCODE.NOTDEFINE_ERROR
+            Return IxlaVia.BinaryProtocol.eCODE.EXCEPTION_ERROR
         End Try
 
     End Function
@@ -895,9 +895,9 @@ Public Class frmNetSearch
         ElseIf settings.InterfaceType = eInterface.USB Then
             devPort = IxlaVia.Communication.ePortType.USB
         ElseIf settings.InterfaceType = eInterface.ETHERNET Then
-            devPort = IxlaVia.Communication.ePortType.ETHERNET
+            devPort = IxlaVia.Communication.ePortType.TCP
         ElseIf settings.InterfaceType = eInterface.UART_API Then
-            devPort = IxlaVia.Communication.ePortType.UART_API
+            devPort = IxlaVia.Communication.ePortType.COM_API
         End If
 
         Return devPort

@@ -910,7 +910,7 @@ Public Class frmOPC
             frmHP23.SetHP23PortSettings(deviceIndex, hf8)
 
             '$T;0; RA
-            hf8.TestData.Test = HP23.DeviceTest.eTest.RA + relaisNumber
+            hf8.TestData.Test = HP23.DeviceTest.eTest.SetRelais1 + relaisNumber
             hf8.TestData.Parameter = setPoint & ";"
             hf8.TestCommand(hf8.TestData, 0)
 
@@ -926,10 +926,10 @@ Public Class frmOPC
 
             frmsys.SetHygroLogNTPortSettings(deviceIndex, hygroLogNT)
 
-            If relaisNumber = 0 And setPoint = 0 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.eRaOn
-            If relaisNumber = 0 And setPoint = 1 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.eRaOff
-            If relaisNumber = 1 And setPoint = 0 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.eRbOn
-            If relaisNumber = 1 And setPoint = 1 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.eRbOff
+            If relaisNumber = 0 And setPoint = 0 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.Relais1On
+            If relaisNumber = 0 And setPoint = 1 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.Relais1Off
+            If relaisNumber = 1 And setPoint = 0 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.Relais2On
+            If relaisNumber = 1 And setPoint = 1 Then hygroLogNT.TestParamater.TestNumber = HygroLogNT.eTest.Relais2Off
 
             hygroLogNT.WriteTest(hygroLogNT.TestParamater)
 

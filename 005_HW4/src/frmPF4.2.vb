@@ -132,10 +132,10 @@ Partial Public Class frmPF4
             ' StatusInfo is read first, so a missing device fails before any other block is
             ' requested.
             ret = Device.Read(Device.StatusInfo)
-            If ret = AsciiProtocol.eCODE.NO_ERROR Then ret = Device.Read(Device.FDA)
-            If ret = AsciiProtocol.eCODE.NO_ERROR Then ret = Device.Read(Device.MFG)
-            If ret = AsciiProtocol.eCODE.NO_ERROR Then ret = Device.Read(Device.Measure)
-            If ret = AsciiProtocol.eCODE.NO_ERROR Then ret = Device.Read(Device.Properties)
+            If ret = AsciiProtocol.eCODE.SUCCESS Then ret = Device.Read(Device.FDA)
+            If ret = AsciiProtocol.eCODE.SUCCESS Then ret = Device.Read(Device.MFG)
+            If ret = AsciiProtocol.eCODE.SUCCESS Then ret = Device.Read(Device.Measure)
+            If ret = AsciiProtocol.eCODE.SUCCESS Then ret = Device.Read(Device.Properties)
             ' If a read throws, Result stays unset and the exception is only logged.
             e.Result = ret
         Catch ex As Exception
@@ -148,7 +148,7 @@ Partial Public Class frmPF4
         ByVal e As RunWorkerCompletedEventArgs) _
         Handles ThreadWorker.RunWorkerCompleted
         Try
-            If e.Result = AsciiProtocol.eCODE.NO_ERROR Then
+            If e.Result = AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
                 Me.Text = Me.Text & " " & Device.MFG.DeviceName
@@ -184,7 +184,7 @@ Partial Public Class frmPF4
                 'Chose between Brasatra sensor and digital sensor or connector
                 If Device.MFG.HC2Enable = True Then
                     For i As Integer = 0 To Device.Measure.Probe.Length - 1
-                        If Device.Measure.Probe(i).Type = IxlaVia.DeviceBase.DeviceMeasurement.ProbeData.eProbeType.HC2_S_RhTD Then
+                        If Device.Measure.Probe(i).Type = IxlaVia.DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL Then
                             ProbeBinding.DataSource = Device.Measure.Probe(i)
                             Exit For
                         End If
@@ -194,7 +194,7 @@ Partial Public Class frmPF4
                     ' an HC2_S_RhTD probe. If neither type is found, ProbeBinding keeps its
                     ' previous source.
                     For i As Integer = 0 To Device.Measure.Probe.Length - 1
-                        If Device.Measure.Probe(i).Type = IxlaVia.DeviceBase.DeviceMeasurement.ProbeData.eProbeType._1_2_3_D_CHCH Then
+                        If Device.Measure.Probe(i).Type = IxlaVia.DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL_DUALCALC Then
                             ProbeBinding.DataSource = Device.Measure.Probe(i)
                             Exit For
                         End If

@@ -125,8 +125,8 @@ Partial Public Class frmPF4
 			End If
 
 			Dim tempUnits As New List(Of Unit)
-			tempUnits.Add(New Unit("°C", eUnit.Degc))
-			tempUnits.Add(New Unit("°F", eUnit.DegF))
+			tempUnits.Add(New Unit("°C", eUnit.UNIT_C))
+			tempUnits.Add(New Unit("°F", eUnit.UNIT_F))
 			' Value is the enum written to the bound property; OnPropertyChanged pushes each
 			' selection into PropertiesBinding at once instead of on validation.
 			cmbUnitTemperature.ValueMember = "Value"
@@ -141,23 +141,23 @@ Partial Public Class frmPF4
 			cmbUnitTemperature2.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitTemp", False, DataSourceUpdateMode.OnPropertyChanged)
 
 			Dim diffPressureUnits As New List(Of PressureUnit)
-			diffPressureUnits.Add(New PressureUnit("Pa", ePressureUnit.Pa))
-			diffPressureUnits.Add(New PressureUnit("inH2O", ePressureUnit.InH2O))
-			diffPressureUnits.Add(New PressureUnit("mPSI", ePressureUnit.MPSI))
-			diffPressureUnits.Add(New PressureUnit("mBar", ePressureUnit.MBar))
-			diffPressureUnits.Add(New PressureUnit("mmHG", ePressureUnit.MmHG))
-			diffPressureUnits.Add(New PressureUnit("mmH2O", ePressureUnit.MmH2O))
-			diffPressureUnits.Add(New PressureUnit("Torr", ePressureUnit.Torr))
-			diffPressureUnits.Add(New PressureUnit("g/cm2", ePressureUnit.g_cm2))
+			diffPressureUnits.Add(New PressureUnit("Pa", ePressureUnit.Pressure_Pa))
+			diffPressureUnits.Add(New PressureUnit("inH2O", ePressureUnit.Pressure_inH2O))
+			diffPressureUnits.Add(New PressureUnit("mPSI", ePressureUnit.Pressure_PSI))
+			diffPressureUnits.Add(New PressureUnit("mBar", ePressureUnit.Pressure_mBar))
+			diffPressureUnits.Add(New PressureUnit("mmHG", ePressureUnit.Pressure_mmHG))
+			diffPressureUnits.Add(New PressureUnit("mmH2O", ePressureUnit.Pressure_mmH2O))
+			diffPressureUnits.Add(New PressureUnit("Torr", ePressureUnit.Pressure_Torr))
+			diffPressureUnits.Add(New PressureUnit("g/cm2", ePressureUnit.Pressure_gcm2))
 			cmbUnitPressure.ValueMember = "Value"
 			cmbUnitPressure.DisplayMember = "Name"
 			cmbUnitPressure.DataSource = diffPressureUnits
 			cmbUnitPressure.DataBindings.Add("SelectedValue", PropertiesBinding, "DPressureUnit", False, DataSourceUpdateMode.OnPropertyChanged)
 
 			Dim pressureUnits As New List(Of Unit)
-			pressureUnits.Add(New Unit("hPa", eUnit.hPa))
-			pressureUnits.Add(New Unit("Inch hg", eUnit.InchHg))
-			pressureUnits.Add(New Unit("PSI", eUnit.PSI))
+			pressureUnits.Add(New Unit("hPa", eUnit.UNIT_hPa))
+			pressureUnits.Add(New Unit("Inch hg", eUnit.UNIT_InHG))
+			pressureUnits.Add(New Unit("PSI", eUnit.UNIT_PSI))
 			cmbUnitPressure2.ValueMember = "Value"
 			cmbUnitPressure2.DisplayMember = "Name"
 			cmbUnitPressure2.DataSource = pressureUnits
@@ -170,35 +170,35 @@ Partial Public Class frmPF4
 			cmbUnitPressure3.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitPressure", False, DataSourceUpdateMode.OnPropertyChanged)
 
 			Dim enthalpyUnits As New List(Of Unit)
-			enthalpyUnits.Add(New Unit("kJ/kg", eUnit.kJ_kg))
-			enthalpyUnits.Add(New Unit("BTU/lb", eUnit.BTU_lb))
+			enthalpyUnits.Add(New Unit("kJ/kg", eUnit.UNIT_kJkg))
+			enthalpyUnits.Add(New Unit("BTU/lb", eUnit.UNIT_BTUlb))
 			cmbUnitEnthalpie.ValueMember = "Value"
 			cmbUnitEnthalpie.DisplayMember = "Name"
 			cmbUnitEnthalpie.DataSource = enthalpyUnits
 			cmbUnitEnthalpie.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitEnthalpy", False, DataSourceUpdateMode.OnPropertyChanged)
 
 			Dim concentrationUnits As New List(Of Unit)
-			concentrationUnits.Add(New Unit("g/m3", eUnit.gm3))
-			concentrationUnits.Add(New Unit("gr/ft3", eUnit.grft3))
+			concentrationUnits.Add(New Unit("g/m3", eUnit.UNIT_gm3))
+			concentrationUnits.Add(New Unit("gr/ft3", eUnit.UNIT_grft3))
 			cmbUnitConcentration.ValueMember = "Value"
 			cmbUnitConcentration.DisplayMember = "Name"
 			cmbUnitConcentration.DataSource = concentrationUnits
 			cmbUnitConcentration.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitConcentration1", False, DataSourceUpdateMode.OnPropertyChanged)
 
 			Dim absHumiUnits As New List(Of Unit)
-			absHumiUnits.Add(New Unit("g/kg", eUnit.gkg))
-			absHumiUnits.Add(New Unit("gr/lb", eUnit.grlb))
+			absHumiUnits.Add(New Unit("g/kg", eUnit.UNIT_gkg))
+			absHumiUnits.Add(New Unit("gr/lb", eUnit.UNIT_grlb))
 			cmbUnitAbsHumi.ValueMember = "Value"
 			cmbUnitAbsHumi.DisplayMember = "Name"
 			cmbUnitAbsHumi.DataSource = absHumiUnits
 			cmbUnitAbsHumi.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitConcentration2", False, DataSourceUpdateMode.OnPropertyChanged)
 
 			Dim endstufen As New List(Of Endstufe)
-			endstufen.Add(New Endstufe("0..1V", eEndstufe.One))
-			endstufen.Add(New Endstufe("0..5V", eEndstufe.Five))
-			endstufen.Add(New Endstufe("0..10V", eEndstufe.Ten))
-			endstufen.Add(New Endstufe("0..20mA", eEndstufe.twenty))
-			endstufen.Add(New Endstufe("4..20mA", eEndstufe.fourty))
+			endstufen.Add(New Endstufe("0..1V", eEndstufe.Endstufe0_1V))
+			endstufen.Add(New Endstufe("0..5V", eEndstufe.Endstufe0_5V))
+			endstufen.Add(New Endstufe("0..10V", eEndstufe.Endstufe0_10V))
+			endstufen.Add(New Endstufe("0..20mA", eEndstufe.Endstufe0_20mA))
+			endstufen.Add(New Endstufe("4..20mA", eEndstufe.Endstufe4_20mA))
 			cbEndstufe.ValueMember = "Value"
 			cbEndstufe.DisplayMember = "Name"
 			cbEndstufe.DataSource = endstufen
@@ -207,9 +207,9 @@ Partial Public Class frmPF4
 			Dim Mode As New List(Of BackLightMode)
 			' Backlight texts go through LNG so they follow the language file; the unit symbols
 			' above are fixed.
-			Mode.Add(New BackLightMode(LNG("$121Immer aus"), eBacklight.AlwaysOff))
-			Mode.Add(New BackLightMode(LNG("$122Immer ein"), eBacklight.AlwaysOn))
-			Mode.Add(New BackLightMode(LNG("$123bei Tastendruck"), eBacklight.InKeyPressed))
+			Mode.Add(New BackLightMode(LNG("$121Immer aus"), eBacklight.AllwaysOff))
+			Mode.Add(New BackLightMode(LNG("$122Immer ein"), eBacklight.AllwaysOn))
+			Mode.Add(New BackLightMode(LNG("$123bei Tastendruck"), eBacklight.OnAfterKeyPress))
 			cbBacklight.ValueMember = "Value"
 			cbBacklight.DisplayMember = "Name"
 			cbBacklight.DataSource = Mode
@@ -323,7 +323,7 @@ Partial Public Class frmPF4
 				' The INI entry and Device.Address change only after the device accepts the new
 				' address, so later commands reach it. A failed address write does not stop the
 				' property write.
-				If ret = AsciiProtocol.eCODE.OK Then
+				If ret = AsciiProtocol.eCODE.SUCCESS Then
 					Var.INI.WriteUserEvt(Now, 273, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
 					IniFile.StrUnit(INI_Index).byUnitAddress = NewAddress
 					Device.Address = NewAddress
@@ -334,10 +334,10 @@ Partial Public Class frmPF4
 			Device.Properties.FDADate = Now
 			'Messwerte schreiben
 			ret = Device.Write(Device.Properties, -1)
-			If ret = AsciiProtocol.eCODE.OK Then
+			If ret = AsciiProtocol.eCODE.SUCCESS Then
 				ret = Device.Read(Device.Measure)
 			End If
-			If ret = AsciiProtocol.eCODE.OK Then
+			If ret = AsciiProtocol.eCODE.SUCCESS Then
 				Var.INI.WriteUserEvt(Now, 267, String.Format("{0} {1}", Device.MFG.DeviceName, Device.MFG.SerialNumber))
 				Dim AnzahlAlarmSonden As Integer = Device.Measure.Probe.Length
 				' ReDim without Preserve discards all stored alarm entries for this unit; with no
@@ -347,7 +347,7 @@ Partial Public Class frmPF4
 					' Each probe type fills its own limit slots: humidity and differential
 					' pressure use slot 1, temperature slot 2, and CO2 all three. Any other type
 					' keeps a default entry.
-					If Device.Measure.Probe(d).Type = ProbeData.eProbeType.PF4_RelativHumidity Then
+					If Device.Measure.Probe(d).Type = ProbeData.eProbeType.DIFF_PRESSURE Then
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).IsAnalogProbe = False
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).SerialNumber = Device.Measure.Serialnumber
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Low1 = Device.Properties.AlarmPLo
@@ -356,7 +356,7 @@ Partial Public Class frmPF4
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable1 = Device.Properties.AlarmPEnable
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable2 = False
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable3 = False
-					ElseIf Device.Measure.Probe(d).Type = ProbeData.eProbeType.PF4_Temperature Then
+					ElseIf Device.Measure.Probe(d).Type = ProbeData.eProbeType.PT100 Then
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).IsAnalogProbe = False
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).SerialNumber = Device.Measure.Serialnumber
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Low2 = Device.Properties.AlarmTLo
@@ -365,7 +365,7 @@ Partial Public Class frmPF4
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable2 = Device.Properties.AlarmTEnable
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable1 = False
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable3 = False
-					ElseIf Device.Measure.Probe(d).Type = ProbeData.eProbeType.PF4_DiffPress Then
+					ElseIf Device.Measure.Probe(d).Type = ProbeData.eProbeType.ANALOG Then
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).IsAnalogProbe = True
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).SerialNumber = Device.Measure.Serialnumber
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Low1 = Device.Properties.AlarmADCLo
@@ -374,7 +374,7 @@ Partial Public Class frmPF4
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable1 = Device.Properties.AlarmADCEnable
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable2 = False
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).Enable3 = False
-					ElseIf Device.Measure.Probe(d).Type = ProbeData.eProbeType.PF4_Co2 Then
+					ElseIf Device.Measure.Probe(d).Type = ProbeData.eProbeType.DIGITAL Then
 						Var.StrMyUnitDB(INI_Index).AlarmSettings(d).IsAnalogProbe = False
 						' CO2 entries carry the probe's own serial number; the other types use the
 						' device serial.
@@ -464,7 +464,7 @@ Partial Public Class frmPF4
 				' The command is sent up to six times, 10 ms apart, and only repeated while the
 				' device answers NO_SENSOR. Any other result, errors included, ends the loop and
 				' is not checked.
-				If Device.TestCommand(Device.TestData, 0) <> AsciiProtocol.eCODE.NO_SENSOR Or i >= 5 Then
+				If Device.TestCommand(Device.TestData, 0) <> AsciiProtocol.eCODE.DATA_ERROR Or i >= 5 Then
 					Exit Do
 				End If
 				i += 1

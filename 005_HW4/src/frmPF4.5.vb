@@ -163,7 +163,7 @@ Partial Public Class frmPF4
           ' that such a probe exists.
           Dim ps As ProbeData = Nothing
           For Each probe As ProbeData In DirectCast(Device, DeviceBase).Measure.Probe
-            If probe.Type = ProbeData.eProbeType.HW4_HC2_SENSOR Then
+            If probe.Type = ProbeData.eProbeType.DIGITAL Then
               ps = probe
               Exit For
             End If
@@ -372,11 +372,11 @@ Partial Public Class frmPF4
   Private Sub llUnitEnglish_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitEnglish.LinkClicked
     Try
       ShowUnitChangeWarning()
-      Device.Properties.UnitTemp = IxlaVia.PF4.DeviceProperties.eUnit.UTEMP_DegF
-      Device.Properties.UnitEnthalpy = IxlaVia.PF4.DeviceProperties.eUnit.UENTH_btu_per_lb
-      Device.Properties.UnitPressure = IxlaVia.PF4.DeviceProperties.eUnit.UPRES_PSI
-      Device.Properties.UnitConcentration1 = IxlaVia.PF4.DeviceProperties.eUnit.UCON1_Inch_Wasser
-      Device.Properties.UnitConcentration2 = IxlaVia.PF4.DeviceProperties.eUnit.UCON2_lbm_per_ft3
+      Device.Properties.UnitTemp = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_F
+      Device.Properties.UnitEnthalpy = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_BTUlb
+      Device.Properties.UnitPressure = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_PSI
+      Device.Properties.UnitConcentration1 = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_grft3
+      Device.Properties.UnitConcentration2 = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_grlb
       ' Refreshes the bound controls with the new unit values. False means the property list
       ' itself has not changed.
       PropertiesBinding.ResetBindings(False)
@@ -391,11 +391,11 @@ Partial Public Class frmPF4
   Private Sub llUnitMetric_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUnitMetric.LinkClicked
     Try
       ShowUnitChangeWarning()
-      Device.Properties.UnitTemp = IxlaVia.PF4.DeviceProperties.eUnit.UTEMP_DegC
-      Device.Properties.UnitEnthalpy = IxlaVia.PF4.DeviceProperties.eUnit.UENTH_kjoule_per_kg
-      Device.Properties.UnitPressure = IxlaVia.PF4.DeviceProperties.eUnit.UPRES_mBar
-      Device.Properties.UnitConcentration1 = IxlaVia.PF4.DeviceProperties.eUnit.UCON1_g_per_m3
-      Device.Properties.UnitConcentration2 = IxlaVia.PF4.DeviceProperties.eUnit.UCON2_lbm_per_in3
+      Device.Properties.UnitTemp = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_C
+      Device.Properties.UnitEnthalpy = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_kJkg
+      Device.Properties.UnitPressure = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_hPa
+      Device.Properties.UnitConcentration1 = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_gm3
+      Device.Properties.UnitConcentration2 = IxlaVia.PF4.DeviceProperties.eUnit.UNIT_gkg
       PropertiesBinding.ResetBindings(False)
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)

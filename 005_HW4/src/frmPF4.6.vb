@@ -157,10 +157,10 @@ Partial Public Class frmPF4
 				' The MFG write mode must be set before Device.Write so the serial is sent with
 				' the manufacturing command.
 				Device.MFG.SerialNumber = ReadData
-				Device.MFG.WriteMode = PF4.DeviceMFG.eWriteMode.WithMFGCMD
+				Device.MFG.WriteMode = PF4.DeviceMFG.eWriteMode.WRITE_ALL
 				' The INI entry, the label and the ChangeSerial test command are updated only
 				' after the device acknowledges the write.
-				If (Device.Write(Device.MFG, -1)) = AsciiProtocol.eCODE.ACK Then
+				If (Device.Write(Device.MFG, -1)) = AsciiProtocol.eCODE.SUCCESS Then
 					MsgBox(LNG("$233Neue Serienummer geschrieben") & ReadData & ")")
 					IniFile.StrUnit(INI_Index).sUnitSerialNumber = ReadData
 					lblDeviceSerialData.Text = ReadData
@@ -201,7 +201,7 @@ Partial Public Class frmPF4
 
 	Private Sub llRelaisOn_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llRelaisOn.LinkClicked
 		' Hold Relais on
-		Device.TestData.Test = PF4.DeviceTest.eTest.HC2Relais
+		Device.TestData.Test = PF4.DeviceTest.eTest.SetRelais
 		' "1;" keeps the relay energized for testing, and "0;" releases it.
 		Device.TestData.Parameter = "1;"
 		Device.TestCommand(Device.TestData, 0)
@@ -209,7 +209,7 @@ Partial Public Class frmPF4
 
 	Private Sub llRelaisOff_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llRelaisOff.LinkClicked
 		' Release relay voltage free
-		Device.TestData.Test = PF4.DeviceTest.eTest.HC2Relais
+		Device.TestData.Test = PF4.DeviceTest.eTest.SetRelais
 		Device.TestData.Parameter = "0;"
 		Device.TestCommand(Device.TestData, 0)
 	End Sub
@@ -251,7 +251,7 @@ Partial Public Class frmPF4
 							' After flashing, poll the measurement every 5 s until the device
 							' answers with ACK. After about 60 s the loop gives up and the update
 							' bookkeeping continues anyway.
-							Do Until Device.Read(Device.Measure) = AsciiProtocol.eCODE.ACK
+							Do Until Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS
 								Sleep(5000)
 								If (Now >= timeOutAtChangeDeviceMode) Then
 									Exit Do
@@ -267,7 +267,7 @@ Partial Public Class frmPF4
 							' with one retry after 2 s. The labels below show the values set
 							' locally, whatever the second write returns.
 							Dim i As AsciiProtocol.eCODE = Device.Write(Device.FDA, -1)
-							If i <> AsciiProtocol.eCODE.ACK Then
+							If i <> AsciiProtocol.eCODE.SUCCESS Then
 								Sleep(2000)
 								Device.Write(Device.FDA, -1)
 							End If
@@ -275,7 +275,7 @@ Partial Public Class frmPF4
 							lblFWUpdDate.Text = Device.FDA.UpdateDate.ToShortDateString() & " " & Device.FDA.UpdateDate.ToShortTimeString()
 							lblFWUpdID.Text = Format(Device.FDA.UpdateID, "00000000")
 
-							If Device.Read(Device.Measure) = AsciiProtocol.eCODE.ACK Then lblDeviceVersionData.Text = Device.Measure.Version
+							If Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then lblDeviceVersionData.Text = Device.Measure.Version
 
 							lblStatus.Text = LNG("$060Update beendet")
 
@@ -369,13 +369,13 @@ Partial Public Class frmPF4
 		Dim result As Boolean = False
 		Dim range() As Integer = GetSensorRange()
 
-		If Device.Properties.Out1Select = eDataSelect.DiffPress Then
+		If Device.Properties.Out1Select = eDataSelect.DiffPressure Then
 			If Device.Properties.Out1Low < range(0) Then result = True
 			If Device.Properties.Out1Low > range(1) Then result = True
 			If Device.Properties.Out1Hi < range(0) Then result = True
 			If Device.Properties.Out1Hi > range(1) Then result = True
 		End If
-		If Device.Properties.Out2Select = eDataSelect.DiffPress Then
+		If Device.Properties.Out2Select = eDataSelect.DiffPressure Then
 			If Device.Properties.Out2Low < range(0) Then result = True
 			If Device.Properties.Out2Low > range(1) Then result = True
 			If Device.Properties.Out2Hi < range(0) Then result = True
@@ -421,13 +421,13 @@ Partial Public Class frmPF4
 		Device.Properties.RelaisOnTempAlarm = False
 		Device.Properties.RelaisOnCalcAlarm = False
 
-		If AlarmSourceBox = eDataSelect.DiffPress Then
+		If AlarmSourceBox = eDataSelect.DiffPressure Then
 			Device.Properties.RelaisOnPressAlarm = True
 		End If
 		If AlarmSourceBox = eDataSelect.PT100 Then
 			Device.Properties.RelaisOnPT100Alarm = True
 		End If
-		If AlarmSourceBox = eDataSelect.ADC Then
+		If AlarmSourceBox = eDataSelect.AnalogInput Then
 			Device.Properties.RelaisOnADCAlarm = True
 		End If
 		If AlarmSourceBox = eDataSelect.Humi Then
@@ -576,17 +576,17 @@ Partial Public Class frmPF4
 	Private Sub FillCalcComboBox()
 		Dim cbSelectList As New List(Of Calc)
 
-		cbSelectList.Add(New Calc(LNG("$110Keine"), eCalculation.NoCalc))
-		cbSelectList.Add(New Calc(LNG("$111Taupunkt (Dp)"), eCalculation.Dp))
-		cbSelectList.Add(New Calc(LNG("$112Frostpunkt (Fp)"), eCalculation.Fp))
-		cbSelectList.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), eCalculation.Tw))
-		cbSelectList.Add(New Calc(LNG("$114Enthalpie (H)"), eCalculation.H))
-		cbSelectList.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), eCalculation.Dv))
-		cbSelectList.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), eCalculation.Q))
-		cbSelectList.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), eCalculation.R))
-		cbSelectList.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), eCalculation.Dvs))
-		cbSelectList.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), eCalculation.Dvs))
-		cbSelectList.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), eCalculation.Ew))
+		cbSelectList.Add(New Calc(LNG("$110Keine"), eCalculation.CALC_NONE))
+		cbSelectList.Add(New Calc(LNG("$111Taupunkt (Dp)"), eCalculation.CALC_DEWPOINT_DP))
+		cbSelectList.Add(New Calc(LNG("$112Frostpunkt (Fp)"), eCalculation.CALC_FROSTPOINT_FP))
+		cbSelectList.Add(New Calc(LNG("$113Nasstemperatur (Tw)"), eCalculation.CALC_WETBULB_Tw))
+		cbSelectList.Add(New Calc(LNG("$114Enthalpie (H)"), eCalculation.CALC_ENTHALPY_H))
+		cbSelectList.Add(New Calc(LNG("$115Wassergehalt feucht  (Dv)"), eCalculation.CALC_VAPOR_CONC_Dv))
+		cbSelectList.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), eCalculation.CALC_SPEC_HUMI_Q))
+		cbSelectList.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), eCalculation.CALC_MIXING_RATIO_R))
+		cbSelectList.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), eCalculation.CALC_CONC_AT_SAT_Dvs))
+		cbSelectList.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), eCalculation.CALC_PARTIAL_PR_E))
+		cbSelectList.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), eCalculation.CALC_SATURATION_PR_Ew))
 
 
 		' DataSource must be released before Items.Clear, which is not allowed on a bound
@@ -613,16 +613,16 @@ Partial Public Class frmPF4
 		cbAlarmSource.DisplayMember = "Name"
 		' If the device reports several flags, the last check wins: Calc, then Temp, Humi, ADC,
 		' PT100, DiffPress.
-		Dim checkValue As eDataSelect = eDataSelect.Off
-		If Device.Properties.RelaisOnPressAlarm Then checkValue = eDataSelect.DiffPress
+		Dim checkValue As eDataSelect = eDataSelect.Unused
+		If Device.Properties.RelaisOnPressAlarm Then checkValue = eDataSelect.DiffPressure
 		If Device.Properties.RelaisOnPT100Alarm Then checkValue = eDataSelect.PT100
-		If Device.Properties.RelaisOnADCAlarm Then checkValue = eDataSelect.ADC
+		If Device.Properties.RelaisOnADCAlarm Then checkValue = eDataSelect.AnalogInput
 		If Device.Properties.RelaisOnHumiAlarm Then checkValue = eDataSelect.Humi
 		If Device.Properties.RelaisOnTempAlarm Then checkValue = eDataSelect.Temp
 		If Device.Properties.RelaisOnCalcAlarm Then checkValue = eDataSelect.Calc
 
 		' Off is selected first so that a source missing from the current list falls back to Off.
-		cbAlarmSource.SelectedValue = eDataSelect.Off
+		cbAlarmSource.SelectedValue = eDataSelect.Unused
 		For Each k As OutSelect In cbSelectList
 			If k.Value = checkValue Then cbAlarmSource.SelectedValue = checkValue
 		Next

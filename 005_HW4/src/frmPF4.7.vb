@@ -18,10 +18,10 @@ Partial Public Class frmPF4
     ''' </summary>
     Private Function GetOutSelectList() As List(Of OutSelect)
         Dim a As New List(Of OutSelect)
-        a.Add(New OutSelect(LNG("$100Disabled"), PF4.DeviceProperties.eDataSelect.Disabled))
+        a.Add(New OutSelect(LNG("$100Disabled"), PF4.DeviceProperties.eDataSelect.Unused))
         ' Pressure is offered only below device type 60. The same limit also gates PT100 below.
         If Device.MFG.DeviceType < 60 Then
-            a.Add(New OutSelect(LNG("$300Druck"), PF4.DeviceProperties.eDataSelect.Pressure))
+            a.Add(New OutSelect(LNG("$300Druck"), PF4.DeviceProperties.eDataSelect.DiffPressure))
         End If
         ' PT100 takes precedence over the HC2 entries. When both are enabled on a device below
         ' type 60, the HC2 entries are not offered. From type 60 upward PT100 is never offered,
@@ -32,11 +32,11 @@ Partial Public Class frmPF4
             ' With the ADC enabled, the analog input replaces humidity, temperature and calculated
             ' value, so the two sets never appear together.
             If Device.Properties.ADCEnable Then
-                a.Add(New OutSelect(LNG("$360AnalogIn"), PF4.DeviceProperties.eDataSelect.AnalogIn))
+                a.Add(New OutSelect(LNG("$360AnalogIn"), PF4.DeviceProperties.eDataSelect.AnalogInput))
             Else
-                a.Add(New OutSelect(LNG("$155Feuchte"), PF4.DeviceProperties.eDataSelect.Humidity))
-                a.Add(New OutSelect(LNG("$156Temperatur"), PF4.DeviceProperties.eDataSelect.Temperature))
-                a.Add(New OutSelect(LNG("$157BerechneterWert"), PF4.DeviceProperties.eDataSelect.Calculated))
+                a.Add(New OutSelect(LNG("$155Feuchte"), PF4.DeviceProperties.eDataSelect.Humi))
+                a.Add(New OutSelect(LNG("$156Temperatur"), PF4.DeviceProperties.eDataSelect.Temp))
+                a.Add(New OutSelect(LNG("$157BerechneterWert"), PF4.DeviceProperties.eDataSelect.Calc))
             End If
         End If
         Return a

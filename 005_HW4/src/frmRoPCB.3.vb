@@ -15,7 +15,7 @@ Partial Public Class frmRoPcb
         Try
             ' Any result other than ACK counts as a read failure and leaves the bindings unset. If
             ' the worker threw, reading e.Result itself throws, and the Catch only logs it.
-            If e.Result = IxlaVia.AsciiProtocol.eCODE.ACK Then
+            If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
 
                 Me.CommunicationStatus = eStatus.Success
                 Me.lblStatus.Text = Me.LNG("$002OK")

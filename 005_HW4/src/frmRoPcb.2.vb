@@ -187,25 +187,25 @@ Partial Public Class frmRoPcb
                 DeviceRef.Slave = True
                 ' 0 = COM, 1 = LPT, 2 = TCP/IP. Any other value leaves PortType unchanged.
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then    ' COM
-                    DeviceRef.PortType = Communication.ePortType.ptCOM
+                    DeviceRef.PortType = Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then    ' LPT
-                    DeviceRef.PortType = Communication.ePortType.ptLPT
+                    DeviceRef.PortType = Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then    ' TCP/IP
-                    DeviceRef.PortType = Communication.ePortType.ptTCP
+                    DeviceRef.PortType = Communication.ePortType.TCP
                 End If
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else                                                          ' kein HWG, 1:1
                 DeviceRef.Slave = False
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then      ' COM
-                    DeviceRef.PortType = Communication.ePortType.ptCOM
+                    DeviceRef.PortType = Communication.ePortType.COM
                 End If
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then      ' LPT
-                    DeviceRef.PortType = Communication.ePortType.ptLPT
+                    DeviceRef.PortType = Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then      ' TCP/IP
-                    DeviceRef.PortType = Communication.ePortType.ptTCP
+                    DeviceRef.PortType = Communication.ePortType.TCP
                 End If
                 DeviceRef.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If
@@ -240,7 +240,7 @@ Partial Public Class frmRoPcb
                     Case 5
                         Code = Me.Device.Read(Me.Device.FDAInfo)
                 End Select
-                If Code = AsciiProtocol.eCODE.OKAY Then
+                If Code = AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(20)
                     CommErrorCount = 0
                 Else

@@ -1,4 +1,3 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmRoPcb
     Inherits HW4.MyBaseForm
 
@@ -10,9 +9,6 @@ Partial Class frmRoPcb
         End If
         MyBase.Dispose(disposing)
     End Sub
-
-    'Wird vom Windows Form-Designer benötigt.
-    Private components As System.ComponentModel.IContainer
 
     'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
     ' Plain layout: the controls declared in the other pieces, placed as in the sibling device
@@ -346,6 +342,7 @@ Partial Class frmRoPcb
         Me.pnlSystem.TabIndex = 34
         Me.pnlSystem.ResumeLayout(False)
         Me.pnlSystem.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlSystem.AutoScroll = True
         '
         'lblDeviceLock
         '
@@ -489,6 +486,7 @@ Partial Class frmRoPcb
         Me.pnlRelais.TabIndex = 241
         Me.pnlRelais.ResumeLayout(False)
         Me.pnlRelais.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlRelais.AutoScroll = True
         '
         'lblLanguage
         '
@@ -514,6 +512,7 @@ Partial Class frmRoPcb
         Me.pnlDisplay.ResumeLayout(False)
         Me.pnlDisplay.PerformLayout()
         Me.pnlDisplay.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlDisplay.AutoScroll = True
         '
         'ckbTrend
         '
@@ -622,6 +621,7 @@ Partial Class frmRoPcb
         Me.pnlProbe.ResumeLayout(False)
         Me.pnlProbe.PerformLayout()
         Me.pnlProbe.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlProbe.AutoScroll = True
         '
         'lblProbe
         '
@@ -825,6 +825,7 @@ Partial Class frmRoPcb
         Me.pnlAnalog.ResumeLayout(False)
         Me.pnlAnalog.PerformLayout()
         Me.pnlAnalog.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlAnalog.AutoScroll = True
         '
         'lblAnalog
         '
@@ -963,9 +964,11 @@ Partial Class frmRoPcb
         '
         'PropertiesBinding
         '
+        Me.PropertiesBinding.DataSource = GetType(IxlaVia.HygroClip.DeviceProperties)
         '
         'StatusInfoBinding
         '
+        Me.StatusInfoBinding.DataSource = GetType(IxlaVia.HygroClip.DeviceStatusInfo)
         '
         'ckbMenuEnable
         '
@@ -1197,6 +1200,7 @@ Partial Class frmRoPcb
         Me.pnlSettings.ResumeLayout(False)
         Me.pnlSettings.PerformLayout()
         Me.pnlSettings.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlSettings.AutoScroll = True
         '
         'lblDeviceDescription
         '
@@ -1301,11 +1305,12 @@ Partial Class frmRoPcb
         'pnlQuality
         '
         Me.pnlQuality.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlQuality.AutoScroll = True
         Me.pnlQuality.Name = "pnlQuality"
         '
         'Label17
         '
-        Me.Label17.Location = New System.Drawing.Point(420, 10)
+        Me.Label17.Location = New System.Drawing.Point(10, 10)
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "$Label17"
         Me.Label17.AutoSize = True
@@ -1313,11 +1318,12 @@ Partial Class frmRoPcb
         'pnlAdvanced
         '
         Me.pnlAdvanced.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlAdvanced.AutoScroll = True
         Me.pnlAdvanced.Name = "pnlAdvanced"
         '
         'Label15
         '
-        Me.Label15.Location = New System.Drawing.Point(420, 10)
+        Me.Label15.Location = New System.Drawing.Point(10, 10)
         Me.Label15.Name = "Label15"
         Me.Label15.Text = "$Label15"
         Me.Label15.AutoSize = True
@@ -1374,94 +1380,95 @@ Partial Class frmRoPcb
         '
         'Label26
         '
-        Me.Label26.Location = New System.Drawing.Point(420, 34)
+        Me.Label26.Location = New System.Drawing.Point(10, 34)
         Me.Label26.Name = "Label26"
         Me.Label26.Text = "$Label26"
         Me.Label26.AutoSize = True
         '
         'TextBox11
         '
-        Me.TextBox11.Location = New System.Drawing.Point(420, 58)
+        Me.TextBox11.Location = New System.Drawing.Point(10, 58)
         Me.TextBox11.Name = "TextBox11"
         '
         'TextBox10
         '
-        Me.TextBox10.Location = New System.Drawing.Point(420, 82)
+        Me.TextBox10.Location = New System.Drawing.Point(10, 82)
         Me.TextBox10.Name = "TextBox10"
         '
         'Label24
         '
-        Me.Label24.Location = New System.Drawing.Point(420, 106)
+        Me.Label24.Location = New System.Drawing.Point(10, 106)
         Me.Label24.Name = "Label24"
         Me.Label24.Text = "$Label24"
         Me.Label24.AutoSize = True
         '
         'CheckBox4
         '
-        Me.CheckBox4.Location = New System.Drawing.Point(420, 130)
+        Me.CheckBox4.Location = New System.Drawing.Point(10, 130)
         Me.CheckBox4.Name = "CheckBox4"
         Me.CheckBox4.Text = "$CheckBox4"
         Me.CheckBox4.AutoSize = True
         '
         'Label23
         '
-        Me.Label23.Location = New System.Drawing.Point(420, 154)
+        Me.Label23.Location = New System.Drawing.Point(10, 154)
         Me.Label23.Name = "Label23"
         Me.Label23.Text = "$Label23"
         Me.Label23.AutoSize = True
         '
         'TextBox8
         '
-        Me.TextBox8.Location = New System.Drawing.Point(420, 178)
+        Me.TextBox8.Location = New System.Drawing.Point(10, 178)
         Me.TextBox8.Name = "TextBox8"
         '
         'SensorQualityBinding
         '
+        Me.SensorQualityBinding.DataSource = GetType(IxlaVia.HygroClip.DeviceSensorQuality)
         '
         'TextBox6
         '
-        Me.TextBox6.Location = New System.Drawing.Point(420, 202)
+        Me.TextBox6.Location = New System.Drawing.Point(10, 202)
         Me.TextBox6.Name = "TextBox6"
         '
         'Label20
         '
-        Me.Label20.Location = New System.Drawing.Point(420, 226)
+        Me.Label20.Location = New System.Drawing.Point(10, 226)
         Me.Label20.Name = "Label20"
         Me.Label20.Text = "$Label20"
         Me.Label20.AutoSize = True
         '
         'TextBox5
         '
-        Me.TextBox5.Location = New System.Drawing.Point(420, 250)
+        Me.TextBox5.Location = New System.Drawing.Point(10, 250)
         Me.TextBox5.Name = "TextBox5"
         '
         'Label19
         '
-        Me.Label19.Location = New System.Drawing.Point(420, 274)
+        Me.Label19.Location = New System.Drawing.Point(10, 274)
         Me.Label19.Name = "Label19"
         Me.Label19.Text = "$Label19"
         Me.Label19.AutoSize = True
         '
         'CheckBox3
         '
-        Me.CheckBox3.Location = New System.Drawing.Point(420, 298)
+        Me.CheckBox3.Location = New System.Drawing.Point(10, 298)
         Me.CheckBox3.Name = "CheckBox3"
         Me.CheckBox3.Text = "$CheckBox3"
         Me.CheckBox3.AutoSize = True
         '
         'TextBox3
         '
-        Me.TextBox3.Location = New System.Drawing.Point(420, 322)
+        Me.TextBox3.Location = New System.Drawing.Point(10, 322)
         Me.TextBox3.Name = "TextBox3"
         '
         'TextBox4
         '
-        Me.TextBox4.Location = New System.Drawing.Point(420, 346)
+        Me.TextBox4.Location = New System.Drawing.Point(10, 346)
         Me.TextBox4.Name = "TextBox4"
         '
         'Label18
         '
-        Me.Label18.Location = New System.Drawing.Point(420, 370)
+        Me.Label18.Location = New System.Drawing.Point(10, 370)
         Me.Label18.Name = "Label18"
         Me.Label18.Text = "$Label18"
         Me.Label18.AutoSize = True
@@ -1508,49 +1515,49 @@ Partial Class frmRoPcb
         '
         'Label33
         '
-        Me.Label33.Location = New System.Drawing.Point(420, 394)
+        Me.Label33.Location = New System.Drawing.Point(190, 10)
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "$Label33"
         Me.Label33.AutoSize = True
         '
         'lblQuality
         '
-        Me.lblQuality.Location = New System.Drawing.Point(420, 418)
+        Me.lblQuality.Location = New System.Drawing.Point(190, 34)
         Me.lblQuality.Name = "lblQuality"
         Me.lblQuality.Text = "$lblQuality"
         Me.lblQuality.AutoSize = True
         '
         'Label31
         '
-        Me.Label31.Location = New System.Drawing.Point(420, 442)
+        Me.Label31.Location = New System.Drawing.Point(190, 58)
         Me.Label31.Name = "Label31"
         Me.Label31.Text = "$Label31"
         Me.Label31.AutoSize = True
         '
         'llMeasureQuality
         '
-        Me.llMeasureQuality.Location = New System.Drawing.Point(420, 466)
+        Me.llMeasureQuality.Location = New System.Drawing.Point(190, 82)
         Me.llMeasureQuality.Name = "llMeasureQuality"
         Me.llMeasureQuality.Text = "$llMeasureQuality"
         Me.llMeasureQuality.AutoSize = True
         '
         'lblSQualityPercentError
         '
-        Me.lblSQualityPercentError.Location = New System.Drawing.Point(420, 490)
+        Me.lblSQualityPercentError.Location = New System.Drawing.Point(190, 106)
         Me.lblSQualityPercentError.Name = "lblSQualityPercentError"
         Me.lblSQualityPercentError.Text = "$lblSQualityPercentError"
         Me.lblSQualityPercentError.AutoSize = True
         '
         'lblSQualityPercentError2
         '
-        Me.lblSQualityPercentError2.Location = New System.Drawing.Point(420, 514)
+        Me.lblSQualityPercentError2.Location = New System.Drawing.Point(190, 130)
         Me.lblSQualityPercentError2.Name = "lblSQualityPercentError2"
         Me.lblSQualityPercentError2.Text = "$lblSQualityPercentError2"
         Me.lblSQualityPercentError2.AutoSize = True
         '
         'Label22
         '
-        Me.Label22.Location = New System.Drawing.Point(420, 538)
+        Me.Label22.Location = New System.Drawing.Point(190, 154)
         Me.Label22.Name = "Label22"
         Me.Label22.Text = "$Label22"
         Me.Label22.AutoSize = True
@@ -1562,26 +1569,26 @@ Partial Class frmRoPcb
         '
         'Label32
         '
-        Me.Label32.Location = New System.Drawing.Point(420, 562)
+        Me.Label32.Location = New System.Drawing.Point(190, 178)
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "$Label32"
         Me.Label32.AutoSize = True
         '
         'TextBox7
         '
-        Me.TextBox7.Location = New System.Drawing.Point(420, 586)
+        Me.TextBox7.Location = New System.Drawing.Point(190, 202)
         Me.TextBox7.Name = "TextBox7"
         '
         'Label34
         '
-        Me.Label34.Location = New System.Drawing.Point(420, 610)
+        Me.Label34.Location = New System.Drawing.Point(190, 226)
         Me.Label34.Name = "Label34"
         Me.Label34.Text = "$Label34"
         Me.Label34.AutoSize = True
         '
         'TextBox12
         '
-        Me.TextBox12.Location = New System.Drawing.Point(420, 634)
+        Me.TextBox12.Location = New System.Drawing.Point(190, 250)
         Me.TextBox12.Name = "TextBox12"
         '
         'Label36
@@ -1654,215 +1661,221 @@ Partial Class frmRoPcb
         '
         'lblRelais2
         '
-        Me.lblRelais2.Location = New System.Drawing.Point(420, 658)
+        Me.lblRelais2.Location = New System.Drawing.Point(190, 274)
         Me.lblRelais2.Name = "lblRelais2"
         Me.lblRelais2.Text = "$lblRelais2"
         Me.lblRelais2.AutoSize = True
         '
         'lblRelais1
         '
-        Me.lblRelais1.Location = New System.Drawing.Point(420, 682)
+        Me.lblRelais1.Location = New System.Drawing.Point(190, 298)
         Me.lblRelais1.Name = "lblRelais1"
         Me.lblRelais1.Text = "$lblRelais1"
         Me.lblRelais1.AutoSize = True
         '
         'pnlRelais2
         '
+        Me.pnlRelais2.AutoScroll = True
+        Me.pnlRelais2.Location = New System.Drawing.Point(10, 40)
+        Me.pnlRelais2.Size = New System.Drawing.Size(560, 400)
         Me.pnlRelais2.Name = "pnlRelais2"
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(420, 10)
+        Me.Label12.Location = New System.Drawing.Point(10, 10)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "$Label12"
         Me.Label12.AutoSize = True
         '
         'LinkLabel2
         '
-        Me.LinkLabel2.Location = New System.Drawing.Point(420, 34)
+        Me.LinkLabel2.Location = New System.Drawing.Point(10, 34)
         Me.LinkLabel2.Name = "LinkLabel2"
         Me.LinkLabel2.Text = "$LinkLabel2"
         Me.LinkLabel2.AutoSize = True
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(420, 58)
+        Me.Label13.Location = New System.Drawing.Point(10, 58)
         Me.Label13.Name = "Label13"
         Me.Label13.Text = "$Label13"
         Me.Label13.AutoSize = True
         '
         'cbRelais2
         '
-        Me.cbRelais2.Location = New System.Drawing.Point(420, 82)
+        Me.cbRelais2.Location = New System.Drawing.Point(10, 82)
         Me.cbRelais2.Name = "cbRelais2"
         '
         'Label14
         '
-        Me.Label14.Location = New System.Drawing.Point(420, 106)
+        Me.Label14.Location = New System.Drawing.Point(10, 106)
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "$Label14"
         Me.Label14.AutoSize = True
         '
         'Label41
         '
-        Me.Label41.Location = New System.Drawing.Point(420, 130)
+        Me.Label41.Location = New System.Drawing.Point(10, 130)
         Me.Label41.Name = "Label41"
         Me.Label41.Text = "$Label41"
         Me.Label41.AutoSize = True
         '
         'TextBox2
         '
-        Me.TextBox2.Location = New System.Drawing.Point(420, 154)
+        Me.TextBox2.Location = New System.Drawing.Point(10, 154)
         Me.TextBox2.Name = "TextBox2"
         '
         'TextBox17
         '
-        Me.TextBox17.Location = New System.Drawing.Point(420, 178)
+        Me.TextBox17.Location = New System.Drawing.Point(10, 178)
         Me.TextBox17.Name = "TextBox17"
         '
         'Label42
         '
-        Me.Label42.Location = New System.Drawing.Point(420, 202)
+        Me.Label42.Location = New System.Drawing.Point(10, 202)
         Me.Label42.Name = "Label42"
         Me.Label42.Text = "$Label42"
         Me.Label42.AutoSize = True
         '
         'Label43
         '
-        Me.Label43.Location = New System.Drawing.Point(420, 226)
+        Me.Label43.Location = New System.Drawing.Point(10, 226)
         Me.Label43.Name = "Label43"
         Me.Label43.Text = "$Label43"
         Me.Label43.AutoSize = True
         '
         'TextBox18
         '
-        Me.TextBox18.Location = New System.Drawing.Point(420, 250)
+        Me.TextBox18.Location = New System.Drawing.Point(10, 250)
         Me.TextBox18.Name = "TextBox18"
         '
         'TextBox19
         '
-        Me.TextBox19.Location = New System.Drawing.Point(420, 274)
+        Me.TextBox19.Location = New System.Drawing.Point(10, 274)
         Me.TextBox19.Name = "TextBox19"
         '
         'TextBox20
         '
-        Me.TextBox20.Location = New System.Drawing.Point(420, 298)
+        Me.TextBox20.Location = New System.Drawing.Point(10, 298)
         Me.TextBox20.Name = "TextBox20"
         '
         'Label44
         '
-        Me.Label44.Location = New System.Drawing.Point(420, 322)
+        Me.Label44.Location = New System.Drawing.Point(10, 322)
         Me.Label44.Name = "Label44"
         Me.Label44.Text = "$Label44"
         Me.Label44.AutoSize = True
         '
         'Label9
         '
-        Me.Label9.Location = New System.Drawing.Point(420, 346)
+        Me.Label9.Location = New System.Drawing.Point(10, 346)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "$Label9"
         Me.Label9.AutoSize = True
         '
         'pnlRelais1
         '
+        Me.pnlRelais1.AutoScroll = True
+        Me.pnlRelais1.Location = New System.Drawing.Point(10, 40)
+        Me.pnlRelais1.Size = New System.Drawing.Size(560, 400)
         Me.pnlRelais1.Name = "pnlRelais1"
         '
         'Label7
         '
-        Me.Label7.Location = New System.Drawing.Point(420, 10)
+        Me.Label7.Location = New System.Drawing.Point(10, 10)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "$Label7"
         Me.Label7.AutoSize = True
         '
         'LinkLabel1
         '
-        Me.LinkLabel1.Location = New System.Drawing.Point(420, 34)
+        Me.LinkLabel1.Location = New System.Drawing.Point(10, 34)
         Me.LinkLabel1.Name = "LinkLabel1"
         Me.LinkLabel1.Text = "$LinkLabel1"
         Me.LinkLabel1.AutoSize = True
         '
         'Label8
         '
-        Me.Label8.Location = New System.Drawing.Point(420, 58)
+        Me.Label8.Location = New System.Drawing.Point(10, 58)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "$Label8"
         Me.Label8.AutoSize = True
         '
         'cbRelais1
         '
-        Me.cbRelais1.Location = New System.Drawing.Point(420, 82)
+        Me.cbRelais1.Location = New System.Drawing.Point(10, 82)
         Me.cbRelais1.Name = "cbRelais1"
         '
         'Label10
         '
-        Me.Label10.Location = New System.Drawing.Point(420, 106)
+        Me.Label10.Location = New System.Drawing.Point(10, 106)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "$Label10"
         Me.Label10.AutoSize = True
         '
         'Label11
         '
-        Me.Label11.Location = New System.Drawing.Point(420, 130)
+        Me.Label11.Location = New System.Drawing.Point(10, 130)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "$Label11"
         Me.Label11.AutoSize = True
         '
         'TextBox1
         '
-        Me.TextBox1.Location = New System.Drawing.Point(420, 154)
+        Me.TextBox1.Location = New System.Drawing.Point(10, 154)
         Me.TextBox1.Name = "TextBox1"
         '
         'Label37
         '
-        Me.Label37.Location = New System.Drawing.Point(420, 178)
+        Me.Label37.Location = New System.Drawing.Point(10, 178)
         Me.Label37.Name = "Label37"
         Me.Label37.Text = "$Label37"
         Me.Label37.AutoSize = True
         '
         'TextBox13
         '
-        Me.TextBox13.Location = New System.Drawing.Point(420, 202)
+        Me.TextBox13.Location = New System.Drawing.Point(10, 202)
         Me.TextBox13.Name = "TextBox13"
         '
         'TextBox14
         '
-        Me.TextBox14.Location = New System.Drawing.Point(420, 226)
+        Me.TextBox14.Location = New System.Drawing.Point(10, 226)
         Me.TextBox14.Name = "TextBox14"
         '
         'Label38
         '
-        Me.Label38.Location = New System.Drawing.Point(420, 250)
+        Me.Label38.Location = New System.Drawing.Point(10, 250)
         Me.Label38.Name = "Label38"
         Me.Label38.Text = "$Label38"
         Me.Label38.AutoSize = True
         '
         'Label39
         '
-        Me.Label39.Location = New System.Drawing.Point(420, 274)
+        Me.Label39.Location = New System.Drawing.Point(10, 274)
         Me.Label39.Name = "Label39"
         Me.Label39.Text = "$Label39"
         Me.Label39.AutoSize = True
         '
         'TextBox15
         '
-        Me.TextBox15.Location = New System.Drawing.Point(420, 298)
+        Me.TextBox15.Location = New System.Drawing.Point(10, 298)
         Me.TextBox15.Name = "TextBox15"
         '
         'Label40
         '
-        Me.Label40.Location = New System.Drawing.Point(420, 322)
+        Me.Label40.Location = New System.Drawing.Point(10, 322)
         Me.Label40.Name = "Label40"
         Me.Label40.Text = "$Label40"
         Me.Label40.AutoSize = True
         '
         'TextBox16
         '
-        Me.TextBox16.Location = New System.Drawing.Point(420, 346)
+        Me.TextBox16.Location = New System.Drawing.Point(10, 346)
         Me.TextBox16.Name = "TextBox16"
         '
         'lblEndstufeBereich
         '
-        Me.lblEndstufeBereich.Location = New System.Drawing.Point(420, 370)
+        Me.lblEndstufeBereich.Location = New System.Drawing.Point(10, 370)
         Me.lblEndstufeBereich.Name = "lblEndstufeBereich"
         Me.lblEndstufeBereich.Text = "$lblEndstufeBereich"
         Me.lblEndstufeBereich.AutoSize = True
@@ -1917,28 +1930,28 @@ Partial Class frmRoPcb
         '
         'Label48
         '
-        Me.Label48.Location = New System.Drawing.Point(420, 394)
+        Me.Label48.Location = New System.Drawing.Point(190, 10)
         Me.Label48.Name = "Label48"
         Me.Label48.Text = "$Label48"
         Me.Label48.AutoSize = True
         '
         'Label49
         '
-        Me.Label49.Location = New System.Drawing.Point(420, 418)
+        Me.Label49.Location = New System.Drawing.Point(190, 34)
         Me.Label49.Name = "Label49"
         Me.Label49.Text = "$Label49"
         Me.Label49.AutoSize = True
         '
         'Label46
         '
-        Me.Label46.Location = New System.Drawing.Point(420, 442)
+        Me.Label46.Location = New System.Drawing.Point(190, 58)
         Me.Label46.Name = "Label46"
         Me.Label46.Text = "$Label46"
         Me.Label46.AutoSize = True
         '
         'Label47
         '
-        Me.Label47.Location = New System.Drawing.Point(420, 466)
+        Me.Label47.Location = New System.Drawing.Point(190, 82)
         Me.Label47.Name = "Label47"
         Me.Label47.Text = "$Label47"
         Me.Label47.AutoSize = True
@@ -1951,159 +1964,160 @@ Partial Class frmRoPcb
         'pnlUserProtocoll
         '
         Me.pnlUserProtocoll.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlUserProtocoll.AutoScroll = True
         Me.pnlUserProtocoll.Name = "pnlUserProtocoll"
         '
         'cbProtData3
         '
-        Me.cbProtData3.Location = New System.Drawing.Point(420, 10)
+        Me.cbProtData3.Location = New System.Drawing.Point(10, 10)
         Me.cbProtData3.Name = "cbProtData3"
         '
         'cbProtData2
         '
-        Me.cbProtData2.Location = New System.Drawing.Point(420, 34)
+        Me.cbProtData2.Location = New System.Drawing.Point(10, 34)
         Me.cbProtData2.Name = "cbProtData2"
         '
         'cbProtData1
         '
-        Me.cbProtData1.Location = New System.Drawing.Point(420, 58)
+        Me.cbProtData1.Location = New System.Drawing.Point(10, 58)
         Me.cbProtData1.Name = "cbProtData1"
         '
         'cbProtMode
         '
-        Me.cbProtMode.Location = New System.Drawing.Point(420, 82)
+        Me.cbProtMode.Location = New System.Drawing.Point(10, 82)
         Me.cbProtMode.Name = "cbProtMode"
         '
         'Label58
         '
-        Me.Label58.Location = New System.Drawing.Point(420, 106)
+        Me.Label58.Location = New System.Drawing.Point(10, 106)
         Me.Label58.Name = "Label58"
         Me.Label58.Text = "$Label58"
         Me.Label58.AutoSize = True
         '
         'Label57
         '
-        Me.Label57.Location = New System.Drawing.Point(420, 130)
+        Me.Label57.Location = New System.Drawing.Point(10, 130)
         Me.Label57.Name = "Label57"
         Me.Label57.Text = "$Label57"
         Me.Label57.AutoSize = True
         '
         'Label50
         '
-        Me.Label50.Location = New System.Drawing.Point(420, 154)
+        Me.Label50.Location = New System.Drawing.Point(10, 154)
         Me.Label50.Name = "Label50"
         Me.Label50.Text = "$Label50"
         Me.Label50.AutoSize = True
         '
         'TextBox21
         '
-        Me.TextBox21.Location = New System.Drawing.Point(420, 178)
+        Me.TextBox21.Location = New System.Drawing.Point(10, 178)
         Me.TextBox21.Name = "TextBox21"
         '
         'Label51
         '
-        Me.Label51.Location = New System.Drawing.Point(420, 202)
+        Me.Label51.Location = New System.Drawing.Point(10, 202)
         Me.Label51.Name = "Label51"
         Me.Label51.Text = "$Label51"
         Me.Label51.AutoSize = True
         '
         'Label52
         '
-        Me.Label52.Location = New System.Drawing.Point(420, 226)
+        Me.Label52.Location = New System.Drawing.Point(10, 226)
         Me.Label52.Name = "Label52"
         Me.Label52.Text = "$Label52"
         Me.Label52.AutoSize = True
         '
         'Label53
         '
-        Me.Label53.Location = New System.Drawing.Point(420, 250)
+        Me.Label53.Location = New System.Drawing.Point(10, 250)
         Me.Label53.Name = "Label53"
         Me.Label53.Text = "$Label53"
         Me.Label53.AutoSize = True
         '
         'TextBox22
         '
-        Me.TextBox22.Location = New System.Drawing.Point(420, 274)
+        Me.TextBox22.Location = New System.Drawing.Point(10, 274)
         Me.TextBox22.Name = "TextBox22"
         '
         'Label54
         '
-        Me.Label54.Location = New System.Drawing.Point(420, 298)
+        Me.Label54.Location = New System.Drawing.Point(10, 298)
         Me.Label54.Name = "Label54"
         Me.Label54.Text = "$Label54"
         Me.Label54.AutoSize = True
         '
         'TextBox24
         '
-        Me.TextBox24.Location = New System.Drawing.Point(420, 322)
+        Me.TextBox24.Location = New System.Drawing.Point(10, 322)
         Me.TextBox24.Name = "TextBox24"
         '
         'Label55
         '
-        Me.Label55.Location = New System.Drawing.Point(420, 346)
+        Me.Label55.Location = New System.Drawing.Point(10, 346)
         Me.Label55.Name = "Label55"
         Me.Label55.Text = "$Label55"
         Me.Label55.AutoSize = True
         '
         'Label56
         '
-        Me.Label56.Location = New System.Drawing.Point(420, 370)
+        Me.Label56.Location = New System.Drawing.Point(10, 370)
         Me.Label56.Name = "Label56"
         Me.Label56.Text = "$Label56"
         Me.Label56.AutoSize = True
         '
         'TextBox25
         '
-        Me.TextBox25.Location = New System.Drawing.Point(420, 394)
+        Me.TextBox25.Location = New System.Drawing.Point(190, 10)
         Me.TextBox25.Name = "TextBox25"
         '
         'CheckBox6
         '
-        Me.CheckBox6.Location = New System.Drawing.Point(420, 418)
+        Me.CheckBox6.Location = New System.Drawing.Point(190, 34)
         Me.CheckBox6.Name = "CheckBox6"
         Me.CheckBox6.Text = "$CheckBox6"
         Me.CheckBox6.AutoSize = True
         '
         'llCR
         '
-        Me.llCR.Location = New System.Drawing.Point(420, 442)
+        Me.llCR.Location = New System.Drawing.Point(190, 58)
         Me.llCR.Name = "llCR"
         Me.llCR.Text = "$llCR"
         Me.llCR.AutoSize = True
         '
         'llChar
         '
-        Me.llChar.Location = New System.Drawing.Point(420, 466)
+        Me.llChar.Location = New System.Drawing.Point(190, 82)
         Me.llChar.Name = "llChar"
         Me.llChar.Text = "$llChar"
         Me.llChar.AutoSize = True
         '
         'llLF
         '
-        Me.llLF.Location = New System.Drawing.Point(420, 490)
+        Me.llLF.Location = New System.Drawing.Point(190, 106)
         Me.llLF.Name = "llLF"
         Me.llLF.Text = "$llLF"
         Me.llLF.AutoSize = True
         '
         'tbCRLF
         '
-        Me.tbCRLF.Location = New System.Drawing.Point(420, 514)
+        Me.tbCRLF.Location = New System.Drawing.Point(190, 130)
         Me.tbCRLF.Name = "tbCRLF"
         '
         'TextBox9
         '
-        Me.TextBox9.Location = New System.Drawing.Point(420, 538)
+        Me.TextBox9.Location = New System.Drawing.Point(190, 154)
         Me.TextBox9.Name = "TextBox9"
         '
         'Label25
         '
-        Me.Label25.Location = New System.Drawing.Point(420, 562)
+        Me.Label25.Location = New System.Drawing.Point(190, 178)
         Me.Label25.Name = "Label25"
         Me.Label25.Text = "$Label25"
         Me.Label25.AutoSize = True
         '
         'lblSQualityPercent
         '
-        Me.lblSQualityPercent.Location = New System.Drawing.Point(420, 586)
+        Me.lblSQualityPercent.Location = New System.Drawing.Point(190, 202)
         Me.lblSQualityPercent.Name = "lblSQualityPercent"
         Me.lblSQualityPercent.Text = "$lblSQualityPercent"
         Me.lblSQualityPercent.AutoSize = True
@@ -2129,14 +2143,14 @@ Partial Class frmRoPcb
         '
         'ckbEnableKomp
         '
-        Me.ckbEnableKomp.Location = New System.Drawing.Point(420, 610)
+        Me.ckbEnableKomp.Location = New System.Drawing.Point(190, 226)
         Me.ckbEnableKomp.Name = "ckbEnableKomp"
         Me.ckbEnableKomp.Text = "$ckbEnableKomp"
         Me.ckbEnableKomp.AutoSize = True
         '
         'lblSQualityPercent2
         '
-        Me.lblSQualityPercent2.Location = New System.Drawing.Point(420, 634)
+        Me.lblSQualityPercent2.Location = New System.Drawing.Point(190, 250)
         Me.lblSQualityPercent2.Name = "lblSQualityPercent2"
         Me.lblSQualityPercent2.Text = "$lblSQualityPercent2"
         Me.lblSQualityPercent2.AutoSize = True
@@ -2144,6 +2158,7 @@ Partial Class frmRoPcb
         'pnlPlausibility
         '
         Me.pnlPlausibility.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.pnlPlausibility.AutoScroll = True
         Me.pnlPlausibility.Name = "pnlPlausibility"
         '
         'Label30
@@ -2497,7 +2512,7 @@ Partial Class frmRoPcb
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(800, 560)
+        Me.ClientSize = New System.Drawing.Size(674, 378)
         Me.Controls.Add(Me.btAdopt)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.btnCancel)

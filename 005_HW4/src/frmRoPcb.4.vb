@@ -62,7 +62,7 @@ Partial Public Class frmRoPcb
 
             Dim units = New List(Of Unit)()
             units.Add(New Unit("°C", eTempUnit.Celsius))
-            units.Add(New Unit("°F", eTempUnit.Fahrenheit))
+            units.Add(New Unit("°F", eTempUnit.Farenheit))
 
             cmbUnitTemperature.ValueMember = "Value"
             cmbUnitTemperature.DisplayMember = "Name"
@@ -72,12 +72,12 @@ Partial Public Class frmRoPcb
             cmbUnitTemperature.DataBindings.Add("SelectedValue", PropertiesBinding, "UnitTemp", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim OpAmps = New List(Of Endstufe)()
-            OpAmps.Add(New Endstufe("0..1V", eEndstufe.B01V))
-            OpAmps.Add(New Endstufe("0..2V", eEndstufe.B02V))
-            OpAmps.Add(New Endstufe("0..5V", eEndstufe.B05V))
-            OpAmps.Add(New Endstufe("0..10V", eEndstufe.B10V))
-            OpAmps.Add(New Endstufe("0..20mA", eEndstufe.M020))
-            OpAmps.Add(New Endstufe("4..20mA", eEndstufe.M420))
+            OpAmps.Add(New Endstufe("0..1V", eEndstufe.Endstufe0_1V))
+            OpAmps.Add(New Endstufe("0..2V", eEndstufe.Endstufe0_2V))
+            OpAmps.Add(New Endstufe("0..5V", eEndstufe.Endstufe0_5V))
+            OpAmps.Add(New Endstufe("0..10V", eEndstufe.Endstufe0_10V))
+            OpAmps.Add(New Endstufe("0..20mA", eEndstufe.Endstufe0_20mA))
+            OpAmps.Add(New Endstufe("4..20mA", eEndstufe.Endstufe4_20mA))
             cbEndstufe.ValueMember = "Value"
             cbEndstufe.DisplayMember = "Name"
             cbEndstufe.DataSource = OpAmps
@@ -86,20 +86,20 @@ Partial Public Class frmRoPcb
             ' Every combo box gets its own list. Combos bound to the same list share one
             ' CurrencyManager, so choosing in one would change the others.
             Dim out1 = New List(Of OutSelect)()
-            out1.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Disabled))
-            out1.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.RH))
-            out1.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.T))
-            out1.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Dp))
+            out1.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Unused))
+            out1.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.Humi))
+            out1.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.Temp))
+            out1.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Calc))
             cbOut1.ValueMember = "Value"
             cbOut1.DisplayMember = "Name"
             cbOut1.DataSource = out1
             cbOut1.DataBindings.Add("SelectedValue", PropertiesBinding, "Out1Select", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim out2 = New List(Of OutSelect)()
-            out2.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Disabled))
-            out2.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.RH))
-            out2.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.T))
-            out2.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Dp))
+            out2.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Unused))
+            out2.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.Humi))
+            out2.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.Temp))
+            out2.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Calc))
 
             cbOut2.ValueMember = "Value"
             cbOut2.DisplayMember = "Name"
@@ -107,18 +107,18 @@ Partial Public Class frmRoPcb
             cbOut2.DataBindings.Add("SelectedValue", PropertiesBinding, "Out2Select", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim calcs = New List(Of Calc)()
-            calcs.Add(New Calc(LNG("$110Keine"), eCalculation.NONE))
-            calcs.Add(New Calc(LNG("$111Taupunkt (Dp)"), eCalculation.dp))
-            calcs.Add(New Calc(LNG("$112Frostpunkt (Fp)"), eCalculation.fp))
+            calcs.Add(New Calc(LNG("$110Keine"), eCalculation.CALC_NONE))
+            calcs.Add(New Calc(LNG("$111Taupunkt (Dp)"), eCalculation.CALC_DEWPOINT_DP))
+            calcs.Add(New Calc(LNG("$112Frostpunkt (Fp)"), eCalculation.CALC_FROSTPOINT_FP))
             cbCalc.ValueMember = "Value"
             cbCalc.DisplayMember = "Name"
             cbCalc.DataSource = calcs
             cbCalc.DataBindings.Add("SelectedValue", PropertiesBinding, "Calculation", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim BackLightModes = New List(Of BackLightMode)()
-            BackLightModes.Add(New BackLightMode(LNG("$121Immer aus"), eBacklight.Off))
-            BackLightModes.Add(New BackLightMode(LNG("$122Immer ein"), eBacklight.On))
-            BackLightModes.Add(New BackLightMode(LNG("$123bei Tastendruck"), eBacklight.Action))
+            BackLightModes.Add(New BackLightMode(LNG("$121Immer aus"), eBacklight.AllwaysOff))
+            BackLightModes.Add(New BackLightMode(LNG("$122Immer ein"), eBacklight.AllwaysOn))
+            BackLightModes.Add(New BackLightMode(LNG("$123bei Tastendruck"), eBacklight.OnAfterKeyPress))
             cbBacklight.ValueMember = "Value"
             cbBacklight.DisplayMember = "Name"
             cbBacklight.DataSource = BackLightModes
@@ -126,27 +126,27 @@ Partial Public Class frmRoPcb
 
             Dim DisplayModes = New List(Of DisplayMode)()
             DisplayModes.Add(New DisplayMode(LNG("$124HumiTemp"), eDisplayMode.HumiTemp))
-            DisplayModes.Add(New DisplayMode(LNG("$125HumiCalc"), eDisplayMode.HumiDp))
+            DisplayModes.Add(New DisplayMode(LNG("$125HumiCalc"), eDisplayMode.HumiCalc))
             cbDisplay.ValueMember = "Value"
             cbDisplay.DisplayMember = "Name"
             cbDisplay.DataSource = DisplayModes
             cbDisplay.DataBindings.Add("SelectedValue", PropertiesBinding, "DisplayMode", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim rel1 = New List(Of Relais)()
-            rel1.Add(New Relais(LNG("$100Aus"), eRelais.Disabled))
-            rel1.Add(New Relais(LNG("$101Feuchte"), eRelais.RH))
-            rel1.Add(New Relais(LNG("$102Temperatur"), eRelais.T))
-            rel1.Add(New Relais(LNG("$103Berechnung"), eRelais.Dp))
+            rel1.Add(New Relais(LNG("$100Aus"), eRelais.Unused))
+            rel1.Add(New Relais(LNG("$101Feuchte"), eRelais.Humi))
+            rel1.Add(New Relais(LNG("$102Temperatur"), eRelais.Temperature))
+            rel1.Add(New Relais(LNG("$103Berechnung"), eRelais.Calculation))
             cbRelais1.ValueMember = "Value"
             cbRelais1.DisplayMember = "Name"
             cbRelais1.DataSource = rel1
             cbRelais1.DataBindings.Add("SelectedValue", PropertiesBinding, "Relais1", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim rel2 = New List(Of Relais)()
-            rel2.Add(New Relais(LNG("$100Aus"), eRelais.Disabled))
-            rel2.Add(New Relais(LNG("$101Feuchte"), eRelais.RH))
-            rel2.Add(New Relais(LNG("$102Temperatur"), eRelais.T))
-            rel2.Add(New Relais(LNG("$103Berechnung"), eRelais.Dp))
+            rel2.Add(New Relais(LNG("$100Aus"), eRelais.Unused))
+            rel2.Add(New Relais(LNG("$101Feuchte"), eRelais.Humi))
+            rel2.Add(New Relais(LNG("$102Temperatur"), eRelais.Temperature))
+            rel2.Add(New Relais(LNG("$103Berechnung"), eRelais.Calculation))
             cbRelais2.ValueMember = "Value"
             cbRelais2.DisplayMember = "Name"
             cbRelais2.DataSource = rel2
@@ -163,30 +163,30 @@ Partial Public Class frmRoPcb
             cbProtMode.DataBindings.Add("SelectedValue", PropertiesBinding, "ProtocolMode", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim Pdata1 = New List(Of OutSelect)()
-            Pdata1.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Disabled))
-            Pdata1.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.RH))
-            Pdata1.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.T))
-            Pdata1.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Dp))
+            Pdata1.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Unused))
+            Pdata1.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.Humi))
+            Pdata1.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.Temp))
+            Pdata1.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Calc))
             cbProtData1.ValueMember = "Value"
             cbProtData1.DisplayMember = "Name"
             cbProtData1.DataSource = Pdata1
             cbProtData1.DataBindings.Add("SelectedValue", PropertiesBinding, "UserData1", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim Pdata2 = New List(Of OutSelect)()
-            Pdata2.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Disabled))
-            Pdata2.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.RH))
-            Pdata2.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.T))
-            Pdata2.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Dp))
+            Pdata2.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Unused))
+            Pdata2.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.Humi))
+            Pdata2.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.Temp))
+            Pdata2.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Calc))
             cbProtData2.ValueMember = "Value"
             cbProtData2.DisplayMember = "Name"
             cbProtData2.DataSource = Pdata2
             cbProtData2.DataBindings.Add("SelectedValue", PropertiesBinding, "UserData2", False, DataSourceUpdateMode.OnPropertyChanged)
 
             Dim Pdata3 = New List(Of OutSelect)()
-            Pdata3.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Disabled))
-            Pdata3.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.RH))
-            Pdata3.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.T))
-            Pdata3.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Dp))
+            Pdata3.Add(New OutSelect(LNG("$100Disabled"), eDataSelect.Unused))
+            Pdata3.Add(New OutSelect(LNG("$101Feuchte"), eDataSelect.Humi))
+            Pdata3.Add(New OutSelect(LNG("$102Temperatur"), eDataSelect.Temp))
+            Pdata3.Add(New OutSelect(LNG("$103Berechnung"), eDataSelect.Calc))
             cbProtData3.ValueMember = "Value"
             cbProtData3.DisplayMember = "Name"
             cbProtData3.DataSource = Pdata3
@@ -458,7 +458,7 @@ Partial Public Class frmRoPcb
                 pbProgress.Visible = True
                 lblStatus.Text = LNG("$050Writing")
             ElseIf WriteIndex <= MaxIndex Then
-                lblStatus.Text = LNG("$050Writing") & " " & Format((WriteIndex) / MaxIndex * 100, "0") & "%"
+                lblStatus.Text = LNG("$050Writing") & " " & Strings.Format((WriteIndex) / MaxIndex * 100, "0") & "%"
                 pbProgress.Value = WriteIndex
             Else
                 pbProgress.Visible = False

@@ -77,7 +77,7 @@ Partial Public Class frmRoPcb
             If (openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
                 FileToOpen = openFileDialog1.FileName
                 If IxlaVia.DeviceBase.LoadFromXML(FileToOpen, Device.Language) = True Then
-                    If Device.Write(Device.Language) = IxlaVia.AsciiProtocol.eCODE.OK Then
+                    If Device.Write(Device.Language) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                         lblStatus.Text = LNG("$002OK")
                         Var.INI.WriteUserEvt(Now, 277, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " &  openFileDialog1.FileName)
                     Else

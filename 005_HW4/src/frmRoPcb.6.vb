@@ -475,7 +475,7 @@ Partial Public Class frmRoPcb
                             Device.FDAInfo.UpdateID = IniFile.StrLiscense.lLiscenseSNR
                             ' A failed FDA info write is retried once after 1 s. The result of the
                             ' retry is not checked.
-                            If Device.Write(Device.FDAInfo) <> AsciiProtocol.eCODE.NoError Then
+                            If Device.Write(Device.FDAInfo) <> AsciiProtocol.eCODE.SUCCESS Then
                                 Threading.Thread.Sleep(1000)
                                 Device.Write(Device.FDAInfo)
                             End If
@@ -487,7 +487,7 @@ Partial Public Class frmRoPcb
 
                             If _
                                 Device.Read(Device.Measure) = _
-                                IxlaVia.AsciiProtocol.eCODE.NoError Then
+                                IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                                 Me.lblDeviceVersionData.Text = Device.Measure.Version
                             End If
 

@@ -272,7 +272,7 @@ Partial Public Class frmRoPcb
             ' Test 20 serves both the quality and the plausibility measurement. The first result
             ' field is read as a number with Val.
             Device.Test.TestNumber = 20
-            If Device.TestCommand(Device.Test, 0) = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If Device.TestCommand(Device.Test, 0) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ShowQualityResult(Val(Device.Test.Result(0)))
 
                 ' A result of 255 together with humidity below MinHumidity means the quality could
@@ -298,7 +298,7 @@ Partial Public Class frmRoPcb
             Threading.Thread.Sleep(500)
 
             Device.Test.TestNumber = 20
-            If Device.TestCommand(Device.Test, 0) = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If Device.TestCommand(Device.Test, 0) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ShowPlausibilityResult(Val(Device.Test.Result(0)))
             End If
         Catch ex As Exception
@@ -347,7 +347,7 @@ Partial Public Class frmRoPcb
             ' reads relay 1.
             Device.Test.Parameter = Format(RelaisNumber, "0") & ";"
 
-            If Device.TestCommand(Device.Test, 0) = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If Device.TestCommand(Device.Test, 0) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ' An empty reply leaves the labels unchanged.
                 If Device.Test.Result.Length < 1 Then Exit Sub
 
@@ -405,9 +405,9 @@ Partial Public Class frmRoPcb
             ' characters: "1234" becomes "0000001234".
             NewSerNum = "00" & NewSerNum.PadLeft(8, "0").Substring(0, 8)
             Device.MFG.SerialNumber = NewSerNum
-            Device.MFG.WriteMode = IxlaVia.HygroClip.DeviceMFG.eWriteMode.SerialNumber
+            Device.MFG.WriteMode = IxlaVia.HygroClip.DeviceMFG.eWriteMode.WRITE_SERIALNUMBER
 
-            If Device.Write(Device.MFG, -1) = IxlaVia.AsciiProtocol.eCODE.OK Then
+            If Device.Write(Device.MFG, -1) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 MsgBox(LNG("$233Neue Serienummer geschrieben (" & NewSerNum & ")"))
                 ' The local INI entry and the unit table are updated only for a direct connection.
                 ' Both are addressed by the same INI_Index.

@@ -133,15 +133,15 @@ Public Class frmRoPcbLog
             ' leave PortType unchanged.
             If StrUnit(IniIndex).sUnitInterfaceAdr = "" Then 'if Unit Adr empty
                 DeviceRef.Slave = True
-                If StrUnit(IniIndex).iMasterInterface = 0 Then DeviceRef.PortType = Communication.ePortType.PortCOM
-                If StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = Communication.ePortType.PortUSB
-                If StrUnit(IniIndex).iMasterInterface = 2 Then DeviceRef.PortType = Communication.ePortType.PortNetwork
+                If StrUnit(IniIndex).iMasterInterface = 0 Then DeviceRef.PortType = Communication.ePortType.COM
+                If StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = Communication.ePortType.USB
+                If StrUnit(IniIndex).iMasterInterface = 2 Then DeviceRef.PortType = Communication.ePortType.TCP
                 DeviceRef.PortAddress = StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 DeviceRef.Slave = False
-                If StrUnit(IniIndex).iUnitInterface = 0 Then DeviceRef.PortType = Communication.ePortType.PortCOM
-                If StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = Communication.ePortType.PortUSB
-                If StrUnit(IniIndex).iUnitInterface = 2 Then DeviceRef.PortType = Communication.ePortType.PortNetwork
+                If StrUnit(IniIndex).iUnitInterface = 0 Then DeviceRef.PortType = Communication.ePortType.COM
+                If StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = Communication.ePortType.USB
+                If StrUnit(IniIndex).iUnitInterface = 2 Then DeviceRef.PortType = Communication.ePortType.TCP
                 DeviceRef.PortAddress = StrUnit(IniIndex).sUnitInterfaceAdr
             End If
 
@@ -212,7 +212,7 @@ Public Class frmRoPcbLog
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
 
         Try
-            If e.Result = AsciiProtocol.eCODE.OK Then
+            If e.Result = AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 ShowData()
             Else
@@ -241,8 +241,8 @@ Public Class frmRoPcbLog
                 Exit Sub
             End If
 
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stop_or_NotStarted _
-                Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stoped Then
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stopped _
+                Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow Then
 
                 ' Status anzeigen
                 lblStatusData.Text = LNG("$101Gestoppt")
@@ -252,8 +252,8 @@ Public Class frmRoPcbLog
                 UpdateStatusText(False, LNG("$006OK"))
             End If
 
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording Or _
-               Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording_until_Memory_Full Then
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started Or _
+               Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow Then
 
                 ' Status anzeigen
                 lblStatusData.Text = LNG("$102Aktiv")
@@ -264,7 +264,7 @@ Public Class frmRoPcbLog
             End If
 
             ' Mode
-            If Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.Unknown Then Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.Start_Stop
+            If Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.Off Then Device.LoggSettings.Mode = HygroClip.DeviceLogSettings.eLogMode.StartStop
             cbMode.Items.Clear()
             cbMode.Items.Add(LNG("$103Start-Stop"))
             cbMode.Items.Add(LNG("$104Endlos"))
@@ -291,7 +291,7 @@ Public Class frmRoPcbLog
             Dim ts As TimeSpan = TimeSpan.FromSeconds((Device.LoggSettings.Size - 1) * Device.LoggSettings.Intervall.TotalSeconds)
             ' "--" is shown only when nothing is reserved and logging was never started; otherwise
             ' the device's start time is shown.
-            If Device.LoggSettings.Size = 0 And Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stop_or_NotStarted Then
+            If Device.LoggSettings.Size = 0 And Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stopped Then
                 lblStartTime.Text = "--"
             Else : lblStartTime.Text = Device.LoggSettings.StartTime.ToShortDateString & " " & Device.LoggSettings.StartTime.ToShortTimeString
             End If
@@ -526,12 +526,12 @@ Public Class frmRoPcbLog
                     If instr = DevicePassword.Password Then
                         PasswordEntered = True
                         CheckWriteProtection = True
-                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording _
-                                         Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording_until_Memory_Full,
+                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started _
+                                         Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow,
                                          LNG("$006OK"))
                     Else
-                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording _
-                                         Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording_until_Memory_Full,
+                        UpdateStatusText(Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started _
+                                         Or Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow,
                                          LNG("$108Passwort falsch"))
                     End If
                 End If
@@ -549,7 +549,7 @@ Public Class frmRoPcbLog
 
         Try
             ' Aktiviere vorhandene Daten
-            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording
+            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started
             ' This is the inverse of the index mapping in ShowData: item 0 gives mode 1.
             Device.LoggSettings.Mode = CInt(cbMode.SelectedIndex + 1)
             Device.LoggSettings.Intervall = TimeSpan.FromSeconds(dtpInterval.Value.TimeOfDay.TotalSeconds)
@@ -616,15 +616,15 @@ Public Class frmRoPcbLog
             ' The settings are written twice, first as stopped and then, after a 1.2 s pause, as
             ' recording. Only the second write's result decides whether the start is logged and
             ' shown.
-            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stop_or_NotStarted
+            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stopped
             Dim err_Write As AsciiProtocol.eCODE = Device.Write(Device.LoggSettings, -1)
 
             Threading.Thread.Sleep(1200)
 
-            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording
+            Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started
             err_Write = Device.Write(Device.LoggSettings, -1)
 
-            If err_Write = AsciiProtocol.eCODE.OK Then
+            If err_Write = AsciiProtocol.eCODE.SUCCESS Then
                 ' Events 337 (start), 338 (stop) and 314 (download) go to the user event file.
                 INI.WriteUserEvt(Now, 337, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
                 Call WriteFDAInfo()
@@ -650,12 +650,12 @@ Public Class frmRoPcbLog
 
             ' Each recording variant maps to its own stop value: Recording goes to
             ' Stop_or_NotStarted and Recording_until_Memory_Full goes to Stoped.
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording Then
-                Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stop_or_NotStarted
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started Then
+                Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stopped
             End If
 
-            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Recording_until_Memory_Full Then
-                Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Stoped
+            If Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StartedAndOverflow Then
+                Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow
             End If
 
             ' Stopping also overwrites the start time with the current minute before the write.
@@ -669,7 +669,7 @@ Public Class frmRoPcbLog
             End If
 
             Dim err_Write As AsciiProtocol.eCODE = Device.Write(Device.LoggSettings, -1)
-            If err_Write = AsciiProtocol.eCODE.OK Then
+            If err_Write = AsciiProtocol.eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, 338, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
                 Call WriteFDAInfo()
                 Dim errRead As AsciiProtocol.eCODE = Device.Read(Device.LoggSettings)
@@ -762,7 +762,7 @@ Public Class frmRoPcbLog
         Dim retCODE As AsciiProtocol.eCODE, isFarenheit As Boolean
 
         Try
-            If e.Result = AsciiProtocol.eCODE.OK Then
+            If e.Result = AsciiProtocol.eCODE.SUCCESS Then
 
                 ' Set Downloadtime to 0
                 lblDownloadTime.Text = "0s"
@@ -772,7 +772,7 @@ Public Class frmRoPcbLog
                 retCODE = Device.Read(Device.Properties)
                 ' Temperatures are converted in GenerateData only when the device reports
                 ' Fahrenheit.
-                If Device.Properties.UnitTemp = HygroClip.DeviceProperties.eTempUnit.Fahrenheit Then isFarenheit = True
+                If Device.Properties.UnitTemp = HygroClip.DeviceProperties.eTempUnit.Farenheit Then isFarenheit = True
 
                 ' Read current values and transfer offsets
                 Device.Read(Device.Measure)

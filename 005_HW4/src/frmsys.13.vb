@@ -23,7 +23,7 @@ Partial Public Class frmsys
             Select Case Unit
                 Case Command.eUnit.UNIT_HUMI
                     ' Humidity is held ×100 in the device, so 45.5 becomes 4550.
-                    If Device.Properties.UnitHumidity = HygroLogBase.eUnit.RH Then
+                    If Device.Properties.UnitHumidity = HygroLogBase.eUnit.UNIT_HUMI Then
                         GetValueByUnit = CSng(Value) * 100
                     Else
                         GetValueByUnit = CSng(Value)
@@ -31,35 +31,35 @@ Partial Public Class frmsys
                 Case Command.eUnit.UNIT_C
                     ' Example: 212 °F absolute gives (212 - 32) / 1.8 = 100 °C. A difference of 18
                     ' °F gives 18 / 1.8 = 10 °C.
-                    If Device.Properties.UnitTemperature = HygroLogBase.eUnit.Fahrenheit And Absolut = True Then
+                    If Device.Properties.UnitTemperature = HygroLogBase.eUnit.UNIT_F And Absolut = True Then
                         GetValueByUnit = CSng((CSng(Value) - 32) / 1.8)
-                    ElseIf Device.Properties.UnitTemperature = HygroLogBase.eUnit.Fahrenheit And Absolut = False Then
+                    ElseIf Device.Properties.UnitTemperature = HygroLogBase.eUnit.UNIT_F And Absolut = False Then
                         GetValueByUnit = CSng(CSng(Value) / 1.8)
                     Else
                         GetValueByUnit = CSng(Value)
                     End If
                 Case Command.eUnit.UNIT_hPA
-                    If Device.Properties.UnitPressure = HygroLogBase.eUnit.inch Then
+                    If Device.Properties.UnitPressure = HygroLogBase.eUnit.UNIT_InHG Then
                         ' Example: 29.92 inch × 33.8638 ≈ 1013.2 hPa.
                         GetValueByUnit = CSng(Value) * 33.8638
-                    ElseIf Device.Properties.UnitPressure = HygroLogBase.eUnit.psi Then
+                    ElseIf Device.Properties.UnitPressure = HygroLogBase.eUnit.UNIT_PSI Then
                         ' Example: 14.7 psi / 0.0145037 ≈ 1013.5 hPa.
                         GetValueByUnit = CSng(Value) / 0.0145037
                     Else
                         GetValueByUnit = CSng(Value)
                     End If
                 Case Command.eUnit.UNIT_kJkg
-                    If Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.BTUlb And Absolut = True Then
+                    If Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.UNIT_BTUlb And Absolut = True Then
                         ' The offset 7.68 is removed only for absolute values, so this must stay
                         ' the exact inverse of the display formula in GetStringByUnit.
                         GetValueByUnit = CSng((CSng(Value) - 7.68) / 0.4299)
-                    ElseIf Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.BTUlb And Absolut = False Then
+                    ElseIf Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.UNIT_BTUlb And Absolut = False Then
                         GetValueByUnit = CSng(CSng(Value) / 0.4299)
                     Else
                         GetValueByUnit = CSng(Value)
                     End If
                 Case Command.eUnit.UNIT_gm3
-                    If Device.Properties.UnitConcentration = HygroLogBase.eUnit.grains Then
+                    If Device.Properties.UnitConcentration = HygroLogBase.eUnit.UNIT_grlb Then
                         ' The factors for concentration and absolute humidity here must stay the
                         ' inverses of those in GetStringByUnit, or a value that is saved and
                         ' reloaded will drift.
@@ -68,7 +68,7 @@ Partial Public Class frmsys
                         GetValueByUnit = CSng(Value)
                     End If
                 Case Command.eUnit.UNIT_gkg
-                    If Device.Properties.UnitAbsHumi = HygroLogBase.eUnit.gra Then
+                    If Device.Properties.UnitAbsHumi = HygroLogBase.eUnit.UNIT_grft3 Then
                         GetValueByUnit = CSng(Value) / 7
                     Else
                         GetValueByUnit = CSng(Value)
@@ -92,47 +92,47 @@ Partial Public Class frmsys
             GetStringByUnit = ""
             Select Case Unit
                 Case Command.eUnit.UNIT_HUMI
-                    If Device.Properties.UnitHumidity = HygroLogBase.eUnit.RH Then
+                    If Device.Properties.UnitHumidity = HygroLogBase.eUnit.UNIT_HUMI Then
                         ' Example: a device humidity of 4550 is shown as "45.5".
                         GetStringByUnit = CStr(Value / 100)
                     Else
                         GetStringByUnit = CStr(Value)
                     End If
                 Case Command.eUnit.UNIT_C
-                    If Device.Properties.UnitTemperature = HygroLogBase.eUnit.Fahrenheit And Absolut = True Then
+                    If Device.Properties.UnitTemperature = HygroLogBase.eUnit.UNIT_F And Absolut = True Then
                         ' Example: 100 °C absolute is shown as "212". A difference of 10 °C is
                         ' shown as "18".
                         GetStringByUnit = CStr(Math.Round((Value * 1.8) + 32, 2))
-                    ElseIf Device.Properties.UnitTemperature = HygroLogBase.eUnit.Fahrenheit And Absolut = False Then
+                    ElseIf Device.Properties.UnitTemperature = HygroLogBase.eUnit.UNIT_F And Absolut = False Then
                         GetStringByUnit = CStr(Math.Round((Value * 1.8), 2))
                     Else
                         GetStringByUnit = CStr(Value)
                     End If
                 Case Command.eUnit.UNIT_hPA
-                    If Device.Properties.UnitPressure = HygroLogBase.eUnit.inch Then
+                    If Device.Properties.UnitPressure = HygroLogBase.eUnit.UNIT_InHG Then
                         GetStringByUnit = CStr(Math.Round(Value / 33.8638, 5))
-                    ElseIf Device.Properties.UnitPressure = HygroLogBase.eUnit.psi Then
+                    ElseIf Device.Properties.UnitPressure = HygroLogBase.eUnit.UNIT_PSI Then
                         GetStringByUnit = CStr(Math.Round(Value * 0.0145037, 5))
                     Else
                         GetStringByUnit = CStr(Value)
                     End If
                 Case Command.eUnit.UNIT_kJkg
-                    If Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.BTUlb And Absolut = True Then
+                    If Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.UNIT_BTUlb And Absolut = True Then
                         ' Example: 20 kJ/kg absolute gives 20 × 0.4299 + 7.68 = 16.278 BTU/lb.
                         GetStringByUnit = CStr(Math.Round((Value * 0.4299) + 7.68, 5))
-                    ElseIf Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.BTUlb And Absolut = False Then
+                    ElseIf Device.Properties.UnitEnthalpie = HygroLogBase.eUnit.UNIT_BTUlb And Absolut = False Then
                         GetStringByUnit = CStr(Math.Round(Value * 0.4299, 5))
                     Else
                         GetStringByUnit = CStr(Value)
                     End If
                 Case Command.eUnit.UNIT_gm3
-                    If Device.Properties.UnitConcentration = HygroLogBase.eUnit.grains Then
+                    If Device.Properties.UnitConcentration = HygroLogBase.eUnit.UNIT_grlb Then
                         GetStringByUnit = CStr(Math.Round(Value * 0.437, 5))
                     Else
                         GetStringByUnit = CStr(Value)
                     End If
                 Case Command.eUnit.UNIT_gkg
-                    If Device.Properties.UnitAbsHumi = HygroLogBase.eUnit.gra Then
+                    If Device.Properties.UnitAbsHumi = HygroLogBase.eUnit.UNIT_grft3 Then
                         GetStringByUnit = CStr(Math.Round(Value * 7, 5))
                     Else
                         GetStringByUnit = CStr(Value)

@@ -4,6 +4,8 @@ Partial Public Class frmsys
     Private Enum ePropertyMode
         Online
         Offline
+        NewProperty
+        ReadFromDevice
     End Enum
 
     Private Sub ckbEnableLowBattAlert_CheckedChanged(sender As Object, e As EventArgs) Handles ckbEnableLowBattAlert.CheckedChanged

@@ -41,7 +41,7 @@ Partial Public Class frmsys
                 If Device.DeviceBaudrate <> cbBaudrate.SelectedItem Then
                     ' Ethernet gets no retry. The selected baud rate is saved and the write counts
                     ' as a success.
-                    If Device.PortType = IxlaVia.Communication.ePortType.Ethernet Then
+                    If Device.PortType = IxlaVia.Communication.ePortType.TCP Then
 
                         ' The entry is chosen by the form field INI_Index, not by the Index
                         ' argument.
@@ -218,7 +218,7 @@ Partial Public Class frmsys
             End If
 
             If connSettings.InterfaceType = Protocol.eInterface.ETHERNET Then
-                Device.PortType = IxlaVia.Communication.ePortType.Ethernet
+                Device.PortType = IxlaVia.Communication.ePortType.TCP
                 Device.PortAddress = connSettings.IP_Address
             End If
 
@@ -257,7 +257,7 @@ Partial Public Class frmsys
 
             If connSettings.InterfaceType = Protocol.eInterface.ETHERNET Then
 
-                driverRef.PortType = IxlaVia.Communication.ePortType.Ethernet
+                driverRef.PortType = IxlaVia.Communication.ePortType.TCP
                 driverRef.PortAddress = connSettings.IP_Address
 
             End If

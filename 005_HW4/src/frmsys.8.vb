@@ -19,7 +19,7 @@ Partial Public Class frmsys
                 SetComSettings(Index)
                 ' Device.Properties and Device.StatusInfo are read only after NO_ERROR.
                 Answere = Device.ReadProperties
-                If Answere = eCODE.NO_ERROR Then
+                If Answere = eCODE.SUCCESS Then
                     ' User data is one field per line. Trim also strips a trailing carriage return
                     ' when lines end in CR LF.
                     Dim TmpArray() As String = Device.Properties.UserData.Split(CChar(vbLf))   ' Userdata zuweisen
@@ -173,7 +173,7 @@ Partial Public Class frmsys
                         lblInterfaceType.Text = "RS485"                    'keine Adresse: das Gerät ist einem Master zugeordnet
                     ElseIf Device.PortType = Communication.ePortType.USB Then   'USB 
                         lblInterfaceType.Text = "USB"
-                    ElseIf Device.PortType = Communication.ePortType.LanEth Then      'LanEth
+                    ElseIf Device.PortType = Communication.ePortType.TCP Then      'LanEth
                         lblInterfaceType.Text = "Ethernet (" & Device.PortAddress & ")"
                         ' The baud rate list is tagged as belonging to an Ethernet master.
                         cbBaudrate.Tag = "EthernetMaster"
@@ -191,12 +191,12 @@ Partial Public Class frmsys
                     ' other code leaves the list empty and disabled.
                     If Device.Properties.UartBaudrate = 4 Then
                         cbBaudrate.SelectedIndex = 0
-                        If Device.PortType = Communication.ePortType.LanEth Then
+                        If Device.PortType = Communication.ePortType.TCP Then
                             IniFile.StrUnit(Index).sUnitBaudrate = "19200"
                         End If
                     ElseIf Device.Properties.UartBaudrate = 6 Then
                         cbBaudrate.SelectedIndex = 1
-                        If Device.PortType = Communication.ePortType.LanEth Then
+                        If Device.PortType = Communication.ePortType.TCP Then
                             IniFile.StrUnit(Index).sUnitBaudrate = "57600"
                         End If
                     Else
@@ -337,7 +337,7 @@ Partial Public Class frmsys
                     TxBHyC_3.Text = Device.Properties.Probe(2).Alert3Hysterese
 
                     ' OPTION FW-Version
-                    If Device.StatusInfo.OptionType <> eOptionType.eNONE Then
+                    If Device.StatusInfo.OptionType <> eOptionType.None_ Then
                         lblOptFwTxt.Text = INI.ReadLanguageFile("[form.sys1b]", "000003")
                         lblOptSerTxt.Text = INI.ReadLanguageFile("[form.sys1b]", "000004")
                         lblOptFw.Text = Device.StatusInfo.OptionFWRelease
@@ -452,7 +452,7 @@ Partial Public Class frmsys
                     CBx1j.SelectedIndex = Device.Properties.BattTyp
                     ' Each battery type gets its own gauge range, and a rechargeable battery is
                     ' shifted up while AccuCharge is set.
-                    If Device.Properties.BattTyp = IxlaVia.HygroLogNT.tsProperties.eBattTyp.PRIMARY Then
+                    If Device.Properties.BattTyp = IxlaVia.HygroLogNT.tsProperties.eBattTyp.Batterie Then
                         PBar1j.Minimum = 6500
                         PBar1j.Maximum = 9000
                     Else

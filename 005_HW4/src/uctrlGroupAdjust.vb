@@ -410,14 +410,14 @@ Public Class uctrlGroupAdjust
                 device.RS485Slave = True
                 If setting.iMasterInterface = 0 Then device.InterfaceName = Communication.ePortType.COM
                 If setting.iMasterInterface = 1 Then device.InterfaceName = Communication.ePortType.USB
-                If setting.iMasterInterface = 2 Then device.InterfaceName = Communication.ePortType.NET
+                If setting.iMasterInterface = 2 Then device.InterfaceName = Communication.ePortType.TCP
                 device.InterfaceAddress = setting.sMasterInterfaceAdr
             Else
                 'INI Einstellungen
                 device.RS485Slave = False
                 If setting.iUnitInterface = 0 Then device.InterfaceName = Communication.ePortType.COM
                 If setting.iUnitInterface = 1 Then device.InterfaceName = Communication.ePortType.USB
-                If setting.iUnitInterface = 2 Then device.InterfaceName = Communication.ePortType.NET
+                If setting.iUnitInterface = 2 Then device.InterfaceName = Communication.ePortType.TCP
                 device.InterfaceAddress = setting.sUnitInterfaceAdr
             End If
 
@@ -645,7 +645,7 @@ Public Class uctrlGroupAdjust
                         If probe.IsHeating = True Then
                             probe.Info = LNG("$148HeatingAktiv")
                         Else
-                            If HC2Driver.Read(HC2Driver.StatusInfo) = eCODE.OK Then
+                            If HC2Driver.Read(HC2Driver.StatusInfo) = eCODE.SUCCESS Then
                                 probe.WriteProtect = HC2Driver.StatusInfo.WriteProtect
                                 probe.HumiAcquired = HC2Driver.StatusInfo.Aquired
                                 If probe.WriteProtect = False Then
@@ -653,7 +653,7 @@ Public Class uctrlGroupAdjust
                                 Else
                                     probe.Info = LNG("$123Schreibgeschützt")
                                 End If
-                                If HC2Driver.Read(HC2Driver.MFG) = eCODE.OK Then
+                                If HC2Driver.Read(HC2Driver.MFG) = eCODE.SUCCESS Then
                                     probe.Serialnumber = HC2Driver.MFG.SerialNumber
                                     probe.AwUnit = HC2Driver.MFG.AwUnit
                                 Else
@@ -683,7 +683,7 @@ Public Class uctrlGroupAdjust
     Private Sub btnHumiAcquire_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHumiAcquire.Click
         Try
             HC2Driver.Adjust.ProbeNumber = 0
-            HC2Driver.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Aquiring
+            HC2Driver.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Aquire
             HC2Driver.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
 
             Dim refvalue As Single = RoVal(txbHumiRef.Text)
@@ -724,7 +724,7 @@ Public Class uctrlGroupAdjust
                             HC2Driver.Adjust.RefValueResolution = IIf(probe.AwUnit = True, 4, 2)
                             Dim res As eCODE
                             res = HC2Driver.Write(HC2Driver.Adjust, -1)
-                            If res = eCODE.OK Then
+                            If res = eCODE.SUCCESS Then
                                 ' After a successful acquire, the acquisition date is stamped into
                                 ' the probe's FDA record. The outcome is then taken from the
                                 ' status read.
@@ -735,7 +735,7 @@ Public Class uctrlGroupAdjust
                                 res = HC2Driver.Read(HC2Driver.StatusInfo)
                             End If
 
-                            If res = eCODE.OK Then
+                            If res = eCODE.SUCCESS Then
                                 probe.Info = LNG("$122Feuchte Punkte erfasst") & ": " & HC2Driver.StatusInfo.Aquired
                                 probe.HumiAcquired = HC2Driver.StatusInfo.Aquired
                             Else
@@ -779,19 +779,19 @@ Public Class uctrlGroupAdjust
                         SetHC2DriverAddressing(probe.Device)
                         If probe.HumiPoints Is Nothing Then probe.HumiPoints = New AquiredPoints
                         probe.HumiPoints.Count = probe.HumiAcquired
-                        probe.HumiPoints.ReadMode = AquiredPoints.eReadMode.Current
+                        probe.HumiPoints.ReadMode = AquiredPoints.eReadMode.RawValues
                         ' The acquired points are read before the adjust command, so WriteHumiFDA
                         ' can record them afterwards. Count comes from the last Info or Acquire
                         ' pass, and the result of this read is replaced by the write result.
                         res = HC2Driver.Read(probe.HumiPoints)
                         res = HC2Driver.Write(HC2Driver.Adjust, -1)
-                        If res = eCODE.OK Then
+                        If res = eCODE.SUCCESS Then
                             res = HC2Driver.Read(HC2Driver.StatusInfo)
                         End If
 
                         ' A successful adjustment must leave no acquired points on the probe. A
                         ' nonzero count after the write is reported as an error.
-                        If res = eCODE.OK And HC2Driver.StatusInfo.Aquired = 0 Then
+                        If res = eCODE.SUCCESS And HC2Driver.StatusInfo.Aquired = 0 Then
                             'JUS   $270  ! Justiervorgang
                             Var.INI.WriteUserEvt(Now, 270, probe.Description & " " & probe.Serialnumber)
                             WriteHumiFDA(probe)
@@ -837,7 +837,7 @@ Public Class uctrlGroupAdjust
                         If probe.IsHeating = True Then
                             probe.Info = LNG("$148HeatingAktiv")
                         Else
-                            If HC2Driver.Read(HC2Driver.StatusInfo) <> eCODE.OK Then
+                            If HC2Driver.Read(HC2Driver.StatusInfo) <> eCODE.SUCCESS Then
                                 probe.Info = LNG("$124Fehler")
                                 Continue For
                             End If
@@ -852,11 +852,11 @@ Public Class uctrlGroupAdjust
                             Dim res As eCODE = HC2Driver.Read(probe.TempPoints)
                             ' A count above 2 is treated as no stored points.
                             If probe.TempPoints.AquireCount > 2 Then probe.TempPoints.AquireCount = 0
-                            If res = eCODE.OK Then
+                            If res = eCODE.SUCCESS Then
                                 probe.Info = LNG("$132Temperatur Punkte erfasst") & ": " & probe.TempPoints.AquireCount
                                 probe.TempAcquired = probe.TempPoints.AquireCount
                                 If probe.Device.Type = AdjustDeviceInfo.CommType.HC2_HygroLog Then
-                                    If HC2Driver.Read(HC2Driver.MFG) = eCODE.OK Then probe.Serialnumber = HC2Driver.MFG.SerialNumber
+                                    If HC2Driver.Read(HC2Driver.MFG) = eCODE.SUCCESS Then probe.Serialnumber = HC2Driver.MFG.SerialNumber
                                 End If
                             Else
                                 probe.Info = LNG("$124Fehler")
@@ -896,7 +896,7 @@ Public Class uctrlGroupAdjust
                             SetHC2DriverAddressing(probe.Device)
 
                             If probe.TempPoints Is Nothing Then probe.TempPoints = New DeviceTempAquire
-                            If HC2Driver.Read(probe.TempPoints) <> eCODE.OK Then
+                            If HC2Driver.Read(probe.TempPoints) <> eCODE.SUCCESS Then
                                 probe.Info = LNG("$124Fehler")
                                 Continue For
                             Else
@@ -924,7 +924,7 @@ Public Class uctrlGroupAdjust
                                 End If
                                 probe.TempPoints.AquireDate = Now
                                 probe.TempPoints.AquireCount += 1
-                                If HC2Driver.Write(probe.TempPoints, -1) = eCODE.OK Then
+                                If HC2Driver.Write(probe.TempPoints, -1) = eCODE.SUCCESS Then
                                     probe.TempAcquired = probe.TempPoints.AquireCount
                                     probe.Info = LNG("$132Temperatur Punkte erfasst") & ": " & probe.TempAcquired
                                 Else
@@ -965,7 +965,7 @@ Public Class uctrlGroupAdjust
                         If probe.TempPoints Is Nothing Then probe.TempPoints = New DeviceTempAquire
                         Dim res As eCODE
                         res = HC2Driver.Read(probe.TempPoints)
-                        If res <> eCODE.OK Then
+                        If res <> eCODE.SUCCESS Then
                             probe.Info = LNG("$124Fehler")
                             Continue For
                         Else
@@ -987,7 +987,7 @@ Public Class uctrlGroupAdjust
                                 End If
                                 Dim newKoeff As New DeviceTempCoefficients
                                 res = HC2Driver.Read(newKoeff)
-                                If res <> eCODE.OK Then
+                                If res <> eCODE.SUCCESS Then
                                     probe.Info = LNG("$124Fehler")
                                     Continue For
                                 End If
@@ -1001,7 +1001,7 @@ Public Class uctrlGroupAdjust
                             Else
                                 Dim newKoeff As New DeviceTempCoefficients
                                 res = HC2Driver.Read(newKoeff)
-                                If res <> eCODE.OK Then
+                                If res <> eCODE.SUCCESS Then
                                     probe.Info = LNG("$124Fehler")
                                     Continue For
                                 End If
@@ -1009,7 +1009,7 @@ Public Class uctrlGroupAdjust
                                 res = HC2Driver.Write(newKoeff, -1)
                             End If
 
-                            If res = eCODE.OK Then
+                            If res = eCODE.SUCCESS Then
                                 'JUS   $270  ! Justiervorgang
                                 If probe.Temp.Contains("F") Then
                                     probe.TempPoints.RefValue1 = probe.TempPoints.RefValue1 * 1.8 + 32
@@ -1052,7 +1052,7 @@ Public Class uctrlGroupAdjust
         Try
             probe.FDAInfo = New DeviceFDAInfo
             HC2Driver.Read(probe.FDAInfo)
-            If HC2Driver.Read(HC2Driver.FDAInfo) = eCODE.OK Then
+            If HC2Driver.Read(HC2Driver.FDAInfo) = eCODE.SUCCESS Then
                 HC2Driver.FDAInfo.TempAdjustDate = Now
                 HC2Driver.FDAInfo.TempAdjustID = IniFile.StrLiscense.lLiscenseSNR
                 HC2Driver.FDAInfo.TempAdjustCount = probe.TempPoints.AquireCount
@@ -1074,7 +1074,7 @@ Public Class uctrlGroupAdjust
         Try
             probe.FDAInfo = New DeviceFDAInfo
             HC2Driver.Read(probe.FDAInfo)
-            If HC2Driver.Read(HC2Driver.FDAInfo) = eCODE.OK Then
+            If HC2Driver.Read(HC2Driver.FDAInfo) = eCODE.SUCCESS Then
                 HC2Driver.FDAInfo.HumiAdjustDate = Now
                 HC2Driver.FDAInfo.HumiAdjustID = IniFile.StrLiscense.lLiscenseSNR
                 HC2Driver.FDAInfo.HumiAdjustCount = probe.HumiPoints.Count
@@ -1195,7 +1195,7 @@ Public Class uctrlGroupAdjust
                         Adjust.PortType = probe.Device.InterfaceName
                         Adjust.PortAddress = probe.Device.InterfaceAddress
                         adjustInfo.Probe = probe.Device.ProbeNumber
-                        If Adjust.AdjustProbe(adjustInfo) = HygroLogBase.eCode.OK Then
+                        If Adjust.AdjustProbe(adjustInfo) = HygroLogBase.eCode.SUCCESS Then
                             probe.Info = LNG("$135Justieren Ok")
                             ' Points are recorded on the probe only so the audit protocol can
                             ' report them. HC1 devices are adjusted in a single call, without an
@@ -1252,7 +1252,7 @@ Public Class uctrlGroupAdjust
 
             ' Returns False if the read fails or throws. The serial number is taken only when the
             ' device reports this probe index.
-            If HygroLog.ReadProperties = HygroLogBase.eCode.OK Then
+            If HygroLog.ReadProperties = HygroLogBase.eCode.SUCCESS Then
                 If HygroLog.StatusInfo.Probe.Length > probe.Device.ProbeNumber Then
                     probe.Serialnumber = HygroLog.StatusInfo.Probe(probe.Device.ProbeNumber).SerialNumber
                 End If
@@ -1277,7 +1277,7 @@ Public Class uctrlGroupAdjust
             Digi.PortType = probe.Device.InterfaceName
             Digi.PortAddress = probe.Device.InterfaceAddress
 
-            If Digi.ReadProperties(DigiProperties, DigiStatus) = HygroLogBase.eCode.OK Then
+            If Digi.ReadProperties(DigiProperties, DigiStatus) = HygroLogBase.eCode.SUCCESS Then
                 If DigiStatus.Probe.Length > probe.Device.ProbeNumber Then
                     probe.Serialnumber = DigiStatus.Probe(probe.Device.ProbeNumber).SerialNumber
                 End If
@@ -1301,7 +1301,7 @@ Public Class uctrlGroupAdjust
 
             Dim flexProperties As HygroFlex.tsProbeStatus
 
-            If Flex.ReadProbeStatus(probe.Device.ProbeNumber, flexProperties) = HygroLogBase.eCode.OK Then
+            If Flex.ReadProbeStatus(probe.Device.ProbeNumber, flexProperties) = HygroLogBase.eCode.SUCCESS Then
                 probe.Serialnumber = flexProperties.SerialNumber
                 ' HygroFlex and HygroStat report no lock, so their probes are treated as writable.
                 probe.WriteProtect = False
@@ -1325,7 +1325,7 @@ Public Class uctrlGroupAdjust
 
             Dim statProperties As HygroStat.tsIM_Config
 
-            If Stat.ReadProperties(statProperties) = HygroLogBase.eCode.OK Then
+            If Stat.ReadProperties(statProperties) = HygroLogBase.eCode.SUCCESS Then
                 probe.Serialnumber = statProperties.Probe.SNR
                 probe.WriteProtect = False
                 Return True
