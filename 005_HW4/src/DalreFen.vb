@@ -484,10 +484,13 @@ Public Class DalreFen
             If String.IsNullOrEmpty(interfaceString) Then Exit Sub
             For Each entry As String In interfaceString.Split(New Char() {Chr(10), Chr(13), ","c, ";"c})
                 If entry.Length > 6 Then
-                    Dim iface As New InterfaceInfo(entry)
-                    If iface.Selected AndAlso Not iface.FlexGate2 AndAlso Not _Interfaces.ContainsKey(iface.NetName) Then
-                        _Interfaces.Add(iface.NetName, New FG2(iface.NetName, FG2.DEFAULT_PORT))
-                        _InterfaceNames.Add(iface.NetName)
+                    Dim parts() As String = entry.Split("-"c)
+                    Dim address As String = parts(0).Trim
+                    Dim selected As Boolean = parts.Length < 2 OrElse parts(1) = "1"
+                    Dim flexGate2 As Boolean = parts.Length > 2 AndAlso parts(2) = "1"
+                    If selected AndAlso Not flexGate2 AndAlso Not _Interfaces.ContainsKey(address) Then
+                        _Interfaces.Add(address, New FG2(address, FG2.DEFAULT_PORT))
+                        _InterfaceNames.Add(address)
                     End If
                 End If
             Next

@@ -213,6 +213,17 @@ Public Class Flex
     End Try
   End Function
 
+  ''' <summary>Saves the properties to a file in the format LoadProperties reads.</summary>
+  Public Shared Function SaveProperties(ByVal FileName As String, ByVal Data As tsFlexProperties) As Boolean
+    Try
+      File.WriteAllBytes(FileName, Encode(Data))
+      Return True
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+      Return False
+    End Try
+  End Function
+
   Private Shared Function Decode(ByVal Block() As Byte) As tsFlexProperties
     Dim Data As New tsFlexProperties
     Dim p As Integer = 0
