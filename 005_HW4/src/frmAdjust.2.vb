@@ -7,6 +7,7 @@ Partial Public Class frmAdjust
     'Declares and initializations
 #Region "Declares"
     Private OfflineAdj As Boolean = False
+    Private DeviceLock As Boolean
 
 
     ''' <summary>

@@ -228,5 +228,18 @@ Partial Public Class frmAdjust
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Reads the unit's properties and status from the device, as frmsys does for its pages; here
+    ''' only the lock state is kept (DeviceLock, checked by BtnOK_Click). Returns the device answer
+    ''' code, SUCCESS being 0.
+    ''' </summary>
+    Private Function UnitReadProperties(ByVal Index As Integer) As Command.eCode
+        Dim Properties As New Command.tsProperties
+        Dim Status As New Command.tsStatus
+        Dim Answere As Command.eCode = Cmd.ReadProperties(Var.INI.GetComSettings(Index), IniFile.StrUnit(Index).sUnitID, IniFile.StrUnit(Index).byUnitAddress, Properties, Status)
+        If Answere = Command.eCode.SUCCESS Then DeviceLock = Status.DeviceLock
+        Return Answere
+    End Function
+
 
 End Class

@@ -5,7 +5,6 @@ Partial Public Class frmsys
         Online
         Offline
         NewProperty
-        ReadFromDevice
     End Enum
 
     Private Sub ckbEnableLowBattAlert_CheckedChanged(sender As Object, e As EventArgs) Handles ckbEnableLowBattAlert.CheckedChanged

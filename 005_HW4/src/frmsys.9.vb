@@ -51,7 +51,7 @@ Partial Public Class frmsys
     Private Sub WriteDeviceData(ByVal closeAfter As Boolean)
         Try
             ' Only this mode talks to the device; other modes just close or reset the form.
-            If Me.Mode = ePropertyMode.ReadFromDevice Then
+            If Me.Mode = ePropertyMode.Online Then
                 If Me.DeviceLock = True Then
                     MsgBox(Var.INI.ReadLanguageFile("[form.sys1b]", "000025"))
                     Exit Sub
