@@ -136,7 +136,7 @@ Public Class AWThermController
         pt.Start = DateTime.Now
         ' Okay, we have set the temperature on the device. Now do the setup of the humi test 
         ' and also the temperature stability test
-        If (pt.AwMode = AWThermPointMode.WithCycling) Then
+        If (pt.AwMode = AwThermAWMode.AWQ) Then
             ' Convert.ToInt32 rounds to the nearest even number. A GuardTime of 1.5 min gives 2,
             ' and 2.5 min also gives 2.
             _AwCont = New AwController(Convert.ToInt32(pt.GuardTime.TotalMinutes), pt.MinHumiStability, pt.MinTempStability, Nothing, False, True)
@@ -193,7 +193,7 @@ Public Class AWThermController
                 pt.End = Nothing
                 ' Okay, we have set the temperature on the device. Now do the setup of the humi test 
                 ' and also the temperature stability test
-                If (pt.AwMode = AWThermPointMode.WithCycling) Then
+                If (pt.AwMode = AwThermAWMode.AWQ) Then
                     _AwCont = New AwController(Convert.ToInt32(pt.GuardTime.TotalMinutes), pt.MinHumiStability, pt.MinTempStability, Nothing, False, True)
                     _TempCont = New AWE(pt.MinTempStability)
                 Else
@@ -317,7 +317,7 @@ Public Class AWThermController
             item.TempSetPoint = String.Format("{0}{1}", pt.TempSetpoint, unit.MyData.Probe(0).Value2Unit)
             item.GuardTime = pt.GuardTime.ToString
             item.AWMode = pt.AwMode
-            item.AWModeString = If(pt.AwMode = AWThermPointMode.WithCycling, Var.INI.ReadLanguageFile("[uctrlAwAwTherm]", "002010"), Var.INI.ReadLanguageFile("[uctrlAwAwTherm]", "002011"))
+            item.AWModeString = If(pt.AwMode = AwThermAWMode.AWQ, Var.INI.ReadLanguageFile("[uctrlAwAwTherm]", "002010"), Var.INI.ReadLanguageFile("[uctrlAwAwTherm]", "002011"))
             item.HumiStabi = String.Format("{0}{1}", pt.MinHumiStability, String.Format("[{0}/min]", unit.MyData.Probe(0).Value1Unit))
             item.TempStabi = String.Format("{0}{1}", pt.MinTempStability, String.Format("[{0}/min]", unit.MyData.Probe(0).Value2Unit))
             item.HumiResult = String.Format("{0:0.0000}{1}", pt.AWResult, unit.MyData.Probe(0).Value1Unit)

@@ -78,7 +78,7 @@ Public Class AdjustProtocoll
 
                 If IniFile.StrHW4Set.bNewUnitProcoll = True Then
                     ' The user event records the full path of the new report.
-                    Var.INI.WriteUserEvt(Now, NewUnit.nUserEvent.GenerateAdjustProtocol, sFilename)
+                    Var.INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll, sFilename)
                 End If
 
                 If IniFile.StrHW4Set.bNewUnitProcollOpen = True Then

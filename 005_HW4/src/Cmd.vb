@@ -431,6 +431,11 @@ Public Module Cmd
   ''' </summary>
   Public Function ReadMeasurementData(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Measurement As Command.tsMeasurement) As eCode
     Try
+      ' First-generation wireless loggers (the serial as address) give the values their interface
+      ' last reported.
+      If Settings.InterfaceType = Protocol.eINTERFACE.DalreFen Then
+        Return If(DalreFen.ReadMeasurement(CUInt(Val(Settings.IP_Address)), Measurement), eCode.SUCCESS, eCode.TIMEOUT_ERROR)
+      End If
       Dim Answer As BinaryProtocol.tsProtocol
       Dim Result As eCode = SendCommand(Settings, ID, Address, eCommand.ReadProbes, 0, Nothing, Answer, 1000)
       If Result <> eCode.SUCCESS Then Return Result

@@ -262,7 +262,8 @@ Public Class DalreFen
         Public Sub TakeHello(ByVal hello As Model.HelloLiveEntry)
             If hello.NetId.HasValue Then NetId = hello.NetId.Value
             If hello.Signal.HasValue Then Rssi = CInt(Math.Min(hello.Signal.Value, 255UI))
-            If hello.AGE_ND.HasValue Then LastSeen = Date.Now.AddSeconds(-CLng(hello.AGE_ND.Value))
+            ' AGE_ND is the age of the announcement in seconds; without it the logger was heard now.
+            LastSeen = Date.Now.AddSeconds(-CLng(hello.AGE_ND.GetValueOrDefault))
             If hello.Voltage.HasValue Then Battery = CInt(hello.Voltage.Value * 1000)
             Dim values() As Single? = {hello.Value0, hello.Value1, hello.Value2}
             If HumiChannelIndex >= 0 AndAlso HumiChannelIndex < 3 AndAlso IsValid(values(HumiChannelIndex)) Then Humi = values(HumiChannelIndex).Value
@@ -797,6 +798,73 @@ Public Class DalreFen
             result.Add(rec)
         Next
         Return result
+    End Function
+
+    ''' <summary>
+    ''' Current values of a logger for the monitoring of frmMain, which reads the units of interface
+    ''' DalreFen through Cmd.ReadMeasurementData with the serial as address. Probe 0 holds humidity
+    ''' (Value1), temperature (Value2) and the calculation of the logger; a CO2 logger has the CO2
+    ''' value as Value1 of probe 1. A logger not heard for ten minutes gives False.
+    ''' </summary>
+    Public Shared Function ReadMeasurement(ByVal serial As UInteger, ByRef measurement As Command.tsMeasurement) As Boolean
+        Dim dev As DeviceInfo = Nothing
+        If Not _Devices.TryGetValue(serial, dev) Then Return False
+        If dev.LastSeen < Date.Now.AddMinutes(-10) Then Return False
+        Dim fahrenheit As Boolean = IniFile.StrHW4Set.bUnitTemperature = 1
+        measurement.SerialNumber = serial.ToString()
+        measurement.DeviceID = "G"c
+        measurement.DeviceType = dev.Typ
+        measurement.InstrumentName = dev.Name
+        measurement.FirmwareVersion = dev.Version.ToString("0.0", Globalization.CultureInfo.InvariantCulture)
+        ' Signal in percent of the 0..255 scale, battery in volts.
+        measurement.Signal = CSng(dev.Rssi * 100.0 / 255.0)
+        measurement.Battery = dev.Battery / 1000.0F
+        ReDim measurement.Probe(IIf(dev.Typ = DeviceInfo.DeviceType.CO2, 1, 0))
+        With measurement.Probe(0)
+            .ProbeId = "G"c
+            .Description = dev.Description
+            .SerialNumber = serial.ToString()
+            .Type = IIf(dev.Typ = DeviceInfo.DeviceType.PT1000, Command.eProbeType.PT100, Command.eProbeType.HYGROCLIP)
+            .Value1 = dev.Humi
+            .HumiMetric = dev.Humi
+            .Value1Unit = "%" & IniFile.StrHW4Set.sUnitH
+            .Value1Status.Value = MeasureStatus(dev.Humi, dev.Typ <> DeviceInfo.DeviceType.PT1000)
+            .TempMetric = dev.Temp
+            .Value2 = IIf(fahrenheit, dev.Temp * 1.8F + 32, dev.Temp)
+            .Value2Unit = IIf(fahrenheit, "°F", "°C")
+            .Value2Status.Value = MeasureStatus(dev.Temp, True)
+            .Calculation = dev.Calculation
+            If dev.Calculation <> Command.eCalculations.CALC_NONE AndAlso dev.Typ <> DeviceInfo.DeviceType.PT1000 Then
+                .CalcMetric = frmViewData.DoCalc(dev.Calculation, dev.Humi, dev.Temp, dev.PressureConst)
+                .CalcValue = frmViewData.ConvertToEnglish(dev.Calculation, .CalcMetric, fahrenheit)
+                .CalcUnit = frmViewData.GetCalcUnit(dev.Calculation)
+                .CalcStatus.Value = MeasureStatus(.CalcMetric, True)
+            Else
+                .CalcValue = Single.NaN
+                .CalcStatus.Value = Command.eValueStatus.NOT_VISIBLE
+            End If
+        End With
+        If dev.Typ = DeviceInfo.DeviceType.CO2 Then
+            With measurement.Probe(1)
+                .ProbeId = "G"c
+                .Description = dev.Description
+                .SerialNumber = serial.ToString()
+                .Type = Command.eProbeType.GP_CO2
+                .Value1 = dev.CO2
+                .Value1Unit = "ppm"
+                .Value1Status.Value = MeasureStatus(dev.CO2, True)
+                .Value2 = Single.NaN
+                .Value2Status.Value = Command.eValueStatus.NOT_VISIBLE
+                .CalcValue = Single.NaN
+                .CalcStatus.Value = Command.eValueStatus.NOT_VISIBLE
+            End With
+        End If
+        Return True
+    End Function
+
+    Private Shared Function MeasureStatus(ByVal value As Single, ByVal present As Boolean) As Command.eValueStatus
+        If Not present Then Return Command.eValueStatus.NOT_VISIBLE
+        Return IIf(Single.IsNaN(value), Command.eValueStatus.NOT_VALID, Command.eValueStatus.VALID)
     End Function
 
     ''' <summary>

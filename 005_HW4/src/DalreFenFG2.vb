@@ -348,12 +348,12 @@ Public Class DalreFenFG2
                     Return "HL-RC-B"
                 Case Model.IdentifyEntry.DeviceType.HLRCT
                     Return "HL-RC-T"
-                Case Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD,
-                    Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_Q
+                Case Model.IdentifyEntry.DeviceType.NEO_MINI_RHT,
+                    Model.IdentifyEntry.DeviceType.NEO_MINI_T
                     Return "NeoCloud Mini"
-                Case Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_XL
+                Case Model.IdentifyEntry.DeviceType.NEO_MIDI
                     Return "NeoCloud Midi"
-                Case Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_PB
+                Case Model.IdentifyEntry.DeviceType.NEO_PROBOX
                     Return "NeoCloud ProBox"
                 Case Else
                     Return "HL-RC-?"
@@ -379,17 +379,17 @@ Public Class DalreFenFG2
             ElseIf sSer.StartsWith("C6") Then
                 Return Model.IdentifyEntry.DeviceType.HLRCT
             ElseIf sSer.StartsWith("CA") Then
-                Return Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_XL 'Neocloud Midi
+                Return Model.IdentifyEntry.DeviceType.NEO_MIDI 'Neocloud Midi
             ElseIf sSer.StartsWith("CD") Then
-                Return Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_XL 'Neocloud Midi
+                Return Model.IdentifyEntry.DeviceType.NEO_MIDI 'Neocloud Midi
             ElseIf sSer.StartsWith("CF") Then
-                Return Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_XL 'Neocloud Midi
+                Return Model.IdentifyEntry.DeviceType.NEO_MIDI 'Neocloud Midi
             ElseIf sSer.StartsWith("DA") Then
-                Return Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_PB 'Neocloud ProBox
+                Return Model.IdentifyEntry.DeviceType.NEO_PROBOX 'Neocloud ProBox
             ElseIf sSer.StartsWith("FA") Then
-                Return Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD_Q
+                Return Model.IdentifyEntry.DeviceType.NEO_MINI_T
             ElseIf sSer.StartsWith("FB") Then
-                Return Model.IdentifyEntry.DeviceType.DT_NEO_CLOUD
+                Return Model.IdentifyEntry.DeviceType.NEO_MINI_RHT
             Else
                 Return 0
             End If
@@ -541,7 +541,7 @@ Public Class DalreFenFG2
                                             ' BatteryUsed is clamped to 0..99 and rounded to one
                                             ' decimal, so Battery stays within 1..100. For
                                             ' example, 12.345 used gives 12.3 and Battery 87.7.
-                                            Dim devicePerc As Single = Math.Max(hell.BatteryUsed, 0)
+                                            Dim devicePerc As Single = Math.Max(hell.BatteryUsed.Value, 0)
                                             devicePerc = Math.Min(devicePerc, 99)
                                             devicePerc = Math.Round(devicePerc, 1)
                                             _Devices(hell.Serial).Battery = 100 - devicePerc

@@ -17,12 +17,6 @@ End Class
 Public Class DataGridViewProgressCell
     Inherits DataGridViewTextBoxCell
 
-    Public Overrides ReadOnly Property ValueType As Type
-        Get
-            Return GetType(Integer)
-        End Get
-    End Property
-
     Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle, ByVal rowIndex As Integer, ByVal cellState As DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As DataGridViewCellStyle, ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
         Dim percent As Integer = 0
         If value IsNot Nothing AndAlso IsNumeric(value) Then

@@ -58,6 +58,28 @@ Partial Public Class IniFile
         DeviceUpdated = 344
     End Enum
 
+    ' The same event numbers under the names some screens use for them.
+    Public Enum SEventUserType
+        Unit_Write_Protokoll_File = 264
+        Unit_Write_Protokoll_CheckSum = 266
+        Unit_Write_Properties = 267
+        Unit_New_Address = 273
+    End Enum
+
+    Public Enum SysEvt
+        UsrCnf = 264
+        UsrProtFile = 266
+    End Enum
+
+    Public Enum enEvtUserActions
+        ProtokollCreated = 264
+        CheckSumProtokollCreated = 266
+    End Enum
+
+    Public Enum enmUserEvent
+        FirmwareUpdate = 344
+    End Enum
+
     ''' <summary>
     ''' File formats of the logger data export (StrHW4Set.RoPcbFileFormat).
     ''' </summary>

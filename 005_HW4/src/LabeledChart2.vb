@@ -281,7 +281,7 @@ Partial Public Class LabeledChart2
       End If
       ' All values of one unit share this time array, and index i of XData pairs with index i of
       ' YData.
-      o.XData = r.MyDatumZeit
+      o.XData = r.MyDatumZeit.ToArray()
     End If
     Return o
   End Function

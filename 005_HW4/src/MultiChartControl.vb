@@ -76,7 +76,7 @@ Partial Public Class MultiChartControl
         If enabled Then
             util = RoChart.RoChart.eUtil.Roller
         Else
-            util = RoChart.RoChart.eUtil.Hourglass
+            util = RoChart.RoChart.eUtil.Selector
         End If
 
         For Each ch As LabeledChart In _Charts.Values
@@ -863,7 +863,7 @@ Partial Public Class MultiChartControl
         ''' The same device, probe and value is kept once per type, but it may appear under several
         ''' types.
         ''' </summary>
-        Public Sub Add(ByVal type As ChartType, ByVal dev As Integer, ByVal probe As Integer, ByVal value As Integer)
+        Public Sub Add(ByVal type As ChartType, ByVal dev As Integer, ByVal probe As Integer, Optional ByVal value As Integer = 0)
             Dim lst As List(Of SingleSelection) = Selection(type)
             For Each ss In lst
                 If ss.DeviceIdx = dev And ss.ProbeIdx = probe And ss.ValueIdx = value Then Exit Sub
@@ -958,7 +958,7 @@ Partial Public Class MultiChartControl
     Private Sub Chart_Zoomed(ByVal sender As Object, ByVal e As RoChart.RoChart.ZoomEventArgs)
         ' Zoom is mirrored across charts only with one chart per type and automatic scales, and
         ' only for zooms the user made on a chart.
-        If CombinedMode = False AndAlso ManualScale = False AndAlso e.Source = RoChart.RoChart.eZoomSource.Interactive Then
+        If CombinedMode = False AndAlso ManualScale = False AndAlso e.Source = RoChart.RoChart.eZoomSource.MouseZoom Then
             Dim ch As RoChart.RoChart = sender
             ' The handler is detached on every chart it touches while that chart is rescaled, so a
             ' Zoomed event raised by these calls is not handled again here.
@@ -973,7 +973,7 @@ Partial Public Class MultiChartControl
                     ' The current zoom state is pushed before ScaleAxes applies the other chart's
                     ' zoom data. The Control source is ignored by this handler's own condition.
                     lc.Chart.ManualPushCurrentZoomData()
-                    lc.Chart.ScaleAxes(e.ZoomData, RoChart.RoChart.eZoomSource.Control)
+                    lc.Chart.ScaleAxes(e.ZoomData, RoChart.RoChart.eZoomSource.Other)
                     lc.Chart.FixGraphToYAxisForVisibleXAxis()
                     AddHandler lc.Chart.Zoomed, AddressOf Chart_Zoomed
                 End If

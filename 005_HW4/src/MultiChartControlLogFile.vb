@@ -42,7 +42,7 @@ Public Class MultiChartControlLogFile
             z.Series0Min = ch.Chart.ChartArea.AxisY.Min
             z.Series0Max = ch.Chart.ChartArea.AxisY.Max
 
-            ch.Chart.ScaleAxes(z, RoChart.RoChart.eZoomSource.ScaleCommand)
+            ch.Chart.ScaleAxes(z, RoChart.RoChart.eZoomSource.Other)
             Exit Sub
         Next
     End Sub
@@ -355,7 +355,7 @@ Public Class MultiChartControlLogFile
     Private Sub AddLabeledChart(ByVal key As String, ByVal unitInfo As frmViewData2.LogFile.UnitInfo)
         Dim lch As New LabeledChart(LngData, _Charts.Count)
         lch.Chart.WorkingMode = RoChart.RoChart.eWorkingMode.LogFileMode
-        lch.Chart.Util = RoChart.RoChart.eUtil.OnBoard
+        lch.Chart.Util = RoChart.RoChart.eUtil.Selector
         lch.lblTitle.Text = If(CombinedMode, "", unitInfo.Name)
         lch.Dock = DockStyle.Fill
         With lch.Chart
@@ -405,11 +405,11 @@ Public Class MultiChartControlLogFile
                 ' Only ScaleCommand and CopySettings zooms are copied to the other charts. After a
                 ' mouse drag or FixGraph zoom, each other chart only refits its Y axis.
                 Select Case e.Source
-                    Case RoChart.RoChart.eZoomSource.ScaleCommand, RoChart.RoChart.eZoomSource.CopySettings
+                    Case RoChart.RoChart.eZoomSource.Other, RoChart.RoChart.eZoomSource.ScaleReset
                         lch.Chart.ScaleAxes(e.ZoomData, e.Source)
-                    Case RoChart.RoChart.eZoomSource.FixGraph
+                    Case RoChart.RoChart.eZoomSource.ZoomInOut
 
-                    Case RoChart.RoChart.eZoomSource.MouseDrag
+                    Case RoChart.RoChart.eZoomSource.ZoomArea
 
                 End Select
 

@@ -42,6 +42,8 @@ Public Class OnlineRecording
     Private Class RecordFile
         Public FileName As String
         Public PeriodStart As Date
+        ' Folder, name and mode of the setting the file was chosen for.
+        Public SettingKey As String
     End Class
 
     Private ReadOnly _Files As New Dictionary(Of String, RecordFile)
@@ -60,7 +62,7 @@ Public Class OnlineRecording
             If probes Is Nothing Then Continue For
             For probeIndex As Integer = 0 To Math.Min(unit.RecordSettings.Count, probes.Length) - 1
                 Dim setting As ProbeRecordSetting = unit.RecordSettings(probeIndex)
-                If Not setting.Activated OrElse Not setting.Ready OrElse setting.Intervall <= 0 Then Continue For
+                If Not setting.Activated OrElse Not setting.Ready OrElse setting.Intervall <= 0 OrElse String.IsNullOrEmpty(setting.SaveDirectory) OrElse String.IsNullOrEmpty(setting.FileName) Then Continue For
                 If CLng(slot.TimeOfDay.TotalSeconds) Mod setting.Intervall <> 0 Then Continue For
                 RecordProbe(unitIndex, probeIndex, setting, probes(probeIndex), slot)
             Next
@@ -72,12 +74,13 @@ Public Class OnlineRecording
         Dim periodStart As Date = GetPeriodStart(setting.SaveMode, slot)
         Dim current As RecordFile = Nothing
         _Files.TryGetValue(key, current)
-        If current Is Nothing OrElse current.PeriodStart <> periodStart OrElse Not SameSetting(current, setting) Then
+        Dim settingKey As String = String.Join("|", setting.SaveDirectory, setting.FileName, CInt(setting.SaveMode), CInt(setting.FileIndexer))
+        If current Is Nothing OrElse current.PeriodStart <> periodStart OrElse current.SettingKey <> settingKey Then
             ' The period is over: the finished file may become a report.
             If current IsNot Nothing AndAlso setting.SaveMode <> ProbeRecordSetting.FileMode.Endless AndAlso setting.CreatePDF AndAlso IO.File.Exists(current.FileName) Then
                 CreatePDF(current.FileName, setting.MailPDF, setting.MailAddresses, Nothing)
             End If
-            current = New RecordFile With {.FileName = GetFileName(setting, periodStart), .PeriodStart = periodStart}
+            current = New RecordFile With {.FileName = GetFileName(setting, periodStart), .PeriodStart = periodStart, .SettingKey = settingKey}
             _Files(key) = current
         End If
 
@@ -99,10 +102,6 @@ Public Class OnlineRecording
             End If
         End Try
     End Sub
-
-    Private Shared Function SameSetting(ByVal file As RecordFile, ByVal setting As ProbeRecordSetting) As Boolean
-        Return String.Equals(IO.Path.GetDirectoryName(file.FileName), IO.Path.GetFullPath(setting.SaveDirectory).TrimEnd(IO.Path.DirectorySeparatorChar), StringComparison.OrdinalIgnoreCase)
-    End Function
 
     ''' <summary>
     ''' Start of the hour, day, week (Monday), month or year of the slot; Endless has one period.
@@ -201,8 +200,15 @@ Public Class OnlineRecording
             key = "000258"
             defaultName = "CO2"
         End If
+        Return LanguageText(key, defaultName)
+    End Function
+
+    ''' <summary>
+    ''' Text of the logger log files (section [form.GPL]); the German text when the key is missing.
+    ''' </summary>
+    Private Shared Function LanguageText(ByVal key As String, ByVal defaultText As String) As String
         Dim text As String = Var.INI.ReadLanguageFile("[form.GPL]", key)
-        Return IIf(String.IsNullOrEmpty(text), defaultName, text)
+        Return IIf(String.IsNullOrEmpty(text), defaultText, text)
     End Function
 
     ''' <summary>
@@ -230,8 +236,8 @@ Public Class OnlineRecording
         Next
         sb.AppendLine("[#H]")
         Dim columns As New List(Of String)
-        columns.Add(Var.INI.ReadLanguageFile("[form.GPL]", "000210"))
-        columns.Add(Var.INI.ReadLanguageFile("[form.GPL]", "000211"))
+        columns.Add(LanguageText("000210", "Datum"))
+        columns.Add(LanguageText("000211", "Zeit"))
         For Each ch As Channel In channels
             columns.Add(ch.Name)
         Next
@@ -271,7 +277,7 @@ Public Class OnlineRecording
             Array.Copy(BitConverter.GetBytes(CUInt(units)), 0, record, 0, 4)
             For i As Integer = 0 To 2
                 Dim value As Single = Single.NaN
-                If i < channels.Count AndAlso channels(i).Valid Then value = channels(i).Value
+                If i < channels.Count AndAlso channels(i).Valid Then value = ToMetric(channels(i).Value, channels(i).Unit)
                 Array.Copy(BitConverter.GetBytes(value), 0, record, 4 + i * 4, 4)
                 record(16 + i) = CByte(IIf(Single.IsNaN(value), 3, 0))
             Next
@@ -291,6 +297,23 @@ Public Class OnlineRecording
             IO.File.AppendAllText(fileName, line.ToString() & Environment.NewLine, System.Text.Encoding.Default)
         End If
     End Sub
+
+    ''' <summary>
+    ''' Binary records hold metric values, which the log viewer turns into the unit of the header;
+    ''' a value shown in an English unit goes back with the factors of HygroLogNT.ConvertToEnglish.
+    ''' </summary>
+    Private Shared Function ToMetric(ByVal value As Single, ByVal unit As String) As Single
+        If unit Is Nothing Then Return value
+        If unit.Trim.ToUpper = "AW" Then Return value * 100
+        If unit.IndexOf("°F") > -1 Then Return (value - 32) / 1.8F
+        If unit.IndexOf("°C") > -1 OrElse unit.IndexOf("hPa") > -1 Then Return value
+        If unit.IndexOf("HG") > -1 Then Return value * 33.8638F
+        If unit.IndexOf("PSI") > -1 Then Return value / 0.0145037F
+        If unit.IndexOf("BTU") > -1 Then Return (value - 7.68F) / 0.4299F
+        If unit.IndexOf("ft") > -1 Then Return value / 0.437F
+        If unit.IndexOf("g/kg") < 0 AndAlso unit.IndexOf("lb") > -1 Then Return value / 7
+        Return value
+    End Function
 
     ''' <summary>
     ''' Makes a PDF report of a log file with the program's report (PDFDataReport), saved as

@@ -102,7 +102,7 @@ Imports System.ComponentModel
     Public ReadOnly Property SaveModeText() As String
         Get
             Dim iIndex As Integer
-            If m_SaveMode = ProbeRecordSetting.FileMode.Abort Then
+            If m_SaveMode = ProbeRecordSetting.FileMode.Endless Then
                 iIndex = 110
             End If
             If m_SaveMode = ProbeRecordSetting.FileMode.EveryDay Then

@@ -21,10 +21,11 @@ Public Class Protocol
     ETHERNET = 2
     LAN = ETHERNET
     UART_API = 3
-    UDP_CLIENT = 4
-    UDP_SERVER = 5
-    DalreFen = 6
-    FlexGate2 = 7
+    ' frmMain registers the units of interface 4 with DalreFen and of 5 with DalreFenFG2.
+    DalreFen = 4
+    FlexGate2 = 5
+    UDP_CLIENT = 6
+    UDP_SERVER = 7
   End Enum
 
   Public Enum eError

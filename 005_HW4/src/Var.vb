@@ -322,13 +322,13 @@ Public Module Var
     ''' Number from text whatever the decimal separator of the PC: "1,5" and "1.5" both give
     ''' 1.5. Text that is no number gives its leading number as Val does (0 for none).
     ''' </summary>
-    Public Function RoVal(ByVal Text As Object) As Double
+    Public Function RoVal(ByVal Text As Object) As Single
         If Text Is Nothing OrElse IsDBNull(Text) Then Return 0
-        If TypeOf Text Is Double OrElse TypeOf Text Is Single OrElse TypeOf Text Is Integer OrElse TypeOf Text Is Decimal Then Return CDbl(Text)
+        If TypeOf Text Is Double OrElse TypeOf Text Is Single OrElse TypeOf Text Is Integer OrElse TypeOf Text Is Decimal Then Return CSng(Text)
         Dim s As String = CStr(Text).Trim.Replace(","c, "."c)
         Dim d As Double
-        If Double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
-        Return Val(s)
+        If Double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return CSng(d)
+        Return CSng(Val(s))
     End Function
 
     ''' <summary>
@@ -451,8 +451,8 @@ Public Module Var
     ''' <summary>
     ''' Log-in. With user accounts that have passwords the password dialog asks for name and
     ''' password (at the start not for an automatic start, "autorun"); ChangeUser asks always.
-    ''' Three wrong passwords end HW4 unless the option allows to go on. Without such accounts
-    ''' nobody logs in. The rights are then handed on by UserRightChanged.
+    ''' Three wrong passwords end HW4 unless the option allows to go on; a cancelled log-in leaves
+    ''' nobody logged in. Without such accounts nobody logs in. The rights are then handed on by UserRightChanged.
     ''' </summary>
     Public Sub CheckCode(ByVal ChangeUser As Boolean)
         Try
@@ -460,6 +460,8 @@ Public Module Var
                 Using dlg As New frmCheckKey
                     If dlg.ShowDialog() <> DialogResult.OK Then
                         UserOK = False
+                        ' nobody logged in: an empty name (not Nothing) gets no rights at the start
+                        If sMeName Is Nothing Then sMeName = ""
                         If dlg.Logging >= 3 AndAlso Not IniFile.StrHW4Set.DisableExitAfterWrongLogin Then
                             INI.UpdateHW4RunningStatus(False)
                             End

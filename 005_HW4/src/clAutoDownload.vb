@@ -610,7 +610,7 @@ Public Class clAutoDownload
                 ' back as stopped, so the device is not left in the clear state.
                 If (strUnit(idx).AutoDownload.DeleteFileOnFlash AndAlso _
                     device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_STOPPED) Then
-                    device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LogClear
+                    device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_CLEAR
                     device.Write(device.LoggSettings, -1)
                     device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_STOPPED
                     device.Write(device.LoggSettings, -1)
@@ -682,7 +682,7 @@ Public Class clAutoDownload
                 Case Else
             End Select
             ' Any setting other than XLS gives ".log".
-            fileNameExt = IIf(setting.Extension = AutoDownloadSetting.FileType.XLS, ".xls", ".log")
+            fileNameExt = IIf(setting.Extension = ProbeRecordSetting.Extension.xls, ".xls", ".log")
             fileName = String.Join("_", fileNameItems.ToArray())
             fileName = strUnit(idx).AutoDownload.FilePath + "\" + fileName + fileNameExt
             Return fileName

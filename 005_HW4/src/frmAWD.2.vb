@@ -108,7 +108,7 @@ Partial Public Class frmAWD
                 ' An empty interface address means the device is reached through the master's
                 ' interface, so the master's port type and address are used.
                 HF53Ref.Slave = True
-                ' Interface codes 0, 1 and 2 select RS232, RS422 and RS485; any other value leaves
+                ' Interface codes 0, 1 and 2 select the COM, USB and TCP port; any other value leaves
                 ' PortType unchanged.
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then
                     HF53Ref.PortType = IxlaVia.Communication.ePortType.COM

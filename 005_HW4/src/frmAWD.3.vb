@@ -6,7 +6,7 @@ Partial Public Class frmAWD
     ''' <summary>
     ''' An empty sUnitInterfaceAdr means the probe is reached as a slave through the master
     ''' interface; otherwise it is reached through its own unit interface. PortType is only assigned
-    ''' for USB, COM or LPT, so any other value leaves the previous PortType. Errors are logged and
+    ''' for USB, COM or TCP, so any other value leaves the previous PortType. Errors are logged and
     ''' not rethrown, so the caller goes on with whatever was set so far.
     ''' </summary>
     Public Shared Sub SetAWDPortSettings(ByVal IniIndex As Integer, ByRef AWDRef As IxlaVia.AWD)

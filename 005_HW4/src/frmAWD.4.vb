@@ -22,7 +22,7 @@ Partial Public Class frmAWD
                 'Adresse ändern
                 If NewAddress >= 0 Then
                     If Device.WriteAddress(Device.Measure.Serialnumber, NewAddress) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
-                        Var.INI.WriteUserEvt(Now, SEventUserType.Unit_New_Address, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
+                        Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_AdressOpt, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
                         IniFile.StrUnit(INI_Index).byUnitAddress = CByte(NewAddress)
                         Device.Address = NewAddress  'Neue Adresse setzen, weil sonst die alte verwendet wird
                     End If
@@ -37,7 +37,7 @@ Partial Public Class frmAWD
                 'properties schreiben
                 If Device.Write(Device.Properties) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     'Logg User
-                    Var.INI.WriteUserEvt(Now, SEventUserType.Unit_Write_Properties, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
+                    Var.INI.WriteUserEvt(Now, Var.eUserEvt.PropertiesChange, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber)
 
                     If Var.StrMyUnitDB(INI_Index).AlarmSettings Is Nothing Then ReDim Var.StrMyUnitDB(INI_Index).AlarmSettings(0)
                     Var.StrMyUnitDB(INI_Index).AlarmSettings(0).Low1 = Device.Properties.Alarm1Low
@@ -423,8 +423,8 @@ Partial Public Class frmAWD
             End If
             If UserEvent Then
                 'User Event eintragen
-                Var.INI.WriteUserEvt(Date.Now, SEventUserType.Unit_Write_Protokoll_File, strTempFile)
-                Var.INI.WriteUserEvt(Date.Now, SEventUserType.Unit_Write_Protokoll_CheckSum, strChk)
+                Var.INI.WriteUserEvt(Date.Now, Var.eUserEvents.Protokoll, strTempFile)
+                Var.INI.WriteUserEvt(Date.Now, Var.eUserEvents.Protokoll_File_Chksum, strChk)
             End If
             GenerateProtocoll = strTempFile
 

@@ -164,7 +164,7 @@ Partial Public Class frmAWD
                             End If
                             lblStatus.Text = LNG("$060Update beendet")
 
-                            Var.INI.WriteUserEvt(Now, enmUserEvent.FirmwareUpdate, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & FileName)
+                            Var.INI.WriteUserEvt(Now, Var.eUserEventType.SOFTWAREUPDATE, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & FileName)
                         Else
                             lblStatus.Text = LNG("$061Error")
                             pbProgress.Visible = False
@@ -296,7 +296,7 @@ Partial Public Class frmAWD
                 lblDeviceSerialData.Text = strNewSerial
 
                 'Immer alle Parameter aktualisieren um Mainpanal zufrischen weile elstn wird diese Befehl auser in diesem Fall gesendet
-                Device.TestData.Test = AWD.DeviceTest.eTest.UpdParameters
+                Device.TestData.Test = AWD.DeviceTest.eTest.SoftwareInit
                 Device.TestCommand(Device.TestData, 0)
 
             Else

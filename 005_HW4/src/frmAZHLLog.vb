@@ -223,7 +223,7 @@ Public Class frmAZHLLog
         If UpdateStatusTimer IsNot Nothing Then
             ' Stops further ticks before disposing; a tick already running ends in the swallowed
             ' exception when it tries to re-arm.
-            UpdateStatusTimer.Change(Timeout.Infinite, Timeout.Infinite)
+            UpdateStatusTimer.Change(Threading.Timeout.Infinite, Threading.Timeout.Infinite)
             UpdateStatusTimer.Dispose()
             UpdateStatusTimer = Nothing
         End If

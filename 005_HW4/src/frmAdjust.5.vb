@@ -57,10 +57,10 @@ Partial Public Class frmAdjust
                     tmp2 = ""
                 End If
 
-                ' A value is shown only when its status is PSTAT_VALID. Format "0.00" rounds to
+                ' A value is shown only when its status is VALID. Format "0.00" rounds to
                 ' two decimals, so 45.678 becomes "45.68". The decimal separator follows the
                 ' current culture.
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value1Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value1Status.Value = eProbeStatus.VALID Then
                     Me.Lbl1MW1.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value1, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value1Unit & Temp1
                     ' ValH(0) is written only for a valid reading. After an invalid one it keeps
                     ' the last valid humidity.
@@ -71,7 +71,7 @@ Partial Public Class frmAdjust
                     ' compute from an invalid reading.
                     Me.Lbl1MW1.Text = " "
                 End If
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value2Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value2Status.Value = eProbeStatus.VALID Then
                     Me.Lbl1MW2.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value2, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(0).Value2Unit & tmp2
                     ' Like ValH, ValT(0) keeps the last valid temperature when the current one is
                     ' invalid.
@@ -155,13 +155,13 @@ Partial Public Class frmAdjust
                     tmp2 = ""
                 End If
 
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value1Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value1Status.Value = eProbeStatus.VALID Then
                     Me.Lbl2MW1.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value1, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value1Unit & Temp1
                     ValH(1) = Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value1
                 Else
                     Me.Lbl2MW1.Text = " "
                 End If
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value2Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value2Status.Value = eProbeStatus.VALID Then
                     Me.Lbl2MW2.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value2, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value2Unit & tmp2
                     ValT(1) = Var.StrMyUnitDB(INI_Index).MyData.Probe(1).Value2
                 Else
@@ -227,13 +227,13 @@ Partial Public Class frmAdjust
                     tmp2 = ""
                 End If
 
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value1Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value1Status.Value = eProbeStatus.VALID Then
                     Me.Lbl3MW1.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value1, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value1Unit & Temp1
                     ValH(2) = Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value1
                 Else
                     Me.Lbl3MW1.Text = " "
                 End If
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value2Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value2Status.Value = eProbeStatus.VALID Then
                     Me.Lbl3MW2.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value2, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value2Unit & tmp2
                     ValT(2) = Var.StrMyUnitDB(INI_Index).MyData.Probe(2).Value2
                 Else
@@ -297,13 +297,13 @@ Partial Public Class frmAdjust
                     tmp2 = ""
                 End If
 
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value1Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value1Status.Value = eProbeStatus.VALID Then
                     Me.Lbl4MW1.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value1, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value1Unit & Temp1
                     ValH(3) = Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value1
                 Else
                     Me.Lbl4MW1.Text = " "
                 End If
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value2Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value2Status.Value = eProbeStatus.VALID Then
                     Me.Lbl4MW2.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value2, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value2Unit & tmp2
                     ValT(3) = Var.StrMyUnitDB(INI_Index).MyData.Probe(3).Value2
                 Else
@@ -366,13 +366,13 @@ Partial Public Class frmAdjust
                     tmp2 = ""
                 End If
 
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value1Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value1Status.Value = eProbeStatus.VALID Then
                     Me.Lbl5MW1.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value1, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value1Unit & Temp1
                     ValH(4) = Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value1
                 Else
                     Me.Lbl5MW1.Text = " "
                 End If
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value2Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value2Status.Value = eProbeStatus.VALID Then
                     Me.Lbl5MW2.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value2, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value2Unit & tmp2
                     ValT(4) = Var.StrMyUnitDB(INI_Index).MyData.Probe(4).Value2
                 Else
@@ -435,13 +435,13 @@ Partial Public Class frmAdjust
                     tmp2 = ""
                 End If
 
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value1Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value1Status.Value = eProbeStatus.VALID Then
                     Me.Lbl6MW1.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value1, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value1Unit & Temp1
                     ValH(5) = Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value1
                 Else
                     Me.Lbl6MW1.Text = " "
                 End If
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value2Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value2Status.Value = eProbeStatus.VALID Then
                     Me.Lbl6MW2.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value2, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value2Unit & tmp2
                     ValT(5) = Var.StrMyUnitDB(INI_Index).MyData.Probe(5).Value2
                 Else
@@ -506,13 +506,13 @@ Partial Public Class frmAdjust
                     tmp2 = ""
                 End If
 
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value1Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value1Status.Value = eProbeStatus.VALID Then
                     Me.Lbl7MW1.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value1, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value1Unit & Temp1
                     ValH(6) = Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value1
                 Else
                     Me.Lbl7MW1.Text = " "
                 End If
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value2Status.Value = eProbeStatus.PSTAT_VALID Then
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value2Status.Value = eProbeStatus.VALID Then
                     Me.Lbl7MW2.Text = Format(Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value2, "0.00") & Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value2Unit & tmp2
                     ValT(6) = Var.StrMyUnitDB(INI_Index).MyData.Probe(6).Value2
                 Else

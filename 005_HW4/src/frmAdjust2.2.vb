@@ -159,9 +159,9 @@ Partial Public Class frmAdjust2
       If IniFile.StrUnit(IniIndex).sUnitInterfaceAdr = "" Then
         RoPCBRef.Slave = True
 
-        'Set Port type USB, RS232 or GPIB
-        If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then RoPCBRef.PortType = ePortType.USB
-        If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then RoPCBRef.PortType = ePortType.COM
+        'Set Port type COM, USB or TCP
+        If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then RoPCBRef.PortType = ePortType.COM
+        If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then RoPCBRef.PortType = ePortType.USB
         If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then RoPCBRef.PortType = ePortType.TCP
 
         'Master
@@ -169,9 +169,9 @@ Partial Public Class frmAdjust2
       Else
         RoPCBRef.Slave = False
 
-        'Set Port type USB, RS232 or GPIB
-        If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then RoPCBRef.PortType = ePortType.USB
-        If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then RoPCBRef.PortType = ePortType.COM
+        'Set Port type COM, USB or TCP
+        If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then RoPCBRef.PortType = ePortType.COM
+        If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then RoPCBRef.PortType = ePortType.USB
         If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then RoPCBRef.PortType = ePortType.TCP
 
         'Slave

@@ -24,7 +24,7 @@ Partial Public Class frmAdjust2
             Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
             Device.Adjust.ProbeNumber = 0
             Device.Adjust.RefValue = 0
-            If Device.Write(Device.Adjust, -1) = AsciiProtocol.eCODE.SUCCESS Then
+            If Device.Write((Device.Adjust), -1) = AsciiProtocol.eCODE.SUCCESS Then
                 ' The local count is reset only after the device confirmed the delete.
                 Device.SensorData.AquireCount = 0
                 Me.ShowHumiPoints()
@@ -45,7 +45,7 @@ Partial Public Class frmAdjust2
             ' The count is cleared locally before the write, so it stays zero even if the device
             ' rejects the write.
             Me.TempAquire.AquireCount = 0
-            If Device.Write(Me.TempAquire, -1) = AsciiProtocol.eCODE.SUCCESS Then
+            If Device.Write((Me.TempAquire), -1) = AsciiProtocol.eCODE.SUCCESS Then
                 DeleteTempAquired = True
                 Me.ShowTempPoints()
             End If
@@ -145,7 +145,7 @@ Partial Public Class frmAdjust2
                 ' finished.
                 Application.DoEvents()
             End While
-            Me.SetupReadProgress(Device.SensorData)
+            Me.SetupReadProgress((Device.SensorData))
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -220,7 +220,7 @@ Partial Public Class frmAdjust2
             Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Temp
             Device.Adjust.ProbeNumber = 0
             Device.Adjust.RefValue = vReturn
-            If Device.Write(Device.Adjust, -1) = AsciiProtocol.eCODE.SUCCESS Then
+            If Device.Write((Device.Adjust), -1) = AsciiProtocol.eCODE.SUCCESS Then
                 ' This path logs the unit serial number from the INI entry, while the coefficient
                 ' path logs the serial number from the measurement.
                 Var.INI.WriteUserEvt(Now(), IniFile.eINILogType.AdjustTemp, IniFile.StrUnit(INI_Index).UnitTypeName & " " & IniFile.StrUnit(INI_Index).sUnitSerialNumber)
@@ -286,7 +286,7 @@ Partial Public Class frmAdjust2
                 Temp.CoefficientB = Device.SensorData.PT100Koefficients(1)
                 Temp.CoefficientC = Device.SensorData.PT100Koefficients(2)
                 Temp.Offset = NewOffset
-                sStatus = Device.Write(Temp, -1)
+                sStatus = Device.Write((Temp), -1)
             Else
                 ' For two points, whatever Device.SensorData holds after AdjustTemp2P is written,
                 ' including the offset.
@@ -296,7 +296,7 @@ Partial Public Class frmAdjust2
                 Temp.CoefficientB = Device.SensorData.PT100Koefficients(1)
                 Temp.CoefficientC = Device.SensorData.PT100Koefficients(2)
                 Temp.Offset = Device.SensorData.TempOffset
-                sStatus = Device.Write(Temp, -1)
+                sStatus = Device.Write((Temp), -1)
             End If
 
             If sStatus = AsciiProtocol.eCODE.SUCCESS Then
@@ -317,7 +317,7 @@ Partial Public Class frmAdjust2
                     tmpData(1) = TempAquire.RefValue2
                 End If
                 Device.FDAInfo.TempAdjustPoints = tmpData
-                Device.Write(Device.FDAInfo, -1)
+                Device.Write((Device.FDAInfo), -1)
 
                 ShowFDAInfo()
                 ShowTempGraph()
@@ -389,7 +389,7 @@ Partial Public Class frmAdjust2
                 Device.Read(Device.Measure)
                 Threading.Thread.Sleep(2000)
             End If
-            If Device.Write(TempAquire, -1) = AsciiProtocol.eCODE.SUCCESS Then
+            If Device.Write((TempAquire), -1) = AsciiProtocol.eCODE.SUCCESS Then
                 Me.ShowTempPoints()
                 Me.txbTempCali.Text = ""
                 Me.lblStatus.Text = LNG("$002OK")

@@ -344,7 +344,7 @@ Partial Public Class frmAdjust2
 
 					' The sensor data is written with RAM write mode. Progress events are reported
 					' only during this write.
-					Device.SensorData.WriteMode = HygroClip.DeviceSensorData.eWriteMode.RAM_WRITE
+					Device.SensorData.WriteMode = HygroClip.DeviceSensorData.eWriteMode.WRITE_DEFAULT
 					Device.Write(Device.SensorData, -1)
 
 					RemoveHandler Device.WriteDataProgress, AddressOf Device_WriteDataProgress 'von Ramfehler melden
@@ -420,7 +420,7 @@ Partial Public Class frmAdjust2
 	Protected Sub SetupReadProgress(ByRef ReadObject As IReadProperty)
 		Try
 			Dim Elements() As String
-			Elements = CType(ReadObject.ReadCommand, String).Split(CStr(";"))
+			Elements = CType(CObj(ReadObject).ReadCommand, String).Split(CStr(";"))
 			If Elements(0).StartsWith("ERD") Then
 				' Only ERD reads whose third field is above 50 show a bar. For example, 100 gives
 				' a maximum of 410.
@@ -541,7 +541,7 @@ Partial Public Class frmAdjust2
 
 			Device.Adjust.Action = DeviceBase.DeviceAdjust.eAdjAction.Adjust
 			Device.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
-			Device.Adjust.ProbeNumber = DeviceBase.DeviceAdjust.eAdjProbeNumber.PROBE_1
+			Device.Adjust.ProbeNumber = 0
 			Device.Adjust.RefValue = Var.RoVal(txtHumiRef.Text)
 
 			If IniFile.StrHW4Set.RoPCBAdjustRef = 3 Then			  '0% - 100%

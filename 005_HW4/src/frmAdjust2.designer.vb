@@ -1140,7 +1140,7 @@ Partial Class frmAdjust2
         Me.RoChart1.PropBag = resources.GetString("RoChart1.PropBag")
         Me.RoChart1.Size = New System.Drawing.Size(506, 296)
         Me.RoChart1.TabIndex = 0
-        Me.RoChart1.Util = RoChart.RoChart.eUtil.Humi
+        Me.RoChart1.Util = RoChart.RoChart.eUtil.None
         '
         'pnlHumiExtras
         '

@@ -807,7 +807,7 @@ Partial Class frmAdjustCRP
         Me.RoChart1.PropBag = resources.GetString("RoChart1.PropBag")
         Me.RoChart1.Size = New System.Drawing.Size(506, 296)
         Me.RoChart1.TabIndex = 0
-        Me.RoChart1.Util = RoChart.RoChart.eUtil.HW4
+        Me.RoChart1.Util = RoChart.RoChart.eUtil.None
         Me.RoChart1.ZoomXOnly = False
         '
         'pnlPressureInfo

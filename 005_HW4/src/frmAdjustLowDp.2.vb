@@ -1169,7 +1169,7 @@ Partial Public Class frmAdjustLowDp
     Me.RoChart1.PropBag = resources.GetString("RoChart1.PropBag")
     Me.RoChart1.Size = New System.Drawing.Size(509, 296)
     Me.RoChart1.TabIndex = 0
-    Me.RoChart1.Util = RoChart.RoChart.eUtil.uCompact
+    Me.RoChart1.Util = RoChart.RoChart.eUtil.None
     '
     'StatusStrip1
     '

@@ -527,9 +527,9 @@ Partial Public Class frmAdjustLowDp
                 End If
 
                 If IsFrostPoint Then
-                    Device.Adjust.RefValue = FpToHumi(TempMess, TempRef)
+                    Device.Adjust.RefValue = frmAdjust2.FpToHumi(TempMess, TempRef)
                 Else
-                    Device.Adjust.RefValue = DpToHumi(TempMess, TempRef)
+                    Device.Adjust.RefValue = frmAdjust2.DpToHumi(TempMess, TempRef)
                 End If
 
                 Device.Adjust.RefValueResolution = 3

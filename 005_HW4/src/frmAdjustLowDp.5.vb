@@ -308,7 +308,7 @@ Partial Public Class frmAdjustLowDp
     Protected Sub SetupReadProgress(ByRef ReadObject As IxlaVia.IReadProperty)
         Dim aCommand() As String
         Try
-            aCommand = ReadObject.ReadCommand.Split(";")
+            aCommand = CStr(CObj(ReadObject).ReadCommand).Split(";")
             If aCommand(0).StartsWith("ERD") Then
                 If Val(aCommand(2)) > 50 Then
                     pbProgress.Value = 0
@@ -383,7 +383,7 @@ Partial Public Class frmAdjustLowDp
                 StrHW4Set.DirectoryAdjust = ofd.FileName.Substring(0, ofd.FileName.LastIndexOf("\"))
                 Dim Data As Object = DeviceSensorData
                 If IxlaVia.DeviceBase.LoadFromXML(ofd.FileName, Data) Then
-                    DeviceSensorData = DirectCast(Data, LowDp.HumiAdjustData)
+                    DeviceSensorData = DirectCast(Data, IxlaVia.LowDp.HumiAdjustData)
                     ShowHumiPoints()
                 End If
             End If

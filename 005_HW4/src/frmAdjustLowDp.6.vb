@@ -15,10 +15,10 @@ Partial Public Class frmAdjustLowDp
 
         ' If the tag matches neither name, ChartMode keeps its previous value.
         If SplitContainer1.Panel2.Tag = "pnlHumiChart" Then
-            ChartMode = HumiChartModes.H1ChartModes
+            ChartMode = 0
         End If
         If SplitContainer1.Panel2.Tag = "pnlHumiChart_2" Then
-            ChartMode = HumiChartModes.H2ChartModes
+            ChartMode = 1
         End If
 
         Dim humiXdata As Double() = Var.StrMyUnitDB(INI_Index).MyDatumZeit.ToArray
@@ -45,7 +45,7 @@ Partial Public Class frmAdjustLowDp
 
         currChartSeries = RoChart1.ChartGroups.Group0.ChartData.SeriesList(0)
         'setto colori
-        If ChartMode = HumiChartModes.H1ChartModes Then
+        If ChartMode = 0 Then
             currChartSeries.LineStyle.Color = System.Drawing.Color.Blue 'LowDP 1
         Else
             currChartSeries.LineStyle.Color = System.Drawing.Color.Red 'LowDP 2
@@ -132,7 +132,7 @@ Partial Public Class frmAdjustLowDp
     Private Function GetMeasureValues() As Single()
 
         Dim data As Single()
-        If ChartMode = HumiChartModes.H1ChartModes Then
+        If ChartMode = 0 Then
             If Device.CommViaHCC Then
                 ' In H1 mode every probe number reads the same series, and only CommViaHCC picks
                 ' which one.

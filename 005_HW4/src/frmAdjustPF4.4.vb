@@ -34,7 +34,7 @@ Partial Public Class frmAdjustPF4
             ' Every adjustment follows the same order: run the test command, and only on NONE
             ' stamp the FDA date and licence serial, write FDA to the device, refresh the display,
             ' write the protocol and take a new OldFDAInfo copy. On failure FDA is left untouched.
-            If (Me.Device.TestCommand(Device.TestData, 0) = CommDevice.eCODE.NONE) Then
+            If (Me.Device.TestCommand(Device.TestData, 0) = AsciiProtocol.eCODE.SUCCESS) Then
                 Var.INI.WriteUserEvt(Now, 270, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
                 Me.Device.FDA.PressureAdjustDate = Now()
                 Me.Device.FDA.PressureAdjustID = IniFile.StrLiscense.lLiscenseSNR
@@ -69,7 +69,7 @@ Partial Public Class frmAdjustPF4
             ' The reference is sent as typed with ";" appended, so a comma decimal separator
             ' reaches the device unchanged. Only its form was checked above, not its range.
             Me.Device.TestData.Parameter = Me.txbPressureRefGain.Text + ";"
-            If (Me.Device.TestCommand(Device.TestData, 0) = CommDevice.eCODE.NONE) Then
+            If (Me.Device.TestCommand(Device.TestData, 0) = AsciiProtocol.eCODE.SUCCESS) Then
                 Var.INI.WriteUserEvt(Now, 270, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
                 Me.Device.FDA.PressureAdjustDate = Now()
                 Me.Device.FDA.PressureAdjustID = IniFile.StrLiscense.lLiscenseSNR
@@ -93,7 +93,7 @@ Partial Public Class frmAdjustPF4
                 'Alle Calibrierpunkte löschen 
                 'delete all calib points 
                 Me.Device.TestData.Test = PF4.DeviceTest.eTest.ResetPressureUserAdjust
-                If (Me.Device.TestCommand(Device.TestData, 0) = CommDevice.eCODE.NONE) Then
+                If (Me.Device.TestCommand(Device.TestData, 0) = AsciiProtocol.eCODE.SUCCESS) Then
                     Var.INI.WriteUserEvt(Now, 346, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
                     Me.Device.FDA.PressureAdjustDate = Now()
                     ' A restore still sets the adjust date but clears the adjust ID to 0, and no
@@ -138,7 +138,7 @@ Partial Public Class frmAdjustPF4
             ' The range check above parses the text with RoVal, but the raw text is what is sent,
             ' followed by ";".
             Me.Device.TestData.Parameter = Me.txbTempRef.Text + ";"
-            If (Me.Device.TestCommand(Device.TestData, 0) = CommDevice.eCODE.NONE) Then
+            If (Me.Device.TestCommand(Device.TestData, 0) = AsciiProtocol.eCODE.SUCCESS) Then
                 Var.INI.WriteUserEvt(Now, 270, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
                 Me.Device.FDA.PT100AdjustDate = Now()
                 Me.Device.FDA.PT100AdjustID = IniFile.StrLiscense.lLiscenseSNR
@@ -161,7 +161,7 @@ Partial Public Class frmAdjustPF4
                 'Alle Calibrierpunkte löschen 
                 'delete all calibration points 
                 Me.Device.TestData.Test = PF4.DeviceTest.eTest.ResetTempUserAdjust
-                If (Me.Device.TestCommand(Device.TestData, 0) = CommDevice.eCODE.NONE) Then
+                If (Me.Device.TestCommand(Device.TestData, 0) = AsciiProtocol.eCODE.SUCCESS) Then
                     Var.INI.WriteUserEvt(Now, 334, IniFile.StrUnit(Me.INI_Index).UnitTypeName + " " + Me.Device.Measure.Serialnumber)
                     Me.Device.FDA.PT100AdjustDate = Now()
                     ' As with the pressure restore, the date is set, the ID is cleared to 0 and no

@@ -282,7 +282,7 @@ Partial Public Class frmCRP
                     ' device accepted it. On failure both keep the old address.
                     If ChangeDeviceAddress(newAdr) Then
                         tslblStatus.Text = LNG(1113, "Addresse geändert")
-                        INI.WriteUserEvt(Now, NewHW4Language.eUserEvents.ChangeSetup, String.Format("[{0}->{1}] {2} {3}", LNG(1111, "Adresse"), newAdr, _DeviceMeasure.Description, _DeviceMeasure.Serialnumber))
+                        INI.WriteUserEvt(Now, Var.eUserEvent.Write_AdressOpt, String.Format("[{0}->{1}] {2} {3}", LNG(1111, "Adresse"), newAdr, _DeviceMeasure.Description, _DeviceMeasure.Serialnumber))
 
                         'device
                         StrUnit(_IniIdx).byUnitAddress = newAdr
@@ -318,7 +318,7 @@ Partial Public Class frmCRP
             Dim IsMaintenanceEnabled As Boolean = StrMyUnitDB(_IniIdx).MyData.Alert.IsCleaning
 
             Dim DevTest As New CRP.DeviceTest
-            DevTest.Test = CRP.DeviceTest.eTest.MT
+            DevTest.Test = CRP.DeviceTest.eTest.StartStopMaintenance
             ' The parameter requests the opposite of the current state. For example, if
             ' maintenance is enabled it sends "0;".
             DevTest.Parameter = String.Format("{0};", IIf(IsMaintenanceEnabled, "0", "1"))

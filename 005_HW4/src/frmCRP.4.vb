@@ -11,14 +11,14 @@ Partial Public Class frmCRP
     Private Sub AddEventHandlers()
         ' ----------- WRITE HANDLERS -----------
         ' Für die Messwerte, die im Speicher vor sich hin dümpeln. Funktioniert nicht für Sub-Properties (PropertyChanged der Hauptproperty wird nicht aufgerufen)
-        AddHandler DevicePropertiesBindingSource.CurrentItemChanged, AddressOf dv
-        AddHandler DeviceMFGBindingSource.CurrentItemChanged, AddressOf dx
-        AddHandler DeviceFDAInfoBindingSource.CurrentItemChanged, AddressOf dz
+        AddHandler DevicePropertiesBindingSource.CurrentItemChanged, Sub() SetChangedFlag()
+        AddHandler DeviceMFGBindingSource.CurrentItemChanged, Sub() SetChangedFlag()
+        AddHandler DeviceFDAInfoBindingSource.CurrentItemChanged, Sub() SetChangedFlag()
         ' Bei einer Messwertaufzeichnung wird kein Textchanged gemeldet, drum hier der Umweg über Bindings
-        AddHandler tbDispBrightness.ValueChanged, AddressOf ec
+        AddHandler tbDispBrightness.ValueChanged, Sub() SetChangedFlag()
         ' tbValveZeroRepeat.TextChanged gets two handlers; they run in the order they are attached
         ' here.
-        AddHandler tbValveZeroRepeat.TextChanged, AddressOf ef
+        AddHandler tbValveZeroRepeat.TextChanged, Sub() SetChangedFlag()
 
         ' Zur Darstellung von Textfeldern, die von der Validierung betroffen sind
         AddHandler tbAIn1InputRangeLow.TextChanged, AddressOf OnAnalogInRangeTextChanged

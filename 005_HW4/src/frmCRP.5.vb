@@ -390,7 +390,7 @@ Partial Public Class frmCRP
             VisibleCtrls.Add(Me.tlpOut4Load)
             VisibleCtrls.Add(Me.lblOut4Load)
         End If
-        Dim Visible As Boolean = DirectCast(cb.SelectedItem, OutEndstufeSelect).Value >= CRP.DeviceProperties.eOutEndstufe.Strom
+        Dim Visible As Boolean = DirectCast(cb.SelectedItem, OutEndstufeSelect).Value >= CRP.DeviceProperties.eEndstufe.Endstufe0_20mA
         For Each ctrl As Control In VisibleCtrls
             ctrl.Visible = Visible
         Next

@@ -448,8 +448,8 @@ Partial Public Class frmCRP1
 
     ''' <summary>
     ''' An empty unit interface address means the device is reached as a slave through the master
-    ''' interface. Otherwise its own interface is used. Interface codes are 0 serial, 1 TCP client
-    ''' and 2 USB; any other value leaves PortType as it was.
+    ''' interface. Otherwise its own interface is used. Interface codes are 0 serial, 1 USB
+    ''' and 2 TCP; any other value leaves PortType as it was.
     ''' </summary>
     Public Shared Sub SetCRP1PortSettings(ByVal iniIndex As Integer, ByVal device As DeviceBase)
         Try
@@ -458,14 +458,14 @@ Partial Public Class frmCRP1
             If IniFile.StrUnit(iniIndex).sUnitInterfaceAdr = "" Then    ' == Interface ist nicht vorhanden es wird das master interface verwendet
                 device.Slave = True
                 If IniFile.StrUnit(iniIndex).iMasterInterface = 0 Then device.PortType = Communication.ePortType.COM
-                If IniFile.StrUnit(iniIndex).iMasterInterface = 1 Then device.PortType = Communication.ePortType.TCP
-                If IniFile.StrUnit(iniIndex).iMasterInterface = 2 Then device.PortType = Communication.ePortType.USB
+                If IniFile.StrUnit(iniIndex).iMasterInterface = 1 Then device.PortType = Communication.ePortType.USB
+                If IniFile.StrUnit(iniIndex).iMasterInterface = 2 Then device.PortType = Communication.ePortType.TCP
                 device.PortAddress = IniFile.StrUnit(iniIndex).sMasterInterfaceAdr
             Else
                 device.Slave = False
                 If IniFile.StrUnit(iniIndex).iUnitInterface = 0 Then device.PortType = Communication.ePortType.COM
-                If IniFile.StrUnit(iniIndex).iUnitInterface = 1 Then device.PortType = Communication.ePortType.TCP
-                If IniFile.StrUnit(iniIndex).iUnitInterface = 2 Then device.PortType = Communication.ePortType.USB
+                If IniFile.StrUnit(iniIndex).iUnitInterface = 1 Then device.PortType = Communication.ePortType.USB
+                If IniFile.StrUnit(iniIndex).iUnitInterface = 2 Then device.PortType = Communication.ePortType.TCP
                 device.PortAddress = IniFile.StrUnit(iniIndex).sUnitInterfaceAdr
             End If
 

@@ -506,8 +506,8 @@ Partial Public Class frmCalc
             objWriter.Close()
             Dim strAdd As String = INI.AddChkSum(strFileName, False)
             objWriter.Close()
-            INI.WriteUserEvt(Now, enEvtUserActions.ProtokollCreated, strFileName)
-            INI.WriteUserEvt(Now, enEvtUserActions.CheckSumProtokollCreated, strAdd)
+            INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll, strFileName)
+            INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll_File_Chksum, strAdd)
             FI.Attributes = IO.FileAttributes.ReadOnly
             ' The viewer opens the file by path after it has been made read-only. Owner is
             ' assigned only after Show.

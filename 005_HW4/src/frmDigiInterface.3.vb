@@ -1,6 +1,6 @@
 #Region "Imports"
 Imports IxlaVia.Cmd
-Imports IxlaVia.Command
+Imports HW4.Command
 Imports ro.Var
 Imports IxlaVia.Var
 Imports System.Threading

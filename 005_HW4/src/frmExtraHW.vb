@@ -1,6 +1,6 @@
 Imports System.Threading
 Imports System.Windows.Forms
-Imports SmartLib.Command
+Imports HW4.Command
 Imports com.ms.Win32
 
 Public Class frmExtraHW

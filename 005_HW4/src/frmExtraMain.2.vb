@@ -1,5 +1,5 @@
 Imports IxlaVia.Devices.DeviceSettings.BaseSettings
-Imports IxlaVia.Devices.DeviceSettings
+Imports HW4.DeviceSettings
 
 Partial Public Class frmExtraMain
     Inherits System.Windows.Forms.Form

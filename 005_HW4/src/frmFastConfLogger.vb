@@ -520,9 +520,9 @@ Public Class frmFastConfLogger
             End If
         ElseIf _Dev.sUnitID = "g" Then
             Dim idInfo = DalreFenFG2.Devices(_Dev.sUnitSerialNumber).Type
-            If idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.HC2 Then
+            If idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.HLRCB Then
                 Return LoggerDeviceType.DalreFenFG2_HC2
-            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.PT1000 Then
+            ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.HLRCT Then
                 Return LoggerDeviceType.DalreFenFG2_PT1000
             ElseIf idInfo = JaldaTro.Model.IdentifyEntry.DeviceType.NEO_MINI_RHT Then
                 Return LoggerDeviceType.DalreFenFG2_NC_MINI

@@ -75,7 +75,7 @@ Public Class frmGplFG2
     ''' <remarks>Use to array during Monitoring</remarks>
     Private Sub ShowPT1000Temp()
         If DalreFenFG2.Devices.ContainsKey(_Serial) Then
-            If DalreFenFG2.Devices(_Serial).Type = JaldaTro.Model.IdentifyEntry.DeviceType.PT1000 Then
+            If DalreFenFG2.Devices(_Serial).Type = JaldaTro.Model.IdentifyEntry.DeviceType.HLRCT Then
                 Dim temp As Single = DalreFenFG2.Devices(_Serial).Temp
 
                 If IniFile.StrHW4Set.bUnitTemperature = 1 Then  'If °F Then
@@ -273,7 +273,7 @@ Public Class frmGplFG2
                 ' shift the CO2 node down to index 2, so index 3 would no longer point to it.
                 Dim toDeleteList As New List(Of TreeNode)
 
-                If di.Type <> JaldaTro.Model.IdentifyEntry.DeviceType.PT1000 Then
+                If di.Type <> JaldaTro.Model.IdentifyEntry.DeviceType.HLRCT Then
                     If Not toDeleteList.Contains(Me.tvNavigation.Nodes(2)) Then
                         toDeleteList.Add(Me.tvNavigation.Nodes(2))
                     End If
@@ -1489,11 +1489,11 @@ Public Class frmGplFG2
             End If
 
             'Check part two
-            If DalreFenFG2.Devices(_Serial).Type = JaldaTro.Model.IdentifyEntry.DeviceType.PT1000 Then
+            If DalreFenFG2.Devices(_Serial).Type = JaldaTro.Model.IdentifyEntry.DeviceType.HLRCT Then
                 If fNameParts(1).ToLower <> "pt1000" Then
                     Return False
                 End If
-            ElseIf DalreFenFG2.Devices(_Serial).Type = JaldaTro.Model.IdentifyEntry.DeviceType.HC2 Then
+            ElseIf DalreFenFG2.Devices(_Serial).Type = JaldaTro.Model.IdentifyEntry.DeviceType.HLRCB Then
 
                 If fNameParts(1).ToLower <> "hc2" Then
                     Return False

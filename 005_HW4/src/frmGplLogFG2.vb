@@ -374,7 +374,7 @@ Partial Public Class frmGplLogFG2
 
             ElseIf FileName.ToUpper.EndsWith("LOG") Then
                 Dim fs As New System.IO.FileStream(FileName, IO.FileMode.Append)
-                Dim writer As New System.IO.BinaryWriter(fs, Text.Encoding.Default)
+                Dim writer As New System.IO.BinaryWriter(fs, System.Text.Encoding.Default)
 
                 ' Each record is 21 bytes. Bytes 0-3 hold the time. Up to three Singles sit at 4,
                 ' 8 and 12, in humidity, temperature, CO2 order of the channels present. Bytes

@@ -320,7 +320,7 @@ Partial Public Class frmHF53
                 ' serial.
                 IniFile.StrUnit(INI_Index).sUnitSerialNumber = NewSerial
                 lblDeviceSerialData.Text = NewSerial
-                Device.TestData.Test = HF5.DeviceTest.eTest.LoadCal
+                Device.TestData.Test = HF5.DeviceTest.eTest.SoftwareInit
                 Device.TestCommand(Device.TestData, 0)
             Else : MsgBox(LNG("$234Kommunikationsfehler"))
             End If

@@ -117,7 +117,7 @@ Partial Public Class frmHM77 : Inherits MyBaseForm
 
     ''' <summary>
     ''' An empty unit interface address means the unit is reached through its master, so the
-    ''' master's interface type and address are used. Interface codes 0, 1 and 2 select serial, UDP
+    ''' master's interface type and address are used. Interface codes 0, 1 and 2 select serial, USB
     ''' and TCP. Any other code leaves PortType unchanged.
     ''' </summary>
     Public Shared Sub SetPortSettings(ByVal IniIndex As Integer, ByRef DeviceRef As IxlaVia.HM77)

@@ -287,7 +287,7 @@ Partial Public Class frmHM77
                 IniFile.StrUnit(INI_Index).sUnitSerialNumber = sNR
                 lblDeviceSerialData.Text = sNR
 
-                Device.TestData.Test = HM77.DeviceTest.eTest.FACTORYVALUES
+                Device.TestData.Test = HM77.DeviceTest.eTest.SoftwareInit
                 Device.TestCommand(Device.TestData)
             Else
                 MsgBox(LNG("$234Kommunikationsfehler"))
@@ -393,7 +393,7 @@ Partial Public Class frmHM77
                 MsgBox(LNG("$309Nichtmöglich"), MsgBoxStyle.Exclamation)
                 Exit Sub
             Else
-                Device.TestData.Test = HM77.DeviceTest.eTest.AIR_DISABLE_SUPPLY
+                Device.TestData.Test = HM77.DeviceTest.eTest.SetHeater
                 ' The parameter is sent as two values, each followed by ";".
                 Device.TestData.Parameter = TextBox11.Text & ";" & TextBox10.Text & ";"
 

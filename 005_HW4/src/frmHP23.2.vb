@@ -151,7 +151,7 @@ Partial Public Class frmHP23
                 HP23Ref.Slave = True
                 ' Portart der MasterSend/Receive Interface einsetzen
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
-                ' Interface codes 0, 1 and 2 map to V24, GPIB and TCPIP. Any other value leaves
+                ' Interface codes 0, 1 and 2 map to COM, USB and TCP. Any other value leaves
                 ' PortType as it was.
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCP

@@ -232,7 +232,7 @@ Partial Public Class frmHP23
                 If Device.Properties.AWMode = HP23Properties.eAWMode.AWQ Then FileWriter.WriteLine(LNG("$221AWQ") & " : " & LNG("$005Ein"))
                 FileWriter.WriteLine(LNG("$222Dwell") & " : " & Device.Properties.DwellTime)
                 FileWriter.WriteLine(LNG("$223") & " : " & Device.Properties.DeltaTQuick)
-                ' The AWE line is written as on when AWMode is off and as off when it is mAWQ.
+                ' The AWE line is written as on when AWMode is AWE and as off when it is AWQ.
                 ' This is the reverse of the AWQ line above. Any other AWMode value writes neither
                 ' line here nor above.
                 If Device.Properties.AWMode = HP23Properties.eAWMode.AWQ Then FileWriter.WriteLine(LNG("$224AWE") & " : " & LNG("$004Aus"))

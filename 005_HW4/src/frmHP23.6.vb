@@ -257,7 +257,7 @@ Partial Public Class frmHP23
                 'update screen
                 lblDeviceSerialData.Text = SerienummerNeu
                 'update LogBuch:
-                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SerialnumberChanged
+                Device.TestData.Test = IxlaVia.HP23.DeviceTest.eTest.SoftwareInit
                 Device.TestCommand(Device.TestData, 0)
             Else
                 MsgBox(LNG("$234Kommunikationsfehler"))

@@ -88,7 +88,7 @@ Partial Public Class frmHP23Log
                 End If
             Else
                 CommunicationStatus = MyBaseForm.eStatus.Failed
-                UpdateStatusText(, LNG("$100Lesefehler"))
+                UpdateStatusText(Nothing, LNG("$100Lesefehler"))
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -242,12 +242,12 @@ Partial Public Class frmHP23Log
             If (IxlaVia.DeviceBase.LoadFromXML(Filename, Device.LoggSettings)) Then
                 DeviceLogSettingsBindingSource.DataSource = Device.LoggSettings
                 DeviceLogSettingsBindingSource.ResetBindings(False)
-                UpdateStatusText(, LNG("$006OK"))
+                UpdateStatusText(Nothing, LNG("$006OK"))
                 ' Only the part after the last backslash is appended. With no backslash,
                 ' LastIndexOf gives -1 and the whole name is used.
                 Me.Text = Me.Text & " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
             Else
-                UpdateStatusText(, LNG("$058Fehler in der Datei"))
+                UpdateStatusText(Nothing, LNG("$058Fehler in der Datei"))
             End If
 
         Catch ex As Exception
@@ -270,14 +270,14 @@ Partial Public Class frmHP23Log
             If (IniFile.StrUnit(IniIndex).sUnitInterfaceAdr = "") Then
                 HP23Ref.Slave = True
                 ' Only codes 0, 1 and 2 are mapped. Any other code leaves PortType unchanged.
-                If (IniFile.StrUnit(IniIndex).iMasterInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
-                If (IniFile.StrUnit(IniIndex).iMasterInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If (IniFile.StrUnit(IniIndex).iMasterInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If (IniFile.StrUnit(IniIndex).iMasterInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
                 If (IniFile.StrUnit(IniIndex).iMasterInterface = 2) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 HP23Ref.PortAddress = IniFile.StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 HP23Ref.Slave = False
-                If (IniFile.StrUnit(IniIndex).iUnitInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
-                If (IniFile.StrUnit(IniIndex).iUnitInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If (IniFile.StrUnit(IniIndex).iUnitInterface = 0) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.COM
+                If (IniFile.StrUnit(IniIndex).iUnitInterface = 1) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.USB
                 If (IniFile.StrUnit(IniIndex).iUnitInterface = 2) Then HP23Ref.PortType = IxlaVia.Communication.ePortType.TCP
                 HP23Ref.PortAddress = IniFile.StrUnit(IniIndex).sUnitInterfaceAdr
             End If

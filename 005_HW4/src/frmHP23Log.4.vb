@@ -275,20 +275,20 @@ Partial Public Class frmHP23Log
 
     Private Shared Function GetCalcUnit(ByVal device As HP23, ByVal Calculation As HP23.ProbeSettings.eCalculation) As HP23.HP23Properties.eUnit
         ' For any calculation not listed here, the enum default of 0 is returned.
-        If Calculation = HP23.ProbeSettings.eCalculation.Tdew_10Hz Or _
-            Calculation = HP23.ProbeSettings.eCalculation.Tdew_1Hz Or _
-            Calculation = HP23.ProbeSettings.eCalculation.Tdew_Tf Then
+        If Calculation = HP23.ProbeSettings.eCalculation.CALC_DEWPOINT_DP Or _
+            Calculation = HP23.ProbeSettings.eCalculation.CALC_FROSTPOINT_FP Or _
+            Calculation = HP23.ProbeSettings.eCalculation.CALC_WETBULB_Tw Then
             Return device.Properties.UnitTemp
         ElseIf Calculation = HP23.ProbeSettings.eCalculation.CALC_ENTHALPY_H Then
             Return device.Properties.UnitEnthalpie
-        ElseIf Calculation = HP23.ProbeSettings.eCalculation.PressureAT Or _
-            Calculation = HP23.ProbeSettings.eCalculation.PressureMB Then
+        ElseIf Calculation = HP23.ProbeSettings.eCalculation.CALC_PARTIAL_PR_E Or _
+            Calculation = HP23.ProbeSettings.eCalculation.CALC_SATURATION_PR_Ew Then
             Return device.Properties.UnitPressure
-        ElseIf Calculation = HP23.ProbeSettings.eCalculation.ConcCo2ppm Or _
-            Calculation = HP23.ProbeSettings.eCalculation.ConcCo2mg_m3 Then
+        ElseIf Calculation = HP23.ProbeSettings.eCalculation.CALC_VAPOR_CONC_Dv Or _
+            Calculation = HP23.ProbeSettings.eCalculation.CALC_CONC_AT_SAT_Dvs Then
             Return device.Properties.UnitConcVolume
-        ElseIf Calculation = HP23.ProbeSettings.eCalculation.ConcCo2g_kg Or _
-            Calculation = HP23.ProbeSettings.eCalculation.ConcH2Og_kg Then
+        ElseIf Calculation = HP23.ProbeSettings.eCalculation.CALC_SPEC_HUMI_Q Or _
+            Calculation = HP23.ProbeSettings.eCalculation.CALC_MIXING_RATIO_R Then
             Return device.Properties.UnitConcWeigth
         End If
         Return Nothing
@@ -301,9 +301,9 @@ Partial Public Class frmHP23Log
             If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_F Then ConvertToEnglish = Value * 1.8 + 32
             If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_InHG Then ConvertToEnglish = Value / 33.8638
             If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_PSI Then ConvertToEnglish = Value * 0.0145037
-            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.aFtHg Then ConvertToEnglish = Value * 0.4299 + 7.68
+            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_BTUlb Then ConvertToEnglish = Value * 0.4299 + 7.68
             If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_grft3 Then ConvertToEnglish = Value * 0.437
-            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.pounceCubicFoot Then ConvertToEnglish = Value * 7
+            If GetCalcUnit(Device, Calculation) = HP23.HP23Properties.eUnit.UNIT_grlb Then ConvertToEnglish = Value * 7
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try

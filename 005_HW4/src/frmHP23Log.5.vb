@@ -363,7 +363,7 @@ Partial Public Class frmHP23Log
 
             End If
             ' Vel = fpm convert to mps
-            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.Ftps Then
+            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.UNIT_InHG Then
                 retVal = CSng(Value * 33.8638)
             End If
 
@@ -374,13 +374,13 @@ Partial Public Class frmHP23Log
             End If
 
             '-------- wet ----------
-            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.dpF Then
+            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.UNIT_BTUlb Then
                 retVal = CSng(((Value - 7.68) / 0.4299))
             End If
 
             'PPM ----------
             'PPM to g/m3
-            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.PPM Then
+            If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.UNIT_grft3 Then
                 retVal = CSng((Value / 0.437))
             End If
 

@@ -127,7 +127,7 @@ Partial Public Class frmHygroLab
     ''' <summary>
     ''' An empty unit interface address means the unit is reached as a slave through the master
     ''' interface. Otherwise the unit's own interface is used. Interface codes 0, 1 and 2 map to
-    ''' COM, USB and LPT. Any other code leaves PortType unchanged.
+    ''' COM, USB and TCP. Any other code leaves PortType unchanged.
     ''' </summary>
     Public Shared Sub SetHygroLabPortSettings(ByVal IniIndex As Int32, ByRef HygroLabRef As IxlaVia.HygroLab)
         Try

@@ -54,7 +54,7 @@ Partial Public Class frmHygroLab
 
                 ' A RebootTimer test command is sent only after the serial write succeeds. Its
                 ' result is not checked.
-                Device.TestData.Test = IxlaVia.HygroLab.DeviceTest.eTest.RebootTimer
+                Device.TestData.Test = IxlaVia.HygroLab.DeviceTest.eTest.SoftwareInit
                 Device.TestCommand(Device.TestData, 0)
             Else
                 MsgBox(LNG("$234Kommunikationsfehler"))

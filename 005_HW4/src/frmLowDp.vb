@@ -154,7 +154,7 @@ Public Class frmLowDp
     ''' <summary>
     ''' An empty unit interface address means the unit is reached through its master's interface, so
     ''' it is marked Slave and takes the master's port; otherwise it uses its own. Interface codes
-    ''' 0, 1 and 2 map to RS232, TCP/IP and USB, and any other code leaves PortType as it was.
+    ''' 0, 1 and 2 map to RS232, USB and TCP/IP, and any other code leaves PortType as it was.
     ''' </summary>
     Public Shared Sub SetLowDpPortSettings(ByVal IniIndex As Integer, ByVal DeviceRef As LowDp)
         Try
@@ -163,14 +163,14 @@ Public Class frmLowDp
             If StrUnit(IniIndex).sUnitInterfaceAdr = "" Then
                 DeviceRef.Slave = True
                 If StrUnit(IniIndex).iMasterInterface = 0 Then DeviceRef.PortType = Communication.ePortType.COM
-                If StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = Communication.ePortType.TCP
-                If StrUnit(IniIndex).iMasterInterface = 2 Then DeviceRef.PortType = Communication.ePortType.USB
+                If StrUnit(IniIndex).iMasterInterface = 1 Then DeviceRef.PortType = Communication.ePortType.USB
+                If StrUnit(IniIndex).iMasterInterface = 2 Then DeviceRef.PortType = Communication.ePortType.TCP
                 DeviceRef.PortAddress = StrUnit(IniIndex).sMasterInterfaceAdr
             Else
                 DeviceRef.Slave = False
                 If StrUnit(IniIndex).iUnitInterface = 0 Then DeviceRef.PortType = Communication.ePortType.COM
-                If StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = Communication.ePortType.TCP
-                If StrUnit(IniIndex).iUnitInterface = 2 Then DeviceRef.PortType = Communication.ePortType.USB
+                If StrUnit(IniIndex).iUnitInterface = 1 Then DeviceRef.PortType = Communication.ePortType.USB
+                If StrUnit(IniIndex).iUnitInterface = 2 Then DeviceRef.PortType = Communication.ePortType.TCP
                 DeviceRef.PortAddress = StrUnit(IniIndex).sUnitInterfaceAdr
             End If
         Catch ex As Exception
@@ -1024,7 +1024,7 @@ Public Class frmLowDp
 
         ' ValidDeviceIDs may be separated by comma, semicolon or space. The device matches when
         ' IDChar followed by DeviceID equals one of the entries.
-        Dim list As New List(Of String)(Data.ValidDeviceIDs.Split(",", ";", " "))
+        Dim list As New List(Of String)(Data.ValidDeviceIDs.Split(","c, ";"c, " "c))
 
         If Not list.Contains(Device.MFG.IDChar & Device.MFG.DeviceID) Then
             lblStatus.Text = LNG("$306Firware nicht für diese Gerät")

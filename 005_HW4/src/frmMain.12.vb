@@ -434,7 +434,7 @@ Partial Class frmMain
             StopServer()
 
             ' FG2 
-            ShutdownNetDongleServer()
+            DalreFenFG2.ShutdownNetDongleServer()
 
             ' Shutdown synchronization if used
             If StrHW4Set.HW4SynchEnable And HW4SynchStatus Then

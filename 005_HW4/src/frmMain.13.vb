@@ -588,7 +588,7 @@ Partial Friend Class frmMain
 
             ' Range is inclusive; if StartAddr is above StopAddr, or the mode matches none of
             ' these, the address list stays empty.
-            If addrMode = HW4.frmRS485Search.AddressMode.All Then
+            If addrMode = HW4.frmRS485Search.AddressMode.AllAddresses Then
                 ' All covers bus addresses 1 to 64.
                 For a As Integer = 1 To 64
                     addrs.Add(a)

@@ -236,7 +236,7 @@ Partial Friend Class frmMain
                             ' Behind a master the unit has no interface address of its own.
                             ' Searched directly, it takes the master's address as its own.
                             If HasMaster Then
-                                StrUnit(i).iUnitInterface = CommInterfaceTyp.RS232_485
+                                StrUnit(i).iUnitInterface = Protocol.eInterface.COM
                                 StrUnit(i).sUnitInterfaceAdr = ""
                             Else
                                 StrUnit(i).sUnitInterfaceAdr = StrUnit(i).sMasterInterfaceAdr
@@ -325,7 +325,7 @@ Partial Friend Class frmMain
                             StrUnit(i).bAvailable = True    'Hier bleiben
                             StrUnit(i).sUnitBaudrate = settings.Baudrate    'power is suitable to set the baudrate, this statement may be superfluous
                             ' This variant always records found units as behind a cluster.
-                            StrUnit(i).iUnitInterface = CommInterfaceTyp.RS232_485
+                            StrUnit(i).iUnitInterface = Protocol.eInterface.COM
                             StrUnit(i).sUnitInterfaceAdr = ""
                         Else
                             'but already connected to cluster -> update address

@@ -513,7 +513,7 @@ Partial Friend Class frmMain
 
                     ' Only short times are written, so a jump across midnight shows no date.
                     Var.INI.WriteUserEvt(Now, _
-                                        Command.eSystemEvent.ProzessorZeitUmgestellt, _
+                                        Var.eUserEventType.TIMECHANGE, _
                                         Date.FromOADate(dtnow).ToShortTimeString & " -> " & Date.FromOADate(NewNow).ToShortTimeString)
 
                 End If

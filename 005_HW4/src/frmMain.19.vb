@@ -136,7 +136,7 @@ Partial Friend Class frmMain
 
     Private Sub GeräteKonfigurationstoolToolStripMenuItem_Click(ByVal sender As System.Object, _
                                     ByVal e As System.EventArgs) Handles GeräteKonfigurationstoolToolStripMenuItem.Click
-        Dim sApp As String = String.Format("{0}\SW21\SW21.exe", Application.StartupPath)
+        Dim sApp As String = String.Format("{0}\SW21\SW21.exe", System.Windows.Forms.Application.StartupPath)
         If System.IO.File.Exists(sApp) Then
             Process.Start(sApp)
         End If
@@ -320,7 +320,7 @@ Partial Friend Class frmMain
                     Dim data As New Command.tsInstrument
                     Dim comData As New Protocol.tsCommSettings
                     comData.InterfaceType = Protocol.eInterface.USB
-                    comData.Baudrate() = 19200
+                    comData.Baudrate = 19200
                     comData.USB_ID = sPort
 
                     ' Detection order: SearchIxlaVia, then SearchAZHLDevice, then
@@ -347,7 +347,7 @@ Partial Friend Class frmMain
                         If eRet <> eCODE.SUCCESS Then
                             ' The rate is changed in comData itself, so the rate that answered
                             ' goes on to CheckFoundDevice and AddUnit.
-                            comData.Baudrate() = 57600
+                            comData.Baudrate = 57600
                             eRet = Cmd.DetectInstrument(comData, " "c, 255, data)
                             If eRet = eCODE.SUCCESS Then
                                 data.DeviceTypeName = GetDefaultDeviceName(data.ID, data.DeviceType)
@@ -432,7 +432,7 @@ Partial Friend Class frmMain
                     ' answered during detection.
                     comData.MasterOnly = True
                     comData.USB_ID = com.USB_ID
-                    comData.Baudrate() = com.Baudrate
+                    comData.Baudrate = com.Baudrate
                     comData.InterfaceType = Protocol.eInterface.USB
 
                     AddUnit(comData, data, True)

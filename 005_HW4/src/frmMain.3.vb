@@ -318,11 +318,11 @@ Partial Friend Class frmMain
                     ' A uCtrlSingle node must have at least one child whose Tag is a MyNewChild.
                     ' That child supplies the probe number used to index Probe.
                     Pnum = CType(SelNode.Nodes(0).Tag, MyNewChild).ProbeNumber
-                    ' The off icon is used only when both values are at or above Alarm_HP, or when
+                    ' The off icon is used only when both values are at or above ALERT, or when
                     ' the probe has no serial number. One value in alarm alone falls through to
                     ' the normal icon. This test runs before the ProbeId check, so an 'f' probe
                     ' that is offline still gets the off icon.
-                    If ((StrMyUnitDB(Index).MyData.Probe(Pnum).Value1Status.Value >= MeasValueStatus.Alarm_HP) And (StrMyUnitDB(Index).MyData.Probe(Pnum).Value2Status.Value >= MeasValueStatus.Alarm_HP)) Or (StrMyUnitDB(Index).MyData.Probe(Pnum).SerialNumber = "") Then
+                    If ((StrMyUnitDB(Index).MyData.Probe(Pnum).Value1Status.Value >= Command.eValueStatus.ALERT) And (StrMyUnitDB(Index).MyData.Probe(Pnum).Value2Status.Value >= Command.eValueStatus.ALERT)) Or (StrMyUnitDB(Index).MyData.Probe(Pnum).SerialNumber = "") Then
                         ' The indices 22, 23 and 42 are positions in ImageListTrv set by the order
                         ' of the Add calls in setMain. If the list holds no images before setMain
                         ' runs, 22 is Hygroclip2.ico, 23 is Hygroclip_off.ico and 42 is

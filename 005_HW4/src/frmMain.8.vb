@@ -151,6 +151,7 @@ Partial Friend Class frmMain
 
         Dim oSelect As System.Windows.Forms.TreeNode
         Dim bOK As Boolean
+        Dim frm As MyBaseForm
 
         oSelect = CType(sender, System.Windows.Forms.TreeView).SelectedNode
         Dim oMNC As MyNewChild = CType(oSelect.Tag, MyNewChild)
@@ -250,7 +251,7 @@ Close_Form:
                 ' This test depends on the declaration order of eStatus: only statuses ordered at
                 ' or after Canceled, or Unused, open the dialog. A Failed status left after the
                 ' user chose Cancel opens it only if Failed sits in that range.
-                If frm.CommunicationStatus >= MyBaseForm.eStatus.Canceled Or frm.CommunicationStatus = MyBaseForm.eStatus.Unused Then
+                If frm.CommunicationStatus >= MyBaseForm.eStatus.Failed Or frm.CommunicationStatus = MyBaseForm.eStatus.Unused Then
                     ' ComPortRequest is routed to AbortMonitoring only while the dialog is open.
                     AddHandler frm.ComPortRequest, AddressOf AbortMonitoring
                     frm.ShowDialog()

@@ -8,7 +8,7 @@ Imports System.Data.SqlClient
 Imports System.Text
 Imports System.ComponentModel
 Imports HW4.MyBaseForm
-Imports HW4.UCtrlNet.UctrlRoomLayoutLabel
+Imports HW4.uctrlRoomLayoutLabel
 
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form

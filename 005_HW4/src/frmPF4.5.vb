@@ -291,8 +291,8 @@ Partial Public Class frmPF4
       ' Two user events are logged, one with the report file name and one with its checksum, so
       ' they can be matched later.
       If UserEvent = True Then
-        INI.WriteUserEvt(Now, CInt(Var_Language.UE.U0EventStD), filename)
-        INI.WriteUserEvt(Now, CInt(Var_Language.UE.U0EvNetCheck), chksum)
+        INI.WriteUserEvt(Now, CInt(Var.eUserEvents.Protokoll), filename)
+        INI.WriteUserEvt(Now, CInt(Var.eUserEvents.Protokoll_File_Chksum), chksum)
       End If
 
       Return filename

@@ -165,7 +165,7 @@ Partial Public Class frmPF4
 					IniFile.StrUnit(INI_Index).sUnitSerialNumber = ReadData
 					lblDeviceSerialData.Text = ReadData
 
-					Device.TestData.Test = PF4.DeviceTest.eTest.ChangeSerial
+					Device.TestData.Test = PF4.DeviceTest.eTest.SoftwareInit
 					Device.TestCommand(Device.TestData, 0)
 				Else
 					MsgBox(LNG("$234Kommunikationsfehler"))

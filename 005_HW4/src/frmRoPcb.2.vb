@@ -185,11 +185,11 @@ Partial Public Class frmRoPcb
             ' master interface. Its port type and address are used instead of the unit's.
             If IniFile.StrUnit(IniIndex).sUnitInterfaceAdr = "" Then      ' "Slave" via HWG
                 DeviceRef.Slave = True
-                ' 0 = COM, 1 = LPT, 2 = TCP/IP. Any other value leaves PortType unchanged.
+                ' 0 = COM, 1 = USB, 2 = TCP/IP. Any other value leaves PortType unchanged.
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 0 Then    ' COM
                     DeviceRef.PortType = Communication.ePortType.COM
                 End If
-                If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then    ' LPT
+                If IniFile.StrUnit(IniIndex).iMasterInterface = 1 Then    ' USB
                     DeviceRef.PortType = Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iMasterInterface = 2 Then    ' TCP/IP
@@ -201,7 +201,7 @@ Partial Public Class frmRoPcb
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 0 Then      ' COM
                     DeviceRef.PortType = Communication.ePortType.COM
                 End If
-                If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then      ' LPT
+                If IniFile.StrUnit(IniIndex).iUnitInterface = 1 Then      ' USB
                     DeviceRef.PortType = Communication.ePortType.USB
                 End If
                 If IniFile.StrUnit(IniIndex).iUnitInterface = 2 Then      ' TCP/IP

@@ -270,8 +270,8 @@ Partial Public Class frmRoPcb
                 writer.WriteLine(LNG("$254Monolog") & " : " & LNG("$005Ein"))
             End If
             writer.WriteLine(LNG("$241Modus") & " : " & cbProtMode.SelectedItem.Name)
-            If Device.Properties.ProtocolMode = DeviceProperties.eProtocollMode.Polling_Mono_T5420 Or _
-                    Device.Properties.ProtocolMode = DeviceProperties.eProtocollMode.Polling_Mono_T5421 Then
+            If Device.Properties.ProtocolMode = DeviceProperties.eProtocollMode.User Or _
+                    Device.Properties.ProtocolMode = DeviceProperties.eProtocollMode.Modbus Then
                 writer.WriteLine(LNG("$242Anfragestring") & " : " & Device.Properties.QueryString)
                 writer.WriteLine(LNG("$243Startzeichen") & " : " & Chr(Device.Properties.StartChar))
                 ' Stop characters 10 (LF) and 13 (CR) are not printable, so they are written by
@@ -284,7 +284,7 @@ Partial Public Class frmRoPcb
                     writer.WriteLine(LNG("$244Stopzeichen") & " : " & Chr(Device.Properties.StopChar))
                 End If
                 ' The separator is used only in mode T5420, so T5421 lists no separator.
-                If Device.Properties.ProtocolMode = DeviceProperties.eProtocollMode.Polling_Mono_T5420 Then
+                If Device.Properties.ProtocolMode = DeviceProperties.eProtocollMode.User Then
                     writer.WriteLine(LNG("$245Separator") & " : " & Chr(Device.Properties.UserDataSeparator))
                 End If
                 writer.WriteLine(LNG("$246Daten1") & " : " & Me.cbProtData1.SelectedItem.Name)

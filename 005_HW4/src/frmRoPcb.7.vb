@@ -477,7 +477,7 @@ Partial Public Class frmRoPcb
 
             'bestimmt welche Eingaben zu sehen sind
             Select Case Device.Properties.ProtocolMode
-                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.ASCII
+                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.User
                     Label52.Visible = True
                     TextBox22.Visible = True
                     Label54.Visible = True
@@ -501,10 +501,10 @@ Partial Public Class frmRoPcb
                     Label58.Visible = True
                     cbProtData3.Visible = True
 
-                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.ProLog_Device
+                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.Modbus
                     CheckBox6.Visible = False
                     TextBox21.Text = ":"
-                    ' ProLog_Device always uses ":" in TextBox21 and LF as the stop character.
+                    ' Modbus always uses ":" in TextBox21 and LF as the stop character.
                     ' TextBox21 is disabled below so it cannot be edited.
                     Device.Properties.StopChar = 10
                     Label52.Visible = True
@@ -525,10 +525,10 @@ Partial Public Class frmRoPcb
                     Label58.Visible = True
                     cbProtData3.Visible = True
 
-                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.Transparent
+                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.I2c
                     CheckBox6.Visible = False
 
-                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.NotActive
+                Case IxlaVia.HygroClip.DeviceProperties.eProtocollMode.Normal
             End Select
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -684,7 +684,7 @@ Partial Public Class frmRoPcb
         Dim FirmwareValidDeviceIDs As List(Of String)
         ' The ID list may use commas, semicolons or spaces in any mix. Repeated separators produce
         ' empty entries, which match no device.
-        FirmwareValidDeviceIDs = New List(Of String)(firmwareContainer.ValidDeviceIDs.Split(",", ";", " "))
+        FirmwareValidDeviceIDs = New List(Of String)(firmwareContainer.ValidDeviceIDs.Split(","c, ";"c, " "c))
         ' The device key is IDChar directly followed by DeviceID. List.Contains compares exactly
         ' and is case-sensitive.
         If Not FirmwareValidDeviceIDs.Contains(Device.MFG.IDChar & Device.MFG.DeviceID) Then

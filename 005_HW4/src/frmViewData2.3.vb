@@ -304,7 +304,7 @@ Partial Public Class frmViewData2
                 If Me.tsbtAlarmZones.Checked Then
                     Me.tsbtAlarmZones.PerformClick()
                 End If
-                Me.mChart.SetUtil(C.Label)
+                Me.mChart.SetUtil(C.Selector)
             Else
                 Me.mChart.SetUtil(C.None)
             End If

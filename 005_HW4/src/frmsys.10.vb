@@ -501,8 +501,8 @@ Jump1:
             ' Two audit entries are written: first the protocol path, then the value returned by
             ' the checksum step. They are written after the checksum is known and before the file
             ' is made read-only.
-            Var.INI.WriteUserEvt(Now, SysEvt.UsrCnf, sFile)
-            Var.INI.WriteUserEvt(Now, SysEvt.UsrProtFile, sCheckSum_result)
+            Var.INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll, sFile)
+            Var.INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll_File_Chksum, sCheckSum_result)
             Dim fi As FileInfo = New FileInfo(sFile)
             If fi.Exists Then
                 ' Set the ReadOnly attribute.

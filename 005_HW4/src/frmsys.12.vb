@@ -377,7 +377,7 @@ Partial Public Class frmsys
             End If
 
             'Ext Power==================================
-            If Device.Properties.BattTyp < CType(CBx1j.Items.Count, HygroLogNT.eBatteryType) Then
+            If Device.Properties.BattTyp < CType(CBx1j.Items.Count, HygroLogNT.eBattType) Then
                 CBx1j.SelectedIndex = Device.Properties.BattTyp
             End If
 

@@ -85,7 +85,7 @@ Partial Public Class frmsys
                     If i > 2 Then 'this is just for CO2 and PM1/PM2
                         ' The first = assigns and the others compare. The result is True for
                         ' either analog probe type.
-                        Var.StrMyUnitDB(Index).AlarmSettings(i).IsAnalogProbe = Device.Properties.Probe(i).ProbeType = IxlaVia.HygroLogBase.eProbeType.ANALOG_LOGGING Or Device.Properties.Probe(i).ProbeType = IxlaVia.HygroLogBase.eProbeType.ANALOG_CONTROLLING
+                        Var.StrMyUnitDB(Index).AlarmSettings(i).IsAnalogProbe = Device.Properties.Probe(i).ProbeType = IxlaVia.HygroLogBase.eProbeType.ANALOG Or Device.Properties.Probe(i).ProbeType = IxlaVia.HygroLogBase.eProbeType.ANALOG_HUMI_TEMP
                     End If
                     Var.StrMyUnitDB(Index).AlarmSettings(i).Low1 = Device.Properties.Probe(i).Alert1Low
                     Var.StrMyUnitDB(Index).AlarmSettings(i).High1 = Device.Properties.Probe(i).Alert1High

@@ -212,7 +212,7 @@ Partial Public Class frmsys
                     lblFtype_1_Answere.Text = INI.ReadLanguageFile("[Probe.type]", Device.StatusInfo.Probe(0).ProbeType)
                     ' Capacitive and Pt100 probes show serial and version, and only capacitive
                     ' ones can show the adjustment line. Other types hide both lines.
-                    If Device.StatusInfo.Probe(0).ProbeType = eProbeType.CAPACITIVE Then
+                    If Device.StatusInfo.Probe(0).ProbeType = eProbeType.HYGROCLIP Then
                         lblFSnr_1.Visible = True
                         lblFSnr_1_Answere.Text = Format(Device.StatusInfo.Probe(0).SerialNumber, "") & " / " & Device.StatusInfo.Probe(0).Version
                         ' Version(1) is the second character of the probe version text. Val of a
@@ -256,7 +256,7 @@ Partial Public Class frmsys
 
                     ' Fuehler2
                     lblFtype_2_Answere.Text = INI.ReadLanguageFile("[Probe.type]", Device.StatusInfo.Probe(1).ProbeType)
-                    If Device.StatusInfo.Probe(1).ProbeType = eProbeType.CAPACITIVE Then
+                    If Device.StatusInfo.Probe(1).ProbeType = eProbeType.HYGROCLIP Then
                         lblFSnr_2.Visible = True
                         lblFSnr_2_Answere.Text = Format(Device.StatusInfo.Probe(1).SerialNumber, "") & " / " & Device.StatusInfo.Probe(1).Version
                         If Val(Device.StatusInfo.Probe(1).Version(1)) >= 2 And Val(Device.StatusInfo.Probe(1).Version(1)) < 9 Then ' kapazitiv
@@ -297,7 +297,7 @@ Partial Public Class frmsys
 
                     ' Fuehler3
                     lblFtype_3_Answere.Text = INI.ReadLanguageFile("[Probe.type]", Device.StatusInfo.Probe(2).ProbeType)
-                    If Device.StatusInfo.Probe(2).ProbeType = eProbeType.CAPACITIVE Then
+                    If Device.StatusInfo.Probe(2).ProbeType = eProbeType.HYGROCLIP Then
                         lblFSnr_3.Visible = True
                         lblFSnr_3_Answere.Text = Format(Device.StatusInfo.Probe(2).SerialNumber, "") & " / " & Device.StatusInfo.Probe(2).Version
                         If Val(Device.StatusInfo.Probe(2).Version(1)) >= 2 And Val(Device.StatusInfo.Probe(2).Version(1)) < 9 Then ' kapazitiv
@@ -344,12 +344,12 @@ Partial Public Class frmsys
                         lblOptSer.Text = Device.StatusInfo.OptionSerialNumber
                     End If
                     ' Option Relais
-                    If Device.StatusInfo.OptionType = eOptionType.eRELAIS2PROBE Or IniFile.StrUnit(INI_Index).bSeeRelais1 = True Then
+                    If Device.StatusInfo.OptionType = eOptionType.OPTION_RELAIS Or IniFile.StrUnit(INI_Index).bSeeRelais1 = True Then
                         ' Nodes(11) must stay the relay branch of the tree. Relay pages are added
                         ' only when the unit's bSeeRelais flags are set.
                         If IniFile.StrUnit(INI_Index).bSeeRelais1 = True Then TrvSYS.Nodes(11).Nodes.Add(INI.ReadLanguageFile("[form.sys1r]", "000031"))
                     End If
-                    If Device.StatusInfo.OptionType = eOptionType.eRELAIS2PROBE Or IniFile.StrUnit(INI_Index).bSeeRelais2 = True Then
+                    If Device.StatusInfo.OptionType = eOptionType.OPTION_RELAIS Or IniFile.StrUnit(INI_Index).bSeeRelais2 = True Then
                         If IniFile.StrUnit(INI_Index).bSeeRelais2 = True Then TrvSYS.Nodes(11).Nodes.Add(INI.ReadLanguageFile("[form.sys1r]", "000032"))
                     End If
 

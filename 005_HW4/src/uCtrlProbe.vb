@@ -176,7 +176,7 @@ Public Class uCtrlProbe
 
             ' Three probe types share the digital panel. A type not matched by any branch leaves
             ' cbProbeType and the status labels as they were.
-            If Data.ProbeType = eProbeType.Digital Or Data.ProbeType = eProbeType.HygroClip Or Data.ProbeType = eProbeType.TdrProbe Then
+            If Data.ProbeType = eProbeType.Digital Or Data.ProbeType = eProbeType.HygroClip Or Data.ProbeType = eProbeType.HYGROCLIP2 Then
                 'digital
                 cbProbeType.SelectedIndex = 0
                 ' Calc and PressSource are used directly as list indices, so the designer item

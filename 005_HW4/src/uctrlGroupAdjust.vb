@@ -697,8 +697,8 @@ Public Class uctrlGroupAdjust
             End If
 
 
-            ' Only the dew point mode switches the parameter. The frost point mode keeps Humi.
-            If cbHumiMode.SelectedIndex = 2 Then HC2Driver.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.DPoint
+            ' The dew point and frost point references reach the probe as humidity (see DpToHumi, FpToHumi).
+            If cbHumiMode.SelectedIndex = 2 Then HC2Driver.Adjust.Parameter = DeviceBase.DeviceAdjust.eAdjParameter.Humi
             If CheckHumiRefValue(HC2Driver.Adjust.RefValue) = False Then Exit Sub
 
             For Each probe As AdjustProbeInfo In ProbeData

@@ -453,6 +453,8 @@ Partial Public Class HP23
         Public Enum eLogStatus
             LOG_STOPPED = 0
             LOG_RUNNING = 1
+            ' Written while stopped, it clears the log; the status is then written back as stopped.
+            LOG_CLEAR = 2
         End Enum
 
         Public Enum eWriteMode

@@ -21,7 +21,8 @@ namespace JaldaTro.Model
         public enum EInterfaceFreq
         {
             F433MHz,
-            F915MHz
+            F915MHz,
+            NOTDEFINED
         }
 
         public uint Serial { get; set; }

@@ -142,4 +142,12 @@ Public Class HL1DeviceLogFile
 
 
 End Class
+
+''' <summary>
+''' Unit type of an HL1 logger as kept in the unit database (DeviceType). An AP1 (0) has a humidity
+''' and a temperature alarm of its own.
+''' </summary>
+Public Enum eUnitType
+  AP1 = 0
+End Enum
 End Namespace
