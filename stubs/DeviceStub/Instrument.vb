@@ -104,7 +104,7 @@ Public Class Instrument
                 PutText("Probe 1", HP23_PROPS + &H4 + &H3A, 12)
                 PutText("Probe 2", HP23_PROPS + &H54 + &H3A, 12)
             Case Else
-                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23)")
+                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, nt)")
         End Select
         ' every probe computes the dew point and has alarm limits (off)
         For p As Integer = 0 To CalcAt.Length - 1

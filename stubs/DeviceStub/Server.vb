@@ -2,7 +2,9 @@
 ' instrument's Ethernet port (IxlaVia's TCP driver connects, sends a frame, reads the answer and
 ' closes) and hands every ASCII frame "{" .. CR that arrives to the Instrument; bytes outside a
 ' frame (e.g. the binary HygroLog requests of the program's device search) are ignored, so those
-' searches time out as they do with a probe. Nothing is sent before a request.
+' searches time out as they do with a probe. A HygroLog NT (NtInstrument) gets the binary frames
+' instead (STX, ID, address, command, code, length word, data, CRC16) and ignores the ASCII ones.
+' Nothing is sent before a request.
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
@@ -10,11 +12,16 @@ Imports System.Threading
 Public Class Server
 
     Private ReadOnly m_Instrument As Instrument
+    Private ReadOnly m_Nt As NtInstrument
     Private Listener As TcpListener
     Private Running As Boolean
 
     Public Sub New(ByVal Instrument As Instrument)
         m_Instrument = Instrument
+    End Sub
+
+    Public Sub New(ByVal Instrument As NtInstrument)
+        m_Nt = Instrument
     End Sub
 
     Public ReadOnly Property Instrument() As Instrument
@@ -62,6 +69,10 @@ Public Class Server
         Try
             Using Client
                 Dim Stream As NetworkStream = Client.GetStream()
+                If m_Nt IsNot Nothing Then
+                    ServeBinary(Stream)
+                    Exit Sub
+                End If
                 Dim Frame As New List(Of Byte)
                 Dim InFrame As Boolean = False
                 Do
@@ -92,5 +103,38 @@ Public Class Server
         Catch ex As ObjectDisposedException
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Binary frames for the HygroLog NT: bytes before STX (such as the "|" of a slave request)
+    ''' are skipped, a frame whose CRC does not match is dropped.
+    ''' </summary>
+    Private Sub ServeBinary(ByVal Stream As NetworkStream)
+        Do
+            Dim b As Integer = Stream.ReadByte()
+            If b < 0 Then Exit Do
+            If b <> 2 Then Continue Do
+            Dim Header() As Byte = ReadBytes(Stream, 6)
+            Dim Length As Integer = Header(4) + Header(5) * 256
+            Dim Rest() As Byte = ReadBytes(Stream, Length + 2)
+            Dim Frame(5 + Length) As Byte
+            Array.Copy(Header, Frame, 6)
+            Array.Copy(Rest, 0, Frame, 6, Length)
+            If NtInstrument.CRC16(Frame, 0, Frame.Length) <> Rest(Length) + Rest(Length + 1) * 256 Then Continue Do
+            For Each Reply As Byte() In m_Nt.Answer(Frame)
+                Stream.Write(Reply, 0, Reply.Length)
+            Next
+        Loop
+    End Sub
+
+    Private Shared Function ReadBytes(ByVal Stream As NetworkStream, ByVal Count As Integer) As Byte()
+        Dim Data(Count - 1) As Byte
+        Dim Done As Integer = 0
+        While Done < Count
+            Dim n As Integer = Stream.Read(Data, Done, Count - Done)
+            If n <= 0 Then Throw New IO.IOException("closed")
+            Done += n
+        End While
+        Return Data
+    End Function
 
 End Class

@@ -1,7 +1,8 @@
 Imports IxlaVia
 
 ''' <summary>
-''' 007's device jobs against the instrument stand-in (stubs/DeviceStub, a HygroClip probe) started
+''' 007's device jobs against the instrument stand-in (stubs/DeviceStub: a HygroClip probe, an HP23
+''' or a HygroLog NT) started
 ''' in-process on a free loopback port, joined as 005 joins a device: port type TCP, address
 ''' 127.0.0.1:port.
 ''' </summary>
@@ -106,6 +107,38 @@ Public Class DeviceStubTests
             Assert.Equal("°C", Unit.Properties.TempUnitString)
             Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Unit.Read(Unit.Measure))
             Assert.Equal(2, Unit.Measure.Probe.Length)
+        Finally
+            Stub.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A HygroLog NT as the IP search and the NT settings dialog meet it: detected on the port
+    ''' (address 255), its properties written and read back, and its card holds the log file that
+    ''' the status names.
+    ''' </summary>
+    <Fact>
+    Public Sub HygroLogNTIsDetectedKeepsItsPropertiesAndListsItsLog()
+        Dim Stub As New DeviceStub.Server(New DeviceStub.NtInstrument())
+        Stub.Start(0)
+        Try
+            Dim Logger As New HygroLogNT(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, " "c, 19200, 255, False)
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.DetectInstrument())
+            Assert.Equal("L"c, Logger.DeviceDetect.ID)
+            Assert.Equal(1, Logger.DeviceDetect.Address)
+
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.ReadProperties())
+            Logger.Properties.Usertext = "Room 12"
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.WriteProperties(Logger.Properties))
+            Dim Again As New HygroLogNT(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "L"c, 19200, 1, False)
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Again.ReadProperties())
+            Assert.Equal("Room 12", Again.Properties.Usertext)
+            Assert.Equal(HygroLogNT.eLoggStatus.LOGGING, Again.StatusInfo.Probe(0).LoggStatus)
+
+            Dim Files() As HygroLogNT.tsDirectoryEntry = Nothing
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Again.ReadDirectory(Files))
+            Assert.Equal(Again.StatusInfo.Probe(0).FileName, Assert.Single(Files).FileName)
+            Assert.True(Files(0).Size > 0)
         Finally
             Stub.Stop()
         End Try

@@ -1,0 +1,546 @@
+' Plain stand-in for a measuring instrument: a HygroLog NT logger as IxlaVia's BinaryProtocol,
+' HygroLogBase and HygroLogNT and 005's Cmd talk to it (kind "nt": unit ID "L", type code 2, two
+' HygroClip 2 probes). Written from those classes only: the frames they send and the byte layouts
+' they decode. The unit keeps the property block (896 bytes), the factory blocks and the eight
+' log configurations that the write commands change and the reads return; humidity and
+' temperature come from Climate (changing over time) with the calculated value chosen in the
+' properties; the status block, adjustment, clock, lock and address commands act on that state.
+' The flash card holds one text log file (.XLS) per probe that logs, filled from the log
+' configuration (start, stop, interval, channels) with the values of the times it covers; the
+' directory lists it and ReadFile hands it out in blocks.
+Imports System.Text
+
+Public Class NtInstrument
+
+    Private Shared ReadOnly Latin1 As Encoding = Encoding.GetEncoding(28591)
+    Private Shared ReadOnly TimeBase As New Date(1980, 1, 1)
+
+    Private Const STX As Byte = &H2
+    Private Const CONNECTED As Integer = 2
+    Private Const PROBE_RECORD As Integer = 408
+    Private Const CF_SIZE As Long = 268435456
+    ' answer codes (BinaryProtocol.eCODE numbering)
+    Private Const DATA_ERROR As Byte = &H66
+    Private Const COMMAND_ERROR As Byte = &H69
+
+    Private ReadOnly Gate As New Object
+    Private ReadOnly Props(895) As Byte
+    Private ReadOnly MFG(79) As Byte
+    Private ReadOnly OptionMFG(31) As Byte
+    Private ReadOnly LogConfig(639) As Byte
+    Private ServiceInfo() As Byte = {}
+
+    Public ReadOnly ID As Char = "L"c
+    Public ReadOnly TypeCode As Byte = 2
+    Private m_Address As Byte = 1
+    Private Locked As Boolean
+    Private LockPassword As String = ""
+    Private ClockOffset As TimeSpan
+    Private ReadOnly HumiOffset(7) As Double
+    Private ReadOnly TempOffset(7) As Double
+    ' the log file of each probe: its number and the first time it holds
+    Private ReadOnly FileNumber() As Integer = {1, 1, 1, 1, 1, 1, 1, 1}
+    Private ReadOnly FileStart(7) As Date
+
+    Public Sub New()
+        PutText("0061234569", MFG, 0, 10)
+        MFG(10) = CByte(AscW(ID)) : MFG(11) = TypeCode
+        PutText("HygroLog NT2", MFG, 12, 15)
+        MFG(27) = 1 Or 2
+        PutTime(New Date(2015, 3, 2), MFG, 28) : PutTime(New Date(2015, 3, 3), MFG, 32)
+        For i As Integer = 0 To 8
+            MFG(40 + i) = CByte(i + 1)
+        Next
+        PutText("NT2.HEX", MFG, 50, 14)
+        PutWord(2500, MFG, 64) : PutWord(1000, MFG, 66) : PutWord(1000, MFG, 68)
+        PutText("Stand-in", Props, 220, 30)
+        Props(265) = 1 : Props(270) = 1 : Props(274) = 8 : Props(281) = 1 : Props(282) = 1
+        Props(311) = AscW("."c) : Props(312) = AscW(":"c) : Props(315) = AscW("."c)
+        ' units: °C, %rh, hPa, kJ/kg, g/m3, g/kg (HygroLogBase.eUnit)
+        Props(316) = 3 : Props(317) = 1 : PutText("%r", Props, 318, 2)
+        Props(320) = 5 : Props(321) = 8 : Props(322) = 10 : Props(323) = 12
+        For p As Integer = 0 To 6
+            Dim r As Integer = PROBE_RECORD + p * 60
+            If p < CONNECTED Then
+                Props(r) = 12 ' HYGROCLIP2
+                PutText("Probe " & (p + 1), Props, r + 1, 12)
+                PutSingle(0, Props, r + 14) : PutSingle(100, Props, r + 18) : PutSingle(1, Props, r + 22)
+                PutSingle(-40, Props, r + 26) : PutSingle(60, Props, r + 30) : PutSingle(1, Props, r + 34)
+                PutSingle(-40, Props, r + 38) : PutSingle(60, Props, r + 42) : PutSingle(1, Props, r + 46)
+                Props(r + 50) = 1 ' dew point
+                PutSingle(1013.25, Props, r + 52)
+            Else
+                Props(r) = 5 ' DISABLED
+            End If
+        Next
+        ' probe 1 logs humidity, temperature and dew point every minute since an hour ago
+        Dim Start As Date = Date.Now.AddHours(-1)
+        Start = Start.AddTicks(-(Start.Ticks Mod TimeSpan.TicksPerMinute))
+        PutTime(Start, LogConfig, 0)
+        PutWord(60, LogConfig, 8)
+        LogConfig(10) = 7
+        PutText("Stand-in log", LogConfig, 20, 32)
+        PutTime(Start, LogConfig, 76)
+    End Sub
+
+    Public ReadOnly Property Address() As Integer
+        Get
+            Return m_Address
+        End Get
+    End Property
+
+    Public ReadOnly Property SerialNumber() As String
+        Get
+            Return Latin1.GetString(MFG, 0, 10)
+        End Get
+    End Property
+
+#Region "Frames"
+
+    ''' <summary>
+    ''' Answers one received frame (ID, address, command, code, length word, data; STX and CRC
+    ''' already taken off). Returns the frames to send (the directory sends one per file and an
+    ''' end marker), none when the frame is meant for another unit.
+    ''' </summary>
+    Public Function Answer(ByVal Frame() As Byte) As List(Of Byte())
+        Dim Replies As New List(Of Byte())
+        Dim ToID As Char = ChrW(Frame(0))
+        Dim ToAddress As Byte = Frame(1)
+        Dim Command As Byte = Frame(2), Param As Byte = Frame(3)
+        Dim Data(Frame.Length - 7) As Byte
+        Array.Copy(Frame, 6, Data, 0, Data.Length)
+        SyncLock Gate
+            If ToID <> " "c AndAlso ToID <> ID Then Return Replies
+            If ToAddress <> 255 AndAlso ToAddress <> m_Address Then Return Replies
+            Dim Code As Byte = 0
+            Dim Reply() As Byte = {}
+            Dim Now As Date = Clock()
+            Select Case Command
+                Case 1 ' identification
+                    Reply = New Byte(26) {}
+                    Array.Copy(MFG, Reply, 27)
+                Case 2 : Reply = Measurement(Now)
+                Case 4, 10, 12 ' log configuration, properties, factory blocks
+                    If Locked Then
+                        Code = DATA_ERROR
+                    Else
+                        Code = WriteBlock(Command, Param, Data)
+                    End If
+                Case 5 : Reply = Join(LogConfig, Status(Now))
+                Case 8 ' lock (1) or unlock (0) with the password
+                    Dim Password As String = Latin1.GetString(Data, 0, Math.Min(8, Data.Length))
+                    If Param = 1 Then
+                        Locked = True : LockPassword = Password
+                    ElseIf Password = LockPassword Then
+                        Locked = False
+                    Else
+                        Code = DATA_ERROR
+                    End If
+                Case 11 : Reply = Join(Props, Status(Now))
+                Case 13 : Reply = CType(If(Param = 1, OptionMFG, MFG).Clone, Byte())
+                Case 15 ' clock: Cmd sends the time first, HygroLogNT.WriteTime after 24 bytes
+                    ClockOffset = GetTime(Data, If(Data.Length = 28, 24, 0)) - Date.Now
+                Case 20 : Reply = ReadFile(Data, Now)
+                Case 22
+                    For Each Entry As Byte() In Directory(Now)
+                        Replies.Add(MakeFrame(22, 0, Entry))
+                    Next
+                    Replies.Add(MakeFrame(142, 0, New Byte() {}))
+                    Return Replies
+                Case 23 ' flash card: status, size, free space, serial
+                    Reply = New Byte(18) {}
+                    Reply(0) = 1
+                    PutLong(CF_SIZE, Reply, 1)
+                    PutLong(CF_SIZE - Directory(Now).Sum(Function(e) BitConverter.ToInt32(e, 28)), Reply, 5)
+                    PutText("CF00012345", Reply, 9, 10)
+                Case 30 : Code = DeleteFile(Data, Now)
+                Case 31 : Code = Adjust(Param, Data, Now)
+                Case 33 : Reply = CType(ServiceInfo.Clone, Byte())
+                Case 34 : ServiceInfo = Data
+                Case 40 ' tests: ADC values, the contrast goes into the properties
+                    If Param = 3 Then
+                        Reply = New Byte(3) {}
+                        PutWord(CInt(Humidity(Now, 0) * 25), Reply, 0)
+                        PutWord(CInt((Temperature(Now, 0) + 40) * 25), Reply, 2)
+                    ElseIf Param = 13 AndAlso Data.Length > 0 Then
+                        Props(274) = Data(0)
+                    End If
+                Case 41 ' search: only a unit without address answers
+                    If m_Address <> 0 Then Return Replies
+                    Reply = New Byte(9) {}
+                    Array.Copy(MFG, Reply, 10)
+                Case 42 ' new address for the unit with this serial number
+                    If Data.Length < 11 OrElse Latin1.GetString(Data, 0, 10) <> SerialNumber Then Return Replies
+                    m_Address = Data(10)
+                Case Else
+                    Code = COMMAND_ERROR
+            End Select
+            Replies.Add(MakeFrame(Command, Code, Reply))
+        End SyncLock
+        Return Replies
+    End Function
+
+    Private Function MakeFrame(ByVal Command As Byte, ByVal Code As Byte, ByVal Data() As Byte) As Byte()
+        Dim Frame As New List(Of Byte) From {STX, CByte(AscW(ID)), m_Address, Command, Code, CByte(Data.Length And &HFF), CByte(Data.Length >> 8)}
+        Frame.AddRange(Data)
+        Dim Crc As Integer = CRC16(Frame.ToArray, 1, Frame.Count - 1)
+        Frame.Add(CByte(Crc And &HFF))
+        Frame.Add(CByte(Crc >> 8))
+        Return Frame.ToArray
+    End Function
+
+    ''' <summary>CRC16 (polynomial &amp;HA001, start &amp;HFFFF) as BinaryProtocol computes it.</summary>
+    Public Shared Function CRC16(ByVal Data() As Byte, ByVal Start As Integer, ByVal Count As Integer) As Integer
+        Dim Crc As Integer = &HFFFF
+        For i As Integer = Start To Start + Count - 1
+            Crc = Crc Xor Data(i)
+            For b As Integer = 0 To 7
+                If (Crc And 1) = 1 Then Crc = (Crc >> 1) Xor &HA001 Else Crc >>= 1
+            Next
+        Next
+        Return Crc
+    End Function
+
+    Private Shared Function Join(ByVal First() As Byte, ByVal Second() As Byte) As Byte()
+        Dim Data(First.Length + Second.Length - 1) As Byte
+        Array.Copy(First, Data, First.Length)
+        Array.Copy(Second, 0, Data, First.Length, Second.Length)
+        Return Data
+    End Function
+
+    ''' <summary>
+    ''' A write of the properties (4 blocks of 224 bytes), the log configuration (blocks of 240
+    ''' bytes) or a factory block (80 bytes, the option block 32), the block number as sub-code.
+    ''' A log configuration that changes begins a new file.
+    ''' </summary>
+    Private Function WriteBlock(ByVal Command As Byte, ByVal Param As Byte, ByVal Data() As Byte) As Byte
+        Select Case Command
+            Case 10
+                If Param > 3 OrElse Data.Length < 224 Then Return DATA_ERROR
+                Array.Copy(Data, 0, Props, Param * 224, 224)
+            Case 4
+                If Param > 2 Then Return DATA_ERROR
+                Dim Count As Integer = Math.Min(Data.Length, 640 - Param * 240)
+                For p As Integer = 0 To 7
+                    Dim r As Integer = p * 80
+                    If r + 80 <= Param * 240 OrElse r >= Param * 240 + Count Then Continue For
+                    For i As Integer = Math.Max(r, Param * 240) To Math.Min(r + 80, Param * 240 + Count) - 1
+                        If LogConfig(i) <> Data(i - Param * 240) Then
+                            FileNumber(p) += 1 : FileStart(p) = Date.MinValue
+                            Exit For
+                        End If
+                    Next
+                Next
+                Array.Copy(Data, 0, LogConfig, Param * 240, Count)
+            Case 12
+                If Data.Length = 32 Then
+                    Array.Copy(Data, OptionMFG, 32)
+                ElseIf Data.Length = 80 Then
+                    Array.Copy(Data, MFG, 80)
+                Else
+                    Return DATA_ERROR
+                End If
+        End Select
+        Return 0
+    End Function
+
+#End Region
+
+#Region "Measurement"
+
+    Private Function Clock() As Date
+        Return Date.Now + ClockOffset
+    End Function
+
+    ''' <summary>Humidity of a probe; the second probe sits elsewhere in the same air.</summary>
+    Private Function Humidity(ByVal Time As Date, ByVal Probe As Integer) As Double
+        Return Math.Max(0.0, Math.Min(100.0, Climate.Humidity(Time.AddSeconds(-400 * Probe)) - 6 * Probe + HumiOffset(Probe)))
+    End Function
+
+    Private Function Temperature(ByVal Time As Date, ByVal Probe As Integer) As Double
+        Return Climate.Temperature(Time.AddSeconds(-400 * Probe)) + 1.5 * Probe + TempOffset(Probe)
+    End Function
+
+    ''' <summary>Humidity, temperature and the calculated value of the probe's setting, with its name and unit.</summary>
+    Private Function Values(ByVal Time As Date, ByVal Probe As Integer, ByRef CalcName As String, ByRef CalcUnit As String) As Double()
+        Dim H As Double = Humidity(Time, Probe), T As Double = Temperature(Time, Probe)
+        Return {H, T, Climate.Calculate(Props(PROBE_RECORD + Probe * 60 + 50), H, T, "°C", CalcName, CalcUnit)}
+    End Function
+
+    ''' <summary>Alert 0, 1 or 2 (humidity, temperature, calculation) of a probe: on and outside its limits.</summary>
+    Private Function Alert(ByVal Probe As Integer, ByVal Number As Integer, ByVal Value As Double) As Boolean
+        Dim r As Integer = PROBE_RECORD + Probe * 60
+        If (Props(r + 13) And (1 << Number)) = 0 OrElse Double.IsNaN(Value) Then Return False
+        Return Value < BitConverter.ToSingle(Props, r + 14 + Number * 12) OrElse Value > BitConverter.ToSingle(Props, r + 18 + Number * 12)
+    End Function
+
+    ''' <summary>
+    ''' The current values (command 2), as Cmd.ReadMeasurementData decodes them: 61 bytes for each
+    ''' of 8 probes, then the relays, the device alerts and the battery voltage.
+    ''' </summary>
+    Private Function Measurement(ByVal Now As Date) As Byte()
+        Dim Data(8 * 61 + 6) As Byte
+        Dim AnyAlert As Boolean = False
+        For p As Integer = 0 To 7
+            Dim o As Integer = p * 61
+            If p >= CONNECTED Then
+                Data(o) = 6 ' NO_PROBE_CONNECTED
+                Data(o + 14) = 3 : Data(o + 15) = 3 : Data(o + 16) = 3
+                Continue For
+            End If
+            Dim r As Integer = PROBE_RECORD + p * 60
+            Dim CalcName As String = "", CalcUnit As String = ""
+            Dim V() As Double = Values(Now, p, CalcName, CalcUnit)
+            Data(o) = Props(r) : Data(o + 1) = Props(r + 50)
+            Dim Logging As Byte = If(LogStatus(p, Now) = 2, CByte(128), CByte(0))
+            For i As Integer = 0 To 2
+                If Double.IsNaN(V(i)) Then
+                    Data(o + 14 + i) = 3
+                Else
+                    PutSingle(CSng(V(i)), Data, o + 2 + i * 4)
+                    Dim IsAlert As Boolean = Alert(p, i, V(i))
+                    AnyAlert = AnyAlert OrElse IsAlert
+                    Data(o + 14 + i) = CByte(If(IsAlert, 64, 0) Or Logging)
+                End If
+            Next
+            PutText(CalcName, Data, o + 17, 4)
+            PutText("%rh", Data, o + 21, 6) : PutText("°C", Data, o + 27, 6) : PutText(CalcUnit, Data, o + 33, 6)
+            Array.Copy(Props, r + 1, Data, o + 39, 12)
+            PutText(ProbeSerial(p), Data, o + 51, 10)
+        Next
+        Data(490) = CByte(If(AnyAlert, 1, 0))
+        PutSingle(8.6F, Data, 491)
+        Return Data
+    End Function
+
+    Private Function ProbeSerial(ByVal Probe As Integer) As String
+        Return "00" & (61234570 + Probe).ToString
+    End Function
+
+    ''' <summary>
+    ''' AdjustProbe: the probe as sub-code, mode, unit (0 temperature, 1 humidity, 2 humidity by
+    ''' dew point) and the reference value; the probe is set to read the reference now.
+    ''' </summary>
+    Private Function Adjust(ByVal Probe As Byte, ByVal Data() As Byte, ByVal Now As Date) As Byte
+        If Probe >= CONNECTED OrElse Data.Length < 6 Then Return DATA_ERROR
+        Dim Reference As Single = BitConverter.ToSingle(Data, 2)
+        Select Case Data(1)
+            Case 0 : TempOffset(Probe) += Reference - Temperature(Now, Probe)
+            Case 1 : HumiOffset(Probe) += Reference - Humidity(Now, Probe)
+            Case 2 : HumiOffset(Probe) += 100 * Climate.Ew(Reference) / Climate.Ew(Temperature(Now, Probe)) - Humidity(Now, Probe)
+            Case Else : Return DATA_ERROR
+        End Select
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' The status block of 246 bytes after the properties and the log configuration: identity,
+    ''' firmware, clock, card, battery, flags, address, log state per probe (74..105) and probe
+    ''' data (106..245).
+    ''' </summary>
+    Private Function Status(ByVal Now As Date) As Byte()
+        Dim Data(245) As Byte
+        Array.Copy(MFG, Data, 27)
+        PutText("V1.3", Data, 27, 6)
+        PutTime(Now, Data, 33)
+        PutLong(CF_SIZE, Data, 37)
+        PutWord(8600, Data, 42)
+        Data(44) = 1 Or 2 Or 4
+        If Locked Then Data(46) = 1
+        Array.Copy(OptionMFG, 0, Data, 47, 10)
+        Data(57) = AscW("1"c) : Data(58) = AscW("0"c)
+        Data(59) = m_Address
+        PutText("CF00012345", Data, 64, 10)
+        For p As Integer = 0 To 7
+            Data(74 + p * 4) = LogStatus(p, Now)
+            PutWord(FileNumber(p), Data, 74 + p * 4 + 2)
+        Next
+        For p As Integer = 0 To CONNECTED - 1
+            PutText(ProbeSerial(p), Data, 106 + p * 20, 10)
+            PutText("V1.7", Data, 106 + p * 20 + 10, 6)
+            Data(106 + p * 20 + 18) = Props(PROBE_RECORD + p * 60)
+        Next
+        Return Data
+    End Function
+
+#End Region
+
+#Region "Log files"
+
+    ''' <summary>0 stopped, 1 started (waiting for its start), 2 logging.</summary>
+    Private Function LogStatus(ByVal Probe As Integer, ByVal Now As Date) As Byte
+        Dim r As Integer = Probe * 80
+        If Probe >= CONNECTED OrElse (LogConfig(r + 10) And 7) = 0 Then Return 0
+        Dim Start As Date = GetTime(LogConfig, r), [Stop] As Date = GetTime(LogConfig, r + 4)
+        If Now < Start Then Return 1
+        If [Stop] <= Start OrElse Now < [Stop] Then Return 2
+        Return 0
+    End Function
+
+    ''' <summary>Interval of a probe's log in seconds (0 counts as 5 s).</summary>
+    Private Function Interval(ByVal Probe As Integer) As Integer
+        Dim Seconds As Integer = LogConfig(Probe * 80 + 8) + LogConfig(Probe * 80 + 9) * 256
+        Return If(Seconds = 0, 5, Seconds)
+    End Function
+
+    Private Function FileName(ByVal Probe As Integer) As String
+        Return Right(SerialNumber, 4) & (Probe + 1).ToString & FileNumber(Probe).ToString("000") & ".XLS"
+    End Function
+
+    ''' <summary>The record times of a probe's current file up to Now.</summary>
+    Private Function RecordTimes(ByVal Probe As Integer, ByVal Now As Date) As List(Of Date)
+        Dim Times As New List(Of Date)
+        Dim r As Integer = Probe * 80
+        If Probe >= CONNECTED OrElse (LogConfig(r + 10) And 7) = 0 Then Return Times
+        Dim Start As Date = GetTime(LogConfig, r), [Stop] As Date = GetTime(LogConfig, r + 4)
+        Dim Last As Date = If([Stop] > Start AndAlso [Stop] <= Now, [Stop].AddSeconds(-1), Now)
+        Dim Seconds As Integer = Interval(Probe)
+        Dim k As Long = Math.Max(0, CLng(Math.Ceiling((FileStart(Probe) - Start).TotalSeconds / Seconds)))
+        Do While Start.AddSeconds(k * Seconds) <= Last
+            Times.Add(Start.AddSeconds(k * Seconds))
+            k += 1
+        Loop
+        Return Times
+    End Function
+
+    ''' <summary>
+    ''' The text log file of a probe as the program's log files are laid out: a header up to
+    ''' "[#D]" (instrument, probe, serials, interval, user text, the channels with their alarm
+    ''' limits, column titles), then a tab-separated row per record.
+    ''' </summary>
+    Private Function FileBytes(ByVal Probe As Integer, ByVal Times As List(Of Date)) As Byte()
+        Dim r As Integer = PROBE_RECORD + Probe * 60
+        Dim Flags As Integer = LogConfig(Probe * 80 + 10)
+        Dim CalcName As String = "", CalcUnit As String = ""
+        Climate.Calculate(Props(r + 50), 50, 20, "°C", CalcName, CalcUnit)
+        Dim Names() As String = {"Humidity", "Temperature", CalcName}
+        Dim Units() As String = {"%rh", "°C", CalcUnit}
+        Dim sb As New StringBuilder
+        sb.AppendLine("[#I]" & Latin1.GetString(MFG, 12, 15).TrimEnd(" "c, ChrW(0)))
+        sb.AppendLine(Latin1.GetString(Props, r + 1, 12).TrimEnd(" "c, ChrW(0)))
+        sb.AppendLine()
+        sb.AppendLine("[#S]")
+        sb.AppendLine("Serial = " & SerialNumber)
+        sb.AppendLine("Probe = " & (Probe + 1) & " " & ProbeSerial(Probe))
+        sb.AppendLine("File = " & FileName(Probe))
+        sb.AppendLine("Interval = " & TimeSpan.FromSeconds(Interval(Probe)).ToString)
+        sb.AppendLine("Usertext = " & Latin1.GetString(LogConfig, Probe * 80 + 20, 32).TrimEnd(" "c, ChrW(0)))
+        sb.AppendLine()
+        Dim Channels As New List(Of Integer)
+        For i As Integer = 0 To 2
+            If (Flags And (1 << i)) = 0 Then Continue For
+            Channels.Add(i)
+            Dim Enabled As Boolean = (Props(r + 13) And (1 << i)) <> 0
+            sb.AppendLine(String.Format("[#{0}]", Channels.Count))
+            sb.AppendLine(Names(i) & " = " & Units(i))
+            sb.AppendLine("Alarm low = " & If(Enabled, BitConverter.ToSingle(Props, r + 14 + i * 12).ToString("0.00"), "-.-"))
+            sb.AppendLine("Alarm high = " & If(Enabled, BitConverter.ToSingle(Props, r + 18 + i * 12).ToString("0.00"), "-.-"))
+            sb.AppendLine()
+        Next
+        sb.AppendLine("[#H]")
+        sb.AppendLine("Datum" & vbTab & "Zeit" & String.Concat(Channels.Select(Function(i) vbTab & Names(i))))
+        sb.AppendLine()
+        sb.AppendLine("[#D]")
+        For Each Time As Date In Times
+            Dim V() As Double = Values(Time, Probe, CalcName, CalcUnit)
+            sb.Append(Time.ToShortDateString).Append(vbTab).Append(Time.ToLongTimeString)
+            For Each i As Integer In Channels
+                sb.Append(vbTab).Append(If(Double.IsNaN(V(i)), "-.-", V(i).ToString("0.00")))
+            Next
+            sb.AppendLine()
+        Next
+        Return Encoding.Default.GetBytes(sb.ToString)
+    End Function
+
+    ''' <summary>The directory entries (32 bytes, FAT layout) of the files that hold records.</summary>
+    Private Function Directory(ByVal Now As Date) As List(Of Byte())
+        Dim Entries As New List(Of Byte())
+        For p As Integer = 0 To CONNECTED - 1
+            Dim Times As List(Of Date) = RecordTimes(p, Now)
+            If Times.Count = 0 Then Continue For
+            Dim Entry(31) As Byte
+            Dim Name As String = FileName(p)
+            PutText(Name.Substring(0, 8), Entry, 0, 8)
+            PutText(Name.Substring(9, 3), Entry, 8, 3)
+            Entry(11) = &H20
+            PutFatTime(Times(0), Entry, 14)
+            PutFatTime(Times(Times.Count - 1), Entry, 22)
+            PutLong(FileBytes(p, Times).Length, Entry, 28)
+            Entries.Add(Entry)
+        Next
+        Return Entries
+    End Function
+
+    Private Function FileProbe(ByVal Data() As Byte) As Integer
+        If Data.Length < 16 Then Return -1
+        Dim Name As String = Latin1.GetString(Data, 0, 12).TrimEnd(" "c, ChrW(0))
+        For p As Integer = 0 To CONNECTED - 1
+            If String.Equals(Name, FileName(p), StringComparison.OrdinalIgnoreCase) Then Return p
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>ReadFile: the name (12 bytes) and the offset (4 bytes); up to 512 bytes from there.</summary>
+    Private Function ReadFile(ByVal Data() As Byte, ByVal Now As Date) As Byte()
+        Dim p As Integer = FileProbe(Data)
+        If p < 0 Then Return New Byte() {}
+        Dim File() As Byte = FileBytes(p, RecordTimes(p, Now))
+        Dim Offset As Integer = BitConverter.ToInt32(Data, 12)
+        If Offset < 0 OrElse Offset >= File.Length Then Return New Byte() {}
+        Dim Block(Math.Min(512, File.Length - Offset) - 1) As Byte
+        Array.Copy(File, Offset, Block, 0, Block.Length)
+        Return Block
+    End Function
+
+    ''' <summary>DeleteFile: the file is gone, the probe's log goes on in a new one.</summary>
+    Private Function DeleteFile(ByVal Data() As Byte, ByVal Now As Date) As Byte
+        Dim p As Integer = FileProbe(Data)
+        If p < 0 Then Return DATA_ERROR
+        FileNumber(p) += 1
+        FileStart(p) = Now.AddTicks(1)
+        Return 0
+    End Function
+
+#End Region
+
+#Region "Fields"
+
+    Private Shared Sub PutText(ByVal Value As String, ByVal Data() As Byte, ByVal Index As Integer, ByVal Length As Integer)
+        Dim Bytes() As Byte = Latin1.GetBytes(Value)
+        Array.Copy(Bytes, 0, Data, Index, Math.Min(Bytes.Length, Length))
+    End Sub
+
+    Private Shared Sub PutSingle(ByVal Value As Single, ByVal Data() As Byte, ByVal Index As Integer)
+        Array.Copy(BitConverter.GetBytes(Value), 0, Data, Index, 4)
+    End Sub
+
+    Private Shared Sub PutWord(ByVal Value As Integer, ByVal Data() As Byte, ByVal Index As Integer)
+        Data(Index) = CByte(Value And &HFF)
+        Data(Index + 1) = CByte((Value >> 8) And &HFF)
+    End Sub
+
+    Private Shared Sub PutLong(ByVal Value As Long, ByVal Data() As Byte, ByVal Index As Integer)
+        For i As Integer = 0 To 3
+            Data(Index + i) = CByte((Value >> (8 * i)) And &HFF)
+        Next
+    End Sub
+
+    ''' <summary>A time as seconds since 1 Jan 1980 in 4 bytes.</summary>
+    Private Shared Sub PutTime(ByVal Value As Date, ByVal Data() As Byte, ByVal Index As Integer)
+        PutLong(CLng(Math.Floor((Value - TimeBase).TotalSeconds)), Data, Index)
+    End Sub
+
+    Private Shared Function GetTime(ByVal Data() As Byte, ByVal Index As Integer) As Date
+        If Data.Length < Index + 4 Then Return Date.Now
+        Return TimeBase.AddSeconds(BitConverter.ToUInt32(Data, Index))
+    End Function
+
+    ''' <summary>A FAT time word (hours, minutes, seconds / 2) and date word (years since 1980, month, day).</summary>
+    Private Shared Sub PutFatTime(ByVal Value As Date, ByVal Data() As Byte, ByVal Index As Integer)
+        PutWord(Value.Hour * 2048 + Value.Minute * 32 + Value.Second \ 2, Data, Index)
+        PutWord((Value.Year - 1980) * 512 + Value.Month * 32 + Value.Day, Data, Index + 2)
+    End Sub
+
+#End Region
+
+End Class
