@@ -1,4 +1,4 @@
-Imports AWE
+Imports HW4.AWE
 
 Public Class AWThermPointViewModel
 

@@ -436,12 +436,17 @@ Public Module Cmd
       If Settings.InterfaceType = Protocol.eINTERFACE.DalreFen Then
         Return If(DalreFen.ReadMeasurement(CUInt(Val(Settings.IP_Address)), Measurement), eCode.SUCCESS, eCode.TIMEOUT_ERROR)
       End If
+      ' The instruments of IxlaVia's ASCII protocol (HygroClip family) answer the measurement read
+      ' of IxlaVia.DeviceBase instead.
+      If IXLAVIA_IDS.IndexOf(ID) >= 0 Then Return ReadIxlaViaMeasurement(Settings, ID, Address, Measurement)
       Dim Answer As BinaryProtocol.tsProtocol
       Dim Result As eCode = SendCommand(Settings, ID, Address, eCommand.ReadProbes, 0, Nothing, Answer, 1000)
       If Result <> eCode.SUCCESS Then Return Result
       Dim Data() As Byte = Answer.Data
       If Data.Length < MEASURE_PROBES * MEASURE_PROBE_SIZE + 7 Then Return eCode.LENGTH_ERROR
-      ReDim Measurement.Probe(MEASURE_PROBES - 1)
+      ' Probes 0..8 as the views and frmMain's monitoring index them; the ninth has no probe here.
+      ReDim Measurement.Probe(MEASURE_PROBES)
+      Measurement.Probe(MEASURE_PROBES).Type = eProbeType.NO_PROBE_CONNECTED
       For i As Integer = 0 To MEASURE_PROBES - 1
         Dim p As Integer = i * MEASURE_PROBE_SIZE
         With Measurement.Probe(i)
@@ -483,6 +488,134 @@ Public Module Cmd
       Return eCode.UNKNOWN_ERROR
     End Try
   End Function
+
+#Region "IxlaVia instruments"
+
+  ''' <summary>IDs of the units that IxlaVia.DeviceBase reads (DeviceSettings.GetDeviceDriverName).</summary>
+  Private Const IXLAVIA_IDS As String = "FPHTEfdCc"
+
+  ''' <summary>
+  ''' Reads the current values with IxlaVia.DeviceBase.Read(Measure) and copies them into the
+  ''' structure of the binary read: probes 0..8 (the views show nine rows; probes the instrument
+  ''' has not are NO_PROBE_CONNECTED), the relays and the device alerts. The ID and address are
+  ''' those the instrument answered with.
+  ''' </summary>
+  Private Function ReadIxlaViaMeasurement(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Measurement As Command.tsMeasurement) As eCode
+    Dim Port As Link = Connect(Settings, ID, Address)
+    Dim Device As New DeviceBase(Port.PortType, Port.PortAddress, ID, Address, Not Settings.MasterOnly)
+    Device.DeviceBaudrate = CStr(Port.DeviceBaudrate)
+    Dim Result As eCode = CType(Device.Read(Device.Measure), eCode)
+    If Result <> eCode.SUCCESS Then Return Result
+    Dim Data As DeviceBase.DeviceMeasurement = Device.Measure
+    Measurement = New Command.tsMeasurement
+    Measurement.SerialNumber = Data.Serialnumber
+    Measurement.InstrumentName = Data.Description
+    Measurement.FirmwareVersion = Data.Version
+    Measurement.DeviceID = Device.ReceiveID
+    Measurement.DeviceType = Data.Typ
+    Measurement.Address = Device.ReceiveAddress
+    Measurement.Alert.DeviceMeasureAlert = Data.MeasureAlarm
+    Measurement.Alert.DeviceLowBattAlert = Data.BatteryAlarm
+    Measurement.Alert.DeviceSensorQuality = Data.QualityAlarm
+    Measurement.Alert.IsHeating = Data.IsHeating
+    Measurement.Alert.IsCleaning = Data.IsCleaning
+    ReDim Measurement.Probe(8)
+    For i As Integer = 0 To Measurement.Probe.Length - 1
+      With Measurement.Probe(i)
+        If Data.Probe Is Nothing OrElse i >= Data.Probe.Length OrElse Data.Probe(i).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.NO_PROBE Then
+          .Type = eProbeType.NO_PROBE_CONNECTED
+          .Value1Status.Value = eValueStatus.NOT_VISIBLE
+          .Value2Status.Value = eValueStatus.NOT_VISIBLE
+          .CalcStatus.Value = eValueStatus.NOT_VISIBLE
+          .Value1 = Single.NaN : .Value2 = Single.NaN : .CalcValue = Single.NaN
+          Continue For
+        End If
+        Dim p As DeviceBase.DeviceMeasurement.ProbeData = Data.Probe(i)
+        Select Case p.Type
+          Case DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL, DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL_DUALCALC
+            .Type = eProbeType.HYGROCLIP2
+          Case DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PT100
+            .Type = eProbeType.PT100
+          Case DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PRESSURE, DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIFF_PRESSURE, DeviceBase.DeviceMeasurement.ProbeData.eProbeType.AMB_PRESSURE
+            .Type = eProbeType.PRESSURE
+          Case DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL_IN
+            .Type = eProbeType.DIGITAL_INPUT
+          Case Else
+            .Type = eProbeType.ANALOG
+        End Select
+        .Value1 = p.Humi : .Value1Unit = p.HumiUnit : .Value1Status = IxlaViaStatus(p.Humi, p.HumiAlarm, p.HumiTrend)
+        .Value2 = p.Temp : .Value2Unit = p.TempUnit : .Value2Status = IxlaViaStatus(p.Temp, p.TempAlarm, p.TempTrend)
+        .CalcValue = p.Calc : .CalcUnit = p.CalcUnit : .CalcStatus = IxlaViaStatus(p.Calc, p.CalcAlarm, p.CalcTrend)
+        .CalcPrefix = p.CalcType
+        .Calculation = eCalculations.CALC_NONE
+        ' The instrument names its calculation by the short name that ends the names of eCalculations ("Dp", "Tw" ...).
+        If p.CalcType <> "" AndAlso p.CalcType <> "?" Then
+          For Each Calc As eCalculations In [Enum].GetValues(GetType(eCalculations))
+            If Calc <> eCalculations.CALC_NONE AndAlso Calc.ToString.EndsWith("_" & p.CalcType, StringComparison.OrdinalIgnoreCase) Then .Calculation = Calc
+          Next
+        End If
+        If .Calculation = eCalculations.CALC_NONE Then .CalcStatus.Value = eValueStatus.NOT_VISIBLE
+        .HumiMetric = .Value1
+        .TempMetric = .Value2
+        .CalcMetric = .CalcValue
+        .ProbeModel = p.ProbeModel
+        .SerialNumber = p.ProbeSerialnumber
+        .Description = p.ProbeDescription
+        .SensorQualityAlarm = Data.QualityAlarm
+      End With
+    Next
+    If Data.Relais IsNot Nothing Then
+      ReDim Measurement.Relais(Data.Relais.Length - 1)
+      For i As Integer = 0 To Data.Relais.Length - 1
+        Measurement.Relais(i).Value = CByte(Data.Relais(i).Value)
+        Measurement.Relais(i).DeviceAlarm = Data.Relais(i).Alarm
+        Measurement.Relais(i).Name = Data.Relais(i).Description
+      Next
+    End If
+    Return eCode.SUCCESS
+  End Function
+
+  ''' <summary>Status of one IxlaVia value: "-.--" (NaN) is not valid; the trend "+", "-", "=".</summary>
+  Private Function IxlaViaStatus(ByVal Value As Single, ByVal Alarm As Boolean, ByVal Trend As Char) As Command.tsValueStatus
+    Dim Status As Command.tsValueStatus
+    Status.Value = If(Single.IsNaN(Value), eValueStatus.NOT_VALID, eValueStatus.VALID)
+    Status.DeviceAlert = Alarm
+    Select Case Trend
+      Case "+"c : Status.Trend = eTrend.TREND_UP
+      Case "-"c : Status.Trend = eTrend.TREND_DOWN
+      Case "="c : Status.Trend = eTrend.TREND_STABLE
+    End Select
+    Return Status
+  End Function
+
+  ''' <summary>
+  ''' Units that pass the ASCII commands on to the HygroClip probes on their inputs (HCC), as
+  ''' uctrlGroupAdjust addresses them: H, P, T, C, c and the E types 50..69.
+  ''' </summary>
+  Public Function IxlaViaCanHCC(ByVal ID As Char, ByVal DeviceType As Integer) As Boolean
+    If "HPTCc".IndexOf(ID) >= 0 Then Return True
+    Return ID = "E"c AndAlso DeviceType >= 50 AndAlso DeviceType <= 69
+  End Function
+
+  ''' <summary>
+  ''' The ID of the probe on input Probe of the unit at Address, read through the unit's HCC (F a
+  ''' HygroClip, f a low dew point probe); Chr(0) when it does not answer.
+  ''' </summary>
+  Public Function ReadIxlaViaProbeId(ByVal Settings As Protocol.tsCommSettings, ByVal Probe As Integer, ByVal Address As Byte) As Char
+    Try
+      Dim Port As Link = Connect(Settings, " "c, Address)
+      Dim Device As New DeviceBase(Port.PortType, Port.PortAddress, " "c, Address, Not Settings.MasterOnly)
+      Device.DeviceBaudrate = CStr(Port.DeviceBaudrate)
+      Device.CommViaHCC = True
+      Device.HCCProbeNumber = Probe
+      If Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then Return Device.ReceiveID
+    Catch ex As Exception
+      Var.Event_Logg(ex.Message, ex.StackTrace)
+    End Try
+    Return Chr(0)
+  End Function
+
+#End Region
 
   Private Function ValueStatus(ByVal Code As Byte) As Command.tsValueStatus
     Dim Status As Command.tsValueStatus

@@ -74,31 +74,34 @@ Public Class OnlineRecording
         Dim periodStart As Date = GetPeriodStart(setting.SaveMode, slot)
         Dim current As RecordFile = Nothing
         _Files.TryGetValue(key, current)
-        Dim settingKey As String = String.Join("|", setting.SaveDirectory, setting.FileName, CInt(setting.SaveMode), CInt(setting.FileIndexer))
-        If current Is Nothing OrElse current.PeriodStart <> periodStart OrElse current.SettingKey <> settingKey Then
-            ' The period is over: the finished file may become a report.
-            If current IsNot Nothing AndAlso setting.SaveMode <> ProbeRecordSetting.FileMode.Endless AndAlso setting.CreatePDF AndAlso IO.File.Exists(current.FileName) Then
-                CreatePDF(current.FileName, setting.MailPDF, setting.MailAddresses, Nothing)
-            End If
-            current = New RecordFile With {.FileName = GetFileName(setting, periodStart), .PeriodStart = periodStart, .SettingKey = settingKey}
-            _Files(key) = current
-        End If
-
-        Dim channels As List(Of Channel) = GetChannels(unitIndex, probeIndex, probe)
+        ' The path reported when writing fails: the file, or the folder while no file could be named.
+        Dim path As String = setting.SaveDirectory
         Try
+            Dim settingKey As String = String.Join("|", setting.SaveDirectory, setting.FileName, CInt(setting.SaveMode), CInt(setting.FileIndexer))
+            If current Is Nothing OrElse current.PeriodStart <> periodStart OrElse current.SettingKey <> settingKey Then
+                ' The period is over: the finished file may become a report.
+                If current IsNot Nothing AndAlso setting.SaveMode <> ProbeRecordSetting.FileMode.Endless AndAlso setting.CreatePDF AndAlso IO.File.Exists(current.FileName) Then
+                    CreatePDF(current.FileName, setting.MailPDF, setting.MailAddresses, Nothing)
+                End If
+                current = New RecordFile With {.FileName = GetFileName(setting, periodStart), .PeriodStart = periodStart, .SettingKey = settingKey}
+                _Files(key) = current
+            End If
+            path = current.FileName
+
+            Dim channels As List(Of Channel) = GetChannels(unitIndex, probeIndex, probe)
             If Not IO.File.Exists(current.FileName) Then
                 IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(current.FileName))
                 WriteHeader(current.FileName, unitIndex, probeIndex, probe, channels)
             End If
             WriteRecord(current.FileName, slot, channels)
-            If _FailedPaths.Remove(current.FileName) Then
-                RaiseEvent PathResumed(Me, New PathEventArgs(current.FileName))
+            If _FailedPaths.Remove(path) Then
+                RaiseEvent PathResumed(Me, New PathEventArgs(path))
             End If
         Catch ex As Exception
-            If Not _FailedPaths.Contains(current.FileName) Then
-                _FailedPaths.Add(current.FileName)
+            If Not _FailedPaths.Contains(path) Then
+                _FailedPaths.Add(path)
                 Var.Event_Logg(ex.Message, ex.StackTrace)
-                RaiseEvent PathNotAvailable(Me, New PathEventArgs(current.FileName))
+                RaiseEvent PathNotAvailable(Me, New PathEventArgs(path))
             End If
         End Try
     End Sub

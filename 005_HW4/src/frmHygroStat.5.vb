@@ -1,7 +1,7 @@
 Imports System.Threading
 
 Imports RoUart.Types
-Imports Tools
+Imports HW4.Tools
 Imports HW4.Protocol
 Imports System.Text.RegularExpressions
 Imports RoChart

@@ -419,6 +419,20 @@ Partial Class frmMain
         End Try
     End Function
 
+    ''' <summary>
+    ''' Ends the local server of the first-generation USB dongle (gp_winserv, started by
+    ''' DalreFen.StartGPWinService) together with HW4.
+    ''' </summary>
+    Private Sub StopServer()
+        Try
+            For Each Server As Process In Process.GetProcessesByName("gp_winserv")
+                If Not Server.HasExited Then Server.Kill()
+            Next
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
     Private Sub DoShutdownPreprocessing()
         Try
             ' Any exception in this method skips every later step, including INI.SaveAll and

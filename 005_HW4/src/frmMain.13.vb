@@ -221,6 +221,39 @@ Partial Friend Class frmMain
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
+    ''' <summary>
+    ''' Gives every unit of the INI file its entry in Var.StrMyUnitDB before the tree is built and
+    ''' the first monitoring pass runs: identity from the INI and probes 0 to 8 not valid (as AddUnit
+    ''' leaves a unit whose first read failed).
+    ''' </summary>
+    Private Sub MakDbUnits()
+        Try
+            ReDim Preserve Var.StrMyUnitDB(UBound(IniFile.StrUnit))
+            For Index As Integer = 1 To UBound(IniFile.StrUnit)
+                With Var.StrMyUnitDB(Index)
+                    .MySerieNummer = IniFile.StrUnit(Index).sUnitSerialNumber
+                    .MyData.SerialNumber = IniFile.StrUnit(Index).sUnitSerialNumber
+                    .MyData.InstrumentName = IniFile.StrUnit(Index).sUnitsName
+                    If IniFile.StrUnit(Index).sUnitID <> "" Then .MyData.DeviceID = CChar(IniFile.StrUnit(Index).sUnitID)
+                    .MyData.DeviceType = CInt(Val(IniFile.StrUnit(Index).sUnitType))
+                    .MyData.Address = IniFile.StrUnit(Index).byUnitAddress
+                    If .MyData.Probe Is Nothing Then
+                        ReDim .MyData.Probe(8)
+                        For ProbeID As Integer = 0 To 7
+                            .MyData.Probe(ProbeID).Description = "Probe " + ProbeID.ToString()
+                            .MyData.Probe(ProbeID).Type = Command.eProbeType.NO_PROBE_CONNECTED
+                            .MyData.Probe(ProbeID).Value1Status.Value = Command.eValueStatus.NOT_VALID
+                            .MyData.Probe(ProbeID).Value2Status.Value = Command.eValueStatus.NOT_VALID
+                            .MyData.Probe(ProbeID).CalcStatus.Value = Command.eValueStatus.NOT_VALID
+                        Next
+                    End If
+                End With
+            Next
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
     Private Function AddUnit(ByVal Settings As Protocol.tsCommSettings, ByRef InstrumentData As Command.tsInstrument, ByVal Master As Boolean) As Integer
         Try
             '	Index of new unit

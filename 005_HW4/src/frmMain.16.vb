@@ -10,6 +10,29 @@ Partial Friend Class frmMain
 
 #Region "Global Variables"
 
+    ''' <summary>Unit index that was selected when the group view (uCtrlNet) was opened.</summary>
+    Private iMyNet As Integer
+
+    ''' <summary>
+    ''' Index n is True when units without an interface of their own (RS485 slaves) name serial
+    ''' port n as their master interface; Monitoring reads them there through MonitorSlaves.
+    ''' </summary>
+    Private ReadOnly Property RS485Ports() As Boolean()
+        Get
+            Dim Ports(0) As Boolean
+            For Index As Integer = 1 To UBound(StrUnit)
+                If StrUnit(Index).sUnitInterfaceAdr = "" AndAlso StrUnit(Index).iMasterInterface = Protocol.eInterface.UART Then
+                    Dim Port As Integer = CInt(Val(StrUnit(Index).sMasterInterfaceAdr))
+                    If Port > 0 Then
+                        If Port > UBound(Ports) Then ReDim Preserve Ports(Port)
+                        Ports(Port) = True
+                    End If
+                End If
+            Next
+            Return Ports
+        End Get
+    End Property
+
 #End Region
 
 #Region "Monitoring"

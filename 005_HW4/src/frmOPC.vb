@@ -941,6 +941,69 @@ Public Class frmOPC
 
 #Region "UpdateMeasuring"
     ''' <summary>
+    ''' Update the measuring tags of device Index (created in GroupMeasurement): per probe the
+    ''' values, units, alerts, alarm limits and name, and the relay states.
+    ''' </summary>
+    ''' <param name="SNR"></param>
+    ''' <param name="Index">Index of the device in StrUnit</param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Private Function UpdateMeasuring(ByVal SNR As String, ByVal Index As Int32) As eOPC
+        Dim Quality As Int16
+        Dim ProbeCount As Int32
+        Dim Limit As AlarmPairValue
+
+        Try
+            MyTags = SlikServer1.SLIKTags
+            If StrUnit(Index).bAvailable Then Quality = 192 Else Quality = 8
+            Dim Data As Command.tsMeasurement = StrMyUnitDB(Index).MyData
+
+            ' GroupMeasurement creates probe 1, 2, 4 or 7 probes.
+            ProbeCount = StrUnit(Index).DeviceMaxProbeCount
+            If ProbeCount > 2 And ProbeCount <= 4 Then ProbeCount = 4
+            If ProbeCount > 4 Then ProbeCount = 7
+            If Data.Probe IsNot Nothing Then
+                For Probe As Int32 = 1 To Math.Min(ProbeCount, Data.Probe.Length)
+                    Dim Tag As String = SNR & ".MeasuringInfos.Probe" & Probe
+                    With Data.Probe(Probe - 1)
+                        MyTags(Tag & ".Val1").SetVQT(.Value1, Quality, Now)
+                        MyTags(Tag & ".Val2").SetVQT(.Value2, Quality, Now)
+                        MyTags(Tag & ".Calc").SetVQT(.CalcValue, Quality, Now)
+                        MyTags(Tag & ".Unit_Val1").SetVQT(.Value1Unit, Quality, Now)
+                        MyTags(Tag & ".Unit_Val2").SetVQT(.Value2Unit, Quality, Now)
+                        MyTags(Tag & ".Unit_Calc").SetVQT(.CalcUnit, Quality, Now)
+                        MyTags(Tag & ".Val1.Alert").SetVQT(.Value1Status.AlertStatus.HasAnyAlert, Quality, Now)
+                        MyTags(Tag & ".Val2.Alert").SetVQT(.Value2Status.AlertStatus.HasAnyAlert, Quality, Now)
+                        MyTags(Tag & ".Calc.Alert").SetVQT(.CalcStatus.AlertStatus.HasAnyAlert, Quality, Now)
+                        MyTags(Tag & ".Name").SetVQT(.Description, Quality, Now)
+                    End With
+                    Limit = GetActiveAlarmLevel(Index, Probe, 0)
+                    MyTags(Tag & ".Val1.LimitLow").SetVQT(Limit.LowAlert, Quality, Now)
+                    MyTags(Tag & ".Val1.LimitHigh").SetVQT(Limit.HighAlert, Quality, Now)
+                    Limit = GetActiveAlarmLevel(Index, Probe, 1)
+                    MyTags(Tag & ".Val2.LimitLow").SetVQT(Limit.LowAlert, Quality, Now)
+                    MyTags(Tag & ".Val2.LimitHigh").SetVQT(Limit.HighAlert, Quality, Now)
+                    Limit = GetActiveAlarmLevel(Index, Probe, 2)
+                    MyTags(Tag & ".Calc.LimitLow").SetVQT(Limit.LowAlert, Quality, Now)
+                    MyTags(Tag & ".Calc.LimitHigh").SetVQT(Limit.HighAlert, Quality, Now)
+                Next
+            End If
+
+            If Data.Relais IsNot Nothing Then
+                For Relais As Int32 = 0 To Math.Min(StrUnit(Index).DeviceMaxRelaisCount, Data.Relais.Length) - 1
+                    MyTags(SNR & ".RelaisInfos.Relais" & Relais & ".Value").SetVQT(Data.Relais(Relais).Value <> 0, Quality, Now)
+                Next
+            End If
+            Return eOPC.Success
+
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+            Return eOPC.Update_Error
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' From IniFile.Alarm.INI is to check which alarm level the measured values fulfill (primary,secondary or tertiary alarm)
     ''' </summary>
     ''' <param name="deviceIndex">Index for the device</param>

@@ -1,4 +1,4 @@
-Imports Alarm
+Imports HW4.Alarm
 
 Partial Public Class uCtrlAlarmConfig
     Inherits System.Windows.Forms.UserControl
