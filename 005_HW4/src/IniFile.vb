@@ -373,7 +373,8 @@ Partial Public Class IniFile
             Try
                 SetDefaults()
                 Dim fileName As String = Path.Combine(IniFilePath, INI_FILE_NAME)
-                If Not File.Exists(fileName) Then fileName = Path.Combine(Var.AppDirectory, INI_FILE_NAME)
+                Var.NewInstall = Not File.Exists(fileName)
+                If Var.NewInstall Then fileName = Path.Combine(Var.AppDirectory, INI_FILE_NAME)
                 If File.Exists(fileName) Then
                     ReadOnlyMode = (File.GetAttributes(fileName) And FileAttributes.ReadOnly) = FileAttributes.ReadOnly _
                                    AndAlso fileName = Path.Combine(IniFilePath, INI_FILE_NAME)

@@ -183,6 +183,34 @@ Partial Public Class LabeledChart2
     Me.zgc.Refresh()
   End Sub
 
+  ''' <summary>
+  ''' Puts the roller at x and labels each curve with its value there (the last point at or before
+  ''' x), replacing the labels of the previous position.
+  ''' </summary>
+  Private Sub MoveRoller(ByVal x As Double)
+    _Roller.Location.X = x
+    For Each txo As TextObj In _RollerLabels
+      _Pane.GraphObjList.Remove(txo)
+    Next
+    _RollerLabels.Clear()
+    For Each crv As CurveItem In _Pane.CurveList
+      Dim idx As Integer = -1
+      For i As Integer = 0 To crv.Points.Count - 1
+        If crv.Points(i).X > x Then Exit For
+        idx = i
+      Next
+      If idx >= 0 AndAlso Not Double.IsNaN(crv.Points(idx).Y) Then
+        Dim txo As New TextObj(Format(crv.Points(idx).Y, "0.00"), x, crv.Points(idx).Y, CoordType.AxisXYScale, AlignH.Left, AlignV.Bottom)
+        txo.FontSpec.FontColor = crv.Color
+        txo.FontSpec.Border.IsVisible = False
+        txo.FontSpec.Fill.IsVisible = False
+        _RollerLabels.Add(txo)
+        _Pane.GraphObjList.Add(txo)
+      End If
+    Next
+    Me.zgc.Refresh()
+  End Sub
+
 #End Region
 
 #Region " Private functions "

@@ -251,6 +251,8 @@ Public Module Var
     Public SettingHasChanged As Boolean
     ''' <summary>True while no language has been chosen yet; the start dialog then asks for one.</summary>
     Public firstStart As Boolean
+    ''' <summary>True when HW4.INI was not yet in its folder at the start (first start after installing).</summary>
+    Public NewInstall As Boolean
     ''' <summary>True once the licence check of the start dialog has passed.</summary>
     Public IDOK As Boolean
     Public ValidatedTXT As String = ""

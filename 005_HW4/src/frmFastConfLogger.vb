@@ -640,6 +640,78 @@ Public Class frmFastConfLogger
         EndWriteDeviceSettings(code = 0)
     End Sub
 
+    ''' <summary>
+    ''' Reads an AZ logger like frmAZHLLog does: properties, status, log configuration and
+    ''' measurement, and the auto start/stop block from firmware above 1.0 only. The objects are
+    ''' kept at the indexes WriteAZHLDevice takes them from (0, 2, 4; 4 is Nothing without the
+    ''' auto block).
+    ''' </summary>
+    Private Sub ReadAZHLDevice()
+        Dim dev As New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.COM, "")
+        frmAZHL.SetAZHLPortSettings(_INIIdx, dev)
+        Dim props As New IxlaVia.HL1.HL1DeviceProperties
+        Dim status As New IxlaVia.HL1.HL1DeviceStatus
+        Dim logCfg As New IxlaVia.HL1.HL1DeviceLogConfig
+        Dim meas As New IxlaVia.HL1.HL1DeviceMeasurement
+        Dim logStartStopCfg As IxlaVia.HL1.HL1DeviceLogAutoStartStopConfig = Nothing
+        Dim readproperties() As IxlaVia.IReadProperty = {props, status, logCfg, meas}
+        Dim code = CType(0, IxlaVia.AsciiProtocol.eCODE)
+
+        For Each readProp In readproperties
+            UpdateProgress(Array.IndexOf(readproperties, readProp), readproperties.Length + 2)
+            code = dev.Read(readProp)
+            If code <> 0 Then
+                _AbortEvent.WaitOne(500)
+                code = dev.Read(readProp)
+            End If
+            If code <> 0 OrElse _AbortEvent.WaitOne(0) Then Exit For
+        Next
+
+        If code = 0 AndAlso Tools.GetSingleFromString(meas.Version.Split("-"c)(0).Substring(1), 0) > 1.0 Then
+            logStartStopCfg = New IxlaVia.HL1.HL1DeviceLogAutoStartStopConfig
+            code = dev.Read(logStartStopCfg)
+        End If
+
+        UpdateProgress(1, 1)
+
+        If _AbortEvent.WaitOne(0) Then Return
+
+        If code = 0 Then
+            _ReadedObjects = New List(Of Object)({props, status, logCfg, meas, logStartStopCfg})
+
+            Dim fcs As New FastConfigSettings
+            fcs.DeviceName = GetDefaultDeviceName(_Dev.sUnitID, _Dev.sUnitType)
+            fcs.DeviceSerial = meas.Serialnumber.Trim
+            fcs.DeviceVersion = meas.Version
+            fcs.DeviceDescription = props.Description
+            fcs.DeviceTimeOffset = DateTime.Now - status.DeviceDateTime
+            fcs.Battery = status.BatteryStatus
+            fcs.LockStartStop = props.MenuKeyOnlyMode
+            fcs.AlarmValue1Low = props.Alarm1Low
+            fcs.AlarmValue1Hi = props.Alarm1Hi
+            fcs.AlarmValue1Hy = props.Alarm1Hy
+            fcs.AlarmValue1Enable = props.Alarm1Enable
+            fcs.AlarmValue2Low = props.Alarm2Low
+            fcs.AlarmValue2Hi = props.Alarm2Hi
+            fcs.AlarmValue2Hy = props.Alarm2Hy
+            fcs.AlarmValue2Enable = props.Alarm2Enable
+            fcs.LogMode = If(logCfg.LoggingMode = IxlaVia.HL1.HL1DeviceLogConfig.eLogMode.StartStop, FastConfigSettings.ELogMode.StartStop, FastConfigSettings.ELogMode.Loop)
+            fcs.LogInterval = TimeSpan.FromSeconds(logCfg.LoggingInterval)
+            If logStartStopCfg IsNot Nothing Then
+                fcs.AutoStartLog = logStartStopCfg.AutoStartEnable
+                fcs.AutoStartLogTime = logStartStopCfg.AutoStartTime
+                fcs.AutoStopLog = logStartStopCfg.AutoStopEnable
+                fcs.AutoStopLogTime = logStartStopCfg.AutoStopTime
+            End If
+            ' AZ limits, as frmAZHLLog's interval picker: 30 s to 23:59.
+            fcs.MinInterval = TimeSpan.FromSeconds(30)
+            fcs.MaxInterval = New TimeSpan(23, 59, 0)
+            EndReadDeviceSettings(fcs)
+            Return
+        End If
+        EndReadDeviceSettings(Nothing)
+    End Sub
+
     Private Sub ReadGPDevice()
         ' A half-full bar, since the read is a single call.
         UpdateProgress(1, 2)

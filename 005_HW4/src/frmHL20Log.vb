@@ -535,6 +535,30 @@ Public Class frmHL20Log : Inherits MyBaseForm
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Writes mode and interval while the log is stopped, without starting it (btStartRecord
+    ''' starts); joined by AddHandler in the constructors.
+    ''' </summary>
+    Private Sub btWriteSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            If CheckWriteProtection() = False Then Exit Sub
+            Dim Status As HygroClip.DeviceLogSettings.eLogStatus = Device.LoggSettings.Status
+            GetData()
+            Device.LoggSettings.Status = Status
+            If Device.LoggSettings.Intervall = TimeSpan.FromSeconds(0) Then
+                ShowToolTip(LNG("$050Intervall darf nicht null sein"), dtpInterval)
+            ElseIf Device.Write(Device.LoggSettings, -1) = 0 Then
+                Call INI.WriteUserEvt(Now, 337, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
+                System.Threading.Thread.Sleep(1500)
+                Device.Read(Device.LoggSettings)
+                ShowData()
+                CheckMakeProtokoll()
+            End If
+        Catch ex As Exception
+            Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
     Private Sub btStopRecord_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btStopRecord.Click
         Dim RetRDAInfo As AsciiProtocol.eCODE
         Dim RetLogg As AsciiProtocol.eCODE

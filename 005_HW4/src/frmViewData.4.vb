@@ -253,7 +253,7 @@ Partial Public Class frmViewData
          reportData.CreateMultiReport()
          Dim frmCR As New frmCreateReport()
          frmCR.SetData(reportData)
-         frmCR.SetChartRef(Chart1)
+         frmCR.SetChartScale(Date.FromOADate(Chart1.ChartArea.AxisX.Min), Date.FromOADate(Chart1.ChartArea.AxisX.Max))
          frmCR.ShowDialog()
 
       Catch ex As Exception
