@@ -30,7 +30,6 @@ Partial Public Class Command
     VALID
     NOT_ENABLED
     NOT_PRESENT
-    NORMAL = VALID
   End Enum
 
   Public Enum eBattType
@@ -135,7 +134,6 @@ Partial Public Class Command
     TREND_DOWN
     TREND_UP
     TREND_STABLE
-    TREND_NONE = NO_TREND
   End Enum
 
   ''' <summary>
@@ -277,14 +275,8 @@ Partial Public Class Command
     PASSWORD_ERROR
 
     ''' <summary>
-    ''' The screens name success in several ways; all of them are SUCCESS. The port errors take
-    ''' the numbers that IxlaVia's protocols give them, after UNKNOWN_ERROR.
+    ''' The port errors take the numbers that IxlaVia's protocols give them, after UNKNOWN_ERROR.
     ''' </summary>
-    OK = SUCCESS
-    Okay = SUCCESS
-    NO_ERROR = SUCCESS
-    NoError = SUCCESS
-    None = SUCCESS
     TCP_CONNECTION_BUSY = 109
     PORT_BUSY = 110
     IP_PING_ERROR = 111

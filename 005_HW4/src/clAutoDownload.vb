@@ -155,7 +155,7 @@ Public Class clAutoDownload
         returnValue.FileName = ""
 
         Code = Cmd.ReadDirectory(INI.GetComSettings(Index), strUnit(Index).sUnitID, strUnit(Index).byUnitAddress, dirInfo)
-        If Code <> Command.eCode.Okay Then
+        If Code <> Command.eCode.SUCCESS Then
             Throw New ApplicationException("Lesefehler")
         End If
 
@@ -279,7 +279,7 @@ Public Class clAutoDownload
             MemStream = New MemoryStream()
 
             Code = Cmd.DownloadData2(Set_Port, strUnit(Index).sUnitID, strUnit(Index).byUnitAddress, File.FileName, File.Size, False, MemStream)
-            If Code = Command.eCode.Okay Then
+            If Code = Command.eCode.SUCCESS Then
                 INI.WriteUserEvt(Now, 315, strUnit(Index).sUnitSerialNumber & " " & File.FileName)
 
                 FileStream = New FileStream(Path, FileMode.Create, FileAccess.Write)
@@ -296,10 +296,10 @@ Public Class clAutoDownload
                 If strUnit(Index).AutoDownload.DeleteFileOnFlash = True Then
                     Code = Cmd.DeleteFile(Set_Port, strUnit(Index).sUnitID, strUnit(Index).byUnitAddress, File.FileName, File.Size)
                     ' A failed delete is tried once more, and only a confirmed delete is logged.
-                    If Code <> Command.eCode.Okay Then
+                    If Code <> Command.eCode.SUCCESS Then
                         Code = Cmd.DeleteFile(Set_Port, strUnit(Index).sUnitID, strUnit(Index).byUnitAddress, File.FileName, File.Size)
                     End If
-                    If Code = Command.eCode.Okay Then
+                    If Code = Command.eCode.SUCCESS Then
                         INI.WriteUserEvt(Now, 311, strUnit(Index).sUnitSerialNumber & " " & File.FileName)
                     End If
                 End If

@@ -37,7 +37,7 @@ Partial Public Class frmAdjust
                 n = 0
                 ' The four comparisons are independent rather than ElseIf. At most one can match,
                 ' because each tests the same Trend value.
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_NONE Then Temp1 = "  "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
@@ -46,7 +46,7 @@ Partial Public Class frmAdjust
 
                 ' For TREND_NONE the Value2 suffix is three spaces, while the Value1 suffix above
                 ' is two.
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_NONE Then tmp2 = "   "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
@@ -140,13 +140,13 @@ Partial Public Class frmAdjust
                 ' Probe 2 repeats the probe 1 steps. n is used only for the trend lookups, and the
                 ' lines below use the literal index 1, so n and the literal must stay equal.
                 n = 1
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_NONE Then Temp1 = "  "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_NONE Then tmp2 = "   "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
@@ -212,13 +212,13 @@ Partial Public Class frmAdjust
                 tmp2 = ""
                 ' Probe 3 uses the same steps. n = 2 must match the literal index 2 used below.
                 n = 2
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_NONE Then Temp1 = "  "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_NONE Then tmp2 = "   "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
@@ -282,13 +282,13 @@ Partial Public Class frmAdjust
                 tmp2 = ""
                 ' Probe 4 uses the same steps. n = 3 must match the literal index 3 used below.
                 n = 3
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_NONE Then Temp1 = "  "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_NONE Then tmp2 = "   "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
@@ -351,13 +351,13 @@ Partial Public Class frmAdjust
                 tmp2 = ""
                 ' Probe 5 uses the same steps. n = 4 must match the literal index 4 used below.
                 n = 4
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_NONE Then Temp1 = "  "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_NONE Then tmp2 = "   "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
@@ -420,13 +420,13 @@ Partial Public Class frmAdjust
                 tmp2 = ""
                 ' Probe 6 uses the same steps. n = 5 must match the literal index 5 used below.
                 n = 5
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_NONE Then Temp1 = "  "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_NONE Then tmp2 = "   "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
@@ -491,13 +491,13 @@ Partial Public Class frmAdjust
                 ' below. A probe at index 7 or higher is never shown.
                 n = 6
 
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_NONE Then Temp1 = "  "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_NONE Then tmp2 = "   "
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="

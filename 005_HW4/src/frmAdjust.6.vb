@@ -700,8 +700,8 @@ Partial Public Class frmAdjust
 
             ' CChar passes only the first character of sUnitID.
             Result = Cmd.Adjust(ComSettings, CChar(StrUnit(INI_Index).sUnitID), StrUnit(INI_Index).byUnitAddress, AdjustData)
-            If Result = Command.eCode.OK Then
-                If Result = Command.eCode.OK Then
+            If Result = Command.eCode.SUCCESS Then
+                If Result = Command.eCode.SUCCESS Then
                     lblInfoProg.Text = INI.ReadLanguageFile("[form.Adjust]", "000104") 'text=Adjust OK
                     JusResult(ProbNr) = INI.ReadLanguageFile("[form.Adjust]", "000104")
                     bResult = True

@@ -202,7 +202,7 @@ Partial Public Class frmAlarmCard2
 
                     ComportIsUsed = False
 
-                    If Result = Protocol.eCODE.NoError Then
+                    If Result = Protocol.eCODE.SUCCESS Then
 
                         ' Mode must be Online before ShowProperties runs, because that method
                         ' chooses which fields to show based on it.
@@ -225,7 +225,7 @@ Partial Public Class frmAlarmCard2
 
                 End If
 
-            Loop While Result <> Protocol.eCODE.NoError
+            Loop While Result <> Protocol.eCODE.SUCCESS
 
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
@@ -282,7 +282,7 @@ Partial Public Class frmAlarmCard2
                         '##################################################
 
 
-                        If Result = Protocol.eCODE.NoError Then
+                        If Result = Protocol.eCODE.SUCCESS Then
 
 
                             ' ReDim without Preserve replaces the stored settings with exactly 4
@@ -325,7 +325,7 @@ Partial Public Class frmAlarmCard2
                             End If
 
                         End If
-                    Loop While Result <> Protocol.eCODE.NoError
+                    Loop While Result <> Protocol.eCODE.SUCCESS
 
                 Else
                     ShowStatus(ParseResult)

@@ -252,7 +252,7 @@ Partial Public Class frmAlarmCard2
                     ' The new address is probed first. NO_ERROR means another device already
                     ' answers there, so the change is refused and the port released.
                     eReturn = Cmd.DetectInstrument(Device.Com, CChar(" "), newaddress, tsInst) '10 sek.
-                    If eReturn = Command.eCode.NO_ERROR Then
+                    If eReturn = Command.eCode.SUCCESS Then
                         'Gerät mit dieser Addresse gefunden ?!, Melden sie sich bei der Hotline !
                         MsgBox(INI.ReadLanguageFile("[form.sys1b]", "000015"), MsgBoxStyle.OkOnly, INI.ReadLanguageFile("[HW4.Global]", "000003"))
                         ComportIsUsed = False
@@ -262,7 +262,7 @@ Partial Public Class frmAlarmCard2
 
                     'sucsess ?
                     eReturn = Cmd.ProgramNetAddress(Device.Com, Device.ID, CByte(Device.Address), LblResultSnr.Text, newaddress)
-                    If eReturn = Command.eCode.NO_ERROR Then
+                    If eReturn = Command.eCode.SUCCESS Then
 
                         'write to file
                         INI.WriteUserEvt(Now, 273, "[" & lblAddress.Text & "->" & Format(newaddress, "") & "] " & LblResultGName.Text & " " & LblResultSnr.Text)
@@ -323,7 +323,7 @@ Partial Public Class frmAlarmCard2
 
             ComportIsUsed = False
 
-            If eResult = Protocol.eCODE.NO_ERROR Then
+            If eResult = Protocol.eCODE.SUCCESS Then
                 INI.WriteUserEvt(Now, 271, LblResultGName.Text & "   " & LblResultSnr.Text)
                 lblTime.Text = CStr(Now)
             End If
@@ -391,7 +391,7 @@ Partial Public Class frmAlarmCard2
             ComportIsUsed = False
 
             'Was beim Tastendruck auf die Linklabel geschehen soll ?
-            If eReturn = Command.eCode.NO_ERROR Then
+            If eReturn = Command.eCode.SUCCESS Then
                 ' DeviceLock and the labels change only on NO_ERROR. A wrong password shows a
                 ' message, and any other result leaves the state unchanged with no message.
                 If Not bLock Then

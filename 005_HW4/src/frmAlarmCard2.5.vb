@@ -98,7 +98,7 @@ Partial Public Class frmAlarmCard2
             ' The port is released as soon as the device call returns, so file errors below do not
             ' keep it held; the Catch releases it too.
             Var.ComportIsUsed = False
-            If uintError = Command.eCode.None Then
+            If uintError = Command.eCode.SUCCESS Then
                 ' управление событиями
                 Dim sFile As String
                 Dim fInfo As FileInfo
@@ -201,7 +201,7 @@ Partial Public Class frmAlarmCard2
             Result = Cmd.Test(Device.Com, Device.ID, CByte(Device.Address), 22)
             Var.ComportIsUsed = False
             ' Only eCode.None counts as success, and only then is the user event logged.
-            If Result = Command.eCode.None Then
+            If Result = Command.eCode.SUCCESS Then
                 MsgBox(Var.INI.ReadLanguageFile("[form.Alarmcard2]", "000091"), , Var.INI.ReadLanguageFile("[form.Alarmcard2]", "000092"))
                 Var.INI.WriteUserEvt(Now, 82, LblResultGName.Text & "   " & LblResultSnr.Text)
             End If

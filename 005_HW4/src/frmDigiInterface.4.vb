@@ -41,7 +41,7 @@ Partial Public Class frmDigiInterface
             If IsUsed = False Then
                 Call GetProperties()
                 Dim ReturnCode As Protocol.eCODE = Cmd.WriteDigiInterface(INI.GetComSettings(Index), IniFile.StrUnit(Index).sUnitID, IniFile.StrUnit(Index).byUnitAddress, DeviceData)
-                If ReturnCode = Protocol.eCODE.NO_ERROR Then
+                If ReturnCode = Protocol.eCODE.SUCCESS Then
                     ' ReDim without Preserve drops the old alarm settings and leaves entries 0 and
                     ' 1, one per probe, which the loop below fills.
                     ReDim Var.StrMyUnitDB(Index).AlarmSettings(1)
@@ -424,7 +424,7 @@ Partial Public Class frmDigiInterface
                 ' Lets the status text paint before the blocking write.
                 Application.DoEvents()
 
-                If (WriteProperties(INI_Index) = Protocol.eCODE.NO_ERROR) Then
+                If (WriteProperties(INI_Index) = Protocol.eCODE.SUCCESS) Then
                     INI.WriteUserEvt(Now, 267, LblResultGName.Text & " " & LblResultSnr.Text)
 
                     ' The baud rate is stored in the INI record only after a successful write, and
@@ -588,7 +588,7 @@ Partial Public Class frmDigiInterface
 
                         ' A device that already answers at the requested address blocks
                         ' programming. The message is shown and the address is left unchanged.
-                        If Cmd.DetectInstrument(TmpCmSetting, IniFile.StrUnit(INI_Index).sUnitID, byAdr, tsDummy) = Protocol.eCODE.NO_ERROR Then
+                        If Cmd.DetectInstrument(TmpCmSetting, IniFile.StrUnit(INI_Index).sUnitID, byAdr, tsDummy) = Protocol.eCODE.SUCCESS Then
                             MsgBox(INI.ReadLanguageFile("[form.sys1b]", "000015"), MsgBoxStyle.OkOnly, INI.ReadLanguageFile("[HW4.Global]", "000003"))
 
                         Else
@@ -596,7 +596,7 @@ Partial Public Class frmDigiInterface
                             ' the form. Only on NO_ERROR are the INI record and the label moved to
                             ' the new address. The event text reads "[old->new]", for example
                             ' "[5->12]" when address 5 becomes 12.
-                            If Cmd.ProgramNetAddress(TmpCmSetting, IniFile.StrUnit(INI_Index).sUnitID, IniFile.StrUnit(INI_Index).byUnitAddress, LblResultSnr.Text, byAdr) = Protocol.eCODE.NO_ERROR Then
+                            If Cmd.ProgramNetAddress(TmpCmSetting, IniFile.StrUnit(INI_Index).sUnitID, IniFile.StrUnit(INI_Index).byUnitAddress, LblResultSnr.Text, byAdr) = Protocol.eCODE.SUCCESS Then
                                 INI.WriteUserEvt(Now, 273, "[" & lblConnectNr_result.Text & "->" & Format(byAdr) & "] " & LblResultGName.Text & " " & LblResultSnr.Text)
                                 IniFile.StrUnit(INI_Index).byUnitAddress = byAdr
                                 lblConnectNr_result.Text = byAdr

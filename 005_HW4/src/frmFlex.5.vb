@@ -122,7 +122,7 @@ Partial Public Class frmFlex
                 ComportIsUsed = False
                 ' The lock state and link text change only on OK; codes other than PASSWORD_ERROR
                 ' leave everything unchanged without a message.
-                If eCode = Command.eCode.OK Then
+                If eCode = Command.eCode.SUCCESS Then
                     If WriteStatus = False Then
                         Me.lblDeviceLockStatus.Text = Var.INI.ReadLanguageFile("[form.sys1b]", "000016")
                         Me.llDeviceLock.Text = Var.INI.ReadLanguageFile("[form.sys1b]", "000018")

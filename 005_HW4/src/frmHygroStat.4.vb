@@ -156,7 +156,7 @@ Partial Public Class frmHygroStat
                                                          IniFile.StrUnit(Index).byUnitAddress, _
                                                          DeviceData)
 
-                If (retcmd = Command.eCode.OK) Then
+                If (retcmd = Command.eCode.SUCCESS) Then
                     ' Copies the form into DeviceData again after a successful write, before the
                     ' alarm limits are mirrored.
                     GetProperties()
@@ -597,7 +597,7 @@ Partial Public Class frmHygroStat
                     ' DoEvents lets the status text appear before the blocking write.
                     System.Windows.Forms.Application.DoEvents()
 
-                    If (WriteProperties(INI_Index) = Protocol.eCODE.OK) Then
+                    If (WriteProperties(INI_Index) = Protocol.eCODE.SUCCESS) Then
                         INI.WriteUserEvt(Now, eEVTCODE.USER_DEWPOINTS_1b_CHNAME, LblResultGName.Text & " " & LblResultSnr.Text)
                         ' SelectedIndex is -1 when nothing is selected, and the stored rate is
                         ' then left as it was.

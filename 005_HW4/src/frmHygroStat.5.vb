@@ -278,14 +278,14 @@ Partial Public Class frmHygroStat
                         ' If an instrument already answers at the requested address, only a
                         ' message is shown and nothing is reprogrammed. ProgramNetAddress runs
                         ' only when no instrument is detected there.
-                        If Cmd.DetectInstrument(CommSettings, IniFile.StrUnit(INI_Index).sUnitID, tmpAddr, TmpInstrument) = Command.eCode.OK Then
+                        If Cmd.DetectInstrument(CommSettings, IniFile.StrUnit(INI_Index).sUnitID, tmpAddr, TmpInstrument) = Command.eCode.SUCCESS Then
                             MsgBox(Var.INI.ReadLanguageFile("[form.sys1b]", "000015"), MsgBoxStyle.OkOnly, Var.INI.ReadLanguageFile("[HW4.Global]", "000003"))
                         Else
                             ' The instrument is reached at its stored address, together with the
                             ' serial number shown in LblResultSnr. The event is logged before the
                             ' address label is overwritten, so the log records old and new
                             ' address, e.g. "[5->12]".
-                            If Cmd.ProgramNetAddress(CommSettings, IniFile.StrUnit(INI_Index).sUnitID, IniFile.StrUnit(INI_Index).byUnitAddress, LblResultSnr.Text, tmpAddr) = Command.eCode.OK Then
+                            If Cmd.ProgramNetAddress(CommSettings, IniFile.StrUnit(INI_Index).sUnitID, IniFile.StrUnit(INI_Index).byUnitAddress, LblResultSnr.Text, tmpAddr) = Command.eCode.SUCCESS Then
                                 Var.INI.WriteUserEvt(Now(), 273, "[" & lblConnectNr_result.Text & "->" & Format(tmpAddr) & "] " & LblResultGName.Text & " " & LblResultSnr.Text)
                                 IniFile.StrUnit(INI_Index).byUnitAddress = tmpAddr
                                 lblConnectNr_result.Text = tmpAddr
@@ -439,7 +439,7 @@ Partial Public Class frmHygroStat
                 Var.ComportIsUsed = False
                 ' Only OK flips DeviceLock and the link texts. PASSWORD_ERROR shows a message, and
                 ' any other code leaves the state unchanged without a message.
-                If retCode = Command.eCode.OK Then
+                If retCode = Command.eCode.SUCCESS Then
                     If DeviceLOckcmd Then
                         lblDeviceLockStatus.Text = Var.INI.ReadLanguageFile("[form.HygroStat]", "000041")
                         llDeviceLock.Text = Var.INI.ReadLanguageFile("[form.HygroStat]", "000043")

@@ -103,7 +103,7 @@ Partial Friend Class frmMain
                         End If
                     End If
                     Application.DoEvents()
-                    If Ret = Protocol.eCODE.OK Then
+                    If Ret = Protocol.eCODE.SUCCESS Then
                         ' Each hit adds one row with three columns: address, serial number,
                         ' instrument name. The row just added is the last one, hence Count - 1.
                         SearchForm.ListView1.Items.Add(Instrument.Address.ToString)
@@ -179,7 +179,7 @@ Partial Friend Class frmMain
                             Ret = SearchAZHLDevice(Communication.ePortType.COM, ComSet.CommPort, Instrument)
                         End If
                         Application.DoEvents()
-                        If Ret = Protocol.eCODE.OK Then
+                        If Ret = Protocol.eCODE.SUCCESS Then
                             SearchForm.ListView1.Items.Add(Instrument.Address.ToString)
                             SearchForm.ListView1.Items.Item(SearchForm.ListView1.Items.Count - 1).SubItems.Add(Instrument.SerialNumber)
                             SearchForm.ListView1.Items.Item(SearchForm.ListView1.Items.Count - 1).SubItems.Add(Instrument.InstrumentName)
@@ -264,7 +264,7 @@ Partial Friend Class frmMain
                                         Dim prop As Command.tsProperties
                                         Dim st As Command.tsStatus
                                         Ret = Cmd.ReadProperties(ComSet, " "c, 255, prop, st)
-                                        If Ret = Protocol.eCODE.OK Then
+                                        If Ret = Protocol.eCODE.SUCCESS Then
                                             If (prop.UartBaudrate = 6) Then
                                                 ComSet.Baudrate = "57600"
                                             End If
@@ -273,7 +273,7 @@ Partial Friend Class frmMain
                                 End If
                             End If
                             Application.DoEvents()
-                            If Ret = Protocol.eCODE.OK Then
+                            If Ret = Protocol.eCODE.SUCCESS Then
                                 SearchForm.ListView1.Items.Add(Instrument.Address.ToString)
                                 SearchForm.ListView1.Items.Item(SearchForm.ListView1.Items.Count - 1).SubItems.Add(Instrument.SerialNumber)
                                 SearchForm.ListView1.Items.Item(SearchForm.ListView1.Items.Count - 1).SubItems.Add(Instrument.InstrumentName)
@@ -443,11 +443,11 @@ Partial Friend Class frmMain
                 Threading.Thread.Sleep(200)
                 Application.DoEvents()
                 Ret = SearchIxlaVia(Communication.ePortType.TCP, ComSetting.IP_Address, Instrument)
-            ElseIf Ret = Protocol.eCODE.OK Then
+            ElseIf Ret = Protocol.eCODE.SUCCESS Then
                 Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
             End If
 
-            If Ret = Protocol.eCODE.OK Then
+            If Ret = Protocol.eCODE.SUCCESS Then
                 'check the data base for this device
                 For pos = 1 To UBound(Var.StrMyUnitDB)
                     If Instrument.SerialNumber = CStr(IniFile.StrUnit(pos).sUnitSerialNumber) And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then

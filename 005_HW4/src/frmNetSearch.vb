@@ -89,12 +89,12 @@ Public Class frmNetSearch
                 resultCode = SearchIxlaVia(Settings, Data, &H63, True)
                 ' multiUse decides, for the rest of the search, whether every probe, serial search
                 ' and address change uses the IxlaVia calls or the Cmd calls.
-                If resultCode = eCODE.OK Then  ' HW4 replaced RO_API with Ro Protocol
+                If resultCode = eCODE.SUCCESS Then  ' HW4 replaced RO_API with Ro Protocol
                     multiUse = True
                 End If
             End If
 
-            If resultCode = eCODE.OK Then
+            If resultCode = eCODE.SUCCESS Then
                 ' HW4 replaced RO_API with Ro Protocol
                 D_Address = Data.Address
                 serial = Data.SerialNumber
@@ -155,7 +155,7 @@ Public Class frmNetSearch
                         resultCode = Cmd.DetectInstrument(Settings, " "c, Address, Data)
                     End If
 
-                    If resultCode = eCODE.OK Then  ' HW4 replaced RO_API with Ro Protocol
+                    If resultCode = eCODE.SUCCESS Then  ' HW4 replaced RO_API with Ro Protocol
                         ListView1.Items.Add(Data.Address.ToString)
                         ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(Data.SerialNumber)
                         ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(Data.InstrumentName)
@@ -260,7 +260,7 @@ Public Class frmNetSearch
                         ' The device is read again at its new address only after the address
                         ' change succeeds. The row shows the address the device reports back, not
                         ' FreeAddress.
-                        If resultCode = eCODE.OK Then
+                        If resultCode = eCODE.SUCCESS Then
                             'address is changed
                             If multiUse Then
                                 resultCode = SearchIxlaVia(Settings, Data, FreeAddress, False)
@@ -268,7 +268,7 @@ Public Class frmNetSearch
                                 resultCode = Cmd.DetectInstrument(Settings, " "c, FreeAddress, Data)
                             End If
 
-                            If resultCode = eCODE.OK Then
+                            If resultCode = eCODE.SUCCESS Then
                                 'device found
                                 ListView1.Items.Add(Data.Address.ToString)
                                 ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(Data.SerialNumber)
@@ -339,12 +339,12 @@ Public Class frmNetSearch
                 Thread.Sleep(200)
                 Application.DoEvents()
                 resultCode = SearchIxlaVia(Settings, Data, &H63, True)
-                If resultCode = eCODE.OK Then  ' HW4 replaced RO_API with Ro Protocol
+                If resultCode = eCODE.SUCCESS Then  ' HW4 replaced RO_API with Ro Protocol
                     multiUse = True
                 End If
             End If
 
-            If resultCode = eCODE.OK Then
+            If resultCode = eCODE.SUCCESS Then
                 ' HW4 replaced RO_API with Ro Protocol
                 D_Address = Data.Address
                 serial = Data.SerialNumber
@@ -401,7 +401,7 @@ Public Class frmNetSearch
                         resultCode = Cmd.DetectInstrument(Settings, " "c, Address, Data)
                     End If
 
-                    If resultCode = eCODE.OK Then
+                    If resultCode = eCODE.SUCCESS Then
                         ListView1.Items.Add(Data.Address.ToString)
                         ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(Data.SerialNumber)
                         ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(Data.InstrumentName)
@@ -492,7 +492,7 @@ Public Class frmNetSearch
                             resultCode = Cmd.ProgramNetAddress(Settings, " "c, 0, Devices(I), FreeAddress)
                         End If
 
-                        If resultCode = eCODE.OK Then
+                        If resultCode = eCODE.SUCCESS Then
                             'address is changed
                             If multiUse Then
                                 resultCode = SearchIxlaVia(Settings, Data, FreeAddress, False)
@@ -500,7 +500,7 @@ Public Class frmNetSearch
                                 resultCode = Cmd.DetectInstrument(Settings, " "c, FreeAddress, Data)
                             End If
 
-                            If resultCode = eCODE.OK Then
+                            If resultCode = eCODE.SUCCESS Then
                                 'device found
                                 ListView1.Items.Add(Data.Address.ToString)
                                 ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(Data.SerialNumber)
@@ -590,12 +590,12 @@ Public Class frmNetSearch
                         Application.DoEvents()
                         Settings.Baudrate = "57600"
                         resultCode = SearchA2000Device(Settings, Data, Address, True)
-                        If resultCode <> eCODE.OK Then
+                        If resultCode <> eCODE.SUCCESS Then
                             Settings.Baudrate = "19200"
                         End If
                     End If
 
-                    If resultCode = eCODE.OK Then
+                    If resultCode = eCODE.SUCCESS Then
                         ' Stores the rate the device answered at in the row's Tag, so it can be
                         ' reached again later.
                         Data.Baudrate = Settings.Baudrate
@@ -687,7 +687,7 @@ Public Class frmNetSearch
                                 resultCode = Cmd.ProgramNetAddress(Settings, " "c, 0, Devices(I), FreeAddress)
                             End If
 
-                            If resultCode = eCODE.OK Then
+                            If resultCode = eCODE.SUCCESS Then
                                 'address is changed
                                 If FastSearch Then
                                     ' Unlike SearchRS485, the new address is checked with
@@ -697,7 +697,7 @@ Public Class frmNetSearch
                                     resultCode = Cmd.DetectInstrument(Settings, " "c, FreeAddress, Data)
                                 End If
 
-                                If resultCode = eCODE.OK Then
+                                If resultCode = eCODE.SUCCESS Then
                                     'device found
                                     ListView1.Items.Add(Data.Address.ToString)
                                     ListView1.Items(ListView1.Items.Count - 1).SubItems.Add(Data.SerialNumber)

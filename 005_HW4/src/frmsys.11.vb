@@ -70,7 +70,7 @@ Partial Public Class frmsys
                         ' If an instrument already answers at the requested address, the user is
                         ' told and the address is not reprogrammed.
                         If Cmd.DetectInstrument(uTS, CChar(IniFile.StrUnit(INI_Index).sUnitID), _
-                            byBuffer, uEH) = Command.eCode.OK Then
+                            byBuffer, uEH) = Command.eCode.SUCCESS Then
                             MsgBox(Var.INI.ReadLanguageFile("[form.sys1b]", "000015"), MsgBoxStyle.OkOnly, _
                                 Var.INI.ReadLanguageFile("[HW4.Global]", "000003"))
                             Exit Sub
@@ -78,7 +78,7 @@ Partial Public Class frmsys
                         Dim ret As Command.eCode
                         ret = Cmd.ProgramNetAddress(uTS, CChar(IniFile.StrUnit(INI_Index).sUnitID), _
                             IniFile.StrUnit(INI_Index).byUnitAddress, LblResultSnr.Text, byBuffer)
-                        If ret = Command.eCode.OK Then
+                        If ret = Command.eCode.SUCCESS Then
                             ' This entry is written before the stored address changes, so it
                             ' carries the old connection number. The entry after the update
                             ' carries the new one.
@@ -134,7 +134,7 @@ Partial Public Class frmsys
                     ' The label is cleared first, so a failed send leaves it empty instead of
                     ' showing an earlier time.
                     LblNewResult.Text = ""
-                    If ret = Command.eCode.OK Then
+                    If ret = Command.eCode.SUCCESS Then
                         Application.DoEvents()
                         Threading.Thread.Sleep(200)
                         Application.DoEvents()
@@ -213,7 +213,7 @@ Partial Public Class frmsys
                     ' On failure, no user event is logged. The Finally block still releases the
                     ' port.
                     If Cmd.WriteLanguage(INI.GetComSettings(INI_Index), CChar(IniFile.StrUnit(INI_Index).sUnitID), _
-                        IniFile.StrUnit(INI_Index).byUnitAddress, OpenFileDialog1.FileName) <> Command.eCode.OK Then
+                        IniFile.StrUnit(INI_Index).byUnitAddress, OpenFileDialog1.FileName) <> Command.eCode.SUCCESS Then
                         Exit Sub
                     Else
                         Var.INI.WriteUserEvt(Now, Var.INI.UserEvents.sys_NewLanguageFile, LblResultGName.Text _

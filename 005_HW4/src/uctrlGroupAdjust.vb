@@ -333,7 +333,7 @@ Public Class uctrlGroupAdjust
                         If .SerialNumber IsNot Nothing Then probe.Serialnumber = .SerialNumber
                         ' These probe types carry no humidity in Value1, so "---" is shown for
                         ' them.
-                        If .Value1Status.Value = Command.eProbeStatus.NORMAL Then
+                        If .Value1Status.Value = Command.eProbeStatus.VALID Then
                             If .Type = Command.eProbeType.LOWDP Or _
                                .Type = Command.eProbeType.PRESSURE Or _
                                .Type = Command.eProbeType.AZTL Or _
@@ -347,7 +347,7 @@ Public Class uctrlGroupAdjust
                         Else
                             probe.Humi = "---"
                         End If
-                        If .Value2Status.Value = Command.eProbeStatus.NORMAL Then
+                        If .Value2Status.Value = Command.eProbeStatus.VALID Then
                             probe.Temp = SingleToString(.Value2, .Value2Unit)
                         ' For AZTL probes without a normal Value2, temperature falls back to
                         ' Value1.
