@@ -1,0 +1,293 @@
+Imports System.IO
+Imports System.Reflection
+Imports HW4
+
+''' <summary>
+''' 005's screens as the program opens them: the log-in (Var.CheckCode and frmCheckKey), the text
+''' file viewer, and the handlers of frmAdjust, frmsys and frmFlex. The settings and language come
+''' from HW4.INI and language\ beside HW4.exe; the global state that a test changes is restored.
+''' </summary>
+Public Class FormsTests
+
+    Private Shared ReadOnly Lock As New Object
+
+    ''' <summary>
+    ''' The program's settings as HW4.exe reads them. IniFile finds its folder by
+    ''' Application.StartupPath, the test host's folder here, so it is pointed at the output folder.
+    ''' </summary>
+    Private Shared Sub LoadSettings()
+        SyncLock Lock
+            If Var.INI Is Nothing Then Var.INI = New IniFile()
+            Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+            If Var.AppDirectory <> Folder Then
+                Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
+                Var.INI.IniFilePath = Folder
+                Var.INI.ReadIniFile()
+                Var.INI.ReadLanguageFileFromDisk()
+            End If
+        End SyncLock
+    End Sub
+
+    ''' <summary>The control Name of a form (the designer's fields are Friend to HW4).</summary>
+    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
+        Return CType(F.Controls.Find(Name, True).First, T)
+    End Function
+
+    ''' <summary>
+    ''' A message box that a form shows on a failed device read would block the test: a timer
+    ''' closes any that opens and counts it.
+    ''' </summary>
+    Private Shared Function CloseMessageBoxes(ByVal Count As Action) As Timer
+        Dim T As New Timer With {.Interval = 300}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                   If F.GetType.Name.Contains("MessageBox") Then Count() : F.Close()
+                               Next
+                           End Sub
+        T.Start()
+        Return T
+    End Function
+
+    ''' <summary>One unit in StrUnit(1), joined over TCP to Address; the caller restores the lists.</summary>
+    Private Shared Sub SetUnit(ByVal Address As String, ByVal ID As String, ByVal Bus As Byte)
+        Dim Unit As New DeviceSettings
+        Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
+        Unit.sUnitInterfaceAdr = Address
+        Unit.sMasterInterfaceAdr = ""
+        Unit.sUnitID = ID
+        Unit.byUnitAddress = Bus
+        Unit.sUnitBaudrate = "19200"
+        Unit.sUnitsName = "Test unit"
+        Unit.bAvailable = True
+        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
+        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+    End Sub
+
+#Region "Log-in"
+
+    Private Shared Function SaveLogIn() As Object()
+        Return New Object() {IniFile.StrUser, Var.sMeName, Var.sUserID, Var.sMeDescript, Var.bAdministrator, Var.Administrator,
+                             Var.sUserright, Var.UserOK, Var.PwOK, IniFile.StrHW4Set.iUserNr, Var.SettingHasChanged}
+    End Function
+
+    Private Shared Sub RestoreLogIn(ByVal S As Object())
+        IniFile.StrUser = CType(S(0), IniFile.tsUser())
+        Var.sMeName = CStr(S(1)) : Var.sUserID = CStr(S(2)) : Var.sMeDescript = CStr(S(3))
+        Var.bAdministrator = CStr(S(4)) : Var.Administrator = CBool(S(5)) : Var.sUserright = CStr(S(6))
+        Var.UserOK = CBool(S(7)) : Var.PwOK = CBool(S(8)) : IniFile.StrHW4Set.iUserNr = CInt(S(9)) : Var.SettingHasChanged = CBool(S(10))
+    End Sub
+
+    ''' <summary>The fixed entries 0 and 1 and user 2 "Meier" with the password "geheim", hashed as frmUserDetails stores it.</summary>
+    Private Shared Sub SetUser()
+        Dim Users(2) As IniFile.tsUser
+        Users(2).sName = "Meier"
+        Users(2).sBeschreibung = "Labor"
+        Users(2).lCode = Var.CalcPasswordHash(2, "geheim", True)
+        Users(2).Userright = "0100000000"
+        Users(2).bAdministrator = "False"
+        IniFile.StrUser = Users
+    End Sub
+
+    ''' <summary>
+    ''' Var.CheckCode (the start and the change of user) asks through frmCheckKey; the right
+    ''' password makes Meier the current user with his rights.
+    ''' </summary>
+    <Fact>
+    Public Sub LogInWithTheRightPasswordSetsTheUserAndHisRights()
+        LoadSettings()
+        Dim Saved = SaveLogIn()
+        Dim Ticks As Integer = 0
+        Dim Driver As New Timer With {.Interval = 200}
+        AddHandler Driver.Tick, Sub()
+                                    Ticks += 1
+                                    Dim Dlg As frmCheckKey = Application.OpenForms.OfType(Of frmCheckKey).FirstOrDefault
+                                    If Dlg Is Nothing Then Exit Sub
+                                    If Ticks > 50 Then Dlg.Close() : Exit Sub
+                                    C(Of TextBox)(Dlg, "TxBName").Text = "Meier"
+                                    C(Of TextBox)(Dlg, "TxBPW").Text = "geheim"
+                                    C(Of Button)(Dlg, "BtnOK").PerformClick()
+                                End Sub
+        Try
+            SetUser()
+            Var.sMeName = "" : Var.UserOK = False : Var.sUserright = ""
+            Driver.Start()
+            Var.CheckCode(True)
+
+            Assert.True(Var.UserOK)
+            Assert.Equal("Meier", Var.sMeName)
+            Assert.Equal(2, IniFile.StrHW4Set.iUserNr)
+            Assert.True(Var.meRight(CType(1, Var.eUserRights)))
+            Assert.False(Var.meRight(CType(0, Var.eUserRights)))
+        Finally
+            Driver.Stop()
+            RestoreLogIn(Saved)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A wrong password is refused with its message and logs nobody in; the third wrong one ends
+    ''' the dialog with Cancel, which CheckCode reads as a failed log-in.
+    ''' </summary>
+    <Fact>
+    Public Sub WrongPasswordIsRefusedAndTheThirdEndsTheDialog()
+        LoadSettings()
+        Dim Saved = SaveLogIn()
+        Dim Dlg As New frmCheckKey
+        Try
+            SetUser()
+            Var.sMeName = "" : Var.UserOK = False
+            Dlg.Show()
+            Application.DoEvents()
+            C(Of TextBox)(Dlg, "TxBName").Text = "Meier"
+            C(Of TextBox)(Dlg, "TxBPW").Text = "Geheim"
+            C(Of Button)(Dlg, "BtnOK").PerformClick()
+
+            Assert.False(Dlg.IsDisposed)
+            Assert.Equal(Var.INI.ReadLanguageFile("[form.UserKey]", "000006"), C(Of Label)(Dlg, "lblError").Text)
+            Assert.False(Var.UserOK)
+            Assert.False(Var.PwOK)
+            Assert.Equal("", Var.sMeName)
+
+            C(Of Button)(Dlg, "BtnOK").PerformClick()
+            C(Of Button)(Dlg, "BtnOK").PerformClick()
+            Assert.Equal(DialogResult.Cancel, Dlg.DialogResult)
+            Assert.Equal(3, Dlg.Logging)
+            Assert.False(Var.UserOK)
+        Finally
+            If Not Dlg.IsDisposed Then Dlg.Dispose()
+            RestoreLogIn(Saved)
+        End Try
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' The viewer shows the lines of its file; a file without a good checksum (AddChkSum) is
+    ''' marked with the warning, a signed one is not.
+    ''' </summary>
+    <Fact>
+    Public Sub TextFileViewerShowsTheLinesAndMarksAnUnsignedFile()
+        LoadSettings()
+        Dim FileName As String = Path.Combine(Path.GetTempPath(), "FormsTests_" & Guid.NewGuid.ToString("N") & ".txt")
+        Try
+            File.WriteAllLines(FileName, {"Protocol HP23", "Serial 0061234567", "Humidity 45.2 %rh"}, Text.Encoding.Default)
+            Using Viewer As New frmShowTextFile(FileName)
+                Viewer.Show()
+                Application.DoEvents()
+                Assert.Equal({"Protocol HP23", "Serial 0061234567", "Humidity 45.2 %rh"}, C(Of TextBox)(Viewer, "txtFile").Lines.Take(3).ToArray)
+                Assert.Equal(Path.GetFileName(FileName), Viewer.Text)
+                Assert.Equal(Var.INI.ReadLanguageFile("[form.frmShowTextFile]", "000022") & "!", Viewer.Controls.OfType(Of StatusStrip).First.Items("lblStatus").Text)
+            End Using
+
+            Var.INI.AddChkSum(FileName, False)
+            Using Viewer As New frmShowTextFile(FileName)
+                Viewer.Show()
+                Application.DoEvents()
+                Assert.Equal("Protocol HP23", C(Of TextBox)(Viewer, "txtFile").Lines(0))
+                Assert.Equal("", Viewer.Controls.OfType(Of StatusStrip).First.Items("lblStatus").Text)
+            End Using
+        Finally
+            File.Delete(FileName)
+        End Try
+    End Sub
+
+#Region "Device forms"
+
+    ''' <summary>frmAdjust as frmMain opens it for a unit; Cancel closes it.</summary>
+    <Fact>
+    Public Sub AdjustCancelClosesTheForm()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Try
+            SetUnit("127.0.0.1:1", "F", 0)
+            IniFile.StrUnit(1).bAvailable = False
+            Dim Adjust As New frmAdjust(1)
+            Adjust.Show()
+            Application.DoEvents()
+            Assert.True(Adjust.Visible)
+
+            C(Of Button)(Adjust, "BtnCancel").PerformClick()
+            Application.DoEvents()
+            Assert.True(Adjust.IsDisposed)
+        Finally
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmsys reads a HygroLog NT (the stand-in) on open; selecting a node of its tree shows that
+    ''' node's page only, and an output node the page of the outputs with its own group.
+    ''' </summary>
+    <Fact>
+    Public Sub SysTreeSelectionShowsThePageOfTheNode()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New DeviceStub.NtInstrument())
+        Stub.Start(0)
+        Dim Boxes As Integer = 0
+        Dim Guard As Timer = CloseMessageBoxes(Sub() Boxes += 1)
+        Dim Sys As frmsys = Nothing
+        Try
+            SetUnit("127.0.0.1:" & Stub.Port, "L", 1)
+            Sys = New frmsys(1)
+            Sys.Show()
+            Application.DoEvents()
+            Assert.Equal(0, Boxes)
+            Assert.False(Sys.IsDisposed)
+
+            Dim Values As TreeNode = C(Of TreeView)(Sys, "TrvSYS").Nodes.Cast(Of TreeNode).First(Function(N) N.Text = Var.INI.ReadLanguageFile("[form.sys]", "000003"))
+            C(Of TreeView)(Sys, "TrvSYS").SelectedNode = Values
+            Application.DoEvents()
+            Assert.True(Sys.Panel1d.Visible)
+            Assert.False(Sys.Panel1a.Visible)
+            Assert.False(Sys.Panel1h.Visible)
+
+            Dim Out2 As TreeNode = C(Of TreeView)(Sys, "TrvSYS").Nodes.Cast(Of TreeNode).SelectMany(Function(N) N.Nodes.Cast(Of TreeNode)).First(Function(N) N.Text = Var.INI.ReadLanguageFile("[form.sys]", "000017"))
+            C(Of TreeView)(Sys, "TrvSYS").SelectedNode = Out2
+            Application.DoEvents()
+            Assert.True(Sys.Panel1h.Visible)
+            Assert.True(C(Of Control)(Sys, "GrpBF2").Visible)
+            Assert.False(C(Of Control)(Sys, "GrpBF1").Visible)
+            Assert.False(Sys.Panel1d.Visible)
+        Finally
+            Guard.Stop()
+            If Sys IsNot Nothing AndAlso Not Sys.IsDisposed Then Sys.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmFlex's OK writes the settings to the unit (there is no Flex stand-in): when the unit does
+    ''' not answer, the form stays open and shows the error. The form is not shown, as its open
+    ''' would ask to retry the failed read; the click goes through the button's Handles clause.
+    ''' </summary>
+    <Fact>
+    Public Sub FlexOkWithAnUnreachableUnitKeepsTheFormAndShowsTheError()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Free.Start()
+        Dim Port As Integer = CType(Free.LocalEndpoint, Net.IPEndPoint).Port
+        Free.Stop()
+        Dim Flex As frmFlex = Nothing
+        Try
+            SetUnit("127.0.0.1:" & Port, "F", 0)
+            Flex = New frmFlex(1)
+            GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(C(Of Button)(Flex, "BtnOK"), {EventArgs.Empty})
+
+            Assert.False(Flex.IsDisposed)
+            Assert.Equal(Var.INI.ReadLanguageFile("[form.sys]", "000038"), C(Of Label)(Flex, "lblInfoProg").Text)
+            Assert.Equal(Drawing.Color.Red, C(Of Label)(Flex, "lblInfoProg").ForeColor)
+            Assert.False(Var.ComportIsUsed)
+        Finally
+            If Flex IsNot Nothing AndAlso Not Flex.IsDisposed Then Flex.Dispose()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+#End Region
+
+End Class
