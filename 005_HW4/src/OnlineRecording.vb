@@ -225,10 +225,11 @@ Public Class OnlineRecording
         sb.AppendLine(probe.Description)
         sb.AppendLine()
         sb.AppendLine("[#S]")
+        sb.AppendLine("Version = " & Var.StrMyUnitDB(unitIndex).MyData.FirmwareVersion)
         sb.AppendLine("Serial = " & unit.sUnitSerialNumber)
-        sb.AppendLine("Probe = " & (probeIndex + 1) & " " & probe.SerialNumber)
         sb.AppendLine("File = " & IO.Path.GetFileName(fileName))
         sb.AppendLine("Interval = " & TimeSpan.FromSeconds(unit.RecordSettings(probeIndex).Intervall).ToString())
+        sb.AppendLine("Probe = " & (probeIndex + 1) & " " & probe.SerialNumber)
         sb.AppendLine()
         For i As Integer = 0 To channels.Count - 1
             sb.AppendLine(String.Format("[#{0}]", i + 1))

@@ -1,0 +1,289 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports HW4
+
+''' <summary>
+''' 005's first-generation wireless loggers (DalreFen) against an interface stand-in on
+''' localhost:8766 that speaks the text protocol of JaldaTro's FG2 client, and the PC recording
+''' (OnlineRecording) read back by the log viewer (frmViewData2), and frmExplorer's folder tree.
+''' </summary>
+<Collection("HW4 unit settings")>
+Public Class WirelessRecordingTests
+
+    Private Const Serial As UInteger = &HC10123UI
+
+    ''' <summary>
+    ''' A wireless interface hearing one HC2 logger: hello list, identification, the two parameter
+    ''' blocks and their writes. Records are tagged hex as JaldaTro.Model.Decode reads them.
+    ''' </summary>
+    Private Class FakeInterface
+        Private ReadOnly _Listener As New TcpListener(IPAddress.Loopback, 8766)
+        Public ReadOnly DevParams(640 + 64 - 1) As Byte
+        Public Hello As String
+
+        Public Sub New()
+            Hello = Hex(IntTag(&HBD, CInt(Serial)), UShortTag(&HFF, 200), UShortTag(&HF5, 7), UShortTag(&HFB, 3600), FloatTag(0, 45.5F), FloatTag(1, 21.25F))
+            Dim desc() As Byte = Text.Encoding.UTF8.GetBytes("Lab probe")
+            Array.Copy(desc, 0, DevParams, 24, desc.Length)
+            DevParams(10) = 1 : DevParams(11) = &H2C ' 300 two-second units: 600 s
+            Channel(0, 3, 20.0F, 80.0F, 5)
+            Channel(1, 1, -5.0F, 40.0F, 1)
+            _Listener.Start()
+            Dim t As New Threading.Thread(AddressOf Accept) With {.IsBackground = True}
+            t.Start()
+        End Sub
+
+        Private Sub Channel(ByVal index As Integer, ByVal phys As Byte, ByVal low As Single, ByVal high As Single, ByVal action As Byte)
+            Dim b As Integer = 640 + index * 32
+            Array.Copy(BigEndian(BitConverter.GetBytes(high)), 0, DevParams, b + 14, 4)
+            Array.Copy(BigEndian(BitConverter.GetBytes(low)), 0, DevParams, b + 18, 4)
+            DevParams(b + 24) = action
+            DevParams(b + 25) = phys
+        End Sub
+
+        Public Sub [Stop]()
+            _Listener.Stop()
+        End Sub
+
+        Private Sub Accept()
+            Try
+                Do
+                    Dim client As TcpClient = _Listener.AcceptTcpClient()
+                    Dim t As New Threading.Thread(Sub() Serve(client)) With {.IsBackground = True}
+                    t.Start()
+                Loop
+            Catch ex As SocketException
+            End Try
+        End Sub
+
+        Private Sub Serve(ByVal client As TcpClient)
+            Using client
+                Dim stream As NetworkStream = client.GetStream()
+                Send(stream, "OK:" & Hex(IntTag(&HBD, &H777)) & vbLf)
+                Dim pending As String = ""
+                Dim buffer(8191) As Byte
+                Do
+                    Dim n As Integer = stream.Read(buffer, 0, buffer.Length)
+                    If n <= 0 Then Exit Do
+                    pending &= Text.Encoding.UTF8.GetString(buffer, 0, n)
+                    While pending.Contains(vbLf & vbLf)
+                        Dim cmd As String = pending.Substring(0, pending.IndexOf(vbLf & vbLf))
+                        pending = pending.Substring(cmd.Length + 2)
+                        Send(stream, Answer(cmd) & "$RES:1" & vbLf)
+                        If cmd = "x" Then Exit Do
+                    End While
+                Loop
+            End Using
+        End Sub
+
+        Private Function Answer(ByVal cmd As String) As String
+            If cmd = "h" OrElse cmd = "h1" Then Return "." & Hello & vbLf
+            ' identification: cookie, clock, type/version 1.5, flash size and write position
+            If cmd = "m" Then Return "." & Hex(IntTag(&HBE, 1234), UShortTag(&HFC, &H6D15), IntTag(&HB0, 100000), IntTag(&HB2, 25000)) & vbLf
+            If cmd.StartsWith("m$") Then
+                Dim start As Integer = Convert.ToInt32(cmd.Substring(2, 4), 16)
+                Dim block() As Byte
+                If start = &H800 Then
+                    block = New Byte(127) {}
+                    block(8) = 2 ' two channels
+                Else
+                    block = DevParams
+                End If
+                Return String.Format(".{0:X4}:{1}", start, Hex(block)) & vbLf
+            End If
+            If cmd.StartsWith("w$") Then
+                Dim start As Integer = Convert.ToInt32(cmd.Substring(2, 4), 16) - &H880
+                Dim data As String = cmd.Substring(7)
+                For i As Integer = 0 To data.Length \ 2 - 1
+                    DevParams(start + i) = Convert.ToByte(data.Substring(i * 2, 2), 16)
+                Next
+            End If
+            Return ""
+        End Function
+
+        Private Shared Sub Send(ByVal stream As NetworkStream, ByVal message As String)
+            Dim b() As Byte = Text.Encoding.UTF8.GetBytes(message)
+            stream.Write(b, 0, b.Length)
+        End Sub
+
+        Private Shared Function BigEndian(ByVal b() As Byte) As Byte()
+            Array.Reverse(b)
+            Return b
+        End Function
+        Private Shared Function IntTag(ByVal tag As Byte, ByVal v As Integer) As Byte()
+            Return {tag}.Concat(BigEndian(BitConverter.GetBytes(v))).ToArray()
+        End Function
+        Private Shared Function UShortTag(ByVal tag As Byte, ByVal v As Integer) As Byte()
+            Dim raw As Integer = (v + &H8000) And &HFFFF
+            Return {tag, CByte(raw >> 8), CByte(raw And &HFF)}
+        End Function
+        Private Shared Function FloatTag(ByVal channel As Byte, ByVal v As Single) As Byte()
+            Return {channel}.Concat(BigEndian(BitConverter.GetBytes(v))).ToArray()
+        End Function
+        Private Shared Function Hex(ByVal ParamArray parts()() As Byte) As String
+            Return String.Concat(parts.SelectMany(Function(p) p).Select(Function(x) x.ToString("X2")))
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The wireless search finds the logger; the settings dialog reads it, writes a change and reads
+    ''' it back; the monitoring turns its announcement into the unit's measurement.
+    ''' </summary>
+    <Fact>
+    Public Sub LoggerIsFoundReadWrittenAndMeasured()
+        Dim fake As New FakeInterface()
+        Try
+            DalreFen.InitInterface("localhost-1-0")
+            Dim found = DalreFen.SearchDevices()
+            Assert.Equal(200, found(Serial))
+
+            Assert.True(DalreFen.ReadParameter(Serial))
+            Dim dev As DalreFen.DeviceInfo = DalreFen.Devices(Serial)
+            Assert.Equal("Lab probe", dev.Description)
+            Assert.Equal(600, dev.Interval)
+            Assert.Equal(80.0F, dev.AlarmHumiHi)
+            Assert.True(dev.AlarmHumiEnable)
+            Assert.False(dev.AlarmTempEnable)
+            Assert.Equal(25000UI, dev.FlashUsed)
+
+            dev.Description = "Cold room"
+            dev.AlarmTempEnable = True
+            dev.StopMode = 123
+            Assert.True(DalreFen.ProgramParameter(Serial))
+            dev.Description = ""
+            Assert.True(DalreFen.ReadParameter(Serial))
+            Assert.Equal("Cold room", dev.Description)
+            Assert.True(dev.AlarmTempEnable)
+            Assert.Equal(123, dev.StopMode)
+
+            DalreFen.ReadAllDevices()
+            Dim m As New Command.tsMeasurement
+            Assert.True(DalreFen.ReadMeasurement(Serial, m))
+            Assert.Equal(Serial.ToString, m.SerialNumber)
+            Assert.Equal("G"c, m.DeviceID)
+            Assert.Equal(45.5F, m.Probe(0).Value1)
+            Assert.Equal(3.6F, m.Battery, 3)
+        Finally
+            fake.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The probe follows from the serial prefix; a logger not heard for ten minutes has no values;
+    ''' the settings string stored in the ini file keeps the limits.
+    ''' </summary>
+    <Fact>
+    Public Sub DeviceRulesAndStaleLogger()
+        Assert.Equal(DalreFen.DeviceInfo.DeviceType.HC2, DalreFen.DeviceInfo.GetDeviceType(&HC10123UI))
+        Assert.Equal(DalreFen.DeviceInfo.DeviceType.PT1000, DalreFen.DeviceInfo.GetDeviceType(&HC30001UI))
+        Assert.Equal(DalreFen.DeviceInfo.DeviceType.CO2, DalreFen.DeviceInfo.GetDeviceType(&HCA0001UI))
+        Assert.Equal(DalreFen.DeviceInfo.DeviceType.Unknown, DalreFen.DeviceInfo.GetDeviceType(&H120001UI))
+
+        Dim dev As New DalreFen.DeviceInfo(&HCA0002UI)
+        dev.AlarmCO2Enable = True
+        dev.AlarmCO2Hi = 1200
+        dev.Description = "Office"
+        Dim again As New DalreFen.DeviceInfo(dev.GetSettings(), &HCA0002UI)
+        Assert.True(again.AlarmCO2Enable)
+        Assert.Equal(1200.0F, again.AlarmCO2Hi)
+        Assert.Equal("Office", again.Description)
+
+        dev.LastSeen = Date.Now.AddMinutes(-11)
+        DalreFen.Devices(&HCA0002UI) = dev
+        Dim m As New Command.tsMeasurement
+        Assert.False(DalreFen.ReadMeasurement(&HCA0002UI, m))
+        DalreFen.Devices.Remove(&HCA0002UI)
+    End Sub
+
+    Private Shared Function SetUpRecording(ByVal folder As String, ByVal fileName As String, ByVal mode As ProbeRecordSetting.FileMode) As ProbeRecordSetting
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim setting As New ProbeRecordSetting With {.Activated = True, .Ready = True, .Intervall = 5, .SaveDirectory = folder, .FileName = fileName, .SaveMode = mode, .FileIndexer = ProbeRecordSetting.Indexer.Count}
+        Dim unit As New DeviceSettings With {.sUnitsName = "Room 1", .sUnitSerialNumber = "4711", .bAvailable = True}
+        unit.RecordSettings = New List(Of ProbeRecordSetting) From {setting}
+        IniFile.StrUnit = {New DeviceSettings, unit}
+        Dim db As New Var.StrUnitDB
+        Dim probe As New Command.tsProbeMeasurementValues With {.Value1 = 45.5F, .Value2 = 21.25F, .Value1Unit = "%rh", .Value2Unit = "°C"}
+        db.MyData.Probe = {probe}
+        Var.StrMyUnitDB = {New Var.StrUnitDB, db}
+        Return setting
+    End Function
+
+    ''' <summary>
+    ''' Two recording cycles into a text and a binary log file; the log viewer reads both back with
+    ''' the recorded values.
+    ''' </summary>
+    <Theory>
+    <InlineData("rec.xls")>
+    <InlineData("rec.log")>
+    Public Sub RecordedFileOpensInTheViewer(ByVal fileName As String)
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "hw4rec_" & Guid.NewGuid().ToString("N"))
+        SetUpRecording(folder, fileName, ProbeRecordSetting.FileMode.Endless)
+        Dim recorder As New OnlineRecording()
+        Dim slot As New Date(2026, 3, 2, 10, 0, 0)
+        recorder.DoRecord(slot, Nothing)
+        Var.StrMyUnitDB(1).MyData.Probe(0).Value1 = 50.0F
+        recorder.DoRecord(slot.AddSeconds(5), Nothing)
+
+        Dim path As String = IO.Path.Combine(folder, fileName)
+        Dim result = If(fileName.EndsWith(".log"), frmViewData2.OpenBinaryFile(path), frmViewData2.OpenXLSCSVFile(path))
+        Assert.True(result.OpenOkay, result.ErrorMsg)
+        Dim log As frmViewData2.LogFile = result.Data(0)
+        Assert.Equal(2, log.Data.Count)
+        Assert.Equal(slot.AddSeconds(5), log.Data(1).TimeStamp)
+        Assert.Equal(45.5F, log.Data(0).Values(0), 2)
+        Assert.Equal(50.0F, log.Data(1).Values(0), 2)
+        Assert.Equal(21.25F, log.Data(1).Values(1), 2)
+        IO.Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' Hourly files: the next hour starts the next numbered file. A folder that cannot be written is
+    ''' reported once, and its return once.
+    ''' </summary>
+    <Fact>
+    Public Sub NewFilePerPeriodAndPathEvents()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "hw4rec_" & Guid.NewGuid().ToString("N"))
+        Dim setting As ProbeRecordSetting = SetUpRecording(folder, "room_000.xls", ProbeRecordSetting.FileMode.EveryHour)
+        Dim recorder As New OnlineRecording()
+        Dim missing As New List(Of String)
+        Dim resumed As New List(Of String)
+        AddHandler recorder.PathNotAvailable, Sub(s, e) missing.Add(e.Path)
+        AddHandler recorder.PathResumed, Sub(s, e) resumed.Add(e.Path)
+
+        recorder.DoRecord(New Date(2026, 3, 2, 10, 59, 55), Nothing)
+        recorder.DoRecord(New Date(2026, 3, 2, 11, 0, 0), Nothing)
+        Assert.True(IO.File.Exists(IO.Path.Combine(folder, "room_000.xls")))
+        Assert.True(IO.File.Exists(IO.Path.Combine(folder, "room_001.xls")))
+
+        ' a file in the place of the folder makes the path unwritable
+        Dim blocked As String = folder & "_blocked"
+        IO.File.WriteAllText(blocked, "")
+        setting.SaveDirectory = blocked
+        recorder.DoRecord(New Date(2026, 3, 2, 11, 0, 5), Nothing)
+        recorder.DoRecord(New Date(2026, 3, 2, 11, 0, 10), Nothing)
+        Assert.Equal(1, missing.Count)
+        IO.File.Delete(blocked)
+        recorder.DoRecord(New Date(2026, 3, 2, 11, 0, 15), Nothing)
+        Assert.Equal(missing, resumed)
+        IO.Directory.Delete(folder, True)
+        IO.Directory.Delete(blocked, True)
+    End Sub
+
+    ''' <summary>
+    ''' frmExplorer's folder pane: SelectDirectory opens the tree down to the folder and selects it;
+    ''' a folder that does not exist leaves it.
+    ''' </summary>
+    <Fact>
+    Public Sub FolderTreeSelectsTheFolder()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "hw4dir_" & Guid.NewGuid().ToString("N"), "Data")
+        IO.Directory.CreateDirectory(folder)
+        Dim tree As New DirectoryTreeView()
+        Dim selected As String = Nothing
+        AddHandler tree.AfterSelect, Sub(s, e) selected = e.Node.FullPath
+        Assert.True(tree.SelectDirectory(folder))
+        Assert.Equal(folder, IO.Path.GetFullPath(selected))
+        Assert.False(tree.SelectDirectory(folder & "_missing"))
+        IO.Directory.Delete(IO.Path.GetDirectoryName(folder), True)
+    End Sub
+
+End Class
