@@ -436,7 +436,30 @@ Public Module Var
         If IniFile.StrUser Is Nothing OrElse UserIndex < 0 OrElse UserIndex > UBound(IniFile.StrUser) Then Return False
         Dim code As String = IniFile.StrUser(UserIndex).lCode
         If String.IsNullOrEmpty(code) OrElse code.Length <= 2 Then Return False
+        If IniFile.StrUser(UserIndex).bUseActiveDir Then
+            Try
+                Return CheckDomainPassword(IniFile.StrUser(UserIndex).sName, Password)
+            Catch ex As Exception
+                Event_Logg(ex.Message, ex.StackTrace)
+                Return False
+            End Try
+        End If
         Return code = CalcPasswordHash(UserIndex, Password, True) OrElse code = CalcPasswordHash(UserIndex, Password, False)
+    End Function
+
+    ''' <summary>
+    ''' A user with Active Directory log-in has the password of his domain account (his stored code
+    ''' only marks him so): it is checked by binding to the domain's directory with name and password.
+    ''' </summary>
+    Private Function CheckDomainPassword(ByVal Name As String, ByVal Password As String) As Boolean
+        If String.IsNullOrEmpty(Password) Then Return False
+        Try
+            Using entry As New System.DirectoryServices.DirectoryEntry("LDAP://" & Environment.UserDomainName, Name, Password)
+                Return entry.NativeObject IsNot Nothing
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
     End Function
 
     ''' <summary>
