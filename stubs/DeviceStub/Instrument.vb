@@ -66,7 +66,7 @@ Public Class Instrument
         Me.Kind = Kind.ToLowerInvariant
         Select Case Me.Kind
             Case "hc2"
-                ID = "F"c : Type = 5 : Version = "1.7" : m_Address = 0
+                ID = "F"c : Type = 5 : Version = "V1.7" : m_Address = 0
                 SerialAt = MFG + 9 : DescriptionAt = PROPS + 98 : PasswordAt = PASSWORD
                 TempUnitAt = PROPS + 11 : FahrenheitCode = 1
                 CalcAt = {PROPS + 10} : AlarmBitsAt = {PROPS + 1} : AlarmLimitsAt = {PROPS + 52}
@@ -79,12 +79,15 @@ Public Class Instrument
                 PutText("HC2", MFG + 27, 12)
                 Array.Copy(BitConverter.GetBytes(CShort(1024)), 0, Memory, MFG + 39, 2)
                 Array.Copy(BitConverter.GetBytes(CShort(1024)), 0, Memory, MFG + 41, 2)
-                ' properties: menu and trend on, dew point, °C, humidity unit
+                ' properties: menu and trend on, dew point, °C, display contrast, humidity unit
                 Memory(PROPS) = 3
                 Memory(TempUnitAt) = 0
+                Memory(PROPS + 20) = 55
+                ' the user protocol's start, stop and separator characters: those of its own frames
+                Memory(PROPS + 135) = AscW("{"c) : Memory(PROPS + 136) = 13 : Memory(PROPS + 149) = AscW(";"c)
                 PutText("%r", PROPS + 96, 2)
             Case "hp23"
-                ID = "H"c : Type = 80 : Version = "2.1" : m_Address = 0
+                ID = "H"c : Type = 80 : Version = "V2.1" : m_Address = 0
                 SerialAt = &H1E : DescriptionAt = HP23_PROPS + &HB0 : PasswordAt = HP23_PROPS + &HF8
                 TempUnitAt = HP23_PROPS + &HA7 : FahrenheitCode = 4
                 CalcAt = {HP23_PROPS + &H4 + 1, HP23_PROPS + &H54 + 1}

@@ -1,0 +1,151 @@
+Imports System.IO
+Imports System.Reflection
+Imports HW4
+
+''' <summary>
+''' The device jobs of 005 against the instrument stand-in (stubs/DeviceStub) started in-process on
+''' a free loopback port, with a unit in IniFile.StrUnit joined over Ethernet to 127.0.0.1:port as
+''' the device search adds it: a device dialog reads and writes its settings, and the single-device
+''' view shows the unit's changing values.
+''' </summary>
+Public Class StandInJobsTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>The program's settings and language from HW4.INI beside HW4.exe (as FormsTests does).</summary>
+    Private Shared Sub LoadSettings()
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        If Var.AppDirectory <> Folder Then
+            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
+            Var.INI.IniFilePath = Folder
+            Var.INI.ReadIniFile()
+            Var.INI.ReadLanguageFileFromDisk()
+        End If
+    End Sub
+
+    ''' <summary>Unit 1 on the stand-in's port; the caller restores StrUnit and StrMyUnitDB.</summary>
+    Private Shared Sub SetUnit(ByVal Stub As DeviceStub.Server)
+        Dim Unit As New DeviceSettings
+        Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
+        Unit.sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port
+        Unit.sMasterInterfaceAdr = ""
+        Unit.sUnitID = Stub.Instrument.ID
+        Unit.byUnitAddress = CByte(Stub.Instrument.Address)
+        Unit.sUnitSerialNumber = Stub.Instrument.SerialNumber
+        Unit.sUnitBaudrate = "19200"
+        Unit.sUnitsName = "Test unit"
+        Unit.bAvailable = True
+        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
+        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+    End Sub
+
+    Private Shared Function Field(Of T)(ByVal Owner As Object, ByVal Name As String) As T
+        Return CType(Owner.GetType.GetField(Name, Flags).GetValue(Owner), T)
+    End Function
+
+    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
+        Return CType(F.Controls.Find(Name, True).First, T)
+    End Function
+
+    ''' <summary>
+    ''' frmRoPcb as frmMain opens it for a HygroClip unit: its read shows the probe's description
+    ''' and the pages its build has, an edited description goes out through Adopt (WriteDeviceData) and the probe's next read
+    ''' brings it back; the unit's name follows.
+    ''' </summary>
+    <Fact>
+    Public Sub HygroClipDialogReadsAndWritesTheProbeSettings()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Dlg As frmRoPcb = Nothing
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            Dlg = New frmRoPcb(1)
+            Dim Pages As TreeNode() = C(Of TreeView)(Dlg, "TreeView1").Nodes.Cast(Of TreeNode).ToArray
+            Dim Until As Date = Date.Now.AddSeconds(20)
+            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
+                Application.DoEvents()
+            Loop
+            Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+            Dlg.Show()
+            Application.DoEvents()
+            ' the pages follow the probe's build (MFG): display, but no outputs and no relays
+            Dim Shown = C(Of TreeView)(Dlg, "TreeView1").Nodes.Cast(Of TreeNode).ToList
+            Assert.Contains(Pages(4), Shown)
+            Assert.DoesNotContain(Pages(3), Shown)
+            Assert.DoesNotContain(Pages(5), Shown)
+
+            Dim Description As TextBox = C(Of TextBox)(Dlg, "txtDeviceDescription")
+            Assert.Equal("Stand-in", Description.Text.Trim)
+            Description.Text = "Room 12"
+            Description.DataBindings("Text").WriteValue() ' what leaving the box does
+            GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(Dlg, "btAdopt"), {EventArgs.Empty})
+
+            Assert.False(Field(Of Boolean)(Dlg, "DataIsChanged"))
+            Assert.Equal("Room 12", IniFile.StrUnit(1).sUnitsName.Trim)
+            Dim Again As New IxlaVia.HygroClip(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Again.Read(Again.Properties))
+            Assert.Equal("Room 12", Again.Properties.Description.Trim)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The single-device view: the monitoring's read (Cmd.ReadMeasurementData with the unit's
+    ''' port settings, into StrMyUnitDB(i).MyData) and the view as frmMain fills it on selecting the
+    ''' unit (pickAll, resetMe) and after each pass (pikData). The humidity row shows the read
+    ''' value, and a later read shows a new one.
+    ''' </summary>
+    <Fact>
+    Public Sub SingleViewShowsTheChangingValuesOfTheUnit()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Host As New Form
+        Try
+            SetUnit(Stub)
+            Var.StrTrv_.iMem = 1
+            Dim View As New uCtrlSingle
+            Host.Controls.Add(View)
+            Host.Show()
+
+            Dim Shown(1) As String
+            For Pass As Integer = 0 To 1
+                If Pass = 1 Then Threading.Thread.Sleep(1500)
+                Dim Data As New Command.tsMeasurement
+                Assert.Equal(Protocol.eCODE.SUCCESS, Cmd.ReadMeasurementData(Var.INI.GetComSettings(1), "F"c, 0, Data))
+                Var.StrMyUnitDB(1).MyData = Data
+                If Pass = 0 Then
+                    View.pickAll() : View.resetMe()
+                Else
+                    View.pikData(1)
+                End If
+                Application.DoEvents()
+                Dim Row As ListViewItem = Field(Of ListViewItem())(View, "DataItem")(0)
+                Dim Cells = Row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text).ToList
+                Dim Humidity As String = Format(Data.Probe(0).Value1, "0.00") & Data.Probe(0).Value1Unit
+                Assert.Contains(Cells, Function(t) t.StartsWith(Humidity))
+                Assert.Contains(Cells, Function(t) t.StartsWith(Format(Data.Probe(0).Value2, "0.00") & Data.Probe(0).Value2Unit))
+                Shown(Pass) = String.Join("|", Cells)
+            Next
+            ' humidity, temperature and dew point all move with the stand-in's clock
+            Assert.NotEqual(Shown(0), Shown(1))
+        Finally
+            Host.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            Var.StrTrv_.iMem = OldMem
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+End Class
