@@ -898,10 +898,7 @@ Public Module Cmd
   ''' </summary>
   Private Function SaveConfig(Of T)(ByVal FileName As String, ByVal Data As T) As Boolean
     Try
-      Using Writer As New StreamWriter(FileName, False, System.Text.Encoding.UTF8)
-        Dim Serializer As New Xml.Serialization.XmlSerializer(GetType(T))
-        Serializer.Serialize(Writer, Data)
-      End Using
+      IniFile.SaveToXML(FileName, Data)
       Return True
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -911,17 +908,10 @@ Public Module Cmd
 
   ''' <summary>Loads a configuration saved by SaveConfig; False when the file is missing or not one.</summary>
   Private Function LoadConfig(Of T)(ByVal FileName As String, ByRef Data As T) As Boolean
-    Try
-      If Not File.Exists(FileName) Then Return False
-      Using Reader As New StreamReader(FileName, System.Text.Encoding.UTF8)
-        Dim Serializer As New Xml.Serialization.XmlSerializer(GetType(T))
-        Data = DirectCast(Serializer.Deserialize(Reader), T)
-      End Using
-      Return True
-    Catch ex As Exception
-      Var.Event_Logg(ex.Message, ex.StackTrace)
-      Return False
-    End Try
+    Dim Loaded As Object = IniFile.LoadFromXML(FileName, GetType(T))
+    If Loaded Is Nothing Then Return False
+    Data = DirectCast(Loaded, T)
+    Return True
   End Function
 
   Public Function ReadAlarmConfigFromFile(ByVal FileName As String, ByRef Config As frmAlarmCard2.tsAlarmConfig) As Boolean
