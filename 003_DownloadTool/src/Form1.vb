@@ -65,8 +65,8 @@ Public Class Form1
             DeInstall.InstallFile(NewHW4_Path)
             Kill(NewHW4_Path)
             NewHW4_Path = System.Windows.Forms.Application.StartupPath
-            NewHW4_Path = NewHW4_Path.Substring(0, NewHW4_Path.LastIndexOf("\tools"))
-            NewHW4_Path = NewHW4_Path & "\HW4.exe"
+            NewHW4_Path = Path.GetDirectoryName(NewHW4_Path)
+            NewHW4_Path = Path.Combine(NewHW4_Path, "HW4.exe")
 
             Shell(NewHW4_Path, AppWinStyle.MaximizedFocus)
             End

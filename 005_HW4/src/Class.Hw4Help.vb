@@ -69,7 +69,7 @@ Public Class Hw4Help
     ''' </summary>
     Public Shared Function ShowDocument(ByVal cat As Category) As String
 
-        Dim hfile As String = String.Format("{0}\Help\HelpViewer.exe", Var.AppDirectory)
+        Dim hfile As String = String.Format("{0}/Help/HelpViewer.exe", Var.AppDirectory)
         Dim ImageNr As String
 
         Try

@@ -222,8 +222,8 @@ Friend Class FileListView
       'Set the Image of the File, indexed to the Extension
       Dim imageList As New ImageList
       With imageList.Images
-        .Add(New Bitmap(Var.AppDirectory & "\picture\DOC.BMP"))
-        .Add(New Bitmap(Var.AppDirectory & "\picture\EXE.BMP"))
+        .Add(New Bitmap(Var.AppDirectory & "/picture/DOC.BMP"))
+        .Add(New Bitmap(Var.AppDirectory & "/picture/EXE.BMP"))
       End With
       Me.SmallImageList = imageList
       Me.LargeImageList = imageList

@@ -343,7 +343,7 @@ Public Class frmAZHL
                 Dim iBitmap As Bitmap = New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim g As Graphics = Graphics.FromImage(iBitmap)
                 g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(AppDirectory & "\picture\" & "picSYS1b0" & ".bmp"), New Rectangle(0, 0, 510, 300))
+                g.DrawImage(Image.FromFile(AppDirectory & "/picture/" & "picSYS1b0" & ".bmp"), New Rectangle(0, 0, 510, 300))
                 pnlSystem.BackgroundImage = iBitmap
                 pnlSettings.BackgroundImage = iBitmap
                 g.Dispose()
@@ -736,7 +736,7 @@ Public Class frmAZHL
                 If IxlaVia.DeviceBase.LoadFromXML(myFileDialog.FileName, DeviceProps) Then
                     lblStatus.Text = LNG("$002OK")
                     ' The folder is everything before the last backslash.
-                    IniFile.StrHW4Set.DirectoryProperties = myFileDialog.FileName.Substring(0, myFileDialog.FileName.LastIndexOf("\"))
+                    IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(myFileDialog.FileName)
                     PropertiesBindingSource.DataSource = DeviceProps
                 Else
                     lblStatus.Text = LNG("$058Fehler in der Datei") ' fehler anzeigen !!!
@@ -761,7 +761,7 @@ Public Class frmAZHL
                 myFileDialog.InitialDirectory = StrHW4Set.DirectoryProperties
             End If
             If myFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                StrHW4Set.DirectoryProperties = myFileDialog.FileName.Substring(0, myFileDialog.FileName.LastIndexOf("\"))
+                StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(myFileDialog.FileName)
                 IxlaVia.DeviceBase.SaveToXML(myFileDialog.FileName, DeviceProps)
             End If
         Catch ex As Exception

@@ -326,7 +326,7 @@ Public Class frmAZHLLog
                 Dim bitTemp As New System.Drawing.Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim gGraph As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bitTemp)
                 gGraph.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                gGraph.DrawImage(System.Drawing.Bitmap.FromFile(Var.AppDirectory & "\picture\" & "picSYS1" &
+                gGraph.DrawImage(System.Drawing.Bitmap.FromFile(Var.AppDirectory & "/picture/" & "picSYS1" &
                                                                                      "a" & "0.bmp"), New System.Drawing.Rectangle(0, 0, 510, 300))
                 pnlProgram.BackgroundImage = bitTemp
                 pnlDownload.BackgroundImage = bitTemp

@@ -54,7 +54,7 @@ Partial Public Class frmAdjust
                 Lbl7MW2.BackColor = Color.White
                 ' Image.FromFile throws if the bitmap is missing. The Catch then skips every step
                 ' after this one, including the port read.
-                PnlNavi.BackgroundImage = Image.FromFile(Var.AppDirectory & "\picture\picSYS1h1.bmp")
+                PnlNavi.BackgroundImage = Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp")
             End If
 
             TxtRefT.Text = ""

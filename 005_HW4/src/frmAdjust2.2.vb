@@ -19,14 +19,14 @@ Partial Public Class frmAdjust2
         Dim bm As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
         Dim gr As Graphics = Graphics.FromImage(bm)
         gr.InterpolationMode = InterpolationMode.NearestNeighbor
-        gr.DrawImage(Bitmap.FromFile(AppDirectory & "\picture\picSYS1h1.bmp"), New Rectangle(0, 0, 510, 300))
+        gr.DrawImage(Bitmap.FromFile(AppDirectory & "/picture/picSYS1h1.bmp"), New Rectangle(0, 0, 510, 300))
         pnlTempInfo.BackgroundImage = bm
         pnlHumiInfo.BackgroundImage = bm
 
         Dim bm1 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
         Dim gr1 As Graphics = Graphics.FromImage(bm1)
         gr1.InterpolationMode = InterpolationMode.NearestNeighbor
-        gr1.DrawImage(Bitmap.FromFile(AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+        gr1.DrawImage(Bitmap.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
 
         pnlSimulation.BackgroundImage = bm1
         pnlTempAdjust.BackgroundImage = bm1
@@ -107,7 +107,7 @@ Partial Public Class frmAdjust2
       Dim bm1 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
       Dim gr1 As Graphics = Graphics.FromImage(bm1)
       gr1.InterpolationMode = InterpolationMode.NearestNeighbor
-      gr1.DrawImage(Bitmap.FromFile(AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+      gr1.DrawImage(Bitmap.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
       pnlPT100.BackgroundImage = bm1
     End If
 
@@ -324,7 +324,7 @@ Partial Public Class frmAdjust2
           Dim bm As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
           Dim gr As Graphics = Graphics.FromImage(bm)
           gr.InterpolationMode = InterpolationMode.NearestNeighbor
-          gr.DrawImage(Bitmap.FromFile(AppDirectory & "\picture\picSYS1h2.bmp"), New Rectangle(0, 0, 510, 300))
+          gr.DrawImage(Bitmap.FromFile(AppDirectory & "/picture/picSYS1h2.bmp"), New Rectangle(0, 0, 510, 300))
           pnlTempInfo.BackgroundImage = bm
           pnlHumiInfo.BackgroundImage = bm
         End If

@@ -468,7 +468,7 @@ Partial Public Class frmAdjust2
 			If FDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
 				' Remembers the folder of the chosen file, up to the last backslash, for the next
 				' save.
-				IniFile.StrHW4Set.DirectoryAdjust = FDialog.FileName.Substring(0, FDialog.FileName.LastIndexOf("\"))
+				IniFile.StrHW4Set.DirectoryAdjust = IO.Path.GetDirectoryName(FDialog.FileName)
 				Device.SaveToXML(FDialog.FileName, Device.SensorData)
 			End If
 		Catch ex As Exception
@@ -487,7 +487,7 @@ Partial Public Class frmAdjust2
 				FDialog.InitialDirectory = IniFile.StrHW4Set.DirectoryAdjust
 			End If
 			If FDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-				IniFile.StrHW4Set.DirectoryAdjust = FDialog.FileName.Substring(0, FDialog.FileName.LastIndexOf("\"))
+				IniFile.StrHW4Set.DirectoryAdjust = IO.Path.GetDirectoryName(FDialog.FileName)
 				Dim Data As Object = Device.SensorData
 				If DeviceBase.LoadFromXML(FDialog.FileName, Data) Then
 					Device.SensorData = DirectCast(Data, HygroClip.DeviceSensorData)

@@ -195,7 +195,7 @@ Public Class frmAdjustAZHL
                 Dim newpicture As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim bmpGraphic As Graphics = Graphics.FromImage(newpicture)
                 bmpGraphic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                bmpGraphic.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                bmpGraphic.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
                 Me.pnlHumiAdjust.BackgroundImage = newpicture
                 Me.pnlHumiCalibrate.BackgroundImage = newpicture
                 Me.pnlTempCalibrate.BackgroundImage = newpicture

@@ -171,7 +171,7 @@ Public Class frmAdjustCRP
                 Dim LCDGraphics As Graphics = Graphics.FromImage(LCD)
                 With LCDGraphics
                     .InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                    .DrawImage(Image.FromFile(AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                    .DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
                 End With
                 pnlPressureInfo.BackgroundImage = LCD
                 pnlPressureCalibrate.BackgroundImage = LCD

@@ -361,7 +361,7 @@ Partial Public Class frmAdjustLowDp
             End If
             If sfd.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Stores the folder without its trailing backslash for the next dialog.
-                StrHW4Set.DirectoryAdjust = sfd.FileName.Substring(0, sfd.FileName.LastIndexOf("\"))
+                StrHW4Set.DirectoryAdjust = IO.Path.GetDirectoryName(sfd.FileName)
                 IxlaVia.DeviceBase.SaveToXML(sfd.FileName, DeviceSensorData)
             End If
         Catch ex As Exception
@@ -380,7 +380,7 @@ Partial Public Class frmAdjustLowDp
                 ofd.InitialDirectory = StrHW4Set.DirectoryAdjust
             End If
             If ofd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                StrHW4Set.DirectoryAdjust = ofd.FileName.Substring(0, ofd.FileName.LastIndexOf("\"))
+                StrHW4Set.DirectoryAdjust = IO.Path.GetDirectoryName(ofd.FileName)
                 Dim Data As Object = DeviceSensorData
                 If IxlaVia.DeviceBase.LoadFromXML(ofd.FileName, Data) Then
                     DeviceSensorData = DirectCast(Data, IxlaVia.LowDp.HumiAdjustData)

@@ -30,7 +30,7 @@ Partial Public Class frmCalc
                 Dim g1b As Graphics = Graphics.FromImage(bmp1b)
                 ' If the file is missing or unreadable this throws, and control jumps to the
                 ' Catch. No caption below is localized and CalcStart is not called.
-                g1b.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory + "\picture\pic_calc1b.bmp"), _
+                g1b.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory + "/picture/pic_calc1b.bmp"), _
                                     New System.Drawing.Rectangle(0, 0, 680, 130))
                 Me.PnlInput.BackgroundImage = bmp1b
                 ' Only the Graphics is released. The bitmap is now the panel's background and must
@@ -39,7 +39,7 @@ Partial Public Class frmCalc
                 ' Same steps for the lower panel, at 680 x 385.
                 Dim bmp1a As New Bitmap(680, 385, PixelFormat.Format32bppPArgb)
                 Dim g1a As Graphics = Graphics.FromImage(bmp1a)
-                g1a.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory + "\picture\pic_calc1a.bmp"), _
+                g1a.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory + "/picture/pic_calc1a.bmp"), _
                                     New System.Drawing.Rectangle(0, 0, 680, 385))
                 Me.Panel2.BackgroundImage = bmp1a
                 g1a.Dispose()

@@ -354,8 +354,8 @@ Public Class frmExplorer
             If StrHW4Set.bShowBackgroundImageHW4 Then
                 PnlPicExNT1.Height = 80
                 PnlExPC1.Height = 80
-                PnlPicExNT1.BackgroundImage = Image.FromFile(Var.AppDirectory & "\picture\picExNt1.0.bmp")
-                PnlExPC1.BackgroundImage = Image.FromFile(Var.AppDirectory & "\picture\picExPc1.0.bmp")
+                PnlPicExNT1.BackgroundImage = Image.FromFile(Var.AppDirectory & "/picture/picExNt1.0.bmp")
+                PnlExPC1.BackgroundImage = Image.FromFile(Var.AppDirectory & "/picture/picExPc1.0.bmp")
             Else
                 PnlPicExNT1.Height = 0
                 PnlExPC1.Height = 0

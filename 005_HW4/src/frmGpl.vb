@@ -262,10 +262,10 @@ Public Class frmGpl
                 llResetTempAdjust.Visible = False
             End If
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 Then
-                Me.SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlSystem)
-                Me.SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlSettings)
-                Me.SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlTempAdjust)
-                Me.SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlCO2Adjust)
+                Me.SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlSystem)
+                Me.SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlSettings)
+                Me.SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlTempAdjust)
+                Me.SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlCO2Adjust)
             End If
 
             ' Handlers are attached only after all controls are filled, so loading the device

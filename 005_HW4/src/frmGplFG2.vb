@@ -303,10 +303,10 @@ Public Class frmGplFG2
 
 
                 If IniFile.StrHW4Set.bShowBackgroundImageHW4 Then
-                    SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", Me.pnlSystem)
-                    SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", Me.pnlSettings)
-                    SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", Me.pnlTempAdjust)
-                    SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", Me.pnlCO2Adjust)
+                    SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", Me.pnlSystem)
+                    SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", Me.pnlSettings)
+                    SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", Me.pnlTempAdjust)
+                    SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", Me.pnlCO2Adjust)
                 End If
 
                 ' Handlers are attached only after all controls are filled, so loading the device

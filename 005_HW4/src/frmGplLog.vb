@@ -106,7 +106,7 @@ Public Class frmGplLog
             End If
 
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 Then
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlDownload)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlDownload)
             End If
             ApplyLogSettings()
         Catch ex As Exception

@@ -124,7 +124,7 @@ Partial Public Class frmGplLogFG2
             End If
 
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 Then
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlDownload)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlDownload)
             End If
 
             ApplyLogSettings()

@@ -291,7 +291,7 @@ Partial Public Class frmHL20
                 ' Image.FromFile throws if the file is missing. This shares the Try with all combo
                 ' box setup below, so a missing image leaves the combos unfilled and unbound.
                 ' pnlSystem and pnlSettings share one bitmap.
-                bGraphics.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+                bGraphics.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
                 Me.pnlSystem.BackgroundImage = bBild
                 Me.pnlSettings.BackgroundImage = bBild
                 bGraphics.Dispose()
@@ -299,14 +299,14 @@ Partial Public Class frmHL20
                 Dim bBild2 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim bGraphics2 = Graphics.FromImage(bBild2)
                 bGraphics2.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                bGraphics2.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                bGraphics2.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
                 Me.pnlProbe.BackgroundImage = bBild2
                 bGraphics2.Dispose()
 
                 Dim bBild3 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim bGraphics3 = Graphics.FromImage(bBild3)
                 bGraphics3.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                bGraphics3.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
+                bGraphics3.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
                 Me.pnlDisplay.BackgroundImage = bBild3
                 bGraphics3.Dispose()
             End If

@@ -365,7 +365,7 @@ Partial Public Class frmHL20
                     lblStatus.Text = LNG("$002OK")
                     ' Remembers the folder of the chosen file, i.e. everything before the last
                     ' backslash, as the start folder for later dialogs.
-                    IniFile.StrHW4Set.DirectoryProperties = OpenFileDialog.FileName.Substring(0, OpenFileDialog.FileName.LastIndexOf("\"))
+                    IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(OpenFileDialog.FileName)
                     ' A file without sensor quality data keeps the current Device.SensorQuality.
                     If Device.Properties.SensorQuality IsNot Nothing Then
                         Device.SensorQuality = Device.Properties.SensorQuality
@@ -403,7 +403,7 @@ Partial Public Class frmHL20
                 SaveFileDialog.InitialDirectory = IniFile.StrHW4Set.DirectoryProperties
             End If
             If SaveFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                IniFile.StrHW4Set.DirectoryProperties = SaveFileDialog.FileName.Substring(0, SaveFileDialog.FileName.LastIndexOf("\"))
+                IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(SaveFileDialog.FileName)
                 ' SensorQuality is copied into Properties so it is stored in the same file.
                 ' tsmOpen copies it back the other way when loading.
                 Device.Properties.SensorQuality = Device.SensorQuality

@@ -15,16 +15,16 @@ Partial Public Class frmHP23
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 Then
 
                 'set new background picture to panels
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1b0.bmp", Me.pnlSystem)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1k0.bmp", Me.pnlLanguage)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1h1.bmp", Me.pnlProbe1)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1h1.bmp", Me.pnlProbe1Analog)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1a0.bmp", Me.pnlAnalog)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1d0.bmp", Me.pnlDisplay)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1a0.bmp", Me.pnlSettings)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1a0.bmp", Me.pnlAWQ)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1a0.bmp", Me.pnlRelais)
-                SetPanelBitmap(Var.AppDirectory & "\" & "picture\picSYS1a0.bmp", Me.pnlFormula)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1b0.bmp", Me.pnlSystem)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1k0.bmp", Me.pnlLanguage)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1h1.bmp", Me.pnlProbe1)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1h1.bmp", Me.pnlProbe1Analog)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1a0.bmp", Me.pnlAnalog)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1d0.bmp", Me.pnlDisplay)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1a0.bmp", Me.pnlSettings)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1a0.bmp", Me.pnlAWQ)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1a0.bmp", Me.pnlRelais)
+                SetPanelBitmap(Var.AppDirectory & "/" & "picture/picSYS1a0.bmp", Me.pnlFormula)
 
             End If
 

@@ -392,7 +392,7 @@ Partial Public Class frmHP23Log
                 Dim bmpBack As New Bitmap(510, 300, PixelFormat.Format32bppPArgb)
                 Dim grg As Graphics = grg.FromImage(bmpBack)
                 grg.InterpolationMode = InterpolationMode.NearestNeighbor
-                grg.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                grg.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
                 pnlProgram.BackgroundImage = bmpBack
                 pnlDownload.BackgroundImage = bmpBack
                 pnlBatchProg.BackgroundImage = bmpBack

@@ -258,14 +258,14 @@ Partial Public Class frmHygroLab
     Private Sub InitForm()
         Try
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 = True Then
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1b0.bmp", pnlSystem)
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1k0.bmp", pnlLanguage)
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1h1.bmp", pnlProbe1)
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1d0.bmp", pnlDisplay)
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlSettings)
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlAWQ)
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlBatchRead)
-                SetPanelBitmap(Var.AppDirectory & "\picture\picSYS1a0.bmp", pnlFormula)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1b0.bmp", pnlSystem)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1k0.bmp", pnlLanguage)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1h1.bmp", pnlProbe1)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1d0.bmp", pnlDisplay)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlSettings)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlAWQ)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlBatchRead)
+                SetPanelBitmap(Var.AppDirectory & "/picture/picSYS1a0.bmp", pnlFormula)
             End If
 
             Dim UnitList As New List(Of Unit)

@@ -411,7 +411,7 @@ Public Class frmLowDp
                 Dim grafic As Graphics = Graphics.FromImage(ImgBitmap)
 
                 grafic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                grafic.DrawImage(Image.FromFile(AppDirectory & "\picture\picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+                grafic.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
                 pnlSystem.BackgroundImage = ImgBitmap
                 pnlSettings.BackgroundImage = ImgBitmap
                 grafic.Dispose()
@@ -420,7 +420,7 @@ Public Class frmLowDp
                 Dim _grafic As Graphics = Graphics.FromImage(_ImgBitmap)
 
                 _grafic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                _grafic.DrawImage(Image.FromFile(AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                _grafic.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
                 pnlProbe.BackgroundImage = _ImgBitmap
                 _grafic.Dispose()
             End If
@@ -823,7 +823,7 @@ Public Class frmLowDp
                     Device.Properties.UnitTemp = MeasProp.UnitTemp
 
                     lblStatus.Text = LNG("$002OK")
-                    StrHW4Set.DirectoryProperties = Fdlg.FileName.Substring(0, Fdlg.FileName.LastIndexOf("\"))
+                    StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(Fdlg.FileName)
 
                     ' The properties were changed outside the binding, so the bound controls are
                     ' refreshed by hand.
@@ -858,7 +858,7 @@ Public Class frmLowDp
                 Fdlg.InitialDirectory = StrHW4Set.DirectoryProperties
             End If
             If Fdlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                StrHW4Set.DirectoryProperties = Fdlg.FileName.Substring(0, Fdlg.FileName.LastIndexOf("\"))
+                StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(Fdlg.FileName)
                 Device.SaveToXML(Fdlg.FileName, Device.Properties)
             End If
 

@@ -136,7 +136,7 @@ Partial Friend Class frmMain
 
     Private Sub GeräteKonfigurationstoolToolStripMenuItem_Click(ByVal sender As System.Object, _
                                     ByVal e As System.EventArgs) Handles GeräteKonfigurationstoolToolStripMenuItem.Click
-        Dim sApp As String = String.Format("{0}\SW21\SW21.exe", System.Windows.Forms.Application.StartupPath)
+        Dim sApp As String = String.Format("{0}/SW21/SW21.exe", System.Windows.Forms.Application.StartupPath)
         If System.IO.File.Exists(sApp) Then
             Process.Start(sApp)
         End If

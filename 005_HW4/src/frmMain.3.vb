@@ -94,7 +94,7 @@ Partial Friend Class frmMain
             ' This icon is the only one read from disk under AppDirectory rather than from the
             ' embedded resources. If the file is missing, Image.FromFile throws and every later
             ' image is left out.
-            ImageListTrv.Images.Add(System.Drawing.Bitmap.FromFile(AppDirectory & "\picture\netf.ico"))
+            ImageListTrv.Images.Add(System.Drawing.Bitmap.FromFile(AppDirectory & "/picture/netf.ico"))
             Dim Icn1a As New System.Drawing.Icon(Me.GetType(), "HygroLogNT.ico")
             ImageListTrv.Images.Add(Icn1a)
             Dim Icn2 As New System.Drawing.Icon(Me.GetType(), "Zahnrad.ico")

@@ -2080,8 +2080,8 @@ Public Class frmOPC
             sr = New System.IO.StreamReader(FileName, System.Text.Encoding.Default)
 
             'open Output File
-            Path = FileName.Substring(0, FileName.LastIndexOf("\") + 1)
-            UnitString = FileName.Split("\"c)
+            Path = IO.Path.GetDirectoryName(FileName) & "/"
+            UnitString = IO.Path.GetFileName(FileName).Split("\"c)
             FileNam = UnitString(UnitString.Length - 1)
             UnitString = FileNam.Split("."c)
             FileNam = UnitString(0)

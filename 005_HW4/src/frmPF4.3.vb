@@ -71,55 +71,55 @@ Partial Public Class frmPF4
 				Dim bitMapSection As New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				Dim g As Graphics = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlSystem.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlSettings.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlPressure.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlPt100.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlAnalog.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlDisplay.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlRelais.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1h1.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlProbe.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "\picture\picSYS1k0.bmp"), New Rectangle(0, 0, 510, 300))
+				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp"), New Rectangle(0, 0, 510, 300))
 				Me.pnlLanguage.BackgroundImage = bitMapSection
 				g.Dispose()
 			End If

@@ -32,7 +32,7 @@ Partial Public Class frmRoPcb
                 ' Nearest-neighbour scaling keeps the source pixels unblended when stretched to
                 ' 510 x 300.
                 g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(AppDirectory & "\picture\" & ("picSYS1b0") & ".bmp"), New Rectangle(0, 0, 510, 300))
+                g.DrawImage(Image.FromFile(AppDirectory & "/picture/" & ("picSYS1b0") & ".bmp"), New Rectangle(0, 0, 510, 300))
                 pnlSystem.BackgroundImage = newImg
                 pnlSettings.BackgroundImage = newImg
                 g.Dispose()
@@ -40,7 +40,7 @@ Partial Public Class frmRoPcb
                 Dim newImgO As Bitmap = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g1 As Graphics = Graphics.FromImage(newImgO)
                 g1.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g1.DrawImage(Image.FromFile(AppDirectory & "\picture\" & "picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                g1.DrawImage(Image.FromFile(AppDirectory & "/picture/" & "picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
                 pnlRelais.BackgroundImage = newImgO
                 pnlProbe.BackgroundImage = newImgO
                 pnlAnalog.BackgroundImage = newImgO
@@ -53,7 +53,7 @@ Partial Public Class frmRoPcb
                 Dim newImgD As Bitmap = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g2 As Graphics = Graphics.FromImage(newImgD)
                 g2.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g2.DrawImage(Image.FromFile(AppDirectory & "\picture\" & "picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
+                g2.DrawImage(Image.FromFile(AppDirectory & "/picture/" & "picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
                 pnlDisplay.BackgroundImage = newImgD
                 g2.Dispose()
 

@@ -371,7 +371,7 @@ Partial Public Class frmRoPcb
                     ' Everything up to the last backslash is remembered as the folder for later
                     ' open, save and update dialogs. The dialog returns a full path, so that
                     ' backslash is present.
-                    IniFile.StrHW4Set.DirectoryProperties = openFileDialog1.FileName.Substring(0, openFileDialog1.FileName.LastIndexOf("\"))
+                    IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(openFileDialog1.FileName)
 
                     ' The current SensorQuality is replaced only when the loaded file contained
                     ' one. Otherwise the values already held are kept.
@@ -413,7 +413,7 @@ Partial Public Class frmRoPcb
                 ff.InitialDirectory = IniFile.StrHW4Set.DirectoryProperties
             End If
             If ff.ShowDialog = Windows.Forms.DialogResult.OK Then
-                IniFile.StrHW4Set.DirectoryProperties = ff.FileName.Substring(0, ff.FileName.LastIndexOf("\"))
+                IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(ff.FileName)
                 ' The sensor quality object is stored inside Properties so the saved file carries
                 ' it. tsmOpen_Click reads it back from the same place.
                 Me.Device.Properties.SensorQuality = Me.Device.SensorQuality

@@ -20,7 +20,7 @@ Public Class frmUserInterface1
 
             'Laden der Picture aus dem Pictureverziechnis
             Dim Files As String()
-            Files = Directory.GetFiles(Application.StartupPath + "\picture", "Software_*.jpg")
+            Files = Directory.GetFiles(Application.StartupPath + "/picture", "Software_*.jpg")
             Dim TotalCount As Integer
             TotalCount = Files.Length
             If TotalCount > 0 Then

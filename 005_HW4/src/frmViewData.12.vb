@@ -44,7 +44,7 @@ Partial Public Class frmViewData
             ' Settings are reapplied whatever the dialog returned.
             Me.Chart1.UpdateChartSettings(IniFile.StrViewData.ChartData)
             If (IniFile.StrViewData.ShowBackgroundImage = True) Then
-                Me.Chart1.BackgroundImage = System.Drawing.Image.FromFile(Var.AppDirectory & "\picture\Wlogo1.bmp")
+                Me.Chart1.BackgroundImage = System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/Wlogo1.bmp")
                 ' The chart area and plot area become transparent so the background image shows
                 ' through.
                 Me.Chart1.ChartArea.Style.BackColor = System.Drawing.Color.Transparent

@@ -367,7 +367,7 @@ Partial Public Class frmViewData
             Chart1.Refresh()
 
             If IniFile.StrViewData.ShowBackgroundImage = True Then
-                Chart1.BackgroundImage = Image.FromFile(Application.StartupPath & "\picture\Wlogo1.bmp")
+                Chart1.BackgroundImage = Image.FromFile(Application.StartupPath & "/picture/Wlogo1.bmp")
                 ' Both backgrounds are made transparent so the picture shows through the plot
                 ' area.
                 Chart1.BackColor = Color.Transparent

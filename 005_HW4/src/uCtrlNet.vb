@@ -163,7 +163,7 @@ Public Class UCtrlNet
       ' image file cannot be loaded, the exception is logged and the chart keeps its previous
       ' settings.
       If INI.StrViewData.ShowBackgroundImage Then
-        multiChart.BackgroundImage = Image.FromFile(AppDirectory + "\picture\Wlogo1.bmp")
+        multiChart.BackgroundImage = Image.FromFile(AppDirectory + "/picture/Wlogo1.bmp")
         multiChart.BackgroundImageLayout = ImageLayout.Tile
         multiChart.BackColor = Color.Transparent
         chartStyle.ChartBackgroundColor = Color.Transparent

@@ -465,7 +465,7 @@ Public Class uCtrlRoomLayout
         SetDefaultImage()
     End Sub
     Private Sub SetDefaultImage()
-        Dim fn As String = Application.StartupPath & "\picture\_Wlogo1.bmp"
+        Dim fn As String = Application.StartupPath & "/picture/_Wlogo1.bmp"
         ' If the default file is missing, the previous picture stays, but the help texts are still
         ' shown.
         If System.IO.File.Exists(fn) Then Me.BackgroundImage = Image.FromFile(fn)

@@ -85,7 +85,7 @@ Partial Public Class uCtrlSingle
 
             If StrHW4Set.bShowBackgroundImageHW4 And Not StrHW4Set.OEM Then
                 ' Image.FromFile keeps the file open while the image is in use.
-                PBoxMain.Image = Image.FromFile(Var.AppDirectory & "\picture\Wlogo1.bmp")
+                PBoxMain.Image = Image.FromFile(Var.AppDirectory & "/picture/Wlogo1.bmp")
             Else
                 PBoxMain.Image = PnlValues.BackgroundImage 'Empty
             End If

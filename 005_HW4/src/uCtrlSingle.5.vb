@@ -65,7 +65,7 @@ Partial Public Class uCtrlSingle
             If StrViewData.ShowBackgroundImage Then
                 ' If the bitmap file is missing, FromFile throws, the error is logged and
                 ' UpdateChartSettings is not reached.
-                multiChart.BackgroundImage = System.Drawing.Bitmap.FromFile(AppDirectory & "\picture\Wlogo1.bmp")
+                multiChart.BackgroundImage = System.Drawing.Bitmap.FromFile(AppDirectory & "/picture/Wlogo1.bmp")
                 multiChart.BackgroundImageLayout = ImageLayout.Tile
                 multiChart.BackColor = Color.Transparent
                 ' Both chart backgrounds are made transparent so the tiled image shows through.
