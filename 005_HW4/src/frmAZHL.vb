@@ -735,7 +735,7 @@ Public Class frmAZHL
                 ' marks the data as changed.
                 If IxlaVia.DeviceBase.LoadFromXML(myFileDialog.FileName, DeviceProps) Then
                     lblStatus.Text = LNG("$002OK")
-                    ' The folder is everything before the last backslash.
+                    ' The folder of the chosen file.
                     IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(myFileDialog.FileName)
                     PropertiesBindingSource.DataSource = DeviceProps
                 Else

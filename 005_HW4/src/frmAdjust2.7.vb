@@ -466,8 +466,7 @@ Partial Public Class frmAdjust2
 				FDialog.InitialDirectory = IniFile.StrHW4Set.DirectoryAdjust
 			End If
 			If FDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-				' Remembers the folder of the chosen file, up to the last backslash, for the next
-				' save.
+				' Remembers the folder of the chosen file for the next save.
 				IniFile.StrHW4Set.DirectoryAdjust = IO.Path.GetDirectoryName(FDialog.FileName)
 				Device.SaveToXML(FDialog.FileName, Device.SensorData)
 			End If

@@ -360,7 +360,7 @@ Partial Public Class frmAdjustLowDp
                 sfd.InitialDirectory = StrHW4Set.DirectoryAdjust
             End If
             If sfd.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' Stores the folder without its trailing backslash for the next dialog.
+                ' Stores the folder of the file for the next dialog.
                 StrHW4Set.DirectoryAdjust = IO.Path.GetDirectoryName(sfd.FileName)
                 IxlaVia.DeviceBase.SaveToXML(sfd.FileName, DeviceSensorData)
             End If

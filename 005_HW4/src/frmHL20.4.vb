@@ -363,8 +363,7 @@ Partial Public Class frmHL20
                 ' no password is asked.
                 If DeviceBase.LoadFromXML(OpenFileDialog.FileName, Device.Properties) Then
                     lblStatus.Text = LNG("$002OK")
-                    ' Remembers the folder of the chosen file, i.e. everything before the last
-                    ' backslash, as the start folder for later dialogs.
+                    ' Remembers the folder of the chosen file as the start folder for later dialogs.
                     IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(OpenFileDialog.FileName)
                     ' A file without sensor quality data keeps the current Device.SensorQuality.
                     If Device.Properties.SensorQuality IsNot Nothing Then

@@ -368,9 +368,8 @@ Partial Public Class frmRoPcb
                 If DeviceBase.LoadFromXML(openFileDialog1.FileName, Me.Device.Properties) = True Then
                     lblStatus.Text = LNG("$002OK")
 
-                    ' Everything up to the last backslash is remembered as the folder for later
-                    ' open, save and update dialogs. The dialog returns a full path, so that
-                    ' backslash is present.
+                    ' The folder of the chosen file is remembered for later open, save and update
+                    ' dialogs.
                     IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(openFileDialog1.FileName)
 
                     ' The current SensorQuality is replaced only when the loaded file contained

@@ -484,9 +484,8 @@ Partial Public Class frmViewData
          If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             FileSaveAs = True
 
-            ' The folder, everything before the last backslash, is remembered before saving so the
-            ' next dialog opens there.
-            IniFile.StrHW4Set.DataFileSaveAsPath = SaveFileDialog1.FileName.Substring(0, SaveFileDialog1.FileName.LastIndexOf("\"c))
+            ' The folder of the file is remembered before saving so the next dialog opens there.
+            IniFile.StrHW4Set.DataFileSaveAsPath = IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
 
             SaveChartToFile(SaveFileDialog1.FileName)
 

@@ -32,4 +32,37 @@ Public Class HW4StartTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The main window behind the licence (MainWindowHarness: Var.IDOK set and the start dialog
+    ''' closed as a passed check does): its Load returns, the menu and the device tree are there, and
+    ''' setMain, which opens the pictures by path, logs no error.
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindowLoadsBehindTheLicence()
+        Dim dir = AppDomain.CurrentDomain.BaseDirectory
+        Dim log = Path.Combine(dir, "HW4_Error.log")
+        Dim before As Long = If(File.Exists(log), New FileInfo(log).Length, 0)
+        Dim info As New ProcessStartInfo("mono", "MainWindowHarness.exe") With {.WorkingDirectory = dir, .UseShellExecute = False, .RedirectStandardOutput = True}
+        info.EnvironmentVariables("MONO_IOMAP") = "all"
+        Dim ini = File.ReadAllBytes(Path.Combine(dir, "HW4.INI"))
+        Dim main = Process.Start(info)
+        Try
+            Dim output = main.StandardOutput.ReadToEndAsync()
+            Assert.True(main.WaitForExit(90000), "the main window did not load and close")
+            Assert.Contains("MENU Datei|Geräte|Ansicht|Extras|Hilfe", output.Result)
+            Assert.Matches("TREE \S", output.Result)
+            Dim added As String = ""
+            If File.Exists(log) Then
+                Using r As New FileStream(log, FileMode.Open, FileAccess.Read)
+                    r.Seek(before, SeekOrigin.Begin)
+                    added = New StreamReader(r).ReadToEnd()
+                End Using
+            End If
+            Assert.DoesNotContain("setMain", added)
+        Finally
+            If Not main.HasExited Then main.Kill()
+            File.WriteAllBytes(Path.Combine(dir, "HW4.INI"), ini)
+        End Try
+    End Sub
+
 End Class

@@ -148,4 +148,76 @@ Public Class StandInJobsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono's file dialog as a user fills it: the file name typed into its name box and its Open or
+    ''' Save button pressed, from a timer while the dialog runs.
+    ''' </summary>
+    Private Shared Function FillFileDialog(ByVal FileName As String) As Timer
+        Dim T As New Timer With {.Interval = 300}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                   Dim All = AllControls(F).ToList
+                                   Dim Ok = All.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save")
+                                   Dim Name = All.OfType(Of ComboBox).FirstOrDefault(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
+                                   If Ok IsNot Nothing AndAlso Name IsNot Nothing Then T.Stop() : Name.Text = FileName : Ok.PerformClick()
+                               Next
+                           End Sub
+        T.Start()
+        Return T
+    End Function
+
+    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>
+    ''' frmRoPcb's File > Save as and File > Open with a file chosen by a path with "/": the settings
+    ''' are written, the folder is remembered for the next dialog, and opening the file again brings
+    ''' its description back into the form.
+    ''' </summary>
+    <Fact>
+    Public Sub HygroClipSettingsSaveToAFileAndOpenAgain()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Folder As String = IniFile.StrHW4Set.DirectoryProperties
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Dir As String = Path.Combine(Path.GetTempPath, "hw4-settings-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Dir)
+        Dim FileName As String = Dir & "/probe.DAT"
+        Dim Dlg As frmRoPcb = Nothing
+        Try
+            SetUnit(Stub)
+            Dlg = New frmRoPcb(1)
+            Dim Until As Date = Date.Now.AddSeconds(20)
+            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
+                Application.DoEvents()
+            Loop
+            Dlg.Show()
+            Application.DoEvents()
+            Dim Description As TextBox = C(Of TextBox)(Dlg, "txtDeviceDescription")
+            Description.Text = "Saved 7"
+            Description.DataBindings("Text").WriteValue()
+
+            FillFileDialog(FileName)
+            Dlg.GetType.GetMethod("tsmSaveAs_Click", Flags).Invoke(Dlg, {Nothing, EventArgs.Empty})
+            Assert.True(File.Exists(FileName))
+            Assert.Equal(Dir, IniFile.StrHW4Set.DirectoryProperties)
+
+            IniFile.StrHW4Set.DirectoryProperties = ""
+            Description.Text = "Changed"
+            Description.DataBindings("Text").WriteValue()
+            FillFileDialog(FileName)
+            Dlg.GetType.GetMethod("tsmOpen_Click", Flags).Invoke(Dlg, {Nothing, EventArgs.Empty})
+            Application.DoEvents()
+            Assert.Equal("Saved 7", C(Of TextBox)(Dlg, "txtDeviceDescription").Text.Trim)
+            Assert.Equal(Dir, IniFile.StrHW4Set.DirectoryProperties)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrHW4Set.DirectoryProperties = Folder
+            Directory.Delete(Dir, True)
+        End Try
+    End Sub
+
 End Class
