@@ -463,9 +463,17 @@ Public Module Var
     End Function
 
     ''' <summary>
+    ''' True while nobody is logged in: no user name, or the "no user" text that frmMain's Load
+    ''' puts in its place.
+    ''' </summary>
+    Public Function NobodyLoggedIn() As Boolean
+        Return String.IsNullOrEmpty(sMeName) OrElse sMeName = INI.ReadLanguageFile("[Event.Messages]", "000265")
+    End Function
+
+    ''' <summary>
     ''' True when at least one user account (from index 2) has a password.
     ''' </summary>
-    Private Function UsersWithPassword() As Boolean
+    Public Function UsersWithPassword() As Boolean
         If IniFile.StrUser Is Nothing Then Return False
         For i As Integer = 2 To UBound(IniFile.StrUser)
             If IniFile.StrUser(i).lCode IsNot Nothing AndAlso IniFile.StrUser(i).lCode.Length > 2 Then Return True

@@ -55,6 +55,16 @@ Public Class frmCheckKey
     Private Sub BtnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOK.Click
         Try
             If CheckKey() Then
+                ' A user flagged to change the password, or whose password has expired, logs in
+                ' only with a new one.
+                If Not myMod AndAlso MustChangePassword(UserIndex) Then
+                    ChangePassword(UserIndex)
+                    If MustChangePassword(UserIndex) Then
+                        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+                        Me.Close()
+                        Exit Sub
+                    End If
+                End If
                 If Not myMod Then LogIn(UserIndex)
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
@@ -101,6 +111,43 @@ Public Class frmCheckKey
         TxBName.BackColor = System.Drawing.Color.Red
         Return False
     End Function
+
+    ''' <summary>
+    ''' True when user i is flagged to change the password (frmUser) or, with the option of the
+    ''' regular change on, the password's valid-until day (Savedate, days from 1.1.2000) is past.
+    ''' </summary>
+    Private Function MustChangePassword(ByVal i As Integer) As Boolean
+        Dim ValidUntil As Double = Val(IniFile.StrUser(i).Savedate)
+        Return IniFile.StrUser(i).bForceChange OrElse (IniFile.StrHW4Set.bChangePW AndAlso ValidUntil > 0 _
+            AndAlso DateDiff(DateInterval.Day, New Date(2000, 1, 1), Now) > ValidUntil)
+    End Function
+
+    ''' <summary>
+    ''' frmUserDetails in its change mode (CangePW) for user i, with the user's data: the new
+    ''' password and its valid-until day are stored and written to HW4.INI by its OK.
+    ''' </summary>
+    Private Sub ChangePassword(ByVal i As Integer)
+        Using Details As New frmUserDetails
+            frmUserDetails.CangePW = True
+            frmUserDetails.oldPW = TxBPW.Text
+            frmUserDetails.UserDetail = 0
+            frmUserDetails.tmpUser = i
+            Details.TxBUserN.Text = IniFile.StrUser(i).sName
+            Details.TxBUserN.Enabled = False
+            Details.TxBUserT.Text = IniFile.StrUser(i).sBeschreibung
+            Details.cbActiveDirLogin.Checked = IniFile.StrUser(i).bUseActiveDir
+            For b As Integer = 0 To 9
+                Details.lvFields.Items(b).Checked = Mid(IniFile.StrUser(i).Userright, b + 1, 1) = "1"
+            Next
+            Details.lvFields.Items(10).Checked = Mid(IniFile.StrUser(i).Userright, 11, 1) <> "1"
+            Details.lvFields.Enabled = False
+            Details.TxBPWtime.Enabled = False
+            Details.Panel3.Visible = False
+            Details.BtnOK.Text = Var.INI.ReadLanguageFile("[form.UserKey]", "000520") '$Passwort ändern
+            Details.ShowDialog()
+        End Using
+        frmUserDetails.CangePW = False
+    End Sub
 
     ''' <summary>
     ''' Makes user i the current user, as frmUserDetails does after its password check.

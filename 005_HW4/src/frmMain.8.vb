@@ -357,8 +357,9 @@ Close_Form:
 #Region "MenuItens"
     Private Sub MenuItem450_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem450.Click
         Try
-            ' With no user name set, CheckCode(True) runs instead of opening user setup.
-            If sMeName = "" Then
+            ' With nobody logged in (no name, or the "no user" text that Load sets) and users with
+            ' passwords, CheckCode(True) asks for the log-in instead of opening user setup.
+            If NobodyLoggedIn() AndAlso UsersWithPassword() Then
                 CheckCode(True)
             Else
                 UserSetup = New frmUser
@@ -525,7 +526,7 @@ Close_Form:
             End If
 
             If e.ClickedItem.Tag = "OpenUser" Then
-                If sMeName = "" Then
+                If NobodyLoggedIn() AndAlso UsersWithPassword() Then
                     CheckCode(True)
                 Else
                     UserSetup = New frmUser

@@ -246,6 +246,7 @@ Partial Friend Class frmMain
     ''' </summary>
     ''' <remarks></remarks>
     Private Sub UserRightChangedHandler(ByVal sender As Object, ByVal e As EventArgs)
+        If UserOK Then ReEnterPasswordTime = Now
         ' Each control becomes read-only when the global read-only mode is on or the matching
         ' right is missing. Logging configuration and auto download share the OnlineLogging right.
         uCtrlNet.UCtrlRoomLayout1.ReadOnlyMode = INI.ReadOnlyMode Or Not meRight(eUserRights.OpenOptions)

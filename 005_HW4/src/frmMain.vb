@@ -53,7 +53,7 @@ Partial Friend Class frmMain
     Private MessageController As MessageFilter
 
     Private SearchMasterProcessing As Boolean
-    Private ReEnterPasswordTime As Date
+    Private ReEnterPasswordTime As Date = Now ' the start's log-in runs in New
 
     Private RunControlThread As Threading.Thread
     Private TimeControlThread As Threading.Thread

@@ -159,7 +159,102 @@ Public Class FormsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A cancelled log-in at the start leaves the "no user" text as the name (frmMain's Load); with
+    ''' users that have passwords, Extras > Benutzer then asks for the log-in and opens no user
+    ''' setup, so nobody can create a user without logging in.
+    ''' </summary>
+    <Fact>
+    Public Sub UserSetupAfterACancelledLogInAsksForTheLogIn()
+        LoadSettings()
+        Dim Saved = SaveLogIn()
+        Dim Asked As Integer = 0
+        Dim Driver As New Timer With {.Interval = 200}
+        AddHandler Driver.Tick, Sub()
+                                    For Each Dlg In Application.OpenForms.OfType(Of frmCheckKey).ToArray
+                                        Asked += 1 : Dlg.Close()
+                                    Next
+                                End Sub
+        Dim MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
+        Dim Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim Main As Form = DirectCast(Runtime.Serialization.FormatterServices.GetUninitializedObject(MainType), Form)
+        Try
+            SetUser()
+            Var.sMeName = Var.INI.ReadLanguageFile("[Event.Messages]", "000265") : Var.UserOK = False
+            Driver.Start()
+            MainType.GetMethod("MenuItem450_Click", Flags).Invoke(Main, {Nothing, EventArgs.Empty})
+            Application.DoEvents()
+
+            Assert.Equal(1, Asked)
+            Assert.Empty(Application.OpenForms.OfType(Of frmUser))
+            Assert.Empty(Application.OpenForms.OfType(Of frmUserDetails))
+            Assert.False(Var.UserOK)
+        Finally
+            Driver.Stop()
+            For Each F In Application.OpenForms.Cast(Of Form).Where(Function(x) TypeOf x Is frmUser OrElse TypeOf x Is frmUserDetails).ToArray
+                F.Dispose()
+            Next
+            RestoreLogIn(Saved)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A user flagged to change the password (frmUser) logs in: after the right password the
+    ''' change form comes, and the new password's hash, its valid-until day and the cleared flag
+    ''' are stored for the user, who is then logged in.
+    ''' </summary>
+    <Fact>
+    Public Sub FlaggedUserChangesThePasswordAtLogIn()
+        LoadSettings()
+        Dim Saved = SaveLogIn()
+        Dim OldReadOnly As Boolean = Var.INI.ReadOnlyMode
+        Dim Changed As Boolean = False, Ticks As Integer = 0
+        Dim Driver As New Timer With {.Interval = 200}
+        AddHandler Driver.Tick, Sub()
+                                    Ticks += 1
+                                    Dim Details As frmUserDetails = Application.OpenForms.OfType(Of frmUserDetails).FirstOrDefault
+                                    If Ticks > 50 Then
+                                        For Each F In Application.OpenForms.Cast(Of Form).Reverse.ToArray : F.Close() : Next
+                                    ElseIf Details IsNot Nothing Then
+                                        Changed = True
+                                        C(Of TextBox)(Details, "TxBPW1").Text = "neuGeheim9"
+                                        C(Of TextBox)(Details, "TxBPW2").Text = "neuGeheim9"
+                                        Details.BeginInvoke(New MethodInvoker(AddressOf C(Of Button)(Details, "BtnOK").PerformClick))
+                                        Exit Sub
+                                    End If
+                                    Dim Dlg As frmCheckKey = Application.OpenForms.OfType(Of frmCheckKey).FirstOrDefault
+                                    If Dlg Is Nothing OrElse Not Dlg.Visible Then Exit Sub
+                                    If Changed Then Dlg.Close() : Exit Sub
+                                    C(Of TextBox)(Dlg, "TxBName").Text = "Meier"
+                                    C(Of TextBox)(Dlg, "TxBPW").Text = "geheim"
+                                    ' the click runs after this tick: the change form that it opens needs the timer
+                                    Dlg.BeginInvoke(New MethodInvoker(AddressOf C(Of Button)(Dlg, "BtnOK").PerformClick))
+                                End Sub
+        Try
+            SetUser()
+            IniFile.StrUser(2).bForceChange = True
+            IniFile.StrUser(2).Userright = "1100000000" ' an administrator stays
+            IniFile.StrUser(2).bAdministrator = "True"
+            Var.INI.ReadOnlyMode = True ' no HW4.INI is written
+            Var.sMeName = "" : Var.UserOK = False
+            Driver.Start()
+            Var.CheckCode(True)
+
+            Assert.True(Changed)
+            Assert.Equal("Meier", Var.sMeName)
+            Assert.True(Var.UserOK)
+            Assert.False(IniFile.StrUser(2).bForceChange)
+            Assert.Equal(Var.CalcPasswordHash(2, "neuGeheim9", True), IniFile.StrUser(2).lCode)
+            Assert.Equal(CStr(DateDiff(DateInterval.Day, New Date(2000, 1, 1), Now) + IniFile.StrHW4Set.iChangeNow), IniFile.StrUser(2).Savedate)
+        Finally
+            Driver.Stop()
+            Var.INI.ReadOnlyMode = OldReadOnly
+            RestoreLogIn(Saved)
+        End Try
+    End Sub
+
 #End Region
+
 
     ''' <summary>
     ''' The viewer shows the lines of its file; a file without a good checksum (AddChkSum) is
