@@ -428,6 +428,7 @@ Public Module Cmd
   ''' calculation (4), the units of the three values (3 x 6), description (12) and serial (10)
   ''' as text. Then the two relays (488, 489), the device alerts as bits (490: measurement, FDA,
   ''' low battery, flash card, power supply) and the battery voltage as Single (491..494).
+  ''' Serial number, name and type come from the identification (command 1).
   ''' </summary>
   Public Function ReadMeasurementData(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Measurement As Command.tsMeasurement) As eCode
     Try
@@ -482,6 +483,13 @@ Public Module Cmd
       Measurement.Battery = BitConverter.ToSingle(Data, q + 3)
       Measurement.DeviceID = ID
       Measurement.Address = Answer.Address
+      ' The monitoring knows a unit by its serial number: the instrument names itself as in DetectInstrument.
+      Dim Device As Link = Connect(Settings, ID, Address)
+      Result = Run(Settings, Function() Device.DetectInstrument())
+      If Result <> eCode.SUCCESS Then Return Result
+      Measurement.SerialNumber = Device.DeviceDetect.SerialNumber
+      Measurement.InstrumentName = Device.DeviceDetect.InstrumentName
+      Measurement.DeviceType = Device.DeviceDetect.DeviceType
       Return eCode.SUCCESS
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -946,7 +954,8 @@ Public Module Cmd
   ''' The block of a configuration structure as the HygroStat and the alarm card exchange it:
   ''' the fields in their order of declaration, low byte first; Boolean, Byte, Char and enums
   ''' 1 byte, Short 2, Integer, Long and Single 4, Date 4 (seconds since 1 Jan 1980), String 16
-  ''' bytes, structures in place, arrays as a count byte followed by the elements.
+  ''' bytes, structures in place, arrays as a count word (2 bytes: the alarm card's logic has 1720)
+  ''' followed by the elements.
   ''' </summary>
   Friend Sub EncodeBlock(ByVal Value As Object, ByVal Block As List(Of Byte))
     Dim Kind As Type = Value.GetType
@@ -968,7 +977,7 @@ Public Module Cmd
       Block.AddRange(Text)
     ElseIf Kind.IsArray Then
       Dim Items As Array = DirectCast(Value, Array)
-      Block.Add(CByte(Items.Length))
+      Block.AddRange(BitConverter.GetBytes(CUShort(Items.Length)))
       For Each Item As Object In Items
         EncodeBlock(If(Item, Activator.CreateInstance(Kind.GetElementType)), Block)
       Next
@@ -977,7 +986,7 @@ Public Module Cmd
         Dim Item As Object = Field.GetValue(Value)
         If Item Is Nothing Then
           If Field.FieldType.IsArray Then
-            Block.Add(0)
+            Block.AddRange(New Byte() {0, 0})
             Continue For
           End If
           Item = If(Field.FieldType Is GetType(String), "", Activator.CreateInstance(Field.FieldType))
@@ -1011,8 +1020,8 @@ Public Module Cmd
     ElseIf Target Is GetType(String) Then
       Value = Link.Text(Data, Index, 16) : Index += 16
     ElseIf Target.IsArray Then
-      Dim Items As Array = Array.CreateInstance(Target.GetElementType, Data(Index))
-      Index += 1
+      Dim Items As Array = Array.CreateInstance(Target.GetElementType, BitConverter.ToUInt16(Data, Index))
+      Index += 2
       For i As Integer = 0 To Items.Length - 1
         Items.SetValue(DecodeBlock(Data, Index, Target.GetElementType), i)
       Next

@@ -230,10 +230,15 @@ Partial Public Class frmAdjust
 
     ''' <summary>
     ''' Reads the unit's properties and status from the device, as frmsys does for its pages; here
-    ''' only the lock state is kept (DeviceLock, checked by BtnOK_Click). Returns the device answer
-    ''' code, SUCCESS being 0.
+    ''' only the lock state is kept (DeviceLock, checked by BtnOK_Click). The other units of the
+    ''' tree's adjustment node (Flex, D, S) have no such block: their identification answers.
+    ''' Returns the device answer code, SUCCESS being 0.
     ''' </summary>
     Private Function UnitReadProperties(ByVal Index As Integer) As Command.eCode
+        If "LK".IndexOf(IniFile.StrUnit(Index).sUnitID) < 0 Then
+            Dim Found As New Command.tsInstrument
+            Return Cmd.DetectInstrument(Var.INI.GetComSettings(Index), IniFile.StrUnit(Index).sUnitID, IniFile.StrUnit(Index).byUnitAddress, Found)
+        End If
         Dim Properties As New Command.tsProperties
         Dim Status As New Command.tsStatus
         Dim Answere As Command.eCode = Cmd.ReadProperties(Var.INI.GetComSettings(Index), IniFile.StrUnit(Index).sUnitID, IniFile.StrUnit(Index).byUnitAddress, Properties, Status)
