@@ -7,45 +7,28 @@
 ' properties; the status block, adjustment, clock, lock and address commands act on that state.
 ' The flash card holds one text log file (.XLS) per probe that logs, filled from the log
 ' configuration (start, stop, interval, channels) with the values of the times it covers; the
-' directory lists it and ReadFile hands it out in blocks.
+' directory lists it and ReadFile hands it out in blocks. The framing, identification, lock,
+' address and adjustment are those of BinaryInstrument.
 Imports System.Text
 
 Public Class NtInstrument
+    Inherits BinaryInstrument
 
-    Private Shared ReadOnly Latin1 As Encoding = Encoding.GetEncoding(28591)
-    Private Shared ReadOnly TimeBase As New Date(1980, 1, 1)
-
-    Private Const STX As Byte = &H2
     Private Const CONNECTED As Integer = 2
     Private Const PROBE_RECORD As Integer = 408
     Private Const CF_SIZE As Long = 268435456
-    ' answer codes (BinaryProtocol.eCODE numbering)
-    Private Const DATA_ERROR As Byte = &H66
-    Private Const COMMAND_ERROR As Byte = &H69
 
-    Private ReadOnly Gate As New Object
     Private ReadOnly Props(895) As Byte
-    Private ReadOnly MFG(79) As Byte
     Private ReadOnly OptionMFG(31) As Byte
     Private ReadOnly LogConfig(639) As Byte
     Private ServiceInfo() As Byte = {}
 
-    Public ReadOnly ID As Char = "L"c
-    Public ReadOnly TypeCode As Byte = 2
-    Private m_Address As Byte = 1
-    Private Locked As Boolean
-    Private LockPassword As String = ""
-    Private ClockOffset As TimeSpan
-    Private ReadOnly HumiOffset(7) As Double
-    Private ReadOnly TempOffset(7) As Double
     ' the log file of each probe: its number and the first time it holds
     Private ReadOnly FileNumber() As Integer = {1, 1, 1, 1, 1, 1, 1, 1}
     Private ReadOnly FileStart(7) As Date
 
     Public Sub New()
-        PutText("0061234569", MFG, 0, 10)
-        MFG(10) = CByte(AscW(ID)) : MFG(11) = TypeCode
-        PutText("HygroLog NT2", MFG, 12, 15)
+        MyBase.New("L"c, 2, "0061234569", "HygroLog NT2")
         MFG(27) = 1 Or 2
         PutTime(New Date(2015, 3, 2), MFG, 28) : PutTime(New Date(2015, 3, 3), MFG, 32)
         For i As Integer = 0 To 8
@@ -83,129 +66,53 @@ Public Class NtInstrument
         PutTime(Start, LogConfig, 76)
     End Sub
 
-    Public ReadOnly Property Address() As Integer
-        Get
-            Return m_Address
-        End Get
-    End Property
-
-    Public ReadOnly Property SerialNumber() As String
-        Get
-            Return Latin1.GetString(MFG, 0, 10)
-        End Get
-    End Property
-
 #Region "Frames"
 
-    ''' <summary>
-    ''' Answers one received frame (ID, address, command, code, length word, data; STX and CRC
-    ''' already taken off). Returns the frames to send (the directory sends one per file and an
-    ''' end marker), none when the frame is meant for another unit.
-    ''' </summary>
-    Public Function Answer(ByVal Frame() As Byte) As List(Of Byte())
-        Dim Replies As New List(Of Byte())
-        Dim ToID As Char = ChrW(Frame(0))
-        Dim ToAddress As Byte = Frame(1)
-        Dim Command As Byte = Frame(2), Param As Byte = Frame(3)
-        Dim Data(Frame.Length - 7) As Byte
-        Array.Copy(Frame, 6, Data, 0, Data.Length)
-        SyncLock Gate
-            If ToID <> " "c AndAlso ToID <> ID Then Return Replies
-            If ToAddress <> 255 AndAlso ToAddress <> m_Address Then Return Replies
-            Dim Code As Byte = 0
-            Dim Reply() As Byte = {}
-            Dim Now As Date = Clock()
-            Select Case Command
-                Case 1 ' identification
-                    Reply = New Byte(26) {}
-                    Array.Copy(MFG, Reply, 27)
-                Case 2 : Reply = Measurement(Now)
-                Case 4, 10, 12 ' log configuration, properties, factory blocks
-                    If Locked Then
-                        Code = DATA_ERROR
-                    Else
-                        Code = WriteBlock(Command, Param, Data)
-                    End If
-                Case 5 : Reply = Join(LogConfig, Status(Now))
-                Case 8 ' lock (1) or unlock (0) with the password
-                    Dim Password As String = Latin1.GetString(Data, 0, Math.Min(8, Data.Length))
-                    If Param = 1 Then
-                        Locked = True : LockPassword = Password
-                    ElseIf Password = LockPassword Then
-                        Locked = False
-                    Else
-                        Code = DATA_ERROR
-                    End If
-                Case 11 : Reply = Join(Props, Status(Now))
-                Case 13 : Reply = CType(If(Param = 1, OptionMFG, MFG).Clone, Byte())
-                Case 15 ' clock: Cmd sends the time first, HygroLogNT.WriteTime after 24 bytes
-                    ClockOffset = GetTime(Data, If(Data.Length = 28, 24, 0)) - Date.Now
-                Case 20 : Reply = ReadFile(Data, Now)
-                Case 22
-                    For Each Entry As Byte() In Directory(Now)
-                        Replies.Add(MakeFrame(22, 0, Entry))
-                    Next
-                    Replies.Add(MakeFrame(142, 0, New Byte() {}))
-                    Return Replies
-                Case 23 ' flash card: status, size, free space, serial
-                    Reply = New Byte(18) {}
-                    Reply(0) = 1
-                    PutLong(CF_SIZE, Reply, 1)
-                    PutLong(CF_SIZE - Directory(Now).Sum(Function(e) BitConverter.ToInt32(e, 28)), Reply, 5)
-                    PutText("CF00012345", Reply, 9, 10)
-                Case 30 : Code = DeleteFile(Data, Now)
-                Case 31 : Code = Adjust(Param, Data, Now)
-                Case 33 : Reply = CType(ServiceInfo.Clone, Byte())
-                Case 34 : ServiceInfo = Data
-                Case 40 ' tests: ADC values, the contrast goes into the properties
-                    If Param = 3 Then
-                        Reply = New Byte(3) {}
-                        PutWord(CInt(Humidity(Now, 0) * 25), Reply, 0)
-                        PutWord(CInt((Temperature(Now, 0) + 40) * 25), Reply, 2)
-                    ElseIf Param = 13 AndAlso Data.Length > 0 Then
-                        Props(274) = Data(0)
-                    End If
-                Case 41 ' search: only a unit without address answers
-                    If m_Address <> 0 Then Return Replies
-                    Reply = New Byte(9) {}
-                    Array.Copy(MFG, Reply, 10)
-                Case 42 ' new address for the unit with this serial number
-                    If Data.Length < 11 OrElse Latin1.GetString(Data, 0, 10) <> SerialNumber Then Return Replies
-                    m_Address = Data(10)
-                Case Else
-                    Code = COMMAND_ERROR
-            End Select
-            Replies.Add(MakeFrame(Command, Code, Reply))
-        End SyncLock
-        Return Replies
-    End Function
-
-    Private Function MakeFrame(ByVal Command As Byte, ByVal Code As Byte, ByVal Data() As Byte) As Byte()
-        Dim Frame As New List(Of Byte) From {STX, CByte(AscW(ID)), m_Address, Command, Code, CByte(Data.Length And &HFF), CByte(Data.Length >> 8)}
-        Frame.AddRange(Data)
-        Dim Crc As Integer = CRC16(Frame.ToArray, 1, Frame.Count - 1)
-        Frame.Add(CByte(Crc And &HFF))
-        Frame.Add(CByte(Crc >> 8))
-        Return Frame.ToArray
-    End Function
-
-    ''' <summary>CRC16 (polynomial &amp;HA001, start &amp;HFFFF) as BinaryProtocol computes it.</summary>
-    Public Shared Function CRC16(ByVal Data() As Byte, ByVal Start As Integer, ByVal Count As Integer) As Integer
-        Dim Crc As Integer = &HFFFF
-        For i As Integer = Start To Start + Count - 1
-            Crc = Crc Xor Data(i)
-            For b As Integer = 0 To 7
-                If (Crc And 1) = 1 Then Crc = (Crc >> 1) Xor &HA001 Else Crc >>= 1
-            Next
-        Next
-        Return Crc
-    End Function
-
-    Private Shared Function Join(ByVal First() As Byte, ByVal Second() As Byte) As Byte()
-        Dim Data(First.Length + Second.Length - 1) As Byte
-        Array.Copy(First, Data, First.Length)
-        Array.Copy(Second, 0, Data, First.Length, Second.Length)
-        Return Data
+    ''' <summary>The commands of the logger; the directory sends a frame per file and an end marker.</summary>
+    Protected Overrides Function Respond(ByVal Command As Byte, ByVal Param As Byte, ByVal Data() As Byte, ByVal Now As Date, ByRef Code As Byte, ByVal Replies As List(Of Byte())) As Byte()
+        Dim Reply() As Byte = {}
+        Select Case Command
+            Case 2 : Reply = Measurement(Now)
+            Case 4, 10, 12 ' log configuration, properties, factory blocks
+                If Locked Then
+                    Code = DATA_ERROR
+                Else
+                    Code = WriteBlock(Command, Param, Data)
+                End If
+            Case 5 : Reply = Join(LogConfig, Status(Now))
+            Case 11 : Reply = Join(Props, Status(Now))
+            Case 13 : Reply = CType(If(Param = 1, OptionMFG, MFG).Clone, Byte())
+            Case 15 ' clock: Cmd sends the time first, HygroLogNT.WriteTime after 24 bytes
+                ClockOffset = GetTime(Data, If(Data.Length = 28, 24, 0)) - Date.Now
+            Case 20 : Reply = ReadFile(Data, Now)
+            Case 22
+                For Each Entry As Byte() In Directory(Now)
+                    Replies.Add(MakeFrame(22, 0, Entry))
+                Next
+                Replies.Add(MakeFrame(142, 0, New Byte() {}))
+                Return Nothing
+            Case 23 ' flash card: status, size, free space, serial
+                Reply = New Byte(18) {}
+                Reply(0) = 1
+                PutLong(CF_SIZE, Reply, 1)
+                PutLong(CF_SIZE - Directory(Now).Sum(Function(e) BitConverter.ToInt32(e, 28)), Reply, 5)
+                PutText("CF00012345", Reply, 9, 10)
+            Case 30 : Code = DeleteFile(Data, Now)
+            Case 31 : Code = Adjust(Param, Data, Now, CONNECTED)
+            Case 33 : Reply = CType(ServiceInfo.Clone, Byte())
+            Case 34 : ServiceInfo = Data
+            Case 40 ' tests: ADC values, the contrast goes into the properties
+                If Param = 3 Then
+                    Reply = New Byte(3) {}
+                    PutWord(CInt(Humidity(Now, 0) * 25), Reply, 0)
+                    PutWord(CInt((Temperature(Now, 0) + 40) * 25), Reply, 2)
+                ElseIf Param = 13 AndAlso Data.Length > 0 Then
+                    Props(274) = Data(0)
+                End If
+            Case Else
+                Code = COMMAND_ERROR
+        End Select
+        Return Reply
     End Function
 
     ''' <summary>
@@ -248,19 +155,6 @@ Public Class NtInstrument
 
 #Region "Measurement"
 
-    Private Function Clock() As Date
-        Return Date.Now + ClockOffset
-    End Function
-
-    ''' <summary>Humidity of a probe; the second probe sits elsewhere in the same air.</summary>
-    Private Function Humidity(ByVal Time As Date, ByVal Probe As Integer) As Double
-        Return Math.Max(0.0, Math.Min(100.0, Climate.Humidity(Time.AddSeconds(-400 * Probe)) - 6 * Probe + HumiOffset(Probe)))
-    End Function
-
-    Private Function Temperature(ByVal Time As Date, ByVal Probe As Integer) As Double
-        Return Climate.Temperature(Time.AddSeconds(-400 * Probe)) + 1.5 * Probe + TempOffset(Probe)
-    End Function
-
     ''' <summary>Humidity, temperature and the calculated value of the probe's setting, with its name and unit.</summary>
     Private Function Values(ByVal Time As Date, ByVal Probe As Integer, ByRef CalcName As String, ByRef CalcUnit As String) As Double()
         Dim H As Double = Humidity(Time, Probe), T As Double = Temperature(Time, Probe)
@@ -274,39 +168,17 @@ Public Class NtInstrument
         Return Value < BitConverter.ToSingle(Props, r + 14 + Number * 12) OrElse Value > BitConverter.ToSingle(Props, r + 18 + Number * 12)
     End Function
 
-    ''' <summary>
-    ''' The current values (command 2), as Cmd.ReadMeasurementData decodes them: 61 bytes for each
-    ''' of 8 probes, then the relays, the device alerts and the battery voltage.
-    ''' </summary>
+    ''' <summary>The current values (command 2) of the connected probes, with the alerts and the battery voltage.</summary>
     Private Function Measurement(ByVal Now As Date) As Byte()
-        Dim Data(8 * 61 + 6) As Byte
+        Dim Data() As Byte = CurrentValues()
         Dim AnyAlert As Boolean = False
-        For p As Integer = 0 To 7
-            Dim o As Integer = p * 61
-            If p >= CONNECTED Then
-                Data(o) = 6 ' NO_PROBE_CONNECTED
-                Data(o + 14) = 3 : Data(o + 15) = 3 : Data(o + 16) = 3
-                Continue For
-            End If
+        For p As Integer = 0 To CONNECTED - 1
             Dim r As Integer = PROBE_RECORD + p * 60
             Dim CalcName As String = "", CalcUnit As String = ""
             Dim V() As Double = Values(Now, p, CalcName, CalcUnit)
-            Data(o) = Props(r) : Data(o + 1) = Props(r + 50)
-            Dim Logging As Byte = If(LogStatus(p, Now) = 2, CByte(128), CByte(0))
-            For i As Integer = 0 To 2
-                If Double.IsNaN(V(i)) Then
-                    Data(o + 14 + i) = 3
-                Else
-                    PutSingle(CSng(V(i)), Data, o + 2 + i * 4)
-                    Dim IsAlert As Boolean = Alert(p, i, V(i))
-                    AnyAlert = AnyAlert OrElse IsAlert
-                    Data(o + 14 + i) = CByte(If(IsAlert, 64, 0) Or Logging)
-                End If
-            Next
-            PutText(CalcName, Data, o + 17, 4)
-            PutText("%rh", Data, o + 21, 6) : PutText("°C", Data, o + 27, 6) : PutText(CalcUnit, Data, o + 33, 6)
-            Array.Copy(Props, r + 1, Data, o + 39, 12)
-            PutText(ProbeSerial(p), Data, o + 51, 10)
+            Dim Alerts() As Boolean = {Alert(p, 0, V(0)), Alert(p, 1, V(1)), Alert(p, 2, V(2))}
+            AnyAlert = AnyAlert OrElse Alerts.Contains(True)
+            PutProbe(Data, p, Props(r), Props(r + 50), V, Alerts, LogStatus(p, Now) = 2, CalcName, CalcUnit, Latin1.GetString(Props, r + 1, 12), ProbeSerial(p))
         Next
         Data(490) = CByte(If(AnyAlert, 1, 0))
         PutSingle(8.6F, Data, 491)
@@ -315,22 +187,6 @@ Public Class NtInstrument
 
     Private Function ProbeSerial(ByVal Probe As Integer) As String
         Return "00" & (61234570 + Probe).ToString
-    End Function
-
-    ''' <summary>
-    ''' AdjustProbe: the probe as sub-code, mode, unit (0 temperature, 1 humidity, 2 humidity by
-    ''' dew point) and the reference value; the probe is set to read the reference now.
-    ''' </summary>
-    Private Function Adjust(ByVal Probe As Byte, ByVal Data() As Byte, ByVal Now As Date) As Byte
-        If Probe >= CONNECTED OrElse Data.Length < 6 Then Return DATA_ERROR
-        Dim Reference As Single = BitConverter.ToSingle(Data, 2)
-        Select Case Data(1)
-            Case 0 : TempOffset(Probe) += Reference - Temperature(Now, Probe)
-            Case 1 : HumiOffset(Probe) += Reference - Humidity(Now, Probe)
-            Case 2 : HumiOffset(Probe) += 100 * Climate.Ew(Reference) / Climate.Ew(Temperature(Now, Probe)) - Humidity(Now, Probe)
-            Case Else : Return DATA_ERROR
-        End Select
-        Return 0
     End Function
 
     ''' <summary>
@@ -355,7 +211,9 @@ Public Class NtInstrument
             Data(74 + p * 4) = LogStatus(p, Now)
             PutWord(FileNumber(p), Data, 74 + p * 4 + 2)
         Next
-        For p As Integer = 0 To CONNECTED - 1
+        For p As Integer = 0 To 6
+            Data(106 + p * 20 + 18) = NO_PROBE_CONNECTED
+            If p >= CONNECTED Then Continue For
             PutText(ProbeSerial(p), Data, 106 + p * 20, 10)
             PutText("V1.7", Data, 106 + p * 20 + 10, 6)
             Data(106 + p * 20 + 18) = Props(PROBE_RECORD + p * 60)
@@ -504,36 +362,6 @@ Public Class NtInstrument
 #End Region
 
 #Region "Fields"
-
-    Private Shared Sub PutText(ByVal Value As String, ByVal Data() As Byte, ByVal Index As Integer, ByVal Length As Integer)
-        Dim Bytes() As Byte = Latin1.GetBytes(Value)
-        Array.Copy(Bytes, 0, Data, Index, Math.Min(Bytes.Length, Length))
-    End Sub
-
-    Private Shared Sub PutSingle(ByVal Value As Single, ByVal Data() As Byte, ByVal Index As Integer)
-        Array.Copy(BitConverter.GetBytes(Value), 0, Data, Index, 4)
-    End Sub
-
-    Private Shared Sub PutWord(ByVal Value As Integer, ByVal Data() As Byte, ByVal Index As Integer)
-        Data(Index) = CByte(Value And &HFF)
-        Data(Index + 1) = CByte((Value >> 8) And &HFF)
-    End Sub
-
-    Private Shared Sub PutLong(ByVal Value As Long, ByVal Data() As Byte, ByVal Index As Integer)
-        For i As Integer = 0 To 3
-            Data(Index + i) = CByte((Value >> (8 * i)) And &HFF)
-        Next
-    End Sub
-
-    ''' <summary>A time as seconds since 1 Jan 1980 in 4 bytes.</summary>
-    Private Shared Sub PutTime(ByVal Value As Date, ByVal Data() As Byte, ByVal Index As Integer)
-        PutLong(CLng(Math.Floor((Value - TimeBase).TotalSeconds)), Data, Index)
-    End Sub
-
-    Private Shared Function GetTime(ByVal Data() As Byte, ByVal Index As Integer) As Date
-        If Data.Length < Index + 4 Then Return Date.Now
-        Return TimeBase.AddSeconds(BitConverter.ToUInt32(Data, Index))
-    End Function
 
     ''' <summary>A FAT time word (hours, minutes, seconds / 2) and date word (years since 1980, month, day).</summary>
     Private Shared Sub PutFatTime(ByVal Value As Date, ByVal Data() As Byte, ByVal Index As Integer)

@@ -2,7 +2,7 @@
 ' instrument's Ethernet port (IxlaVia's TCP driver connects, sends a frame, reads the answer and
 ' closes) and hands every ASCII frame "{" .. CR that arrives to the Instrument; bytes outside a
 ' frame (e.g. the binary HygroLog requests of the program's device search) are ignored, so those
-' searches time out as they do with a probe. A HygroLog NT (NtInstrument) gets the binary frames
+' searches time out as they do with a probe. A binary kind (BinaryInstrument) gets the binary frames
 ' instead (STX, ID, address, command, code, length word, data, CRC16) and ignores the ASCII ones.
 ' Nothing is sent before a request.
 Imports System.Net
@@ -12,7 +12,7 @@ Imports System.Threading
 Public Class Server
 
     Private ReadOnly m_Instrument As Instrument
-    Private ReadOnly m_Nt As NtInstrument
+    Private ReadOnly m_Nt As BinaryInstrument
     Private Listener As TcpListener
     Private Running As Boolean
 
@@ -20,7 +20,7 @@ Public Class Server
         m_Instrument = Instrument
     End Sub
 
-    Public Sub New(ByVal Instrument As NtInstrument)
+    Public Sub New(ByVal Instrument As BinaryInstrument)
         m_Nt = Instrument
     End Sub
 

@@ -1,0 +1,198 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports HW4
+
+''' <summary>
+''' The units on the binary protocol against their kinds of the instrument stand-in
+''' (stubs/DeviceStub) started in-process on a free loopback port: frmMain's monitoring keeps a
+''' HygroLog NT online, and the dialogs of the tree's nodes (made as frmMain makes them, by type
+''' name for the unit in Var.StrTrv_.iMem) read the unit, write a changed setting with OK and read
+''' it back.
+''' </summary>
+Public Class BinaryUnitsTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>The program's settings and language from HW4.INI beside HW4.exe (as FormsTests does).</summary>
+    Private Shared Sub LoadSettings()
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        If Var.AppDirectory <> Folder Then
+            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
+            Var.INI.IniFilePath = Folder
+            Var.INI.ReadIniFile()
+            Var.INI.ReadLanguageFileFromDisk()
+        End If
+    End Sub
+
+    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
+        Return CType(F.Controls.Find(Name, True).First, T)
+    End Function
+
+    Private Shared Sub Click(ByVal Button As Button)
+        GetType(Button).GetMethod("OnClick", Flags).Invoke(Button, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job on the stand-in of a kind with unit 1 joined over Ethernet to it as the device
+    ''' search adds it, with its first values, and selected in the tree; the program's lists and
+    ''' port flag are restored.
+    ''' A message box (a failed read asks to retry) is closed and counted as a failure.
+    ''' </summary>
+    Private Shared Sub WithUnit(ByVal Kind As String, ByVal Job As Action)
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem
+        Dim Device As DeviceStub.BinaryInstrument = DeviceStub.BinaryInstrument.OfKind(Kind)
+        Dim Stub As New DeviceStub.Server(Device)
+        Stub.Start(0)
+        Dim Boxes As Integer = 0
+        Dim Guard As New Timer With {.Interval = 300}
+        AddHandler Guard.Tick, Sub()
+                                   For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                       If F.GetType.Name.Contains("MessageBox") Then Boxes += 1 : F.Close()
+                                   Next
+                               End Sub
+        Guard.Start()
+        Try
+            Dim Unit As New DeviceSettings
+            Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
+            Unit.sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port
+            Unit.sMasterInterfaceAdr = ""
+            Unit.sUnitID = Device.ID
+            Unit.byUnitAddress = CByte(Device.Address)
+            Unit.sUnitSerialNumber = Device.SerialNumber
+            Unit.sUnitBaudrate = "19200"
+            Unit.sUnitsName = "Test unit"
+            Unit.bAvailable = True
+            IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
+            Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+            Var.StrTrv_.iMem = 1
+            Assert.Equal(Protocol.eCODE.SUCCESS, Cmd.ReadMeasurementData(Var.INI.GetComSettings(1), Device.ID, CByte(Device.Address), Var.StrMyUnitDB(1).MyData))
+            Job()
+            Assert.Equal(0, Boxes)
+        Finally
+            Guard.Stop()
+            For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
+                If TypeOf F Is MyBaseForm Then F.Dispose()
+            Next
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            Var.StrTrv_.iMem = OldMem
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>The dialog of a tree node as frmMain.trvMenu_AfterSelect makes it, shown (it reads the unit on Load).</summary>
+    Private Shared Function Open(ByVal Name As String) As Form
+        Dim Dialog As Form = DirectCast(GetType(MyBaseForm).Assembly.CreateInstance("HW4." & Name), Form)
+        Dialog.Show()
+        Application.DoEvents()
+        Assert.False(Dialog.IsDisposed)
+        Return Dialog
+    End Function
+
+    ''' <summary>Opens the dialog, puts Value into a text box, writes with OK (the dialog closes) and gives the box of a new read.</summary>
+    Private Shared Function WriteAndReadBack(ByVal Name As String, ByVal Box As String, ByVal Value As String) As String
+        Dim Dialog As Form = Open(Name)
+        Assert.NotEqual(Value, C(Of TextBox)(Dialog, Box).Text)
+        C(Of TextBox)(Dialog, Box).Text = Value
+        Click(C(Of Button)(Dialog, "BtnOK"))
+        Assert.True(Dialog.IsDisposed)
+        Return C(Of TextBox)(Open(Name), Box).Text
+    End Function
+
+    ''' <summary>
+    ''' Issue 19: the NT found by the IP search stays available over two passes of frmMain's own
+    ''' monitoring, which knows it by its serial number, and each pass renews its values. The
+    ''' main form is made without its constructor (start and licence dialog, monitoring threads),
+    ''' as CmdTests does, with the alarm engine and automatic download the constructor makes.
+    ''' </summary>
+    <Fact>
+    Public Sub MonitoringKeepsTheLoggerOnlineAndRenewsItsValues()
+        WithUnit("nt", Sub()
+                           Dim Port As String = IniFile.StrUnit(1).sUnitInterfaceAdr
+                           IniFile.StrUnit = New DeviceSettings() {New DeviceSettings}
+                           Var.StrMyUnitDB = New Var.StrUnitDB(0) {}
+                           Dim ReadOnlyMode As Boolean = Var.INI.ReadOnlyMode
+                           Var.INI.ReadOnlyMode = True ' no HW4.INI is written
+                           Dim MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
+                           Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
+                           Try
+                               GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
+                               MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker, Nothing)
+                               MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
+                               MainType.GetProperty("m_Alarm", Flags).SetValue(Main, New Alarm(Alarm.CreateDefaultAlarmSettings()), Nothing)
+                               MainType.GetField("AutoDownload", Flags).SetValue(Main, New clAutoDownload())
+                               MainType.GetMethod("SearchIPAddress", Flags).Invoke(Main, {Port})
+                               Assert.True(IniFile.StrUnit(1).bAvailable)
+
+                               Dim Humidity(1) As Single
+                               For Pass As Integer = 0 To 1
+                                   Threading.Thread.Sleep(1500)
+                                   Dim Worker As New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}
+                                   MainType.GetMethod("Monitoring", Flags).Invoke(Main, {Worker, New ComponentModel.DoWorkEventArgs(Nothing)})
+                                   Assert.True(IniFile.StrUnit(1).bAvailable)
+                                   Assert.Equal("0061234569", Var.StrMyUnitDB(1).MyData.SerialNumber)
+                                   Humidity(Pass) = Var.StrMyUnitDB(1).MyData.Probe(0).Value1
+                               Next
+                               Assert.NotEqual(Humidity(0), Humidity(1))
+                           Finally
+                               Main.Dispose()
+                               Var.INI.ReadOnlyMode = ReadOnlyMode
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' frmsys of the NT reads and writes its pages past the probes (the empty probe slots are
+    ''' typed as such): the date format of the units page goes out with OK and a new read shows it.
+    ''' </summary>
+    <Fact>
+    Public Sub SysWritesTheDateFormatOfALaterPage()
+        WithUnit("nt", Sub()
+                           ReDim Var.StrMyUnitDB(1).AlarmSettings(6) ' as the monitoring's ReadAlarmSettings leaves it
+                           Dim Sys As Form = Open("frmsys")
+                           Assert.Equal(0, C(Of ComboBox)(Sys, "cmb1kData").SelectedIndex)
+                           C(Of ComboBox)(Sys, "cmb1kData").SelectedIndex = 2
+                           Click(C(Of Button)(Sys, "BtnOK"))
+                           Assert.True(Sys.IsDisposed)
+                           Assert.Equal(2, C(Of ComboBox)(Open("frmsys"), "cmb1kData").SelectedIndex)
+                       End Sub)
+    End Sub
+
+    ''' <summary>frmFlex: the formula alert's upper limit goes into the property block and comes back.</summary>
+    <Fact>
+    Public Sub FlexDialogWritesTheFormulaAlert()
+        WithUnit("flex", Sub() Assert.Equal("77", WriteAndReadBack("frmFlex", "txtAlertHigh", "77")))
+    End Sub
+
+    ''' <summary>frmAdjust of a Flex unit (its service node) reads the unit and stays online for the adjustment.</summary>
+    <Fact>
+    Public Sub FlexAdjustmentOpensOnline()
+        WithUnit("flex", Sub()
+                             Dim Adjust As Form = Open("frmAdjust")
+                             Assert.False(CBool(GetType(frmAdjust).GetField("OfflineAdj", Flags).GetValue(Adjust)))
+                         End Sub)
+    End Sub
+
+    ''' <summary>frmDigiInterface: the name of probe 1 goes into the 240-byte block (command 24) and comes back.</summary>
+    <Fact>
+    Public Sub DigiDialogWritesTheProbeName()
+        WithUnit("digi", Sub() Assert.Equal("Room 12", WriteAndReadBack("frmDigiInterface", "txbProbeName1", "Room 12")))
+    End Sub
+
+    ''' <summary>frmHygroStat: the set point of relay 1 goes into the IM configuration and comes back.</summary>
+    <Fact>
+    Public Sub HygroStatDialogWritesTheRelaySetPoint()
+        WithUnit("stat", Sub() Assert.Equal("45.5", WriteAndReadBack("frmHygroStat", "TxtBx1", "45.5")))
+    End Sub
+
+    ''' <summary>frmAlarmCard2: the name of relay 1, a list in the configuration beside the 1720-byte logic, comes back.</summary>
+    <Fact>
+    Public Sub AlarmCardDialogWritesTheRelayName()
+        WithUnit("alarm", Sub() Assert.Equal("Fan", WriteAndReadBack("frmAlarmCard2", "txtRelais1", "Fan")))
+    End Sub
+
+End Class
