@@ -190,8 +190,13 @@ Public Class frmAwTherm
         If String.IsNullOrEmpty(tbSetpoint.Text) Then
             tbSetpoint.Text = _DeviceInfo.TempSetpoint.ToString()
         End If
-        ' The unit label comes from the unit database entry at _IniIdx, not from the device data.
-        lblTempUnit.Text = Var.StrMyUnitDB(_IniIdx).MyData.Probe(0).Value2Unit
+        ' The unit label comes from the unit database entry at _IniIdx, not from the device data;
+        ' a file (no worker) has no entry and shows the unit of its settings.
+        If _ThreadWorker Is Nothing Then
+            lblTempUnit.Text = IIf(_DeviceInfo.TempUnit = IxlaVia.AwTherm.AwThermInfo.eTempUnit.Celcius, "°C", "°F")
+        Else
+            lblTempUnit.Text = Var.StrMyUnitDB(_IniIdx).MyData.Probe(0).Value2Unit
+        End If
 
     End Sub
 

@@ -63,15 +63,15 @@ Partial Public Class frmCRP
 
     ''' <summary>
     ''' This constructor shows a configuration loaded from a saved file, for viewing only. It never
-    ''' starts the worker, so nothing is read from or written to the device. It does not assign
-    ''' _IniIdx, so the unit ID comes from whatever _IniIdx already holds.
+    ''' starts the worker, so nothing is read from or written to the device, and the device takes
+    ''' no unit of the list.
     ''' </summary>
     Public Sub New(ByVal file As String)
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
         InitForm()
-        Me._Device = New CRP(CChar(IniFile.StrUnit(_IniIdx).sUnitID))
+        Me._Device = New CRP()
 
         _DeviceMeasure = New IxlaVia.DeviceBase.DeviceMeasurement(6, 6)
         Me._DeviceProps = New CRP.DeviceProperties()

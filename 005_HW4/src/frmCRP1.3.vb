@@ -62,7 +62,7 @@ Partial Public Class frmCRP1
 
         InitForm()
 
-        _Device = New IxlaVia.C1RP(CChar(IniFile.StrUnit(_IniIdx).sUnitID))
+        _Device = New IxlaVia.C1RP()
         _DeviceMeasure = New DeviceMeasurement(6, 6)
         _DeviceMFG = New IxlaVia.C1RP.DeviceMFG
         _DeviceProps = New IxlaVia.C1RP.DeviceProperties

@@ -60,8 +60,8 @@ Partial Class frmMain
             SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000005").Trim & " *.DAT|*.DAT|"
             SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000018").Trim & " *.PRG|*.PRG|"
             SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000007").Trim & " *.TXT|*.TXT|"
-            SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000009").Trim & " *.ERR|*.ERR"
-            SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000700").Trim & " *.AL2|*.al2"
+            SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000009").Trim & " *.ERR|*.ERR|"
+            SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000700").Trim & " *.AL2|*.al2|"
             SFilter = SFilter & Var.INI.ReadLanguageFile("[HW4.Main]", "000701").Trim & " *.ALR|*.alr"
             ofd.Filter = SFilter
             ' The first dialog of a session starts in the default INI path; later dialogs reopen
@@ -125,17 +125,18 @@ Partial Class frmMain
                         'Check for xml file
                         Dim objStreamReader As New StreamReader(ofd.FileName, _
                         System.Text.Encoding.Default)
-                        ' The first and third lines decide the format; the second is read only to
-                        ' skip it. An empty file leaves testDat as Nothing, which makes IndexOf
-                        ' below throw; the outer Catch logs this and no viewer opens.
+                        ' The first three lines decide the format. An empty file leaves testDat
+                        ' as Nothing, which makes IndexOf below throw; the outer Catch logs this
+                        ' and no viewer opens.
                         Dim testDat As String = objStreamReader.ReadLine
-                        objStreamReader.ReadLine()
+                        Dim testDat1 As String = objStreamReader.ReadLine
                         Dim testDat2 As String = objStreamReader.ReadLine
                         objStreamReader.Close()
-                        ' A "[DEVICE]" header means the third line names the device type. Except
-                        ' for "FlexSeries", the names come from the language file, so the file
-                        ' must match the current language's device names. An unknown name opens
-                        ' nothing.
+                        ' A "[DEVICE]" header means the third line names the device type, or the
+                        ' second one "HygroLogNT" as HygroLogNT.WritePropertiesToFile writes it.
+                        ' Except for "FlexSeries", the names come from the language file, so the
+                        ' file must match the current language's device names. An unknown name
+                        ' opens nothing.
                         If testDat = "[DEVICE]" Then
                             'AlarmCard
                             If testDat2 = Var.INI.ReadLanguageFile("[DeviceNames]", "000018") Then
@@ -156,7 +157,7 @@ Partial Class frmMain
                                 HW4Info.Dispose()
 
                                 'System
-                            ElseIf testDat2 = Var.INI.ReadLanguageFile("[DeviceNames]", "000001") Then
+                            ElseIf testDat2 = Var.INI.ReadLanguageFile("[DeviceNames]", "000001") OrElse testDat1 = "HygroLogNT" Then
                                 Dim HW4Info As New frmsys(ofd.FileName)
                                 HW4Info.ShowDialog()
                                 HW4Info.Dispose()
@@ -178,10 +179,12 @@ Partial Class frmMain
                                 Dim ok As Boolean = DeviceBase.LoadFromXML(ofd.FileName, ToTest)
                                 If ok Then
                                     'New Endstufe?
-                                    If File.ReadAllText(ofd.FileName).Contains("Endstufe") Then
+                                    Dim sText As String = File.ReadAllText(ofd.FileName)
+                                    If sText.Contains("Endstufe") AndAlso Not sText.Contains("<ZeroCompEnable>") Then
                                         ' The same file is loaded into the same type a second
-                                        ' time; only the text marker "Endstufe" separates this
-                                        ' form from the LowDp form.
+                                        ' time; the text marker "Endstufe" and the field
+                                        ' ZeroCompEnable, which only LowDp files hold, separate
+                                        ' this form from the LowDp form.
                                         ok = DeviceBase.LoadFromXML(ofd.FileName, ToTest)
                                         If ok Then
                                             Dim er As New frmRoPcb(ofd.FileName)
@@ -236,8 +239,7 @@ Partial Class frmMain
                                                     Dim ToTest5 As New HygroLab.HygroLabProperties
                                                     ok = DeviceBase.LoadFromXML(ofd.FileName, ToTest5)
                                                     If ok Then
-                                                        ' HygroLab files open in the HP23 form.
-                                                        Dim er As New frmHP23(ofd.FileName)
+                                                        Dim er As New frmHygroLab(ofd.FileName)
                                                         er.ShowDialog()
                                                     Else
                                                         Dim ToTest6 As New PF4.DeviceProperties
@@ -266,12 +268,26 @@ Partial Class frmMain
                                                                     Else
                                                                         'AwTherm
                                                                         Dim ToTestAwTherm As New AwTherm.AwThermInfo
-                                                                        ' If no type loads, the method returns without a
-                                                                        ' form or a message.
+                                                                        ' Else the root element of Cmd's configuration
+                                                                        ' files names the form; any other file returns
+                                                                        ' without a form or a message.
                                                                         ok = DeviceBase.LoadFromXML(ofd.FileName, ToTestAwTherm)
+                                                                        Dim sRoot As String = File.ReadAllText(ofd.FileName)
                                                                         If ok Then
                                                                             Dim f As New frmAwTherm(ofd.FileName)
                                                                             f.ShowDialog()
+                                                                        ElseIf sRoot.Contains("<tsIM_Config") Then
+                                                                            Dim HW4Info As New frmHygroStat(ofd.FileName)
+                                                                            HW4Info.ShowDialog()
+                                                                            HW4Info.Dispose()
+                                                                        ElseIf sRoot.Contains("<tsProperties") Then
+                                                                            Dim HW4Info As New frmDigiInterface(ofd.FileName)
+                                                                            HW4Info.ShowDialog()
+                                                                            HW4Info.Dispose()
+                                                                        ElseIf sRoot.Contains("<tsAlarmConfig") Then
+                                                                            Dim HW4Info As New frmAlarmCard2(ofd.FileName)
+                                                                            HW4Info.ShowDialog()
+                                                                            HW4Info.Dispose()
                                                                         End If
                                                                     End If
                                                                 End If
@@ -283,10 +299,15 @@ Partial Class frmMain
                                         End If
                                     End If
                                 End If
-                            Else
+                            ElseIf testDat.StartsWith("[") Then
                                 ' A non-XML DAT file without the "[DEVICE]" header goes to the
-                                ' system form.
+                                ' system form when it is text; frmFlex's Save writes the property
+                                ' block alone.
                                 Dim HW4Info As New frmsys(ofd.FileName)
+                                HW4Info.ShowDialog()
+                                HW4Info.Dispose()
+                            Else
+                                Dim HW4Info As New frmFlex(ofd.FileName)
                                 HW4Info.ShowDialog()
                                 HW4Info.Dispose()
                             End If

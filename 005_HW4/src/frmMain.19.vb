@@ -498,14 +498,16 @@ Partial Friend Class frmMain
         If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim logs As New List(Of frmViewData2.LogFile)
             For Each sFileName As String In dlg.FileNames
-                ' The extension match ignores case. Other files, files that fail to open, and
-                ' files without data are skipped.
+                ' The extension match ignores case. Other files and files without data are
+                ' skipped; a file that fails to open shows the reader's message.
                 If System.IO.Path.GetExtension(sFileName).ToLower.Equals(".xls") Then
                     Dim res As frmViewData2.OpenLogfileResult = frmViewData2.OpenXLSCSVFile(sFileName)
                     If res.OpenOkay AndAlso res.Data.Count > 0 Then logs.AddRange(res.Data)
+                    If Not res.OpenOkay Then MsgBox(res.ErrorMsg)
                 ElseIf System.IO.Path.GetExtension(sFileName).ToLower.Equals(".log") Then
                     Dim res As frmViewData2.OpenLogfileResult = frmViewData2.OpenBinaryFile(sFileName)
                     If res.OpenOkay AndAlso res.Data.Count > 0 Then logs.AddRange(res.Data)
+                    If Not res.OpenOkay Then MsgBox(res.ErrorMsg)
                 End If
             Next
 

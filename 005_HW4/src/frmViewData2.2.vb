@@ -31,7 +31,7 @@ Partial Public Class frmViewData2
                 End If
             Next
             ' Missing files, files already open and extensions other than .log or .xls are skipped
-            ' without any message.
+            ' without any message; a file the reader refuses shows the reader's message.
             If Not already AndAlso System.IO.File.Exists(fn) Then
                 Dim result As OpenLogfileResult = Nothing
 
@@ -51,6 +51,8 @@ Partial Public Class frmViewData2
                         AddLogFile(lfold)
                     Next
 
+                ElseIf result IsNot Nothing Then
+                    MsgBox(result.ErrorMsg)
                 End If
             End If
         Next

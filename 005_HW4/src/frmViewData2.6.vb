@@ -26,9 +26,7 @@ Partial Public Class frmViewData2
 
         For Each currentLog As LogFile In files
             Dim msText As New MemoryStream
-            ' Encoding.Default is the machine's ANSI code page, so the text bytes, and with them
-            ' the checksum, depend on the system's language settings.
-            Dim sw As New StreamWriter(msText, System.Text.Encoding.Default)
+            Dim sw As New StringWriter
 
             'Zusätzlich die Labels schreiben (ist also nicht 1:1 Kopie des Files; besser so?)
             If currentLog.Labels.Count > 0 Then
@@ -62,9 +60,11 @@ Partial Public Class frmViewData2
 
             sw.Write(headerStr)
             sw.WriteLine("")
-            ' The flush must come before AppendCheckSum. Otherwise text still buffered in the
-            ' StreamWriter would be missing from the CRC and would land after the checksum.
-            sw.Flush()
+            ' Encoding.Default is the machine's ANSI code page, so the text bytes, and with them
+            ' the checksum, depend on the system's language settings. The bytes go in without a
+            ' preamble, so the file begins with "[#" as OpenBinaryFile wants.
+            Dim headerBytes() As Byte = System.Text.Encoding.Default.GetBytes(sw.ToString)
+            msText.Write(headerBytes, 0, headerBytes.Length)
 
             'write checksum
             AppendCheckSum(msText)
@@ -143,8 +143,6 @@ Partial Public Class frmViewData2
 
             'An den PlainText anfügen
             msText.WriteTo(msComplete)
-            ' Disposing the StreamWriter also closes msText, so this may only happen after
-            ' WriteTo.
             sw.Dispose()
             msText.Dispose()
         Next

@@ -1,0 +1,196 @@
+Imports System.IO
+Imports System.Reflection
+Imports HW4
+Imports IxlaVia
+
+''' <summary>
+''' Datei > Öffnen (frmMain.OpenFile) on the files that the program saves: the settings of each
+''' device form, and a LOG that the data viewer saves.
+''' </summary>
+Public Class OpenFileTests
+
+    Private Shared ReadOnly Lock As New Object
+
+    ''' <summary>The settings and language of HW4.exe, from the output folder (as FormsTests).</summary>
+    Private Shared Sub LoadSettings()
+        SyncLock Lock
+            If Var.INI Is Nothing Then Var.INI = New IniFile()
+            Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+            If Var.AppDirectory <> Folder Then
+                Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
+                Var.INI.IniFilePath = Folder
+                Var.INI.ReadIniFile()
+                Var.INI.ReadLanguageFileFromDisk()
+            End If
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Runs frmMain.OpenFile with its own dialog, filled with FileName as a user would; returns the
+    ''' forms that open (message boxes with their text) and the errors that 007 reports, each form
+    ''' closed again. Only OpenFile and the dialog of frmMain are used, so the window itself is not
+    ''' built.
+    ''' </summary>
+    Private Shared Function OpenThroughMain(ByVal FileName As String) As List(Of String)
+        Dim MainType As Type = GetType(Var).Assembly.GetType("HW4.frmMain")
+        Dim Main As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(MainType)
+        GC.SuppressFinalize(Main)
+        Const F As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        MainType.GetProperty("ofd", F).SetValue(Main, New OpenFileDialog)
+        Dim Opened As New List(Of String)
+        Dim Driver As New Timer With {.Interval = 200}
+        AddHandler Driver.Tick,
+            Sub()
+                For Each Shown As Form In Application.OpenForms.Cast(Of Form).ToArray
+                    Dim Ok As Button = AllControls(Shown).OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Open")
+                    If Ok IsNot Nothing Then
+                        AllControls(Shown).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                        Ok.PerformClick()
+                    ElseIf Shown.GetType.Name.Contains("MessageBox") Then
+                        Opened.Add("MessageBox " & String.Join(" ", AllControls(Shown).Select(Function(C) C.Text)))
+                        Shown.Close()
+                    Else
+                        Opened.Add(Shown.GetType.Name)
+                        Shown.Close()
+                    End If
+                Next
+            End Sub
+        ' what 007 reports, which the program writes to its error log (frmMain.Evlog)
+        Dim Report As Communication.ExceptionEventEventHandler = Sub(Msg, Stack) Opened.Add("Error " & Msg)
+        AddHandler Communication.ExceptionEvent, Report
+        Driver.Start()
+        Try
+            MainType.GetMethod("OpenFile", F).Invoke(Main, Nothing)
+        Finally
+            Driver.Stop()
+            RemoveHandler Communication.ExceptionEvent, Report
+        End Try
+        Return Opened
+    End Function
+
+    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
+    End Function
+
+    Private Shared Function ErrorLog() As String
+        Dim LogFile As String = Path.Combine(Var.AppDirectory, "HW4_Error.log")
+        Return If(File.Exists(LogFile), File.ReadAllText(LogFile), "")
+    End Function
+
+    ''' <summary>Writes the settings file of a kind as that form's own Save writes it.</summary>
+    Private Shared Sub SaveAs(ByVal Kind As String, ByVal FileName As String)
+        Select Case Kind
+            Case "frmsys" ' frmsys's Save, with the settings of the HygroLog NT stand-in
+                Dim Stub As New DeviceStub.Server(New DeviceStub.NtInstrument())
+                Stub.Start(0)
+                Try
+                    Dim Logger As New HygroLogNT(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, " "c, 19200, 255, False)
+                    Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.ReadProperties())
+                    Assert.True(Logger.WritePropertiesToFile(FileName, Logger.Properties))
+                Finally
+                    Stub.Stop()
+                End Try
+            Case "frmHygroStat" ' the Save of each of these three forms: its GetProperties, then Cmd
+                Assert.True(Cmd.SaveHygroStat(FileName, New frmHygroStat.tsIM_Config With {.Display = New frmHygroStat.tsIM_Disp With {.Contrast = 18}}))
+            Case "frmDigiInterface"
+                Assert.True(Cmd.SaveDigiInterface(FileName, New frmDigiInterface.tsProperties With {.Probe = New frmDigiInterface.tsProbeSettings(1) {}}))
+            Case "frmAlarmCard2"
+                Dim Names As String() = {"1", "2", "3", "4"}
+                Assert.True(Cmd.WriteAlarmConfigToFile(FileName, New frmAlarmCard2.tsAlarmConfig With {
+                    .InputNames = {"1", "2"}, .InputAlertEnable = New Boolean(1) {}, .InputAlert = New Byte(1) {},
+                    .RelaisNames = Names, .RelaisAlertEnable = New Boolean(3) {}, .RelaisAlert = New Byte(3) {},
+                    .VirtualKeyNames = Names, .VirtualSwitchNames = Names, .InvalidTimeout = 5, .Lines = {"R1 = 1"}}))
+            Case "frmFlex" ' frmFlex.MenuItem111_Click: the property block
+                Assert.True(Flex.SaveProperties(FileName, New Flex.tsFlexProperties With {
+                    .sADC = New Flex.tsADCConfig(3) {}, .sCalc = New Flex.tsCalc(3) {},
+                    .sAlert = New Flex.tsAlert(3) {}, .sDAC = New Flex.tsDACConfig(2) {}}))
+            Case "frmHygroLab"
+                HygroLab.SaveToXML(FileName, New HygroLab.HygroLabProperties)
+            Case "frmLowDp"
+                DeviceBase.SaveToXML(FileName, New LowDp.DeviceProperties)
+            Case "frmRoPcb" ' frmRoPcb's Save, with the settings of the HygroClip stand-in
+                Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+                Stub.Start(0)
+                Try
+                    Dim Probe As New HygroClip(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
+                    Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.Properties))
+                    DeviceBase.SaveToXML(FileName, Probe.Properties)
+                Finally
+                    Stub.Stop()
+                End Try
+            Case "frmCRP"
+                DeviceBase.SaveToXML(FileName, New CRP.DeviceProperties)
+            Case "frmCRP1"
+                DeviceBase.SaveToXML(FileName, New C1RP.DeviceProperties)
+            Case "frmAwTherm"
+                DeviceBase.SaveToXML(FileName, New AwTherm.AwThermInfo)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Each device form's saved settings (*.DAT) open in that form from Datei > Öffnen, with no
+    ''' message and nothing in the error log, also when no unit is entered.
+    ''' </summary>
+    <Theory>
+    <InlineData("frmsys")>
+    <InlineData("frmHygroStat")>
+    <InlineData("frmDigiInterface")>
+    <InlineData("frmAlarmCard2")>
+    <InlineData("frmFlex")>
+    <InlineData("frmHygroLab")>
+    <InlineData("frmLowDp")>
+    <InlineData("frmRoPcb")>
+    <InlineData("frmCRP")>
+    <InlineData("frmCRP1")>
+    <InlineData("frmAwTherm")>
+    Public Sub SavedSettingsOpenInTheirForm(ByVal Kind As String)
+        LoadSettings()
+        Dim FileName As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_" & Kind & ".DAT")
+        Dim LogBefore As String = ErrorLog()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Selected As Integer = Var.StrTrv_.iMem
+        Try
+            SaveAs(Kind, FileName)
+            ' no units, as frmMain.Virtual_Unit leaves the lists: index 0 unused
+            IniFile.StrUnit = New DeviceSettings() {Nothing, New DeviceSettings}
+            Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+            Var.StrTrv_.iMem = 1
+            Dim Opened As List(Of String) = OpenThroughMain(FileName)
+            Assert.Equal("", ErrorLog().Substring(LogBefore.Length))
+            Assert.Equal({Kind}, Opened.ToArray)
+        Finally
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : Var.StrTrv_.iMem = Selected
+            File.Delete(FileName)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A log the viewer opened (here a text log) and saved as LOG (SaveToLOG) opens again with its
+    ''' channels and rows.
+    ''' </summary>
+    <Fact>
+    Public Sub LogSavedByTheViewerOpensAgain()
+        LoadSettings()
+        Dim Xls As String = Path.Combine(Path.GetTempPath(), "OpenFileTests.xls")
+        Dim Log As String = Path.ChangeExtension(Xls, ".LOG")
+        Try
+            File.WriteAllLines(Xls, {"[#I]Test unit", "[#1]", "Feuchte = %rh", "Alarm low = -.-", "Alarm high = -.-",
+                                     "[#2]", "Temperatur = °C", "Alarm low = -.-", "Alarm high = -.-", "[#H]",
+                                     "Datum" & vbTab & "Zeit" & vbTab & "Feuchte" & vbTab & "Temperatur", "[#D]",
+                                     "01/02/2020" & vbTab & "10:00:00" & vbTab & "45.5" & vbTab & "21.25",
+                                     "01/02/2020" & vbTab & "10:01:00" & vbTab & "46" & vbTab & "21.5"}, Text.Encoding.Default)
+            Dim Opened = frmViewData2.OpenXLSCSVFile(Xls)
+            Assert.True(frmViewData2.SaveToLOG(Opened.Data, Log).SaveOkay)
+
+            Dim Again = frmViewData2.OpenBinaryFile(Log)
+            Assert.True(Again.OpenOkay, Again.ErrorMsg)
+            Dim Rows = Again.Data.Single.Data
+            Assert.Equal({"Feuchte", "Temperatur"}, Again.Data.Single.UnitInfos.Select(Function(U) U.Name).ToArray)
+            Assert.Equal({45.5F, 21.25F}, Rows(0).Values.Take(2).ToArray)
+            Assert.Equal({46.0F, 21.5F}, Rows(1).Values.Take(2).ToArray)
+            Assert.Equal(2, Rows.Count)
+        Finally
+            File.Delete(Xls) : File.Delete(Log)
+        End Try
+    End Sub
+
+End Class
