@@ -44,6 +44,8 @@ Public Class OnlineRecording
         Public PeriodStart As Date
         ' Folder, name and mode of the setting the file was chosen for.
         Public SettingKey As String
+        ' Channels of the file's header.
+        Public Channels As Integer
     End Class
 
     Private ReadOnly _Files As New Dictionary(Of String, RecordFile)
@@ -93,6 +95,12 @@ Public Class OnlineRecording
                 IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(current.FileName))
                 WriteHeader(current.FileName, unitIndex, probeIndex, probe, channels)
             End If
+            ' A unit not read yet (as after a start) has fewer values than the header of a file
+            ' begun before: the row has "--.-" for each channel without a value.
+            If current.Channels = 0 Then current.Channels = HeaderChannels(current.FileName)
+            While channels.Count < current.Channels
+                channels.Add(New Channel)
+            End While
             WriteRecord(current.FileName, slot, channels)
             If _FailedPaths.Remove(path) Then
                 RaiseEvent PathResumed(Me, New PathEventArgs(path))
@@ -260,6 +268,21 @@ Public Class OnlineRecording
             End If
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The number of channel sections ("[#1]", "[#2]", ...) in the header of a log file.
+    ''' </summary>
+    Private Shared Function HeaderChannels(ByVal fileName As String) As Integer
+        Dim count As Integer = 0
+        Using reader As New IO.StreamReader(fileName, System.Text.Encoding.Default)
+            Dim line As String = reader.ReadLine()
+            While line IsNot Nothing AndAlso Not line.StartsWith("[#D]")
+                If System.Text.RegularExpressions.Regex.IsMatch(line, "^\[#\d+\]") Then count += 1
+                line = reader.ReadLine()
+            End While
+        End Using
+        Return count
+    End Function
 
     Private Shared Function LimitText(ByVal value As Single) As String
         Return IIf(Single.IsNaN(value), "-.-", value.ToString("0.00", Globalization.CultureInfo.InvariantCulture))

@@ -508,6 +508,8 @@ Partial Public Class frmCalc
             objWriter.Close()
             INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll, strFileName)
             INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll_File_Chksum, strAdd)
+            ' FI was made before the file existed: it reads the file anew first.
+            FI.Refresh()
             FI.Attributes = IO.FileAttributes.ReadOnly
             ' The viewer opens the file by path after it has been made read-only. Owner is
             ' assigned only after Show.

@@ -910,6 +910,7 @@ Partial Class frmHP23
         '
         'txtHumiHysterese
         '
+        Me.txtHumiHysterese.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.PropertiesP1Binding, "Alarm1Hy", True))
         Me.txtHumiHysterese.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtHumiHysterese.Location = New System.Drawing.Point(341, 137)
         Me.txtHumiHysterese.MaxLength = 6
@@ -942,6 +943,7 @@ Partial Class frmHP23
         '
         'txtHumiHigh
         '
+        Me.txtHumiHigh.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.PropertiesP1Binding, "Alarm1Hi", True))
         Me.txtHumiHigh.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtHumiHigh.Location = New System.Drawing.Point(261, 137)
         Me.txtHumiHigh.MaxLength = 6
@@ -974,6 +976,7 @@ Partial Class frmHP23
         '
         'txtHumiLow
         '
+        Me.txtHumiLow.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.PropertiesP1Binding, "Alarm1Low", True))
         Me.txtHumiLow.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtHumiLow.Location = New System.Drawing.Point(181, 137)
         Me.txtHumiLow.MaxLength = 6

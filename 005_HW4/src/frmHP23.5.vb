@@ -93,15 +93,14 @@ Partial Public Class frmHP23
 
             FileWriter.WriteLine(LNG("$031Ländereinstellungen"))
             FileWriter.WriteLine(LNG("$135Feuchte") & " : " & Device.Properties.UnitHumiString)
-            ' These combo boxes must have a selection; a missing SelectedItem raises an exception
-            ' that ends the report and makes the function return an empty string.
-            FileWriter.WriteLine(LNG("$136Temp") & " : " & cmbUnitTemperature.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$137Druck") & " : " & cmbUnitPressure.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$138Entalpie") & " : " & cmbUnitEnthalpie.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$139DichteV") & " : " & cmbUnitConcentration.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$140DichteG") & " : " & cmbUnitAbsHumi.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$200Zeit") & " : " & cbTime.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$201Datum") & " : " & cbDate.SelectedItem.Name)
+            ' A combo box without a selection gives an empty text.
+            FileWriter.WriteLine(LNG("$136Temp") & " : " & cmbUnitTemperature.Text)
+            FileWriter.WriteLine(LNG("$137Druck") & " : " & cmbUnitPressure.Text)
+            FileWriter.WriteLine(LNG("$138Entalpie") & " : " & cmbUnitEnthalpie.Text)
+            FileWriter.WriteLine(LNG("$139DichteV") & " : " & cmbUnitConcentration.Text)
+            FileWriter.WriteLine(LNG("$140DichteG") & " : " & cmbUnitAbsHumi.Text)
+            FileWriter.WriteLine(LNG("$200Zeit") & " : " & cbTime.Text)
+            FileWriter.WriteLine(LNG("$201Datum") & " : " & cbDate.Text)
             FileWriter.WriteLine(LNG("$202Trenn") & " : " & Device.Properties.DateSeparator)
             FileWriter.WriteLine()
 
@@ -207,9 +206,9 @@ Partial Public Class frmHP23
             FileWriter.WriteLine(sLine)
             FileWriter.WriteLine(LNG("$034Display"))
             FileWriter.WriteLine(LNG("$130Sprache") & " : " & Device.StatusInfo.Language.Trim)
-            FileWriter.WriteLine(LNG("$184Backlight") & " : " & cbBacklight.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$187Font") & " : " & cbFont.SelectedItem.Name)
-            FileWriter.WriteLine(LNG("$188Genauig") & " : " & cbAccuracy.SelectedItem.Name)
+            FileWriter.WriteLine(LNG("$184Backlight") & " : " & cbBacklight.Text)
+            FileWriter.WriteLine(LNG("$187Font") & " : " & cbFont.Text)
+            FileWriter.WriteLine(LNG("$188Genauig") & " : " & cbAccuracy.Text)
             FileWriter.WriteLine(LNG("$185Kontrast") & " : " & Device.Properties.LcdKontrast)
             If Device.Properties.TrendEnable = False Then FileWriter.WriteLine(LNG("$180Trend") & " : " & LNG("$004Aus"))
             If Device.Properties.TrendEnable = True Then FileWriter.WriteLine(LNG("$180Trend") & " : " & LNG("$005Ein"))

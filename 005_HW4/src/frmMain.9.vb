@@ -91,8 +91,9 @@ Partial Friend Class frmMain
                     End If
                 Next
                 ' Overwrites the file. WriteLine ends every line, including the last, with the
-                ' writer's default line break.
+                ' file's own line break, over which the checksum was made.
                 Using writer As StreamWriter = New StreamWriter(datei, False, enc)
+                    writer.NewLine = IIf(SourceString.Contains(vbCrLf), vbCrLf, vbLf)
                     For I = 0 To SourceArray.Length - 1
                         writer.WriteLine(SourceArray(I))
                     Next I

@@ -1315,7 +1315,7 @@ Public Class frmRoPcbLog
             ' The last entry stays (Size - 1) intervals after the first. Handlers are removed
             ' while the linked pickers are set, so these changes do not fire each other in a loop.
             t = TimeSpan.FromSeconds((Device.LoggSettings.Size - 1) * dtpInterval2.Value.TimeOfDay.TotalSeconds)
-            dtpLastEntry.Text = dtpFirstEntry.Value.Add(t).ToString
+            dtpLastEntry.Value = dtpFirstEntry.Value.Add(t)
             dtpFirstEntryTime.Value = dtpFirstEntry.Value
             dtpLastEntryTime.Value = dtpLastEntry.Value
             AddDtpHandlers()
@@ -1354,7 +1354,7 @@ Public Class frmRoPcbLog
         Try
             RemoveDtpHandlers()
             t = TimeSpan.FromSeconds((Device.LoggSettings.Size - 1) * dtpInterval2.Value.TimeOfDay.TotalSeconds)
-            dtpLastEntry.Text = dtpFirstEntry.Value.Add(t).ToString
+            dtpLastEntry.Value = dtpFirstEntry.Value.Add(t)
             dtpFirstEntryTime.Value = dtpFirstEntry.Value
             dtpLastEntryTime.Value = dtpLastEntry.Value
             AddDtpHandlers()

@@ -93,17 +93,20 @@ Public Class Instrument
                 CalcAt = {HP23_PROPS + &H4 + 1, HP23_PROPS + &H54 + 1}
                 AlarmBitsAt = {HP23_PROPS + &H4 + 3, HP23_PROPS + &H54 + 3}
                 AlarmLimitsAt = {HP23_PROPS + &H4 + 4, HP23_PROPS + &H54 + 4}
-                ' MFG: type, ID, name, serial number
-                Memory(2) = CByte(Type) : Memory(3) = CByte(AscW(ID))
+                ' MFG: type, ID, two probes, name, serial number
+                Memory(2) = CByte(Type) : Memory(3) = CByte(AscW(ID)) : Memory(5) = 2
                 PutText("HP23", &H8, 12)
                 PutText("0061234568", SerialAt, 10)
                 Memory(&H35) = 2
                 Array.Copy(BitConverter.GetBytes(CShort(1024)), 0, Memory, &H28, 2)
                 Array.Copy(BitConverter.GetBytes(CShort(1024)), 0, Memory, &H2A, 2)
-                ' properties: key, menu and trend on, %rh and °C
+                ' properties: key, menu and trend on, %rh, °C, hPa, kJ/kg, g/m3, g/kg, accuracy 1
                 Memory(HP23_PROPS) = 7
                 Memory(HP23_PROPS + &HA6) = 1
                 Memory(TempUnitAt) = 3
+                Memory(HP23_PROPS + &HA8) = 5 : Memory(HP23_PROPS + &HA9) = 8
+                Memory(HP23_PROPS + &HAA) = 10 : Memory(HP23_PROPS + &HAB) = 12
+                Memory(HP23_PROPS + &HC3) = 1
                 PutText("Probe 1", HP23_PROPS + &H4 + &H3A, 12)
                 PutText("Probe 2", HP23_PROPS + &H54 + &H3A, 12)
             Case Else

@@ -1,0 +1,190 @@
+Imports System.IO
+Imports System.Reflection
+Imports HW4
+
+''' <summary>
+''' Slips met on the stand-ins: the HP23's humidity limits, the HC2 logger's date pickers, the
+''' calculator's first save and the PC recording right after a start.
+''' </summary>
+Public Class SlipsTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>The settings and language of HW4.exe, from the output folder (as FormsTests).</summary>
+    Private Shared Sub LoadSettings()
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        If Var.AppDirectory <> Folder Then
+            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
+            Var.INI.IniFilePath = Folder
+            Var.INI.ReadIniFile()
+            Var.INI.ReadLanguageFileFromDisk()
+        End If
+    End Sub
+
+    Private Shared Function ErrorLog() As String
+        Dim LogFile As String = Path.Combine(Var.AppDirectory, "HW4_Error.log")
+        Return If(File.Exists(LogFile), File.ReadAllText(LogFile), "")
+    End Function
+
+    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
+        Return CType(F.Controls.Find(Name, True).First, T)
+    End Function
+
+    ''' <summary>Unit 1 on the stand-in's port, as the device search enters it.</summary>
+    Private Shared Sub SetUnit(ByVal Stub As DeviceStub.Server)
+        Dim Unit As New DeviceSettings With {.iUnitInterface = Protocol.eINTERFACE.ETHERNET, .sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port,
+            .sMasterInterfaceAdr = "", .sUnitID = Stub.Instrument.ID, .byUnitAddress = CByte(Stub.Instrument.Address),
+            .sUnitSerialNumber = Stub.Instrument.SerialNumber, .sUnitBaudrate = "19200", .sUnitsName = "Test unit", .bAvailable = True}
+        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
+        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+    End Sub
+
+    ''' <summary>Runs the form's read on the stand-in to its end.</summary>
+    Private Shared Sub AwaitRead(ByVal Dlg As MyBaseForm)
+        Dim Until As Date = Date.Now.AddSeconds(20)
+        Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
+            Application.DoEvents()
+        Loop
+        Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+    End Sub
+
+    ''' <summary>
+    ''' frmHP23 on the HP23 stand-in shows the humidity limits of probe 1 (0 / 100 / 1), and a new
+    ''' high limit goes to the device through Adopt.
+    ''' </summary>
+    <Fact>
+    Public Sub HP23ShowsAndWritesTheHumidityLimits()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hp23"))
+        Stub.Start(0)
+        Dim Dlg As frmHP23 = Nothing
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            Dlg = New frmHP23(1)
+            AwaitRead(Dlg)
+            Dlg.Show()
+            Application.DoEvents()
+            Assert.Equal({"0", "100", "1"}, {"txtHumiLow", "txtHumiHigh", "txtHumiHysterese"}.Select(Function(N) C(Of TextBox)(Dlg, N).Text).ToArray)
+
+            C(Of TextBox)(Dlg, "txtHumiHigh").Text = "85"
+            C(Of TextBox)(Dlg, "txtHumiHigh").DataBindings("Text").WriteValue() ' what leaving the box does
+            GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(Dlg, "btAdopt"), {EventArgs.Empty})
+
+            Dim Again As New IxlaVia.HP23(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "H"c, 0, False)
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Again.Read(Again.Properties))
+            Assert.Equal(85.0F, Again.Properties.Probes(0).Alarm1Hi)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmRoPcbLog on the HygroClip stand-in opens with no error, and its download range stays
+    ''' linked: a later first entry moves the last one by as much.
+    ''' </summary>
+    <Fact>
+    Public Sub HC2LoggerOpensWithLinkedDatePickers()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Dlg As frmRoPcbLog = Nothing
+        Dim LogBefore As String = ErrorLog()
+        Try
+            SetUnit(Stub)
+            Dlg = New frmRoPcbLog(1)
+            AwaitRead(Dlg)
+            Dlg.Show()
+            Application.DoEvents()
+            Assert.Equal("", ErrorLog().Substring(LogBefore.Length))
+
+            Dim First As DateTimePicker = C(Of DateTimePicker)(Dlg, "dtpFirstEntry"), Last As DateTimePicker = C(Of DateTimePicker)(Dlg, "dtpLastEntry")
+            Dim LastBefore As Date = Last.Value
+            First.Value = First.Value.AddDays(1)
+            Assert.Equal(LastBefore.AddDays(1), Last.Value)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The calculator's first Save (toolbar) writes Calculate.txt read-only and opens it in the
+    ''' viewer, with nothing in the error log.
+    ''' </summary>
+    <Fact>
+    Public Sub CalculatorFirstSaveIsReadOnlyAndShown()
+        LoadSettings()
+        Dim Saved() As Object = {IniFile.StrHW4Set.sDefaultPathProtokollFile, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "SlipsTests_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Dim LogBefore As String = ErrorLog()
+        Dim Calc As New frmCalc
+        Try
+            IniFile.StrHW4Set.sDefaultPathProtokollFile = Folder
+            IniFile.StrHW4Set.bNewUnitProcollOpen = True
+            Calc.Show()
+            Dim Bar As ToolBar = C(Of ToolBar)(Calc, "ToolBar1")
+            Dim Save As ToolBarButton = Bar.Buttons.Cast(Of ToolBarButton).First(Function(B) CStr(B.Tag) = "SaveCalculation")
+            GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(Bar, {New ToolBarButtonClickEventArgs(Save)})
+
+            Assert.Equal("", ErrorLog().Substring(LogBefore.Length))
+            Assert.True(New FileInfo(Path.Combine(Folder, "Calculate.txt")).IsReadOnly)
+            Dim Viewer As frmShowTextFile = Application.OpenForms.OfType(Of frmShowTextFile).Single
+            Viewer.Dispose()
+        Finally
+            Calc.Dispose()
+            IniFile.StrHW4Set.sDefaultPathProtokollFile = CStr(Saved(0)) : IniFile.StrHW4Set.bNewUnitProcollOpen = CBool(Saved(1))
+            File.SetAttributes(Path.Combine(Folder, "Calculate.txt"), FileAttributes.Normal)
+            Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' PC recording right after a start: the unit has no values yet (no calculation) while its file
+    ''' was begun with three channels; the row has "--.-" for each, and the viewer reads it.
+    ''' </summary>
+    <Fact>
+    Public Sub RecordingBeforeTheFirstReadWritesRowsAsLongAsTheHeader()
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "SlipsTests_" & Guid.NewGuid.ToString("N"))
+        Try
+            Dim Setting As New ProbeRecordSetting With {.Activated = True, .Ready = True, .Intervall = 5, .SaveDirectory = Folder, .FileName = "rec.xls"}
+            Dim Unit As New DeviceSettings With {.sUnitsName = "Room 1", .bAvailable = True, .RecordSettings = New List(Of ProbeRecordSetting) From {Setting}}
+            IniFile.StrUnit = {New DeviceSettings, Unit}
+            Dim Read As New Var.StrUnitDB
+            Read.MyData.Probe = {New Command.tsProbeMeasurementValues With {.Value1 = 45.5F, .Value2 = 21.25F, .Value1Unit = "%rh", .Value2Unit = "°C",
+                                 .Calculation = Command.eCalculations.CALC_DEWPOINT_DP, .CalcValue = 9.5F, .CalcUnit = "°C"}}
+            Var.StrMyUnitDB = {New Var.StrUnitDB, Read}
+            Dim Slot As New Date(2026, 3, 2, 10, 0, 0)
+            Call New OnlineRecording().DoRecord(Slot, Nothing)
+
+            ' a new start: the unit is available from the INI, its values not read yet
+            Dim NotRead As New Var.StrUnitDB
+            Dim Status As New Command.tsValueStatus With {.Value = Command.eValueStatus.NOT_UPDATED}
+            NotRead.MyData.Probe = {New Command.tsProbeMeasurementValues With {.Value1Status = Status, .Value2Status = Status}}
+            Var.StrMyUnitDB = {New Var.StrUnitDB, NotRead}
+            Call New OnlineRecording().DoRecord(Slot.AddSeconds(5), Nothing)
+
+            Dim Rows() As String = File.ReadAllLines(Path.Combine(Folder, "rec.xls"))
+            Assert.Equal({"--.-", "--.-", "--.-"}, Rows.Last.Split(CChar(vbTab)).Skip(2).ToArray)
+            Dim Log = frmViewData2.OpenXLSCSVFile(Path.Combine(Folder, "rec.xls")).Data.Single
+            Assert.Equal(3, Log.UnitInfos.Count)
+            Assert.Equal(2, Log.Data.Count)
+        Finally
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
+End Class
