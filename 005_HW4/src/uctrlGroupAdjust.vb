@@ -633,7 +633,7 @@ Public Class uctrlGroupAdjust
                 If probe.Selected = True And IsHumiRef(probe) = False Then
                     ' Type < 3 is the same HC2 range as the <= 2 test in the other handlers.
                     If probe.Device.Type < 3 Then
-                        probe.Info = LNG("121reading...")
+                        probe.Info = LNG("$121reading...")
                         GroupAdjustDataBindingSource.ResetBindings(False)
                         ' DoEvents lets the grid repaint the status text before the blocking
                         ' device call.
@@ -1113,7 +1113,7 @@ Public Class uctrlGroupAdjust
                 End If
 
                 If probe.Selected = True And IsRefProbe = False Then
-                    probe.Info = LNG("121reading...")
+                    probe.Info = LNG("$121reading...")
                     Dim res As Boolean = False
                     GroupAdjustDataBindingSource.ResetBindings(False)
                     Application.DoEvents()
