@@ -874,11 +874,14 @@ Public Class frmAwTherm
     Public Shared Sub SetAwThermPortSettings(ByVal iniIndex As Integer, ByVal device As IxlaVia.AwTherm.AwTherm)
         Try
             ' Interface 0, 1 and 2 map to RS232, USB and LAN. Any other value leaves PortType as
-            ' it was.
-            If StrUnit(iniIndex).iMasterInterface = 0 Then device.PortType = IxlaVia.Communication.ePortType.COM
-            If StrUnit(iniIndex).iMasterInterface = 1 Then device.PortType = IxlaVia.Communication.ePortType.USB
-            If StrUnit(iniIndex).iMasterInterface = 2 Then device.PortType = IxlaVia.Communication.ePortType.TCP
-            device.PortAddress = StrUnit(iniIndex).sUnitInterfaceAdr
+            ' it was. As in frmRoPcb, a unit without an interface address of its own is reached
+            ' through its master's interface.
+            Dim ViaMaster As Boolean = StrUnit(iniIndex).sUnitInterfaceAdr = ""
+            Dim iInterface As Integer = If(ViaMaster, StrUnit(iniIndex).iMasterInterface, StrUnit(iniIndex).iUnitInterface)
+            If iInterface = 0 Then device.PortType = IxlaVia.Communication.ePortType.COM
+            If iInterface = 1 Then device.PortType = IxlaVia.Communication.ePortType.USB
+            If iInterface = 2 Then device.PortType = IxlaVia.Communication.ePortType.TCP
+            device.PortAddress = If(ViaMaster, StrUnit(iniIndex).sMasterInterfaceAdr, StrUnit(iniIndex).sUnitInterfaceAdr)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try

@@ -1121,7 +1121,7 @@ Partial Class frmCRP
         'cbAIn1UnitAuto
         '
         Me.cbAIn1UnitAuto.AutoSize = True
-        Me.cbAIn1UnitAuto.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.DevicePropertiesBindingSource, "AnalogIn1AutoUnit", True))
+        Me.cbAIn1UnitAuto.DataBindings.Add(New System.Windows.Forms.Binding("Checked", Me.DevicePropertiesBindingSource, "AnalogIn1AutoUnit", True))
         Me.cbAIn1UnitAuto.Dock = System.Windows.Forms.DockStyle.Fill
         Me.cbAIn1UnitAuto.Location = New System.Drawing.Point(103, 1)
         Me.cbAIn1UnitAuto.Margin = New System.Windows.Forms.Padding(3, 1, 3, 1)

@@ -27,7 +27,7 @@ Public Class Instrument
     Private Const HP23_PROPS As Integer = &H40
 
     Private ReadOnly Gate As New Object
-    Private ReadOnly Memory(65535) As Byte
+    Protected ReadOnly Memory(65535) As Byte
 
     Public ReadOnly Kind As String
     Public ReadOnly ID As Char
@@ -125,6 +125,11 @@ Public Class Instrument
         Next
     End Sub
 
+    ''' <summary>A kind of another family, in its own class, lays out its memory itself.</summary>
+    Protected Sub New(ByVal Kind As String, ByVal ID As Char, ByVal Type As Integer, ByVal Version As String, ByVal SerialAt As Integer)
+        Me.Kind = Kind : Me.ID = ID : Me.Type = Type : Me.Version = Version : Me.SerialAt = SerialAt
+    End Sub
+
     Public ReadOnly Property Address() As Integer
         Get
             Return m_Address
@@ -152,7 +157,7 @@ Public Class Instrument
     ''' Answers one received frame ("{" .. CR). Returns the answer to send, or Nothing when the
     ''' frame is broken or meant for another unit.
     ''' </summary>
-    Public Function Answer(ByVal Frame As String) As String
+    Public Overridable Function Answer(ByVal Frame As String) As String
         If Frame.Length < 9 OrElse Frame(0) <> "{"c OrElse Not Frame.EndsWith(vbCr) Then Return Nothing
         Dim Check As Char = Frame(Frame.Length - 2)
         Dim Body As String = Frame.Substring(0, Frame.Length - 2)
@@ -212,7 +217,7 @@ Public Class Instrument
 #Region "Measurement"
 
     ''' <summary>The unit's clock (set by TID on the HP23).</summary>
-    Private Function Clock() As Date
+    Protected Function Clock() As Date
         Return Date.Now + ClockOffset
     End Function
 
@@ -225,7 +230,7 @@ Public Class Instrument
         Return Climate.Temperature(Time.AddSeconds(-400 * Probe)) + 1.5 * Probe + TempOffset
     End Function
 
-    Private Shared Function Trend(ByVal Now As Double, ByVal Before As Double) As String
+    Protected Shared Function Trend(ByVal Now As Double, ByVal Before As Double) As String
         If Double.IsNaN(Now) OrElse Double.IsNaN(Before) Then Return "="
         If Now - Before > 0.05 Then Return "+"
         If Before - Now > 0.05 Then Return "-"
@@ -246,7 +251,7 @@ Public Class Instrument
     ''' temperature, unit, alarm, trend; calculation, value, unit, alarm, trend; model, version,
     ''' serial number, description, alarm byte.
     ''' </summary>
-    Private Function Measurement(ByVal Time As Date) As String
+    Protected Overridable Function Measurement(ByVal Time As Date) As String
         Dim TempUnit As String = If(Memory(TempUnitAt) = FahrenheitCode, "°F", "°C")
         Dim Fields As New List(Of String)
         For p As Integer = 0 To CalcAt.Length - 1
@@ -265,7 +270,7 @@ Public Class Instrument
         Return String.Join(";", Fields) & ";"
     End Function
 
-    Private Shared Function Num(ByVal Value As Double) As String
+    Protected Shared Function Num(ByVal Value As Double) As String
         Return Value.ToString("0.00", CultureInfo.InvariantCulture)
     End Function
 
@@ -273,20 +278,20 @@ Public Class Instrument
 
 #Region "Memory"
 
-    Private Sub PutText(ByVal Value As String, ByVal Index As Integer, ByVal Length As Integer)
+    Protected Sub PutText(ByVal Value As String, ByVal Index As Integer, ByVal Length As Integer)
         Dim Bytes() As Byte = Latin1.GetBytes(Value.PadRight(Length).Substring(0, Length))
         Array.Copy(Bytes, 0, Memory, Index, Length)
     End Sub
 
-    Private Sub PutSingle(ByVal Value As Single, ByVal Index As Integer)
+    Protected Sub PutSingle(ByVal Value As Single, ByVal Index As Integer)
         Array.Copy(BitConverter.GetBytes(Value), 0, Memory, Index, 4)
     End Sub
 
-    Private Function Text(ByVal Index As Integer, ByVal Length As Integer) As String
+    Protected Function Text(ByVal Index As Integer, ByVal Length As Integer) As String
         Return Latin1.GetString(Memory, Index, Length).Trim(" "c, ChrW(0))
     End Function
 
-    Private Shared Function Fields(ByVal Data As String) As String()
+    Protected Shared Function Fields(ByVal Data As String) As String()
         Return Data.Split(";"c).Select(Function(f) f.Trim).ToArray
     End Function
 
@@ -295,7 +300,7 @@ Public Class Instrument
     End Function
 
     ''' <summary>ERD "bank;address;length;": the bytes as decimal numbers, each followed by ";".</summary>
-    Private Function ReadDecimal(ByVal Data As String) As String
+    Protected Overridable Function ReadDecimal(ByVal Data As String) As String
         Dim f() As String = Fields(Data)
         Dim Start, Length As Integer
         If f.Length < 3 OrElse Not Integer.TryParse(f(1), Start) OrElse Not Integer.TryParse(f(2), Length) Then Return "ERR"
@@ -362,7 +367,7 @@ Public Class Instrument
     ''' voltage (mV); battery status; supply; charging; logging; log size; 8 batch sizes;
     ''' power-up time; display; language; write protection; password.
     ''' </summary>
-    Private Function Status() As String
+    Protected Overridable Function Status() As String
         UpdateLog(Date.Now)
         Dim Logging As String = If(LogStatus = 1 OrElse LogStatus = 2, "1", "0")
         Dim Fields As New List(Of String)
@@ -390,7 +395,7 @@ Public Class Instrument
     End Function
 
     ''' <summary>TST "NN;parameter;": runs the test and answers its result, or OK.</summary>
-    Private Function Test(ByVal Data As String) As String
+    Protected Overridable Function Test(ByVal Data As String) As String
         Dim f() As String = Fields(Data)
         Dim Number As Integer
         If f.Length < 1 OrElse Not Integer.TryParse(f(0), Number) Then Return "ERR"

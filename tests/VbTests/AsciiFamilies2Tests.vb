@@ -1,0 +1,167 @@
+Imports System.IO
+Imports System.Reflection
+Imports HW4
+
+''' <summary>
+''' The settings dialogs of the PF4, AWD, CRP, CRP1 and AwTherm units as frmMain opens them (New
+''' frmX(unit), waiting for CommunicationStatus, then shown), against the instrument stand-in
+''' (stubs/DeviceStub, kinds pf4, awd, crp, crp1, awtherm) started in-process on a free loopback
+''' port, with unit 1 entered as the IP search enters it: each dialog reads the unit, one setting
+''' is changed and written through the dialog, and a new read of the unit brings it back.
+''' </summary>
+Public Class AsciiFamilies2Tests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
+        Return CType(F.Controls.Find(Name, True).First, T)
+    End Function
+
+    Private Shared Sub Click(ByVal F As Control, ByVal Name As String)
+        GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(F, Name), {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Runs Job on the dialog that Open makes for unit 1, entered as the IP search enters a unit of
+    ''' the stand-in's kind (Ethernet, the address, ID, type and serial number it answers with); the
+    ''' dialog has read the unit. Settings and units are restored afterwards.
+    ''' </summary>
+    Private Shared Sub WithDialog(ByVal Device As DeviceStub.Instrument, ByVal Open As Func(Of MyBaseForm), ByVal Job As Action(Of MyBaseForm, String))
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        If Var.AppDirectory <> Folder Then
+            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
+            Var.INI.IniFilePath = Folder
+            Var.INI.ReadIniFile()
+            Var.INI.ReadLanguageFileFromDisk()
+        End If
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Stub As New DeviceStub.Server(Device)
+        Stub.Start(0)
+        Dim Dlg As MyBaseForm = Nothing
+        Try
+            Dim Unit As New DeviceSettings
+            Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
+            Unit.sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port
+            Unit.sMasterInterfaceAdr = ""
+            Unit.sUnitID = Device.ID
+            Unit.sUnitType = CStr(Device.Type)
+            Unit.byUnitAddress = CByte(Device.Address)
+            Unit.sUnitSerialNumber = Device.SerialNumber
+            Unit.sUnitBaudrate = "57600"
+            Unit.sUnitsName = "Test unit"
+            Unit.bAvailable = True
+            IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
+            Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+            ReDim Var.StrMyUnitDB(1).MyData.Probe(8)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            ' frmMain waits while the dialog reads and shows it; a dialog whose reader has not
+            ' marked itself busy yet (Unused) is shown at once and reads while shown.
+            Dlg = Open()
+            Dim Until As Date = Date.Now.AddSeconds(20)
+            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
+                Application.DoEvents()
+            Loop
+            Dlg.Show()
+            Do While Dlg.CommunicationStatus <> MyBaseForm.eStatus.Success AndAlso Dlg.CommunicationStatus <> MyBaseForm.eStatus.Failed AndAlso Date.Now < Until
+                Application.DoEvents()
+            Loop
+            Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+            Application.DoEvents()
+            Job(Dlg, Unit.sUnitInterfaceAdr)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
+        End Try
+    End Sub
+
+    ''' <summary>frmPF4: the description read, edited and adopted; the PF4's settings block holds it.</summary>
+    <Fact>
+    Public Sub PF4DialogWritesTheDescription()
+        WithDialog(New DeviceStub.Transmitter("pf4"), Function() New frmPF4(1),
+            Sub(Dlg, Address)
+                Dim Description As TextBox = C(Of TextBox)(Dlg, "txtDeviceDescription")
+                Assert.Equal("Stand-in", Description.Text.Trim)
+                Description.Text = "Room 12"
+                Description.DataBindings("Text").WriteValue()
+                Click(Dlg, "btAdopt")
+                Dim Again As New IxlaVia.PF4(IxlaVia.Communication.ePortType.TCP, Address, "E"c, 0, False)
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Again.Read(Again.Properties))
+                Assert.Equal("Room 12", Again.Properties.Description)
+                Assert.Equal("Room 12", IniFile.StrUnit(1).sUnitsName.Trim)
+            End Sub)
+    End Sub
+
+    ''' <summary>frmAWD: the description read, edited and adopted; the AWD's settings hold it.</summary>
+    <Fact>
+    Public Sub AWDDialogWritesTheDescription()
+        WithDialog(New DeviceStub.Transmitter("awd"), Function() New frmAWD(1),
+            Sub(Dlg, Address)
+                Dim Description As TextBox = C(Of TextBox)(Dlg, "txtDeviceDescription")
+                Assert.Equal("Stand-in", Description.Text.Trim)
+                Description.Text = "Room 12"
+                Description.DataBindings("Text").WriteValue()
+                Click(Dlg, "btAdopt")
+                Dim Again As New IxlaVia.AWD(IxlaVia.Communication.ePortType.TCP, Address, "d"c, 0, False)
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Again.Read(Again.Properties))
+                Assert.Equal("Room 12", Again.Properties.Description)
+            End Sub)
+    End Sub
+
+    ''' <summary>frmCRP: the valves' zero adjustment every 2 days, set to 3 and adopted (in minutes on the unit).</summary>
+    <Fact>
+    Public Sub CRPDialogWritesTheZeroAdjustmentInterval()
+        WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmCRP(1),
+            Sub(Dlg, Address)
+                Dim Days As TextBox = C(Of TextBox)(Dlg, "tbValveZeroRepeat")
+                Assert.Equal("2", Days.Text)
+                Days.Text = "3"
+                Click(Dlg, "btAdopt")
+                Dim Device As New IxlaVia.CRP(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False)
+                Dim Props As New IxlaVia.CRP.DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
+                Assert.Equal(3UI * 24 * 60, Props.ValvesZeroAdjustRepeatTime)
+            End Sub)
+    End Sub
+
+    ''' <summary>frmCRP1: the display contrast moved from 50 to 40 and adopted.</summary>
+    <Fact>
+    Public Sub CRP1DialogWritesTheDisplayContrast()
+        WithDialog(New DeviceStub.Transmitter("crp1"), Function() New frmCRP1(1),
+            Sub(Dlg, Address)
+                Dim Contrast As TrackBar = C(Of TrackBar)(Dlg, "tbDispContrast")
+                Assert.Equal(50, Contrast.Value)
+                Contrast.Value = 40
+                Contrast.DataBindings("Value").WriteValue()
+                Click(Dlg, "btAdopt")
+                Dim Device As New IxlaVia.C1RP(IxlaVia.Communication.ePortType.TCP, Address, "c"c, 0, False)
+                Dim Props As New IxlaVia.C1RP.DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
+                Assert.Equal(CByte(40), Props.DisplayContrast)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' frmAwTherm on a unit that the IP search entered (its port type from the unit's own
+    ''' interface, not the master's): the set-point read, a new one set, and the AwTherm's settings
+    ''' read again give it.
+    ''' </summary>
+    <Fact>
+    Public Sub AwThermDialogSetsTheSetpoint()
+        WithDialog(New DeviceStub.AwThermInstrument(), Function() New frmAwTherm(1),
+            Sub(Dlg, Address)
+                Dim Setpoint As TextBox = C(Of TextBox)(Dlg, "tbSetpoint")
+                Assert.Equal(25.0, Double.Parse(Setpoint.Text))
+                Setpoint.Text = "30"
+                Click(Dlg, "btSetSetpoint")
+                Dim Device As New IxlaVia.AwTherm.AwTherm(IxlaVia.Communication.ePortType.TCP, Address)
+                Dim Info As New IxlaVia.AwTherm.AwThermInfo
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Info))
+                Assert.Equal(30.0F, Info.TempSetpoint)
+            End Sub)
+    End Sub
+
+End Class
