@@ -10,6 +10,16 @@ Partial Public Class frmCRP
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+    'The form disposes its components (the update timer among them) with itself.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
     Friend WithEvents TableLayoutPanel28 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents TextBox5 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
