@@ -78,5 +78,7 @@ Public Class FastConfigSettings
     Public Sub New()
         DoUpdateTime = True
         LockStartStop = False
+        ' The date pickers bound to these take no date before 1753; loggers without auto start keep now.
+        AutoStartLogTime = Date.Now : AutoStopLogTime = Date.Now
     End Sub
 End Class

@@ -411,12 +411,13 @@ Public Class frmFastConfLogger
             Return
         End If
 
+        ' Enabled first: a disabled form ignores Close under Mono.
+        Enabled = True
         If result Then
             ' On success the dialog closes. On failure it is re-enabled so the write can be tried
             ' again.
             Close()
         Else
-            Enabled = True
             MsgBox(LNG(12, "error"))
         End If
     End Sub

@@ -210,8 +210,8 @@ Partial Public Class frmHygroLab
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
                 Me.Text = Me.Text & " " & CStr(Device.MFG.DeviceName)
-                ' Index 7 assumes the full tree with no node removed before it.
-                If Device.MFG.AwQuick = False Then TreeView1.Nodes(7).Remove()
+                ' Index 6 is the AW-Quick node of the full tree, with no node removed before it.
+                If Device.MFG.AwQuick = False Then TreeView1.Nodes(6).Remove()
                 ' AW-Quick without a beeper disables the beeper option and hides its test link.
                 If Device.MFG.AwQuick = True AndAlso Device.MFG.Beeper = False Then CheckBox10.Enabled = False : llTestAwqBeeper.Visible = False
                 ActivateDataBinding()

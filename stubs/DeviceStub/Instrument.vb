@@ -9,6 +9,7 @@
 ' also takes its clock (TID).
 '   kind "hc2":  HygroClip 2 probe, unit ID "F", type 5, one probe (HygroClip classes)
 '   kind "hp23": HP23 hand-held, unit ID "H", type 80, two probes (HP23 classes)
+' The other ASCII families (LowDp, HL20, HygroFlex, HM77, HygroLab) are in Families.vb.
 Imports System.Globalization
 Imports System.Text
 
@@ -22,30 +23,30 @@ Public Class Instrument
     Private Const PASSWORD As Integer = 193
     Private Const SENSOR_DATA As Integer = &H100
     Private Const LOG_DATA As Integer = 2176
-    Private Const LOG_SLOTS As Integer = 2001
+    Private LOG_SLOTS As Integer = 2001
     ' the HP23 properties block (HP23Properties) and its probe records (ProbeSettings, 80 bytes)
     Private Const HP23_PROPS As Integer = &H40
 
     Private ReadOnly Gate As New Object
-    Private ReadOnly Memory(65535) As Byte
+    Private ReadOnly Memory(131071) As Byte
 
     Public ReadOnly Kind As String
-    Public ReadOnly ID As Char
-    Public ReadOnly Type As Integer
-    Public ReadOnly Version As String
+    Public ID As Char
+    Public Type As Integer
+    Public Version As String
     Private m_Address As Integer
 
     ' where the kind keeps what the measurement answer shows
-    Private ReadOnly SerialAt As Integer
-    Private ReadOnly DescriptionAt As Integer
-    Private ReadOnly TempUnitAt As Integer
-    Private ReadOnly FahrenheitCode As Byte
-    Private ReadOnly PasswordAt As Integer
+    Private SerialAt As Integer
+    Private DescriptionAt As Integer
+    Private TempUnitAt As Integer
+    Private FahrenheitCode As Byte
+    Private PasswordAt As Integer
     ' per probe: calculation byte, alarm enable bits (bit 0..2 = humidity, temperature,
     ' calculation) and the first alarm limit (low at +0, high at +4, 12 bytes per alarm)
-    Private ReadOnly CalcAt() As Integer
-    Private ReadOnly AlarmBitsAt() As Integer
-    Private ReadOnly AlarmLimitsAt() As Integer
+    Private CalcAt() As Integer
+    Private AlarmBitsAt() As Integer
+    Private AlarmLimitsAt() As Integer
 
     ' adjustment offsets set by HCA
     Private HumiOffset As Double
@@ -65,7 +66,7 @@ Public Class Instrument
     Public Sub New(ByVal Kind As String)
         Me.Kind = Kind.ToLowerInvariant
         Select Case Me.Kind
-            Case "hc2"
+            Case "hc2", "lowdp", "hl20"
                 ID = "F"c : Type = 5 : Version = "V1.7" : m_Address = 0
                 SerialAt = MFG + 9 : DescriptionAt = PROPS + 98 : PasswordAt = PASSWORD
                 TempUnitAt = PROPS + 11 : FahrenheitCode = 1
@@ -86,6 +87,7 @@ Public Class Instrument
                 ' the user protocol's start, stop and separator characters: those of its own frames
                 Memory(PROPS + 135) = AscW("{"c) : Memory(PROPS + 136) = 13 : Memory(PROPS + 149) = AscW(";"c)
                 PutText("%r", PROPS + 96, 2)
+                If Me.Kind <> "hc2" Then SetUpFamily()
             Case "hp23"
                 ID = "H"c : Type = 80 : Version = "V2.1" : m_Address = 0
                 SerialAt = &H1E : DescriptionAt = HP23_PROPS + &HB0 : PasswordAt = HP23_PROPS + &HF8
@@ -107,7 +109,7 @@ Public Class Instrument
                 PutText("Probe 1", HP23_PROPS + &H4 + &H3A, 12)
                 PutText("Probe 2", HP23_PROPS + &H54 + &H3A, 12)
             Case Else
-                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, nt)")
+                SetUpFamily()
         End Select
         ' every probe computes the dew point and has alarm limits (off)
         For p As Integer = 0 To CalcAt.Length - 1
@@ -169,7 +171,8 @@ Public Class Instrument
         SyncLock Gate
             If ToID <> " "c AndAlso ToID <> ID Then Return Nothing
             If ToAddress <> 99 AndAlso ToAddress <> m_Address Then Return Nothing
-            Dim Reply As String
+            Dim Reply As String = FamilyAnswer(Command, Data)
+            If Reply IsNot Nothing Then Return MakeFrame(Command.ToLowerInvariant, Reply)
             Select Case Command
                 Case "RDD" : Reply = Measurement(Clock())
                 Case "ERD" : Reply = ReadDecimal(Data)
@@ -326,10 +329,11 @@ Public Class Instrument
     End Function
 
     ''' <summary>HRD "AAAALLLL" (hex address and length): the bytes as two hex digits each.</summary>
-    Private Function ReadHex(ByVal Data As String) As String
+    Private Function ReadHex(ByVal Data As String, Optional ByVal Base As Integer = 0) As String
         Dim Start, Length As Integer
         If Data.Length < 8 OrElse Not Integer.TryParse(Data.Substring(0, 4), NumberStyles.HexNumber, Nothing, Start) _
            OrElse Not Integer.TryParse(Data.Substring(4, 4), NumberStyles.HexNumber, Nothing, Length) Then Return "ERR"
+        Start += Base
         If Not InMemory(Start, Length) Then Return "ERR"
         Dim sb As New StringBuilder(Length * 2)
         For i As Integer = Start To Start + Length - 1
@@ -467,9 +471,9 @@ Public Class Instrument
         If LogStatus = 1 OrElse LogStatus = 2 Then
             LogCount = Taken(Time)
             If LogMode = 2 Then
-                If LogCount > 2000 Then LogStatus = 2
-            ElseIf LogCount >= 2000 Then
-                LogCount = 2000
+                If LogCount > LOG_SLOTS - 1 Then LogStatus = 2
+            ElseIf LogCount >= LOG_SLOTS - 1 Then
+                LogCount = LOG_SLOTS - 1
                 LogStatus = 3
             End If
         End If
@@ -478,7 +482,7 @@ Public Class Instrument
     ''' <summary>Writes the records into the log memory, 3 bytes each, with the ring marker.</summary>
     Private Sub FillLog(ByVal Time As Date)
         UpdateLog(Time)
-        Dim First As Integer = Math.Max(0, LogCount - 2000)
+        Dim First As Integer = Math.Max(0, LogCount - (LOG_SLOTS - 1))
         For k As Integer = First To LogCount - 1
             Dim At As Date = LogStart.AddSeconds(CDbl(k) * LogInterval)
             Dim H As Integer = CInt(Math.Round(Humidity(At) * 10)) And &H3FF

@@ -1,6 +1,8 @@
 ' Plain stand-in for a measuring instrument, started from the command line:
-'   mono DeviceStub.exe [port] [kind]      port 2101 by default, kind "hc2" (HygroClip 2 probe)
-'   kind "hp23" is an HP23 hand-held with two probes, kind "nt" a HygroLog NT logger (binary protocol).
+'   mono DeviceStub.exe [port] [kind] [type]   port 2101 by default, kind "hc2" (HygroClip 2 probe)
+'   kind "hp23" is an HP23 hand-held with two probes, kind "nt" a HygroLog NT logger (binary protocol);
+'   kinds "lowdp", "hl20", "hf5", "hm77" and "hygrolab" are the other ASCII families (Families.vb),
+'   type another type of the kind's family (e.g. hl20 121 for an HL21, hf5 22 for an HP22).
 ' It listens on 127.0.0.1 until it is ended (Ctrl+C).
 Public Module Program
 
@@ -8,7 +10,7 @@ Public Module Program
         Dim Port As Integer = 2101
         Dim Kind As String = "hc2"
         If Args.Length > 0 AndAlso Not Integer.TryParse(Args(0), Port) Then
-            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind]   (port 2101, kind hc2, hp23 or nt, hc2 by default)")
+            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind] [type]   (port 2101, kind hc2, hp23, nt, lowdp, hl20, hf5, hm77 or hygrolab, hc2 by default)")
             Return 1
         End If
         If Args.Length > 1 Then Kind = Args(1)
@@ -24,7 +26,7 @@ Public Module Program
         End If
         Dim Device As Instrument
         Try
-            Device = New Instrument(Kind)
+            Device = If(Args.Length > 2, New Instrument(Kind, CInt(Args(2))), New Instrument(Kind))
         Catch ex As ArgumentException
             Console.Error.WriteLine(ex.Message)
             Return 1
