@@ -1,8 +1,10 @@
 ' Plain stand-in for a measuring instrument, started from the command line:
-'   mono DeviceStub.exe [port] [kind]      port 2101 by default, kind "hc2" (HygroClip 2 probe)
+'   mono DeviceStub.exe [port] [kind] [type]   port 2101 by default, kind "hc2" (HygroClip 2 probe)
 '   kind "hp23" is an HP23 hand-held with two probes, kind "nt" a HygroLog NT logger (binary protocol).
 '   Binary too: "flex" a HygroFlex, "digi" a digital interface, "stat" a HygroStat, "alarm" an alarm card.
-'   Kinds "pf4" [type 40..69], "awd", "crp", "crp1" and "awtherm" are those of Transmitter and AwThermInstrument.
+'   Kinds "lowdp", "hl20", "hf5", "hm77" and "hygrolab" are the other ASCII families (Families.vb),
+'   "pf4", "awd", "crp", "crp1" and "awtherm" those of Transmitter and AwThermInstrument;
+'   type another type of the kind's family (e.g. hl20 121 for an HL21, hf5 22 for an HP22, pf4 55).
 ' It listens on 127.0.0.1 until it is ended (Ctrl+C).
 Public Module Program
 
@@ -10,7 +12,7 @@ Public Module Program
         Dim Port As Integer = 2101
         Dim Kind As String = "hc2"
         If Args.Length > 0 AndAlso Not Integer.TryParse(Args(0), Port) Then
-            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind] [type]   (port 2101, kind hc2, hp23, nt, flex, digi, stat, alarm, pf4 [type], awd, crp, crp1 or awtherm, hc2 by default)")
+            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind] [type]   (port 2101, kind hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, nt, flex, digi, stat or alarm, hc2 by default)")
             Return 1
         End If
         If Args.Length > 1 Then Kind = Args(1)
@@ -26,7 +28,8 @@ Public Module Program
         End If
         Dim Device As Instrument
         Try
-            Device = If(Transmitter.Make(Kind, If(Args.Length > 2, CInt(Val(Args(2))), 0)), New Instrument(Kind))
+            Dim KindType As Integer = If(Args.Length > 2, CInt(Val(Args(2))), 0)
+            Device = If(Transmitter.Make(Kind, KindType), If(KindType > 0, New Instrument(Kind, KindType), New Instrument(Kind)))
         Catch ex As ArgumentException
             Console.Error.WriteLine(ex.Message)
             Return 1
