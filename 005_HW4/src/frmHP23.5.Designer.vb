@@ -343,24 +343,34 @@ Partial Class frmHP23
         Me.TreeView1.Size = New System.Drawing.Size(160, 300)
         Me.TreeView1.TabIndex = 1
         TreeNode1.Name = "pnlSystem"
+        TreeNode1.Tag = "30"
         TreeNode1.Text = "$System Info"
         TreeNode2.Name = "pnlSettings"
+        TreeNode2.Tag = "35"
         TreeNode2.Text = "$Einstellungen"
         TreeNode3.Name = "pnlLanguage"
+        TreeNode3.Tag = "31"
         TreeNode3.Text = "$Einheiten"
         TreeNode4.Name = "pnlProbe1"
+        TreeNode4.Tag = "70"
         TreeNode4.Text = "$Fühler 1"
         TreeNode5.Name = "pnlProbe2"
+        TreeNode5.Tag = "76"
         TreeNode5.Text = "$Fühler 2"
         TreeNode6.Name = "pnlAnalog"
+        TreeNode6.Tag = "33"
         TreeNode6.Text = "$Analogausgang"
         TreeNode7.Name = "pnlDisplay"
+        TreeNode7.Tag = "34"
         TreeNode7.Text = "$Display"
         TreeNode8.Name = "pnlAWQ"
+        TreeNode8.Tag = "29"
         TreeNode8.Text = "$AW Quick"
         TreeNode9.Name = "pnlRelais"
+        TreeNode9.Tag = "239"
         TreeNode9.Text = "$Relais"
         TreeNode10.Name = "pnlFormula"
+        TreeNode10.Tag = "290"
         TreeNode10.Text = "$Formel"
         Me.TreeView1.Nodes.AddRange(New System.Windows.Forms.TreeNode() {TreeNode1, TreeNode2, TreeNode3, TreeNode4, TreeNode5, TreeNode6, TreeNode7, TreeNode8, TreeNode9, TreeNode10})
         Me.TreeView1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -390,6 +400,7 @@ Partial Class frmHP23
         Me.lblDeviceLock.Name = "lblDeviceLock"
         Me.lblDeviceLock.Size = New System.Drawing.Size(164, 16)
         Me.lblDeviceLock.TabIndex = 73
+        Me.lblDeviceLock.Tag = "45"
         Me.lblDeviceLock.Text = "$Schreibschutz"
         '
         'llChangeAddress
@@ -401,7 +412,7 @@ Partial Class frmHP23
         Me.llChangeAddress.Size = New System.Drawing.Size(198, 16)
         Me.llChangeAddress.TabIndex = 6
         Me.llChangeAddress.TabStop = True
-        Me.llChangeAddress.Text = "$ändern"
+        Me.llChangeAddress.Text = "ändern"
         Me.llChangeAddress.Visible = False
         '
         'lblAddressData
@@ -425,6 +436,7 @@ Partial Class frmHP23
         Me.lblAddress.Name = "lblAddress"
         Me.lblAddress.Size = New System.Drawing.Size(164, 16)
         Me.lblAddress.TabIndex = 65
+        Me.lblAddress.Tag = "44"
         Me.lblAddress.Text = "$Netzwerkadresse"
         Me.lblAddress.Visible = False
         '
@@ -461,6 +473,7 @@ Partial Class frmHP23
         Me.lblDeviceSerial.Name = "lblDeviceSerial"
         Me.lblDeviceSerial.Size = New System.Drawing.Size(164, 16)
         Me.lblDeviceSerial.TabIndex = 57
+        Me.lblDeviceSerial.Tag = "42"
         Me.lblDeviceSerial.Text = "$Serienummer"
         '
         'lblDeviceVersion
@@ -472,6 +485,7 @@ Partial Class frmHP23
         Me.lblDeviceVersion.Name = "lblDeviceVersion"
         Me.lblDeviceVersion.Size = New System.Drawing.Size(164, 16)
         Me.lblDeviceVersion.TabIndex = 56
+        Me.lblDeviceVersion.Tag = "41"
         Me.lblDeviceVersion.Text = "$Software Release"
         '
         'lblDeviceNameData
@@ -494,6 +508,7 @@ Partial Class frmHP23
         Me.lblDeviceName.Name = "lblDeviceName"
         Me.lblDeviceName.Size = New System.Drawing.Size(164, 16)
         Me.lblDeviceName.TabIndex = 54
+        Me.lblDeviceName.Tag = "40"
         Me.lblDeviceName.Text = "$Geräte Name"
         '
         'lblDeviceInfo
@@ -505,6 +520,7 @@ Partial Class frmHP23
         Me.lblDeviceInfo.Name = "lblDeviceInfo"
         Me.lblDeviceInfo.Size = New System.Drawing.Size(480, 24)
         Me.lblDeviceInfo.TabIndex = 53
+        Me.lblDeviceInfo.Tag = "30"
         Me.lblDeviceInfo.Text = "$System Info"
         '
         'pnlLanguage
@@ -533,7 +549,7 @@ Partial Class frmHP23
         Me.llUnitMetric.Size = New System.Drawing.Size(142, 18)
         Me.llUnitMetric.TabIndex = 7
         Me.llUnitMetric.TabStop = True
-        Me.llUnitMetric.Text = "xMetrisch"
+        Me.llUnitMetric.Text = "Metrisch"
         '
         'llUnitEnglish
         '
@@ -544,7 +560,7 @@ Partial Class frmHP23
         Me.llUnitEnglish.Size = New System.Drawing.Size(142, 18)
         Me.llUnitEnglish.TabIndex = 8
         Me.llUnitEnglish.TabStop = True
-        Me.llUnitEnglish.Text = "xEnglish"
+        Me.llUnitEnglish.Text = "Englisch"
         '
         'lblDensityWeigthUnit
         '
@@ -555,6 +571,7 @@ Partial Class frmHP23
         Me.lblDensityWeigthUnit.Name = "lblDensityWeigthUnit"
         Me.lblDensityWeigthUnit.Size = New System.Drawing.Size(181, 18)
         Me.lblDensityWeigthUnit.TabIndex = 55
+        Me.lblDensityWeigthUnit.Tag = "140"
         Me.lblDensityWeigthUnit.Text = "$Dichte pro Gewicht"
         '
         'lblDensityVolUnit
@@ -566,6 +583,7 @@ Partial Class frmHP23
         Me.lblDensityVolUnit.Name = "lblDensityVolUnit"
         Me.lblDensityVolUnit.Size = New System.Drawing.Size(181, 18)
         Me.lblDensityVolUnit.TabIndex = 54
+        Me.lblDensityVolUnit.Tag = "139"
         Me.lblDensityVolUnit.Text = "$Dichte pro Volumen"
         '
         'lblEnthalpyUnit
@@ -577,6 +595,7 @@ Partial Class frmHP23
         Me.lblEnthalpyUnit.Name = "lblEnthalpyUnit"
         Me.lblEnthalpyUnit.Size = New System.Drawing.Size(181, 18)
         Me.lblEnthalpyUnit.TabIndex = 53
+        Me.lblEnthalpyUnit.Tag = "138"
         Me.lblEnthalpyUnit.Text = "$Enthapie"
         '
         'lblPressureUnit
@@ -588,6 +607,7 @@ Partial Class frmHP23
         Me.lblPressureUnit.Name = "lblPressureUnit"
         Me.lblPressureUnit.Size = New System.Drawing.Size(181, 18)
         Me.lblPressureUnit.TabIndex = 52
+        Me.lblPressureUnit.Tag = "137"
         Me.lblPressureUnit.Text = "$Druck"
         '
         'lblTempUnit
@@ -599,6 +619,7 @@ Partial Class frmHP23
         Me.lblTempUnit.Name = "lblTempUnit"
         Me.lblTempUnit.Size = New System.Drawing.Size(181, 18)
         Me.lblTempUnit.TabIndex = 51
+        Me.lblTempUnit.Tag = "136"
         Me.lblTempUnit.Text = "$Temperatur"
         '
         'lblHumiUnit
@@ -610,6 +631,7 @@ Partial Class frmHP23
         Me.lblHumiUnit.Name = "lblHumiUnit"
         Me.lblHumiUnit.Size = New System.Drawing.Size(181, 18)
         Me.lblHumiUnit.TabIndex = 46
+        Me.lblHumiUnit.Tag = "135"
         Me.lblHumiUnit.Text = "$Feuchte"
         '
         'cmbUnitConcentration
@@ -661,6 +683,7 @@ Partial Class frmHP23
         Me.lblLanguage.Name = "lblLanguage"
         Me.lblLanguage.Size = New System.Drawing.Size(480, 24)
         Me.lblLanguage.TabIndex = 27
+        Me.lblLanguage.Tag = "31"
         Me.lblLanguage.Text = "$Spracheinstellungen"
         '
         'pnlDisplay
@@ -688,6 +711,7 @@ Partial Class frmHP23
         Me.ckbTrend.Name = "ckbTrend"
         Me.ckbTrend.Size = New System.Drawing.Size(486, 20)
         Me.ckbTrend.TabIndex = 4
+        Me.ckbTrend.Tag = "180"
         Me.ckbTrend.Text = "$Trend anzeigen"
         Me.ckbTrend.UseVisualStyleBackColor = False
         '
@@ -700,6 +724,7 @@ Partial Class frmHP23
         Me.lblDisplay.Name = "lblDisplay"
         Me.lblDisplay.Size = New System.Drawing.Size(480, 24)
         Me.lblDisplay.TabIndex = 28
+        Me.lblDisplay.Tag = "34"
         Me.lblDisplay.Text = "$Display"
         '
         'lblStatus
@@ -729,25 +754,25 @@ Partial Class frmHP23
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(96, 24)
         Me.btnCancel.TabIndex = 103
-        Me.btnCancel.Text = "$Cancel"
+        Me.btnCancel.Text = "Abbrechen"
         '
         'tsmFile
         '
         Me.tsmFile.Name = "tsmFile"
         Me.tsmFile.Size = New System.Drawing.Size(52, 20)
-        Me.tsmFile.Text = "$Datei"
+        Me.tsmFile.Text = "Datei"
         '
         'tsmOpen
         '
         Me.tsmOpen.Name = "tsmOpen"
         Me.tsmOpen.Size = New System.Drawing.Size(163, 22)
-        Me.tsmOpen.Text = "$Oeffnen"
+        Me.tsmOpen.Text = "Öffnen"
         '
         'tsmSaveAs
         '
         Me.tsmSaveAs.Name = "tsmSaveAs"
         Me.tsmSaveAs.Size = New System.Drawing.Size(163, 22)
-        Me.tsmSaveAs.Text = "$Speichern unter"
+        Me.tsmSaveAs.Text = "Speichern unter"
         '
         'ToolStripMenuItem1
         '
@@ -758,13 +783,13 @@ Partial Class frmHP23
         '
         Me.tsmClose.Name = "tsmClose"
         Me.tsmClose.Size = New System.Drawing.Size(163, 22)
-        Me.tsmClose.Text = "$Schliessen"
+        Me.tsmClose.Text = "Schliessen"
         '
         'tsmHelp
         '
         Me.tsmHelp.Name = "tsmHelp"
         Me.tsmHelp.Size = New System.Drawing.Size(50, 20)
-        Me.tsmHelp.Text = "$Hilfe"
+        Me.tsmHelp.Text = "Hilfe"
         '
         'pnlProbe1
         '
@@ -791,6 +816,7 @@ Partial Class frmHP23
         Me.lblProbe.Name = "lblProbe"
         Me.lblProbe.Size = New System.Drawing.Size(480, 24)
         Me.lblProbe.TabIndex = 191
+        Me.lblProbe.Tag = "70"
         Me.lblProbe.Text = "$Fühler 1"
         '
         'txtProbeName
@@ -812,6 +838,7 @@ Partial Class frmHP23
         Me.lblProbeName.Name = "lblProbeName"
         Me.lblProbeName.Size = New System.Drawing.Size(166, 16)
         Me.lblProbeName.TabIndex = 190
+        Me.lblProbeName.Tag = "152"
         Me.lblProbeName.Text = "$Beschreibung"
         '
         'lblLowAlert
@@ -823,6 +850,7 @@ Partial Class frmHP23
         Me.lblLowAlert.Name = "lblLowAlert"
         Me.lblLowAlert.Size = New System.Drawing.Size(78, 16)
         Me.lblLowAlert.TabIndex = 188
+        Me.lblLowAlert.Tag = "158"
         Me.lblLowAlert.Text = "$Lo-Alarm"
         '
         'lblHighAlert
@@ -834,6 +862,7 @@ Partial Class frmHP23
         Me.lblHighAlert.Name = "lblHighAlert"
         Me.lblHighAlert.Size = New System.Drawing.Size(78, 16)
         Me.lblHighAlert.TabIndex = 187
+        Me.lblHighAlert.Tag = "159"
         Me.lblHighAlert.Text = "$Hi-Alarm"
         '
         'lblHysterese
@@ -845,6 +874,7 @@ Partial Class frmHP23
         Me.lblHysterese.Name = "lblHysterese"
         Me.lblHysterese.Size = New System.Drawing.Size(95, 16)
         Me.lblHysterese.TabIndex = 186
+        Me.lblHysterese.Tag = "160"
         Me.lblHysterese.Text = "$Hysterese"
         '
         'ckbAlertCalc
@@ -857,6 +887,7 @@ Partial Class frmHP23
         Me.ckbAlertCalc.Name = "ckbAlertCalc"
         Me.ckbAlertCalc.Size = New System.Drawing.Size(161, 20)
         Me.ckbAlertCalc.TabIndex = 176
+        Me.ckbAlertCalc.Tag = "157"
         Me.ckbAlertCalc.Text = "$Berechnung"
         Me.ckbAlertCalc.UseVisualStyleBackColor = False
         '
@@ -870,6 +901,7 @@ Partial Class frmHP23
         Me.ckbAlertTemp.Name = "ckbAlertTemp"
         Me.ckbAlertTemp.Size = New System.Drawing.Size(161, 20)
         Me.ckbAlertTemp.TabIndex = 172
+        Me.ckbAlertTemp.Tag = "156"
         Me.ckbAlertTemp.Text = "$Temperatur"
         Me.ckbAlertTemp.UseVisualStyleBackColor = False
         '
@@ -883,6 +915,7 @@ Partial Class frmHP23
         Me.ckbAlertHumi.Name = "ckbAlertHumi"
         Me.ckbAlertHumi.Size = New System.Drawing.Size(161, 20)
         Me.ckbAlertHumi.TabIndex = 168
+        Me.ckbAlertHumi.Tag = "155"
         Me.ckbAlertHumi.Text = "$Feuchte"
         Me.ckbAlertHumi.UseVisualStyleBackColor = False
         '
@@ -1006,6 +1039,7 @@ Partial Class frmHP23
         Me.lblProbeSerial.Name = "lblProbeSerial"
         Me.lblProbeSerial.Size = New System.Drawing.Size(166, 16)
         Me.lblProbeSerial.TabIndex = 180
+        Me.lblProbeSerial.Tag = "150"
         Me.lblProbeSerial.Text = "$Serienummer"
         '
         'lblProbeVersionData
@@ -1044,6 +1078,7 @@ Partial Class frmHP23
         Me.lblAnalog.Name = "lblAnalog"
         Me.lblAnalog.Size = New System.Drawing.Size(288, 24)
         Me.lblAnalog.TabIndex = 191
+        Me.lblAnalog.Tag = "33"
         Me.lblAnalog.Text = "$Analog Ausgang"
         '
         'lblOutRange1
@@ -1056,6 +1091,7 @@ Partial Class frmHP23
         Me.lblOutRange1.Name = "lblOutRange1"
         Me.lblOutRange1.Size = New System.Drawing.Size(164, 16)
         Me.lblOutRange1.TabIndex = 198
+        Me.lblOutRange1.Tag = "173"
         Me.lblOutRange1.Text = "$Ausgangsbereich"
         Me.lblOutRange1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -1069,6 +1105,7 @@ Partial Class frmHP23
         Me.lblOutSelect1.Name = "lblOutSelect1"
         Me.lblOutSelect1.Size = New System.Drawing.Size(164, 16)
         Me.lblOutSelect1.TabIndex = 195
+        Me.lblOutSelect1.Tag = "172"
         Me.lblOutSelect1.Text = "$Messgrösse wählen:"
         Me.lblOutSelect1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -1137,6 +1174,7 @@ Partial Class frmHP23
         Me.ckbMenuEnable.Name = "ckbMenuEnable"
         Me.ckbMenuEnable.Size = New System.Drawing.Size(486, 20)
         Me.ckbMenuEnable.TabIndex = 29
+        Me.ckbMenuEnable.Tag = "181"
         Me.ckbMenuEnable.Text = "$Menu anzeigen"
         Me.ckbMenuEnable.UseVisualStyleBackColor = False
         '
@@ -1149,7 +1187,7 @@ Partial Class frmHP23
         Me.llContrast.Size = New System.Drawing.Size(163, 16)
         Me.llContrast.TabIndex = 77
         Me.llContrast.TabStop = True
-        Me.llContrast.Text = "$aktualisieren"
+        Me.llContrast.Text = "aktualisieren"
         '
         'lblContrast
         '
@@ -1160,6 +1198,7 @@ Partial Class frmHP23
         Me.lblContrast.Name = "lblContrast"
         Me.lblContrast.Size = New System.Drawing.Size(160, 16)
         Me.lblContrast.TabIndex = 76
+        Me.lblContrast.Tag = "185"
         Me.lblContrast.Text = "$Kontrast"
         '
         'tbContrast
@@ -1178,6 +1217,7 @@ Partial Class frmHP23
         '
         Me.ckbDiffProbe.Location = New System.Drawing.Point(420, 10)
         Me.ckbDiffProbe.Name = "ckbDiffProbe"
+        Me.ckbDiffProbe.Tag = "183"
         Me.ckbDiffProbe.Text = "$ckbDiffProbe"
         Me.ckbDiffProbe.AutoSize = True
         '
@@ -1192,13 +1232,13 @@ Partial Class frmHP23
         '
         Me.cmWriteProtect.Name = "cmWriteProtect"
         Me.cmWriteProtect.Size = New System.Drawing.Size(181, 22)
-        Me.cmWriteProtect.Text = "$Schreibschutz"
+        Me.cmWriteProtect.Text = "Schreibschutz"
         '
         'cmFullProtect
         '
         Me.cmFullProtect.Name = "cmFullProtect"
         Me.cmFullProtect.Size = New System.Drawing.Size(181, 22)
-        Me.cmFullProtect.Text = "$Schreib/Leseschutz"
+        Me.cmFullProtect.Text = "Schreib-/Leseschutz"
         '
         'cbBacklight
         '
@@ -1219,6 +1259,7 @@ Partial Class frmHP23
         Me.lblBacklight.Name = "lblBacklight"
         Me.lblBacklight.Size = New System.Drawing.Size(160, 16)
         Me.lblBacklight.TabIndex = 186
+        Me.lblBacklight.Tag = "184"
         Me.lblBacklight.Text = "$Backlight"
         '
         'lblProtectionData
@@ -1241,19 +1282,19 @@ Partial Class frmHP23
         Me.llChangeProtection.Size = New System.Drawing.Size(198, 18)
         Me.llChangeProtection.TabIndex = 77
         Me.llChangeProtection.TabStop = True
-        Me.llChangeProtection.Text = "$ändern"
+        Me.llChangeProtection.Text = "ändern"
         '
         'tsmExtras
         '
         Me.tsmExtras.Name = "tsmExtras"
         Me.tsmExtras.Size = New System.Drawing.Size(55, 20)
-        Me.tsmExtras.Text = "$Extras"
+        Me.tsmExtras.Text = "Extras"
         '
         'tsmUpdate
         '
         Me.tsmUpdate.Name = "tsmUpdate"
         Me.tsmUpdate.Size = New System.Drawing.Size(191, 22)
-        Me.tsmUpdate.Text = "$Firmware update"
+        Me.tsmUpdate.Text = "Firmware Update"
         '
         'lblCalcUnit1
         '
@@ -1264,27 +1305,27 @@ Partial Class frmHP23
         Me.lblCalcUnit1.Name = "lblCalcUnit1"
         Me.lblCalcUnit1.Size = New System.Drawing.Size(62, 16)
         Me.lblCalcUnit1.TabIndex = 195
-        Me.lblCalcUnit1.Text = "$°C"
+        Me.lblCalcUnit1.Text = "°C"
         '
         'Label2
         '
         Me.Label2.Location = New System.Drawing.Point(420, 34)
         Me.Label2.Name = "Label2"
-        Me.Label2.Text = "$Label2"
+        Me.Label2.Text = "°C"
         Me.Label2.AutoSize = True
         '
         'Label1
         '
         Me.Label1.Location = New System.Drawing.Point(420, 58)
         Me.Label1.Name = "Label1"
-        Me.Label1.Text = "$Label1"
+        Me.Label1.Text = "rH"
         Me.Label1.AutoSize = True
         '
         'Label5
         '
         Me.Label5.Location = New System.Drawing.Point(420, 82)
         Me.Label5.Name = "Label5"
-        Me.Label5.Text = "$Label5"
+        Me.Label5.Text = "%"
         Me.Label5.AutoSize = True
         '
         'btnOK
@@ -1294,6 +1335,7 @@ Partial Class frmHP23
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(96, 24)
         Me.btnOK.TabIndex = 105
+        Me.btnOK.Tag = "2"
         Me.btnOK.Text = "$OK"
         '
         'Probe1Binding
@@ -1326,7 +1368,7 @@ Partial Class frmHP23
         Me.LLbl1kLanguage.Size = New System.Drawing.Size(167, 16)
         Me.LLbl1kLanguage.TabIndex = 188
         Me.LLbl1kLanguage.TabStop = True
-        Me.LLbl1kLanguage.Text = "$Sprachdatei laden"
+        Me.LLbl1kLanguage.Text = "Sprachdatei laden"
         '
         'lbl1klanquage
         '
@@ -1337,6 +1379,7 @@ Partial Class frmHP23
         Me.lbl1klanquage.Name = "lbl1klanquage"
         Me.lbl1klanquage.Size = New System.Drawing.Size(161, 16)
         Me.lbl1klanquage.TabIndex = 187
+        Me.lbl1klanquage.Tag = "130"
         Me.lbl1klanquage.Text = "$Sprache"
         Me.lbl1klanquage.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -1355,6 +1398,7 @@ Partial Class frmHP23
         '
         Me.Label28.Location = New System.Drawing.Point(420, 106)
         Me.Label28.Name = "Label28"
+        Me.Label28.Tag = "49"
         Me.Label28.Text = "$Label28"
         Me.Label28.AutoSize = True
         '
@@ -1378,6 +1422,7 @@ Partial Class frmHP23
         '
         Me.Label10.Location = New System.Drawing.Point(420, 10)
         Me.Label10.Name = "Label10"
+        Me.Label10.Tag = "67"
         Me.Label10.Text = "$Label10"
         Me.Label10.AutoSize = True
         '
@@ -1385,6 +1430,7 @@ Partial Class frmHP23
         '
         Me.Label9.Location = New System.Drawing.Point(420, 34)
         Me.Label9.Name = "Label9"
+        Me.Label9.Tag = "35"
         Me.Label9.Text = "$Label9"
         Me.Label9.AutoSize = True
         '
@@ -1397,6 +1443,7 @@ Partial Class frmHP23
         Me.lblDeviceDescription.Name = "lblDeviceDescription"
         Me.lblDeviceDescription.Size = New System.Drawing.Size(185, 16)
         Me.lblDeviceDescription.TabIndex = 230
+        Me.lblDeviceDescription.Tag = "43"
         Me.lblDeviceDescription.Text = "$Beschreibung"
         '
         'txtDeviceDescription
@@ -1412,6 +1459,7 @@ Partial Class frmHP23
         '
         Me.CheckBox2.Location = New System.Drawing.Point(420, 58)
         Me.CheckBox2.Name = "CheckBox2"
+        Me.CheckBox2.Tag = "142"
         Me.CheckBox2.Text = "$CheckBox2"
         Me.CheckBox2.AutoSize = True
         '
@@ -1419,6 +1467,7 @@ Partial Class frmHP23
         '
         Me.CheckBox1.Location = New System.Drawing.Point(420, 82)
         Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Tag = "141"
         Me.CheckBox1.Text = "$CheckBox1"
         Me.CheckBox1.AutoSize = True
         '
@@ -1436,6 +1485,7 @@ Partial Class frmHP23
         '
         Me.Label36.Location = New System.Drawing.Point(420, 154)
         Me.Label36.Name = "Label36"
+        Me.Label36.Tag = "65"
         Me.Label36.Text = "$Label36"
         Me.Label36.AutoSize = True
         '
@@ -1481,6 +1531,7 @@ Partial Class frmHP23
         Me.lblHWVersion.Name = "lblHWVersion"
         Me.lblHWVersion.Size = New System.Drawing.Size(164, 16)
         Me.lblHWVersion.TabIndex = 118
+        Me.lblHWVersion.Tag = "48"
         Me.lblHWVersion.Text = "$Hardware Release"
         '
         'MFGBinding
@@ -1491,7 +1542,7 @@ Partial Class frmHP23
         '
         Me.Label3.Location = New System.Drawing.Point(420, 178)
         Me.Label3.Name = "Label3"
-        Me.Label3.Text = "$Label3"
+        Me.Label3.Text = "hPa"
         Me.Label3.AutoSize = True
         '
         'lblPressureConst
@@ -1503,6 +1554,7 @@ Partial Class frmHP23
         Me.lblPressureConst.Name = "lblPressureConst"
         Me.lblPressureConst.Size = New System.Drawing.Size(185, 16)
         Me.lblPressureConst.TabIndex = 238
+        Me.lblPressureConst.Tag = "154"
         Me.lblPressureConst.Text = "$Druck Konstante"
         '
         'cbCalc1
@@ -1537,6 +1589,7 @@ Partial Class frmHP23
         Me.lblCalc.Name = "lblCalc"
         Me.lblCalc.Size = New System.Drawing.Size(166, 16)
         Me.lblCalc.TabIndex = 237
+        Me.lblCalc.Tag = "153"
         Me.lblCalc.Text = "$Berechnung"
         '
         'cbInterval
@@ -1555,12 +1608,13 @@ Partial Class frmHP23
         '
         Me.ProtokollErstellenToolStripMenuItem.Name = "ProtokollErstellenToolStripMenuItem"
         Me.ProtokollErstellenToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
-        Me.ProtokollErstellenToolStripMenuItem.Text = "$Protokoll erstellen"
+        Me.ProtokollErstellenToolStripMenuItem.Text = "Protokoll erstellen"
         '
         'Label45
         '
         Me.Label45.Location = New System.Drawing.Point(420, 202)
         Me.Label45.Name = "Label45"
+        Me.Label45.Tag = "66"
         Me.Label45.Text = "$Label45"
         Me.Label45.AutoSize = True
         '
@@ -1596,6 +1650,7 @@ Partial Class frmHP23
         Me.lblEndstufe.Name = "lblEndstufe"
         Me.lblEndstufe.Size = New System.Drawing.Size(162, 16)
         Me.lblEndstufe.TabIndex = 211
+        Me.lblEndstufe.Tag = "170"
         Me.lblEndstufe.Text = "$Endstufe"
         Me.lblEndstufe.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -1603,13 +1658,14 @@ Partial Class frmHP23
         '
         Me.SerienummerÄndernToolStripMenuItem.Name = "SerienummerÄndernToolStripMenuItem"
         Me.SerienummerÄndernToolStripMenuItem.Size = New System.Drawing.Size(191, 22)
-        Me.SerienummerÄndernToolStripMenuItem.Text = "$Serienummer ändern"
+        Me.SerienummerÄndernToolStripMenuItem.Text = "Seriennummer ändern"
         Me.SerienummerÄndernToolStripMenuItem.Visible = False
         '
         'CheckBox4
         '
         Me.CheckBox4.Location = New System.Drawing.Point(420, 226)
         Me.CheckBox4.Name = "CheckBox4"
+        Me.CheckBox4.Tag = "145"
         Me.CheckBox4.Text = "$CheckBox4"
         Me.CheckBox4.AutoSize = True
         '
@@ -1622,7 +1678,7 @@ Partial Class frmHP23
         Me.llProbe1Analog.Size = New System.Drawing.Size(264, 16)
         Me.llProbe1Analog.TabIndex = 276
         Me.llProbe1Analog.TabStop = True
-        Me.llProbe1Analog.Text = "$Analog Fühler"
+        Me.llProbe1Analog.Text = "Analoger Fühler"
         Me.llProbe1Analog.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'PropertiesP1Binding
@@ -1638,6 +1694,7 @@ Partial Class frmHP23
         '
         Me.Label8.Location = New System.Drawing.Point(420, 274)
         Me.Label8.Name = "Label8"
+        Me.Label8.Tag = "39"
         Me.Label8.Text = "$Label8"
         Me.Label8.AutoSize = True
         '
@@ -1650,6 +1707,7 @@ Partial Class frmHP23
         '
         Me.Label11.Location = New System.Drawing.Point(420, 322)
         Me.Label11.Name = "Label11"
+        Me.Label11.Tag = "200"
         Me.Label11.Text = "$Label11"
         Me.Label11.AutoSize = True
         '
@@ -1667,6 +1725,7 @@ Partial Class frmHP23
         '
         Me.Label12.Location = New System.Drawing.Point(420, 346)
         Me.Label12.Name = "Label12"
+        Me.Label12.Tag = "201"
         Me.Label12.Text = "$Label12"
         Me.Label12.AutoSize = True
         '
@@ -1686,6 +1745,7 @@ Partial Class frmHP23
         '
         Me.Label15.Location = New System.Drawing.Point(420, 370)
         Me.Label15.Name = "Label15"
+        Me.Label15.Tag = "202"
         Me.Label15.Text = "$Label15"
         Me.Label15.AutoSize = True
         '
@@ -1693,6 +1753,7 @@ Partial Class frmHP23
         '
         Me.Label14.Location = New System.Drawing.Point(600, 10)
         Me.Label14.Name = "Label14"
+        Me.Label14.Tag = "188"
         Me.Label14.Text = "$Label14"
         Me.Label14.AutoSize = True
         '
@@ -1721,6 +1782,7 @@ Partial Class frmHP23
         '
         Me.Label13.Location = New System.Drawing.Point(600, 34)
         Me.Label13.Name = "Label13"
+        Me.Label13.Tag = "187"
         Me.Label13.Text = "$Label13"
         Me.Label13.AutoSize = True
         '
@@ -1733,6 +1795,7 @@ Partial Class frmHP23
         Me.lblNoProbe1.Name = "lblNoProbe1"
         Me.lblNoProbe1.Size = New System.Drawing.Size(325, 16)
         Me.lblNoProbe1.TabIndex = 243
+        Me.lblNoProbe1.Tag = "64"
         Me.lblNoProbe1.Text = "$Kein Fühler angeshlossen"
         Me.lblNoProbe1.Visible = False
         '
@@ -1747,6 +1810,7 @@ Partial Class frmHP23
         '
         Me.Label18.Location = New System.Drawing.Point(10, 10)
         Me.Label18.Name = "Label18"
+        Me.Label18.Tag = "152"
         Me.Label18.Text = "$Label18"
         Me.Label18.AutoSize = True
         '
@@ -1754,6 +1818,7 @@ Partial Class frmHP23
         '
         Me.CheckBox3.Location = New System.Drawing.Point(10, 34)
         Me.CheckBox3.Name = "CheckBox3"
+        Me.CheckBox3.Tag = "155"
         Me.CheckBox3.Text = "$CheckBox3"
         Me.CheckBox3.AutoSize = True
         '
@@ -1766,6 +1831,7 @@ Partial Class frmHP23
         '
         Me.Label21.Location = New System.Drawing.Point(10, 82)
         Me.Label21.Name = "Label21"
+        Me.Label21.Tag = "213"
         Me.Label21.Text = "$Label21"
         Me.Label21.AutoSize = True
         '
@@ -1773,6 +1839,7 @@ Partial Class frmHP23
         '
         Me.Label22.Location = New System.Drawing.Point(10, 106)
         Me.Label22.Name = "Label22"
+        Me.Label22.Tag = "219"
         Me.Label22.Text = "$Label22"
         Me.Label22.AutoSize = True
         '
@@ -1780,6 +1847,7 @@ Partial Class frmHP23
         '
         Me.Label23.Location = New System.Drawing.Point(10, 130)
         Me.Label23.Name = "Label23"
+        Me.Label23.Tag = "158"
         Me.Label23.Text = "$Label23"
         Me.Label23.AutoSize = True
         '
@@ -1787,6 +1855,7 @@ Partial Class frmHP23
         '
         Me.Label24.Location = New System.Drawing.Point(10, 154)
         Me.Label24.Name = "Label24"
+        Me.Label24.Tag = "159"
         Me.Label24.Text = "$Label24"
         Me.Label24.AutoSize = True
         '
@@ -1794,6 +1863,7 @@ Partial Class frmHP23
         '
         Me.CheckBox7.Location = New System.Drawing.Point(10, 178)
         Me.CheckBox7.Name = "CheckBox7"
+        Me.CheckBox7.Tag = "216"
         Me.CheckBox7.Text = "$CheckBox7"
         Me.CheckBox7.AutoSize = True
         '
@@ -1801,6 +1871,7 @@ Partial Class frmHP23
         '
         Me.CheckBox9.Location = New System.Drawing.Point(10, 202)
         Me.CheckBox9.Name = "CheckBox9"
+        Me.CheckBox9.Tag = "145"
         Me.CheckBox9.Text = "$CheckBox9"
         Me.CheckBox9.AutoSize = True
         '
@@ -1823,13 +1894,14 @@ Partial Class frmHP23
         '
         Me.llUseProbe1Digital.Location = New System.Drawing.Point(10, 298)
         Me.llUseProbe1Digital.Name = "llUseProbe1Digital"
-        Me.llUseProbe1Digital.Text = "$llUseProbe1Digital"
+        Me.llUseProbe1Digital.Text = "Digitaler Fühler"
         Me.llUseProbe1Digital.AutoSize = True
         '
         'lblProbeA
         '
         Me.lblProbeA.Location = New System.Drawing.Point(10, 322)
         Me.lblProbeA.Name = "lblProbeA"
+        Me.lblProbeA.Tag = "72"
         Me.lblProbeA.Text = "$lblProbeA"
         Me.lblProbeA.AutoSize = True
         '
@@ -1847,6 +1919,7 @@ Partial Class frmHP23
         '
         Me.Label27.Location = New System.Drawing.Point(10, 346)
         Me.Label27.Name = "Label27"
+        Me.Label27.Tag = "227"
         Me.Label27.Text = "$Label27"
         Me.Label27.AutoSize = True
         '
@@ -1854,6 +1927,7 @@ Partial Class frmHP23
         '
         Me.CheckBox5.Location = New System.Drawing.Point(10, 370)
         Me.CheckBox5.Name = "CheckBox5"
+        Me.CheckBox5.Tag = "218"
         Me.CheckBox5.Text = "$CheckBox5"
         Me.CheckBox5.AutoSize = True
         '
@@ -1871,6 +1945,7 @@ Partial Class frmHP23
         '
         Me.Label25.Location = New System.Drawing.Point(190, 58)
         Me.Label25.Name = "Label25"
+        Me.Label25.Tag = "160"
         Me.Label25.Text = "$Label25"
         Me.Label25.AutoSize = True
         '
@@ -1878,6 +1953,7 @@ Partial Class frmHP23
         '
         Me.Label26.Location = New System.Drawing.Point(190, 82)
         Me.Label26.Name = "Label26"
+        Me.Label26.Tag = "215"
         Me.Label26.Text = "$Label26"
         Me.Label26.AutoSize = True
         '
@@ -1885,6 +1961,7 @@ Partial Class frmHP23
         '
         Me.Label19.Location = New System.Drawing.Point(190, 106)
         Me.Label19.Name = "Label19"
+        Me.Label19.Tag = "212"
         Me.Label19.Text = "$Label19"
         Me.Label19.AutoSize = True
         '
@@ -1902,6 +1979,7 @@ Partial Class frmHP23
         '
         Me.Label20.Location = New System.Drawing.Point(190, 178)
         Me.Label20.Name = "Label20"
+        Me.Label20.Tag = "215"
         Me.Label20.Text = "$Label20"
         Me.Label20.AutoSize = True
         '
@@ -1914,7 +1992,7 @@ Partial Class frmHP23
         '
         Me.lblPress1.Location = New System.Drawing.Point(190, 226)
         Me.lblPress1.Name = "lblPress1"
-        Me.lblPress1.Text = "$lblPress1"
+        Me.lblPress1.Text = "hPa"
         Me.lblPress1.AutoSize = True
         '
         'DeviceFDAInfoBindingSource
@@ -1929,6 +2007,7 @@ Partial Class frmHP23
         Me.llSetTime.Size = New System.Drawing.Size(304, 18)
         Me.llSetTime.TabIndex = 244
         Me.llSetTime.TabStop = True
+        Me.llSetTime.Tag = "75"
         Me.llSetTime.Text = "$aktuelle PC Zeit übermitteln"
         '
         'LblNewResult
@@ -1952,6 +2031,7 @@ Partial Class frmHP23
         Me.LblNow.Name = "LblNow"
         Me.LblNow.Size = New System.Drawing.Size(185, 16)
         Me.LblNow.TabIndex = 245
+        Me.LblNow.Tag = "74"
         Me.LblNow.Text = "$Systemzeit Gerät"
         '
         'pnlAWQ
@@ -1973,6 +2053,7 @@ Partial Class frmHP23
         '
         Me.Label33.Location = New System.Drawing.Point(420, 10)
         Me.Label33.Name = "Label33"
+        Me.Label33.Tag = "29"
         Me.Label33.Text = "$Label33"
         Me.Label33.AutoSize = True
         '
@@ -1996,6 +2077,7 @@ Partial Class frmHP23
         Me.rbAWQ.Name = "rbAWQ"
         Me.rbAWQ.Size = New System.Drawing.Size(192, 18)
         Me.rbAWQ.TabIndex = 206
+        Me.rbAWQ.Tag = "221"
         Me.rbAWQ.Text = "$AWQuick"
         Me.rbAWQ.UseVisualStyleBackColor = False
         '
@@ -2010,6 +2092,7 @@ Partial Class frmHP23
         Me.rbAWE.Size = New System.Drawing.Size(192, 18)
         Me.rbAWE.TabIndex = 207
         Me.rbAWE.TabStop = True
+        Me.rbAWE.Tag = "224"
         Me.rbAWE.Text = "$AWE"
         Me.rbAWE.UseVisualStyleBackColor = False
         '
@@ -2022,6 +2105,7 @@ Partial Class frmHP23
         Me.lblMaxDeltaT.Name = "lblMaxDeltaT"
         Me.lblMaxDeltaT.Size = New System.Drawing.Size(277, 16)
         Me.lblMaxDeltaT.TabIndex = 219
+        Me.lblMaxDeltaT.Tag = "226"
         Me.lblMaxDeltaT.Text = "$Trend Stabilität [X/min]"
         Me.lblMaxDeltaT.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -2034,6 +2118,7 @@ Partial Class frmHP23
         Me.lblDwell.Name = "lblDwell"
         Me.lblDwell.Size = New System.Drawing.Size(293, 16)
         Me.lblDwell.TabIndex = 209
+        Me.lblDwell.Tag = "222"
         Me.lblDwell.Text = "$Wartezeit [min]"
         Me.lblDwell.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -2041,6 +2126,7 @@ Partial Class frmHP23
         '
         Me.Label4.Location = New System.Drawing.Point(420, 34)
         Me.Label4.Name = "Label4"
+        Me.Label4.Tag = "281"
         Me.Label4.Text = "$Label4"
         Me.Label4.AutoSize = True
         '
@@ -2073,6 +2159,7 @@ Partial Class frmHP23
         Me.lblDeltaTQuick.Name = "lblDeltaTQuick"
         Me.lblDeltaTQuick.Size = New System.Drawing.Size(293, 16)
         Me.lblDeltaTQuick.TabIndex = 211
+        Me.lblDeltaTQuick.Tag = "223"
         Me.lblDeltaTQuick.Text = "$Temperaturstabilität [°C/min]"
         Me.lblDeltaTQuick.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -2085,7 +2172,7 @@ Partial Class frmHP23
         Me.lblDeltaTAwe.Name = "lblDeltaTAwe"
         Me.lblDeltaTAwe.Size = New System.Drawing.Size(293, 16)
         Me.lblDeltaTAwe.TabIndex = 216
-        Me.lblDeltaTAwe.Text = "$Temperaturstabilität [°C/min]"
+        Me.lblDeltaTAwe.Text = "Temperaturstabilität [°C/min]"
         Me.lblDeltaTAwe.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'txbDeltaTQuick
@@ -2117,6 +2204,7 @@ Partial Class frmHP23
         Me.lblDeltaHAwe.Name = "lblDeltaHAwe"
         Me.lblDeltaHAwe.Size = New System.Drawing.Size(293, 16)
         Me.lblDeltaHAwe.TabIndex = 214
+        Me.lblDeltaHAwe.Tag = "225"
         Me.lblDeltaHAwe.Text = "$Feuchtestabilität [Aw/min]"
         Me.lblDeltaHAwe.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -2124,6 +2212,7 @@ Partial Class frmHP23
         '
         Me.CheckBox6.Location = New System.Drawing.Point(420, 58)
         Me.CheckBox6.Name = "CheckBox6"
+        Me.CheckBox6.Tag = "220"
         Me.CheckBox6.Text = "$CheckBox6"
         Me.CheckBox6.AutoSize = True
         '
@@ -2131,6 +2220,7 @@ Partial Class frmHP23
         '
         Me.Label30.Location = New System.Drawing.Point(420, 82)
         Me.Label30.Name = "Label30"
+        Me.Label30.Tag = "280"
         Me.Label30.Text = "$Label30"
         Me.Label30.AutoSize = True
         '
@@ -2138,7 +2228,7 @@ Partial Class frmHP23
         '
         Me.mnuHelp.Name = "mnuHelp"
         Me.mnuHelp.Size = New System.Drawing.Size(133, 22)
-        Me.mnuHelp.Text = "$Hilfe"
+        Me.mnuHelp.Text = "Hilfe"
         '
         'ToolStripMenuItem2
         '
@@ -2149,7 +2239,7 @@ Partial Class frmHP23
         '
         Me.mnuAbout.Name = "mnuAbout"
         Me.mnuAbout.Size = New System.Drawing.Size(133, 22)
-        Me.mnuAbout.Text = "$über HW4"
+        Me.mnuAbout.Text = "Über HW4"
         '
         'Panel1
         '
@@ -2193,7 +2283,7 @@ Partial Class frmHP23
         '
         Me.lblRel1.Location = New System.Drawing.Point(420, 10)
         Me.lblRel1.Name = "lblRel1"
-        Me.lblRel1.Text = "$lblRel1"
+        Me.lblRel1.Text = "Relais 1"
         Me.lblRel1.AutoSize = True
         '
         'Panel3
@@ -2207,6 +2297,7 @@ Partial Class frmHP23
         '
         Me.Label17.Location = New System.Drawing.Point(10, 10)
         Me.Label17.Name = "Label17"
+        Me.Label17.Tag = "239"
         Me.Label17.Text = "$Label17"
         Me.Label17.AutoSize = True
         '
@@ -2214,6 +2305,7 @@ Partial Class frmHP23
         '
         Me.ckbCalc2.Location = New System.Drawing.Point(10, 34)
         Me.ckbCalc2.Name = "ckbCalc2"
+        Me.ckbCalc2.Tag = "249"
         Me.ckbCalc2.Text = "$ckbCalc2"
         Me.ckbCalc2.AutoSize = True
         '
@@ -2221,6 +2313,7 @@ Partial Class frmHP23
         '
         Me.ckbTemp2.Location = New System.Drawing.Point(10, 58)
         Me.ckbTemp2.Name = "ckbTemp2"
+        Me.ckbTemp2.Tag = "248"
         Me.ckbTemp2.Text = "$ckbTemp2"
         Me.ckbTemp2.AutoSize = True
         '
@@ -2228,6 +2321,7 @@ Partial Class frmHP23
         '
         Me.ckbHumi2.Location = New System.Drawing.Point(10, 82)
         Me.ckbHumi2.Name = "ckbHumi2"
+        Me.ckbHumi2.Tag = "247"
         Me.ckbHumi2.Text = "$ckbHumi2"
         Me.ckbHumi2.AutoSize = True
         '
@@ -2235,6 +2329,7 @@ Partial Class frmHP23
         '
         Me.ckbCalc1.Location = New System.Drawing.Point(10, 106)
         Me.ckbCalc1.Name = "ckbCalc1"
+        Me.ckbCalc1.Tag = "246"
         Me.ckbCalc1.Text = "$ckbCalc1"
         Me.ckbCalc1.AutoSize = True
         '
@@ -2242,6 +2337,7 @@ Partial Class frmHP23
         '
         Me.ckbTemp1.Location = New System.Drawing.Point(10, 130)
         Me.ckbTemp1.Name = "ckbTemp1"
+        Me.ckbTemp1.Tag = "245"
         Me.ckbTemp1.Text = "$ckbTemp1"
         Me.ckbTemp1.AutoSize = True
         '
@@ -2249,6 +2345,7 @@ Partial Class frmHP23
         '
         Me.ckbHumi1.Location = New System.Drawing.Point(10, 154)
         Me.ckbHumi1.Name = "ckbHumi1"
+        Me.ckbHumi1.Tag = "244"
         Me.ckbHumi1.Text = "$ckbHumi1"
         Me.ckbHumi1.AutoSize = True
         '
@@ -2259,6 +2356,7 @@ Partial Class frmHP23
         Me.lblOnDelay.Name = "lblOnDelay"
         Me.lblOnDelay.Size = New System.Drawing.Size(263, 18)
         Me.lblOnDelay.TabIndex = 207
+        Me.lblOnDelay.Tag = "250"
         Me.lblOnDelay.Text = "$Einschaltverzögerung [hh:mm:ss]"
         '
         'llRelaisOn
@@ -2269,7 +2367,7 @@ Partial Class frmHP23
         Me.llRelaisOn.Size = New System.Drawing.Size(245, 18)
         Me.llRelaisOn.TabIndex = 206
         Me.llRelaisOn.TabStop = True
-        Me.llRelaisOn.Text = "$Relais jetzt Einschalten"
+        Me.llRelaisOn.Text = "Relais jetzt einschalten"
         '
         'llRelaisOff
         '
@@ -2279,12 +2377,13 @@ Partial Class frmHP23
         Me.llRelaisOff.Size = New System.Drawing.Size(245, 18)
         Me.llRelaisOff.TabIndex = 208
         Me.llRelaisOff.TabStop = True
-        Me.llRelaisOff.Text = "$Relais jetzt ausschalten"
+        Me.llRelaisOff.Text = "Relais jetzt ausschalten"
         '
         'ckbFr
         '
         Me.ckbFr.Location = New System.Drawing.Point(10, 178)
         Me.ckbFr.Name = "ckbFr"
+        Me.ckbFr.Tag = "259"
         Me.ckbFr.Text = "$ckbFr"
         Me.ckbFr.AutoSize = True
         '
@@ -2292,6 +2391,7 @@ Partial Class frmHP23
         '
         Me.ckbDo.Location = New System.Drawing.Point(10, 202)
         Me.ckbDo.Name = "ckbDo"
+        Me.ckbDo.Tag = "258"
         Me.ckbDo.Text = "$ckbDo"
         Me.ckbDo.AutoSize = True
         '
@@ -2299,6 +2399,7 @@ Partial Class frmHP23
         '
         Me.ckbMi.Location = New System.Drawing.Point(10, 226)
         Me.ckbMi.Name = "ckbMi"
+        Me.ckbMi.Tag = "257"
         Me.ckbMi.Text = "$ckbMi"
         Me.ckbMi.AutoSize = True
         '
@@ -2306,6 +2407,7 @@ Partial Class frmHP23
         '
         Me.ckbDi.Location = New System.Drawing.Point(10, 250)
         Me.ckbDi.Name = "ckbDi"
+        Me.ckbDi.Tag = "256"
         Me.ckbDi.Text = "$ckbDi"
         Me.ckbDi.AutoSize = True
         '
@@ -2313,6 +2415,7 @@ Partial Class frmHP23
         '
         Me.ckbMo.Location = New System.Drawing.Point(10, 274)
         Me.ckbMo.Name = "ckbMo"
+        Me.ckbMo.Tag = "255"
         Me.ckbMo.Text = "$ckbMo"
         Me.ckbMo.AutoSize = True
         '
@@ -2330,6 +2433,7 @@ Partial Class frmHP23
         '
         Me.lblStop.Location = New System.Drawing.Point(10, 346)
         Me.lblStop.Name = "lblStop"
+        Me.lblStop.Tag = "263"
         Me.lblStop.Text = "$lblStop"
         Me.lblStop.AutoSize = True
         '
@@ -2337,6 +2441,7 @@ Partial Class frmHP23
         '
         Me.lblStart.Location = New System.Drawing.Point(10, 370)
         Me.lblStart.Name = "lblStart"
+        Me.lblStart.Tag = "262"
         Me.lblStart.Text = "$lblStart"
         Me.lblStart.AutoSize = True
         '
@@ -2344,6 +2449,7 @@ Partial Class frmHP23
         '
         Me.ckbUseActivetime.Location = New System.Drawing.Point(190, 10)
         Me.ckbUseActivetime.Name = "ckbUseActivetime"
+        Me.ckbUseActivetime.Tag = "254"
         Me.ckbUseActivetime.Text = "$ckbUseActivetime"
         Me.ckbUseActivetime.AutoSize = True
         '
@@ -2351,6 +2457,7 @@ Partial Class frmHP23
         '
         Me.ckbSo.Location = New System.Drawing.Point(190, 34)
         Me.ckbSo.Name = "ckbSo"
+        Me.ckbSo.Tag = "261"
         Me.ckbSo.Text = "$ckbSo"
         Me.ckbSo.AutoSize = True
         '
@@ -2358,6 +2465,7 @@ Partial Class frmHP23
         '
         Me.ckbSa.Location = New System.Drawing.Point(190, 58)
         Me.ckbSa.Name = "ckbSa"
+        Me.ckbSa.Tag = "260"
         Me.ckbSa.Text = "$ckbSa"
         Me.ckbSa.AutoSize = True
         '
@@ -2365,13 +2473,14 @@ Partial Class frmHP23
         '
         Me.Label7.Location = New System.Drawing.Point(190, 82)
         Me.Label7.Name = "Label7"
-        Me.Label7.Text = "$Label7"
+        Me.Label7.Text = "Ausschalten"
         Me.Label7.AutoSize = True
         '
         'CheckBox14
         '
         Me.CheckBox14.Location = New System.Drawing.Point(190, 106)
         Me.CheckBox14.Name = "CheckBox14"
+        Me.CheckBox14.Tag = "252"
         Me.CheckBox14.Text = "$CheckBox14"
         Me.CheckBox14.AutoSize = True
         '
@@ -2379,21 +2488,21 @@ Partial Class frmHP23
         '
         Me.lblRel4.Location = New System.Drawing.Point(190, 130)
         Me.lblRel4.Name = "lblRel4"
-        Me.lblRel4.Text = "$lblRel4"
+        Me.lblRel4.Text = "Relais 4"
         Me.lblRel4.AutoSize = True
         '
         'lblRel3
         '
         Me.lblRel3.Location = New System.Drawing.Point(190, 154)
         Me.lblRel3.Name = "lblRel3"
-        Me.lblRel3.Text = "$lblRel3"
+        Me.lblRel3.Text = "Relais 3"
         Me.lblRel3.AutoSize = True
         '
         'lblRel2
         '
         Me.lblRel2.Location = New System.Drawing.Point(190, 178)
         Me.lblRel2.Name = "lblRel2"
-        Me.lblRel2.Text = "$lblRel2"
+        Me.lblRel2.Text = "Relais 2"
         Me.lblRel2.AutoSize = True
         '
         'RelaisBinding
@@ -2404,28 +2513,28 @@ Partial Class frmHP23
         '
         Me.lblAn4.Location = New System.Drawing.Point(190, 202)
         Me.lblAn4.Name = "lblAn4"
-        Me.lblAn4.Text = "$lblAn4"
+        Me.lblAn4.Text = "Ausgang 4"
         Me.lblAn4.AutoSize = True
         '
         'lblAn3
         '
         Me.lblAn3.Location = New System.Drawing.Point(190, 226)
         Me.lblAn3.Name = "lblAn3"
-        Me.lblAn3.Text = "$lblAn3"
+        Me.lblAn3.Text = "Ausgang 3"
         Me.lblAn3.AutoSize = True
         '
         'lblAn2
         '
         Me.lblAn2.Location = New System.Drawing.Point(190, 250)
         Me.lblAn2.Name = "lblAn2"
-        Me.lblAn2.Text = "$lblAn2"
+        Me.lblAn2.Text = "Ausgang 2"
         Me.lblAn2.AutoSize = True
         '
         'lblAn1
         '
         Me.lblAn1.Location = New System.Drawing.Point(190, 274)
         Me.lblAn1.Name = "lblAn1"
-        Me.lblAn1.Text = "$lblAn1"
+        Me.lblAn1.Text = "Ausgang 1"
         Me.lblAn1.AutoSize = True
         '
         'cbBeeper
@@ -2437,6 +2546,7 @@ Partial Class frmHP23
         '
         Me.Label16.Location = New System.Drawing.Point(190, 322)
         Me.Label16.Name = "Label16"
+        Me.Label16.Tag = "270"
         Me.Label16.Text = "$Label16"
         Me.Label16.AutoSize = True
         '
@@ -2444,13 +2554,14 @@ Partial Class frmHP23
         '
         Me.llBeepOff.Location = New System.Drawing.Point(190, 346)
         Me.llBeepOff.Name = "llBeepOff"
-        Me.llBeepOff.Text = "$llBeepOff"
+        Me.llBeepOff.Text = "Beeper ausschalten"
         Me.llBeepOff.AutoSize = True
         '
         'CheckBox8
         '
         Me.CheckBox8.Location = New System.Drawing.Point(190, 370)
         Me.CheckBox8.Name = "CheckBox8"
+        Me.CheckBox8.Tag = "253"
         Me.CheckBox8.Text = "$CheckBox8"
         Me.CheckBox8.AutoSize = True
         '
@@ -2480,20 +2591,21 @@ Partial Class frmHP23
         '
         Me.llBeepOn.Location = New System.Drawing.Point(370, 10)
         Me.llBeepOn.Name = "llBeepOn"
-        Me.llBeepOn.Text = "$llBeepOn"
+        Me.llBeepOn.Text = "Beeper einschalten"
         Me.llBeepOn.AutoSize = True
         '
         'Label6
         '
         Me.Label6.Location = New System.Drawing.Point(370, 34)
         Me.Label6.Name = "Label6"
-        Me.Label6.Text = "$Label6"
+        Me.Label6.Text = "Einschalten"
         Me.Label6.AutoSize = True
         '
         'CheckBox11
         '
         Me.CheckBox11.Location = New System.Drawing.Point(370, 58)
         Me.CheckBox11.Name = "CheckBox11"
+        Me.CheckBox11.Tag = "281"
         Me.CheckBox11.Text = "$CheckBox11"
         Me.CheckBox11.AutoSize = True
         '
@@ -2501,6 +2613,7 @@ Partial Class frmHP23
         '
         Me.CheckBox10.Location = New System.Drawing.Point(370, 82)
         Me.CheckBox10.Name = "CheckBox10"
+        Me.CheckBox10.Tag = "280"
         Me.CheckBox10.Text = "$CheckBox10"
         Me.CheckBox10.AutoSize = True
         '
@@ -2528,6 +2641,7 @@ Partial Class frmHP23
         '
         Me.Label39.Location = New System.Drawing.Point(420, 34)
         Me.Label39.Name = "Label39"
+        Me.Label39.Tag = "295"
         Me.Label39.Text = "$Label39"
         Me.Label39.AutoSize = True
         '
@@ -2540,6 +2654,7 @@ Partial Class frmHP23
         '
         Me.Label34.Location = New System.Drawing.Point(420, 82)
         Me.Label34.Name = "Label34"
+        Me.Label34.Tag = "294"
         Me.Label34.Text = "$Label34"
         Me.Label34.AutoSize = True
         '
@@ -2547,6 +2662,7 @@ Partial Class frmHP23
         '
         Me.Label35.Location = New System.Drawing.Point(420, 106)
         Me.Label35.Name = "Label35"
+        Me.Label35.Tag = "295"
         Me.Label35.Text = "$Label35"
         Me.Label35.AutoSize = True
         '
@@ -2564,6 +2680,7 @@ Partial Class frmHP23
         '
         Me.Label37.Location = New System.Drawing.Point(420, 178)
         Me.Label37.Name = "Label37"
+        Me.Label37.Tag = "296"
         Me.Label37.Text = "$Label37"
         Me.Label37.AutoSize = True
         '
@@ -2576,6 +2693,7 @@ Partial Class frmHP23
         '
         Me.Label32.Location = New System.Drawing.Point(420, 226)
         Me.Label32.Name = "Label32"
+        Me.Label32.Tag = "293"
         Me.Label32.Text = "$Label32"
         Me.Label32.AutoSize = True
         '
@@ -2583,6 +2701,7 @@ Partial Class frmHP23
         '
         Me.Label31.Location = New System.Drawing.Point(420, 250)
         Me.Label31.Name = "Label31"
+        Me.Label31.Tag = "292"
         Me.Label31.Text = "$Label31"
         Me.Label31.AutoSize = True
         '
@@ -2600,6 +2719,7 @@ Partial Class frmHP23
         '
         Me.CheckBox15.Location = New System.Drawing.Point(420, 322)
         Me.CheckBox15.Name = "CheckBox15"
+        Me.CheckBox15.Tag = "291"
         Me.CheckBox15.Text = "$CheckBox15"
         Me.CheckBox15.AutoSize = True
         '
@@ -2607,6 +2727,7 @@ Partial Class frmHP23
         '
         Me.Label29.Location = New System.Drawing.Point(420, 346)
         Me.Label29.Name = "Label29"
+        Me.Label29.Tag = "290"
         Me.Label29.Text = "$Label29"
         Me.Label29.AutoSize = True
         '
@@ -2614,6 +2735,7 @@ Partial Class frmHP23
         '
         Me.Label38.Location = New System.Drawing.Point(420, 370)
         Me.Label38.Name = "Label38"
+        Me.Label38.Tag = "294"
         Me.Label38.Text = "$Label38"
         Me.Label38.AutoSize = True
         '
@@ -2621,7 +2743,7 @@ Partial Class frmHP23
         '
         Me.llTestFormula2.Location = New System.Drawing.Point(600, 10)
         Me.llTestFormula2.Name = "llTestFormula2"
-        Me.llTestFormula2.Text = "$llTestFormula2"
+        Me.llTestFormula2.Text = "testen"
         Me.llTestFormula2.AutoSize = True
         '
         'llTestFormula1
@@ -2632,7 +2754,7 @@ Partial Class frmHP23
         Me.llTestFormula1.Size = New System.Drawing.Size(215, 16)
         Me.llTestFormula1.TabIndex = 232
         Me.llTestFormula1.TabStop = True
-        Me.llTestFormula1.Text = "$testen"
+        Me.llTestFormula1.Text = "testen"
         Me.llTestFormula1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'FormulaBinding
@@ -2647,7 +2769,7 @@ Partial Class frmHP23
         Me.llTestAwqBeeper.Size = New System.Drawing.Size(88, 16)
         Me.llTestAwqBeeper.TabIndex = 233
         Me.llTestAwqBeeper.TabStop = True
-        Me.llTestAwqBeeper.Text = "$testen"
+        Me.llTestAwqBeeper.Text = "testen"
         Me.llTestAwqBeeper.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'cbApo
@@ -2671,6 +2793,7 @@ Partial Class frmHP23
         Me.lblApo.Name = "lblApo"
         Me.lblApo.Size = New System.Drawing.Size(185, 16)
         Me.lblApo.TabIndex = 242
+        Me.lblApo.Tag = "317"
         Me.lblApo.Text = "$Auto Power Off"
         '
         'btAdopt
@@ -2680,7 +2803,7 @@ Partial Class frmHP23
         Me.btAdopt.Name = "btAdopt"
         Me.btAdopt.Size = New System.Drawing.Size(96, 24)
         Me.btAdopt.TabIndex = 105
-        Me.btAdopt.Text = "$Adopt"
+        Me.btAdopt.Text = "Übernehmen"
         '
         ' containers
         '
@@ -2939,7 +3062,7 @@ Partial Class frmHP23
         Me.MainMenuStrip = Me.MenuStrip1
         Me.Name = "frmHP23"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "$HP23"
+        Me.Text = "Einstellungen"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 

@@ -315,15 +315,18 @@ Partial Class frmRoPcb
         TreeNode3.Tag = "32"
         TreeNode3.Text = "$Alarm"
         TreeNode4.Name = "pnlAnalog"
+        TreeNode4.Tag = "33"
         TreeNode4.Text = "$Ausgang"
         TreeNode5.Name = "pnlDisplay"
         TreeNode5.Tag = "34"
         TreeNode5.Text = "$Display"
         TreeNode6.Name = "pnlRelais"
-        TreeNode6.Text = "$Relais"
+        TreeNode6.Text = "Relais"
         TreeNode7.Name = "pnlQuality"
+        TreeNode7.Tag = "36"
         TreeNode7.Text = "$Quellstufen"
         TreeNode8.Name = "pnlPlausibility"
+        TreeNode8.Tag = "300"
         TreeNode8.Text = "$Messung"
         Me.TreeView1.Nodes.AddRange(New System.Windows.Forms.TreeNode() {TreeNode1, TreeNode2, TreeNode3, TreeNode4, TreeNode5, TreeNode6, TreeNode7, TreeNode8})
         Me.TreeView1.Dock = System.Windows.Forms.DockStyle.Fill
@@ -365,6 +368,7 @@ Partial Class frmRoPcb
         Me.llChangeAddress.Size = New System.Drawing.Size(198, 16)
         Me.llChangeAddress.TabIndex = 6
         Me.llChangeAddress.TabStop = True
+        Me.llChangeAddress.Tag = "39"
         Me.llChangeAddress.Text = "$ändern"
         Me.llChangeAddress.Visible = False
         '
@@ -389,6 +393,7 @@ Partial Class frmRoPcb
         Me.lblAddress.Name = "lblAddress"
         Me.lblAddress.Size = New System.Drawing.Size(164, 16)
         Me.lblAddress.TabIndex = 65
+        Me.lblAddress.Tag = "44"
         Me.lblAddress.Text = "$Netzwerkadresse"
         Me.lblAddress.Visible = False
         '
@@ -497,6 +502,7 @@ Partial Class frmRoPcb
         Me.lblLanguage.Name = "lblLanguage"
         Me.lblLanguage.Size = New System.Drawing.Size(480, 24)
         Me.lblLanguage.TabIndex = 113
+        Me.lblLanguage.Tag = "300"
         Me.lblLanguage.Text = "$Einheiten"
         '
         'pnlDisplay
@@ -523,6 +529,7 @@ Partial Class frmRoPcb
         Me.ckbTrend.Name = "ckbTrend"
         Me.ckbTrend.Size = New System.Drawing.Size(486, 20)
         Me.ckbTrend.TabIndex = 4
+        Me.ckbTrend.Tag = "180"
         Me.ckbTrend.Text = "$Trend anzeigen"
         Me.ckbTrend.UseVisualStyleBackColor = False
         '
@@ -836,6 +843,7 @@ Partial Class frmRoPcb
         Me.lblAnalog.Name = "lblAnalog"
         Me.lblAnalog.Size = New System.Drawing.Size(288, 24)
         Me.lblAnalog.TabIndex = 191
+        Me.lblAnalog.Tag = "33"
         Me.lblAnalog.Text = "$Analog Ausgang"
         '
         'lblOutRange1
@@ -848,6 +856,7 @@ Partial Class frmRoPcb
         Me.lblOutRange1.Name = "lblOutRange1"
         Me.lblOutRange1.Size = New System.Drawing.Size(164, 16)
         Me.lblOutRange1.TabIndex = 198
+        Me.lblOutRange1.Tag = "173"
         Me.lblOutRange1.Text = "$Ausgangsbereich"
         Me.lblOutRange1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -861,6 +870,7 @@ Partial Class frmRoPcb
         Me.lblEndstufe.Name = "lblEndstufe"
         Me.lblEndstufe.Size = New System.Drawing.Size(162, 16)
         Me.lblEndstufe.TabIndex = 211
+        Me.lblEndstufe.Tag = "170"
         Me.lblEndstufe.Text = "$Endstufe"
         Me.lblEndstufe.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -874,6 +884,7 @@ Partial Class frmRoPcb
         Me.lblOutSelect1.Name = "lblOutSelect1"
         Me.lblOutSelect1.Size = New System.Drawing.Size(164, 16)
         Me.lblOutSelect1.TabIndex = 195
+        Me.lblOutSelect1.Tag = "172"
         Me.lblOutSelect1.Text = "$Messgrösse wählen:"
         Me.lblOutSelect1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -916,6 +927,7 @@ Partial Class frmRoPcb
         Me.lblOutRange2.Name = "lblOutRange2"
         Me.lblOutRange2.Size = New System.Drawing.Size(164, 16)
         Me.lblOutRange2.TabIndex = 205
+        Me.lblOutRange2.Tag = "173"
         Me.lblOutRange2.Text = "$Ausgangsbereich"
         Me.lblOutRange2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -929,6 +941,7 @@ Partial Class frmRoPcb
         Me.lblOutSelect2.Name = "lblOutSelect2"
         Me.lblOutSelect2.Size = New System.Drawing.Size(164, 16)
         Me.lblOutSelect2.TabIndex = 204
+        Me.lblOutSelect2.Tag = "172"
         Me.lblOutSelect2.Text = "$Messgrösse wählen:"
         Me.lblOutSelect2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -979,6 +992,7 @@ Partial Class frmRoPcb
         Me.ckbMenuEnable.Name = "ckbMenuEnable"
         Me.ckbMenuEnable.Size = New System.Drawing.Size(486, 20)
         Me.ckbMenuEnable.TabIndex = 29
+        Me.ckbMenuEnable.Tag = "181"
         Me.ckbMenuEnable.Text = "$Menu anzeigen"
         Me.ckbMenuEnable.UseVisualStyleBackColor = False
         '
@@ -1104,6 +1118,7 @@ Partial Class frmRoPcb
         'lblSelectedLanguage
         '
         Me.lblSelectedLanguage.BackColor = System.Drawing.Color.Transparent
+        Me.lblSelectedLanguage.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.StatusInfoBinding, "Language", True))
         Me.lblSelectedLanguage.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblSelectedLanguage.ForeColor = System.Drawing.Color.Navy
         Me.lblSelectedLanguage.Location = New System.Drawing.Point(150, 50)
@@ -1122,7 +1137,7 @@ Partial Class frmRoPcb
         Me.LLbl1kLanguage.Size = New System.Drawing.Size(167, 18)
         Me.LLbl1kLanguage.TabIndex = 188
         Me.LLbl1kLanguage.TabStop = True
-        Me.LLbl1kLanguage.Text = "xSprachdatei laden"
+        Me.LLbl1kLanguage.Text = "Sprachdatei laden"
         '
         'lbl1klanquage
         '
@@ -1133,6 +1148,7 @@ Partial Class frmRoPcb
         Me.lbl1klanquage.Name = "lbl1klanquage"
         Me.lbl1klanquage.Size = New System.Drawing.Size(138, 20)
         Me.lbl1klanquage.TabIndex = 187
+        Me.lbl1klanquage.Tag = "130"
         Me.lbl1klanquage.Text = "$Sprache"
         Me.lbl1klanquage.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -1140,28 +1156,28 @@ Partial Class frmRoPcb
         '
         Me.Label2.Location = New System.Drawing.Point(420, 10)
         Me.Label2.Name = "Label2"
-        Me.Label2.Text = "$Label2"
+        Me.Label2.Text = "°C"
         Me.Label2.AutoSize = True
         '
         'Label1
         '
         Me.Label1.Location = New System.Drawing.Point(420, 34)
         Me.Label1.Name = "Label1"
-        Me.Label1.Text = "$Label1"
+        Me.Label1.Text = "rH"
         Me.Label1.AutoSize = True
         '
         'lblAlarmHumiPercent
         '
         Me.lblAlarmHumiPercent.Location = New System.Drawing.Point(420, 58)
         Me.lblAlarmHumiPercent.Name = "lblAlarmHumiPercent"
-        Me.lblAlarmHumiPercent.Text = "$lblAlarmHumiPercent"
+        Me.lblAlarmHumiPercent.Text = "%"
         Me.lblAlarmHumiPercent.AutoSize = True
         '
         'lblAlarmCalcUnit
         '
         Me.lblAlarmCalcUnit.Location = New System.Drawing.Point(420, 82)
         Me.lblAlarmCalcUnit.Name = "lblAlarmCalcUnit"
-        Me.lblAlarmCalcUnit.Text = "$lblAlarmCalcUnit"
+        Me.lblAlarmCalcUnit.Text = "°C"
         Me.lblAlarmCalcUnit.AutoSize = True
         '
         'lblHWVersionData
@@ -1312,6 +1328,7 @@ Partial Class frmRoPcb
         '
         Me.Label17.Location = New System.Drawing.Point(10, 10)
         Me.Label17.Name = "Label17"
+        Me.Label17.Tag = "36"
         Me.Label17.Text = "$Label17"
         Me.Label17.AutoSize = True
         '
@@ -1325,6 +1342,7 @@ Partial Class frmRoPcb
         '
         Me.Label15.Location = New System.Drawing.Point(10, 10)
         Me.Label15.Name = "Label15"
+        Me.Label15.Tag = "36"
         Me.Label15.Text = "$Label15"
         Me.Label15.AutoSize = True
         '
@@ -1382,6 +1400,7 @@ Partial Class frmRoPcb
         '
         Me.Label26.Location = New System.Drawing.Point(10, 34)
         Me.Label26.Name = "Label26"
+        Me.Label26.Tag = "203"
         Me.Label26.Text = "$Label26"
         Me.Label26.AutoSize = True
         '
@@ -1399,6 +1418,7 @@ Partial Class frmRoPcb
         '
         Me.Label24.Location = New System.Drawing.Point(10, 106)
         Me.Label24.Name = "Label24"
+        Me.Label24.Tag = "206"
         Me.Label24.Text = "$Label24"
         Me.Label24.AutoSize = True
         '
@@ -1406,6 +1426,7 @@ Partial Class frmRoPcb
         '
         Me.CheckBox4.Location = New System.Drawing.Point(10, 130)
         Me.CheckBox4.Name = "CheckBox4"
+        Me.CheckBox4.Tag = "205"
         Me.CheckBox4.Text = "$CheckBox4"
         Me.CheckBox4.AutoSize = True
         '
@@ -1413,6 +1434,7 @@ Partial Class frmRoPcb
         '
         Me.Label23.Location = New System.Drawing.Point(10, 154)
         Me.Label23.Name = "Label23"
+        Me.Label23.Tag = "204"
         Me.Label23.Text = "$Label23"
         Me.Label23.AutoSize = True
         '
@@ -1434,6 +1456,7 @@ Partial Class frmRoPcb
         '
         Me.Label20.Location = New System.Drawing.Point(10, 226)
         Me.Label20.Name = "Label20"
+        Me.Label20.Tag = "202"
         Me.Label20.Text = "$Label20"
         Me.Label20.AutoSize = True
         '
@@ -1446,6 +1469,7 @@ Partial Class frmRoPcb
         '
         Me.Label19.Location = New System.Drawing.Point(10, 274)
         Me.Label19.Name = "Label19"
+        Me.Label19.Tag = "208"
         Me.Label19.Text = "$Label19"
         Me.Label19.AutoSize = True
         '
@@ -1453,6 +1477,7 @@ Partial Class frmRoPcb
         '
         Me.CheckBox3.Location = New System.Drawing.Point(10, 298)
         Me.CheckBox3.Name = "CheckBox3"
+        Me.CheckBox3.Tag = "200"
         Me.CheckBox3.Text = "$CheckBox3"
         Me.CheckBox3.AutoSize = True
         '
@@ -1470,6 +1495,7 @@ Partial Class frmRoPcb
         '
         Me.Label18.Location = New System.Drawing.Point(10, 370)
         Me.Label18.Name = "Label18"
+        Me.Label18.Tag = "209"
         Me.Label18.Text = "$Label18"
         Me.Label18.AutoSize = True
         '
@@ -1517,6 +1543,7 @@ Partial Class frmRoPcb
         '
         Me.Label33.Location = New System.Drawing.Point(190, 10)
         Me.Label33.Name = "Label33"
+        Me.Label33.Tag = "36"
         Me.Label33.Text = "$Label33"
         Me.Label33.AutoSize = True
         '
@@ -1524,6 +1551,7 @@ Partial Class frmRoPcb
         '
         Me.lblQuality.Location = New System.Drawing.Point(190, 34)
         Me.lblQuality.Name = "lblQuality"
+        Me.lblQuality.Tag = "220"
         Me.lblQuality.Text = "$lblQuality"
         Me.lblQuality.AutoSize = True
         '
@@ -1531,6 +1559,7 @@ Partial Class frmRoPcb
         '
         Me.Label31.Location = New System.Drawing.Point(190, 58)
         Me.Label31.Name = "Label31"
+        Me.Label31.Tag = "212"
         Me.Label31.Text = "$Label31"
         Me.Label31.AutoSize = True
         '
@@ -1538,13 +1567,14 @@ Partial Class frmRoPcb
         '
         Me.llMeasureQuality.Location = New System.Drawing.Point(190, 82)
         Me.llMeasureQuality.Name = "llMeasureQuality"
-        Me.llMeasureQuality.Text = "$llMeasureQuality"
+        Me.llMeasureQuality.Text = "Messen"
         Me.llMeasureQuality.AutoSize = True
         '
         'lblSQualityPercentError
         '
         Me.lblSQualityPercentError.Location = New System.Drawing.Point(190, 106)
         Me.lblSQualityPercentError.Name = "lblSQualityPercentError"
+        Me.lblSQualityPercentError.Tag = "213"
         Me.lblSQualityPercentError.Text = "$lblSQualityPercentError"
         Me.lblSQualityPercentError.AutoSize = True
         '
@@ -1552,6 +1582,7 @@ Partial Class frmRoPcb
         '
         Me.lblSQualityPercentError2.Location = New System.Drawing.Point(190, 130)
         Me.lblSQualityPercentError2.Name = "lblSQualityPercentError2"
+        Me.lblSQualityPercentError2.Tag = "213"
         Me.lblSQualityPercentError2.Text = "$lblSQualityPercentError2"
         Me.lblSQualityPercentError2.AutoSize = True
         '
@@ -1559,18 +1590,20 @@ Partial Class frmRoPcb
         '
         Me.Label22.Location = New System.Drawing.Point(190, 154)
         Me.Label22.Name = "Label22"
+        Me.Label22.Tag = "210"
         Me.Label22.Text = "$Label22"
         Me.Label22.AutoSize = True
         '
         'tsmAdvancedSettings
         '
         Me.tsmAdvancedSettings.Name = "tsmAdvancedSettings"
-        Me.tsmAdvancedSettings.Text = "$tsmAdvancedSettings"
+        Me.tsmAdvancedSettings.Text = "Erweiterte Einstellungen"
         '
         'Label32
         '
         Me.Label32.Location = New System.Drawing.Point(190, 178)
         Me.Label32.Name = "Label32"
+        Me.Label32.Tag = "155"
         Me.Label32.Text = "$Label32"
         Me.Label32.AutoSize = True
         '
@@ -1583,6 +1616,7 @@ Partial Class frmRoPcb
         '
         Me.Label34.Location = New System.Drawing.Point(190, 226)
         Me.Label34.Name = "Label34"
+        Me.Label34.Tag = "156"
         Me.Label34.Text = "$Label34"
         Me.Label34.AutoSize = True
         '
@@ -1634,6 +1668,7 @@ Partial Class frmRoPcb
         Me.cbHumiLimit.Name = "cbHumiLimit"
         Me.cbHumiLimit.Size = New System.Drawing.Size(279, 20)
         Me.cbHumiLimit.TabIndex = 249
+        Me.cbHumiLimit.Tag = "145"
         Me.cbHumiLimit.Text = "$Begrenzen"
         Me.cbHumiLimit.UseVisualStyleBackColor = False
         '
@@ -1663,6 +1698,7 @@ Partial Class frmRoPcb
         '
         Me.lblRelais2.Location = New System.Drawing.Point(190, 274)
         Me.lblRelais2.Name = "lblRelais2"
+        Me.lblRelais2.Tag = "192"
         Me.lblRelais2.Text = "$lblRelais2"
         Me.lblRelais2.AutoSize = True
         '
@@ -1670,6 +1706,7 @@ Partial Class frmRoPcb
         '
         Me.lblRelais1.Location = New System.Drawing.Point(190, 298)
         Me.lblRelais1.Name = "lblRelais1"
+        Me.lblRelais1.Tag = "191"
         Me.lblRelais1.Text = "$lblRelais1"
         Me.lblRelais1.AutoSize = True
         '
@@ -1684,6 +1721,7 @@ Partial Class frmRoPcb
         '
         Me.Label12.Location = New System.Drawing.Point(10, 10)
         Me.Label12.Name = "Label12"
+        Me.Label12.Tag = "192"
         Me.Label12.Text = "$Label12"
         Me.Label12.AutoSize = True
         '
@@ -1691,6 +1729,7 @@ Partial Class frmRoPcb
         '
         Me.LinkLabel2.Location = New System.Drawing.Point(10, 34)
         Me.LinkLabel2.Name = "LinkLabel2"
+        Me.LinkLabel2.Tag = "186"
         Me.LinkLabel2.Text = "$LinkLabel2"
         Me.LinkLabel2.AutoSize = True
         '
@@ -1698,7 +1737,7 @@ Partial Class frmRoPcb
         '
         Me.Label13.Location = New System.Drawing.Point(10, 58)
         Me.Label13.Name = "Label13"
-        Me.Label13.Text = "$Label13"
+        Me.Label13.Text = "--"
         Me.Label13.AutoSize = True
         '
         'cbRelais2
@@ -1710,13 +1749,14 @@ Partial Class frmRoPcb
         '
         Me.Label14.Location = New System.Drawing.Point(10, 106)
         Me.Label14.Name = "Label14"
-        Me.Label14.Text = "$Label14"
+        Me.Label14.Text = "Sollwert"
         Me.Label14.AutoSize = True
         '
         'Label41
         '
         Me.Label41.Location = New System.Drawing.Point(10, 130)
         Me.Label41.Name = "Label41"
+        Me.Label41.Tag = "194"
         Me.Label41.Text = "$Label41"
         Me.Label41.AutoSize = True
         '
@@ -1734,6 +1774,7 @@ Partial Class frmRoPcb
         '
         Me.Label42.Location = New System.Drawing.Point(10, 202)
         Me.Label42.Name = "Label42"
+        Me.Label42.Tag = "193"
         Me.Label42.Text = "$Label42"
         Me.Label42.AutoSize = True
         '
@@ -1741,6 +1782,7 @@ Partial Class frmRoPcb
         '
         Me.Label43.Location = New System.Drawing.Point(10, 226)
         Me.Label43.Name = "Label43"
+        Me.Label43.Tag = "196"
         Me.Label43.Text = "$Label43"
         Me.Label43.AutoSize = True
         '
@@ -1763,6 +1805,7 @@ Partial Class frmRoPcb
         '
         Me.Label44.Location = New System.Drawing.Point(10, 322)
         Me.Label44.Name = "Label44"
+        Me.Label44.Tag = "198"
         Me.Label44.Text = "$Label44"
         Me.Label44.AutoSize = True
         '
@@ -1770,7 +1813,7 @@ Partial Class frmRoPcb
         '
         Me.Label9.Location = New System.Drawing.Point(10, 346)
         Me.Label9.Name = "Label9"
-        Me.Label9.Text = "$Label9"
+        Me.Label9.Text = "Sollwert"
         Me.Label9.AutoSize = True
         '
         'pnlRelais1
@@ -1784,6 +1827,7 @@ Partial Class frmRoPcb
         '
         Me.Label7.Location = New System.Drawing.Point(10, 10)
         Me.Label7.Name = "Label7"
+        Me.Label7.Tag = "191"
         Me.Label7.Text = "$Label7"
         Me.Label7.AutoSize = True
         '
@@ -1791,6 +1835,7 @@ Partial Class frmRoPcb
         '
         Me.LinkLabel1.Location = New System.Drawing.Point(10, 34)
         Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Tag = "186"
         Me.LinkLabel1.Text = "$LinkLabel1"
         Me.LinkLabel1.AutoSize = True
         '
@@ -1798,7 +1843,7 @@ Partial Class frmRoPcb
         '
         Me.Label8.Location = New System.Drawing.Point(10, 58)
         Me.Label8.Name = "Label8"
-        Me.Label8.Text = "$Label8"
+        Me.Label8.Text = "--"
         Me.Label8.AutoSize = True
         '
         'cbRelais1
@@ -1810,13 +1855,14 @@ Partial Class frmRoPcb
         '
         Me.Label10.Location = New System.Drawing.Point(10, 106)
         Me.Label10.Name = "Label10"
-        Me.Label10.Text = "$Label10"
+        Me.Label10.Text = "Sollwert"
         Me.Label10.AutoSize = True
         '
         'Label11
         '
         Me.Label11.Location = New System.Drawing.Point(10, 130)
         Me.Label11.Name = "Label11"
+        Me.Label11.Tag = "194"
         Me.Label11.Text = "$Label11"
         Me.Label11.AutoSize = True
         '
@@ -1829,6 +1875,7 @@ Partial Class frmRoPcb
         '
         Me.Label37.Location = New System.Drawing.Point(10, 178)
         Me.Label37.Name = "Label37"
+        Me.Label37.Tag = "193"
         Me.Label37.Text = "$Label37"
         Me.Label37.AutoSize = True
         '
@@ -1846,6 +1893,7 @@ Partial Class frmRoPcb
         '
         Me.Label38.Location = New System.Drawing.Point(10, 250)
         Me.Label38.Name = "Label38"
+        Me.Label38.Tag = "196"
         Me.Label38.Text = "$Label38"
         Me.Label38.AutoSize = True
         '
@@ -1853,7 +1901,7 @@ Partial Class frmRoPcb
         '
         Me.Label39.Location = New System.Drawing.Point(10, 274)
         Me.Label39.Name = "Label39"
-        Me.Label39.Text = "$Label39"
+        Me.Label39.Text = "Sollwert"
         Me.Label39.AutoSize = True
         '
         'TextBox15
@@ -1865,6 +1913,7 @@ Partial Class frmRoPcb
         '
         Me.Label40.Location = New System.Drawing.Point(10, 322)
         Me.Label40.Name = "Label40"
+        Me.Label40.Tag = "198"
         Me.Label40.Text = "$Label40"
         Me.Label40.AutoSize = True
         '
@@ -1877,7 +1926,7 @@ Partial Class frmRoPcb
         '
         Me.lblEndstufeBereich.Location = New System.Drawing.Point(10, 370)
         Me.lblEndstufeBereich.Name = "lblEndstufeBereich"
-        Me.lblEndstufeBereich.Text = "$lblEndstufeBereich"
+        Me.lblEndstufeBereich.Text = "0..1V"
         Me.lblEndstufeBereich.AutoSize = True
         '
         'Label45
@@ -1932,13 +1981,14 @@ Partial Class frmRoPcb
         '
         Me.Label48.Location = New System.Drawing.Point(190, 10)
         Me.Label48.Name = "Label48"
-        Me.Label48.Text = "$Label48"
+        Me.Label48.Text = "--"
         Me.Label48.AutoSize = True
         '
         'Label49
         '
         Me.Label49.Location = New System.Drawing.Point(190, 34)
         Me.Label49.Name = "Label49"
+        Me.Label49.Tag = "5"
         Me.Label49.Text = "$Label49"
         Me.Label49.AutoSize = True
         '
@@ -1946,19 +1996,21 @@ Partial Class frmRoPcb
         '
         Me.Label46.Location = New System.Drawing.Point(190, 58)
         Me.Label46.Name = "Label46"
-        Me.Label46.Text = "$Label46"
+        Me.Label46.Text = "--"
         Me.Label46.AutoSize = True
         '
         'Label47
         '
         Me.Label47.Location = New System.Drawing.Point(190, 82)
         Me.Label47.Name = "Label47"
+        Me.Label47.Tag = "4"
         Me.Label47.Text = "$Label47"
         Me.Label47.AutoSize = True
         '
         'tsmProtSettings
         '
         Me.tsmProtSettings.Name = "tsmProtSettings"
+        Me.tsmProtSettings.Tag = "240"
         Me.tsmProtSettings.Text = "$tsmProtSettings"
         '
         'pnlUserProtocoll
@@ -1991,6 +2043,7 @@ Partial Class frmRoPcb
         '
         Me.Label58.Location = New System.Drawing.Point(10, 106)
         Me.Label58.Name = "Label58"
+        Me.Label58.Tag = "248"
         Me.Label58.Text = "$Label58"
         Me.Label58.AutoSize = True
         '
@@ -1998,6 +2051,7 @@ Partial Class frmRoPcb
         '
         Me.Label57.Location = New System.Drawing.Point(10, 130)
         Me.Label57.Name = "Label57"
+        Me.Label57.Tag = "247"
         Me.Label57.Text = "$Label57"
         Me.Label57.AutoSize = True
         '
@@ -2005,6 +2059,7 @@ Partial Class frmRoPcb
         '
         Me.Label50.Location = New System.Drawing.Point(10, 154)
         Me.Label50.Name = "Label50"
+        Me.Label50.Tag = "241"
         Me.Label50.Text = "$Label50"
         Me.Label50.AutoSize = True
         '
@@ -2017,6 +2072,7 @@ Partial Class frmRoPcb
         '
         Me.Label51.Location = New System.Drawing.Point(10, 202)
         Me.Label51.Name = "Label51"
+        Me.Label51.Tag = "240"
         Me.Label51.Text = "$Label51"
         Me.Label51.AutoSize = True
         '
@@ -2024,6 +2080,7 @@ Partial Class frmRoPcb
         '
         Me.Label52.Location = New System.Drawing.Point(10, 226)
         Me.Label52.Name = "Label52"
+        Me.Label52.Tag = "242"
         Me.Label52.Text = "$Label52"
         Me.Label52.AutoSize = True
         '
@@ -2031,6 +2088,7 @@ Partial Class frmRoPcb
         '
         Me.Label53.Location = New System.Drawing.Point(10, 250)
         Me.Label53.Name = "Label53"
+        Me.Label53.Tag = "246"
         Me.Label53.Text = "$Label53"
         Me.Label53.AutoSize = True
         '
@@ -2043,6 +2101,7 @@ Partial Class frmRoPcb
         '
         Me.Label54.Location = New System.Drawing.Point(10, 298)
         Me.Label54.Name = "Label54"
+        Me.Label54.Tag = "243"
         Me.Label54.Text = "$Label54"
         Me.Label54.AutoSize = True
         '
@@ -2055,6 +2114,7 @@ Partial Class frmRoPcb
         '
         Me.Label55.Location = New System.Drawing.Point(10, 346)
         Me.Label55.Name = "Label55"
+        Me.Label55.Tag = "244"
         Me.Label55.Text = "$Label55"
         Me.Label55.AutoSize = True
         '
@@ -2062,6 +2122,7 @@ Partial Class frmRoPcb
         '
         Me.Label56.Location = New System.Drawing.Point(10, 370)
         Me.Label56.Name = "Label56"
+        Me.Label56.Tag = "245"
         Me.Label56.Text = "$Label56"
         Me.Label56.AutoSize = True
         '
@@ -2074,6 +2135,7 @@ Partial Class frmRoPcb
         '
         Me.CheckBox6.Location = New System.Drawing.Point(190, 34)
         Me.CheckBox6.Name = "CheckBox6"
+        Me.CheckBox6.Tag = "254"
         Me.CheckBox6.Text = "$CheckBox6"
         Me.CheckBox6.AutoSize = True
         '
@@ -2081,6 +2143,7 @@ Partial Class frmRoPcb
         '
         Me.llCR.Location = New System.Drawing.Point(190, 58)
         Me.llCR.Name = "llCR"
+        Me.llCR.Tag = "255"
         Me.llCR.Text = "$llCR"
         Me.llCR.AutoSize = True
         '
@@ -2088,13 +2151,14 @@ Partial Class frmRoPcb
         '
         Me.llChar.Location = New System.Drawing.Point(190, 82)
         Me.llChar.Name = "llChar"
-        Me.llChar.Text = "$llChar"
+        Me.llChar.Text = "Zeichen"
         Me.llChar.AutoSize = True
         '
         'llLF
         '
         Me.llLF.Location = New System.Drawing.Point(190, 106)
         Me.llLF.Name = "llLF"
+        Me.llLF.Tag = "256"
         Me.llLF.Text = "$llLF"
         Me.llLF.AutoSize = True
         '
@@ -2112,6 +2176,7 @@ Partial Class frmRoPcb
         '
         Me.Label25.Location = New System.Drawing.Point(190, 178)
         Me.Label25.Name = "Label25"
+        Me.Label25.Tag = "201"
         Me.Label25.Text = "$Label25"
         Me.Label25.AutoSize = True
         '
@@ -2119,6 +2184,7 @@ Partial Class frmRoPcb
         '
         Me.lblSQualityPercent.Location = New System.Drawing.Point(190, 202)
         Me.lblSQualityPercent.Name = "lblSQualityPercent"
+        Me.lblSQualityPercent.Tag = "226"
         Me.lblSQualityPercent.Text = "$lblSQualityPercent"
         Me.lblSQualityPercent.AutoSize = True
         '
@@ -2145,6 +2211,7 @@ Partial Class frmRoPcb
         '
         Me.ckbEnableKomp.Location = New System.Drawing.Point(190, 226)
         Me.ckbEnableKomp.Name = "ckbEnableKomp"
+        Me.ckbEnableKomp.Tag = "206"
         Me.ckbEnableKomp.Text = "$ckbEnableKomp"
         Me.ckbEnableKomp.AutoSize = True
         '
@@ -2152,6 +2219,7 @@ Partial Class frmRoPcb
         '
         Me.lblSQualityPercent2.Location = New System.Drawing.Point(190, 250)
         Me.lblSQualityPercent2.Name = "lblSQualityPercent2"
+        Me.lblSQualityPercent2.Tag = "226"
         Me.lblSQualityPercent2.Text = "$lblSQualityPercent2"
         Me.lblSQualityPercent2.AutoSize = True
         '
@@ -2170,7 +2238,7 @@ Partial Class frmRoPcb
         Me.Label30.Name = "Label30"
         Me.Label30.Size = New System.Drawing.Size(185, 18)
         Me.Label30.TabIndex = 220
-        Me.Label30.Text = "$26.10.2009 14:35"
+        Me.Label30.Text = "%rh"
         '
         'Label62
         '
@@ -2193,6 +2261,7 @@ Partial Class frmRoPcb
         '
         Me.Label63.Location = New System.Drawing.Point(420, 34)
         Me.Label63.Name = "Label63"
+        Me.Label63.Tag = "155"
         Me.Label63.Text = "$Label63"
         Me.Label63.AutoSize = True
         '
@@ -2205,6 +2274,7 @@ Partial Class frmRoPcb
         '
         Me.lblPlausibility.Location = New System.Drawing.Point(420, 82)
         Me.lblPlausibility.Name = "lblPlausibility"
+        Me.lblPlausibility.Tag = "220"
         Me.lblPlausibility.Text = "$lblPlausibility"
         Me.lblPlausibility.AutoSize = True
         '
@@ -2212,6 +2282,7 @@ Partial Class frmRoPcb
         '
         Me.Label65.Location = New System.Drawing.Point(420, 106)
         Me.Label65.Name = "Label65"
+        Me.Label65.Tag = "300"
         Me.Label65.Text = "$Label65"
         Me.Label65.AutoSize = True
         '
@@ -2219,13 +2290,14 @@ Partial Class frmRoPcb
         '
         Me.llPlausibility.Location = New System.Drawing.Point(420, 130)
         Me.llPlausibility.Name = "llPlausibility"
-        Me.llPlausibility.Text = "$llPlausibility"
+        Me.llPlausibility.Text = "Messen"
         Me.llPlausibility.AutoSize = True
         '
         'Label67
         '
         Me.Label67.Location = New System.Drawing.Point(420, 154)
         Me.Label67.Name = "Label67"
+        Me.Label67.Tag = "203"
         Me.Label67.Text = "$Label67"
         Me.Label67.AutoSize = True
         '
@@ -2233,6 +2305,7 @@ Partial Class frmRoPcb
         '
         Me.CheckBox7.Location = New System.Drawing.Point(420, 178)
         Me.CheckBox7.Name = "CheckBox7"
+        Me.CheckBox7.Tag = "304"
         Me.CheckBox7.Text = "$CheckBox7"
         Me.CheckBox7.AutoSize = True
         '
@@ -2240,6 +2313,7 @@ Partial Class frmRoPcb
         '
         Me.Label70.Location = New System.Drawing.Point(420, 202)
         Me.Label70.Name = "Label70"
+        Me.Label70.Tag = "204"
         Me.Label70.Text = "$Label70"
         Me.Label70.AutoSize = True
         '
@@ -2252,6 +2326,7 @@ Partial Class frmRoPcb
         '
         Me.CheckBox8.Location = New System.Drawing.Point(420, 250)
         Me.CheckBox8.Name = "CheckBox8"
+        Me.CheckBox8.Tag = "200"
         Me.CheckBox8.Text = "$CheckBox8"
         Me.CheckBox8.AutoSize = True
         '
@@ -2259,6 +2334,7 @@ Partial Class frmRoPcb
         '
         Me.Label71.Location = New System.Drawing.Point(420, 274)
         Me.Label71.Name = "Label71"
+        Me.Label71.Tag = "213"
         Me.Label71.Text = "$Label71"
         Me.Label71.AutoSize = True
         '
@@ -2266,6 +2342,7 @@ Partial Class frmRoPcb
         '
         Me.cbAwMode.Location = New System.Drawing.Point(420, 298)
         Me.cbAwMode.Name = "cbAwMode"
+        Me.cbAwMode.Tag = "146"
         Me.cbAwMode.Text = "$cbAwMode"
         Me.cbAwMode.AutoSize = True
         '
@@ -2273,13 +2350,14 @@ Partial Class frmRoPcb
         '
         Me.lblAlarmTempUnit.Location = New System.Drawing.Point(420, 322)
         Me.lblAlarmTempUnit.Name = "lblAlarmTempUnit"
-        Me.lblAlarmTempUnit.Text = "$lblAlarmTempUnit"
+        Me.lblAlarmTempUnit.Text = "°C"
         Me.lblAlarmTempUnit.AutoSize = True
         '
         'lblAlarmHumiUnit
         '
         Me.lblAlarmHumiUnit.Location = New System.Drawing.Point(420, 346)
         Me.lblAlarmHumiUnit.Name = "lblAlarmHumiUnit"
+        Me.lblAlarmHumiUnit.Tag = "213"
         Me.lblAlarmHumiUnit.Text = "$lblAlarmHumiUnit"
         Me.lblAlarmHumiUnit.AutoSize = True
         '
@@ -2522,7 +2600,7 @@ Partial Class frmRoPcb
         Me.MainMenuStrip = Me.MenuStrip1
         Me.Name = "frmRoPcb"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "$RoPcb"
+        Me.Text = "Einstellungen"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
