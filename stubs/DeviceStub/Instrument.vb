@@ -6,7 +6,7 @@
 ' temperature from Climate (changing over time), computes the calculated value chosen in its
 ' properties, and answers status (RDSX), tests (TST), adjustment (HCA), address change (REN),
 ' slave search (SRC) and, for the HygroClip, a logger (LGC) that fills the log memory; the HP23
-' also takes its clock (TID).
+' also takes its clock (TID) and passes commands on to the HygroClip 2 on each input (HCC).
 '   kind "hc2":  HygroClip 2 probe, unit ID "F", type 5, one probe (HygroClip classes)
 '   kind "hp23": HP23 hand-held, unit ID "H", type 80, two probes (HP23 classes)
 Imports System.Globalization
@@ -34,6 +34,8 @@ Public Class Instrument
     Public ReadOnly Type As Integer
     Public ReadOnly Version As String
     Private m_Address As Integer
+    ' the HP23's probes, each a HygroClip 2 that HCC talks to
+    Private ReadOnly Probes() As Instrument
 
     ' where the kind keeps what the measurement answer shows
     Private ReadOnly SerialAt As Integer
@@ -109,6 +111,7 @@ Public Class Instrument
                 Memory(HP23_PROPS + &HC3) = 1
                 PutText("Probe 1", HP23_PROPS + &H4 + &H3A, 12)
                 PutText("Probe 2", HP23_PROPS + &H54 + &H3A, 12)
+                Probes = {New Instrument("hc2"), New Instrument("hc2")}
             Case Else
                 Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, nt)")
         End Select
@@ -185,6 +188,7 @@ Public Class Instrument
                 Case "LGC" : Reply = If(Kind = "hc2", Logger(Data), "ERR")
                 Case "HCA" : Reply = Adjust(Data)
                 Case "REN" : Reply = Rename(Data)
+                Case "HCC" : Return PassOn(Data)
                 Case "SRC"
                     ' the slave search reads the serial numbers raw: "{" serial "}"
                     Return "{" & SerialNumber & "}" & vbCr
@@ -443,6 +447,18 @@ Public Class Instrument
                 HumiOffset = 0 : TempOffset = 0
         End Select
         Return "OK"
+    End Function
+
+    ''' <summary>
+    ''' HCC "input;command data;" (the input as a digit, or a letter from "A"): the command goes to
+    ''' the probe on that input, whose answer is returned as it is.
+    ''' </summary>
+    Private Function PassOn(ByVal Data As String) As String
+        If Probes Is Nothing OrElse Data.Length < 5 OrElse Data(1) <> ";"c Then Return MakeFrame("hcc", "ERR")
+        Dim Input As Integer = If(Char.IsDigit(Data(0)), AscW(Data(0)) - AscW("0"c), AscW(Data(0)) - AscW("A"c))
+        If Input < 0 OrElse Input >= Probes.Length Then Return MakeFrame("hcc", "ERR")
+        Dim Frame As String = "{" & Probes(Input).ID & Probes(Input).Address.ToString("00") & Data.Substring(2)
+        Return Probes(Input).Answer(Frame & Checksum(Frame) & vbCr)
     End Function
 
     ''' <summary>REN "serial;address;": the unit with this serial number takes the new address.</summary>
