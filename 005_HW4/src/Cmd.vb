@@ -475,6 +475,17 @@ Public Module Cmd
       ReDim Measurement.Relais(1)
       Measurement.Relais(0).Value = Data(q)
       Measurement.Relais(1).Value = Data(q + 1)
+      ' The alarm card names its four relays in its configuration (frmAlarmCard2); the single view
+      ' reads the names of six relay rows for it.
+      If ID = "A"c Then
+        Dim Config As frmAlarmCard2.tsAlarmConfig
+        Result = ReadAlarmConfig(Settings, ID, Address, Config)
+        If Result <> eCode.SUCCESS Then Return Result
+        ReDim Preserve Measurement.Relais(5)
+        For i As Integer = 0 To 5
+          Measurement.Relais(i).Name = If(i < Config.RelaisNames.Length, Config.RelaisNames(i), "")
+        Next
+      End If
       Measurement.Alert.DeviceMeasureAlert = (Data(q + 2) And 1) <> 0
       Measurement.Alert.DeviceFDAAlert = (Data(q + 2) And 2) <> 0
       Measurement.Alert.DeviceLowBattAlert = (Data(q + 2) And 4) <> 0
