@@ -169,7 +169,9 @@ Public Class RoListView
             ReDim Order(n - 1)
             ' Fills Order with column indices in display order. For example, with three columns
             ' and column 2 dragged to the front, Order is {2,0,1}.
-            SendMessage(Handle, LVM_GETCOLUMNORDERARRAY, n, Order)
+            For Each Column As ColumnHeader In Columns
+                Order(Column.DisplayIndex) = Column.Index
+            Next
             ColumnOrder = Order
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -184,7 +186,7 @@ Public Class RoListView
             n = Me.Columns.Count
             ReDim ColumnOrder(n - 1)
             ReDim ColumnPos(n - 1)
-            SendMessage(Handle, LVM_GETCOLUMNORDERARRAY, n, ColumnOrder)
+            GetColumnOrder(ColumnOrder)
             For x = 0 To ColumnOrder.Length - 1
                 ' Inverts the display order, mapping a column index to its display position. Order
                 ' {2,0,1} gives ColumnPos {1,2,0}.

@@ -25,16 +25,20 @@ Partial Class frmMain
 #Region "Close threads"
 
     ''' <summary>
-    ''' The form is closed only while visible, but it is always disposed and cleared so later checks
-    ''' see no progress form.
+    ''' The form is closed and cleared so later checks see no progress form. Its dialog is ended
+    ''' through its result, also when it is not on screen yet (Close or Dispose of a dialog whose
+    ''' window is not mapped yet waits for ever under Mono); ShowDialog then returns and drops the
+    ''' window. A form that is not in its dialog is closed and disposed.
     ''' </summary>
     Private Sub CloseProgressform()
         Try
             If ProgressForm IsNot Nothing Then
-                If ProgressForm.Visible Then
+                If ProgressForm.Modal Then
+                    ProgressForm.DialogResult = DialogResult.OK
+                Else
                     ProgressForm.Close()
+                    ProgressForm.Dispose()
                 End If
-                ProgressForm.Dispose()
                 ProgressForm = Nothing
             End If
         Catch ex As Exception

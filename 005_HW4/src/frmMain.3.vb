@@ -272,6 +272,9 @@ Partial Friend Class frmMain
             If StrHW4Set.iTreeSortMode = eTreeSortMode.UnitSerialNumber Then mmSortSerial.Checked = True
             If StrHW4Set.iTreeSortMode = eTreeSortMode.UnitType Then mmSortType.Checked = True
 
+            ' The toolbar's alarm-zone button starts as the views draw the zones.
+            tbbChartShowAlarmZone.Checked = StrViewData.ShowAlarmZone
+
             TabControlTrv.ImeMode = System.Windows.Forms.ImeMode.Alpha
             ' Code that looks the control up by Name finds it as "TabControl1", not as
             ' TabControlTrv.

@@ -12,6 +12,9 @@ Partial Class frmMain
         Dim FoundNetIndex As Integer = -1
         Dim FoundUnitIndex As Integer = -1
 
+        ' Handler is detached for the whole rebuild, so neither clearing the nodes nor the
+        ' programmatic selection below raises AfterSelect. It is attached again at the end.
+        RemoveHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
         Try
             ' The selection is stored as an ID or unit index before Nodes.Clear, because the old
             ' nodes are discarded. It is matched again after the rebuild.
@@ -162,9 +165,6 @@ Partial Class frmMain
             Next
             refreshTrvPic()
             If Not ClearNoSelectedNode Then
-                ' Handler is detached so that the programmatic selection below does not raise
-                ' AfterSelect. It is attached again after the search.
-                RemoveHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
                 ' select node again
                 If FoundNetIndex > -1 Then
                     ' Every root is searched and the search does not stop at a match, so with
@@ -177,7 +177,6 @@ Partial Class frmMain
                         FindAndSelectDeviceNode(FoundUnitIndex, tn)
                     Next
                 End If
-                AddHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
             End If
 
             'Update UnitPositionsForSwitchBoard
@@ -186,6 +185,8 @@ Partial Class frmMain
             trvMenu.EndUpdate()
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+        Finally
+            AddHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
         End Try
     End Sub
     ''' <summary>

@@ -162,6 +162,8 @@ Partial Friend Class frmMain
         End If
 
         Try
+            ' The unit of the selected node, also when it was selected with the keys.
+            StrTrv_.iMem = oMNC.iMemPos
             StrTrv_.SelNode = oSelect
             ' Assigning SelNode sets bOK; when it comes back True the selection is ignored and
             ' Selected keeps its old values.

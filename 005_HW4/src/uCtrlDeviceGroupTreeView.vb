@@ -55,6 +55,7 @@ Public Class uCtrlDeviceGroupTreeView
             Var.StrTrv_.iMem = Daten.iMemPos
         End If
 
+        MyBase.OnMouseDown(e)
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
@@ -83,6 +84,7 @@ Public Class uCtrlDeviceGroupTreeView
         Catch ex As Exception
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
+        MyBase.OnMouseMove(e)
     End Sub
 
 #End Region

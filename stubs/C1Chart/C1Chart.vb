@@ -89,14 +89,24 @@ Namespace C1.Win.C1Chart
             End Get
         End Property
 
-        ''' <summary>Saved designer layout of the chart. The stand-in keeps the text as given and
-        ''' reads none of it; the project sets the chart up in code.</summary>
+        ''' <summary>Saved designer layout of the chart. The stand-in takes the annotation formats
+        ''' of its axes (Axes/Axis, in the order X, Y, Y2) from it; the project sets up the rest in
+        ''' code.</summary>
         Public Property PropBag() As String
             Get
                 Return _PropBag
             End Get
             Set(ByVal Value As String)
                 _PropBag = Value
+                If String.IsNullOrEmpty(Value) Then Return
+                Dim layout As New System.Xml.XmlDocument()
+                layout.LoadXml(Value)
+                Dim axes() As Axis = {_ChartArea.AxisX, _ChartArea.AxisY, _ChartArea.AxisY2}
+                Dim saved As System.Xml.XmlNodeList = layout.SelectNodes("/Chart2DPropBag/Axes/Axis")
+                Dim format As FormatEnum
+                For i As Integer = 0 To Math.Min(saved.Count, axes.Length) - 1
+                    If [Enum].TryParse(CType(saved(i), System.Xml.XmlElement).GetAttribute("AnnoFormat"), format) Then axes(i).AnnoFormat = format
+                Next
             End Set
         End Property
 
@@ -378,7 +388,9 @@ Namespace C1.Win.C1Chart
             Dim rx As ValueRange = Range(axX)
             Dim ry As ValueRange = Range(_ChartArea.AxisY)
             Dim ry2 As ValueRange = Range(_ChartArea.AxisY2)
-            Dim xTicks As List(Of Double) = Ticks(rx, plot.Width, 90, axX.IsDateFormat)
+            ' X annotations stand at least one label width apart (date and time labels are wide).
+            Dim xSpacing As Integer = Math.Max(90, TextRenderer.MeasureText(axX.FormatValue(rx.Max), Font).Width + 16)
+            Dim xTicks As List(Of Double) = Ticks(rx, plot.Width, xSpacing, axX.IsDateFormat)
 
             ' Grid
             For Each ax As Axis In New Axis() {axX, _ChartArea.AxisY, _ChartArea.AxisY2}

@@ -18,6 +18,9 @@ Partial Public Class RoChart
     ''Constructor
     Public Sub New(ByVal Mode As eWorkingMode, ByRef InitData As tsChartStyle, ByRef LanguageData As tsChartText)
         MyBase.New()
+        ' The designer layout (PropBag) gives the X axis its date and time annotation, which the
+        ' Automatic X axis description keeps.
+        InitializeComponent()
 
         Zoom = New clZoom()
         txtLabelEditor = New System.Windows.Forms.TextBox()

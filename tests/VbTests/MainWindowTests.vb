@@ -1,0 +1,204 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports HW4
+
+''' <summary>
+''' 005's main window as it joins its parts: the device tree (uCtrlDeviceGroupTreeView and
+''' frmMain's AfterSelect handler and rebuild), the start-up progress dialog and the group view's
+''' value list (RoListView). The main form is made without its constructor (that shows the start
+''' and licence dialog and starts the monitoring threads): Form's own constructor, the background
+''' worker of its field and its InitializeComponent. The global state that a test changes is restored.
+''' </summary>
+Public Class MainWindowTests
+
+    Private Shared ReadOnly MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function NewMain() As Form
+        Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
+        GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
+        MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker With {.WorkerSupportsCancellation = True}, Nothing)
+        MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
+        Return Main
+    End Function
+
+    Private Shared Function Tree(ByVal Main As Form) As TreeView
+        Return DirectCast(MainType.GetProperty("trvMenu", Flags).GetValue(Main, Nothing), TreeView)
+    End Function
+
+    Private Shared Function Node(ByVal Text As String, ByVal FormType As String, ByVal IsView As Boolean, ByVal MemPos As Integer, ByVal Group As Integer) As TreeNode
+        Return New TreeNode(Text) With {.Tag = New Var.MyNewChild(GetType(IniFile).Assembly.GetType(FormType), IsView, FormType.Substring(4), MemPos, 0, Group)}
+    End Function
+
+    ''' <summary>Raises a protected On... method of a control, as a mouse or a window message does.</summary>
+    Private Shared Sub Raise(ByVal Target As Control, ByVal Name As String, ByVal e As EventArgs)
+        Target.GetType().GetMethod(Name, Flags).Invoke(Target, New Object() {e})
+    End Sub
+
+    Private Shared Function LeftClickAt(ByVal Bounds As Rectangle) As MouseEventArgs
+        Return New MouseEventArgs(MouseButtons.Left, 1, Bounds.X + Bounds.Width \ 2, Bounds.Y + Bounds.Height \ 2, 0)
+    End Function
+
+    ''' <summary>A mouse click on a device node selects it, so its view opens for that unit.</summary>
+    <Fact>
+    Public Sub MouseDownOnANodeSelectsIt()
+        Dim OldMem As Integer = Var.StrTrv_.iMem
+        Using F As New Form With {.Width = 300, .Height = 200}
+            Dim Devices As New uCtrlDeviceGroupTreeView With {.Dock = DockStyle.Fill}
+            F.Controls.Add(Devices)
+            Dim Second As TreeNode = Node("Unit 2", "HW4.uCtrlSingle", True, 2, 0)
+            Devices.Nodes.AddRange({Node("Unit 1", "HW4.uCtrlSingle", True, 1, 0), Second})
+            F.Show()
+            Application.DoEvents()
+            Try
+                Raise(Devices, "OnMouseDown", LeftClickAt(Second.Bounds))
+                Raise(Devices, "OnMouseUp", LeftClickAt(Second.Bounds))
+                Assert.Same(Second, Devices.SelectedNode)
+                Assert.Equal(2, Var.StrTrv_.iMem)
+            Finally
+                Var.StrTrv_.iMem = OldMem
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A function node selected with the keys opens its dialog for its own unit, not for the unit
+    ''' last clicked: the AfterSelect handler takes the unit from the node (an unavailable unit then
+    ''' opens nothing).
+    ''' </summary>
+    <Fact>
+    Public Sub KeySelectionTakesTheUnitOfTheNode()
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit
+        Dim OldMem As Integer = Var.StrTrv_.iMem
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Main As Form = NewMain()
+        Try
+            IniFile.StrUnit = {New DeviceSettings, New DeviceSettings, New DeviceSettings}
+            Dim Devices As TreeView = Tree(Main)
+            Dim Unit2 As TreeNode = Node("Unit 2", "HW4.uCtrlSingle", True, 2, 0)
+            Dim Settings2 As TreeNode = Node("Settings", "HW4.frmRoPcb", False, 2, 0)
+            Unit2.Nodes.Add(Settings2)
+            Devices.Nodes.AddRange({Node("Unit 1", "HW4.uCtrlSingle", True, 1, 0), Unit2})
+            Var.StrTrv_.iMem = 1
+            Dim Window As IntPtr = Devices.Handle ' the tree raises AfterSelect once it has its window
+
+            Devices.SelectedNode = Settings2
+
+            Assert.Equal(2, Var.StrTrv_.iMem)
+        Finally
+            Main.Dispose()
+            IniFile.StrUnit = OldUnits
+            Var.StrTrv_.iMem = OldMem
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The monitoring's tree refresh rebuilds the tree: the group the user chose stays selected,
+    ''' and the view's selection (StrTrv_.SelNode, set by the AfterSelect handler) does not move to
+    ''' another group.
+    ''' </summary>
+    <Fact>
+    Public Sub TreeRefreshKeepsTheSelectedGroup()
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit
+        Dim OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz
+        Dim OldSelection As TreeNode = Var.StrTrv_.SelNode
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Main As Form = NewMain()
+        Try
+            IniFile.StrUnit = {New DeviceSettings}
+            Dim Groups(3) As IniFile.StrNetzGroupHW4
+            Groups(1).sNetzName = "Cellar" : Groups(1).iNetzGroup = 1
+            Groups(2).sNetzName = "Lab" : Groups(2).iNetzGroup = 2
+            Groups(3).sNetzName = "Office" : Groups(3).iNetzGroup = 3
+            IniFile.StrNetz = Groups
+            Dim SetTreeView As MethodInfo = MainType.GetMethod("setTreeView", Flags, Nothing, {GetType(TreeNode)}, Nothing)
+            Dim Devices As TreeView = Tree(Main)
+            Dim Window As IntPtr = Devices.Handle
+            SetTreeView.Invoke(Main, New Object() {Nothing})
+            Devices.SelectedNode = Devices.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Lab")
+
+            SetTreeView.Invoke(Main, New Object() {Devices.SelectedNode})
+
+            Assert.Equal("Lab", Devices.SelectedNode.Text)
+            Assert.Equal(2, CInt(Var.StrTrv_.SelNode.Tag.GroupID))
+        Finally
+            Main.Dispose()
+            IniFile.StrUnit = OldUnits
+            IniFile.StrNetz = OldGroups
+            Var.StrTrv_.SelNode = OldSelection
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The start-up read can end before the progress dialog is on screen, which frmMain_Load opens
+    ''' while the main window is not shown yet: the read's CloseProgressform (invoked from its
+    ''' thread) still ends the dialog, so the main window goes on to show.
+    ''' </summary>
+    <Fact>
+    Public Sub ProgressDialogEndsWhenClosedBeforeItShows()
+        Dim Main As Form = NewMain()
+        Try
+            Dim Field As FieldInfo = MainType.GetField("ProgressForm", Flags)
+            Dim Progress As New frmProgress(Main, 5)
+            Field.SetValue(Main, Progress)
+            ' The read ends while the dialog waits in its loop and the main window, still in its
+            ' Load, is not on screen.
+            Dim Read As New Threading.Thread(Sub()
+                                                 Threading.Thread.Sleep(1000)
+                                                 Main.Invoke(New MethodInvoker(Sub() MainType.GetMethod("CloseProgressform", Flags).Invoke(Main, Nothing)))
+                                             End Sub)
+            Dim Watchdog As New Timer With {.Interval = 5000}
+            Dim Shown, TimedOut As Boolean
+            AddHandler Watchdog.Tick, Sub()
+                                          TimedOut = True
+                                          Watchdog.Stop()
+                                          Throw New TimeoutException("the progress dialog did not end")
+                                      End Sub
+            AddHandler Main.Load, Sub()
+                                      Watchdog.Start()
+                                      Read.Start()
+                                      Progress.ShowDialog()
+                                      Watchdog.Stop()
+                                  End Sub
+            AddHandler Main.Shown, Sub() Shown = True
+            Main.Show()
+            Application.DoEvents()
+            Assert.False(TimedOut)
+            Assert.True(Shown)
+            Assert.Null(Field.GetValue(Main))
+        Finally
+            Main.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A click in a value cell selects the cell under the pointer also when the user has moved the
+    ''' columns: the list finds the column from the columns' display order.
+    ''' </summary>
+    <Fact>
+    Public Sub CellClickFollowsTheColumnOrder()
+        Using F As New Form With {.Width = 400, .Height = 200}
+            Dim Values As New RoListView With {.Dock = DockStyle.Fill}
+            F.Controls.Add(Values)
+            For Each Title As String In {"Name", "Humidity", "Temperature"}
+                Values.Columns.Add(Title, 100)
+            Next
+            Values.Items.Add(New ListViewItem({"Room", "45.0", "21.5"}) With {.Tag = 0})
+            Values.Columns(2).DisplayIndex = 0
+            F.Show()
+            Application.DoEvents()
+
+            Dim Order() As Integer = Nothing
+            Values.GetColumnOrder(Order)
+            Assert.Equal({2, 0, 1}, Order)
+
+            Dim Row As Rectangle = Values.GetItemRect(0)
+            Raise(Values, "OnMouseDown", LeftClickAt(New Rectangle(Row.X, Row.Y, 100, Row.Height)))
+            Dim Selection() As RoListView.tsSelectedInfo = Nothing
+            Values.GetSelectedArray(Selection)
+            Assert.Equal(2, Selection(0).Column)
+        End Using
+    End Sub
+
+End Class
