@@ -431,10 +431,13 @@ Public Module Cmd
   ''' </summary>
   Public Function ReadMeasurementData(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef Measurement As Command.tsMeasurement) As eCode
     Try
-      ' First-generation wireless loggers (the serial as address) give the values their interface
+      ' Wireless loggers of both generations (the serial as address) give the values their interface
       ' last reported.
       If Settings.InterfaceType = Protocol.eINTERFACE.DalreFen Then
         Return If(DalreFen.ReadMeasurement(CUInt(Val(Settings.IP_Address)), Measurement), eCode.SUCCESS, eCode.TIMEOUT_ERROR)
+      End If
+      If Settings.InterfaceType = Protocol.eINTERFACE.FlexGate2 Then
+        Return If(DalreFen.ReadMeasurementFG2(CUInt(Val(Settings.IP_Address)), Measurement), eCode.SUCCESS, eCode.TIMEOUT_ERROR)
       End If
       ' The instruments of IxlaVia's ASCII protocol (HygroClip family) answer the measurement read
       ' of IxlaVia.DeviceBase instead.

@@ -402,6 +402,7 @@ Public Class DalreFen
     Private Shared _Devices As New Dictionary(Of UInteger, DeviceInfo)
     Private Shared _RssiData As New SortedDictionary(Of UInteger, Integer)
     Private Shared _dongleDbootVersion As String = ""
+    Private Shared _GPWinServ As Process
 
     ''' <summary>
     ''' When set, errors of the polling, which is otherwise quiet, go to the event log.
@@ -619,14 +620,15 @@ Public Class DalreFen
 
     ''' <summary>
     ''' Starts the local server of the first-generation USB dongle (ND\gp_winserv.exe in the INI
-    ''' folder, where DalreFenFG2.CopyNetDongleFiles puts the server files) unless it runs.
+    ''' folder, where DalreFenFG2.CopyNetDongleFiles puts the server files) unless it runs (the one
+    ''' started here is known also where its name is not, as under Mono).
     ''' </summary>
     Public Shared Sub StartGPWinService()
         Try
-            If Process.GetProcessesByName("gp_winserv").Length > 0 Then Exit Sub
+            If Process.GetProcessesByName("gp_winserv").Length > 0 OrElse (_GPWinServ IsNot Nothing AndAlso Not _GPWinServ.HasExited) Then Exit Sub
             Dim path As String = IO.Path.Combine(IO.Path.Combine(IniFile.StrHW4Set.sDefaultPathINI, "ND"), "gp_winserv.exe")
             If Not IO.File.Exists(path) Then Exit Sub
-            Process.Start(New ProcessStartInfo() With {.FileName = path, .CreateNoWindow = True, .UseShellExecute = False, .WorkingDirectory = IO.Path.GetDirectoryName(path)})
+            _GPWinServ = Process.Start(New ProcessStartInfo() With {.FileName = path, .CreateNoWindow = True, .UseShellExecute = False, .WorkingDirectory = IO.Path.GetDirectoryName(path)})
             ' The server needs a moment before it accepts connections.
             Thread.Sleep(2000)
         Catch ex As Exception
@@ -810,57 +812,93 @@ Public Class DalreFen
         Dim dev As DeviceInfo = Nothing
         If Not _Devices.TryGetValue(serial, dev) Then Return False
         If dev.LastSeen < Date.Now.AddMinutes(-10) Then Return False
+        ' Battery in volts.
+        FillMeasurement(measurement, serial, "G"c, dev.Typ, dev.Name, dev.Version, dev.Rssi, dev.Battery / 1000.0F, dev.Description,
+                        dev.Typ <> DeviceInfo.DeviceType.PT1000, dev.Humi, dev.Temp, dev.Typ = DeviceInfo.DeviceType.CO2, dev.CO2, dev.Calculation, dev.PressureConst)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' The same for a FlexGate2 logger (unit ID "g", interface FlexGate2) from the values that
+    ''' DalreFenFG2's polling keeps; its battery is in percent. A logger read here is polled from
+    ''' now on (MonitoringEnabled).
+    ''' </summary>
+    Public Shared Function ReadMeasurementFG2(ByVal serial As UInteger, ByRef measurement As Command.tsMeasurement) As Boolean
+        Dim dev As DalreFenFG2.DeviceInfo = Nothing
+        If Not DalreFenFG2.Devices.TryGetValue(serial, dev) Then Return False
+        dev.MonitoringEnabled.Set()
+        If dev.LastSeen < Date.Now.AddMinutes(-10) Then Return False
+        FillMeasurement(measurement, serial, "g"c, dev.Type, dev.DeviceName, dev.Version, CInt(Math.Min(dev.Signal, 255UI)), dev.Battery, dev.Description,
+                        dev.HumiChannelIndex >= 0, dev.Humi, dev.Temp, dev.CO2ChannelIndex >= 0, dev.CO2, dev.Calculation, dev.PressureConst)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Signal in percent of the 0..255 scale.
+    ''' </summary>
+    Private Shared Sub FillMeasurement(ByRef measurement As Command.tsMeasurement, ByVal serial As UInteger, ByVal id As Char, ByVal type As Integer,
+                                       ByVal name As String, ByVal version As Single, ByVal rssi As Integer, ByVal battery As Single, ByVal description As String,
+                                       ByVal hasHumi As Boolean, ByVal humi As Single, ByVal temp As Single, ByVal hasCO2 As Boolean, ByVal co2 As Single,
+                                       ByVal calculation As Integer, ByVal pressure As Single)
         Dim fahrenheit As Boolean = IniFile.StrHW4Set.bUnitTemperature = 1
         measurement.SerialNumber = serial.ToString()
-        measurement.DeviceID = "G"c
-        measurement.DeviceType = dev.Typ
-        measurement.InstrumentName = dev.Name
-        measurement.FirmwareVersion = dev.Version.ToString("0.0", Globalization.CultureInfo.InvariantCulture)
-        ' Signal in percent of the 0..255 scale, battery in volts.
-        measurement.Signal = CSng(dev.Rssi * 100.0 / 255.0)
-        measurement.Battery = dev.Battery / 1000.0F
-        ReDim measurement.Probe(IIf(dev.Typ = DeviceInfo.DeviceType.CO2, 1, 0))
+        measurement.DeviceID = id
+        measurement.DeviceType = type
+        measurement.InstrumentName = name
+        measurement.FirmwareVersion = version.ToString("0.0", Globalization.CultureInfo.InvariantCulture)
+        measurement.Signal = CSng(rssi * 100.0 / 255.0)
+        measurement.Battery = battery
+        ' Nine probes as every measurement has (the monitoring compares them with the stored ones).
+        ReDim measurement.Probe(8)
+        For i As Integer = IIf(hasCO2, 2, 1) To 8
+            With measurement.Probe(i)
+                .Type = Command.eProbeType.NO_PROBE_CONNECTED
+                .Value1 = Single.NaN : .Value2 = Single.NaN : .CalcValue = Single.NaN
+                .Value1Status.Value = Command.eValueStatus.NOT_VISIBLE
+                .Value2Status.Value = Command.eValueStatus.NOT_VISIBLE
+                .CalcStatus.Value = Command.eValueStatus.NOT_VISIBLE
+            End With
+        Next
         With measurement.Probe(0)
-            .ProbeId = "G"c
-            .Description = dev.Description
+            .ProbeId = id
+            .Description = description
             .SerialNumber = serial.ToString()
-            .Type = IIf(dev.Typ = DeviceInfo.DeviceType.PT1000, Command.eProbeType.PT100, Command.eProbeType.HYGROCLIP)
-            .Value1 = dev.Humi
-            .HumiMetric = dev.Humi
+            .Type = IIf(hasHumi, Command.eProbeType.HYGROCLIP, Command.eProbeType.PT100)
+            .Value1 = humi
+            .HumiMetric = humi
             .Value1Unit = "%" & IniFile.StrHW4Set.sUnitH
-            .Value1Status.Value = MeasureStatus(dev.Humi, dev.Typ <> DeviceInfo.DeviceType.PT1000)
-            .TempMetric = dev.Temp
-            .Value2 = IIf(fahrenheit, dev.Temp * 1.8F + 32, dev.Temp)
+            .Value1Status.Value = MeasureStatus(humi, hasHumi)
+            .TempMetric = temp
+            .Value2 = IIf(fahrenheit, temp * 1.8F + 32, temp)
             .Value2Unit = IIf(fahrenheit, "°F", "°C")
-            .Value2Status.Value = MeasureStatus(dev.Temp, True)
-            .Calculation = dev.Calculation
-            If dev.Calculation <> Command.eCalculations.CALC_NONE AndAlso dev.Typ <> DeviceInfo.DeviceType.PT1000 Then
-                .CalcMetric = frmViewData.DoCalc(dev.Calculation, dev.Humi, dev.Temp, dev.PressureConst)
-                .CalcValue = frmViewData.ConvertToEnglish(dev.Calculation, .CalcMetric, fahrenheit)
-                .CalcUnit = frmViewData.GetCalcUnit(dev.Calculation)
+            .Value2Status.Value = MeasureStatus(temp, True)
+            .Calculation = calculation
+            If calculation <> Command.eCalculations.CALC_NONE AndAlso hasHumi Then
+                .CalcMetric = frmViewData.DoCalc(calculation, humi, temp, pressure)
+                .CalcValue = frmViewData.ConvertToEnglish(calculation, .CalcMetric, fahrenheit)
+                .CalcUnit = frmViewData.GetCalcUnit(calculation)
                 .CalcStatus.Value = MeasureStatus(.CalcMetric, True)
             Else
                 .CalcValue = Single.NaN
                 .CalcStatus.Value = Command.eValueStatus.NOT_VISIBLE
             End If
         End With
-        If dev.Typ = DeviceInfo.DeviceType.CO2 Then
+        If hasCO2 Then
             With measurement.Probe(1)
-                .ProbeId = "G"c
-                .Description = dev.Description
+                .ProbeId = id
+                .Description = description
                 .SerialNumber = serial.ToString()
                 .Type = Command.eProbeType.GP_CO2
-                .Value1 = dev.CO2
+                .Value1 = co2
                 .Value1Unit = "ppm"
-                .Value1Status.Value = MeasureStatus(dev.CO2, True)
+                .Value1Status.Value = MeasureStatus(co2, True)
                 .Value2 = Single.NaN
                 .Value2Status.Value = Command.eValueStatus.NOT_VISIBLE
                 .CalcValue = Single.NaN
                 .CalcStatus.Value = Command.eValueStatus.NOT_VISIBLE
             End With
         End If
-        Return True
-    End Function
+    End Sub
 
     Private Shared Function MeasureStatus(ByVal value As Single, ByVal present As Boolean) As Command.eValueStatus
         If Not present Then Return Command.eValueStatus.NOT_VISIBLE

@@ -351,6 +351,10 @@ Partial Friend Class frmMain
                 If Settings.InterfaceType = Protocol.eInterface.UDP_CLIENT Then
                     HW4.IniFile.StrUnit(intIndex).sUnitInterfaceAdr = Settings.IP_Address
                 End If
+                ' A wireless logger is addressed by its serial, which the wireless search hands on as IP address.
+                If Settings.InterfaceType = Protocol.eInterface.DalreFen Or Settings.InterfaceType = Protocol.eInterface.FlexGate2 Then
+                    HW4.IniFile.StrUnit(intIndex).sUnitInterfaceAdr = Settings.IP_Address
+                End If
             Else
                 HW4.IniFile.StrUnit(intIndex).iMasterInterface = CInt(Settings.InterfaceType)
                 If Settings.InterfaceType = Protocol.eInterface.SERIAL Then HW4.IniFile.StrUnit(intIndex).sMasterInterfaceAdr = Settings.CommPort

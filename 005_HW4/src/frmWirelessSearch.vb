@@ -300,6 +300,8 @@ Public Class frmWirelessSearch
 
     Private Sub SearchInterface()
         Dim FoundInterfaces As New List(Of DalreFen.InterfaceInfo)
+        ' An error of the search (e.g. no dongle server to start) is logged; on this thread it would end HW4.
+        Try
         DalreFen.AbortMonitoring()
         DalreFenFG2.SetSearching(True)
         Dim dongleType As DalreFenFG2.DongleDetectResult = DalreFenFG2.DetectUsbDongleType()
@@ -356,7 +358,11 @@ Public Class frmWirelessSearch
                 iface.Status = CheckInterface(iface.IpAdress.ToString)
             End If
         Next
-        DalreFenFG2.SetSearching(False)
+        Catch ex As Exception
+            Call Var.Event_Logg(ex.Message, ex.StackTrace)
+        Finally
+            DalreFenFG2.SetSearching(False)
+        End Try
     End Sub
 
     Private Sub ShowInterfaces()
