@@ -236,9 +236,7 @@ Public Class DalreFenFG2
             LogginEnabled = params.StopMode <> &HEE
             ' LogPeriode2Sec counts 2-second units: 30 gives 60 s.
             LogginInterval = New TimeSpan(0, 0, params.LogPeriode2Sec * 2)
-            ' Only the low four bits are kept, so bit &H10 tested in CalcFlashFullTime is clear
-            ' after this.
-            HkBits = params.HkBits And &HF
+            HkBits = params.HkBits And &H1F
             HkdReload = params.HkdReload
             'Bugfix: 12.08.2015
             'Verarbeitung für Temp-, Humi- und CO2-Kanal zugefügt
@@ -713,10 +711,7 @@ Public Class DalreFenFG2
                                 Devices(hell.Serial).InterfaceAddress = interf.Key
                                 Devices(hell.Serial).Signal = hell.Signal
                                 Devices(hell.Serial).NetId = hell.NetId
-                                If _Devices.ContainsKey(hell.Serial) Then
-                                    ' A serial heard through a second interface makes this Add
-                                    ' throw. The inner Catch then drops the rest of that
-                                    ' interface's list.
+                                If Not result.ContainsKey(hell.Serial) Then
                                     result.Add(hell.Serial, _Devices(hell.Serial))
                                 End If
                             Next
@@ -1349,7 +1344,8 @@ Public Class DalreFenFG2
         For Each file In dirInfo.GetFiles()
             Dim targetFileName As String = IO.Path.Combine(target, file.Name)
             Try
-                file.CopyTo(targetFileName, True)
+                ' A file is not copied onto itself (INI folder = program folder), which Mono empties.
+                If file.FullName <> IO.Path.GetFullPath(targetFileName) Then file.CopyTo(targetFileName, True)
             Catch ex As Exception
                 'Überspringe die gesperrten Dateien
             End Try
