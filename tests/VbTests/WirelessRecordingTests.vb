@@ -1,129 +1,15 @@
 Imports System.Net
-Imports System.Net.Sockets
 Imports HW4
 
 ''' <summary>
-''' 005's first-generation wireless loggers (DalreFen) against an interface stand-in on
-''' localhost:8766 that speaks the text protocol of JaldaTro's FG2 client, and the PC recording
-''' (OnlineRecording) read back by the log viewer (frmViewData2), and frmExplorer's folder tree.
+''' 005's first-generation wireless loggers (DalreFen) against the USB dongle's server stand-in
+''' (stubs/NetDongle) on localhost:8766, and the PC recording (OnlineRecording) read back by the log
+''' viewer (frmViewData2), and frmExplorer's folder tree.
 ''' </summary>
 <Collection("HW4 unit settings")>
 Public Class WirelessRecordingTests
 
-    Private Const Serial As UInteger = &HC10123UI
-
-    ''' <summary>
-    ''' A wireless interface hearing one HC2 logger: hello list, identification, the two parameter
-    ''' blocks and their writes. Records are tagged hex as JaldaTro.Model.Decode reads them.
-    ''' </summary>
-    Private Class FakeInterface
-        Private ReadOnly _Listener As New TcpListener(IPAddress.Loopback, 8766)
-        Public ReadOnly DevParams(640 + 64 - 1) As Byte
-        Public Hello As String
-
-        Public Sub New()
-            Hello = Hex(IntTag(&HBD, CInt(Serial)), UShortTag(&HFF, 200), UShortTag(&HF5, 7), UShortTag(&HFB, 3600), FloatTag(0, 45.5F), FloatTag(1, 21.25F))
-            Dim desc() As Byte = Text.Encoding.UTF8.GetBytes("Lab probe")
-            Array.Copy(desc, 0, DevParams, 24, desc.Length)
-            DevParams(10) = 1 : DevParams(11) = &H2C ' 300 two-second units: 600 s
-            Channel(0, 3, 20.0F, 80.0F, 5)
-            Channel(1, 1, -5.0F, 40.0F, 1)
-            _Listener.Start()
-            Dim t As New Threading.Thread(AddressOf Accept) With {.IsBackground = True}
-            t.Start()
-        End Sub
-
-        Private Sub Channel(ByVal index As Integer, ByVal phys As Byte, ByVal low As Single, ByVal high As Single, ByVal action As Byte)
-            Dim b As Integer = 640 + index * 32
-            Array.Copy(BigEndian(BitConverter.GetBytes(high)), 0, DevParams, b + 14, 4)
-            Array.Copy(BigEndian(BitConverter.GetBytes(low)), 0, DevParams, b + 18, 4)
-            DevParams(b + 24) = action
-            DevParams(b + 25) = phys
-        End Sub
-
-        Public Sub [Stop]()
-            _Listener.Stop()
-        End Sub
-
-        Private Sub Accept()
-            Try
-                Do
-                    Dim client As TcpClient = _Listener.AcceptTcpClient()
-                    Dim t As New Threading.Thread(Sub() Serve(client)) With {.IsBackground = True}
-                    t.Start()
-                Loop
-            Catch ex As SocketException
-            End Try
-        End Sub
-
-        Private Sub Serve(ByVal client As TcpClient)
-            Using client
-                Dim stream As NetworkStream = client.GetStream()
-                Send(stream, "OK:" & Hex(IntTag(&HBD, &H777)) & vbLf)
-                Dim pending As String = ""
-                Dim buffer(8191) As Byte
-                Do
-                    Dim n As Integer = stream.Read(buffer, 0, buffer.Length)
-                    If n <= 0 Then Exit Do
-                    pending &= Text.Encoding.UTF8.GetString(buffer, 0, n)
-                    While pending.Contains(vbLf & vbLf)
-                        Dim cmd As String = pending.Substring(0, pending.IndexOf(vbLf & vbLf))
-                        pending = pending.Substring(cmd.Length + 2)
-                        Send(stream, Answer(cmd) & "$RES:1" & vbLf)
-                        If cmd = "x" Then Exit Do
-                    End While
-                Loop
-            End Using
-        End Sub
-
-        Private Function Answer(ByVal cmd As String) As String
-            If cmd = "h" OrElse cmd = "h1" Then Return "." & Hello & vbLf
-            ' identification: cookie, clock, type/version 1.5, flash size and write position
-            If cmd = "m" Then Return "." & Hex(IntTag(&HBE, 1234), UShortTag(&HFC, &H6D15), IntTag(&HB0, 100000), IntTag(&HB2, 25000)) & vbLf
-            If cmd.StartsWith("m$") Then
-                Dim start As Integer = Convert.ToInt32(cmd.Substring(2, 4), 16)
-                Dim block() As Byte
-                If start = &H800 Then
-                    block = New Byte(127) {}
-                    block(8) = 2 ' two channels
-                Else
-                    block = DevParams
-                End If
-                Return String.Format(".{0:X4}:{1}", start, Hex(block)) & vbLf
-            End If
-            If cmd.StartsWith("w$") Then
-                Dim start As Integer = Convert.ToInt32(cmd.Substring(2, 4), 16) - &H880
-                Dim data As String = cmd.Substring(7)
-                For i As Integer = 0 To data.Length \ 2 - 1
-                    DevParams(start + i) = Convert.ToByte(data.Substring(i * 2, 2), 16)
-                Next
-            End If
-            Return ""
-        End Function
-
-        Private Shared Sub Send(ByVal stream As NetworkStream, ByVal message As String)
-            Dim b() As Byte = Text.Encoding.UTF8.GetBytes(message)
-            stream.Write(b, 0, b.Length)
-        End Sub
-
-        Private Shared Function BigEndian(ByVal b() As Byte) As Byte()
-            Array.Reverse(b)
-            Return b
-        End Function
-        Private Shared Function IntTag(ByVal tag As Byte, ByVal v As Integer) As Byte()
-            Return {tag}.Concat(BigEndian(BitConverter.GetBytes(v))).ToArray()
-        End Function
-        Private Shared Function UShortTag(ByVal tag As Byte, ByVal v As Integer) As Byte()
-            Dim raw As Integer = (v + &H8000) And &HFFFF
-            Return {tag, CByte(raw >> 8), CByte(raw And &HFF)}
-        End Function
-        Private Shared Function FloatTag(ByVal channel As Byte, ByVal v As Single) As Byte()
-            Return {channel}.Concat(BigEndian(BitConverter.GetBytes(v))).ToArray()
-        End Function
-        Private Shared Function Hex(ByVal ParamArray parts()() As Byte) As String
-            Return String.Concat(parts.SelectMany(Function(p) p).Select(Function(x) x.ToString("X2")))
-        End Function
-    End Class
+    Private Const Serial As UInteger = &HC100123UI
 
     ''' <summary>
     ''' The wireless search finds the logger; the settings dialog reads it, writes a change and reads
@@ -131,26 +17,28 @@ Public Class WirelessRecordingTests
     ''' </summary>
     <Fact>
     Public Sub LoggerIsFoundReadWrittenAndMeasured()
-        Dim fake As New FakeInterface()
+        Dim Server As New NetDongle.Dongle(IO.Path.GetTempPath(), NetDongle.Logger.Standard())
+        Server.Start(IPAddress.Loopback, NetDongle.Dongle.PORT)
         Try
             DalreFen.InitInterface("localhost-1-0")
             Dim found = DalreFen.SearchDevices()
-            Assert.Equal(200, found(Serial))
+            Assert.Equal({Serial, &HCA00456UI}, found.Keys.ToArray)
+            Assert.InRange(found(Serial), 130, 210)
 
             Assert.True(DalreFen.ReadParameter(Serial))
             Dim dev As DalreFen.DeviceInfo = DalreFen.Devices(Serial)
-            Assert.Equal("Lab probe", dev.Description)
+            Assert.Equal("HC2 logger", dev.Description)
             Assert.Equal(600, dev.Interval)
             Assert.Equal(80.0F, dev.AlarmHumiHi)
-            Assert.True(dev.AlarmHumiEnable)
-            Assert.False(dev.AlarmTempEnable)
-            Assert.Equal(25000UI, dev.FlashUsed)
+            Assert.False(dev.AlarmHumiEnable)
+            Assert.Equal(145UI * 15UI, dev.FlashUsed)
 
             dev.Description = "Cold room"
             dev.AlarmTempEnable = True
             dev.StopMode = 123
             Assert.True(DalreFen.ProgramParameter(Serial))
             dev.Description = ""
+            dev.AlarmTempEnable = False
             Assert.True(DalreFen.ReadParameter(Serial))
             Assert.Equal("Cold room", dev.Description)
             Assert.True(dev.AlarmTempEnable)
@@ -161,10 +49,11 @@ Public Class WirelessRecordingTests
             Assert.True(DalreFen.ReadMeasurement(Serial, m))
             Assert.Equal(Serial.ToString, m.SerialNumber)
             Assert.Equal("G"c, m.DeviceID)
-            Assert.Equal(45.5F, m.Probe(0).Value1)
+            Assert.InRange(m.Probe(0).Value1, 30.0F, 70.0F)
+            Assert.InRange(m.Probe(0).Value2, 18.0F, 26.0F)
             Assert.Equal(3.6F, m.Battery, 3)
         Finally
-            fake.Stop()
+            Server.Stop()
         End Try
     End Sub
 
