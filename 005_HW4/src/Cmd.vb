@@ -127,8 +127,9 @@ Public Module Cmd
 
   ''' <summary>
   ''' Port of the settings as in frmNetSearch.GetPortType/GetPortAddress: the COM port number, the
-  ''' USB ID or the IP address (with ":port" when one is set). MasterOnly talks to the instrument
-  ''' on the port, otherwise to the slave at Address on its bus.
+  ''' USB ID or the IP address (with ":port" when the address names none and the port is not the
+  ''' driver's 2101), so a unit's dialogs and its monitoring share one port driver. MasterOnly talks
+  ''' to the instrument on the port, otherwise to the slave at Address on its bus.
   ''' </summary>
   Private Function Connect(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte) As Link
     Dim Port As Communication.ePortType
@@ -140,7 +141,7 @@ Public Module Cmd
       Case Protocol.eINTERFACE.ETHERNET
         Port = Communication.ePortType.TCP
         PortAddress = Settings.IP_Address
-        If Settings.IP_Port > 0 Then PortAddress &= ":" & CStr(Settings.IP_Port)
+        If Settings.IP_Port > 0 AndAlso Settings.IP_Port <> 2101 AndAlso Not PortAddress.Contains(":") Then PortAddress &= ":" & CStr(Settings.IP_Port)
       Case Protocol.eINTERFACE.UART_API
         Port = Communication.ePortType.COM_API
         PortAddress = Settings.IP_Address

@@ -92,20 +92,22 @@ Public Class TCP : Implements IPortDriver
                 Open = Communication.eOpenResult.Unknown
 
                 If Not m_PortOpen Then
+                    ' The address stays as given: Communication finds this driver by it.
+                    Dim Host As String = m_IPAddress
                     If m_IPAddress.Contains(":") Then
                         Dim tmp() As String = m_IPAddress.Split(":"c)
-                        m_IPAddress = tmp(0)
+                        Host = tmp(0)
                         m_TCPPort = CInt(tmp(1))
                     End If
-                    If CheckIP(m_IPAddress) Then
+                    If CheckIP(Host) Then
                         TCPserver = New Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
                         Dim Pingsender As New System.Net.NetworkInformation.Ping
 
                         ' The host must answer a ping within 100 ms; if it does not, no connect is
                         ' tried and Open returns Unknown.
-                        If Pingsender.Send(m_IPAddress, 100).Status = IPStatus.Success Then
+                        If Pingsender.Send(Host, 100).Status = IPStatus.Success Then
                             Dim ir As System.IAsyncResult
-                            ir = TCPserver.BeginConnect(m_IPAddress, m_TCPPort, Nothing, Nothing)
+                            ir = TCPserver.BeginConnect(Host, m_TCPPort, Nothing, Nothing)
 
                             ' Waits up to 5000 ms plus maxWait for the connect to finish; if it
                             ' times out or the socket is not connected, the socket is closed and
