@@ -183,10 +183,11 @@ Public Module Var
     End Enum
 
     Public Enum eAWETrend
-        Unchanged
-        Constant
+        None
         Up
         Down
+        Constant
+        Unchanged
     End Enum
 
     ' Numbers of the user events, the keys of [Event.Messages] in the language file.
@@ -330,7 +331,7 @@ Public Module Var
         Dim s As String = CStr(Text).Trim.Replace(","c, "."c)
         Dim d As Double
         If Double.TryParse(s, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return CSng(d)
-        Return CSng(Val(s))
+        Return CSng(Val(RegularExpressions.Regex.Match(s, "^[-+]?[0-9.]*").Value))
     End Function
 
     ''' <summary>

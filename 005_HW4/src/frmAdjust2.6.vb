@@ -114,7 +114,7 @@ Partial Public Class frmAdjust2
 
           Dim TempPoints As New HygroClip.AquiredPoints
           TempPoints.Count = Me.Device.SensorData.AquireCount
-          TempPoints.ReadMode = HygroClip.AquiredPoints.eReadMode.AdjValues
+          TempPoints.ReadMode = HygroClip.AquiredPoints.eReadMode.RawValues
 
           result = Me.Device.Read(TempPoints)
           ' On a failed read the previous raw and temperature arrays are kept.

@@ -779,7 +779,7 @@ Public Class uctrlGroupAdjust
                         SetHC2DriverAddressing(probe.Device)
                         If probe.HumiPoints Is Nothing Then probe.HumiPoints = New AquiredPoints
                         probe.HumiPoints.Count = probe.HumiAcquired
-                        probe.HumiPoints.ReadMode = AquiredPoints.eReadMode.RawValues
+                        probe.HumiPoints.ReadMode = AquiredPoints.eReadMode.AdjValues
                         ' The acquired points are read before the adjust command, so WriteHumiFDA
                         ' can record them afterwards. Count comes from the last Info or Acquire
                         ' pass, and the result of this read is replaced by the write result.

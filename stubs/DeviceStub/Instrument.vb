@@ -8,6 +8,7 @@
 ' slave search (SRC) and, for the HygroClip, a logger (LGC) that fills the log memory; the HP23
 ' also takes its clock (TID).
 '   kind "hc2":  HygroClip 2 probe, unit ID "F", type 5, one probe (HygroClip classes)
+'   kind "lowdp": low dew point probe, unit ID "f", otherwise as hc2 (LowDp classes)
 '   kind "hp23": HP23 hand-held, unit ID "H", type 80, two probes (HP23 classes)
 Imports System.Globalization
 Imports System.Text
@@ -65,8 +66,8 @@ Public Class Instrument
     Public Sub New(ByVal Kind As String)
         Me.Kind = Kind.ToLowerInvariant
         Select Case Me.Kind
-            Case "hc2"
-                ID = "F"c : Type = 5 : Version = "V1.7" : m_Address = 0
+            Case "hc2", "lowdp"
+                ID = If(Me.Kind = "lowdp", "f"c, "F"c) : Type = 5 : Version = "V1.7" : m_Address = 0
                 SerialAt = MFG + 9 : DescriptionAt = PROPS + 98 : PasswordAt = PASSWORD
                 TempUnitAt = PROPS + 11 : FahrenheitCode = 1
                 CalcAt = {PROPS + 10} : AlarmBitsAt = {PROPS + 1} : AlarmLimitsAt = {PROPS + 52}
@@ -107,7 +108,7 @@ Public Class Instrument
                 PutText("Probe 1", HP23_PROPS + &H4 + &H3A, 12)
                 PutText("Probe 2", HP23_PROPS + &H54 + &H3A, 12)
             Case Else
-                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, nt)")
+                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, lowdp, hp23, nt)")
         End Select
         ' every probe computes the dew point and has alarm limits (off)
         For p As Integer = 0 To CalcAt.Length - 1
@@ -418,7 +419,9 @@ Public Class Instrument
     ''' <summary>
     ''' HCA "probe;parameter;action;value;": action 1 adjusts humidity (parameter 0/1) or
     ''' temperature (2) so that the reading equals the reference value; action 2 restores the
-    ''' factory state; acquiring (0) and clearing (3) points are acknowledged.
+    ''' factory state. Acquiring (0) a humidity point stores its raw value, reference (hundredths)
+    ''' and temperature in the point tables and counts it; with points, a humidity adjustment
+    ''' takes their mean difference instead of the value; adjusting and clearing (3) drop them.
     ''' </summary>
     Private Function Adjust(ByVal Data As String) As String
         Dim f() As String = Fields(Data)
@@ -427,9 +430,23 @@ Public Class Instrument
         If f.Length < 4 OrElse Not Integer.TryParse(f(1), Parameter) OrElse Not Integer.TryParse(f(2), Action) _
            OrElse Not Double.TryParse(f(3), NumberStyles.Float, CultureInfo.InvariantCulture, Reference) Then Return "ERR"
         Dim Now As Date = Date.Now
+        Dim Count As Integer = Memory(SENSOR_DATA + &H402)
         Select Case Action
+            Case 0
+                If Parameter <= 1 AndAlso Count < 100 Then
+                    Array.Copy(BitConverter.GetBytes(CShort(Humidity(Now) * 100)), 0, Memory, 678 + Count * 2, 2)
+                    Array.Copy(BitConverter.GetBytes(CUShort(Reference * 100)), 0, Memory, 878 + Count * 2, 2)
+                    Array.Copy(BitConverter.GetBytes(CShort(Temperature(Now) * 100)), 0, Memory, 1078 + Count * 2, 2)
+                    Memory(SENSOR_DATA + &H402) = CByte(Count + 1)
+                End If
             Case 1
-                If Parameter = 0 OrElse Parameter = 1 Then
+                If (Parameter = 0 OrElse Parameter = 1) AndAlso Count > 0 Then
+                    ' the acquired points: their mean difference between reference and reading
+                    For i As Integer = 0 To Count - 1
+                        HumiOffset += (BitConverter.ToUInt16(Memory, 878 + i * 2) - BitConverter.ToInt16(Memory, 678 + i * 2)) / 100.0 / Count
+                    Next
+                    Memory(SENSOR_DATA + &H402) = 0
+                ElseIf Parameter = 0 OrElse Parameter = 1 Then
                     HumiOffset += Reference - Humidity(Now)
                 ElseIf Parameter = 2 Then
                     TempOffset += Reference - Temperature(Now)
@@ -438,6 +455,8 @@ Public Class Instrument
                 End If
             Case 2
                 HumiOffset = 0 : TempOffset = 0
+            Case 3
+                If Parameter <= 1 Then Memory(SENSOR_DATA + &H402) = 0
         End Select
         Return "OK"
     End Function

@@ -1,6 +1,6 @@
 ' Plain stand-in for a measuring instrument, started from the command line:
 '   mono DeviceStub.exe [port] [kind]      port 2101 by default, kind "hc2" (HygroClip 2 probe)
-'   kind "hp23" is an HP23 hand-held with two probes, kind "nt" a HygroLog NT logger (binary protocol).
+'   kind "lowdp" is a low dew point probe (as hc2, ID f), "hp23" an HP23 hand-held with two probes, kind "nt" a HygroLog NT logger (binary protocol).
 ' It listens on 127.0.0.1 until it is ended (Ctrl+C).
 Public Module Program
 
@@ -8,7 +8,7 @@ Public Module Program
         Dim Port As Integer = 2101
         Dim Kind As String = "hc2"
         If Args.Length > 0 AndAlso Not Integer.TryParse(Args(0), Port) Then
-            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind]   (port 2101, kind hc2, hp23 or nt, hc2 by default)")
+            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind]   (port 2101, kind hc2, lowdp, hp23 or nt, hc2 by default)")
             Return 1
         End If
         If Args.Length > 1 Then Kind = Args(1)
