@@ -150,16 +150,16 @@ Partial Public Class frmCRP
     End Sub
 
     ''' <summary>
-    ''' Shared by the analog input range boxes; the range is 0..3300. Text beyond the Int16 range
-    ''' fails to parse and becomes 0, not 3300, e.g. "5000" becomes 3300 but "40000" becomes 0.
+    ''' Shared by the analog input range boxes; the range is 0..3300. Text that is no number
+    ''' becomes 0, a larger number 3300, e.g. "5000" and "40000" both become 3300.
     ''' </summary>
     Private Sub OnAnalogInRangeTextChanged(sender As Object, e As System.EventArgs)
         If TypeOf sender Is TextBox Then
             Dim tb As TextBox = DirectCast(sender, TextBox)
             If tb.DataBindings.Count = 1 Then
                 If String.IsNullOrEmpty(tb.Text) = False Then
-                    Dim Value As Int16 = 0
-                    If Int16.TryParse(tb.Text, Value) = False Then Value = 0
+                    Dim Value As Long = 0
+                    If Long.TryParse(tb.Text, Value) = False Then Value = 0
                     Value = Math.Max(Value, 0)
                     Value = Math.Min(Value, 3300)
                     If Value.ToString <> tb.Text Then

@@ -80,8 +80,8 @@ Public Class frmEvent
         Dim Count As Integer
         Dim iCRC_ErrCnt As Integer
         Try
-            ' Starts as "no mismatch"; header mismatches below do not change it, only AddLine
-            ' does.
+            ' Starts as "no mismatch"; a header line counted in iCRC_ErrCnt below, or a line that
+            ' AddLine finds broken, sets it False.
             m_CRC_Error = True
 
             ' Title and Tag get the text after the last backslash; a name without a backslash is
@@ -237,6 +237,7 @@ Public Class frmEvent
                     Loop While objReader.Peek <> -1
                 End If
             Loop While objReader.Peek <> -1
+            If iCRC_ErrCnt > 0 Then m_CRC_Error = False
 
             objReader.Close()
             lwDataTable.EndUpdate()

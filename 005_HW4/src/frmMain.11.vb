@@ -514,22 +514,20 @@ Partial Class frmMain
                             ReDim Var.StrMyUnitDB(Index).AlarmSettings(0)
 
 
-                            ' For this model the device's alarm 3 is stored in set 1 and its alarm
-                            ' 1 in set 3. Alarm 2 stays in set 2.
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).Low1 = .Properties.Alarm3Low
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).High1 = .Properties.Alarm3Hi
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).Hysterese1 = .Properties.Alarm3Hy
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).Enable1 = .Properties.Alarm3Enable
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).Low1 = .Properties.Alarm1Low
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).High1 = .Properties.Alarm1Hi
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).Hysterese1 = .Properties.Alarm1Hy
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).Enable1 = .Properties.Alarm1Enable
 
                             Var.StrMyUnitDB(Index).AlarmSettings(0).Low2 = .Properties.Alarm2Low
                             Var.StrMyUnitDB(Index).AlarmSettings(0).High2 = .Properties.Alarm2Hi
                             Var.StrMyUnitDB(Index).AlarmSettings(0).Hysterese2 = .Properties.Alarm2Hy
                             Var.StrMyUnitDB(Index).AlarmSettings(0).Enable2 = .Properties.Alarm2Enable
 
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).Low3 = .Properties.Alarm1Low
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).High3 = .Properties.Alarm1Hi
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).Hysterese3 = .Properties.Alarm1Hy
-                            Var.StrMyUnitDB(Index).AlarmSettings(0).Enable3 = .Properties.Alarm1Enable
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).Low3 = .Properties.Alarm3Low
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).High3 = .Properties.Alarm3Hi
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).Hysterese3 = .Properties.Alarm3Hy
+                            Var.StrMyUnitDB(Index).AlarmSettings(0).Enable3 = .Properties.Alarm3Enable
 
                             ' The return code of this measure read is not checked before the
                             ' serial is taken.

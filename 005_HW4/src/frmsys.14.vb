@@ -91,6 +91,7 @@ Partial Public Class frmsys
         Dim ret As Command.eCode
         Dim BiasPwd As String
         Dim LockDevice As Boolean
+        Dim claimed As Boolean
         Try
             ' Users without the write right are stopped before any password is asked for.
             If Not Var.meRight(Var.eUserRights.WriteToDevice) Then
@@ -120,7 +121,7 @@ Partial Public Class frmsys
             Loop
             SyncLock Me
                 ' If the port is still in use after the wait, nothing is sent to the device.
-                If Var.ComportIsUsed = False Then Var.ComportIsUsed = True Else Exit Sub
+                If Var.ComportIsUsed = False Then Var.ComportIsUsed = True : claimed = True Else Exit Sub
             End SyncLock
 
             ret = Cmd.SetDeviceLock(Var.INI.GetComSettings(INI_Index), IniFile.StrUnit(INI_Index).sUnitID, IniFile.StrUnit(INI_Index).byUnitAddress, LockDevice, BiasPwd)
@@ -145,7 +146,7 @@ Partial Public Class frmsys
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            Var.ComportIsUsed = False
+            If claimed Then Var.ComportIsUsed = False
         End Try
     End Sub
 

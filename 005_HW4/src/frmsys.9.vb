@@ -49,6 +49,7 @@ Partial Public Class frmsys
     End Sub
 
     Private Sub WriteDeviceData(ByVal closeAfter As Boolean)
+        Dim inuse As Boolean = True
         Try
             ' Only this mode talks to the device; other modes just close or reset the form.
             If Me.Mode = ePropertyMode.Online Then
@@ -70,9 +71,8 @@ Partial Public Class frmsys
                 End While
 
                 ' Check and claim happen together so that only one caller takes the port. If it is
-                ' still busy after the wait, nothing is written, but the close or reset below
-                ' still runs.
-                Dim inuse As Boolean
+                ' still busy after the wait, nothing is written and the form stays open with the
+                ' failure text.
                 SyncLock Me
                     inuse = Var.ComportIsUsed
                     If Not Var.ComportIsUsed Then Var.ComportIsUsed = True
@@ -109,6 +109,11 @@ Partial Public Class frmsys
                         lblInfoProg.Visible = True
                         Exit Sub
                     End If
+                Else
+                    lblInfoProg.Text = Var.INI.ReadLanguageFile("[form.sys]", "000038")
+                    lblInfoProg.ForeColor = Color.Red
+                    lblInfoProg.Visible = True
+                    Exit Sub
                 End If
             End If
 
@@ -123,9 +128,9 @@ Partial Public Class frmsys
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ' Runs on every exit path, including the early Exit Sub branches, so the shared port
-            ' flag is cleared whenever this method leaves.
-            Var.ComportIsUsed = False
+            ' Runs on every exit path, so the shared port flag is cleared whenever this method
+            ' claimed it; a flag that another job holds stays.
+            If Not inuse Then Var.ComportIsUsed = False
         End Try
     End Sub
 

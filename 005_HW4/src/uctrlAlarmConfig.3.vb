@@ -493,31 +493,31 @@ Partial Public Class uCtrlAlarmConfig
     End Sub
     Private Function CreateIDAlarmSchema() As Integer
         Dim id As Integer = 0
-        ' The next ID is the last item's ID + 1, not the highest ID. IDs 1, 5, 2 give 3. Deleting
-        ' the last item lets its ID be handed out again. An empty list gives 1.
-        If Settings.AlarmSchemas.Count > 0 Then id = Settings.AlarmSchemas(Settings.AlarmSchemas.Count - 1).ID
+        ' The next ID is the highest ID + 1, whatever the order. IDs 1, 5, 2 give 6. Deleting
+        ' the highest item lets its ID be handed out again. An empty list gives 1.
+        If Settings.AlarmSchemas.Count > 0 Then id = Settings.AlarmSchemas.Max(Function(x) x.ID)
         Return id + 1
     End Function
     Private Function CreateIDAlarmEntry(ByVal schema As AlarmSchema) As Integer
         Dim id As Integer = 0
-        If schema.Alarms.Count > 0 Then id = schema.Alarms(schema.Alarms.Count - 1).EntryID
+        If schema.Alarms.Count > 0 Then id = schema.Alarms.Max(Function(x) x.EntryID)
         Return id + 1
     End Function
 
     Private Function CreateIDAlarmProfil() As Integer
         ' User alarm IDs start at 101 on an empty list.
         Dim id As Integer = 100
-        If Settings.UserAlarms.Count > 0 Then id = Settings.UserAlarms(Settings.UserAlarms.Count - 1).ID
+        If Settings.UserAlarms.Count > 0 Then id = Settings.UserAlarms.Max(Function(x) x.ID)
         Return id + 1
     End Function
     Private Function CreateIDTimeProfil() As Integer
         Dim id As Integer = 0
-        If Settings.TimeProfiles.Count > 0 Then id = Settings.TimeProfiles(Settings.TimeProfiles.Count - 1).ID
+        If Settings.TimeProfiles.Count > 0 Then id = Settings.TimeProfiles.Max(Function(x) x.ID)
         Return id + 1
     End Function
     Private Function CreateIDEventProfil() As Integer
         Dim id As Integer = 0
-        If Settings.EventProfiles.Count > 0 Then id = Settings.EventProfiles(Settings.EventProfiles.Count - 1).ID
+        If Settings.EventProfiles.Count > 0 Then id = Settings.EventProfiles.Max(Function(x) x.ID)
         Return id + 1
     End Function
     Private Sub NameChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs)

@@ -360,6 +360,9 @@ Public Class NtInstrument
             PutText("V1.7", Data, 106 + p * 20 + 10, 6)
             Data(106 + p * 20 + 18) = Props(PROBE_RECORD + p * 60)
         Next
+        For p As Integer = CONNECTED To 6
+            Data(106 + p * 20 + 18) = 6 ' no probe connected
+        Next
         Return Data
     End Function
 
