@@ -434,7 +434,9 @@ Public Class Instrument
     ''' <summary>
     ''' HCA "probe;parameter;action;value;": action 1 adjusts humidity (parameter 0/1) or
     ''' temperature (2) so that the reading equals the reference value; action 2 restores the
-    ''' factory state; acquiring (0) and clearing (3) points are acknowledged.
+    ''' factory state. Acquiring (0) a humidity point stores its raw value, reference (hundredths)
+    ''' and temperature in the point tables and counts it; with points, a humidity adjustment
+    ''' takes their mean difference instead of the value; adjusting and clearing (3) drop them.
     ''' </summary>
     Private Function Adjust(ByVal Data As String) As String
         Dim f() As String = Fields(Data)
@@ -443,9 +445,23 @@ Public Class Instrument
         If f.Length < 4 OrElse Not Integer.TryParse(f(1), Parameter) OrElse Not Integer.TryParse(f(2), Action) _
            OrElse Not Double.TryParse(f(3), NumberStyles.Float, CultureInfo.InvariantCulture, Reference) Then Return "ERR"
         Dim Now As Date = Date.Now
+        Dim Count As Integer = Memory(SENSOR_DATA + &H402)
         Select Case Action
+            Case 0
+                If Parameter <= 1 AndAlso Count < 100 Then
+                    Array.Copy(BitConverter.GetBytes(CShort(Humidity(Now) * 100)), 0, Memory, 678 + Count * 2, 2)
+                    Array.Copy(BitConverter.GetBytes(CUShort(Reference * 100)), 0, Memory, 878 + Count * 2, 2)
+                    Array.Copy(BitConverter.GetBytes(CShort(Temperature(Now) * 100)), 0, Memory, 1078 + Count * 2, 2)
+                    Memory(SENSOR_DATA + &H402) = CByte(Count + 1)
+                End If
             Case 1
-                If Parameter = 0 OrElse Parameter = 1 Then
+                If (Parameter = 0 OrElse Parameter = 1) AndAlso Count > 0 Then
+                    ' the acquired points: their mean difference between reference and reading
+                    For i As Integer = 0 To Count - 1
+                        HumiOffset += (BitConverter.ToUInt16(Memory, 878 + i * 2) - BitConverter.ToInt16(Memory, 678 + i * 2)) / 100.0 / Count
+                    Next
+                    Memory(SENSOR_DATA + &H402) = 0
+                ElseIf Parameter = 0 OrElse Parameter = 1 Then
                     HumiOffset += Reference - Humidity(Now)
                 ElseIf Parameter = 2 Then
                     TempOffset += Reference - Temperature(Now)
@@ -454,6 +470,8 @@ Public Class Instrument
                 End If
             Case 2
                 HumiOffset = 0 : TempOffset = 0
+            Case 3
+                If Parameter <= 1 Then Memory(SENSOR_DATA + &H402) = 0
         End Select
         Return "OK"
     End Function
