@@ -126,6 +126,20 @@ Partial Public Class MyBaseForm
 
 #End Region
 
+    ''' <summary>
+    ''' Joins Changed to Source.CurrentItemChanged and to ValueChanged of the properties of each item
+    ''' that Source is given. A bound control that writes its value raises ValueChanged of the
+    ''' item's property; .NET's BindingSource passes it on as CurrentItemChanged, Mono's does not.
+    ''' </summary>
+    Protected Sub AddCurrentItemChangedHandler(ByVal Source As BindingSource, ByVal Changed As EventHandler)
+        AddHandler Source.CurrentItemChanged, Changed
+        AddHandler Source.DataSourceChanged, Sub()
+                                                 For Each Prop As PropertyDescriptor In TypeDescriptor.GetProperties(Source.DataSource)
+                                                     Prop.AddValueChanged(Source.DataSource, Changed)
+                                                 Next
+                                             End Sub
+    End Sub
+
 #Region "Add the below to your form"
 
     Protected ReadOnly Property BindingValid() As Boolean

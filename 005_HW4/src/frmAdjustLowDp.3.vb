@@ -240,6 +240,9 @@ Partial Class frmAdjustLowDp
                 ' Frost points are used when the device calculation mode is DIFF.
                 IsFrostPoint = (Device.Properties.Calculation = IxlaVia.LowDp.DeviceProperties.eCalculation.DIFF)
                 MeasurementBindingSource.DataSource = Device.Measure
+                ' Mono drops the designer's DataMember "Probe" while the measurement source holds
+                ' only its type; set again, the probe labels follow Measure.Probe(0).
+                ProbeBindingSource.DataMember = "Probe"
                 StatusInfoBindingSource.DataSource = Device.StatusInfo
                 DeviceWriteDatesBindingSource.DataSource = Device.FDA
                 ' This snapshot is taken after the bindings are set, so OldFDAInfo holds the

@@ -502,10 +502,10 @@ Public Class frmAwTherm
 
     Private Sub AddEventHandlers()
 
-        AddHandler AwThermInfoBindingSource.CurrentItemChanged,
+        AddCurrentItemChangedHandler(AwThermInfoBindingSource,
                     Sub()
                         DataSourceCurrentItemChanged()
-                    End Sub
+                    End Sub)
 
     End Sub
 

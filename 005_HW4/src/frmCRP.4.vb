@@ -11,9 +11,9 @@ Partial Public Class frmCRP
     Private Sub AddEventHandlers()
         ' ----------- WRITE HANDLERS -----------
         ' Für die Messwerte, die im Speicher vor sich hin dümpeln. Funktioniert nicht für Sub-Properties (PropertyChanged der Hauptproperty wird nicht aufgerufen)
-        AddHandler DevicePropertiesBindingSource.CurrentItemChanged, Sub() SetChangedFlag()
-        AddHandler DeviceMFGBindingSource.CurrentItemChanged, Sub() SetChangedFlag()
-        AddHandler DeviceFDAInfoBindingSource.CurrentItemChanged, Sub() SetChangedFlag()
+        AddCurrentItemChangedHandler(DevicePropertiesBindingSource, Sub() SetChangedFlag())
+        AddCurrentItemChangedHandler(DeviceMFGBindingSource, Sub() SetChangedFlag())
+        AddCurrentItemChangedHandler(DeviceFDAInfoBindingSource, Sub() SetChangedFlag())
         ' Bei einer Messwertaufzeichnung wird kein Textchanged gemeldet, drum hier der Umweg über Bindings
         AddHandler tbDispBrightness.ValueChanged, Sub() SetChangedFlag()
         ' tbValveZeroRepeat.TextChanged gets two handlers; they run in the order they are attached

@@ -521,7 +521,7 @@ Partial Public Class frmCRP1
 
     Private Sub AddEventHandlers()
         ' Any edit of bound properties or display contrast marks data as changed.
-        AddHandler DevicePropertiesBindingSource.CurrentItemChanged, Sub() SetChangedFlag()
+        AddCurrentItemChangedHandler(DevicePropertiesBindingSource, Sub() SetChangedFlag())
         AddHandler tbDispContrast.ValueChanged, Sub() SetChangedFlag()
 
         AddHandler tbProbeHumiFix.TextChanged, AddressOf OnHumiFixValueChanged

@@ -374,7 +374,9 @@ Public Class frmFastConfLogger
             pnlLogging.Visible = True
             Return
         End If
-        ' A failed read, passed as Nothing, closes the dialog.
+        ' A failed read, passed as Nothing, closes the dialog; enabled first, as a disabled form
+        ' ignores Close under Mono.
+        Enabled = True
         Close()
     End Sub
 

@@ -142,7 +142,7 @@ Public Class Transmitter
                 ' temperature -40..60 (4..20 mA), relays on humidity and temperature
                 Memory(P) = 3 : Memory(P + 2) = 1 : PutText("%r", P + 3, 2) : Memory(P + 5) = 3
                 Memory(P + 10) = 30 : Memory(P + 11) = 50 : Memory(P + 12) = 2
-                Memory(P + 35) = 4
+                Memory(P + 35) = &H44
                 Memory(P + 36) = 1 : BitConverter.GetBytes(CShort(100)).CopyTo(Memory, P + 40)
                 Memory(P + 42) = 2 : BitConverter.GetBytes(CShort(-40)).CopyTo(Memory, P + 44) : BitConverter.GetBytes(CShort(60)).CopyTo(Memory, P + 46)
                 PutText("HC2", P + 102, 12)

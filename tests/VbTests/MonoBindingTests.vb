@@ -1,0 +1,158 @@
+Imports System.IO
+Imports System.Reflection
+Imports HW4
+
+''' <summary>
+''' Bound controls of the device dialogs under Mono, as frmMain opens the dialogs for unit 1 on the
+''' instrument stand-in (stubs/DeviceStub) started in-process on a free loopback port: an edit that
+''' a bound control writes reaches the unit by Adopt (frmCRP, frmCRP1, frmAwTherm), the LowDp
+''' service dialog shows the probe's values, and the fast configurer closes after a failed read.
+''' </summary>
+Public Class MonoBindingTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
+        Return CType(F.Controls.Find(Name, True).First, T)
+    End Function
+
+    Private Shared Sub Click(ByVal F As Control, ByVal Name As String)
+        GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(F, Name), {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub WaitFor(ByVal Done As Func(Of Boolean))
+        Dim Until As Date = Date.Now.AddSeconds(20)
+        Do Until Done() OrElse Date.Now > Until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Unit 1 entered as the IP search enters a unit of the stand-in's kind (Silent: the stand-in
+    ''' stopped, its port closed); Job gets the form that Open makes, shown as frmMain shows it, and
+    ''' the stand-in's address. The user may write to devices. Settings and units are restored
+    ''' afterwards.
+    ''' </summary>
+    Private Shared Sub WithDialog(ByVal Device As DeviceStub.Instrument, ByVal Open As Func(Of Form), ByVal Job As Action(Of Form, String), Optional ByVal Silent As Boolean = False)
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
+        If Var.AppDirectory <> Folder Then
+            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
+            Var.INI.IniFilePath = Folder
+            Var.INI.ReadIniFile()
+            Var.INI.ReadLanguageFileFromDisk()
+        End If
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Rights As String = Var.sUserright
+        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
+        Dim Stub As New DeviceStub.Server(Device)
+        Stub.Start(0)
+        Dim Port As Integer = Stub.Port
+        Dim Dlg As Form = Nothing
+        Try
+            If Silent Then Stub.Stop()
+            Dim Unit As New DeviceSettings
+            Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
+            Unit.sUnitInterfaceAdr = "127.0.0.1:" & Port
+            Unit.sMasterInterfaceAdr = ""
+            Unit.sUnitID = Device.ID
+            Unit.sUnitType = CStr(Device.Type)
+            Unit.byUnitAddress = CByte(Device.Address)
+            Unit.sUnitSerialNumber = Device.SerialNumber
+            Unit.sUnitBaudrate = "57600"
+            Unit.sUnitsName = "Test unit"
+            Unit.bAvailable = True
+            IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
+            Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+            ReDim Var.StrMyUnitDB(1).MyData.Probe(8)
+            Var.sUserright = "1111111111"
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
+            Dlg = Open()
+            Dim Base As MyBaseForm = CType(Dlg, MyBaseForm)
+            WaitFor(Function() Base.CommunicationStatus <> MyBaseForm.eStatus.InProgress)
+            Dlg.Show()
+            WaitFor(Function() Base.CommunicationStatus >= MyBaseForm.eStatus.Failed OrElse Not Dlg.Visible)
+            Application.DoEvents()
+            Job(Dlg, Unit.sUnitInterfaceAdr)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : Var.sUserright = Rights
+            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
+        End Try
+    End Sub
+
+    ''' <summary>The dialog's description edited in its text box, which writes it to the bound properties.</summary>
+    Private Shared Sub EditDescription(ByVal Dlg As Form)
+        Dim Description As TextBox = C(Of TextBox)(Dlg, "tbDevDescription")
+        Assert.Equal("Stand-in", Description.Text.Trim)
+        Description.Text = "Room 12"
+        Description.DataBindings("Text").WriteValue()
+        Assert.True(C(Of Button)(Dlg, "btAdopt").Enabled)
+        Click(Dlg, "btAdopt")
+    End Sub
+
+    <Fact>
+    Public Sub CRPDialogWritesAnEditedDescription()
+        WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmCRP(1),
+            Sub(Dlg, Address)
+                EditDescription(Dlg)
+                Dim Device As New IxlaVia.CRP(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False)
+                Dim Props As New IxlaVia.CRP.DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
+                Assert.Equal("Room 12", Props.Description.Trim)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub CRP1DialogWritesAnEditedDescription()
+        WithDialog(New DeviceStub.Transmitter("crp1"), Function() New frmCRP1(1),
+            Sub(Dlg, Address)
+                EditDescription(Dlg)
+                Dim Device As New IxlaVia.C1RP(IxlaVia.Communication.ePortType.TCP, Address, "c"c, 0, False)
+                Dim Props As New IxlaVia.C1RP.DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
+                Assert.Equal("Room 12", Props.Description.Trim)
+            End Sub)
+    End Sub
+
+    ''' <summary>frmAwTherm: the trend indicator switched off enables OK and Adopt; Adopt writes it.</summary>
+    <Fact>
+    Public Sub AwThermDialogEnablesAdoptOnAnEdit()
+        WithDialog(New DeviceStub.AwThermInstrument(), Function() New frmAwTherm(1),
+            Sub(Dlg, Address)
+                Assert.False(C(Of Button)(Dlg, "btAdpot").Enabled)
+                C(Of ComboBox)(Dlg, "cbTrendIndicator").SelectedValue = False
+                Assert.True(C(Of Button)(Dlg, "btAdpot").Enabled)
+                Assert.True(C(Of Button)(Dlg, "btOK").Enabled)
+                Click(Dlg, "btAdpot")
+                Dim Device As New IxlaVia.AwTherm.AwTherm(IxlaVia.Communication.ePortType.TCP, Address)
+                Dim Info As New IxlaVia.AwTherm.AwThermInfo
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Info))
+                Assert.False(Info.TrendIndicator)
+            End Sub)
+    End Sub
+
+    ''' <summary>frmAdjustLowDp: the current-value label shows the probe's temperature and unit.</summary>
+    <Fact>
+    Public Sub AdjustLowDpShowsTheProbesTemperature()
+        WithDialog(New DeviceStub.Instrument("lowdp"), Function() New frmAdjustLowDp(1),
+            Sub(Dlg, Address)
+                WaitFor(Function() CType(Dlg, MyBaseForm).CommunicationStatus = MyBaseForm.eStatus.Completed)
+                Assert.Matches("^-?[0-9]+[.,][0-9]+ ?°C$", C(Of Label)(Dlg, "lblTemp").Text)
+            End Sub)
+    End Sub
+
+    ''' <summary>frmFastConfLogger of an HL20 that does not answer closes after the failed read.</summary>
+    <Fact>
+    Public Sub FastConfLoggerClosesAfterAFailedRead()
+        WithDialog(New DeviceStub.Instrument("hl20"), Function() New frmFastConfLogger(1),
+            Sub(Dlg, Address)
+                Assert.False(Dlg.Visible)
+            End Sub, True)
+    End Sub
+
+End Class
