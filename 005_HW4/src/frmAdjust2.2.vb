@@ -331,6 +331,9 @@ Partial Public Class frmAdjust2
 
         'Zeigt die Feuchte-, Temperatur und Tabwerte an. Keine neuen Werte, aber die Daten kommen direct von die einzelne Property. So ist der Zugriff schneller
         MeasurementBindingSource.DataSource = Device.Measure
+        ' Mono drops the designer's DataMember "Probe" while the measurement source holds only its
+        ' type; set again, the probe labels follow Measure.Probe(0).
+        ProbeBindingSource.DataMember = "Probe"
         StatusInfoBindingSource.DataSource = Device.StatusInfo
         DeviceWriteDatesBindingSource.DataSource = Device.FDAInfo
         SimulationBindingSource.DataSource = InternalSimulation
