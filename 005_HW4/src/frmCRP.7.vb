@@ -92,7 +92,7 @@ Partial Public Class frmCRP
                     .Low2 = _DeviceProps.AlarmTempLow
                     .High2 = _DeviceProps.AlarmTempHi
                     .Hysterese2 = _DeviceProps.AlarmTempHy
-                    .Enable2 = _DeviceProps.AlarmCalcEnable
+                    .Enable2 = _DeviceProps.AlarmTempEnable
 
                     .Low3 = _DeviceProps.AlarmCalcLow
                     .High3 = _DeviceProps.AlarmCalcHi

@@ -111,7 +111,11 @@ Public Class AsciiFamilies2Tests
             End Sub)
     End Sub
 
-    ''' <summary>frmCRP: the valves' zero adjustment every 2 days, set to 3 and adopted (in minutes on the unit).</summary>
+    ''' <summary>
+    ''' frmCRP: the valves' zero adjustment every 2 days, set to 3 and adopted (in minutes on the
+    ''' unit); the written temperature alarm, on while the calculated one is off, is the unit's
+    ''' temperature alarm for the monitoring.
+    ''' </summary>
     <Fact>
     Public Sub CRPDialogWritesTheZeroAdjustmentInterval()
         WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmCRP(1),
@@ -119,11 +123,15 @@ Public Class AsciiFamilies2Tests
                 Dim Days As TextBox = C(Of TextBox)(Dlg, "tbValveZeroRepeat")
                 Assert.Equal("2", Days.Text)
                 Days.Text = "3"
+                Dim Written As IxlaVia.CRP.DeviceProperties = DirectCast(GetType(frmCRP).GetField("_DeviceProps", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Dlg), IxlaVia.CRP.DeviceProperties)
+                Written.AlarmTempEnable = True : Written.AlarmCalcEnable = False
                 Click(Dlg, "btAdopt")
                 Dim Device As New IxlaVia.CRP(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False)
                 Dim Props As New IxlaVia.CRP.DeviceProperties
                 Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
                 Assert.Equal(3UI * 24 * 60, Props.ValvesZeroAdjustRepeatTime)
+                Assert.True(Var.StrMyUnitDB(1).AlarmSettings(1).Enable2)
+                Assert.False(Var.StrMyUnitDB(1).AlarmSettings(1).Enable3)
             End Sub)
     End Sub
 
