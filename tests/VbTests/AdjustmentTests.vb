@@ -12,18 +12,6 @@ Public Class AdjustmentTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>The program's settings and language from HW4.INI beside HW4.exe (as FormsTests does).</summary>
-    Private Shared Sub LoadSettings()
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
-    End Sub
-
     ''' <summary>Unit 1 of this ID over Ethernet at Address; the caller restores StrUnit and StrMyUnitDB.</summary>
     Private Shared Sub SetUnit(ByVal Address As String, ByVal ID As String)
         Dim Unit As New DeviceSettings

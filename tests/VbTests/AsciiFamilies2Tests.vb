@@ -13,10 +13,6 @@ Public Class AsciiFamilies2Tests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
-        Return CType(F.Controls.Find(Name, True).First, T)
-    End Function
-
     Private Shared Sub Click(ByVal F As Control, ByVal Name As String)
         GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(F, Name), {EventArgs.Empty})
     End Sub

@@ -13,21 +13,6 @@ Public Class AsciiFamiliesTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    Private Shared Sub LoadSettings()
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
-    End Sub
-
-    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
-        Return CType(F.Controls.Find(Name, True).First, T)
-    End Function
-
     Private Shared Sub Click(ByVal Target As Control)
         GetType(Control).GetMethod("OnClick", Flags).Invoke(Target, {EventArgs.Empty})
         Application.DoEvents()

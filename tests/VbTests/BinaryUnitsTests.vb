@@ -14,22 +14,6 @@ Public Class BinaryUnitsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>The program's settings and language from HW4.INI beside HW4.exe (as FormsTests does).</summary>
-    Private Shared Sub LoadSettings()
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
-    End Sub
-
-    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
-        Return CType(F.Controls.Find(Name, True).First, T)
-    End Function
-
     Private Shared Sub Click(ByVal Button As Button)
         GetType(Button).GetMethod("OnClick", Flags).Invoke(Button, {EventArgs.Empty})
         Application.DoEvents()

@@ -16,18 +16,6 @@ Public Class CommentedFaultsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>The program's settings and language from HW4.INI beside HW4.exe (as FormsTests does).</summary>
-    Private Shared Sub LoadSettings()
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
-    End Sub
-
     ''' <summary>Unit 1 of this ID and bus address over Ethernet at Address; the caller restores StrUnit and StrMyUnitDB.</summary>
     Private Shared Sub SetUnit(ByVal Address As String, ByVal ID As String, ByVal Bus As Byte)
         Dim Unit As New DeviceSettings
@@ -42,10 +30,6 @@ Public Class CommentedFaultsTests
         IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
         Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
     End Sub
-
-    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
-        Return CType(F.Controls.Find(Name, True).First, T)
-    End Function
 
     Private Shared Sub Click(ByVal Owner As Control, ByVal Name As String)
         GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(Owner, Name), {EventArgs.Empty})

@@ -9,18 +9,6 @@ Imports HW4
 ''' </summary>
 Public Class FollowUpsTests
 
-    ''' <summary>The program's settings and language from HW4.INI beside HW4.exe (as FormsTests does).</summary>
-    Private Shared Sub LoadSettings()
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
-    End Sub
-
     Private Shared Function ErrorLog() As String
         Dim LogFile As String = Path.Combine(Var.AppDirectory, "HW4_Error.log")
         Return If(File.Exists(LogFile), File.ReadAllText(LogFile), "")

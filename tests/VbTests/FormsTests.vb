@@ -9,30 +9,6 @@ Imports HW4
 ''' </summary>
 Public Class FormsTests
 
-    Private Shared ReadOnly Lock As New Object
-
-    ''' <summary>
-    ''' The program's settings as HW4.exe reads them. IniFile finds its folder by
-    ''' Application.StartupPath, the test host's folder here, so it is pointed at the output folder.
-    ''' </summary>
-    Private Shared Sub LoadSettings()
-        SyncLock Lock
-            If Var.INI Is Nothing Then Var.INI = New IniFile()
-            Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-            If Var.AppDirectory <> Folder Then
-                Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-                Var.INI.IniFilePath = Folder
-                Var.INI.ReadIniFile()
-                Var.INI.ReadLanguageFileFromDisk()
-            End If
-        End SyncLock
-    End Sub
-
-    ''' <summary>The control Name of a form (the designer's fields are Friend to HW4).</summary>
-    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
-        Return CType(F.Controls.Find(Name, True).First, T)
-    End Function
-
     ''' <summary>
     ''' A message box that a form shows on a failed device read would block the test: a timer
     ''' closes any that opens and counts it.

@@ -9,22 +9,6 @@ Imports IxlaVia
 ''' </summary>
 Public Class OpenFileTests
 
-    Private Shared ReadOnly Lock As New Object
-
-    ''' <summary>The settings and language of HW4.exe, from the output folder (as FormsTests).</summary>
-    Private Shared Sub LoadSettings()
-        SyncLock Lock
-            If Var.INI Is Nothing Then Var.INI = New IniFile()
-            Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-            If Var.AppDirectory <> Folder Then
-                Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-                Var.INI.IniFilePath = Folder
-                Var.INI.ReadIniFile()
-                Var.INI.ReadLanguageFileFromDisk()
-            End If
-        End SyncLock
-    End Sub
-
     ''' <summary>
     ''' Runs frmMain.OpenFile with its own dialog, filled with FileName as a user would; returns the
     ''' forms that open (message boxes with their text) and the errors that 007 reports, each form

@@ -10,25 +10,9 @@ Public Class SlipsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>The settings and language of HW4.exe, from the output folder (as FormsTests).</summary>
-    Private Shared Sub LoadSettings()
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
-    End Sub
-
     Private Shared Function ErrorLog() As String
         Dim LogFile As String = Path.Combine(Var.AppDirectory, "HW4_Error.log")
         Return If(File.Exists(LogFile), File.ReadAllText(LogFile), "")
-    End Function
-
-    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
-        Return CType(F.Controls.Find(Name, True).First, T)
     End Function
 
     ''' <summary>Unit 1 on the stand-in's port, as the device search enters it.</summary>

@@ -12,18 +12,6 @@ Public Class StandInJobsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>The program's settings and language from HW4.INI beside HW4.exe (as FormsTests does).</summary>
-    Private Shared Sub LoadSettings()
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
-    End Sub
-
     ''' <summary>Unit 1 on the stand-in's port; the caller restores StrUnit and StrMyUnitDB.</summary>
     Private Shared Sub SetUnit(ByVal Stub As DeviceStub.Server)
         Dim Unit As New DeviceSettings
@@ -42,10 +30,6 @@ Public Class StandInJobsTests
 
     Private Shared Function Field(Of T)(ByVal Owner As Object, ByVal Name As String) As T
         Return CType(Owner.GetType.GetField(Name, Flags).GetValue(Owner), T)
-    End Function
-
-    Private Shared Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
-        Return CType(F.Controls.Find(Name, True).First, T)
     End Function
 
     ''' <summary>
