@@ -23,14 +23,7 @@ Public Class AsciiFamilies2Tests
     ''' dialog has read the unit. Settings and units are restored afterwards.
     ''' </summary>
     Private Shared Sub WithDialog(ByVal Device As DeviceStub.Instrument, ByVal Open As Func(Of MyBaseForm), ByVal Job As Action(Of MyBaseForm, String))
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
+        LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
         Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
         Dim Stub As New DeviceStub.Server(Device)

@@ -32,14 +32,7 @@ Public Class MonoBindingTests
     ''' afterwards.
     ''' </summary>
     Private Shared Sub WithDialog(ByVal Device As DeviceStub.Instrument, ByVal Open As Func(Of Form), ByVal Job As Action(Of Form, String), Optional ByVal Silent As Boolean = False)
-        If Var.INI Is Nothing Then Var.INI = New IniFile()
-        Dim Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)
-        If Var.AppDirectory <> Folder Then
-            Var.AppDirectory = Folder : Var.MyFolder = Folder : Var.CurrentDirectory = Folder
-            Var.INI.IniFilePath = Folder
-            Var.INI.ReadIniFile()
-            Var.INI.ReadLanguageFileFromDisk()
-        End If
+        LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Rights As String = Var.sUserright
         Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
         Dim Stub As New DeviceStub.Server(Device)
