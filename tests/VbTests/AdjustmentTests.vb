@@ -56,6 +56,12 @@ Public Class AdjustmentTests
                     Assert.NotNull(Chart)
                     Assert.Contains("AnnoFormat=""DateLongTime""", Chart.PropBag)
                     Assert.NotEmpty(F.Controls.OfType(Of MenuStrip))
+                    ' the dialog's read of the unit ends (failed) before the next test's units are set
+                    Dim Workers = F.GetType.GetFields(Flags).Concat(GetType(MyBaseForm).GetFields(Flags)).Select(Function(x) TryCast(x.GetValue(F), ComponentModel.BackgroundWorker)).Where(Function(w) w IsNot Nothing).ToList
+                    Dim Until As Date = Date.Now.AddSeconds(30)
+                    Do While Workers.Any(Function(w) w.IsBusy) AndAlso Date.Now < Until
+                        Application.DoEvents()
+                    Loop
                 End Using
             Next
         Finally
