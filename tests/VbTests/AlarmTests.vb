@@ -249,7 +249,15 @@ Public Class AlarmTests
             Assert.True(e2.Canceled)
             Assert.Contains("probe checked", e2.CancelText)
         Finally
-            If form IsNot Nothing Then form.Dispose()
+            If form IsNot Nothing Then
+                ' the list's update after the last file change ends before the form is disposed
+                Dim update = CType(GetType(frmAlarm).GetField("m_UpdateThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Threading.Thread)
+                Dim ends As Date = Now.AddSeconds(10)
+                Do While update IsNot Nothing AndAlso update.IsAlive AndAlso Now < ends
+                    Application.DoEvents()
+                Loop
+                form.Dispose()
+            End If
             stub.Stop()
         End Try
     End Sub
