@@ -30,19 +30,7 @@ Public Class AsciiFamilies2Tests
         Stub.Start(0)
         Dim Dlg As MyBaseForm = Nothing
         Try
-            Dim Unit As New DeviceSettings
-            Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
-            Unit.sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port
-            Unit.sMasterInterfaceAdr = ""
-            Unit.sUnitID = Device.ID
-            Unit.sUnitType = CStr(Device.Type)
-            Unit.byUnitAddress = CByte(Device.Address)
-            Unit.sUnitSerialNumber = Device.SerialNumber
-            Unit.sUnitBaudrate = "57600"
-            Unit.sUnitsName = "Test unit"
-            Unit.bAvailable = True
-            IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
-            Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+            Dim Unit As DeviceSettings = SetUnit("127.0.0.1:" & Stub.Port, Device.ID, CByte(Device.Address), Device.SerialNumber, CStr(Device.Type), "57600")
             ReDim Var.StrMyUnitDB(1).MyData.Probe(8)
             IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
             ' frmMain waits while the dialog reads and shows it; a dialog whose reader has not

@@ -40,18 +40,7 @@ Public Class BinaryUnitsTests
                                End Sub
         Guard.Start()
         Try
-            Dim Unit As New DeviceSettings
-            Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
-            Unit.sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port
-            Unit.sMasterInterfaceAdr = ""
-            Unit.sUnitID = Device.ID
-            Unit.byUnitAddress = CByte(Device.Address)
-            Unit.sUnitSerialNumber = Device.SerialNumber
-            Unit.sUnitBaudrate = "19200"
-            Unit.sUnitsName = "Test unit"
-            Unit.bAvailable = True
-            IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
-            Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+            Dim Unit As DeviceSettings = SetUnit("127.0.0.1:" & Stub.Port, Device.ID, CByte(Device.Address), Device.SerialNumber)
             Var.StrTrv_.iMem = 1
             Assert.Equal(Protocol.eCODE.SUCCESS, Cmd.ReadMeasurementData(Var.INI.GetComSettings(1), Device.ID, CByte(Device.Address), Var.StrMyUnitDB(1).MyData))
             Job()

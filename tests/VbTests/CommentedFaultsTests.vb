@@ -16,21 +16,6 @@ Public Class CommentedFaultsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>Unit 1 of this ID and bus address over Ethernet at Address; the caller restores StrUnit and StrMyUnitDB.</summary>
-    Private Shared Sub SetUnit(ByVal Address As String, ByVal ID As String, ByVal Bus As Byte)
-        Dim Unit As New DeviceSettings
-        Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
-        Unit.sUnitInterfaceAdr = Address
-        Unit.sMasterInterfaceAdr = ""
-        Unit.sUnitID = ID
-        Unit.byUnitAddress = Bus
-        Unit.sUnitBaudrate = "19200"
-        Unit.sUnitsName = "Test unit"
-        Unit.bAvailable = True
-        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
-        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
-    End Sub
-
     Private Shared Sub Click(ByVal Owner As Control, ByVal Name As String)
         GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(Owner, Name), {EventArgs.Empty})
     End Sub

@@ -24,21 +24,6 @@ Public Class FormsTests
         Return T
     End Function
 
-    ''' <summary>One unit in StrUnit(1), joined over TCP to Address; the caller restores the lists.</summary>
-    Private Shared Sub SetUnit(ByVal Address As String, ByVal ID As String, ByVal Bus As Byte)
-        Dim Unit As New DeviceSettings
-        Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
-        Unit.sUnitInterfaceAdr = Address
-        Unit.sMasterInterfaceAdr = ""
-        Unit.sUnitID = ID
-        Unit.byUnitAddress = Bus
-        Unit.sUnitBaudrate = "19200"
-        Unit.sUnitsName = "Test unit"
-        Unit.bAvailable = True
-        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
-        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
-    End Sub
-
 #Region "Log-in"
 
     Private Shared Function SaveLogIn() As Object()

@@ -15,15 +15,6 @@ Public Class SlipsTests
         Return If(File.Exists(LogFile), File.ReadAllText(LogFile), "")
     End Function
 
-    ''' <summary>Unit 1 on the stand-in's port, as the device search enters it.</summary>
-    Private Shared Sub SetUnit(ByVal Stub As DeviceStub.Server)
-        Dim Unit As New DeviceSettings With {.iUnitInterface = Protocol.eINTERFACE.ETHERNET, .sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port,
-            .sMasterInterfaceAdr = "", .sUnitID = Stub.Instrument.ID, .byUnitAddress = CByte(Stub.Instrument.Address),
-            .sUnitSerialNumber = Stub.Instrument.SerialNumber, .sUnitBaudrate = "19200", .sUnitsName = "Test unit", .bAvailable = True}
-        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
-        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
-    End Sub
-
     ''' <summary>Runs the form's read on the stand-in to its end.</summary>
     Private Shared Sub AwaitRead(ByVal Dlg As MyBaseForm)
         Dim Until As Date = Date.Now.AddSeconds(20)

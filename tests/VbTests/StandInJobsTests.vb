@@ -12,22 +12,6 @@ Public Class StandInJobsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>Unit 1 on the stand-in's port; the caller restores StrUnit and StrMyUnitDB.</summary>
-    Private Shared Sub SetUnit(ByVal Stub As DeviceStub.Server)
-        Dim Unit As New DeviceSettings
-        Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
-        Unit.sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port
-        Unit.sMasterInterfaceAdr = ""
-        Unit.sUnitID = Stub.Instrument.ID
-        Unit.byUnitAddress = CByte(Stub.Instrument.Address)
-        Unit.sUnitSerialNumber = Stub.Instrument.SerialNumber
-        Unit.sUnitBaudrate = "19200"
-        Unit.sUnitsName = "Test unit"
-        Unit.bAvailable = True
-        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
-        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
-    End Sub
-
     Private Shared Function Field(Of T)(ByVal Owner As Object, ByVal Name As String) As T
         Return CType(Owner.GetType.GetField(Name, Flags).GetValue(Owner), T)
     End Function

@@ -25,4 +25,31 @@ Friend Module TestSupport
         Return CType(F.Controls.Find(Name, True).First, T)
     End Function
 
+    ''' <summary>
+    ''' Unit 1 on Address over Ethernet, as the device search enters a unit, in the lists that the
+    ''' program reads (StrUnit, StrMyUnitDB); the caller restores them.
+    ''' </summary>
+    Friend Function SetUnit(ByVal Address As String, ByVal ID As String, ByVal Bus As Byte, Optional ByVal Serial As String = Nothing,
+                            Optional ByVal Type As String = Nothing, Optional ByVal Baudrate As String = "19200") As DeviceSettings
+        Dim Unit As New DeviceSettings
+        Unit.iUnitInterface = Protocol.eINTERFACE.ETHERNET
+        Unit.sUnitInterfaceAdr = Address
+        Unit.sMasterInterfaceAdr = ""
+        Unit.sUnitID = ID
+        Unit.sUnitType = Type
+        Unit.byUnitAddress = Bus
+        Unit.sUnitSerialNumber = Serial
+        Unit.sUnitBaudrate = Baudrate
+        Unit.sUnitsName = "Test unit"
+        Unit.bAvailable = True
+        IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
+        Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
+        Return Unit
+    End Function
+
+    ''' <summary>Unit 1 on the stand-in's port, with the ID, address and serial number it answers with.</summary>
+    Friend Function SetUnit(ByVal Stub As DeviceStub.Server) As DeviceSettings
+        Return SetUnit("127.0.0.1:" & Stub.Port, Stub.Instrument.ID, CByte(Stub.Instrument.Address), Stub.Instrument.SerialNumber)
+    End Function
+
 End Module
