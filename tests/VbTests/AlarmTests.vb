@@ -250,13 +250,14 @@ Public Class AlarmTests
             Assert.Contains("probe checked", e2.CancelText)
         Finally
             If form IsNot Nothing Then
-                ' the list's update after the last file change ends before the form is disposed
+                ' the list's update after the last file change ends, and the form closes as a user closes it
+                ' (its closing detaches it from the alarm file)
                 Dim update = CType(GetType(frmAlarm).GetField("m_UpdateThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Threading.Thread)
                 Dim ends As Date = Now.AddSeconds(10)
                 Do While update IsNot Nothing AndAlso update.IsAlive AndAlso Now < ends
                     Application.DoEvents()
                 Loop
-                form.Dispose()
+                form.Close()
             End If
             stub.Stop()
         End Try
