@@ -250,11 +250,11 @@ Public Class AlarmTests
             Assert.Contains("probe checked", e2.CancelText)
         Finally
             If form IsNot Nothing Then
-                ' the list's update after the last file change ends, and the form closes as a user closes it
-                ' (its closing detaches it from the alarm file)
-                Dim update = CType(GetType(frmAlarm).GetField("m_UpdateThread", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), Threading.Thread)
-                Dim ends As Date = Now.AddSeconds(10)
-                Do While update IsNot Nothing AndAlso update.IsAlive AndAlso Now < ends
+                ' the alarm file's watcher reports the last writes a little later: the list's updates
+                ' for them end before the form closes as a user closes it (its closing detaches it)
+                Dim field = GetType(frmAlarm).GetField("m_UpdateThread", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Dim quiet As Date = Now.AddSeconds(2), ends As Date = Now.AddSeconds(15)
+                Do While (Now < quiet OrElse CType(field.GetValue(form), Threading.Thread)?.IsAlive) AndAlso Now < ends
                     Application.DoEvents()
                 Loop
                 form.Close()

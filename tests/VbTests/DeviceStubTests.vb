@@ -83,7 +83,8 @@ Public Class DeviceStubTests
             Assert.Equal(Start, Log(0).Time)
             Assert.Equal(TimeSpan.FromSeconds(90), Log(9).Time - Log(0).Time)
             Assert.All(Log, Sub(e) Assert.InRange(e.Humidity, 0.0F, 100.0F))
-            Assert.NotEqual(Log(0).Humidity, Log(5).Humidity)
+            ' the records follow the changing air (two of them may round to the same value)
+            Assert.True(Log.Select(Function(e) e.Humidity).Distinct.Count > 1)
         Finally
             Stub.Stop()
         End Try
