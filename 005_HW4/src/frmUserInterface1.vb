@@ -30,7 +30,8 @@ Public Class frmUserInterface1
 
                 Dim backgr_image As Image
                 backgr_image = Image.FromFile(Files(lTZufall))
-                Pic1_0.BackgroundImage = backgr_image
+                ' A 32-bit copy: Mono draws the transparent buttons and labels over a centred 24-bit JPEG as blank boxes.
+                Pic1_0.BackgroundImage = New Bitmap(backgr_image)
             End If
         Catch ex1 As OutOfMemoryException
             Return

@@ -247,6 +247,19 @@ Public Class FormsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Info über (frmabout) shows HW4's version and its copyright with the current year in place of {0}.
+    ''' </summary>
+    <Fact>
+    Public Sub AboutBoxShowsTheVersionAndTheCopyrightOfTheYear()
+        LoadSettings()
+        Using About As New frmabout
+            About.Show()
+            Assert.Matches("^Version [1-9][0-9]*\.[0-9]+\.[0-9]+$", C(Of Label)(About, "LblVers").Text)
+            Assert.Matches("^BRASATRA .*" & Now.Year & "$", C(Of Label)(About, "LblC").Text)
+        End Using
+    End Sub
+
 #Region "Device forms"
 
     ''' <summary>frmAdjust as frmMain opens it for a unit; Cancel closes it.</summary>
