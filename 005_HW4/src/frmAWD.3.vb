@@ -126,7 +126,7 @@ Partial Public Class frmAWD
 
             Else 'Fehler
                 CommunicationStatus = eStatus.Failed
-                lblStatus.Text = LNG("$Lesefehler")
+                lblStatus.Text = LNG("$007Lesefehler")
             End If
         Catch ex As Exception 'Fehler
             Var.Event_Logg(ex.Message, ex.StackTrace)

@@ -349,7 +349,7 @@ Partial Public Class frmDigiInterface
                     ''pfad nach dateiname
                     Dim strTmp() As String = Data_Filename.Split("\"c)
                     Dim strName As String = strTmp(strTmp.Length - 1)
-                    Text = "$Geräteeinstellungen / " & strName
+                    Text = INI.ReadLanguageFile("[form.sys]", "000015") & " / " & strName
                     ShowProperties()
                 Else
                     MsgBox(INI.ReadLanguageFile("[form.Flex]", "000068"), MsgBoxStyle.OkOnly, INI.ReadLanguageFile("[form.Flex]", "000067"))

@@ -268,7 +268,7 @@ Partial Public Class frmHF53
 
             Else
                 CommunicationStatus = eStatus.Failed
-                lblStatus.Text = LNG("$Lesefehler")
+                lblStatus.Text = LNG("$007Lesefehler")
             End If
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)

@@ -237,7 +237,7 @@ Partial Public Class frmHM77 : Inherits MyBaseForm
 
             Else
                 CommunicationStatus = Global.HW4.MyBaseForm.eStatus.Failed
-                lblStatus.Text = LNG("$Lesefehler")
+                lblStatus.Text = LNG("$007Lesefehler")
             End If
 
         Catch ex As Exception

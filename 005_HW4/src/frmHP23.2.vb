@@ -302,7 +302,7 @@ Partial Public Class frmHP23
             Else
 
                 CommunicationStatus = eStatus.Failed
-                lblStatus.Text = LNG("$Lesefehler")
+                lblStatus.Text = LNG("$007Lesefehler")
             End If
 
         Catch ex As Exception

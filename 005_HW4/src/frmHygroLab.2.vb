@@ -233,7 +233,7 @@ Partial Public Class frmHygroLab
                 Timer1.Enabled = True
             Else
                 CommunicationStatus = eStatus.Failed
-                lblStatus.Text = LNG("$Lesefehler")
+                lblStatus.Text = LNG("$007Lesefehler")
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)

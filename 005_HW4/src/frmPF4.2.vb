@@ -254,7 +254,7 @@ Partial Public Class frmPF4
                 End If
             Else
                 CommunicationStatus = eStatus.Failed
-                lblStatus.Text = LNG("$Lesefehler")
+                lblStatus.Text = LNG("$007Lesefehler")
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)

@@ -109,6 +109,7 @@ Public Class LanguageFileTests
 
         Const Section As String = "(?:CStr\()?""(\[[^""\]]+\])""\)?,\s*"
         Dim HelperSection As New Dictionary(Of String, String)
+        Dim ReadsZero As New HashSet(Of String)
         Dim TagSections As New Dictionary(Of String, HashSet(Of String))
         For Each Source In Sources
             Dim Cls As String = ClassOf(Source.Key)
@@ -124,9 +125,11 @@ Public Class LanguageFileTests
                 If Not TagSections.ContainsKey(Cls) Then TagSections(Cls) = New HashSet(Of String)
                 TagSections(Cls).Add(M.Groups(1).Value)
             Next
-            ' the LNG helper of a class: the section of the first read after its declaration
-            Dim H As Match = Regex.Match(Source.Value, "Function\s+LNG\((?:ByVal\s+)?\w+\s+As\s+(?:String|Integer)[^)]*\)(?:.|\n)*?ReadLanguageFile\(" & Section)
-            If H.Success Then HelperSection(Cls) = H.Groups(1).Value
+            ' the LNG helper of a class: the section of the first read after its declaration, and
+            ' whether it reads key 0 too (no "> 0" check before the read, e.g. "$000" titles)
+            Dim H As Match = Regex.Match(Source.Value, "Function\s+LNG\((?:ByVal\s+)?\w+\s+As\s+(?:String|Integer)[^)]*\)((?:.|\n)*?)ReadLanguageFile\(" & Section)
+            If H.Success Then HelperSection(Cls) = H.Groups(2).Value
+            If H.Success AndAlso Not Regex.IsMatch(H.Groups(1).Value, ">\s*0\b") Then ReadsZero.Add(Cls)
         Next
         For Each Source In Sources
             If Regex.IsMatch(Source.Value, "LNG\((?:C\w+\()?Val\(\w+\.Tag\)|LNG\(\w+,\s*\w+\.Text\)") Then
@@ -168,7 +171,7 @@ Public Class LanguageFileTests
                 ElseIf M.Groups(4).Success AndAlso Not Integer.TryParse(M.Groups(4).Value, Number) AndAlso Not Consts.TryGetValue(M.Groups(4).Value, Number) Then
                     Number = -1
                 End If
-                If S IsNot Nothing AndAlso (Number > 0 OrElse (Number = 0 AndAlso M.Groups(2).Success)) Then Keys.Add(Key(S, Number))
+                If S IsNot Nothing AndAlso (Number > 0 OrElse (Number = 0 AndAlso (M.Groups(2).Success OrElse ReadsZero.Contains(Owner)))) Then Keys.Add(Key(S, Number))
             Next
             ' "$NNNtext" constants handed through a variable to another class's LNG
             Dim Relay As Match = Regex.Match(Source.Value, "\b(\w+)\.LNG\((?!"")")
@@ -197,6 +200,10 @@ Public Class LanguageFileTests
         For Each Value As Integer In [Enum].GetValues(GetType(Command.eProbeType))
             Keys.Add(Key("[Probe.type]", CStr(Value)))   ' frmsys: the probe type as a number
         Next
+        For Each Value As Integer In [Enum].GetValues(GetType(Command.eFDA))
+            Keys.Add(Key("[Event.Messages]", Value))   ' frmEvent: the device events of an event file
+        Next
+        Keys.Add(Key("[Event.Messages]", 999))   ' and the end of the read, which frmAlarmCard2 and frmExplorer add
         For Each Value As Integer In [Enum].GetValues(GetType(uCtrlUnitConvert.ConversionType))
             Keys.Add(Key("[form.UnitConvert]", 100 + Value))
         Next
