@@ -885,13 +885,16 @@ Public Module Cmd
   End Function
 
   ''' <summary>
-  ''' After Test 27 (SaveFDA) the instrument has written its event memory to the card as
-  ''' EVENTS.FDA; that file holds the same 6-byte records. The users are read as in ReadFDA.
+  ''' After Test 27 (SaveFDA) the instrument has written its event memory to the card as its
+  ''' event file, the .EV2 file that the directory lists beside the logs; that file holds the same
+  ''' 6-byte records. The users are read as in ReadFDA.
   ''' </summary>
   Public Function ReadFDAFromFlash(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByRef FDA() As Command.tsFDA, ByRef UserID() As Command.tsUserID) As eCode
-    Dim Info As New Command.DirectoryEntry
-    Dim Result As eCode = GetFileInfo(Settings, ID, Address, "EVENTS.FDA", Info)
+    Dim Directory() As Command.DirectoryEntry = Nothing
+    Dim Result As eCode = ReadDirectory(Settings, ID, Address, Directory)
     If Result <> eCode.SUCCESS Then Return Result
+    Dim Info As Command.DirectoryEntry = Directory.FirstOrDefault(Function(Entry) Entry.FileName.EndsWith(".EV2", StringComparison.OrdinalIgnoreCase))
+    If Info Is Nothing Then Return eCode.FILE_NOT_FOUND
     Dim Data As New MemoryStream()
     Result = ReadFile(Settings, ID, Address, Info.FileName, Info.Size, Data)
     If Result <> eCode.SUCCESS Then Return Result

@@ -135,14 +135,6 @@ Public Class AlarmInstrument
         Return If(i <= Data.Length, i, -1)
     End Function
 
-    ''' <summary>An event record: code, info, time in 5-second steps since 1 Jan 2000.</summary>
-    Private Shared Function FDA(ByVal Code As Byte, ByVal Time As Date) As Byte()
-        Dim Data(5) As Byte
-        Data(0) = Code
-        PutLong(CLng((Time - New Date(2000, 1, 1)).TotalSeconds) \ 5, Data, 2)
-        Return Data
-    End Function
-
     Private Shared Sub AddWord(ByVal Block As List(Of Byte), ByVal Value As Integer)
         Block.Add(CByte(Value And &HFF)) : Block.Add(CByte(Value >> 8))
     End Sub

@@ -240,6 +240,14 @@ Public MustInherit Class BinaryInstrument
         Next
     End Sub
 
+    ''' <summary>An event record: code, info, time in 5-second steps since 1 Jan 2000.</summary>
+    Protected Shared Function FDA(ByVal Code As Byte, ByVal Time As Date, Optional ByVal Info As Byte = 0) As Byte()
+        Dim Data(5) As Byte
+        Data(0) = Code : Data(1) = Info
+        PutLong(CLng((Time - New Date(2000, 1, 1)).TotalSeconds) \ 5, Data, 2)
+        Return Data
+    End Function
+
     ''' <summary>A time as seconds since 1 Jan 1980 in 4 bytes.</summary>
     Protected Shared Sub PutTime(ByVal Value As Date, ByVal Data() As Byte, ByVal Index As Integer)
         PutLong(CLng(Math.Floor((Value - TimeBase).TotalSeconds)), Data, Index)

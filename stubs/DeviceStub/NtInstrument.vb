@@ -7,8 +7,11 @@
 ' properties; the status block, adjustment, clock, lock and address commands act on that state.
 ' The flash card holds one text log file (.XLS) per probe that logs, filled from the log
 ' configuration (start, stop, interval, channels) with the values of the times it covers; the
-' directory lists it and ReadFile hands it out in blocks. The framing, identification, lock,
-' address and adjustment are those of BinaryInstrument.
+' directory lists it and ReadFile hands it out in blocks. The event memory (command 14) records
+' the start, the writes of the properties and of a probe's log configuration, the clock and the
+' adjustments, with the last change of each probe, of the properties and of the clock and its
+' HW4 user; test 27 copies the events to the card as its event file (.EV2). The framing,
+' identification, lock, address and adjustment are those of BinaryInstrument.
 Imports System.Text
 
 Public Class NtInstrument
@@ -22,6 +25,18 @@ Public Class NtInstrument
     Private ReadOnly OptionMFG(31) As Byte
     Private ReadOnly LogConfig(639) As Byte
     Private ServiceInfo() As Byte = {}
+    Private ReadOnly Events As New List(Of Byte())
+    Private ReadOnly Changes(9)() As Byte
+    Private EventFile() As Byte
+    Private EventFileTime As Date
+
+    ' event codes (Command.eFDA)
+    Private Const FDA_POWERUP As Byte = 2
+    Private Const FDA_WRITE_PROPERTIES As Byte = 4
+    Private Const FDA_HUMI_ADJUST As Byte = 11
+    Private Const FDA_TEMP_ADJUST As Byte = 12
+    Private Const FDA_ADJUST_TIME As Byte = 34
+    Private Const FDA_PROGRAM_LOGGING As Byte = 49
 
     ' the log file of each probe: its number and the first time it holds
     Private ReadOnly FileNumber() As Integer = {1, 1, 1, 1, 1, 1, 1, 1}
@@ -64,6 +79,10 @@ Public Class NtInstrument
         LogConfig(10) = 7
         PutText("Stand-in log", LogConfig, 20, 32)
         PutTime(Start, LogConfig, 76)
+        Events.Add(FDA(FDA_POWERUP, Date.Now))
+        For i As Integer = 0 To 9
+            Changes(i) = New Byte(32) {}
+        Next
     End Sub
 
 #Region "Frames"
@@ -82,8 +101,12 @@ Public Class NtInstrument
             Case 5 : Reply = Join(LogConfig, Status(Now))
             Case 11 : Reply = Join(Props, Status(Now))
             Case 13 : Reply = CType(If(Param = 1, OptionMFG, MFG).Clone, Byte())
-            Case 15 ' clock: Cmd sends the time first, HygroLogNT.WriteTime after 24 bytes
+            Case 14 ' event memory: the events (0) or the ten last changes with their users (1)
+                Reply = If(Param = 0, Events.ToArray, Changes).SelectMany(Function(e) e).ToArray
+            Case 15 ' clock: Cmd sends the time first with the HW4 user, HygroLogNT.WriteTime after 24 bytes
                 ClockOffset = GetTime(Data, If(Data.Length = 28, 24, 0)) - Date.Now
+                Events.Add(FDA(FDA_ADJUST_TIME, Clock()))
+                If Data.Length = 33 Then Changes(9) = Data
             Case 20 : Reply = ReadFile(Data, Now)
             Case 22
                 For Each Entry As Byte() In Directory(Now)
@@ -98,7 +121,9 @@ Public Class NtInstrument
                 PutLong(CF_SIZE - Directory(Now).Sum(Function(e) BitConverter.ToInt32(e, 28)), Reply, 5)
                 PutText("CF00012345", Reply, 9, 10)
             Case 30 : Code = DeleteFile(Data, Now)
-            Case 31 : Code = Adjust(Param, Data, Now, CONNECTED)
+            Case 31
+                Code = Adjust(Param, Data, Now, CONNECTED)
+                If Code = 0 Then Events.Add(FDA(If(Data(1) = 0, FDA_TEMP_ADJUST, FDA_HUMI_ADJUST), Now, Param))
             Case 33 : Reply = CType(ServiceInfo.Clone, Byte())
             Case 34 : ServiceInfo = Data
             Case 40 ' tests: ADC values, the contrast goes into the properties
@@ -108,6 +133,8 @@ Public Class NtInstrument
                     PutWord(CInt((Temperature(Now, 0) + 40) * 25), Reply, 2)
                 ElseIf Param = 13 AndAlso Data.Length > 0 Then
                     Props(274) = Data(0)
+                ElseIf Param = 27 Then
+                    EventFile = Events.SelectMany(Function(e) e).ToArray : EventFileTime = Now
                 End If
             Case Else
                 Code = COMMAND_ERROR
@@ -125,20 +152,29 @@ Public Class NtInstrument
             Case 10
                 If Param > 3 OrElse Data.Length < 224 Then Return DATA_ERROR
                 Array.Copy(Data, 0, Props, Param * 224, 224)
+                If Param = 3 Then
+                    Events.Add(FDA(FDA_WRITE_PROPERTIES, Clock()))
+                    Changes(8) = Change(Props, 868)
+                End If
             Case 4
                 If Param > 2 Then Return DATA_ERROR
                 Dim Count As Integer = Math.Min(Data.Length, 640 - Param * 240)
+                Dim Changed As New List(Of Integer)
                 For p As Integer = 0 To 7
                     Dim r As Integer = p * 80
                     If r + 80 <= Param * 240 OrElse r >= Param * 240 + Count Then Continue For
                     For i As Integer = Math.Max(r, Param * 240) To Math.Min(r + 80, Param * 240 + Count) - 1
                         If LogConfig(i) <> Data(i - Param * 240) Then
-                            FileNumber(p) += 1 : FileStart(p) = Date.MinValue
+                            FileNumber(p) += 1 : FileStart(p) = Date.MinValue : Changed.Add(p)
                             Exit For
                         End If
                     Next
                 Next
                 Array.Copy(Data, 0, LogConfig, Param * 240, Count)
+                For Each p As Integer In Changed
+                    Events.Add(FDA(FDA_PROGRAM_LOGGING, Clock(), CByte(p)))
+                    Changes(p) = Change(LogConfig, p * 80 + 52)
+                Next
             Case 12
                 If Data.Length = 32 Then
                     Array.Copy(Data, OptionMFG, 32)
@@ -149,6 +185,15 @@ Public Class NtInstrument
                 End If
         End Select
         Return 0
+    End Function
+
+    ''' <summary>A last change: now, the HW4 ID (9 bytes after the name) and the user name (15 bytes at Index) of a block.</summary>
+    Private Function Change(ByVal Block() As Byte, ByVal Index As Integer) As Byte()
+        Dim Record(32) As Byte
+        PutTime(Clock(), Record, 0)
+        Array.Copy(Block, Index + 15, Record, 4, 9)
+        Array.Copy(Block, Index, Record, 13, 15)
+        Return Record
     End Function
 
 #End Region
@@ -245,6 +290,10 @@ Public Class NtInstrument
         Return Right(SerialNumber, 4) & (Probe + 1).ToString & FileNumber(Probe).ToString("000") & ".XLS"
     End Function
 
+    Private Function EventFileName() As String
+        Return Right(SerialNumber, 4) & "0000.EV2"
+    End Function
+
     ''' <summary>The record times of a probe's current file up to Now.</summary>
     Private Function RecordTimes(ByVal Probe As Integer, ByVal Now As Date) As List(Of Date)
         Dim Times As New List(Of Date)
@@ -316,17 +365,21 @@ Public Class NtInstrument
         For p As Integer = 0 To CONNECTED - 1
             Dim Times As List(Of Date) = RecordTimes(p, Now)
             If Times.Count = 0 Then Continue For
-            Dim Entry(31) As Byte
-            Dim Name As String = FileName(p)
-            PutText(Name.Substring(0, 8), Entry, 0, 8)
-            PutText(Name.Substring(9, 3), Entry, 8, 3)
-            Entry(11) = &H20
-            PutFatTime(Times(0), Entry, 14)
-            PutFatTime(Times(Times.Count - 1), Entry, 22)
-            PutLong(FileBytes(p, Times).Length, Entry, 28)
-            Entries.Add(Entry)
+            Entries.Add(DirEntry(FileName(p), Times(0), Times(Times.Count - 1), FileBytes(p, Times).Length))
         Next
+        If EventFile IsNot Nothing Then Entries.Add(DirEntry(EventFileName(), EventFileTime, EventFileTime, EventFile.Length))
         Return Entries
+    End Function
+
+    Private Shared Function DirEntry(ByVal Name As String, ByVal First As Date, ByVal Last As Date, ByVal Size As Integer) As Byte()
+        Dim Data(31) As Byte
+        PutText(Name.Substring(0, 8), Data, 0, 8)
+        PutText(Name.Substring(9, 3), Data, 8, 3)
+        Data(11) = &H20
+        PutFatTime(First, Data, 14)
+        PutFatTime(Last, Data, 22)
+        PutLong(Size, Data, 28)
+        Return Data
     End Function
 
     Private Function FileProbe(ByVal Data() As Byte) As Integer
@@ -341,8 +394,9 @@ Public Class NtInstrument
     ''' <summary>ReadFile: the name (12 bytes) and the offset (4 bytes); up to 512 bytes from there.</summary>
     Private Function ReadFile(ByVal Data() As Byte, ByVal Now As Date) As Byte()
         Dim p As Integer = FileProbe(Data)
-        If p < 0 Then Return New Byte() {}
-        Dim File() As Byte = FileBytes(p, RecordTimes(p, Now))
+        Dim File() As Byte = If(p >= 0, FileBytes(p, RecordTimes(p, Now)), Nothing)
+        If p < 0 AndAlso Data.Length >= 16 AndAlso Latin1.GetString(Data, 0, 12) = EventFileName() Then File = EventFile
+        If File Is Nothing Then Return New Byte() {}
         Dim Offset As Integer = BitConverter.ToInt32(Data, 12)
         If Offset < 0 OrElse Offset >= File.Length Then Return New Byte() {}
         Dim Block(Math.Min(512, File.Length - Offset) - 1) As Byte

@@ -162,6 +162,32 @@ Public Class BinaryUnitsTests
         WithUnit("stat", Sub() Assert.Equal("45.5", WriteAndReadBack("frmHygroStat", "TxtBx1", "45.5")))
     End Sub
 
+    ''' <summary>
+    ''' The NT's event file as the explorer's Ereignisse entry reads it (LoadFDA: test 27 puts the
+    ''' event memory on the card as its .EV2 file) and frmEvent lists it, each event with its text
+    ''' and the end of the read last.
+    ''' </summary>
+    <Fact>
+    Public Sub ExplorerReadsTheEventFileThatTheEventListNames()
+        WithUnit("nt", Sub()
+                           Dim FileName As String = Path.Combine(Path.GetTempPath(), "HW4Test.EVT")
+                           Dim Explorer As New frmExplorer(1)
+                           Explorer.Show()
+                           Try
+                               Assert.True(Explorer.LoadFDA(FileName))
+                               Using Viewer As New frmEvent
+                                   Viewer.ShowEventData(FileName, Date.MinValue)
+                                   Dim Texts = C(Of ListView)(Viewer, "lwDataTable").Items.Cast(Of ListViewItem).Select(Function(Row) Row.SubItems(2).Text).ToList
+                                   Assert.Equal({Var.INI.ReadLanguageFile("[Event.Messages]", "000002"), Var.INI.ReadLanguageFile("[Event.Messages]", "000999")}, Texts)
+                                   Assert.DoesNotContain("", Texts)
+                               End Using
+                           Finally
+                               File.SetAttributes(FileName, FileAttributes.Normal)
+                               File.Delete(FileName)
+                           End Try
+                       End Sub)
+    End Sub
+
     ''' <summary>frmAlarmCard2: the name of relay 1, a list in the configuration beside the 1720-byte logic, comes back.</summary>
     <Fact>
     Public Sub AlarmCardDialogWritesTheRelayName()
