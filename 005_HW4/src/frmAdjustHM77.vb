@@ -176,6 +176,8 @@ Public Class frmAdjustHM77
         Me.txbKoeffizientC.Text = Format(Me.HMDevice.Coefficients.PT100(2), "0.0000e-00")
 
         Me.MeasurementBindingSource.DataSource = Me.HMDevice.Measure
+        ' as in frmAdjust2: Mono drops the designer's DataMember "Probe" until it is set again
+        Me.ProbeBindingSource.DataMember = "Probe"
         Me.StatusInfoBindingSource.DataSource = Me.Device.StatusInfo
         Me.DeviceWriteDatesBindingSource.DataSource = Me.Device.FDAInfo
         Me.SimulationBindingSource.DataSource = Me.InternalSimulation

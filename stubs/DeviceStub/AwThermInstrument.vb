@@ -1,7 +1,8 @@
 ' Plain stand-in for a measuring instrument: the AwTherm, a water activity instrument whose sample
 ' chamber it holds at a temperature set-point (kind "awtherm", unit ID "F", type 110). To the
-' device search and the monitoring it is a HygroClip-family unit: its measurement (RDD) carries the
-' water activity (aw) and the chamber temperature, its manufacturing block the name. Its settings go
+' device search, the monitoring and its probe's dialogs it is a HygroClip-family unit with the
+' HygroClip memory, logger and adjustment: its measurement (RDD) carries the water activity (aw) and
+' the chamber temperature, as do its log and tests, its manufacturing block the name. Its settings go
 ' in frames of their own, as IxlaVia's AwTherm classes and 005's frmAwTherm and uCtrlAwAwTherm
 ' send them: "{Aw" command [";" data] "}" CR, answered "{Aw" command ";" data "}" CR. Command 01
 ' reads the settings (unit; set-point; temperature control; trend; volume; contrast; pad
@@ -33,12 +34,7 @@ Public Class AwThermInstrument
     Private ReadOnly Gate As New Object
 
     Public Sub New()
-        MyBase.New("awtherm", "F"c, 110, "V31", 9)
-        ' the HygroClip manufacturing block, as the search reads its name
-        Memory(2) = 64 Or 32 : Memory(4) = CByte(AscW(ID))
-        PutText("0061234574", 9, 10)
-        Memory(23) = CByte(Type)
-        PutText("AwTherm", 27, 12)
+        MyBase.New("awtherm")
     End Sub
 
     ''' <summary>The set-point in °C, as the chamber is held at it.</summary>
@@ -59,17 +55,22 @@ Public Class AwThermInstrument
         Since = Date.Now
     End Sub
 
-    Private Function WaterActivity(ByVal Time As Date) As Double
-        Return 0.753 + 0.002 * Math.Sin(2 * Math.PI * Climate.Seconds(Time) / 173.0) + 0.0004 * (Chamber(Time) - 25)
+    ''' <summary>The water activity as humidity (aw 0.753: 75.3), with the adjustment.</summary>
+    Protected Overrides Function Humidity(ByVal Time As Date, Optional ByVal Probe As Integer = 0) As Double
+        Return 100 * (0.753 + 0.002 * Math.Sin(2 * Math.PI * Climate.Seconds(Time) / 173.0) + 0.0004 * (Chamber(Time) - 25)) + HumiOffset
+    End Function
+
+    Protected Overrides Function Temperature(ByVal Time As Date, Optional ByVal Probe As Integer = 0) As Double
+        Return Chamber(Time) + TempOffset
     End Function
 
     ''' <summary>RDD: one probe record of 19 fields, water activity and chamber temperature.</summary>
     Protected Overrides Function Measurement(ByVal Time As Date) As String
         SyncLock Gate
             Dim Before As Date = Time.AddSeconds(-60)
-            Dim T As Double = Chamber(Time), T0 As Double = Chamber(Before)
+            Dim T As Double = Temperature(Time), T0 As Double = Temperature(Before)
             If Not Celsius Then T = T * 1.8 + 32 : T0 = T0 * 1.8 + 32
-            Dim Aw As Double = WaterActivity(Time), Aw0 As Double = WaterActivity(Before)
+            Dim Aw As Double = Humidity(Time) / 100, Aw0 As Double = Humidity(Before) / 100
             Return String.Join(";", {"1", Aw.ToString("0.0000", CultureInfo.InvariantCulture), "aw", "0", Trend(Aw * 100, Aw0 * 100),
                                      Num(T), If(Celsius, "°C", "°F"), "0", Trend(T, T0), "", "-.--", "", "0", "=",
                                      Type.ToString, Version, SerialNumber, "AwTherm", "0"}) & ";"

@@ -17,6 +17,8 @@ Public MustInherit Class BinaryInstrument
     ' answer codes (BinaryProtocol.eCODE numbering)
     Protected Const DATA_ERROR As Byte = &H66
     Protected Const COMMAND_ERROR As Byte = &H69
+    ' the device's own code for a wrong password (005's Command.eCode.PASSWORD_ERROR)
+    Protected Const PASSWORD_ERROR As Byte = 181
     ' probe types of the values (HygroLogBase.eProbeType)
     Protected Const NO_PROBE_CONNECTED As Byte = 6
     Protected Const HYGROCLIP2 As Byte = 12
@@ -41,10 +43,10 @@ Public MustInherit Class BinaryInstrument
         PutText(Name, MFG, 12, 15)
     End Sub
 
-    ''' <summary>The binary kind of that name (nt, flex, digi, stat, alarm); Nothing for another.</summary>
-    Public Shared Function OfKind(ByVal Kind As String) As BinaryInstrument
+    ''' <summary>The binary kind of that name (nt, flex, digi, stat, alarm); Nothing for another. An nt with a type is an NT2.</summary>
+    Public Shared Function OfKind(ByVal Kind As String, Optional ByVal Type As Integer = 0) As BinaryInstrument
         Select Case Kind.ToLowerInvariant
-            Case "nt" : Return New NtInstrument()
+            Case "nt" : Return New NtInstrument(Type)
             Case "flex" : Return New FlexInstrument()
             Case "digi" : Return New DigiInstrument()
             Case "stat" : Return New StatInstrument()
@@ -95,7 +97,7 @@ Public MustInherit Class BinaryInstrument
                     ElseIf Password = LockPassword Then
                         Locked = False
                     Else
-                        Code = DATA_ERROR
+                        Code = PASSWORD_ERROR
                     End If
                 Case 41 ' search: only a unit without address answers
                     If m_Address <> 0 Then Return Replies

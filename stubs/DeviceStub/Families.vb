@@ -10,6 +10,8 @@
 '   kind "hm77":     HM77, unit ID "H", type 78; its clock (TID)
 '   kind "hygrolab": HygroLab, unit ID "T", four probes, memory by HRD/HWR; its clock (TID), four
 '                    batch memories (HRD, cleared by test 13) and the firmware loader (FLA)
+'   kind "awtherm":  the HygroClip memory of the AwTherm (AwThermInstrument), unit ID "F", type 110
+' HygroFlex, HM77 and HygroLab pass commands on to the HygroClip 2 on their probe inputs (HCC).
 Partial Public Class Instrument
 
     ' HygroFlex (HF5): MFG at 0, properties at 42
@@ -85,6 +87,7 @@ Partial Public Class Instrument
                 Memory(HF5_PROPS + 42) = 2 : PutShort(-400, HF5_PROPS + 44) : PutShort(600, HF5_PROPS + 46)
                 PutSingle(1013.25F, HF5_PROPS + 98)
                 PutText("HC2-S", HF5_PROPS + 102, 12)
+                Probes = {New Instrument("hc2")}
             Case "hm77"
                 ID = "H"c : Type = 78 : Version = "V1.5" : m_Address = 0
                 SerialAt = 2 : DescriptionAt = HM77_PROPS + 76 : PasswordAt = HM77_PROPS + 107
@@ -103,6 +106,7 @@ Partial Public Class Instrument
                 Memory(HM77_PROPS + 15) = 5 : Memory(HM77_PROPS + 16) = 8 : Memory(HM77_PROPS + 17) = 10 : Memory(HM77_PROPS + 18) = 12
                 Memory(HM77_PROPS + 20) = 1 : Memory(HM77_PROPS + 21) = 2
                 PutShort(1000, HM77_PROPS + 24) : PutShort(-400, HM77_PROPS + 26) : PutShort(600, HM77_PROPS + 28)
+                Probes = {New Instrument("hc2")}
             Case "hygrolab"
                 ID = "T"c : Type = 3 : Version = "V1.8" : m_Address = 0
                 SerialAt = &H1E : DescriptionAt = LAB_PROPS + &H2B8 : PasswordAt = LAB_PROPS + &H348
@@ -117,14 +121,14 @@ Partial Public Class Instrument
                 PutText("0061234571", SerialAt, 10)
                 Memory(&H2D) = 1
                 ' properties: digital probes with names, %rh, °C, units of the calculations,
-                ' date separator, contrast, air pressure, batch names
+                ' date separator, display accuracy, contrast, air pressure, batch names
                 For p As Integer = 0 To 3
                     Memory(LAB_PROBES + p * &HA8 + 1) = 1
                     PutText("Probe " & (p + 1), LAB_PROBES + p * &HA8 + &H30, 12)
                 Next
                 PutText("rh", LAB_PROPS + &H2AC, 2) : Memory(LAB_PROPS + &H2AE) = 1 : Memory(TempUnitAt) = 3
                 Memory(LAB_PROPS + &H2B0) = 5 : Memory(LAB_PROPS + &H2B1) = 8 : Memory(LAB_PROPS + &H2B2) = 10 : Memory(LAB_PROPS + &H2B3) = 12
-                Memory(LAB_PROPS + &H2B6) = AscW("."c)
+                Memory(LAB_PROPS + &H2B6) = AscW("."c) : Memory(LAB_PROPS + &H2C8) = 1
                 Memory(LAB_PROPS + &H2D5) = 25
                 PutSingle(1013.25F, LAB_PROPS + &H2E8)
                 For b As Integer = 0 To 3
@@ -133,6 +137,13 @@ Partial Public Class Instrument
                 ' batch 1 holds the last twelve minutes
                 BatchSizes(0) = 12
                 BatchStart = Date.Now.AddMinutes(-12)
+                Probes = Enumerable.Range(0, 4).Select(Function(i) New Instrument("hc2") With {.Seat = i}).ToArray
+            Case "awtherm"
+                Type = 110 : Version = "V3.1"
+                Memory(MFG + 23) = CByte(Type)
+                PutText("AwTherm", MFG + 27, 12)
+                PutText("0061234574", SerialAt, 10)
+                TypeAt = MFG + 23 : ProtectAt = PROPS + 140
             Case Else
                 Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, nt, flex, digi, stat, alarm)")
         End Select
@@ -198,8 +209,10 @@ Partial Public Class Instrument
     End Function
 
     ''' <summary>
-    ''' Writes the HygroLab's batches: per entry the time (s since 2000), humidity and temperature
-    ''' in hundredths (16 bits each) and the mode (AWE), taken a minute apart.
+    ''' Writes the HygroLab's batches: per entry the time (s since 2000), the humidity as water
+    ''' activity in thousandths (56 %rh: 560, read as 0.560) and the temperature in hundredths, in
+    ''' the 16-bit values that HygroLab.DeviceBatchFile decodes (steps of 0.1 above 200), and the
+    ''' mode (AWE), taken a minute apart.
     ''' </summary>
     Private Sub FillBatches()
         For b As Integer = 0 To 3
@@ -207,7 +220,8 @@ Partial Public Class Instrument
                 Dim At As Date = BatchStart.AddMinutes(k)
                 Dim Entry As Integer = LAB_BATCHES + b * 4500 + k * 9
                 Array.Copy(BitConverter.GetBytes(CInt((At - #1/1/2000#).TotalSeconds)), 0, Memory, Entry, 4)
-                PutShort(CShort(Math.Round(Humidity(At) * 100)), Entry + 4)
+                Dim Aw As Integer = CInt(Math.Round(Humidity(At) * 10))
+                PutShort(CShort(If(Aw > 200, 20000 + (Aw - 200) * 10, Aw * 100)), Entry + 4)
                 PutShort(CShort(Math.Round(Temperature(At) * 100)), Entry + 6)
                 Memory(Entry + 8) = 0
             Next

@@ -6,7 +6,8 @@
 ' temperature from Climate (changing over time), computes the calculated value chosen in its
 ' properties, and answers status (RDSX), tests (TST), adjustment (HCA), address change (REN),
 ' slave search (SRC) and, for the HygroClip, a logger (LGC) that fills the log memory; the HP23
-' also takes its clock (TID) and passes commands on to the HygroClip 2 on each input (HCC).
+' also takes its clock (TID). A unit with probe inputs (HP23 and the kinds whose probes HW4 reaches
+' through the unit) passes commands on to the HygroClip 2 on each input (HCC).
 '   kind "hc2":  HygroClip 2 probe, unit ID "F", type 5, one probe (HygroClip classes)
 '   kind "hp23": HP23 hand-held, unit ID "H", type 80, two probes (HP23 classes)
 ' The other ASCII families (LowDp, HL20, HygroFlex, HM77, HygroLab) are in Families.vb.
@@ -35,8 +36,10 @@ Public Class Instrument
     Public Type As Integer
     Public Version As String
     Private m_Address As Integer
-    ' the HP23's probes, each a HygroClip 2 that HCC talks to
-    Private ReadOnly Probes() As Instrument
+    ' the probes on the unit's inputs, each a HygroClip 2 that HCC talks to (none on an input: Nothing),
+    ' and the input that a probe sits on
+    Protected Probes() As Instrument
+    Friend Seat As Integer
 
     ' where the kind keeps what the measurement answer shows
     Private SerialAt As Integer
@@ -51,8 +54,8 @@ Public Class Instrument
     Private AlarmLimitsAt() As Integer
 
     ' adjustment offsets set by HCA
-    Private HumiOffset As Double
-    Private TempOffset As Double
+    Protected HumiOffset As Double
+    Protected TempOffset As Double
     ' result of the last quality measurement (TST 20)
     Private Quality As Integer = 100
     ' the unit's clock, set by TID, as an offset to the PC clock
@@ -68,7 +71,7 @@ Public Class Instrument
     Public Sub New(ByVal Kind As String)
         Me.Kind = Kind.ToLowerInvariant
         Select Case Me.Kind
-            Case "hc2", "lowdp", "hl20"
+            Case "hc2", "lowdp", "hl20", "awtherm"
                 ID = "F"c : Type = 5 : Version = "V1.7" : m_Address = 0
                 SerialAt = MFG + 9 : DescriptionAt = PROPS + 98 : PasswordAt = PASSWORD
                 TempUnitAt = PROPS + 11 : FahrenheitCode = 1
@@ -88,7 +91,7 @@ Public Class Instrument
                 Memory(PROPS + 20) = 55
                 ' the user protocol's start, stop and separator characters: those of its own frames
                 Memory(PROPS + 135) = AscW("{"c) : Memory(PROPS + 136) = 13 : Memory(PROPS + 149) = AscW(";"c)
-                PutText("%r", PROPS + 96, 2)
+                PutText("rh", PROPS + 96, 2)
                 If Me.Kind <> "hc2" Then SetUpFamily()
             Case "hp23"
                 ID = "H"c : Type = 80 : Version = "V2.1" : m_Address = 0
@@ -113,7 +116,7 @@ Public Class Instrument
                 Memory(HP23_PROPS + &HC3) = 1
                 PutText("Probe 1", HP23_PROPS + &H4 + &H3A, 12)
                 PutText("Probe 2", HP23_PROPS + &H54 + &H3A, 12)
-                Probes = {New Instrument("hc2"), New Instrument("hc2")}
+                Probes = {New Instrument("hc2"), New Instrument("hc2") With {.Seat = 1}}
             Case Else
                 SetUpFamily()
         End Select
@@ -193,7 +196,7 @@ Public Class Instrument
                 Case "RDS" : Reply = Status()
                 Case "TST" : Reply = Test(Data)
                 Case "TID" : Reply = If(Kind = "hp23", SetClock(Data), "ERR")
-                Case "LGC" : Reply = If(Kind = "hc2", Logger(Data), "ERR")
+                Case "LGC" : Reply = If(Kind = "hc2" OrElse Kind = "awtherm", Logger(Data), "ERR")
                 Case "HCA" : Reply = Adjust(Data)
                 Case "REN" : Reply = Rename(Data)
                 Case "HCC" : Return PassOn(Data)
@@ -231,13 +234,24 @@ Public Class Instrument
         Return Date.Now + ClockOffset
     End Function
 
-    ''' <summary>Humidity of probe 0 or 1; the second probe sits elsewhere in the same air.</summary>
-    Private Function Humidity(ByVal Time As Date, Optional ByVal Probe As Integer = 0) As Double
-        Return Math.Max(0.0, Math.Min(100.0, Climate.Humidity(Time.AddSeconds(-400 * Probe)) - 6 * Probe + HumiOffset))
+    ''' <summary>
+    ''' Humidity of a probe; the other probes sit elsewhere in the same air. A probe on an input
+    ''' of a unit sits where that input's probe does (Seat), and the unit reads it with its adjustment.
+    ''' </summary>
+    Protected Overridable Function Humidity(ByVal Time As Date, Optional ByVal Probe As Integer = 0) As Double
+        Dim p As Integer = Probe + Seat
+        Return Math.Max(0.0, Math.Min(100.0, Climate.Humidity(Time.AddSeconds(-400 * p)) - 6 * p + HumiOffset + ProbeOffsets(Probe)(0)))
     End Function
 
-    Private Function Temperature(ByVal Time As Date, Optional ByVal Probe As Integer = 0) As Double
-        Return Climate.Temperature(Time.AddSeconds(-400 * Probe)) + 1.5 * Probe + TempOffset
+    Protected Overridable Function Temperature(ByVal Time As Date, Optional ByVal Probe As Integer = 0) As Double
+        Dim p As Integer = Probe + Seat
+        Return Climate.Temperature(Time.AddSeconds(-400 * p)) + 1.5 * p + TempOffset + ProbeOffsets(Probe)(1)
+    End Function
+
+    ''' <summary>The adjustment (humidity, temperature) of the probe on an input; 0, 0 where there is none.</summary>
+    Protected Function ProbeOffsets(ByVal Input As Integer) As Double()
+        If Probes Is Nothing OrElse Input >= Probes.Length OrElse Probes(Input) Is Nothing Then Return {0, 0}
+        Return {Probes(Input).HumiOffset, Probes(Input).TempOffset}
     End Function
 
     Protected Shared Function Trend(ByVal Now As Double, ByVal Before As Double) As String
@@ -483,7 +497,7 @@ Public Class Instrument
     Private Function PassOn(ByVal Data As String) As String
         If Probes Is Nothing OrElse Data.Length < 5 OrElse Data(1) <> ";"c Then Return MakeFrame("hcc", "ERR")
         Dim Input As Integer = If(Char.IsDigit(Data(0)), AscW(Data(0)) - AscW("0"c), AscW(Data(0)) - AscW("A"c))
-        If Input < 0 OrElse Input >= Probes.Length Then Return MakeFrame("hcc", "ERR")
+        If Input < 0 OrElse Input >= Probes.Length OrElse Probes(Input) Is Nothing Then Return MakeFrame("hcc", "ERR")
         Dim Frame As String = "{" & Probes(Input).ID & Probes(Input).Address.ToString("00") & Data.Substring(2)
         Return Probes(Input).Answer(Frame & Checksum(Frame) & vbCr)
     End Function

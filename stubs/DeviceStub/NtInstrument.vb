@@ -1,6 +1,7 @@
 ' Plain stand-in for a measuring instrument: a HygroLog NT logger as IxlaVia's BinaryProtocol,
 ' HygroLogBase and HygroLogNT and 005's Cmd talk to it (kind "nt": unit ID "L", type code 2, two
-' HygroClip 2 probes). Written from those classes only: the frames they send and the byte layouts
+' HygroClip 2 probes; with a type, a HygroLog NT2: unit ID "K" with that type code, which HW4 reads
+' as it reads an NT). Written from those classes only: the frames they send and the byte layouts
 ' they decode. The unit keeps the property block (896 bytes), the factory blocks and the eight
 ' log configurations that the write commands change and the reads return; humidity and
 ' temperature come from Climate (changing over time) with the calculated value chosen in the
@@ -11,7 +12,10 @@
 ' the start, the writes of the properties and of a probe's log configuration, the clock and the
 ' adjustments, with the last change of each probe, of the properties and of the clock and its
 ' HW4 user; test 27 copies the events to the card as its event file (.EV2). The framing,
-' identification, lock, address and adjustment are those of BinaryInstrument.
+' identification, lock, address and adjustment are those of BinaryInstrument. The relay tests
+' (23..26) switch the two relays, whose state the current values report. An ASCII frame wrapped
+' in command 43 (DeviceBase's HygroLog wrapping) goes to the HygroClip 2 on the probe input it
+' names, whose answer goes back as it is.
 Imports System.Text
 
 Public Class NtInstrument
@@ -25,6 +29,8 @@ Public Class NtInstrument
     Private ReadOnly OptionMFG(31) As Byte
     Private ReadOnly LogConfig(639) As Byte
     Private ServiceInfo() As Byte = {}
+    Private ReadOnly Relays(1) As Byte
+    Private ReadOnly Clips() As Instrument = {New Instrument("hc2"), New Instrument("hc2")}
     Private ReadOnly Events As New List(Of Byte())
     Private ReadOnly Changes(9)() As Byte
     Private EventFile() As Byte
@@ -42,8 +48,8 @@ Public Class NtInstrument
     Private ReadOnly FileNumber() As Integer = {1, 1, 1, 1, 1, 1, 1, 1}
     Private ReadOnly FileStart(7) As Date
 
-    Public Sub New()
-        MyBase.New("L"c, 2, "0061234569", "HygroLog NT2")
+    Public Sub New(Optional ByVal Type As Integer = 0)
+        MyBase.New(If(Type > 0, "K"c, "L"c), CByte(If(Type > 0, Type, 2)), "0061234569", "HygroLog NT2")
         MFG(27) = 1 Or 2
         PutTime(New Date(2015, 3, 2), MFG, 28) : PutTime(New Date(2015, 3, 3), MFG, 32)
         For i As Integer = 0 To 8
@@ -52,7 +58,7 @@ Public Class NtInstrument
         PutText("NT2.HEX", MFG, 50, 14)
         PutWord(2500, MFG, 64) : PutWord(1000, MFG, 66) : PutWord(1000, MFG, 68)
         PutText("Stand-in", Props, 220, 30)
-        Props(265) = 1 : Props(270) = 1 : Props(274) = 8 : Props(281) = 1 : Props(282) = 1
+        Props(265) = 1 : Props(268) = 12 : Props(270) = 1 : Props(274) = 8 : Props(281) = 1 : Props(282) = 1
         Props(311) = AscW("."c) : Props(312) = AscW(":"c) : Props(315) = AscW("."c)
         ' units: °C, %rh, hPa, kJ/kg, g/m3, g/kg (HygroLogBase.eUnit)
         Props(316) = 3 : Props(317) = 1 : PutText("%r", Props, 318, 2)
@@ -126,8 +132,10 @@ Public Class NtInstrument
                 If Code = 0 Then Events.Add(FDA(If(Data(1) = 0, FDA_TEMP_ADJUST, FDA_HUMI_ADJUST), Now, Param))
             Case 33 : Reply = CType(ServiceInfo.Clone, Byte())
             Case 34 : ServiceInfo = Data
-            Case 40 ' tests: ADC values, the contrast goes into the properties
-                If Param = 3 Then
+            Case 40 ' tests: ADC values, the contrast goes into the properties, relays 1/2 on (23/24), off (25/26)
+                If Param >= 23 AndAlso Param <= 26 Then
+                    Relays((Param - 23) Mod 2) = CByte(If(Param <= 24, 1, 0))
+                ElseIf Param = 3 Then
                     Reply = New Byte(3) {}
                     PutWord(CInt(Humidity(Now, 0) * 25), Reply, 0)
                     PutWord(CInt((Temperature(Now, 0) + 40) * 25), Reply, 2)
@@ -136,6 +144,12 @@ Public Class NtInstrument
                 ElseIf Param = 27 Then
                     EventFile = Events.SelectMany(Function(e) e).ToArray : EventFileTime = Now
                 End If
+            Case 43 ' an ASCII frame for the probe on input Param (+17 for a long wait)
+                Dim Probe As Integer = If(Param >= 17, Param - 17, Param)
+                If Probe >= Clips.Length Then Return Nothing
+                Dim Answer As String = Clips(Probe).Answer(Latin1.GetString(Data))
+                If Answer IsNot Nothing Then Replies.Add(Instrument.ToBytes(Answer))
+                Return Nothing
             Case Else
                 Code = COMMAND_ERROR
         End Select
@@ -225,6 +239,7 @@ Public Class NtInstrument
             AnyAlert = AnyAlert OrElse Alerts.Contains(True)
             PutProbe(Data, p, Props(r), Props(r + 50), V, Alerts, LogStatus(p, Now) = 2, CalcName, CalcUnit, Latin1.GetString(Props, r + 1, 12), ProbeSerial(p))
         Next
+        Data(488) = Relays(0) : Data(489) = Relays(1)
         Data(490) = CByte(If(AnyAlert, 1, 0))
         PutSingle(8.6F, Data, 491)
         Return Data

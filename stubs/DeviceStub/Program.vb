@@ -4,7 +4,8 @@
 '   Binary too: "flex" a HygroFlex, "digi" a digital interface, "stat" a HygroStat, "alarm" an alarm card.
 '   Kinds "lowdp", "hl20", "hf5", "hm77" and "hygrolab" are the other ASCII families (Families.vb),
 '   "pf4", "awd", "crp", "crp1" and "awtherm" those of Transmitter and AwThermInstrument;
-'   type another type of the kind's family (e.g. hl20 121 for an HL21, hf5 22 for an HP22, pf4 55).
+'   type another type of the kind's family (e.g. hl20 121 for an HL21, hf5 22 for an HP22, pf4 55);
+'   nt with a type is a HygroLog NT2 (unit ID K) with that type code.
 ' It listens on 127.0.0.1 until it is ended (Ctrl+C).
 Public Module Program
 
@@ -16,7 +17,7 @@ Public Module Program
             Return 1
         End If
         If Args.Length > 1 Then Kind = Args(1)
-        Dim Logger As BinaryInstrument = BinaryInstrument.OfKind(Kind)
+        Dim Logger As BinaryInstrument = BinaryInstrument.OfKind(Kind, If(Args.Length > 2, CInt(Val(Args(2))), 0))
         If Logger IsNot Nothing Then
             Dim NtStub As New Server(Logger)
             NtStub.Start(Port)

@@ -14,6 +14,8 @@
 '   kind "crp":  CRP room panel, unit ID "C", type 1: differential pressure, a HygroClip probe and
 '                six relays
 '   kind "crp1": CRP1, unit ID "c", type 1: a HygroClip probe and two relays
+' The HygroClip probe of PF4 (types 50..69), CRP and CRP1 is a HygroClip 2 that the unit passes
+' commands on to (HCC) on the input that HW4 gives it: 1 after the pressure, 0 on the others.
 Imports System.Globalization
 
 Public Class Transmitter
@@ -155,6 +157,9 @@ Public Class Transmitter
         PutText("Stand-in", DescriptionAt, 12)
         PutText("", PasswordAt, 8)
         RelayTest = Enumerable.Repeat(-1, RelayDescAt.Length).ToArray
+        If Me.Kind <> "awd" AndAlso (Me.Kind <> "pf4" OrElse Me.Type >= 50) Then
+            Probes = If(HasPressure(), {Nothing, New Instrument("hc2")}, {New Instrument("hc2")})
+        End If
     End Sub
 
     Private Shared Function IdOf(ByVal Kind As String) As Char
@@ -240,12 +245,13 @@ Public Class Transmitter
     ''' <summary>
     ''' The humidity probe: %rh (or aw where the settings choose it), temperature and the chosen
     ''' calculation. The AWD's own probe carries the unit's type and serial number, the HygroClip
-    ''' on a panel its own.
+    ''' on a panel its own, and its adjustment.
     ''' </summary>
     Private Function Probe(ByVal Time As Date, ByVal Alarms As List(Of String)) As String
         Dim Before As Date = Time.AddSeconds(-60)
-        Dim H As Double = Climate.Humidity(Time), H0 As Double = Climate.Humidity(Before)
-        Dim T As Double = Climate.Temperature(Time) + ProbeTempOffset, T0 As Double = Climate.Temperature(Before) + ProbeTempOffset
+        Dim Clip() As Double = ProbeOffsets(If(HasPressure(), 1, 0))
+        Dim H As Double = Climate.Humidity(Time) + Clip(0), H0 As Double = Climate.Humidity(Before) + Clip(0)
+        Dim T As Double = Climate.Temperature(Time) + ProbeTempOffset + Clip(1), T0 As Double = Climate.Temperature(Before) + ProbeTempOffset + Clip(1)
         Dim TempUnit As String = If(Fahrenheit(), "°F", "°C")
         Dim Calculation As Integer = If(CalcAt < 0, 1, Memory(CalcAt) + CalcBase)
         Dim CalcName As String = "", CalcUnit As String = "", Dummy As String = ""
@@ -260,7 +266,7 @@ Public Class Transmitter
         Return String.Join(";", {"1", If(HumiUnit = "aw", H.ToString("0.0000", CultureInfo.InvariantCulture), Num(H)), HumiUnit, HA, Trend(H, H0),
                                  Num(T), TempUnit, TA, Trend(T, T0),
                                  CalcName, If(Double.IsNaN(C), "-.--", Num(C)), CalcUnit, CA, Trend(C, C0),
-                                 If(Own, Type.ToString, "5"), If(Own, Version, "V1.7"), If(Own, SerialNumber, "0060123456"),
+                                 If(Own, Type.ToString, "5"), If(Own, Version, "V1.7"), If(Own, SerialNumber, Probes.Last.SerialNumber),
                                  Text(If(Own, DescriptionAt, ProbeDescAt), 12), If(Alarms.Contains("1"), "1", "0")})
     End Function
 

@@ -3,8 +3,8 @@ Imports System.Reflection
 Imports HW4
 
 ''' <summary>
-''' The settings dialogs of the PF4, AWD, CRP, CRP1 and AwTherm units as frmMain opens them (New
-''' frmX(unit), waiting for CommunicationStatus, then shown), against the instrument stand-in
+''' The settings dialogs of the PF4, AWD, CRP, CRP1 and AwTherm units and of the CRP's probe as
+''' frmMain opens them (New frmX(unit), waiting for CommunicationStatus, then shown), against the instrument stand-in
 ''' (stubs/DeviceStub, kinds pf4, awd, crp, crp1, awtherm) started in-process on a free loopback
 ''' port, with unit 1 entered as the IP search enters it: each dialog reads the unit, one setting
 ''' is changed and written through the dialog, and a new read of the unit brings it back.
@@ -127,6 +127,31 @@ Public Class AsciiFamilies2Tests
                 Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
                 Assert.Equal(CByte(40), Props.DisplayContrast)
             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' frmRoPcb on the probe node of a CRP (probe 2, as frmMain selects it) talks to the CRP's
+    ''' HygroClip through the unit (HCC): it shows the probe's serial number, not the unit's, and
+    ''' an adopted description goes to the probe, where a new read through the CRP finds it.
+    ''' </summary>
+    <Fact>
+    Public Sub CRPProbeSettingsGoThroughTheUnit()
+        MyBaseForm.SelectedProbeNumber = 1
+        Try
+            WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmRoPcb(1),
+                Sub(Dlg, Address)
+                    Assert.Equal("0061234567", C(Of Label)(Dlg, "lblDeviceSerialData").Text)
+                    Dim Description As TextBox = C(Of TextBox)(Dlg, "txtDeviceDescription")
+                    Description.Text = "Room 12"
+                    Description.DataBindings("Text").WriteValue()
+                    Click(Dlg, "btAdopt")
+                    Dim Probe As New IxlaVia.HygroClip(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False) With {.CommViaHCC = True, .HCCProbeNumber = 1}
+                    Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.Properties))
+                    Assert.Equal("Room 12", Probe.Properties.Description.Trim)
+                End Sub)
+        Finally
+            MyBaseForm.SelectedProbeNumber = 0
+        End Try
     End Sub
 
     ''' <summary>

@@ -135,6 +135,26 @@ Public Class BinaryUnitsTests
                        End Sub)
     End Sub
 
+    ''' <summary>
+    ''' frmsys's relay test: relay 1 switched on from its page (test 23) and off again (25); the
+    ''' monitoring's read of the NT after each gives the relay's state, relay 2 stays off.
+    ''' </summary>
+    <Fact>
+    Public Sub SysRelayTestSwitchesTheRelay()
+        WithUnit("nt", Sub()
+                           ReDim Var.StrMyUnitDB(1).AlarmSettings(6)
+                           Dim Sys As Form = Open("frmsys")
+                           Dim Relay As Control = DirectCast(GetType(frmsys).GetProperty("Relais1", Flags).GetValue(Sys), Control)
+                           For Each Press In {New With {.Link = "llRelaisOn", .State = 1}, New With {.Link = "llRelaisOff", .State = 0}}
+                               Dim Link As LinkLabel = C(Of LinkLabel)(Relay, Press.Link)
+                               GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Link, {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
+                               Dim Data As New Command.tsMeasurement
+                               Assert.Equal(Protocol.eCODE.SUCCESS, Cmd.ReadMeasurementData(Var.INI.GetComSettings(1), "L"c, CByte(1), Data))
+                               Assert.Equal({CByte(Press.State), CByte(0)}, Data.Relais.Select(Function(R) R.Value).ToArray)
+                           Next
+                       End Sub)
+    End Sub
+
     ''' <summary>frmFlex: the formula alert's upper limit goes into the property block and comes back.</summary>
     <Fact>
     Public Sub FlexDialogWritesTheFormulaAlert()
