@@ -721,8 +721,7 @@ Public Class frmAZHLLog
 
     Public Shared Sub GenerateHeader(fileName As String, ByVal azType As Integer, meas As HL1.HL1DeviceMeasurement, ByVal prop As HL1.HL1DeviceProperties, ByVal logCfg As HL1.HL1DeviceLogConfig)
         Try
-            Dim SNameArray() As String = fileName.Split(CChar("\"))
-            Dim szZeile As String = SNameArray(SNameArray.Length - 1)
+            Dim szZeile As String = IO.Path.GetFileName(fileName)
             Dim fi As New System.IO.FileInfo(fileName)
             ' GenerateData leaves every export ReadOnly, so an existing file must be made writable
             ' before it is overwritten here.

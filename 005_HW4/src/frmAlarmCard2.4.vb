@@ -467,7 +467,6 @@ Partial Public Class frmAlarmCard2
         Try
             Dim filename As String
             Dim sFilter As String = INI.ReadLanguageFile("[form.sys]", "000039").Trim & " *.DAT|*.DAT|" & INI.ReadLanguageFile("[form.sys]", "000040").Trim & " *.*|*.*"
-            Dim tblArray() As String
             OpenFileDialog1.Title = INI.ReadLanguageFile("[form.sys1a]", "000014")
             OpenFileDialog1.DefaultExt = "dat"
             OpenFileDialog1.Filter = sFilter
@@ -479,10 +478,7 @@ Partial Public Class frmAlarmCard2
                 If Cmd.ReadAlarmConfigFromFile(OpenFileDialog1.FileName, ConfigData) Then
 
                     'Dateinamen anzeigen
-                    tblArray = OpenFileDialog1.FileName.Split("\"c)
-                    ' Only the part after the last backslash is shown; a path without a backslash
-                    ' is shown whole.
-                    filename = tblArray(tblArray.Length - 1)
+                    filename = IO.Path.GetFileName(OpenFileDialog1.FileName)
 
                     Me.Text = INI.ReadLanguageFile("[form.Alarmcard2]", "000081") & " / " & filename
 

@@ -66,10 +66,8 @@ Partial Public Class frmAlarmCard2
 
         ' If the file can't be read, the title is not changed and ShowProperties is never called.
         If Cmd.ReadAlarmConfigFromFile(FileName, ConfigData) Then
-            ' Only the part after the last backslash goes into the title, e.g. "C:\cfg\alarm.cfg"
-            ' gives "alarm.cfg". A name with no backslash is used whole.
-            Dim FrmPath() As String = FileName.Split("\"c)
-            Dim FrmName As String = FrmPath(FrmPath.Length - 1)
+            ' Only the file name goes into the title, e.g. "C:\cfg\alarm.cfg" gives "alarm.cfg".
+            Dim FrmName As String = IO.Path.GetFileName(FileName)
             ' The title is the localized form text, then " / ", then the file name.
             Me.Text = Var.INI.ReadLanguageFile("[form.Alarmcard2]", "000081") & " / " & FrmName
             ShowProperties(ConfigData)

@@ -347,8 +347,7 @@ Partial Public Class frmDigiInterface
 
                 If bFct Then
                     ''pfad nach dateiname
-                    Dim strTmp() As String = Data_Filename.Split("\"c)
-                    Dim strName As String = strTmp(strTmp.Length - 1)
+                    Dim strName As String = IO.Path.GetFileName(Data_Filename)
                     Text = "$Geräteeinstellungen / " & strName
                     ShowProperties()
                 Else
@@ -487,8 +486,7 @@ Partial Public Class frmDigiInterface
                 ' until OK is pressed in device mode.
                 If Cmd.LoadDigiInterface(OpenFileDialog1.FileName, DeviceData) = True Then
                     ''pfad nach dateiname
-                    Dim strTmp() As String = OpenFileDialog1.FileName.Split("\"c)
-                    PathFile = strTmp(strTmp.Length - 1)
+                    PathFile = IO.Path.GetFileName(OpenFileDialog1.FileName)
                     Text = INI.ReadLanguageFile("[form.sys]", "000015") & " / " & PathFile
                     ShowProperties()
                 Else

@@ -84,11 +84,9 @@ Public Class frmEvent
             ' AddLine finds broken, sets it False.
             m_CRC_Error = True
 
-            ' Title and Tag get the text after the last backslash; a name without a backslash is
-            ' used whole.
-            Dim FileInfo1() As String = FileName.Split("\")
-            Me.Text = FileInfo1(FileInfo1.Length - 1)
-            Me.Tag = FileInfo1(FileInfo1.Length - 1)
+            ' Title and Tag get the file name without its folder.
+            Me.Text = IO.Path.GetFileName(FileName)
+            Me.Tag = Me.Text
             ' Suspends redraw while many rows are added.
             lwDataTable.BeginUpdate()
             ' Encoding.Default reads the file in the system ANSI code page.

@@ -325,8 +325,7 @@ Partial Public Class frmFlex
                 If Result Then
                     ' File lesen
                     ' add the filename to the caption
-                    Dim filepath As String() = Data_Filename.Split("\"c)
-                    Dim filename = filepath(filepath.Length - 1)
+                    Dim filename = IO.Path.GetFileName(Data_Filename)
                     Me.Text = INI.ReadLanguageFile("[form.sys]", "000015") & " / " & filename
 
 

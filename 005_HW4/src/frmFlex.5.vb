@@ -25,10 +25,8 @@ Partial Public Class frmFlex
                 ' The title and fields change only if loading succeeded; otherwise a message is
                 ' shown.
                 If LoadProperties(OpenFileDialog1.FileName, Data) Then
-                    ' The window title shows just the part after the last backslash, e.g.
-                    ' "C:\Sys\A1.DAT" gives "A1.DAT".
-                    Dim FileSplitt As String() = OpenFileDialog1.FileName.Split("\"c)
-                    NewFileName = FileSplitt(FileSplitt.Length - 1)
+                    ' The window title shows just the file name, e.g. "C:\Sys\A1.DAT" gives "A1.DAT".
+                    NewFileName = IO.Path.GetFileName(OpenFileDialog1.FileName)
                     Me.Text = Var.INI.ReadLanguageFile("[form.sys]", "000015") & " / " & NewFileName
                     ShowProperties()
                 Else

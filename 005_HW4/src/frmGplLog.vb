@@ -228,9 +228,7 @@ Public Class frmGplLog
     Public Shared Function GenerateHeader(ByVal serial As UInteger, ByVal FileName As String) As Boolean
         Try
             'Kopfdaten erstellen
-            Dim Path As String() = FileName.Split("\")
-
-            Dim fileName1 As String = Path(Path.Length - 1)
+            Dim fileName1 As String = IO.Path.GetFileName(FileName)
             Dim fDevice As New System.IO.FileInfo(FileName)
             ' GenerateData leaves its output read-only, so an earlier download to the same name
             ' would make the overwriting StreamWriter below fail unless the attribute is cleared

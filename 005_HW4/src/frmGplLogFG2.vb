@@ -220,7 +220,7 @@ Partial Public Class frmGplLogFG2
     Public Shared Function GenerateHeader(ByVal serial As UInt32, ByVal FileName As String) As Boolean
         Try
 
-            Dim FileNameArr() As String = FileName.Split("\"c), LoggFileName As String = FileNameArr(FileNameArr.Length - 1)
+            Dim LoggFileName As String = IO.Path.GetFileName(FileName)
             Dim oFileInfo As New System.IO.FileInfo(FileName)
 
             ' GenerateData leaves every export read-only, so the attribute has to be cleared

@@ -715,13 +715,11 @@ Public Class frmHL20Log : Inherits MyBaseForm
 
     Public Shared Sub GenerateHeader(ByVal fileName As String, ByVal device As HL20)
         Dim file As StreamWriter
-        Dim editFile() As String
         Dim strFileName As String
         Dim ReadFileInfo As FileInfo
         Try
             'Dateinamen extrahieren
-            editFile = fileName.Split("\"c)
-            strFileName = editFile(editFile.Length - 1)
+            strFileName = IO.Path.GetFileName(fileName)
 
             'Check ob Readonly, wenn ja löschen
             ReadFileInfo = New FileInfo(fileName)

@@ -251,10 +251,8 @@ Partial Public Class frmHP23Log
     Private Sub GenerateBatchXLSFile(ByVal FileName As String, ByVal Batch As Integer)
         Try
 
-            Dim fileParts() As String
-            ' Only the bare file name goes into the header. The path is split on backslashes only.
-            fileParts = FileName.Split(CChar("\"))
-            Dim FileNameWoPath = fileParts(fileParts.Length - 1)
+            ' Only the bare file name goes into the header.
+            Dim FileNameWoPath = IO.Path.GetFileName(FileName)
 
             Dim myFile As New FileInfo(FileName)
             ' Files are left read-only at the end, so the attribute is cleared first; opening a
@@ -317,9 +315,7 @@ Partial Public Class frmHP23Log
             If device.LoggSettings.Probe1Humi Or device.LoggSettings.Probe1Temp Or device.LoggSettings.Probe1Calc Then Prob1 = True
             If device.LoggSettings.Probe2Humi Or device.LoggSettings.Probe2Temp Or device.LoggSettings.Probe2Calc Then Prob2 = True
 
-            Dim fileParts() As String
-            fileParts = fileName.Split(CChar("\"))
-            Dim fileNameWoPath = fileParts(fileParts.Length - 1)
+            Dim fileNameWoPath = IO.Path.GetFileName(fileName)
 
             Dim myFile As New FileInfo(fileName)
             If myFile.Exists Then myFile.Attributes = FileAttributes.Normal
@@ -392,9 +388,7 @@ Partial Public Class frmHP23Log
     Private Sub GenerateBatchLOGFile(ByVal FileName As String, ByVal Batch As Integer)
         Try
 
-            Dim fileParts() As String
-            fileParts = FileName.Split(CChar("\"))
-            Dim FileNameWoPath = fileParts(fileParts.Length - 1)
+            Dim FileNameWoPath = IO.Path.GetFileName(FileName)
 
             Dim myFile As New FileInfo(FileName)
             If myFile.Exists Then myFile.Attributes = FileAttributes.Normal
@@ -431,9 +425,7 @@ Partial Public Class frmHP23Log
             If device.LoggSettings.Probe1Humi Or device.LoggSettings.Probe1Temp Or device.LoggSettings.Probe1Calc Then Prob1 = True
             If device.LoggSettings.Probe2Humi Or device.LoggSettings.Probe2Temp Or device.LoggSettings.Probe2Calc Then Prob2 = True
 
-            Dim fileParts() As String
-            fileParts = fileName.Split(CChar("\"))
-            Dim fileNameWoPath = fileParts(fileParts.Length - 1)
+            Dim fileNameWoPath = IO.Path.GetFileName(fileName)
 
             Dim myFile As New FileInfo(fileName)
             If myFile.Exists Then myFile.Attributes = FileAttributes.Normal

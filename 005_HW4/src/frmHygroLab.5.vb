@@ -488,10 +488,8 @@ Partial Public Class frmHygroLab
     ''' <param name="batchFile">DeviceBatchFile</param>
     Private Sub GenerateBatchXLSFile(ByVal FileName As String, ByVal batchFile As IxlaVia.HygroLab.DeviceBatchFile)
         Try
-            ' Only the last path segment goes into the header as the file name.
-            Dim teile As String() = FileName.Split("\"c)
-            ' den letzten Teil (Dateinamen) anzeigen
-            Dim sFileName As String = teile(teile.Length - 1)
+            ' Only the file name, without its folder, goes into the header.
+            Dim sFileName As String = IO.Path.GetFileName(FileName)
             ' FileStream
             Dim s As New System.IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
 

@@ -464,10 +464,7 @@ Partial Public Class frmHygroStat
                 ' last path segment.
                 result = Cmd.LoadHygroStat(Data_Filename, DeviceData)
                 If (result = True) Then
-                    Dim tmp As String()
-                    Dim Name As String
-                    tmp = Data_Filename.Split("\"c)
-                    Name = tmp(tmp.Length - 1)
+                    Dim Name As String = IO.Path.GetFileName(Data_Filename)
                     Me.Text = INI.ReadLanguageFile("[form.HygroStat]", "000038") & " / " & Name
                     ShowProperties()
                 Else

@@ -154,7 +154,6 @@ Partial Public Class frmHygroStat
 
     Private Sub MenuItem110_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem110.Click
         Dim Filename, Displayname As String
-        Dim StrArr() As String
         Try
             Filename = Var.INI.ReadLanguageFile("[form.sys]", "000039").Trim & " *.DAT|*.DAT|" & Var.INI.ReadLanguageFile("[form.sys]", "000040").Trim & " *.*|*.*"
             OpenFileDialog1.Title = Var.INI.ReadLanguageFile("[form.sys1a]", "000014")
@@ -165,9 +164,8 @@ Partial Public Class frmHygroStat
                 ' The title and controls are refreshed only when the load reports success. A
                 ' failed load shows a message and leaves the title as it was.
                 If Cmd.LoadHygroStat(OpenFileDialog1.FileName, DeviceData) Then
-                    ' The title shows only the file name, i.e. the text after the last backslash.
-                    StrArr = OpenFileDialog1.FileName.Split("\"c)
-                    Displayname = StrArr(StrArr.Length - 1)
+                    ' The title shows only the file name, without its folder.
+                    Displayname = IO.Path.GetFileName(OpenFileDialog1.FileName)
                     Me.Text = Var.INI.ReadLanguageFile("[form.sys]", "000015") & " / " & Displayname
                     ShowProperties()
                 Else

@@ -194,10 +194,10 @@ Partial Friend Class frmMain
             Dim x As Object = Nothing
             Dim c As EventArgs = Nothing
             ' The progress dialog is shown only when StrUnit holds more than two entries, meaning
-            ' at least two units beside index 0. For example, a length of 5 passes 6 to
-            ' frmProgress. The tick handler is called before ShowDialog, which then blocks until
-            ' the dialog closes.
-            If IniFile.StrUnit.Length > 2 Then
+            ' at least two units beside index 0, and the monitoring, which reads them and closes
+            ' it, is on. For example, a length of 5 passes 6 to frmProgress. The tick handler is
+            ' called before ShowDialog, which then blocks until the dialog closes.
+            If IniFile.StrUnit.Length > 2 AndAlso IniFile.StrHW4Set.bOnlineMonitoring Then
                 ProgressForm = New frmProgress(Me, IniFile.StrUnit.Length + 1)
                 ProgressForm.Height = 89
                 ProgressForm.Text = INI.ReadLanguageFile("[HW4.Main]", "000036")
@@ -222,11 +222,12 @@ Partial Friend Class frmMain
             End If
 
             ' When starting in the tray, the tray icon is shown before the form is hidden, so the
-            ' user can still reach the application.
+            ' user can still reach the application. The form is hidden once Application.Run has
+            ' shown it after Load.
             If IniFile.StrHW4Set.StartInSystray Then
                 NotifyIcon1.Visible = True
                 NotifyIcon1.Text = Text
-                Hide()
+                BeginInvoke(New MethodInvoker(AddressOf Hide))
             End If
 
             ' Reading Handle creates the window handle if needed. USB device notifications are

@@ -12,9 +12,12 @@ Partial Class frmMain
         Dim FoundNetIndex As Integer = -1
         Dim FoundUnitIndex As Integer = -1
 
-        ' Handler is detached for the whole rebuild, so neither clearing the nodes nor the
-        ' programmatic selection below raises AfterSelect. It is attached again at the end.
+        ' Handlers are detached for the whole rebuild, so neither clearing the nodes (under Mono
+        ' it collapses them) nor the programmatic selection and expansion below raises AfterSelect
+        ' or stores a group's state. They are attached again at the end.
         RemoveHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
+        RemoveHandler trvMenu.AfterCollapse, AddressOf trvMenu_AfterCollapse
+        RemoveHandler trvMenu.AfterExpand, AddressOf trvMenu_AfterExpand
         Try
             ' The selection is stored as an ID or unit index before Nodes.Clear, because the old
             ' nodes are discarded. It is matched again after the rebuild.
@@ -187,6 +190,8 @@ Partial Class frmMain
             Event_Logg(ex.Message, ex.StackTrace)
         Finally
             AddHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
+            AddHandler trvMenu.AfterCollapse, AddressOf trvMenu_AfterCollapse
+            AddHandler trvMenu.AfterExpand, AddressOf trvMenu_AfterExpand
         End Try
     End Sub
     ''' <summary>

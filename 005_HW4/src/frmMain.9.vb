@@ -528,6 +528,8 @@ Partial Friend Class frmMain
                     th = New Thread(AddressOf Me.StartRefresh)
                     th.Start()
                 End If
+            Else
+                e.CancelEdit = True
             End If
             trvMenu.LabelEdit = False
         Catch ex As Exception

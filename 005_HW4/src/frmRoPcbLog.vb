@@ -821,12 +821,11 @@ Public Class frmRoPcbLog
 
     Private Sub GenerateHeader(ByVal FileName As String)
 
-        Dim val() As String, fi As FileInfo, sw As StreamWriter, CRC As Integer
+        Dim fi As FileInfo, sw As StreamWriter, CRC As Integer
         Dim FileNameUnion As String
         Try
-            ' Keeps only the part after the last backslash for the header.
-            val = FileName.Split("\")
-            FileNameUnion = val(val.Length - 1)
+            ' Keeps only the file name, without its folder, for the header.
+            FileNameUnion = IO.Path.GetFileName(FileName)
 
             ' Make sure it is not readonly
             fi = New FileInfo(FileName)

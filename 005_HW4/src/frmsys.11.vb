@@ -358,9 +358,7 @@ Partial Public Class frmsys
                 TestResult = Device.ReadPropertiesFromFile(OpenFileDialog1.FileName, Device.Properties)
 
                 If TestResult = True Then
-                    Dim TestBuffer() As String
-                    TestBuffer = OpenFileDialog1.FileName.Split("\")
-                    StrBuffer = TestBuffer(TestBuffer.Length - 1)
+                    StrBuffer = IO.Path.GetFileName(OpenFileDialog1.FileName)
 
 
                     Text = Var.INI.ReadLanguageFile("[form.sys]", "000015") & " / " & StrBuffer

@@ -63,10 +63,8 @@ Partial Public Class frmsys
                     ' Only a successful read changes the title to the file name and hides the
                     ' write links; on failure the title from above stays and the links remain.
                     If Me.Device.ReadPropertiesFromFile(Me.Data_Filename, Me.Device.Properties) = True Then
-                        ' The title shows only the part after the last backslash, e.g.
-                        ' "C:\data\log1.hw4" gives "log1.hw4".
-                        Dim words As String() = Me.Data_Filename.Split(CChar("\"))
-                        Dim Filename As String = words(words.Length - 1)
+                        ' The title shows only the file name, e.g. "C:\data\log1.hw4" gives "log1.hw4".
+                        Dim Filename As String = IO.Path.GetFileName(Me.Data_Filename)
                         Me.Text = Var.INI.ReadLanguageFile("[form.sys]", "000015") & " / " & Filename
                         ShowProperties()
                         Me.LLbl1egr.Visible = False

@@ -34,8 +34,9 @@ Public Class HW4StartTests
 
     ''' <summary>
     ''' The main window behind the licence (MainWindowHarness: Var.IDOK set and the start dialog
-    ''' closed as a passed check does): its Load returns, the menu and the device tree are there, and
-    ''' setMain, which opens the pictures by path, logs no error.
+    ''' closed as a passed check does), with two units and the monitoring off, so nothing is read:
+    ''' its Load returns, the menu and the device tree are there, and setMain, which opens the
+    ''' pictures by path, logs no error.
     ''' </summary>
     <Fact>
     Public Sub MainWindowLoadsBehindTheLicence()
@@ -45,6 +46,7 @@ Public Class HW4StartTests
         Dim info As New ProcessStartInfo("mono", "MainWindowHarness.exe") With {.WorkingDirectory = dir, .UseShellExecute = False, .RedirectStandardOutput = True}
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         Dim ini = File.ReadAllBytes(Path.Combine(dir, "HW4.INI"))
+        File.WriteAllText(Path.Combine(dir, "HW4.INI"), Text.Encoding.UTF8.GetString(ini).Replace("bOnlineMonitoring=True", "bOnlineMonitoring=False").Replace("Unit.Count=1", "Unit.Count=3"))
         Dim main = Process.Start(info)
         Try
             Dim output = main.StandardOutput.ReadToEndAsync()

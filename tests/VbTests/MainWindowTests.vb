@@ -94,22 +94,22 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' The monitoring's tree refresh rebuilds the tree: the group the user chose stays selected,
-    ''' and the view's selection (StrTrv_.SelNode, set by the AfterSelect handler) does not move to
-    ''' another group.
+    ''' The monitoring's tree refresh rebuilds the tree: the group the user chose stays selected
+    ''' and open (under Mono, clearing the nodes collapses the selected group), and the view's
+    ''' selection (StrTrv_.SelNode, set by the AfterSelect handler) does not move to another group.
     ''' </summary>
     <Fact>
     Public Sub TreeRefreshKeepsTheSelectedGroup()
-        Dim OldUnits() As DeviceSettings = IniFile.StrUnit
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit, Db = Var.StrMyUnitDB
         Dim OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz
         Dim OldSelection As TreeNode = Var.StrTrv_.SelNode
         If Var.INI Is Nothing Then Var.INI = New IniFile()
         Dim Main As Form = NewMain()
         Try
-            IniFile.StrUnit = {New DeviceSettings}
+            SetUnit("127.0.0.1:1", "F", 0).UnitGroupID = 2
             Dim Groups(3) As IniFile.StrNetzGroupHW4
             Groups(1).sNetzName = "Cellar" : Groups(1).iNetzGroup = 1
-            Groups(2).sNetzName = "Lab" : Groups(2).iNetzGroup = 2
+            Groups(2).sNetzName = "Lab" : Groups(2).iNetzGroup = 2 : Groups(2).Expanded = True
             Groups(3).sNetzName = "Office" : Groups(3).iNetzGroup = 3
             IniFile.StrNetz = Groups
             Dim SetTreeView As MethodInfo = MainType.GetMethod("setTreeView", Flags, Nothing, {GetType(TreeNode)}, Nothing)
@@ -121,10 +121,11 @@ Public Class MainWindowTests
             SetTreeView.Invoke(Main, New Object() {Devices.SelectedNode})
 
             Assert.Equal("Lab", Devices.SelectedNode.Text)
+            Assert.True(Devices.SelectedNode.IsExpanded)
             Assert.Equal(2, CInt(Var.StrTrv_.SelNode.Tag.GroupID))
         Finally
             Main.Dispose()
-            IniFile.StrUnit = OldUnits
+            IniFile.StrUnit = OldUnits : Var.StrMyUnitDB = Db
             IniFile.StrNetz = OldGroups
             Var.StrTrv_.SelNode = OldSelection
         End Try

@@ -58,8 +58,8 @@ Public Class WirelessDongleTests
     End Sub
 
     ''' <summary>
-    ''' A logger's log is downloaded, decoded by decoder3 and written as frmGplLogFG2 writes it; the
-    ''' log viewer reads the decoded records back.
+    ''' A logger's log is downloaded, decoded by decoder3 and written as frmGplLogFG2 writes it, its
+    ''' header naming the file; the log viewer reads the decoded records back.
     ''' </summary>
     <Fact>
     Public Sub SecondGenerationLogIsDownloadedDecodedAndViewed()
@@ -78,6 +78,7 @@ Public Class WirelessDongleTests
         Dim File As String = IO.Path.Combine(Folder, "log.xls")
         Assert.True(frmGplLogFG2.GenerateHeader(Serial, File))
         Assert.True(frmGplLogFG2.GenerateData(Serial, File, Log))
+        Assert.Contains(IO.File.ReadAllLines(File), Function(Line) Line.EndsWith(" = log.xls"))
 
         Dim Result = frmViewData2.OpenXLSCSVFile(File)
         Assert.True(Result.OpenOkay, Result.ErrorMsg)
