@@ -457,7 +457,6 @@ Partial Public Class frmViewData
    Private Function FileSaveAs() As Boolean
       Try
          Dim fn As String
-         Dim s() As String
          SaveFileDialog1.FileName = ""
          SaveFileDialog1.DefaultExt = "xls"
          SaveFileDialog1.AddExtension = True
@@ -469,11 +468,9 @@ Partial Public Class frmViewData
          Else
             SaveFileDialog1.InitialDirectory = IniFile.StrHW4Set.sDefaultPathSaveLogFile
          End If
-         ' The default name is the last path segment with a ".log" ending removed, compared
-         ' case-insensitively. "C:\Data\run1.LOG" gives "run1". A name without a backslash is used
-         ' as it stands.
-         s = CurrentFileName.Split("\")
-         fn = s(s.Length - 1)
+         ' The default name is the file name with a ".log" ending removed, compared
+         ' case-insensitively. "C:\Data\run1.LOG" gives "run1".
+         fn = IO.Path.GetFileName(CurrentFileName)
 
          '20140620
          If fn.ToLower.EndsWith(".log") Then
@@ -489,8 +486,7 @@ Partial Public Class frmViewData
 
             SaveChartToFile(SaveFileDialog1.FileName)
 
-            s = SaveFileDialog1.FileName.Split("\")
-            fn = s(s.Length - 1)
+            fn = IO.Path.GetFileName(SaveFileDialog1.FileName)
             Me.Text = Var.INI.ReadLanguageFile("[form.frmViewData]", "000003") + " - " + fn
 
             ' The window title and CurrentFileName move to the new name only after SaveChartToFile

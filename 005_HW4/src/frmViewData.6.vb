@@ -71,8 +71,7 @@ Partial Public Class frmViewData
         Dim CheckFile As Byte() = New Byte(1) {}
         Try
             Cursor = Cursors.WaitCursor
-            Dim splittedfile() As String = Filename.Split("\")
-            Dim nametoshow As String = splittedfile(splittedfile.Length - 1)
+            Dim nametoshow As String = IO.Path.GetFileName(Filename)
             If TabPages Is Nothing Then ' 1. page shows the first data
                 Text = INI.ReadLanguageFile("[form.frmViewData]", "000003") & " - " & nametoshow
                 CurrentFileName = Filename
