@@ -444,6 +444,7 @@ Public Module Cmd
       ' The instruments of IxlaVia's ASCII protocol (HygroClip family) answer the measurement read
       ' of IxlaVia.DeviceBase instead.
       If IXLAVIA_IDS.IndexOf(ID) >= 0 Then Return ReadIxlaViaMeasurement(Settings, ID, Address, Measurement)
+      If ID = "a"c Then Return ReadAzhlMeasurement(Settings, Measurement)
       Dim Answer As BinaryProtocol.tsProtocol
       Dim Result As eCode = SendCommand(Settings, ID, Address, eCommand.ReadProbes, 0, Nothing, Answer, 1000)
       If Result <> eCode.SUCCESS Then Return Result
@@ -595,6 +596,41 @@ Public Module Cmd
         Measurement.Relais(i).Name = Data.Relais(i).Description
       Next
     End If
+    Return eCode.SUCCESS
+  End Function
+
+  ''' <summary>
+  ''' An AZHL (unit ID "a", HL1 protocol): IxlaVia.HL1.HL1Device reads its one probe, humidity and
+  ''' temperature, which the views show as an AZHL probe; probes 1..8 are not connected.
+  ''' </summary>
+  Private Function ReadAzhlMeasurement(ByVal Settings As Protocol.tsCommSettings, ByRef Measurement As Command.tsMeasurement) As eCode
+    Dim Port As Link = Connect(Settings, "a"c, 0)
+    Dim Data As New HL1.HL1DeviceMeasurement
+    Dim Result As eCode = CType(New HL1.HL1Device(Port.PortType, Port.PortAddress).Read(Data), eCode)
+    If Result <> eCode.SUCCESS Then Return Result
+    Measurement = New Command.tsMeasurement
+    Measurement.SerialNumber = Data.Serialnumber
+    Measurement.InstrumentName = Data.Description
+    Measurement.FirmwareVersion = Data.Version
+    Measurement.DeviceID = "a"c
+    Measurement.DeviceType = Data.Typ
+    ReDim Measurement.Probe(8)
+    For i As Integer = 1 To 8
+      Measurement.Probe(i).Type = eProbeType.NO_PROBE_CONNECTED
+      Measurement.Probe(i).Value1Status.Value = eValueStatus.NOT_VISIBLE
+      Measurement.Probe(i).Value2Status.Value = eValueStatus.NOT_VISIBLE
+      Measurement.Probe(i).CalcStatus.Value = eValueStatus.NOT_VISIBLE
+    Next
+    Dim p As HL1.HL1DeviceMeasurement.ProbeData = Data.Probe(0)
+    With Measurement.Probe(0)
+      .Type = eProbeType.AZHL
+      .Value1 = p.Humi : .Value1Unit = p.HumiUnit : .Value1Status = IxlaViaStatus(p.Humi, p.HumiAlarm, p.HumiTrend)
+      .Value2 = p.Temp : .Value2Unit = p.TempUnit : .Value2Status = IxlaViaStatus(p.Temp, p.TempAlarm, p.TempTrend)
+      .CalcValue = Single.NaN : .CalcStatus.Value = eValueStatus.NOT_VISIBLE
+      .HumiMetric = .Value1 : .TempMetric = .Value2 : .CalcMetric = .CalcValue
+      .SerialNumber = p.ProbeSerialnumber
+      .Description = p.ProbeDescription
+    End With
     Return eCode.SUCCESS
   End Function
 

@@ -218,8 +218,9 @@ Public Class frmAZHL
     End Sub
 
     ''' <summary>
-    ''' iUnitInterface 0 selects ASync, 1 USB and 2 Serial; any other value leaves the port type as
-    ''' it was. This is called again in DoWork, so a retry uses the current unit settings.
+    ''' iUnitInterface 0 selects the COM port, 1 USB and 2 Ethernet (TCP, as Protocol.eINTERFACE
+    ''' numbers them); any other value leaves the port type as it was. This is called again in
+    ''' DoWork, so a retry uses the current unit settings.
     ''' </summary>
     Public Shared Sub SetAZHLPortSettings(ByVal IniIndex As Integer, ByVal DeviceRef As IxlaVia.HL1.HL1Device)
         Try
@@ -229,8 +230,8 @@ Public Class frmAZHL
             If StrUnit(IniIndex).iUnitInterface = 1 Then 'USB
                 DeviceRef.PortType = IxlaVia.Communication.ePortType.Usb
             End If
-            If StrUnit(IniIndex).iUnitInterface = 2 Then 'RS232-OUT
-                DeviceRef.PortType = IxlaVia.Communication.ePortType.COM
+            If StrUnit(IniIndex).iUnitInterface = 2 Then 'Ethernet
+                DeviceRef.PortType = IxlaVia.Communication.ePortType.TCP
             End If
             DeviceRef.PortAddress = StrUnit(IniIndex).sUnitInterfaceAdr
         Catch ex As Exception

@@ -702,7 +702,7 @@ Public Class frmAZHLLog
                 ' The header is written first because it creates the file; the data is then
                 ' appended to it.
                 GenerateHeader(DownloadFileName, CInt(Val(IniFile.StrUnit(INI_Index).sUnitType)), DeviceMeasure, DeviceProps, DeviceLogCfg)
-                GenerateData(DownloadFileName, (DeviceProps.UnitTemp = HL1.HL1DeviceProperties.eTempUnit.Celcius), CInt(Val(IniFile.StrUnit(INI_Index).sUnitType)), DeviceLogFile)
+                GenerateData(DownloadFileName, (DeviceProps.UnitTemp = HL1.HL1DeviceProperties.eTempUnit.Fahrenheit), CInt(Val(IniFile.StrUnit(INI_Index).sUnitType)), DeviceLogFile)
                 Dim frm As New frmViewData2
                 frm.Show()
                 frm.LoadFiles(New String() {DownloadFileName})

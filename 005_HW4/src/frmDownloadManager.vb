@@ -516,7 +516,7 @@ Public Class frmDownloadManager
 
       Dim filename As String = GetLogFileName(idx)
       frmAZHLLog.GenerateHeader(filename, Val(StrUnit(idx).sUnitType), measure, properties, log)
-      frmAZHLLog.GenerateData(filename, properties.UnitTemp = IxlaVia.HL1.HL1DeviceProperties.eTempUnit.Celcius, Val(StrUnit(idx).sUnitType), logFile)
+      frmAZHLLog.GenerateData(filename, properties.UnitTemp = IxlaVia.HL1.HL1DeviceProperties.eTempUnit.Fahrenheit, Val(StrUnit(idx).sUnitType), logFile)
       UpdateCreatedFileBySerial(serial, filename)
 
       If Not File.Exists(filename) Then

@@ -443,6 +443,8 @@ Partial Friend Class frmMain
                 Threading.Thread.Sleep(200)
                 Application.DoEvents()
                 Ret = SearchIxlaVia(Communication.ePortType.TCP, ComSetting.IP_Address, Instrument)
+                ' then the AZHL, as the USB and COM searches do
+                If Ret = Protocol.eCODE.TIMEOUT_ERROR Then Ret = SearchAZHLDevice(Communication.ePortType.TCP, ComSetting.IP_Address, Instrument)
             ElseIf Ret = Protocol.eCODE.SUCCESS Then
                 Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
             End If

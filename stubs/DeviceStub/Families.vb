@@ -134,7 +134,7 @@ Partial Public Class Instrument
                 BatchSizes(0) = 12
                 BatchStart = Date.Now.AddMinutes(-12)
             Case Else
-                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, nt, flex, digi, stat, alarm)")
+                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, azhl, nt, flex, digi, stat, alarm)")
         End Select
     End Sub
 

@@ -222,6 +222,16 @@ Public Class Instrument
         Return Latin1.GetString(Data, 0, Count)
     End Function
 
+    ''' <summary>The length of a frame of the kind's own that starts outside "{" .. CR with this byte (0: none).</summary>
+    Public Overridable Function RawLength(ByVal First As Byte) As Integer
+        Return 0
+    End Function
+
+    ''' <summary>The answer to such a frame, or Nothing.</summary>
+    Public Overridable Function RawAnswer(ByVal Frame() As Byte) As Byte()
+        Return Nothing
+    End Function
+
 #End Region
 
 #Region "Measurement"

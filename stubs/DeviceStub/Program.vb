@@ -3,7 +3,8 @@
 '   kind "hp23" is an HP23 hand-held with two probes, kind "nt" a HygroLog NT logger (binary protocol).
 '   Binary too: "flex" a HygroFlex, "digi" a digital interface, "stat" a HygroStat, "alarm" an alarm card.
 '   Kinds "lowdp", "hl20", "hf5", "hm77" and "hygrolab" are the other ASCII families (Families.vb),
-'   "pf4", "awd", "crp", "crp1" and "awtherm" those of Transmitter and AwThermInstrument;
+'   "pf4", "awd", "crp", "crp1" and "awtherm" those of Transmitter and AwThermInstrument,
+'   "azhl" an AZHL logger (AzhlInstrument, HL1 protocol; type 1 a TL1);
 '   type another type of the kind's family (e.g. hl20 121 for an HL21, hf5 22 for an HP22, pf4 55).
 ' It listens on 127.0.0.1 until it is ended (Ctrl+C).
 Public Module Program
@@ -12,7 +13,7 @@ Public Module Program
         Dim Port As Integer = 2101
         Dim Kind As String = "hc2"
         If Args.Length > 0 AndAlso Not Integer.TryParse(Args(0), Port) Then
-            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind] [type]   (port 2101, kind hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, nt, flex, digi, stat or alarm, hc2 by default)")
+            Console.Error.WriteLine("usage: DeviceStub.exe [port] [kind] [type]   (port 2101, kind hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, azhl, nt, flex, digi, stat or alarm, hc2 by default)")
             Return 1
         End If
         If Args.Length > 1 Then Kind = Args(1)

@@ -2,7 +2,8 @@
 ' instrument's Ethernet port (IxlaVia's TCP driver connects, sends a frame, reads the answer and
 ' closes) and hands every ASCII frame "{" .. CR that arrives to the Instrument; bytes outside a
 ' frame (e.g. the binary HygroLog requests of the program's device search) are ignored, so those
-' searches time out as they do with a probe. A binary kind (BinaryInstrument) gets the binary frames
+' searches time out as they do with a probe; a kind may take frames of its own outside them
+' (RawLength, RawAnswer). A binary kind (BinaryInstrument) gets the binary frames
 ' instead (STX, ID, address, command, code, length word, data, CRC16) and ignores the ASCII ones.
 ' Nothing is sent before a request.
 Imports System.Net
@@ -83,6 +84,12 @@ Public Class Server
                         Frame.Clear()
                         InFrame = True
                     ElseIf Not InFrame Then
+                        ' a frame of the kind's own (the AZHL's adjustment)
+                        Dim Raw As Integer = m_Instrument.RawLength(CByte(b))
+                        If Raw > 0 Then
+                            Dim Reply() As Byte = m_Instrument.RawAnswer({CByte(b)}.Concat(ReadBytes(Stream, Raw - 1)).ToArray)
+                            If Reply IsNot Nothing Then Stream.Write(Reply, 0, Reply.Length)
+                        End If
                         Continue Do
                     End If
                     Frame.Add(CByte(b))

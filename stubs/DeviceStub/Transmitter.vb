@@ -49,6 +49,7 @@ Public Class Transmitter
         Select Case Kind.ToLowerInvariant
             Case "pf4", "awd", "crp", "crp1" : Return New Transmitter(Kind, Type)
             Case "awtherm" : Return New AwThermInstrument()
+            Case "azhl" : Return New AzhlInstrument(Type)
         End Select
         Return Nothing
     End Function

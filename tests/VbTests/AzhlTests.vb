@@ -1,0 +1,160 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports HW4
+
+''' <summary>
+''' The AZHL logger (unit ID "a", IxlaVia's HL1 protocol) against its kind of the instrument
+''' stand-in (stubs/DeviceStub, AzhlInstrument) started in-process on a free loopback port: the IP
+''' search enters it, its settings dialog writes and reads back, its log dialog downloads the log.
+''' </summary>
+Public Class AzhlTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Sub Click(ByVal Target As Control)
+        GetType(Control).GetMethod("OnClick", Flags).Invoke(Target, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Geräte > IP Adresse durchsuchen (frmMain.SearchIPAddress, the main form made without its
+    ''' constructor as CmdTests does): the search finds the AZHL after the binary and IxlaVia reads
+    ''' time out, enters it over Ethernet with its values as an AZHL probe, and its tree node leads
+    ''' to the quick configuration and the three AZHL dialogs.
+    ''' </summary>
+    <Fact>
+    Public Sub IPSearchEntersTheAzhl()
+        LoadSettings()
+        Dim Stub As New DeviceStub.Server(New DeviceStub.AzhlInstrument())
+        Stub.Start(0)
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, ReadOnlyMode As Boolean = Var.INI.ReadOnlyMode
+        Dim MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
+        Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
+        Try
+            Var.INI.ReadOnlyMode = True ' no HW4.INI is written
+            IniFile.StrUnit = New DeviceSettings() {New DeviceSettings}
+            Var.StrMyUnitDB = New Var.StrUnitDB(0) {}
+            GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
+            MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker, Nothing)
+            MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
+            MainType.GetMethod("SearchIPAddress", Flags).Invoke(Main, {"127.0.0.1:" & Stub.Port})
+
+            Dim Unit As DeviceSettings = IniFile.StrUnit(1)
+            Assert.Equal({"a", "0", "0061234575"}, {Unit.sUnitID, Unit.sUnitType, Unit.sUnitSerialNumber})
+            Assert.Equal(CInt(Protocol.eINTERFACE.ETHERNET), Unit.iUnitInterface)
+            Assert.Equal(Command.eProbeType.AZHL, Var.StrMyUnitDB(1).MyData.Probe(0).Type)
+            Assert.InRange(Var.StrMyUnitDB(1).MyData.Probe(0).Value1, 30.0F, 70.0F)
+            Dim Tree As TreeView = DirectCast(MainType.GetProperty("trvMenu", Flags).GetValue(Main, Nothing), TreeView)
+            Dim Node As TreeNode = Assert.Single(Tree.Nodes.Cast(Of TreeNode))
+            Assert.Equal({"HW4.frmFastConfLogger", "HW4.frmAZHL", "HW4.frmAZHLLog", "HW4.frmAdjustAZHL"},
+                         Node.Nodes.Cast(Of TreeNode).Select(Function(n) CType(n.Tag, Var.MyNewChild).FormTypeName).ToArray)
+        Finally
+            Main.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            Var.INI.ReadOnlyMode = ReadOnlyMode
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Unit 1 on the stand-in's port as the IP search enters it (with the alarm settings the
+    ''' monitoring reads for it), its dialog made and read as frmMain does on a click on the
+    ''' dialog's node, shown; then Job.
+    ''' </summary>
+    Private Shared Sub WithDialog(ByVal DialogName As String, ByVal Job As Action(Of MyBaseForm, Integer))
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem
+        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Stub As New DeviceStub.Server(New DeviceStub.AzhlInstrument())
+        Stub.Start(0)
+        Dim Dlg As MyBaseForm = Nothing
+        Try
+            SetUnit("127.0.0.1:" & Stub.Port, "a", 0, "0061234575", "0")
+            ReDim Var.StrMyUnitDB(1).AlarmSettings(0)
+            Var.StrTrv_.iMem = 1
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            Dlg = CType(GetType(MyBaseForm).Assembly.CreateInstance("HW4." & DialogName), MyBaseForm)
+            Dim Until As Date = Date.Now.AddSeconds(20)
+            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
+                Application.DoEvents()
+            Loop
+            Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+            Dlg.Show()
+            Application.DoEvents()
+            Job(Dlg, Stub.Port)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Close() : Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : Var.StrTrv_.iMem = OldMem
+            IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmAZHL shows the unit's description and alarm limits; a new humidity limit and description
+    ''' go out with Übernehmen, the unit's next read brings them back and the unit's name follows.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsDialogWritesAndReadsBack()
+        WithDialog("frmAZHL",
+            Sub(Dlg, Port)
+                Assert.Equal("Stand-in", C(Of TextBox)(Dlg, "tbDescription").Text.Trim)
+                Dim High As TextBox = C(Of TextBox)(Dlg, "tbHumiHigh")
+                Assert.Equal("80", High.Text)
+                High.Text = "75.5"
+                High.DataBindings("Text").WriteValue() ' what leaving the box does
+                C(Of TextBox)(Dlg, "tbDescription").Text = "Lager 3"
+                C(Of TextBox)(Dlg, "tbDescription").DataBindings("Text").WriteValue()
+                Click(C(Of Button)(Dlg, "btAdopt"))
+
+                Dim Again As New IxlaVia.HL1.HL1DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Port).Read(Again))
+                Assert.Equal(75.5F, Again.Alarm1Hi)
+                Assert.Equal("Lager 3", Again.Description.Trim)
+                Assert.Equal("Lager 3", IniFile.StrUnit(1).sUnitsName.Trim)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' frmAZHLLog: Stopp ends the running log, the download (its worker, as the button starts it
+    ''' after the file dialog) writes the log's records in °C, as the unit's own log holds them.
+    ''' </summary>
+    <Fact>
+    Public Sub LogDialogDownloadsTheRecords()
+        WithDialog("frmAZHLLog",
+            Sub(Dlg, Port)
+                Click(C(Of Button)(Dlg, "btStopLog"))
+                Dim Log As New IxlaVia.HL1.HL1DeviceLogFile
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Port).ReadLogFile(Log))
+                Assert.InRange(Log.Entries.Count, 120, 125)
+
+                Dim File As String = Path.Combine(Path.GetTempPath(), "azhl_" & Guid.NewGuid().ToString("N") & ".xls")
+                Dlg.GetType.GetField("DownloadFileName", Flags).SetValue(Dlg, File)
+                Dim Worker = CType(Dlg.GetType.GetProperty("DownloadWorker", Flags).GetValue(Dlg), ComponentModel.BackgroundWorker)
+                Worker.RunWorkerAsync()
+                Dim Until As Date = Date.Now.AddSeconds(20)
+                Do While (Worker.IsBusy OrElse Not IO.File.Exists(File)) AndAlso Date.Now < Until
+                    Application.DoEvents()
+                Loop
+                For Each Viewer In Application.OpenForms.OfType(Of frmViewData2).ToList
+                    Viewer.Close()
+                Next
+
+                Dim Result = frmViewData2.OpenXLSCSVFile(File)
+                Assert.True(Result.OpenOkay, Result.ErrorMsg)
+                Dim Viewed As frmViewData2.LogFile = Result.Data(0)
+                Assert.Equal(Log.Entries.Count, Viewed.Data.Count)
+                Dim Last As IxlaVia.HL1.HL1DeviceLogFile.LogFileEntry = Log.Entries.Last
+                Assert.Equal(Last.TimeStamp, Viewed.Data.Last.TimeStamp)
+                Assert.Equal(Last.Humidity, Viewed.Data.Last.Values(0), 0.06)
+                Assert.Equal(Last.Temperature, Viewed.Data.Last.Values(1), 0.006)
+                Assert.InRange(Viewed.Data.Last.Values(1), 18.0F, 26.0F)
+                IO.File.SetAttributes(File, FileAttributes.Normal)
+                IO.File.Delete(File)
+            End Sub)
+    End Sub
+
+End Class
