@@ -145,7 +145,7 @@ Partial Public Class Instrument
                 PutText("0061234574", SerialAt, 10)
                 TypeAt = MFG + 23 : ProtectAt = PROPS + 140
             Case Else
-                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, nt, flex, digi, stat, alarm)")
+                Throw New ArgumentException("unknown device kind: " & Kind & " (known: hc2, hp23, lowdp, hl20, hf5, hm77, hygrolab, pf4, awd, crp, crp1, awtherm, azhl, nt, flex, digi, stat, alarm)")
         End Select
     End Sub
 
