@@ -12,9 +12,16 @@ Imports IxlaVia
 ''' range2 low/high as Singles, unit 8, prefix 4, description 12 characters), a calculation block
 ''' of 2 bytes (calculation, pressure channel) and an alert block of 39 bytes (humidity,
 ''' temperature, calculation: enable byte and low, high, hysteresis Singles), then 3 DAC blocks
-''' of 9 bytes (channel, range low/high) and the formula alert of 9 bytes (enable, low, high).
-''' The status (sub-code 1) holds the serial number (10) and the interface (8); the status of a
-''' probe (command 3, the probe as sub-code) its serial number (10) and version (8).
+''' of 9 bytes (channel, range low/high), the formula block of 118 bytes (alert enable, low, high,
+''' hysteresis, formula enable, formula 100 characters, unit 4) and the settings of 49 bytes:
+''' description 30 characters, pressure constant (Single), calculation base (0 over water, 1 over
+''' ice), display language (0 internal, 1 from the language file), units (humidity as the entry of
+''' frmFlex's list, then temperature, pressure, enthalpy, concentration and absolute humidity as
+''' Command.eUnit), display (accuracy of the values and of the calculation, mode, trend, automatic
+''' change), menu lock and baud rate (eBaudrate). A property file holds the block alone.
+''' The status (sub-code 1) holds the serial number (10), the interface (8), the release (8), the
+''' lock (1 locked) and the output stage of each output (eOutputType); the status of a probe
+''' (command 3, the probe as sub-code) its serial number (10) and version (8).
 ''' </summary>
 Public Class Flex
 
@@ -89,6 +96,23 @@ Public Class Flex
 
   Public Structure tsSysIni
     Dim Address As Byte
+    Dim Description As String
+    Dim PressureConstant As Single
+    Dim CalcBase As Byte
+    Dim Language As Byte
+    Dim UnitHumidity As Byte
+    Dim UnitTemperature As Byte
+    Dim UnitPressure As Byte
+    Dim UnitEnthalpie As Byte
+    Dim UnitConcentration As Byte
+    Dim UnitAbsHumi As Byte
+    Dim DisplayAccuracy As Byte
+    Dim DisplayCalcAccuracy As Byte
+    Dim DisplayMode As Byte
+    Dim DisplayTrend As Boolean
+    Dim DisplayAutoChange As Boolean
+    Dim MenuLock As Boolean
+    Dim Baudrate As eBaudrate
   End Structure
 
   Public Structure tsADCConfig
@@ -138,6 +162,10 @@ Public Class Flex
     Dim AlertEnable As Boolean
     Dim AlertLow As Single
     Dim AlertHigh As Single
+    Dim AlertHysterese As Single
+    Dim Enable As Boolean
+    Dim Formula As String
+    Dim Unit As String
   End Structure
 
   Public Structure tsFlexProperties
@@ -153,6 +181,9 @@ Public Class Flex
   Public Structure tsFlexStatus
     Dim SerialNumber As String
     Dim InterfaceType As String
+    Dim Version As String
+    Dim DeviceLock As Boolean
+    Dim OutputType() As eOutputType
   End Structure
 
   Public Structure tsProbeStatus
@@ -162,7 +193,8 @@ Public Class Flex
 
   Private Const PROBES As Integer = 4
   Private Const OUTPUTS As Integer = 3
-  Private Const BLOCK_LENGTH As Integer = 8 + PROBES * (59 + 2 + 39) + OUTPUTS * 9 + 9
+  Private Const BLOCK_LENGTH As Integer = 8 + PROBES * (59 + 2 + 39) + OUTPUTS * 9 + 118 + 49
+  Private Const STATUS_LENGTH As Integer = 27 + OUTPUTS
 
   Private Const WRITE_PROPERTIES As Byte = 10
   Private Const READ_PROPERTIES As Byte = 11
@@ -178,8 +210,15 @@ Public Class Flex
     Data = Decode(Answer.Data)
     Result = Cmd.SendCommand(Settings, ID, Address, READ_PROPERTIES, 1, Nothing, Answer, 1000)
     If Result <> Command.eCode.SUCCESS Then Return Result
+    If Answer.Data.Length < STATUS_LENGTH Then Return Command.eCode.LENGTH_ERROR
     Status.SerialNumber = TextOf(Answer.Data, 0, 10)
     Status.InterfaceType = TextOf(Answer.Data, 10, 8)
+    Status.Version = TextOf(Answer.Data, 18, 8)
+    Status.DeviceLock = Answer.Data(26) = 1
+    ReDim Status.OutputType(OUTPUTS - 1)
+    For i As Integer = 0 To OUTPUTS - 1
+      Status.OutputType(i) = CType(Answer.Data(27 + i), eOutputType)
+    Next
     Return Command.eCode.SUCCESS
   End Function
 
@@ -199,12 +238,15 @@ Public Class Flex
     Return Cmd.WriteLanguage(Settings, ID, Address, FileName)
   End Function
 
-  ''' <summary>Loads a property file: the property block as the instrument sends it.</summary>
+  ''' <summary>
+  ''' Loads a property file: the property block as the instrument sends it, of its length and with
+  ''' the unit ID of a Flex first; any other file is refused.
+  ''' </summary>
   Public Shared Function LoadProperties(ByVal FileName As String, ByRef Data As tsFlexProperties) As Boolean
     Try
       If Not File.Exists(FileName) Then Return False
       Dim Block() As Byte = File.ReadAllBytes(FileName)
-      If Block.Length < BLOCK_LENGTH Then Return False
+      If Block.Length <> BLOCK_LENGTH OrElse DeviceSettings.GetDeviceDriverName(Chr(Block(0)), 0) <> "HygroFlex" Then Return False
       Data = Decode(Block)
       Return True
     Catch ex As Exception
@@ -282,9 +324,35 @@ Public Class Flex
       Data.sDAC(i).Range_High = BitConverter.ToSingle(Block, p + 5)
       p += 9
     Next
-    Data.sFormula.AlertEnable = Block(p) <> 0
-    Data.sFormula.AlertLow = BitConverter.ToSingle(Block, p + 1)
-    Data.sFormula.AlertHigh = BitConverter.ToSingle(Block, p + 5)
+    With Data.sFormula
+      .AlertEnable = Block(p) <> 0
+      .AlertLow = BitConverter.ToSingle(Block, p + 1)
+      .AlertHigh = BitConverter.ToSingle(Block, p + 5)
+      .AlertHysterese = BitConverter.ToSingle(Block, p + 9)
+      .Enable = Block(p + 13) <> 0
+      .Formula = TextOf(Block, p + 14, 100)
+      .Unit = TextOf(Block, p + 114, 4)
+    End With
+    p += 118
+    With Data.sSysIni
+      .Description = TextOf(Block, p, 30)
+      .PressureConstant = BitConverter.ToSingle(Block, p + 30)
+      .CalcBase = Block(p + 34)
+      .Language = Block(p + 35)
+      .UnitHumidity = Block(p + 36)
+      .UnitTemperature = Block(p + 37)
+      .UnitPressure = Block(p + 38)
+      .UnitEnthalpie = Block(p + 39)
+      .UnitConcentration = Block(p + 40)
+      .UnitAbsHumi = Block(p + 41)
+      .DisplayAccuracy = Block(p + 42)
+      .DisplayCalcAccuracy = Block(p + 43)
+      .DisplayMode = Block(p + 44)
+      .DisplayTrend = Block(p + 45) <> 0
+      .DisplayAutoChange = Block(p + 46) <> 0
+      .MenuLock = Block(p + 47) <> 0
+      .Baudrate = CType(Block(p + 48), eBaudrate)
+    End With
     Return Data
   End Function
 
@@ -337,8 +405,33 @@ Public Class Flex
       PutSingles(Block, p + 1, DAC.Range_Low, DAC.Range_High)
       p += 9
     Next
-    Block(p) = CByte(If(Data.sFormula.AlertEnable, 1, 0))
-    PutSingles(Block, p + 1, Data.sFormula.AlertLow, Data.sFormula.AlertHigh)
+    With Data.sFormula
+      Block(p) = CByte(If(.AlertEnable, 1, 0))
+      PutSingles(Block, p + 1, .AlertLow, .AlertHigh, .AlertHysterese)
+      Block(p + 13) = CByte(If(.Enable, 1, 0))
+      PutText(Block, p + 14, .Formula, 100)
+      PutText(Block, p + 114, .Unit, 4)
+    End With
+    p += 118
+    With Data.sSysIni
+      PutText(Block, p, .Description, 30)
+      PutSingles(Block, p + 30, .PressureConstant)
+      Block(p + 34) = .CalcBase
+      Block(p + 35) = .Language
+      Block(p + 36) = .UnitHumidity
+      Block(p + 37) = .UnitTemperature
+      Block(p + 38) = .UnitPressure
+      Block(p + 39) = .UnitEnthalpie
+      Block(p + 40) = .UnitConcentration
+      Block(p + 41) = .UnitAbsHumi
+      Block(p + 42) = .DisplayAccuracy
+      Block(p + 43) = .DisplayCalcAccuracy
+      Block(p + 44) = .DisplayMode
+      Block(p + 45) = CByte(If(.DisplayTrend, 1, 0))
+      Block(p + 46) = CByte(If(.DisplayAutoChange, 1, 0))
+      Block(p + 47) = CByte(If(.MenuLock, 1, 0))
+      Block(p + 48) = CByte(.Baudrate)
+    End With
     Return Block
   End Function
 

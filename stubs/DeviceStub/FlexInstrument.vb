@@ -1,9 +1,11 @@
 ' Plain stand-in for a measuring instrument: a HygroFlex transmitter (kind "flex": unit ID "M",
 ' two HygroClip probes on its four inputs, three analog outputs) as 005's Flex class, frmFlex
 ' and Cmd talk to it on the binary protocol of BinaryInstrument. Written from those callers only:
-' the unit keeps the 444-byte property block of Flex.ReadProperties (system 0..7, then per
-' input the ADC, calculation and alert blocks, the outputs and the formula alert) that command
-' 10 overwrites and command 11 returns, the display language that command 18 sends in 16
+' the unit keeps the 602-byte property block of Flex.ReadProperties (system 0..7, then per
+' input the ADC, calculation and alert blocks, the outputs, the formula with its alert and the
+' settings: description, pressure constant, calculation base, language, units, display, menu
+' lock, baud rate) that command 10 overwrites and command 11 returns with its status (serial,
+' interface, release, lock, output stages), the display language that command 18 sends in 16
 ' blocks, and gives the current values of its probes with their calculation and alerts.
 Public Class FlexInstrument
     Inherits BinaryInstrument
@@ -11,7 +13,9 @@ Public Class FlexInstrument
     Private Const CONNECTED As Integer = 2
     Private Const PROBES As Integer = 4
     Private Const PROBE_BLOCK As Integer = 100
-    Private Const BLOCK_LENGTH As Integer = 8 + PROBES * PROBE_BLOCK + 3 * 9 + 9
+    Private Const FORMULA As Integer = 8 + PROBES * PROBE_BLOCK + 3 * 9
+    Private Const SETTINGS As Integer = FORMULA + 118
+    Private Const BLOCK_LENGTH As Integer = SETTINGS + 49
 
     Private ReadOnly Block(BLOCK_LENGTH - 1) As Byte
     Private ReadOnly Language(16 * 177 - 1) As Byte
@@ -20,6 +24,7 @@ Public Class FlexInstrument
         MyBase.New("M"c, 1, "0061234575", "HygroFlex")
         Block(0) = CByte(AscW(ID))
         Block(1) = 4 ' all humidity units
+        Block(2) = &H20 ' formula interpreter
         Block(3) = 1 Or 2 Or 4 ' three outputs
         Block(5) = 2 ' inputs 1 and 2
         Block(6) = 2 ' every calculation
@@ -38,7 +43,14 @@ Public Class FlexInstrument
             Block(r) = CByte(o) ' humidity, temperature and dew point of probe 1
             PutSingle(If(o = 0, 0, -40), Block, r + 1) : PutSingle(If(o = 0, 100, 60), Block, r + 5)
         Next
-        PutSingle(100, Block, BLOCK_LENGTH - 4)
+        PutSingle(100, Block, FORMULA + 5) : PutSingle(1, Block, FORMULA + 9)
+        PutText("HUMI1-HUMI2", Block, FORMULA + 14, 100) : PutText("%rh", Block, FORMULA + 114, 4)
+        PutText("HygroFlex stand-in", Block, SETTINGS, 30)
+        PutSingle(1013.25, Block, SETTINGS + 30)
+        ' units: %rh (list entry 1), then °C, hPa, kJ/kg, g/m3, g/kg as Command.eUnit
+        Block(SETTINGS + 36) = 1 : Block(SETTINGS + 37) = 3 : Block(SETTINGS + 38) = 5
+        Block(SETTINGS + 39) = 8 : Block(SETTINGS + 40) = 10 : Block(SETTINGS + 41) = 12
+        Block(SETTINGS + 42) = 1 : Block(SETTINGS + 43) = 1 : Block(SETTINGS + 45) = 1 ' display
     End Sub
 
     Protected Overrides Function Respond(ByVal Command As Byte, ByVal Param As Byte, ByVal Data() As Byte, ByVal Now As Date, ByRef Code As Byte, ByVal Replies As List(Of Byte())) As Byte()
@@ -57,14 +69,17 @@ Public Class FlexInstrument
                 Else
                     Array.Copy(Data, 8, Block, 8, BLOCK_LENGTH - 8)
                 End If
-            Case 11 ' the property block (0), serial and interface (1)
+            Case 11 ' the property block (0); serial, interface, release, lock, output stages (1)
                 Block(7) = m_Address
                 If Param = 0 Then
                     Reply = CType(Block.Clone, Byte())
                 Else
-                    Reply = New Byte(17) {}
+                    Reply = New Byte(29) {}
                     Array.Copy(MFG, Reply, 10)
                     PutText("Ethernet", Reply, 10, 8)
+                    PutText("V2.13", Reply, 18, 8)
+                    If Locked Then Reply(26) = 1
+                    Reply(27) = 3 : Reply(28) = 3 : Reply(29) = 5 ' 0..10V, 0..10V, 4..20mA
                 End If
             Case 18 ' display language in blocks of 177 bytes, the block as sub-code
                 If Locked OrElse Param > 15 OrElse Data.Length < 177 Then

@@ -135,10 +135,42 @@ Public Class BinaryUnitsTests
                        End Sub)
     End Sub
 
-    ''' <summary>frmFlex: the formula alert's upper limit goes into the property block and comes back.</summary>
+    ''' <summary>
+    ''' frmFlex: a value on each page past the probes (description, units, display, keys, baud rate,
+    ''' formula and its alert) goes into the property block and comes back; the status gives the
+    ''' release, the output stage and the lock that the unit keeps.
+    ''' </summary>
     <Fact>
-    Public Sub FlexDialogWritesTheFormulaAlert()
-        WithUnit("flex", Sub() Assert.Equal("77", WriteAndReadBack("frmFlex", "txtAlertHigh", "77")))
+    Public Sub FlexDialogWritesEachPageAndShowsTheStatus()
+        WithUnit("flex", Sub()
+                             Dim Boxes() As String = {"txbUsertext", "txtFormula", "txtAlertHigh"}, Values() As String = {"Room 12", "TEMP1*2", "77"}
+                             Dim Lists() As String = {"cmbUnitTemperature", "CBx1dVis", "cbBaudrate"}
+                             Dim Checks() As String = {"ChkBx1fclose2", "ckbFormulaEnable"}
+                             Dim Dialog As Form = Open("frmFlex")
+                             Assert.Equal({"HygroFlex stand-in", "HUMI1-HUMI2", "100"}, Boxes.Select(Function(N) C(Of TextBox)(Dialog, N).Text))
+                             Assert.Equal({0, 0, 0}, Lists.Select(Function(N) C(Of ComboBox)(Dialog, N).SelectedIndex))
+                             Assert.Equal({"V2.13", "0..10V"}, {C(Of Label)(Dialog, "LblResultRelease").Text, C(Of Label)(Dialog, "lblType").Text})
+                             For i As Integer = 0 To 2
+                                 C(Of TextBox)(Dialog, Boxes(i)).Text = Values(i)
+                                 C(Of ComboBox)(Dialog, Lists(i)).SelectedIndex = 1
+                             Next
+                             Array.ForEach(Checks, Sub(N) C(Of CheckBox)(Dialog, N).Checked = True)
+                             C(Of RadioButton)(Dialog, "rbLanguageExtern").Checked = True
+                             Click(C(Of Button)(Dialog, "BtnOK"))
+                             Assert.True(Dialog.IsDisposed)
+
+                             Dialog = Open("frmFlex")
+                             Assert.Equal(Values, Boxes.Select(Function(N) C(Of TextBox)(Dialog, N).Text))
+                             Assert.Equal({1, 1, 1}, Lists.Select(Function(N) C(Of ComboBox)(Dialog, N).SelectedIndex))
+                             Assert.All(Checks, Sub(N) Assert.True(C(Of CheckBox)(Dialog, N).Checked))
+                             Assert.True(C(Of RadioButton)(Dialog, "rbLanguageExtern").Checked)
+                             Dialog.Dispose()
+
+                             Assert.Equal(Command.eCode.SUCCESS, Cmd.SetDeviceLock(Var.INI.GetComSettings(1), "M"c, 1, True, "secret"))
+                             Dialog = Open("frmFlex")
+                             Assert.Equal(Var.INI.ReadLanguageFile("[form.sys1b]", "000017"), C(Of Label)(Dialog, "lblDeviceLockStatus").Text)
+                             Assert.Equal(Var.INI.ReadLanguageFile("[form.sys1b]", "000019"), C(Of LinkLabel)(Dialog, "llDeviceLock").Text)
+                         End Sub)
     End Sub
 
     ''' <summary>frmAdjust of a Flex unit (its service node) reads the unit and stays online for the adjustment.</summary>

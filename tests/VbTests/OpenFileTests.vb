@@ -19,8 +19,14 @@ Public Class OpenFileTests
         Dim MainType As Type = GetType(Var).Assembly.GetType("HW4.frmMain")
         Dim Main As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(MainType)
         GC.SuppressFinalize(Main)
-        Const F As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         MainType.GetProperty("ofd", F).SetValue(Main, New OpenFileDialog)
+        Return Opening(FileName, Sub() MainType.GetMethod("OpenFile", F).Invoke(Main, Nothing))
+    End Function
+
+    Private Const F As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+
+    ''' <summary>Runs Open, which asks for a file: FileName goes into its dialog; as OpenThroughMain.</summary>
+    Private Shared Function Opening(ByVal FileName As String, ByVal Open As Action) As List(Of String)
         Dim Opened As New List(Of String)
         Dim Driver As New Timer With {.Interval = 200}
         AddHandler Driver.Tick,
@@ -31,7 +37,7 @@ Public Class OpenFileTests
                         AllControls(Shown).OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
                         Ok.PerformClick()
                     ElseIf Shown.GetType.Name.Contains("MessageBox") Then
-                        Opened.Add("MessageBox " & String.Join(" ", AllControls(Shown).Select(Function(C) C.Text)))
+                        Opened.Add("MessageBox " & Shown.Text & " " & String.Join(" ", AllControls(Shown).Select(Function(C) C.Text)))
                         Shown.Close()
                     Else
                         Opened.Add(Shown.GetType.Name)
@@ -44,7 +50,7 @@ Public Class OpenFileTests
         AddHandler Communication.ExceptionEvent, Report
         Driver.Start()
         Try
-            MainType.GetMethod("OpenFile", F).Invoke(Main, Nothing)
+            Open()
         Finally
             Driver.Stop()
             RemoveHandler Communication.ExceptionEvent, Report
@@ -84,8 +90,9 @@ Public Class OpenFileTests
                     .InputNames = {"1", "2"}, .InputAlertEnable = New Boolean(1) {}, .InputAlert = New Byte(1) {},
                     .RelaisNames = Names, .RelaisAlertEnable = New Boolean(3) {}, .RelaisAlert = New Byte(3) {},
                     .VirtualKeyNames = Names, .VirtualSwitchNames = Names, .InvalidTimeout = 5, .Lines = {"R1 = 1"}}))
-            Case "frmFlex" ' frmFlex.MenuItem111_Click: the property block
+            Case "frmFlex" ' frmFlex.MenuItem111_Click: the property block of a Flex (its unit ID first)
                 Assert.True(Flex.SaveProperties(FileName, New Flex.tsFlexProperties With {
+                    .sSys = New Flex.tsSys With {.sSysConf = New Flex.tsSysConf With {.RS_ID = "M"c}},
                     .sADC = New Flex.tsADCConfig(3) {}, .sCalc = New Flex.tsCalc(3) {},
                     .sAlert = New Flex.tsAlert(3) {}, .sDAC = New Flex.tsDACConfig(2) {}}))
             Case "frmHygroLab"
@@ -145,6 +152,19 @@ Public Class OpenFileTests
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : Var.StrTrv_.iMem = Selected
             File.Delete(FileName)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' frmFlex's own Datei > Öffnen refuses a file that is no Flex property block, here the
+    ''' program's HW4.INI, with its message (Mono's box draws its text, so its title is compared).
+    ''' </summary>
+    <Fact>
+    Public Sub FlexRefusesAFileThatIsNoPropertyBlock()
+        LoadSettings()
+        Using Dialog As New frmFlex(1)
+            Dim Shown = Opening(Path.Combine(Var.AppDirectory, "HW4.INI"), Sub() GetType(frmFlex).GetMethod("MenuItem110_Click", F).Invoke(Dialog, {Nothing, EventArgs.Empty}))
+            Assert.Equal("MessageBox " & Var.INI.ReadLanguageFile("[form.Flex]", "000067") & " OK", Shown.Single)
+        End Using
     End Sub
 
     ''' <summary>
