@@ -54,7 +54,7 @@ Public Class AWThermController
             ' Find first enabled point
             For i As Integer = 0 To _Points.Count - 1
                 Dim refPt As AWThermPoint = _Points(i)
-                If (refPt.Status = AwThermPointStatus.WaitingTempStability Or AwThermPointStatus.DwellTime Or _
+                If (refPt.Status = AwThermPointStatus.WaitingTempStability Or refPt.Status = AwThermPointStatus.DwellTime Or _
                         refPt.Status = AwThermPointStatus.Processing) Then
                     refPt.Humi = humi
                     refPt.Temp = temp

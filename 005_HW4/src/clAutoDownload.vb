@@ -139,7 +139,8 @@ Public Class clAutoDownload
 
         If System.IO.File.Exists(downloadedPath) AndAlso New FileInfo(downloadedPath).Length > 0 Then
             If (strUnit(idx).AutoDownload.CreatePDF = True) Then
-                OnlineRecording.CreatePDF(downloadedPath, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing)
+                ' The report draws its charts with controls, so it is made on the UI thread.
+                frmMain.GetMainRef.Invoke(Sub() OnlineRecording.CreatePDF(downloadedPath, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing))
             End If
             Return HLNTAutoDlResult.DownloadOkay
         Else
@@ -269,7 +270,7 @@ Public Class clAutoDownload
             InfoSize = File.Size
             InfoStatus = False
 
-            ' The progress window runs on its own thread and reads InfoSize and InfoFileName, so
+            ' The progress window's thread reads InfoSize and InfoFileName, so
             ' these are set before it starts.
             ProgressThread = New System.Threading.Thread(AddressOf DownloadProgress)
             ProgressThread.Name = "Progress"
@@ -496,34 +497,37 @@ Public Class clAutoDownload
 
     Private Sub DownloadProgress()
         Try
-            Progressform = New frmProgress
-            Progressform.TopMost = True
-            Progressform.ShowInTaskbar = False
-            ' The bar maximum is the file size in 512-byte units plus one, so 10000 bytes gives
-            ' 20.
-            Progressform.ProgressBar1.Maximum = InfoSize \ 512 + 1
-            Progressform.Text = INI.ReadLanguageFile("[form.AutoDownload]", "000001") 'Auto-Download
-            Progressform.btnCancel.Text = INI.ReadLanguageFile("[form.AutoDownload]", "000003") 'Stopp
-            Progressform.lblText.Text = InfoFileName
+            ' The form is made, shown and updated on the UI thread; this thread only polls.
+            frmMain.GetMainRef.Invoke(Sub()
+                Progressform = New frmProgress
+                Progressform.TopMost = True
+                Progressform.ShowInTaskbar = False
+                ' The bar maximum is the file size in 512-byte units plus one, so 10000 bytes gives
+                ' 20.
+                Progressform.ProgressBar1.Maximum = InfoSize \ 512 + 1
+                Progressform.Text = INI.ReadLanguageFile("[form.AutoDownload]", "000001") 'Auto-Download
+                Progressform.btnCancel.Text = INI.ReadLanguageFile("[form.AutoDownload]", "000003") 'Stopp
+                Progressform.lblText.Text = InfoFileName
 
-            Progressform.Show()
-            Progressform.Refresh()
+                Progressform.Show()
+                Progressform.Refresh()
+            End Sub)
 
             Do
                 ' Progress is polled once a second. While abort is pressed, the abort request is
                 ' sent on every pass.
                 System.Threading.Thread.Sleep(1000)
                 Dim Val As Integer = Cmd.GetDownloadProgress()
-                Progressform.SetProgressBar(Val)
+                frmMain.GetMainRef.Invoke(Sub() Progressform.SetProgressBar(Val))
 
                 If Progressform.AbortPressed = True Then
                     Cmd.AbortDownloadProcess()
                 End If
 
-                Progressform.Refresh()
+                frmMain.GetMainRef.Invoke(Sub() Progressform.Refresh())
             Loop Until InfoStatus = True
 
-            Progressform.Close()
+            frmMain.GetMainRef.Invoke(Sub() Progressform.Close())
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -604,7 +608,7 @@ Public Class clAutoDownload
 
             If File.Exists(_AutoDownloadFileName) AndAlso New FileInfo(_AutoDownloadFileName).Length > 0 Then
                 If strUnit(idx).AutoDownload.CreatePDF = True Then
-                    OnlineRecording.CreatePDF(_AutoDownloadFileName, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing)
+                    frmMain.GetMainRef.Invoke(Sub() OnlineRecording.CreatePDF(_AutoDownloadFileName, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing))
                 End If
                 ' The log is cleared only while logging is stopped. The status is then written
                 ' back as stopped, so the device is not left in the clear state.

@@ -135,6 +135,7 @@ Partial Class frmAwThermSetPoint
         '
         'btnOK
         '
+        Me.btnOK.Tag = "2007"
         Me.btnOK.Location = New System.Drawing.Point(138, 156)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(90, 23)
@@ -143,6 +144,7 @@ Partial Class frmAwThermSetPoint
         '
         'btnCancel
         '
+        Me.btnCancel.Tag = "21"
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnCancel.Location = New System.Drawing.Point(234, 156)
         Me.btnCancel.Name = "btnCancel"

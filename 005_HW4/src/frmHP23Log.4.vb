@@ -266,6 +266,8 @@ Partial Public Class frmHP23Log
             AppendBatchData(AppStream)
             AppStream.Flush()
             AppStream.Close()
+            ' myFile was made before the file existed: it reads the file anew first.
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
         Catch ex As Exception
@@ -359,6 +361,7 @@ Partial Public Class frmHP23Log
 
             AppStream.Flush()
             AppStream.Close()
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
 
@@ -415,6 +418,7 @@ Partial Public Class frmHP23Log
             MyFileStream.Flush()
             MyFileStream.Close()
 
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
 
@@ -488,6 +492,7 @@ Partial Public Class frmHP23Log
             MyFileStream.Flush()
             MyFileStream.Close()
 
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
 

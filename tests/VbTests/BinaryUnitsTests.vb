@@ -6,7 +6,7 @@ Imports HW4
 ''' <summary>
 ''' The units on the binary protocol against their kinds of the instrument stand-in
 ''' (stubs/DeviceStub) started in-process on a free loopback port: frmMain's monitoring keeps a
-''' HygroLog NT online, and the dialogs of the tree's nodes (made as frmMain makes them, by type
+''' HygroLog NT online and runs its automatic download, and the dialogs of the tree's nodes (made as frmMain makes them, by type
 ''' name for the unit in Var.StrTrv_.iMem) read the unit, write a changed setting with OK and read
 ''' it back.
 ''' </summary>
@@ -76,11 +76,25 @@ Public Class BinaryUnitsTests
         Return C(Of TextBox)(Open(Name), Box).Text
     End Function
 
+    Private Shared ReadOnly MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
+
+    ''' <summary>
+    ''' The main form made without its constructor (start and licence dialog, monitoring threads),
+    ''' as CmdTests does, with the alarm engine and automatic download the constructor makes.
+    ''' </summary>
+    Private Shared Function NewMain() As Form
+        Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
+        GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
+        MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker, Nothing)
+        MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
+        MainType.GetProperty("m_Alarm", Flags).SetValue(Main, New Alarm(Alarm.CreateDefaultAlarmSettings()), Nothing)
+        MainType.GetField("AutoDownload", Flags).SetValue(Main, New clAutoDownload())
+        Return Main
+    End Function
+
     ''' <summary>
     ''' Issue 19: the NT found by the IP search stays available over two passes of frmMain's own
-    ''' monitoring, which knows it by its serial number, and each pass renews its values. The
-    ''' main form is made without its constructor (start and licence dialog, monitoring threads),
-    ''' as CmdTests does, with the alarm engine and automatic download the constructor makes.
+    ''' monitoring, which knows it by its serial number, and each pass renews its values.
     ''' </summary>
     <Fact>
     Public Sub MonitoringKeepsTheLoggerOnlineAndRenewsItsValues()
@@ -90,14 +104,8 @@ Public Class BinaryUnitsTests
                            Var.StrMyUnitDB = New Var.StrUnitDB(0) {}
                            Dim ReadOnlyMode As Boolean = Var.INI.ReadOnlyMode
                            Var.INI.ReadOnlyMode = True ' no HW4.INI is written
-                           Dim MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
-                           Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
+                           Dim Main As Form = NewMain()
                            Try
-                               GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
-                               MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker, Nothing)
-                               MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
-                               MainType.GetProperty("m_Alarm", Flags).SetValue(Main, New Alarm(Alarm.CreateDefaultAlarmSettings()), Nothing)
-                               MainType.GetField("AutoDownload", Flags).SetValue(Main, New clAutoDownload())
                                MainType.GetMethod("SearchIPAddress", Flags).Invoke(Main, {Port})
                                Assert.True(IniFile.StrUnit(1).bAvailable)
 
@@ -114,6 +122,47 @@ Public Class BinaryUnitsTests
                            Finally
                                Main.Dispose()
                                Var.INI.ReadOnlyMode = ReadOnlyMode
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 40: the NT's automatic download with "PDF" ticked, due since yesterday, from passes of
+    ''' frmMain's monitoring on a worker thread while this thread runs the forms as the program's UI
+    ''' thread: the first pass writes the log file and its PDF, the next finds no new file and sets
+    ''' the next download for tomorrow.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoDownloadWritesTheLogAndItsPdfAndMonitoringGoesOn()
+        WithUnit("nt", Sub()
+                           Dim Dir As String = Path.Combine(Path.GetTempPath, "hw4-autodl-" & Guid.NewGuid.ToString("N"))
+                           Dim IniPath As String = Var.INI.IniFilePath
+                           Dim Today As Integer = DateDiff(DateInterval.Day, #1/1/2000#, Now)
+                           Directory.CreateDirectory(Dir)
+                           Var.INI.IniFilePath = Dir ' the settings the download saves
+                           IniFile.StrUnit(1).AutoDownload = New AutoDownloadSetting With {.Enable = True, .CreatePDF = True, .FilePath = Dir, .UserFileName = "Room", .NextDownloadDate = Today - 1}
+                           Dim Main As Form = NewMain()
+                           Dim MainRef As FieldInfo = MainType.GetField("MainFormRef", BindingFlags.Static Or BindingFlags.NonPublic)
+                           MainRef.SetValue(Nothing, Main)
+                           Dim Window As IntPtr = Main.Handle ' the window the program's threads invoke on
+                           Try
+                               For Pass As Integer = 0 To 1
+                                   Dim Worker As New Threading.Thread(Sub() MainType.GetMethod("Monitoring", Flags).Invoke(Main, {New ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True}, New ComponentModel.DoWorkEventArgs(Nothing)}))
+                                   Worker.Start()
+                                   Dim Until As Date = Date.Now.AddSeconds(60)
+                                   Do While (Worker.IsAlive OrElse Application.OpenForms.OfType(Of frmProgress).Any) AndAlso Date.Now < Until
+                                       Application.DoEvents()
+                                   Loop
+                                   Assert.False(Worker.IsAlive)
+                               Next
+                               Assert.True(File.Exists(Path.Combine(Dir, "Room.XLS")))
+                               Assert.True(File.Exists(Path.Combine(Dir, "Room.pdf")))
+                               Assert.Equal(Today + 1, IniFile.StrUnit(1).AutoDownload.NextDownloadDate)
+                           Finally
+                               MainRef.SetValue(Nothing, Nothing)
+                               Main.Dispose()
+                               Var.INI.IniFilePath = IniPath
+                               Directory.Delete(Dir, True)
                            End Try
                        End Sub)
     End Sub

@@ -4,7 +4,7 @@ Imports HW4
 
 ''' <summary>
 ''' Slips met on the stand-ins: the HP23's humidity limits, the HC2 logger's date pickers, the
-''' calculator's first save and the PC recording right after a start.
+''' calculator's first save, the PC recording right after a start and the AwTherm programme's points.
 ''' </summary>
 Public Class SlipsTests
 
@@ -159,6 +159,29 @@ Public Class SlipsTests
         Finally
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
             If Directory.Exists(Folder) Then Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The AwTherm programme's pass over its points (AWThermController.Update, each monitoring
+    ''' slot): a finished point keeps the values it ended with; the point in its dwell time takes
+    ''' the live ones.
+    ''' </summary>
+    <Fact>
+    Public Sub AwThermFinishedPointKeepsItsValues()
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Try
+            SetUnit("127.0.0.1", "F", 0)
+            Dim Controller As New AWThermController(1)
+            Dim Done As New AWThermPoint With {.Status = AwThermPointStatus.Done, .Humi = 0.5F, .Temp = 25}
+            Dim Dwell As New AWThermPoint With {.Status = AwThermPointStatus.DwellTime, .EndOfTempStability = Date.Now, .GuardTime = TimeSpan.FromHours(1)}
+            Controller.Points.AddRange({Done, Dwell})
+            Var.StrMyUnitDB(1).MyData.Probe = {New Command.tsProbeMeasurementValues With {.Value1 = 0.75F, .Value2 = 30}}
+            Controller.Update()
+            Assert.Equal({0.5F, 25, 0.75F, 30}, {Done.Humi, Done.Temp, Dwell.Humi, Dwell.Temp})
+        Finally
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
         End Try
     End Sub
 
