@@ -264,6 +264,8 @@ Partial Public Class frmHP23Log
             AppendBatchData(AppStream)
             AppStream.Flush()
             AppStream.Close()
+            ' myFile was made before the file existed: it reads the file anew first.
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
         Catch ex As Exception
@@ -355,6 +357,7 @@ Partial Public Class frmHP23Log
 
             AppStream.Flush()
             AppStream.Close()
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
 
@@ -409,6 +412,7 @@ Partial Public Class frmHP23Log
             MyFileStream.Flush()
             MyFileStream.Close()
 
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
 
@@ -480,6 +484,7 @@ Partial Public Class frmHP23Log
             MyFileStream.Flush()
             MyFileStream.Close()
 
+            myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
 
