@@ -141,11 +141,11 @@ Public Class AlarmMail
 
             Dim rm As New RoMapi
             rm.Logon(IntPtr.Zero)
-            Dim letters As String() = receiver.Split(New [Char]() {CChar(vbCr)})
+            Dim letters As String() = receiver.Split(New [Char]() {CChar(vbCr), CChar(vbLf)})
             For i As Integer = 0 To letters.Length - 1
                 If letters(i).Trim() <> "" Then
-                    ' Splitting only on CR leaves the LF of each CR LF at the start of the next
-                    ' entry; this trim removes it along with spaces and list separators.
+                    ' The list ends its lines in CR LF or, reloaded from the settings file, in LF;
+                    ' this trim removes spaces and list separators.
                     letters(i) = letters(i).Trim(New [Char]() {CChar(vbCr), CChar(vbLf), CChar(" "), CChar(";"), CChar(",")})
                     rm.AddRecip(letters(i), Nothing, False)
                 End If
@@ -180,7 +180,7 @@ Public Class AlarmMail
 
             mes.From = New MailAddress(senderAddress, senderName)
 
-            smallLetters = receiver.Trim().Split(New [Char]() {CChar(vbCr)})
+            smallLetters = receiver.Trim().Split(New [Char]() {CChar(vbCr), CChar(vbLf)})
             For i = 0 To smallLetters.Length - 1
                 If smallLetters(i).Trim() <> "" Then
                     Try

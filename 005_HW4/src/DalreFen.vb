@@ -812,8 +812,9 @@ Public Class DalreFen
         Dim dev As DeviceInfo = Nothing
         If Not _Devices.TryGetValue(serial, dev) Then Return False
         If dev.LastSeen < Date.Now.AddMinutes(-10) Then Return False
-        ' Battery in volts.
-        FillMeasurement(measurement, serial, "G"c, dev.Typ, dev.Name, dev.Version, dev.Rssi, dev.Battery / 1000.0F, dev.Description,
+        ' The views show the battery in percent; the first generation gives only its voltage (frmGpl
+        ' shows it), so its level stays unknown (NaN), as in frmFastConfLogger.
+        FillMeasurement(measurement, serial, "G"c, dev.Typ, dev.Name, dev.Version, dev.Rssi, Single.NaN, dev.Description,
                         dev.Typ <> DeviceInfo.DeviceType.PT1000, dev.Humi, dev.Temp, dev.Typ = DeviceInfo.DeviceType.CO2, dev.CO2, dev.Calculation, dev.PressureConst)
         Return True
     End Function

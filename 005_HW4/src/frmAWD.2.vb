@@ -77,6 +77,10 @@ Partial Public Class frmAWD
             StatusInfoBinding.DataSource = Device.StatusInfo
             MFGBinding.DataSource = Device.MFG
 
+            ' The humidity mode and limits, as a read of the unit sets them.
+            cbAWMode.Checked = (Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_HUMI_AW)
+            ApplyHumiValues()
+
             InitTextBoxValidation(Me)
 
         Catch ex As Exception

@@ -172,7 +172,7 @@ Partial Public Class frmAdjustPF4
             '-----------------------------------------------------------------
             RoChart1.ChartArea.AxisX.GridMajor.Visible = True
             RoChart1.ChartArea.AxisX.GridMajor.Color = Color.LightGray
-            RoChart1.ChartArea.AxisX.AnnoFormat = C1.Win.C1Chart.FormatEnum.MonthNumShortYear
+            RoChart1.ChartArea.AxisX.AnnoFormat = C1.Win.C1Chart.FormatEnum.TimeHHMM
             RoChart1.ChartArea.AxisX.Compass = C1.Win.C1Chart.CompassEnum.South
             RoChart1.ChartArea.AxisX.ForeColor = Color.Black
             RoChart1.ChartArea.AxisX.Visible = True

@@ -77,7 +77,7 @@ Partial Public Class frmCRP
         lblNetAddress.Text = _Device.Address
 
         'Fühler
-        If _DeviceMeasure.Probe(1).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.PT100 Then
+        If _DeviceMeasure.Probe(1).Type = DeviceBase.DeviceMeasurement.ProbeData.eProbeType.DIGITAL Then
             lblProbeDescVers.Text = String.Format("{0} / {1}", _Device.Measure.Probe(1).ProbeSerialnumber, _Device.Measure.Probe(1).ProbeVersion)
             lblProbeHumiUnit.Text = _Device.Measure.Probe(1).HumiUnit
             lblProbeTempUnit.Text = _Device.Measure.Probe(1).TempUnit

@@ -76,10 +76,9 @@ Partial Public Class frmCRP1
         llChangeNetAddress.Visible = False
         llChangeProtection.Visible = False
 
-        ' Removes the first top-level node, then the last of those left, so the tree needs at
-        ' least two top-level nodes.
+        ' Removes the first top-level node, the system info that only the unit gives; the last,
+        ' Relais, holds settings of the file.
         tvNavigation.Nodes.RemoveAt(0)
-        tvNavigation.Nodes.RemoveAt(tvNavigation.Nodes.Count - 1)
 
         If IxlaVia.DeviceBase.LoadFromXML(file, _DeviceProps) Then
             tslblStatus.Text = ""

@@ -86,7 +86,7 @@ Partial Public Class HygroClip
         <System.Xml.Serialization.XmlIgnore(), Browsable(False)> _
         Public ReadOnly Property ReadCommand() As String
             Get
-                Return "ERD 0;" & Format(PART1_ADDRESS, "000") & ";" & Format(LENGTH, "000") & ";"
+                Return "ERD 0;" & Format(ADDRESS, "000") & ";" & Format(LENGTH, "000") & ";"
             End Get
         End Property
 

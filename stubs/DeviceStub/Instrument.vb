@@ -8,7 +8,8 @@
 ' slave search (SRC) and, for the HygroClip, a logger (LGC) that fills the log memory; the HP23
 ' also takes its clock (TID) and passes commands on to the HygroClip 2 on each input (HCC).
 '   kind "hc2":  HygroClip 2 probe, unit ID "F", type 5, one probe (HygroClip classes)
-'   kind "hp23": HP23 hand-held, unit ID "H", type 80, two probes (HP23 classes)
+'   kind "hp23": HP23 hand-held, unit ID "H", type 80, two probes (HP23 classes), interval and batch
+'                logging with eight named batches
 ' The other ASCII families (LowDp, HL20, HygroFlex, HM77, HygroLab) are in Families.vb.
 Imports System.Globalization
 Imports System.Text
@@ -89,6 +90,10 @@ Public Class Instrument
                 ' the user protocol's start, stop and separator characters: those of its own frames
                 Memory(PROPS + 135) = AscW("{"c) : Memory(PROPS + 136) = 13 : Memory(PROPS + 149) = AscW(";"c)
                 PutText("%r", PROPS + 96, 2)
+                ' sensor data: the factory curve's corrections at 0..100 %rh (DefaultValues, hundredths)
+                For i As Integer = 0 To 100
+                    Array.Copy(BitConverter.GetBytes(CShort(i)), 0, Memory, SENSOR_DATA + &H12 + i * 2, 2)
+                Next
                 If Me.Kind <> "hc2" Then SetUpFamily()
             Case "hp23"
                 ID = "H"c : Type = 80 : Version = "V2.1" : m_Address = 0
@@ -97,7 +102,8 @@ Public Class Instrument
                 CalcAt = {HP23_PROPS + &H4 + 1, HP23_PROPS + &H54 + 1}
                 AlarmBitsAt = {HP23_PROPS + &H4 + 3, HP23_PROPS + &H54 + 3}
                 AlarmLimitsAt = {HP23_PROPS + &H4 + 4, HP23_PROPS + &H54 + 4}
-                ' MFG: type, ID, two probes, name, serial number
+                ' MFG: batch and interval logging, type, ID, two probes, name, serial number
+                TypeAt = 2 : Memory(1) = 6
                 Memory(2) = CByte(Type) : Memory(3) = CByte(AscW(ID)) : Memory(5) = 2
                 PutText("HP23", &H8, 12)
                 PutText("0061234568", SerialAt, 10)
@@ -113,6 +119,10 @@ Public Class Instrument
                 Memory(HP23_PROPS + &HC3) = 1
                 PutText("Probe 1", HP23_PROPS + &H4 + &H3A, 12)
                 PutText("Probe 2", HP23_PROPS + &H54 + &H3A, 12)
+                ' the log settings (DeviceLogSettings at &H200): the names of the eight batches
+                For b As Integer = 0 To 7
+                    PutText("Batch " & (b + 1), &H200 + 32 + b * 20, 20)
+                Next
                 Probes = {New Instrument("hc2"), New Instrument("hc2")}
             Case Else
                 SetUpFamily()
@@ -432,6 +442,21 @@ Public Class Instrument
     End Function
 
     ''' <summary>
+    ''' A reference in the point table as the kind keeps it: hundredths; the LowDp in thousandths up
+    ''' to 10 %rh and above as 10000 + hundredths (frmAdjustLowDp.LowDpValueToHumi).
+    ''' </summary>
+    Private Function Nominal(ByVal Reference As Double) As UShort
+        If Kind = "lowdp" AndAlso Reference <= 10 Then Return CUShort(Reference * 1000)
+        Return CUShort(If(Kind = "lowdp", 10000, 0) + Reference * 100)
+    End Function
+
+    ''' <summary>The reference that a value of the point table stands for.</summary>
+    Private Function Nominal(ByVal Value As UShort) As Double
+        If Kind = "lowdp" Then Return If(Value > 10000, (Value - 10000) / 100.0, Value / 1000.0)
+        Return Value / 100.0
+    End Function
+
+    ''' <summary>
     ''' HCA "probe;parameter;action;value;": action 1 adjusts humidity (parameter 0/1) or
     ''' temperature (2) so that the reading equals the reference value; action 2 restores the
     ''' factory state. Acquiring (0) a humidity point stores its raw value, reference (hundredths)
@@ -450,7 +475,7 @@ Public Class Instrument
             Case 0
                 If Parameter <= 1 AndAlso Count < 100 Then
                     Array.Copy(BitConverter.GetBytes(CShort(Humidity(Now) * 100)), 0, Memory, 678 + Count * 2, 2)
-                    Array.Copy(BitConverter.GetBytes(CUShort(Reference * 100)), 0, Memory, 878 + Count * 2, 2)
+                    Array.Copy(BitConverter.GetBytes(Nominal(Reference)), 0, Memory, 878 + Count * 2, 2)
                     Array.Copy(BitConverter.GetBytes(CShort(Temperature(Now) * 100)), 0, Memory, 1078 + Count * 2, 2)
                     Memory(SENSOR_DATA + &H402) = CByte(Count + 1)
                 End If
@@ -458,7 +483,7 @@ Public Class Instrument
                 If (Parameter = 0 OrElse Parameter = 1) AndAlso Count > 0 Then
                     ' the acquired points: their mean difference between reference and reading
                     For i As Integer = 0 To Count - 1
-                        HumiOffset += (BitConverter.ToUInt16(Memory, 878 + i * 2) - BitConverter.ToInt16(Memory, 678 + i * 2)) / 100.0 / Count
+                        HumiOffset += (Nominal(BitConverter.ToUInt16(Memory, 878 + i * 2)) - BitConverter.ToInt16(Memory, 678 + i * 2) / 100.0) / Count
                     Next
                     Memory(SENSOR_DATA + &H402) = 0
                 ElseIf Parameter = 0 OrElse Parameter = 1 Then

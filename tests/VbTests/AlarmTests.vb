@@ -168,11 +168,56 @@ Public Class AlarmTests
         Assert.False(data.Alert.CommunicationAlertStatus.HasAnyAlert)
     End Sub
 
+    ''' <summary>
+    ''' A mail server on a free loopback port: answers the SMTP dialogue and keeps the receivers
+    ''' (RCPT TO) of each mail, until the listener is stopped.
+    ''' </summary>
+    Private Shared Function MailServer(ByVal receivers As List(Of String)) As Net.Sockets.TcpListener
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Threading.Tasks.Task.Run(
+            Sub()
+                Try
+                    Do
+                        Using client As Net.Sockets.TcpClient = listener.AcceptTcpClient(), reader As New StreamReader(client.GetStream()),
+                              writer As New StreamWriter(client.GetStream()) With {.AutoFlush = True, .NewLine = vbCrLf}
+                            writer.WriteLine("220 ready")
+                            Dim line As String = reader.ReadLine()
+                            Do Until line Is Nothing OrElse line.StartsWith("QUIT")
+                                If line.StartsWith("RCPT TO:") Then SyncLock receivers : receivers.Add(line.Substring(8).Trim("<"c, ">"c, " "c)) : End SyncLock
+                                If line.StartsWith("DATA") Then
+                                    writer.WriteLine("354 go on")
+                                    Do Until reader.ReadLine() = "."
+                                    Loop
+                                End If
+                                writer.WriteLine("250 OK")
+                                line = reader.ReadLine()
+                            Loop
+                            writer.WriteLine("221 bye")
+                        End Using
+                    Loop
+                Catch ex As Exception ' stopped
+                End Try
+            End Sub)
+        Return listener
+    End Function
+
+    ''' <summary>
+    ''' The defaults with an event profile that mails two receivers, entered one a line as the
+    ''' options page takes them, for the HW4 schema's alarms, by SMTP to this machine.
+    ''' </summary>
     <Fact>
-    Public Sub DefaultSettingsHoldTheHW4SchemaThroughTheIniRoundTrip()
-        ' as frmMain with no HW4_AlarmSettings.xml yet: the defaults, written and read as the INI does
+    Public Sub SettingsHoldTheHW4SchemaThroughTheIniRoundTripAndMailEachReceiver()
+        Dim receivers As New List(Of String)
+        Dim server As Net.Sockets.TcpListener = MailServer(receivers)
+        Dim settings As Alarm.AlarmSettings = Alarm.CreateDefaultAlarmSettings()
+        settings.EventProfiles.Add(New Alarm.EventProfil("Mail", 1) With {.SendMail = True, .MailAdresses = "first@example.com" & vbCrLf & "second@example.com"})
+        settings.AlarmSchemas(0).Alarms.ForEach(Sub(a) a.EventProfil = 1)
+        settings.EmailSettings.EnableSMTP = True
+        settings.EmailSettings.ServerName = "127.0.0.1:" & CType(server.LocalEndpoint, Net.IPEndPoint).Port
+        ' as frmMain at a restart: the settings written and read as the INI does
         Dim fileName As String = Path.Combine(Folder, IniFile.ALARM_FILE_NAME)
-        IniFile.SaveToXML(fileName, Alarm.CreateDefaultAlarmSettings())
+        IniFile.SaveToXML(fileName, settings)
         Dim s As Alarm.AlarmSettings = CType(IniFile.LoadFromXML(fileName, GetType(Alarm.AlarmSettings)), Alarm.AlarmSettings)
         Assert.NotNull(s)
         Dim schema As Alarm.AlarmSchema = Assert.Single(s.AlarmSchemas)
@@ -181,13 +226,15 @@ Public Class AlarmTests
                      schema.Alarms.Select(Function(a) CType(a.AlarmID, Alarm.AlarmType)).ToArray)
         Assert.All(schema.Alarms, Sub(a) Assert.Equal(CInt(Alarm.eAlarmLevel.HIGH), a.AlarmPriority))
         Assert.Equal(0, Assert.Single(s.TimeProfiles).ID)
-        Assert.Equal(0, Assert.Single(s.EventProfiles).ID)
+        Assert.Equal({0, 1}, s.EventProfiles.Select(Function(p) p.ID).ToArray)
 
         ' the engine built from the read settings reports HW4's own alarms by that schema
         Dim engine As Alarm = NewEngine(s)
         engine.RecordError(True, "R:\records")
+        server.Stop()
         Assert.Equal({Alarm.AlarmType.Path}, Raised.ToArray)
         Assert.Equal("R:\records", Assert.Single(FileEntries()).Details)
+        Assert.Equal({"first@example.com", "second@example.com"}, receivers.ToArray)
     End Sub
 
     ''' <summary>

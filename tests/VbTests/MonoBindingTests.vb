@@ -76,6 +76,8 @@ Public Class MonoBindingTests
     Public Sub CRPDialogWritesAnEditedDescription()
         WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmCRP(1),
             Sub(Dlg, Address)
+                ' its HygroClip probe: serial number and version of the probe record
+                Assert.Equal("0060123456 / V1.7", C(Of Label)(Dlg, "lblProbeDescVers").Text)
                 EditDescription(Dlg)
                 Dim Device As New IxlaVia.CRP(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False)
                 Dim Props As New IxlaVia.CRP.DeviceProperties
@@ -113,13 +115,24 @@ Public Class MonoBindingTests
             End Sub)
     End Sub
 
-    ''' <summary>frmAdjustLowDp: the current-value label shows the probe's temperature and unit.</summary>
+    ''' <summary>
+    ''' frmAdjustLowDp: the current-value label shows the probe's temperature and unit; a fresh probe
+    ''' has no acquired points, and a point acquired at the reference -40 °C Dp is listed with it.
+    ''' </summary>
     <Fact>
-    Public Sub AdjustLowDpShowsTheProbesTemperature()
+    Public Sub AdjustLowDpShowsTheProbesTemperatureAndAcquiredPoints()
         WithDialog(New DeviceStub.Instrument("lowdp"), Function() New frmAdjustLowDp(1),
             Sub(Dlg, Address)
                 WaitFor(Function() CType(Dlg, MyBaseForm).CommunicationStatus = MyBaseForm.eStatus.Completed)
                 Assert.Matches("^-?[0-9]+[.,][0-9]+ ?°C$", C(Of Label)(Dlg, "lblTemp").Text)
+                Dim Points As ListView = C(Of ListView)(Dlg, "lwHumi")
+                Assert.Equal(0, Points.Items.Count)
+                C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
+                Dim Acquire As LinkLabel = C(Of LinkLabel)(Dlg, "llHumiAquire")
+                GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Acquire, {New LinkLabelLinkClickedEventArgs(Acquire.Links(0))})
+                Dim Point As String = Points.Items.Cast(Of ListViewItem).Single.SubItems(1).Text
+                Assert.EndsWith("°C Dp", Point)
+                Assert.InRange(Var.RoVal(Point.Split("°"c)(0)), -40.5, -39.5)
             End Sub)
     End Sub
 

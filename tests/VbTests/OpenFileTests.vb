@@ -34,7 +34,7 @@ Public Class OpenFileTests
                         Opened.Add("MessageBox " & String.Join(" ", AllControls(Shown).Select(Function(C) C.Text)))
                         Shown.Close()
                     Else
-                        Opened.Add(Shown.GetType.Name)
+                        Opened.Add(Shown.GetType.Name & Values(Shown))
                         Shown.Close()
                     End If
                 Next
@@ -50,6 +50,16 @@ Public Class OpenFileTests
             RemoveHandler Communication.ExceptionEvent, Report
         End Try
         Return Opened
+    End Function
+
+    ''' <summary>What a form opened on a file shows of the values that SaveAs put in, after a space.</summary>
+    Private Shared Function Values(ByVal F As Form) As String
+        Select Case F.GetType.Name
+            Case "frmAWD" : Return " " & C(Of TextBox)(F, "txtHumiHigh").Text
+            Case "frmCRP1" : Return " " & C(Of TreeView)(F, "tvNavigation").Nodes.Cast(Of TreeNode).Last.Text
+            Case "frmHP23Log" : Return " " & C(Of Label)(F, "Label20").Text & " " & C(Of Label)(F, "lblStatusData").Text
+        End Select
+        Return ""
     End Function
 
     Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
@@ -108,12 +118,17 @@ Public Class OpenFileTests
                 DeviceBase.SaveToXML(FileName, New C1RP.DeviceProperties)
             Case "frmAwTherm"
                 DeviceBase.SaveToXML(FileName, New AwTherm.AwThermInfo)
+            Case "frmAWD"
+                DeviceBase.SaveToXML(FileName, New AWD.DeviceProperties With {.Alarm1Hi = 100})
+            Case "frmHP23Log" ' its Speichern: the log settings
+                DeviceBase.SaveToXML(FileName, New HP23.DeviceLogSettings With {.BatchName1 = "Lot A"})
         End Select
     End Sub
 
     ''' <summary>
-    ''' Each device form's saved settings (*.DAT) open in that form from Datei > Öffnen, with no
-    ''' message and nothing in the error log, also when no unit is entered.
+    ''' Each device form's saved settings (*.DAT, the HP23 log's *.PRG) open in that form from
+    ''' Datei > Öffnen, with no message and nothing in the error log, also when no unit is entered,
+    ''' and show the file's values (AWD: humidity limit; CRP1: its relays; HP23: batch name, status).
     ''' </summary>
     <Theory>
     <InlineData("frmsys")>
@@ -125,11 +140,13 @@ Public Class OpenFileTests
     <InlineData("frmLowDp")>
     <InlineData("frmRoPcb")>
     <InlineData("frmCRP")>
-    <InlineData("frmCRP1")>
+    <InlineData("frmCRP1", " Relais")>
     <InlineData("frmAwTherm")>
-    Public Sub SavedSettingsOpenInTheirForm(ByVal Kind As String)
+    <InlineData("frmAWD", " 100")>
+    <InlineData("frmHP23Log", " Lot A Gestoppt")>
+    Public Sub SavedSettingsOpenInTheirForm(ByVal Kind As String, Optional ByVal Shows As String = "")
         LoadSettings()
-        Dim FileName As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_" & Kind & ".DAT")
+        Dim FileName As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_" & Kind & If(Kind = "frmHP23Log", ".PRG", ".DAT"))
         Dim LogBefore As String = ErrorLog()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Selected As Integer = Var.StrTrv_.iMem
         Try
@@ -140,7 +157,7 @@ Public Class OpenFileTests
             Var.StrTrv_.iMem = 1
             Dim Opened As List(Of String) = OpenThroughMain(FileName)
             Assert.Equal("", ErrorLog().Substring(LogBefore.Length))
-            Assert.Equal({Kind}, Opened.ToArray)
+            Assert.Equal({Kind & Shows}, Opened.ToArray)
         Finally
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : Var.StrTrv_.iMem = Selected
             File.Delete(FileName)

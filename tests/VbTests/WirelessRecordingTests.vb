@@ -51,7 +51,9 @@ Public Class WirelessRecordingTests
             Assert.Equal("G"c, m.DeviceID)
             Assert.InRange(m.Probe(0).Value1, 30.0F, 70.0F)
             Assert.InRange(m.Probe(0).Value2, 18.0F, 26.0F)
-            Assert.Equal(3.6F, m.Battery, 3)
+            ' the voltage (frmGpl shows it) is no percent that the views show
+            Assert.Equal(3600, dev.Battery)
+            Assert.True(Single.IsNaN(m.Battery))
         Finally
             Server.Stop()
         End Try
