@@ -1871,15 +1871,15 @@ Public Class frmAlarm
     End Sub
 
     ''' <summary>
-    ''' Applies a finished result on the UI thread. When called from the worker it re-enters itself
-    ''' through Invoke.
+    ''' Applies a finished result on the UI thread. When called from the worker it posts itself
+    ''' through BeginInvoke, so a worker that UpdateView joins on the UI thread never waits for it.
     ''' </summary>
     Private Sub EndUpdate(ByVal Items As List(Of ListViewItem))
         Try
             Dim i As Integer
 
             If Me.lwAlerts.InvokeRequired Then
-                Me.lwAlerts.Invoke(Sub() EndUpdate(Items))
+                Me.lwAlerts.BeginInvoke(Sub() EndUpdate(Items))
             Else
                 ' IgnoreEvent keeps lwAlerts_ItemCheck from opening the detail dialog while the
                 ' check states of the new items are set.
