@@ -770,8 +770,7 @@ Public Class DalreFenFG2
                                                     Var.INI.WriteUserEvt(Date.Now, 348, IniFile.StrUnit(i).sUnitSerialNumber)
                                                 End If
                                                 If (IniFile.StrUnit(i).AutoDownload.CreatePDF) Then
-                                                    ' On the UI thread: the report draws its charts with controls.
-                                                    frmMain.GetMainRef.Invoke(Sub() OnlineRecording.CreatePDF(_AutoDownloadFileName, setting.MailPDF, setting.MailAddresses, Nothing))
+                                                    OnlineRecording.CreatePDF(_AutoDownloadFileName, IniFile.StrUnit(i).AutoDownload.MailPDF, IniFile.StrUnit(i).AutoDownload.MailAddresses, Nothing)
                                                 End If
                                                 IniFile.StrUnit(i).AutoDownload.FailedCount = 0
                                                 SetNextDownloadTime(i)

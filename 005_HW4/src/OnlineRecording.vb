@@ -346,9 +346,12 @@ Public Class OnlineRecording
     ''' Makes a PDF report of a log file with the program's report (PDFDataReport), saved as
     ''' pdfFile or, when that is empty, beside the log file under the same name; with sendMail it
     ''' goes to the addresses (separated by ";", "," or line breaks). False when the file cannot
-    ''' be read.
+    ''' be read. The report draws its charts with controls, so a call from a worker (the automatic
+    ''' downloads, the recording, the download manager) runs on the UI thread.
     ''' </summary>
     Public Shared Function CreatePDF(ByVal logFileName As String, ByVal sendMail As Boolean, ByVal mailAddresses As String, ByVal pdfFile As String) As Boolean
+        Dim Main As Form = frmMain.GetMainRef
+        If Main IsNot Nothing AndAlso Main.InvokeRequired Then Return CBool(Main.Invoke(New Func(Of Boolean)(Function() CreatePDF(logFileName, sendMail, mailAddresses, pdfFile))))
         Try
             Dim result As frmViewData2.OpenLogfileResult
             If IsBinary(logFileName) Then

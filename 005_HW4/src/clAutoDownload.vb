@@ -139,8 +139,7 @@ Public Class clAutoDownload
 
         If System.IO.File.Exists(downloadedPath) AndAlso New FileInfo(downloadedPath).Length > 0 Then
             If (strUnit(idx).AutoDownload.CreatePDF = True) Then
-                ' The report draws its charts with controls, so it is made on the UI thread.
-                frmMain.GetMainRef.Invoke(Sub() OnlineRecording.CreatePDF(downloadedPath, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing))
+                OnlineRecording.CreatePDF(downloadedPath, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing)
             End If
             Return HLNTAutoDlResult.DownloadOkay
         Else
@@ -608,7 +607,7 @@ Public Class clAutoDownload
 
             If File.Exists(_AutoDownloadFileName) AndAlso New FileInfo(_AutoDownloadFileName).Length > 0 Then
                 If strUnit(idx).AutoDownload.CreatePDF = True Then
-                    frmMain.GetMainRef.Invoke(Sub() OnlineRecording.CreatePDF(_AutoDownloadFileName, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing))
+                    OnlineRecording.CreatePDF(_AutoDownloadFileName, strUnit(idx).AutoDownload.MailPDF, strUnit(idx).AutoDownload.MailAddresses, Nothing)
                 End If
                 ' The log is cleared only while logging is stopped. The status is then written
                 ' back as stopped, so the device is not left in the clear state.

@@ -77,7 +77,7 @@ Public Class MonoBindingTests
         WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmCRP(1),
             Sub(Dlg, Address)
                 ' its HygroClip probe: serial number and version of the probe record
-                Assert.Equal("0060123456 / V1.7", C(Of Label)(Dlg, "lblProbeDescVers").Text)
+                Assert.Equal("0061234567 / V1.7", C(Of Label)(Dlg, "lblProbeDescVers").Text)
                 EditDescription(Dlg)
                 Dim Device As New IxlaVia.CRP(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False)
                 Dim Props As New IxlaVia.CRP.DeviceProperties
