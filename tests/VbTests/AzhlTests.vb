@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Runtime.Serialization
 Imports HW4
 
 ''' <summary>
@@ -29,15 +28,13 @@ Public Class AzhlTests
         Dim Stub As New DeviceStub.Server(New DeviceStub.AzhlInstrument())
         Stub.Start(0)
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, ReadOnlyMode As Boolean = Var.INI.ReadOnlyMode
-        Dim MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
-        Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
+        Dim Main As Form = Nothing
         Try
             Var.INI.ReadOnlyMode = True ' no HW4.INI is written
             IniFile.StrUnit = New DeviceSettings() {New DeviceSettings}
             Var.StrMyUnitDB = New Var.StrUnitDB(0) {}
-            GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
-            MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker, Nothing)
-            MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
+            Main = NewMain()
+            Dim MainType As Type = Main.GetType
             MainType.GetMethod("SearchIPAddress", Flags).Invoke(Main, {"127.0.0.1:" & Stub.Port})
 
             Dim Unit As DeviceSettings = IniFile.StrUnit(1)
@@ -50,7 +47,7 @@ Public Class AzhlTests
             Assert.Equal({"HW4.frmFastConfLogger", "HW4.frmAZHL", "HW4.frmAZHLLog", "HW4.frmAdjustAZHL"},
                          Node.Nodes.Cast(Of TreeNode).Select(Function(n) CType(n.Tag, Var.MyNewChild).FormTypeName).ToArray)
         Finally
-            Main.Dispose()
+            Main?.Dispose()
             Stub.Stop()
             Var.ComportIsUsed = False
             Var.INI.ReadOnlyMode = ReadOnlyMode

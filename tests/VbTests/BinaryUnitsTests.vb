@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Runtime.Serialization
 Imports HW4
 
 ''' <summary>
@@ -77,20 +76,6 @@ Public Class BinaryUnitsTests
     End Function
 
     Private Shared ReadOnly MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
-
-    ''' <summary>
-    ''' The main form made without its constructor (start and licence dialog, monitoring threads),
-    ''' as CmdTests does, with the alarm engine and automatic download the constructor makes.
-    ''' </summary>
-    Private Shared Function NewMain() As Form
-        Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
-        GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
-        MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker, Nothing)
-        MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
-        MainType.GetProperty("m_Alarm", Flags).SetValue(Main, New Alarm(Alarm.CreateDefaultAlarmSettings()), Nothing)
-        MainType.GetField("AutoDownload", Flags).SetValue(Main, New clAutoDownload())
-        Return Main
-    End Function
 
     ''' <summary>
     ''' Issue 19: the NT found by the IP search stays available over two passes of frmMain's own

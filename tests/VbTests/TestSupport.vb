@@ -1,7 +1,9 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
 Imports HW4
 
-''' <summary>What the tests of 005 share: the program's settings and a control of a form by name.</summary>
+''' <summary>What the tests of 005 share: the program's settings, a control of a form by name, the main form and a unit.</summary>
 Friend Module TestSupport
 
     ''' <summary>
@@ -45,6 +47,22 @@ Friend Module TestSupport
         IniFile.StrUnit = New DeviceSettings() {New DeviceSettings, Unit}
         Var.StrMyUnitDB = New Var.StrUnitDB(1) {}
         Return Unit
+    End Function
+
+    ''' <summary>
+    ''' The main form made without its constructor (start and licence dialog, monitoring threads),
+    ''' as CmdTests does, with the alarm engine and automatic download the constructor makes.
+    ''' </summary>
+    Friend Function NewMain() As Form
+        Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
+        Dim Main As Form = DirectCast(FormatterServices.GetUninitializedObject(MainType), Form)
+        GetType(Form).GetConstructor(Type.EmptyTypes).Invoke(Main, Nothing)
+        MainType.GetProperty("ThreadWorker", Flags).SetValue(Main, New ComponentModel.BackgroundWorker, Nothing)
+        MainType.GetMethod("InitializeComponent", Flags).Invoke(Main, Nothing)
+        MainType.GetProperty("m_Alarm", Flags).SetValue(Main, New Alarm(Alarm.CreateDefaultAlarmSettings()), Nothing)
+        MainType.GetField("AutoDownload", Flags).SetValue(Main, New clAutoDownload())
+        Return Main
     End Function
 
     ''' <summary>Unit 1 on the stand-in's port, with the ID, address and serial number it answers with.</summary>
