@@ -27,8 +27,9 @@ Partial Public Class Instrument
     ' where the kind keeps its type byte and its write protection
     Private TypeAt As Integer
     Private ProtectAt As Integer
-    ' HygroLab batch memories: entries per batch, taken a minute apart from BatchStart on
-    Private ReadOnly BatchSizes(3) As Integer
+    ' HygroLab batch memories: entries per batch, taken a minute apart from BatchStart on (the
+    ' HP23's eight batches count here too)
+    Private ReadOnly BatchSizes(7) As Integer
     Private BatchStart As Date
 
     ''' <summary>A unit of the kind with another type of its family (HL21: 121, HP22: 22 ...).</summary>

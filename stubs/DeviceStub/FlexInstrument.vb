@@ -33,7 +33,7 @@ Public Class FlexInstrument
             Dim r As Integer = 8 + p * PROBE_BLOCK
             Block(r + 1) = 1 : Block(r + 2) = 2 ' %rh and °C
             PutText("Probe " & (p + 1), Block, r + 47, 12)
-            Block(r + 59) = 1 ' dew point
+            Block(r + 59) = 0 ' dew point: the calculation is frmFlex's list position (Dp, Tw, H, Dv, Q, R, Dvs, E, Ew)
             PutSingle(0, Block, r + 62) : PutSingle(100, Block, r + 66) : PutSingle(1, Block, r + 70)
             PutSingle(-40, Block, r + 75) : PutSingle(60, Block, r + 79) : PutSingle(1, Block, r + 83)
             PutSingle(-40, Block, r + 88) : PutSingle(60, Block, r + 92) : PutSingle(1, Block, r + 96)
@@ -113,10 +113,12 @@ Public Class FlexInstrument
             Dim r As Integer = 8 + p * PROBE_BLOCK
             Dim H As Double = Humidity(Now, p), T As Double = Temperature(Now, p)
             Dim CalcName As String = "", CalcUnit As String = ""
-            Dim V() As Double = {H, T, Climate.Calculate(Block(r + 59), H, T, "°C", CalcName, CalcUnit)}
+            ' the list position as the calculation code (Command.eCalculations): Dp 1, then Tw 3 .. Ew 10
+            Dim Calc As Byte = CByte(If(Block(r + 59) = 0, 1, Block(r + 59) + 2))
+            Dim V() As Double = {H, T, Climate.Calculate(Calc, H, T, "°C", CalcName, CalcUnit)}
             Dim Alerts() As Boolean = {Alert(p, 0, V(0)), Alert(p, 1, V(1)), Alert(p, 2, V(2))}
             AnyAlert = AnyAlert OrElse Alerts.Contains(True)
-            PutProbe(Data, p, HYGROCLIP2, Block(r + 59), V, Alerts, False, CalcName, CalcUnit, Latin1.GetString(Block, r + 47, 12), ProbeSerial(p))
+            PutProbe(Data, p, HYGROCLIP2, Calc, V, Alerts, False, CalcName, CalcUnit, Latin1.GetString(Block, r + 47, 12), ProbeSerial(p))
         Next
         Data(490) = CByte(If(AnyAlert, 1, 0))
         Return Data

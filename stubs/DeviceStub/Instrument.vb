@@ -10,7 +10,9 @@
 ' through the unit) passes commands on to the HygroClip 2 on each input (HCC).
 '   kind "hc2":  HygroClip 2 probe, unit ID "F", type 5, one probe (HygroClip classes)
 '   kind "hp23": HP23 hand-held, unit ID "H", type 80, two probes (HP23 classes), interval and batch
-'                logging with eight named batches
+'                logging with eight named batches: a write of the log settings with status 1 starts
+'                a log at their interval, whose records of the values they name are read at
+'                &H63C0; the batches fill in turn with probe 1's records, 62 each
 ' The other ASCII families (LowDp, HL20, HygroFlex, HM77, HygroLab) are in Families.vb.
 Imports System.Globalization
 Imports System.Text
@@ -28,6 +30,11 @@ Public Class Instrument
     Private LOG_SLOTS As Integer = 2001
     ' the HP23 properties block (HP23Properties) and its probe records (ProbeSettings, 80 bytes)
     Private Const HP23_PROPS As Integer = &H40
+    ' the HP23 log settings (DeviceLogSettings), interval log (DeviceLogFile) and batches (DeviceBatchFile)
+    Private Const HP23_LOG_SETTINGS As Integer = &H200
+    Private Const HP23_LOG As Integer = &H63C0
+    Private Const HP23_BATCHES As Integer = 2400
+    Private Const BATCH_ENTRIES As Integer = 62
 
     Private ReadOnly Gate As New Object
     Protected ReadOnly Memory(131071) As Byte
@@ -113,9 +120,9 @@ Public Class Instrument
                 Memory(&H35) = 2
                 Array.Copy(BitConverter.GetBytes(CShort(1024)), 0, Memory, &H28, 2)
                 Array.Copy(BitConverter.GetBytes(CShort(1024)), 0, Memory, &H2A, 2)
-                ' properties: key, menu and trend on, %rh, °C, hPa, kJ/kg, g/m3, g/kg, accuracy 1
+                ' properties: key, menu and trend on, %rh ("rh"), °C, hPa, kJ/kg, g/m3, g/kg, accuracy 1
                 Memory(HP23_PROPS) = 7
-                Memory(HP23_PROPS + &HA6) = 1
+                PutText("rh", HP23_PROPS + &HA4, 2) : Memory(HP23_PROPS + &HA6) = 1
                 Memory(TempUnitAt) = 3
                 Memory(HP23_PROPS + &HA8) = 5 : Memory(HP23_PROPS + &HA9) = 8
                 Memory(HP23_PROPS + &HAA) = 10 : Memory(HP23_PROPS + &HAB) = 12
@@ -381,6 +388,7 @@ Public Class Instrument
            OrElse Not Integer.TryParse(Data.Substring(4, 4), NumberStyles.HexNumber, Nothing, Length) Then Return "ERR"
         Start += Base
         If Not InMemory(Start, Length) Then Return "ERR"
+        If Kind = "hp23" AndAlso Start + Length > HP23_BATCHES Then FillHp23Log()
         Dim sb As New StringBuilder(Length * 2)
         For i As Integer = Start To Start + Length - 1
             sb.Append(Memory(i).ToString("X2"))
@@ -399,6 +407,7 @@ Public Class Instrument
             If Not Byte.TryParse(Data.Substring(4 + i * 2, 2), NumberStyles.HexNumber, Nothing, Bytes(i)) Then Return "ERR"
         Next
         Bytes.CopyTo(Memory, Start)
+        If Kind = "hp23" AndAlso Start <= HP23_LOG_SETTINGS AndAlso Start + Count > HP23_LOG_SETTINGS Then Hp23LogSettings()
         Return "OK"
     End Function
 
@@ -413,13 +422,13 @@ Public Class Instrument
     ''' power-up time; display; language; write protection; password.
     ''' </summary>
     Protected Overridable Function Status() As String
-        UpdateLog(Date.Now)
+        If Kind = "hp23" Then Hp23Update(Clock()) Else UpdateLog(Date.Now)
         Dim Logging As String = If(LogStatus = 1 OrElse LogStatus = 2, "1", "0")
         Dim Fields As New List(Of String)
         If Kind = "hp23" Then
             Fields.Add(CLng((Clock() - #1/1/2000#).TotalSeconds).ToString)
-            Fields.AddRange({"3900", "5000", "3", "1", "0", "0", "0"})
-            Fields.AddRange(Enumerable.Repeat("0", 8))
+            Fields.AddRange({"3900", "5000", "3", "1", "0", Logging, Hp23LogSize().ToString})
+            Fields.AddRange(BatchSizes.Select(Function(n) n.ToString))
             Fields.AddRange({"0", "1", "E", "0", Text(PasswordAt, 8)})
         Else
             Dim Display As String = If((Memory(MFG) And 64) > 0, "1", "0")
@@ -455,7 +464,10 @@ Public Class Instrument
                 Return CInt(Humidity(Now) * 200).ToString & ";"
             Case 11 ' temperature counts
                 Return CInt((Temperature(Now) + 100) * 100).ToString & ";"
-            Case 20 ' sensor quality: not measurable at low humidity
+            Case 20 ' HP23: clears a batch; others: sensor quality, not measurable at low humidity
+                Dim Batch As Integer
+                If Kind = "hp23" AndAlso f.Length > 1 AndAlso Integer.TryParse(f(1), Batch) AndAlso Batch >= 0 AndAlso Batch < 8 Then BatchSizes(Batch) = 0
+                If Kind = "hp23" Then Return "OK"
                 Quality = If(Humidity(Now) < 10, 255, 100 - CInt(Math.Abs(Temperature(Now) - 23)))
                 Return Quality.ToString & ";"
             Case 21
@@ -629,6 +641,112 @@ Public Class Instrument
         End If
         Return "OK"
     End Function
+
+#End Region
+
+#Region "HP23 log"
+
+    ''' <summary>
+    ''' A write of the HP23's log settings: status 1 starts a new log at the interval of bytes 4-5
+    ''' (a running log goes on), 0 stops it, 2 (clear) empties a stopped one.
+    ''' </summary>
+    Private Sub Hp23LogSettings()
+        Dim Now As Date = Clock()
+        Hp23Update(Now)
+        Select Case Memory(HP23_LOG_SETTINGS)
+            Case 1
+                If LogStatus = 1 Then Return
+                LogInterval = Math.Max(1, CInt(BitConverter.ToUInt16(Memory, HP23_LOG_SETTINGS + 4)))
+                LogStart = Now.AddTicks(-(Now.Ticks Mod TimeSpan.TicksPerSecond))
+                LogCount = 0 : LogStatus = 1
+            Case 0 : LogStatus = 0
+            Case 2 : If LogStatus <> 1 Then LogCount = 0
+        End Select
+    End Sub
+
+    ''' <summary>Words per record: one for each value that byte 2 of the log settings names.</summary>
+    Private Function Hp23ValueCount() As Integer
+        Return Enumerable.Range(0, 6).Count(Function(i) (Memory(HP23_LOG_SETTINGS + 2) And (1 << i)) <> 0)
+    End Function
+
+    ''' <summary>Records that the 40000 bytes hold with their time marker and end word.</summary>
+    Private Function Hp23Capacity() As Integer
+        Return 39992 \ (2 * Math.Max(1, Hp23ValueCount()))
+    End Function
+
+    ''' <summary>The log size in bytes: the records kept and their time marker.</summary>
+    Private Function Hp23LogSize() As Integer
+        Dim Kept As Integer = Math.Min(LogCount, Hp23Capacity())
+        Return If(Kept = 0 OrElse Hp23ValueCount() = 0, 0, Kept * 2 * Hp23ValueCount() + 6)
+    End Function
+
+    ''' <summary>
+    ''' Brings the log to Time: a start/stop log (mode 0) stops when full, a ring keeps its newest
+    ''' records; each new record goes into the first batch with room (time, humidity, temperature).
+    ''' </summary>
+    Private Sub Hp23Update(ByVal Time As Date)
+        If LogStatus <> 1 Then Return
+        Dim Count As Integer = Taken(Time)
+        If Memory(HP23_LOG_SETTINGS + 1) = 0 AndAlso Count > Hp23Capacity() Then
+            Count = Hp23Capacity() : LogStatus = 0 : Memory(HP23_LOG_SETTINGS) = 0
+        End If
+        For k As Integer = LogCount To Count - 1
+            Dim b As Integer = Array.FindIndex(BatchSizes, Function(n) n < BATCH_ENTRIES)
+            If b < 0 Then Exit For
+            Dim At As Date = LogStart.AddSeconds(CDbl(k) * LogInterval)
+            Dim Sample() As Double = Hp23Sample(At)
+            Dim Slot As Integer = HP23_BATCHES + b * 500 + BatchSizes(b) * 8
+            Array.Copy(BitConverter.GetBytes(CInt(Climate.Seconds(At))), 0, Memory, Slot, 4)
+            PutShort(Hp23Word(Sample(0)), Slot + 4) : PutShort(Hp23Word(Sample(1)), Slot + 6)
+            BatchSizes(b) += 1
+        Next
+        LogCount = Count
+    End Sub
+
+    ''' <summary>Humidity, temperature and calculated value of both probes, in the units the unit shows.</summary>
+    Private Function Hp23Sample(ByVal At As Date) As Double()
+        Dim TempUnit As String = If(Memory(TempUnitAt) = FahrenheitCode, "°F", "°C")
+        Dim Values As New List(Of Double)
+        For p As Integer = 0 To 1
+            Dim H As Double = Humidity(At, p), T As Double = Temperature(At, p)
+            Dim Name As String = "", Unit As String = ""
+            Values.AddRange({H, If(TempUnit = "°F", T * 1.8 + 32, T), Climate.Calculate(Memory(CalcAt(p)), H, T, TempUnit, Name, Unit)})
+        Next
+        Return Values.ToArray
+    End Function
+
+    ''' <summary>A value as the HP23 readers decode it: hundredths, tenths beyond ±200, -32766 none.</summary>
+    Private Shared Function Hp23Word(ByVal Value As Double) As Short
+        If Double.IsNaN(Value) Then Return -32766
+        If Value > 200 Then Return CShort(20000 + Math.Round((Value - 200) * 10))
+        If Value < -200 Then Return CShort(-20000 + Math.Round((Value + 200) * 10))
+        Return CShort(Math.Round(Value * 100))
+    End Function
+
+    ''' <summary>
+    ''' Writes the interval log at &amp;H63C0: per record a word for each value named, then the
+    ''' time of the last record (low word, high word) with the marker -32767, then the end -32768.
+    ''' </summary>
+    Private Sub FillHp23Log()
+        Hp23Update(Clock())
+        Dim Size As Integer = Hp23LogSize()
+        Dim Kept As Integer = If(Size = 0, 0, (Size - 6) \ (2 * Hp23ValueCount()))
+        Dim At As Integer = HP23_LOG
+        For k As Integer = LogCount - Kept To LogCount - 1
+            Dim Sample() As Double = Hp23Sample(LogStart.AddSeconds(CDbl(k) * LogInterval))
+            For i As Integer = 0 To 5
+                If (Memory(HP23_LOG_SETTINGS + 2) And (1 << i)) = 0 Then Continue For
+                PutShort(Hp23Word(Sample(i)), At)
+                At += 2
+            Next
+        Next
+        If Kept > 0 Then
+            Array.Copy(BitConverter.GetBytes(CInt(Climate.Seconds(LogStart.AddSeconds(CDbl(LogCount - 1) * LogInterval)))), 0, Memory, At, 4)
+            PutShort(-32767, At + 4)
+            At += 6
+        End If
+        PutShort(-32768, At)
+    End Sub
 
 #End Region
 
