@@ -456,6 +456,8 @@ Partial Public Class frmAWD
                 If IxlaVia.DeviceBase.LoadFromXML(sFilenMe, Device.Properties) = True Then
                     'Daten DataGrid übertragen
                     PropertiesBinding.DataSource = Device.Properties
+                    cbAWMode.Checked = (Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_HUMI_AW)
+                    ApplyHumiValues()
                     lblStatus.Text = LNG("$002OK")
                 Else
                     'Datei fehlerhaft

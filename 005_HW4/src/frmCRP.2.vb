@@ -71,6 +71,7 @@ Partial Public Class frmCRP
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()
         InitForm()
+        Me._IniIdx = Var.StrTrv_.iMem
         Me._Device = New CRP()
 
         _DeviceMeasure = New IxlaVia.DeviceBase.DeviceMeasurement(6, 6)

@@ -62,6 +62,7 @@ Partial Public Class frmCRP1
 
         InitForm()
 
+        _IniIdx = StrTrv_.iMem
         _Device = New IxlaVia.C1RP()
         _DeviceMeasure = New DeviceMeasurement(6, 6)
         _DeviceMFG = New IxlaVia.C1RP.DeviceMFG

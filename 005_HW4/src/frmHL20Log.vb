@@ -747,7 +747,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
             'Messkanäle
             'Kanal 1 - Feuchte
             file.WriteLine("[#1]")
-            file.WriteLine(LNG("$206Feuchte") & " = " & device.Properties.HumiUnit)
+            file.WriteLine(LNG("$206Feuchte") & " = %" & device.Properties.HumiUnit)
             If device.Properties.Alarm1Enable = True Then
                 file.WriteLine(LNG("$207Alarm unten") & " = " & device.Properties.Alarm1Low.ToString)
                 file.WriteLine(LNG("$208Alarm oben") & " = " & device.Properties.Alarm1Hi.ToString)

@@ -1386,6 +1386,7 @@ Partial Class frmHP23
         'lblDeviceID
         '
         Me.lblDeviceID.BackColor = System.Drawing.Color.Transparent
+        Me.lblDeviceID.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.MFGBinding, "ProdIDString", True))
         Me.lblDeviceID.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblDeviceID.ForeColor = System.Drawing.Color.Navy
         Me.lblDeviceID.Location = New System.Drawing.Point(178, 152)
@@ -1514,6 +1515,7 @@ Partial Class frmHP23
         'lblHWVersionData
         '
         Me.lblHWVersionData.BackColor = System.Drawing.Color.Transparent
+        Me.lblHWVersionData.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.MFGBinding, "HWVersion", True))
         Me.lblHWVersionData.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblHWVersionData.ForeColor = System.Drawing.Color.Navy
         Me.lblHWVersionData.Location = New System.Drawing.Point(178, 104)

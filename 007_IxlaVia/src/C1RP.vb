@@ -41,6 +41,7 @@ Public Class C1RP
             ' The array holds 42 bytes (0..41), matching device addresses 0..41. DeviceProperties
             ' begins right after them.
             ReDim Data(41)
+            DeviceName = Space(12)
         End Sub
 
         Private Const Address As Integer = 0
