@@ -342,6 +342,8 @@ Partial Public Class frmAdjust2
         CopyFDA()
         ShowFDAInfo()
         ShowHumiRef()
+        ' the first adjust page, whose current value the worker reads (Mono selects no node itself)
+        TreeView1.SelectedNode = TreeView1.Nodes(0).Nodes(0)
         '
         ' Kennzeichnung, das die Sensordaten ausgelesen wurden.
         '

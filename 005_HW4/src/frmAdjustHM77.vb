@@ -188,6 +188,8 @@ Public Class frmAdjustHM77
         Call CopyTempFDA()
         Call ShowFDAInfo()
         Call ShowHumiRef()
+        ' as frmAdjust2: the first adjust page, whose current value the worker reads
+        Me.TreeView1.SelectedNode = Me.TreeView1.Nodes(0).Nodes(0)
 
       ElseIf (e.ProgressPercentage = 2) Then
         Me.pbProgress.Visible = False
@@ -297,10 +299,15 @@ Public Class frmAdjustHM77
       End If
 
       'temp
-      Me.Label60.DataBindings.Clear()
-      Me.Label59.DataBindings.Clear()
-      Me.lblTempAdjDate.DataBindings.Clear()
-      Me.lblTempAdjID.DataBindings.Clear()
+      ' Mono leaves a cleared binding hooked to the source and to the label's handle, so a reset
+      ' or the label's first showing would write the HygroClip's values over the HM77's: it is
+      ' told never to write before it is cleared.
+      For Each Lbl As Label In New Label() {Me.Label60, Me.Label59, Me.lblTempAdjDate, Me.lblTempAdjID}
+        For Each Bound As Binding In Lbl.DataBindings
+          Bound.ControlUpdateMode = ControlUpdateMode.Never
+        Next
+        Lbl.DataBindings.Clear()
+      Next
 
       'original temp
       If (HMDevice.FDAInfo.OriginalTempCount = 0) Then

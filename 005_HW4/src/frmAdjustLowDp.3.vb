@@ -250,6 +250,8 @@ Partial Class frmAdjustLowDp
                 CopyFDA()
                 ShowFDAInfo()
                 ShowHumiRef()
+                ' the first adjust page, whose current value the worker reads (Mono selects no node itself)
+                TreeView1.SelectedNode = TreeView1.Nodes(0).Nodes(0)
             ElseIf e.ProgressPercentage = 2 Then
                 pbProgress.Visible = False
                 ShowHumiPoints()

@@ -249,8 +249,8 @@ Partial Public Class frmAdjustLowDp
             Else
                 sw.WriteLine(LNG("$122Temperatur Einpunktjustierung"))
                 sw.WriteLine(LNG("$121Messpunkt") & " 1 (" & Format(Now, "short date") & ")")
-                sw.WriteLine(LNG("$117Referenzwert") & ": " & lblTemp.Text)
-                sw.WriteLine(LNG("$118Erfasster Messwert") & ": " & txbTempCali.Text & Device.Properties.TempUnitString)
+                sw.WriteLine(LNG("$117Referenzwert") & ": " & txbTempCali.Text & Device.Properties.TempUnitString)
+                sw.WriteLine(LNG("$118Erfasster Messwert") & ": " & lblTemp.Text)
                 sw.WriteLine("")
             End If
 
@@ -604,6 +604,9 @@ Partial Public Class frmAdjustLowDp
                 Device.Write(Device.FDA)
                 ShowFDAInfo()
 
+                ' as frmAdjust2: the sensor data read again, so its count of acquired points (none
+                ' after an adjustment) is the one ShowHumiPoints lists
+                Device.Read(DeviceInternalSensorData)
                 Device.Read(DeviceAquiredData)
 
                 Dim Code As AsciiProtocol.eCODE = Device.Read(Device.Measure)

@@ -1,0 +1,53 @@
+Imports System.Reflection
+Imports HW4
+
+''' <summary>
+''' The low dew-point adjustment dialog (frmAdjustLowDp) of unit 1 on the instrument stand-in
+''' (stubs/DeviceStub, kind lowdp) started in-process on a free loopback port.
+''' </summary>
+Public Class AdjustDialogsTests
+
+    Private Shared Sub ClickLink(ByVal Dlg As Form, ByVal Name As String)
+        Dim Link As LinkLabel = C(Of LinkLabel)(Dlg, Name)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Link, {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
+    End Sub
+
+    ''' <summary>
+    ''' A humidity adjustment uses up the acquired point: the dialog lists none afterwards, as the
+    ''' probe has none.
+    ''' </summary>
+    <Fact>
+    Public Sub LowDpAdjustmentLeavesNoAcquiredPointListed()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("lowdp"))
+        Stub.Start(0)
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
+            Using Dlg As New frmAdjustLowDp(1)
+                Dlg.Show()
+                Dim Until As Date = Date.Now.AddSeconds(20)
+                Do Until Dlg.CommunicationStatus = MyBaseForm.eStatus.Completed OrElse Date.Now > Until
+                    Application.DoEvents()
+                Loop
+                Assert.Equal(MyBaseForm.eStatus.Completed, Dlg.CommunicationStatus)
+                C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
+                ClickLink(Dlg, "llHumiAquire")
+                Assert.Equal(1, C(Of ListView)(Dlg, "lwHumi").Items.Count)
+
+                ClickLink(Dlg, "llHumiAdjust")
+
+                Assert.Equal(0, C(Of ListView)(Dlg, "lwHumi").Items.Count)
+            End Using
+        Finally
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
+        End Try
+    End Sub
+
+End Class
