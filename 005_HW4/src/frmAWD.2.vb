@@ -66,9 +66,7 @@ Partial Public Class frmAWD
             ' the device object already holds.
             If Device.LoadFromXML(Filename, Device.Properties) = True Then
                 lblStatus.Text = ""
-                ' LastIndexOf returns -1 when there is no backslash, so the whole name is used;
-                ' "C:\data\x.xml" gives "x.xml".
-                Text = Text + " - " + Filename.Substring(Filename.LastIndexOf("\") + 1)
+                Text = Text + " - " + IO.Path.GetFileName(Filename)
             Else
                 lblStatus.Text = LNG("$058Fehler in der Datei")
             End If

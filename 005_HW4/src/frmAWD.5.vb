@@ -119,7 +119,7 @@ Partial Public Class frmAWD
                 If frmFb.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     ' This is the file name without its folder, used only for the extension and
                     ' the user event log. The checks and the update get the full path.
-                    Dim FileName = frmFb.FileName.Remove(0, frmFb.FileName.LastIndexOf("\") + 1)
+                    Dim FileName = Path.GetFileName(frmFb.FileName)
                     Dim strExtension = Path.GetExtension(FileName)
 
                     Dim blnFileChecked As Boolean = False

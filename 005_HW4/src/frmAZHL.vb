@@ -82,7 +82,7 @@ Public Class frmAZHL
             llUpdateTime.Visible = False
             If IxlaVia.DeviceBase.LoadFromXML(fileName, DeviceProps) Then
                 lblStatus.Text = ""
-                Me.Text &= " - " & fileName.Substring(fileName.LastIndexOf("\") + 1)
+                Me.Text &= " - " & IO.Path.GetFileName(fileName)
             Else
                 lblStatus.Text = LNG("$058Fehler in der Datei") ' fehler anzeigen !!!
             End If

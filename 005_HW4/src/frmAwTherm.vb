@@ -81,7 +81,7 @@ Public Class frmAwTherm
         ' node are removed or hidden. The form only shows the loaded settings.
         If IxlaVia.DeviceBase.LoadFromXML(file, _DeviceInfo) Then
             tslblStatus.Text = ""
-            Me.Text = String.Concat(Me.Text, " - ", file.Substring(file.LastIndexOf("\") + 1))
+            Me.Text = String.Concat(Me.Text, " - ", IO.Path.GetFileName(file))
             _DeviceInfoCopy = _DeviceInfo
         Else
             tslblStatus.Text = LNG(18, "Fehler in der Datei")

@@ -95,9 +95,7 @@ Partial Public Class frmCRP
         Dim b As Boolean = IxlaVia.DeviceBase.LoadFromXML(file, Me._DeviceProps)
         If (b) Then
             tslblStatus.Text = ""
-            ' If the path has no backslash, LastIndexOf returns -1 and +1 gives 0, so the whole
-            ' string is shown.
-            Me.Text = Me.Text & " - " & file.Substring(file.LastIndexOf("\") + 1)
+            Me.Text = Me.Text & " - " & System.IO.Path.GetFileName(file)
         Else
             tslblStatus.Text = LNG(18, "Fehler in der Datei")
         End If

@@ -257,9 +257,8 @@ Partial Public Class frmCRP
                 End If
 
                 If strOpenFileD.ShowDialog() = DialogResult.OK Then
-                    ' Keeps only the text after the last backslash. This bare file name is used
-                    ' for the extension check and the user event.
-                    filePath = strOpenFileD.FileName.Remove(0, strOpenFileD.FileName.LastIndexOf("\") + 1)
+                    ' The bare file name is used for the extension check and the user event.
+                    filePath = System.IO.Path.GetFileName(strOpenFileD.FileName)
                     strExtension = System.IO.Path.GetExtension(filePath)
 
                     'Detektiert File format ..

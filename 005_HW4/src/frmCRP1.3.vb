@@ -82,9 +82,8 @@ Partial Public Class frmCRP1
 
         If IxlaVia.DeviceBase.LoadFromXML(file, _DeviceProps) Then
             tslblStatus.Text = ""
-            ' Only the part after the last backslash is shown, e.g. "dir\set.xml" gives "set.xml".
-            ' With no backslash, LastIndexOf returns -1 and the whole string is kept.
-            Me.Text &= " - " & file.Substring(file.LastIndexOf("\") + 1)
+            ' Only the file name is shown, e.g. "dir\set.xml" gives "set.xml".
+            Me.Text &= " - " & IO.Path.GetFileName(file)
         Else
             tslblStatus.Text = LNG(18, "Fehler in der Datei")
         End If

@@ -207,7 +207,6 @@ Public Class frmElelctronicSig
 
     Private Sub InitMe()
         Try
-            Dim strs() As String
             Dim bTestLog As Boolean
             ' LOG files may always be signed; XLS, TXT and DOC only if their checksum tests good;
             ' any other file keeps signing disabled.
@@ -221,8 +220,7 @@ Public Class frmElelctronicSig
                 If Var.INI.TestChkSum(CurrentFile, False) Then bTestLog = True
             End If
 
-            strs = CurrentFile.Split(New Char() {"\"c}) ' Backslash als Trennzeichen 
-            lblDateiName.Text = strs(UBound(strs))
+            lblDateiName.Text = IO.Path.GetFileName(CurrentFile)
 
             lblSoftwareType.Text = "HW4 " & Var.GetHW4Version() '"Software Version  : "
 

@@ -78,9 +78,8 @@ Partial Public Class frmHF53
             Device = New IxlaVia.HF5("H"c)
             If IxlaVia.DeviceBase.LoadFromXML(Filename, Device.Properties) Then
                 lblStatus.Text = ""
-                ' The title gets only the part after the last backslash. For example "a\b.xml"
-                ' adds "b.xml".
-                Me.Text = Text & " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
+                ' The title gets only the file name. For example "a\b.xml" adds "b.xml".
+                Me.Text = Text & " - " & IO.Path.GetFileName(Filename)
             Else
                 lblStatus.Text = LNG("$058Fehler in der Datei")
             End If

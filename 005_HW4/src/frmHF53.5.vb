@@ -177,9 +177,9 @@ Partial Public Class frmHF53
                 End If
 
                 If ofd.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    ' This is the bare file name after the last backslash. It is used for the
-                    ' extension check and the event log entry.
-                    Dim outFileName As String = ofd.FileName.Remove(0, ofd.FileName.LastIndexOf("\") + 1)
+                    ' This is the bare file name. It is used for the extension check and the event
+                    ' log entry.
+                    Dim outFileName As String = IO.Path.GetFileName(ofd.FileName)
                     Dim extension As String = IO.Path.GetExtension(outFileName)
                     Dim fileisOK As Boolean = False
                     ' Only .hex and .rof (any case) are checked. Any other extension leaves

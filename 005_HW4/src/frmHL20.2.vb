@@ -94,9 +94,8 @@ Partial Public Class frmHL20
 
             If Device.LoadFromXML(Filename, Device.Properties) Then
                 lblStatus.Text = ""
-                ' Keeps the text after the last backslash, e.g. "C:\a\b.xml" gives "b.xml". A name
-                ' without a backslash is kept whole.
-                Me.Text &= " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
+                ' Keeps the file name only, e.g. "C:\a\b.xml" gives "b.xml".
+                Me.Text &= " - " & IO.Path.GetFileName(Filename)
             Else
                 lblStatus.Text = LNG("$058Fehler in der Datei")
             End If

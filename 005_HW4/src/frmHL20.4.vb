@@ -443,7 +443,7 @@ Partial Public Class frmHL20
                 If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                     ' Name part only, used for the audit entry. The full path is still passed to
                     ' the check and update calls.
-                    Dim FileName As String = OpenFileDialog.FileName.Remove(0, OpenFileDialog.FileName.LastIndexOf("\") + 1)
+                    Dim FileName As String = Path.GetFileName(OpenFileDialog.FileName)
                     Dim Extension As String = Path.GetExtension(FileName)
                     Dim FileNok As Boolean = False
 

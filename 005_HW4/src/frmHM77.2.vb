@@ -83,7 +83,7 @@ Partial Public Class frmHM77 : Inherits MyBaseForm
 
             If Me.Device.LoadFromXML(Filename, Me.Device.Properties) Then
                 Me.lblStatus.Text = ""
-                Me.Text += " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
+                Me.Text += " - " & IO.Path.GetFileName(Filename)
             Else
                 Me.lblStatus.Text = LNG("$058Fehler in der Datei")
             End If

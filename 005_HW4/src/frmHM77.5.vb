@@ -33,9 +33,8 @@ Partial Public Class frmHM77
             If fdlg.ShowDialog <> DialogResult.OK Then Exit Sub
 
             Dim sFilename As String
-            ' Keeps only the file name. Without a backslash, LastIndexOf gives -1 and nothing is
-            ' removed.
-            sFilename = fdlg.FileName.Remove(0, fdlg.FileName.LastIndexOf("\") + 1)
+            ' Keeps only the file name.
+            sFilename = Path.GetFileName(fdlg.FileName)
 
             Dim strExtension As String = Path.GetExtension(sFilename)
             Dim isCheckOk As Boolean = False
@@ -119,7 +118,7 @@ Partial Public Class frmHM77
             If fdlg.ShowDialog <> DialogResult.OK Then Exit Sub
 
             Dim sFilename As String
-            sFilename = fdlg.FileName.Remove(0, fdlg.FileName.LastIndexOf("\") + 1)
+            sFilename = Path.GetFileName(fdlg.FileName)
 
             Dim strExtension As String = Path.GetExtension(sFilename)
             Dim isCheckOk As Boolean = False

@@ -86,7 +86,7 @@ Partial Public Class frmHP23
 
             If Device.LoadFromXML(Filename, Device.Properties) Then
                 lblStatus.Text = ""
-                Me.Text = Me.Text & " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
+                Me.Text = Me.Text & " - " & IO.Path.GetFileName(Filename)
             Else
                 ' Bindings are still activated below, so a bad file shows whatever Properties
                 ' holds.

@@ -97,10 +97,9 @@ Partial Public Class frmHP23
             If result <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
 
-            ' This keeps only the part after the last backslash. For example, "C:\fw\a.hex" gives
-            ' "a.hex". Without a backslash, LastIndexOf gives -1, so nothing is removed. The name
+            ' This keeps only the file name. For example, "C:\fw\a.hex" gives "a.hex". The name
             ' is used only for the extension test and the log entry.
-            Dim Filename As String = OpenFileDialog1.FileName.Remove(0, OpenFileDialog1.FileName.LastIndexOf("\") + 1)
+            Dim Filename As String = IO.Path.GetFileName(OpenFileDialog1.FileName)
             Dim extension As String
             'extension
             extension = IO.Path.GetExtension(Filename)

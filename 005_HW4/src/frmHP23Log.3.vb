@@ -244,9 +244,8 @@ Partial Public Class frmHP23Log
                 DeviceLogSettingsBindingSource.ResetBindings(False)
                 UpdateStatusText(Nothing, LNG("$006OK"))
                 lblStatusData.Text = If(Device.LoggSettings.Status = IxlaVia.HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$102Aktiv"), LNG("$101Gestoppt"))
-                ' Only the part after the last backslash is appended. With no backslash,
-                ' LastIndexOf gives -1 and the whole name is used.
-                Me.Text = Me.Text & " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
+                ' Only the file name, without its folder, is appended.
+                Me.Text = Me.Text & " - " & IO.Path.GetFileName(Filename)
             Else
                 UpdateStatusText(Nothing, LNG("$058Fehler in der Datei"))
             End If

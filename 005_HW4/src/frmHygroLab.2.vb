@@ -103,9 +103,8 @@ Partial Public Class frmHygroLab
                 lblStatus.Text = LNG("$058Fehler in der Datei")
             Else
                 lblStatus.Text = ""
-                ' For a path such as "C:\a\b.xml" this appends "b.xml". With no backslash,
-                ' LastIndexOf gives -1, so the whole string is used.
-                Me.Text = Me.Text & " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
+                ' For a path such as "C:\a\b.xml" this appends "b.xml".
+                Me.Text = Me.Text & " - " & IO.Path.GetFileName(Filename)
             End If
 
             ActivateDataBinding()

@@ -538,7 +538,7 @@ Partial Public Class frmHygroLab
                 answer = xmlFile.ShowDialog
                 If answer = DialogResult.OK Then
                     'Do the Update
-                    Dim Filename As String = xmlFile.FileName.Remove(0, xmlFile.FileName.LastIndexOf("\") + 1)
+                    Dim Filename As String = System.IO.Path.GetFileName(xmlFile.FileName)
                     Dim ext As String = System.IO.Path.GetExtension(Filename)
 
                     Dim checkOK As Boolean = False

@@ -127,9 +127,8 @@ Public Class frmLowDp
             Device = New LowDp("f")
             If Device.LoadFromXML(Filename, Device.Properties) Then
                 lblStatus.Text = ""
-                ' Only the part after the last backslash is shown: "C:\cfg\a.DAT" gives "a.DAT".
-                ' With no backslash LastIndexOf is -1 and the whole name stays.
-                Text += " - " & Filename.Substring(Filename.LastIndexOf("\") + 1)
+                ' Only the file name is shown: "C:\cfg\a.DAT" gives "a.DAT".
+                Text += " - " & IO.Path.GetFileName(Filename)
             Else
                 lblStatus.Text = LNG("$058Fehler in der Datei")
             End If
@@ -884,7 +883,7 @@ Public Class frmLowDp
                     Fdlg.InitialDirectory = StrHW4Set.DirectoryProperties
                 End If
                 If Fdlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                    Dim Filename As String = Fdlg.FileName.Remove(0, Fdlg.FileName.LastIndexOf("\") + 1)
+                    Dim Filename As String = System.IO.Path.GetFileName(Fdlg.FileName)
                     Dim fileExtension As String = System.IO.Path.GetExtension(Filename)
 
                     Dim result As Boolean = False

@@ -12,9 +12,11 @@ Partial Class frmMain
         Dim FoundNetIndex As Integer = -1
         Dim FoundUnitIndex As Integer = -1
 
-        ' Handlers are detached for the whole rebuild, so neither clearing the nodes (under Mono
-        ' it collapses them) nor the programmatic selection and expansion below raises AfterSelect
-        ' or stores a group's state. They are attached again at the end.
+        ' Handlers are detached for the rebuild, so neither clearing the nodes (under Mono it
+        ' collapses them) nor the expansion of the stored groups below stores a group's state,
+        ' and the selection below raises no AfterSelect. They are attached again at the end; the
+        ' expand handler before the selection, so a group that selecting a unit again opens is
+        ' stored open.
         RemoveHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
         RemoveHandler trvMenu.AfterCollapse, AddressOf trvMenu_AfterCollapse
         RemoveHandler trvMenu.AfterExpand, AddressOf trvMenu_AfterExpand
@@ -166,6 +168,7 @@ Partial Class frmMain
                     DictGroupNodes(strNetz(netSortList.Values(i)).iNetzGroup).Expand()
                 End If
             Next
+            AddHandler trvMenu.AfterExpand, AddressOf trvMenu_AfterExpand
             refreshTrvPic()
             If Not ClearNoSelectedNode Then
                 ' select node again
@@ -191,6 +194,7 @@ Partial Class frmMain
         Finally
             AddHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
             AddHandler trvMenu.AfterCollapse, AddressOf trvMenu_AfterCollapse
+            RemoveHandler trvMenu.AfterExpand, AddressOf trvMenu_AfterExpand ' once, also if attached above
             AddHandler trvMenu.AfterExpand, AddressOf trvMenu_AfterExpand
         End Try
     End Sub

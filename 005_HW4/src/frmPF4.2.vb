@@ -59,9 +59,8 @@ Partial Public Class frmPF4
             Device = New IxlaVia.PF4("E"c)
             If Device.LoadFromXML(Filename, Device.Properties) Then 'Returns false if exception was thrown
                 lblStatus.Text = "" 'It is possible to read a device without serialnumber, so state ok
-                ' Only the part after the last backslash is appended. A name without a backslash
-                ' is appended whole, since LastIndexOf returns -1.
-                Me.Text += " - " + Filename.Substring(Filename.LastIndexOf("\") + 1)
+                ' Only the file name, without its folder, is appended.
+                Me.Text += " - " + IO.Path.GetFileName(Filename)
             Else
                 lblStatus.Text = LNG("$058Fehler in der Datei")
             End If

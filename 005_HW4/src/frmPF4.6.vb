@@ -228,8 +228,8 @@ Partial Public Class frmPF4
 				End If
 
 				If fDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-					' Keeps only the part after the last backslash; it is used in the log entry.
-					Dim fname As String = fDialog.FileName.Remove(0, fDialog.FileName.LastIndexOf("\") + 1)
+					' Keeps only the file name; it is used in the log entry.
+					Dim fname As String = Path.GetFileName(fDialog.FileName)
 					Dim ext As String = Path.GetExtension(fname)
 					Dim fcheckHexFileOK As Boolean = False
 					' Only .hex and .rof are checked, case-insensitively. Any other extension

@@ -138,10 +138,8 @@ Partial Public Class frmRoPcb
             ' to whatever the device holds.
             If Me.Device.LoadFromXML(FileName, Me.Device.Properties) Then
                 Me.lblStatus.Text = ""
-                ' Only the part after the last backslash is shown, e.g. "C:\data\probe.xml" gives
-                ' "probe.xml". With no backslash, LastIndexOf returns -1 and the whole name is
-                ' kept.
-                Me.Text += " - " & FileName.Substring(FileName.LastIndexOf("\") + 1)
+                ' Only the file name is shown, e.g. "C:\data\probe.xml" gives "probe.xml".
+                Me.Text += " - " & IO.Path.GetFileName(FileName)
             Else
                 Me.lblStatus.Text = Me.LNG("$058Fehler in der Datei")
             End If

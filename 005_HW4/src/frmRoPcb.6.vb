@@ -448,7 +448,7 @@ Partial Public Class frmRoPcb
                     ' Only the bare file name is kept, e.g. "C:\fw\a.HEX" becomes "a.HEX". It
                     ' selects the check routine and goes into event 344, while the full path is
                     ' used for checking and flashing.
-                    Dim sFilename As String = ff.FileName.Remove(0, ff.FileName.LastIndexOf("\") + 1)
+                    Dim sFilename As String = Path.GetFileName(ff.FileName)
                     Dim ext As String
                     ext = Path.GetExtension(sFilename)
                     Dim bOK As Boolean = False

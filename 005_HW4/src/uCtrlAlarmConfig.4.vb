@@ -637,9 +637,9 @@ Partial Public Class uCtrlAlarmConfig
 
     Private Sub uxTestEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles uxTestEmail.LinkClicked
 
-        ' Lines are split on CR only; the LF of each CRLF pair is removed by Trim. Mail is sent
-        ' only if every non-blank line passes, and the whole text is passed to SendTestMail.
-        Dim addressen As String() = TextBox6.Text.Trim.Split(CChar(Microsoft.VisualBasic.vbCr))
+        ' Lines are split on CR and LF, as AlarmMail splits the receivers. Mail is sent only if
+        ' every non-blank line passes, and the whole text is passed to SendTestMail.
+        Dim addressen As String() = TextBox6.Text.Trim.Split(New [Char]() {CChar(vbCr), CChar(vbLf)})
 
         For i = 0 To addressen.Length - 1
             If addressen(i).Trim <> "" Then
