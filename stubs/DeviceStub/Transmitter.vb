@@ -101,7 +101,7 @@ Public Class Transmitter
                 Memory(16) = 1
                 PutText(Serial, 23, 10)
                 ' settings: %rh, °C, hPa, kJ/kg, g/m3, g/kg, interval, dew point, alarm limits
-                Memory(P + 1) = 1 : PutText("%r", P + 2, 2) : Memory(P + 4) = 3 : Memory(P + 5) = 5 : Memory(P + 6) = 8 : Memory(P + 7) = 10 : Memory(P + 8) = 12
+                Memory(P + 1) = 1 : PutText("rh", P + 2, 2) : Memory(P + 4) = 3 : Memory(P + 5) = 5 : Memory(P + 6) = 8 : Memory(P + 7) = 10 : Memory(P + 8) = 12
                 Memory(P + 21) = 1 : Memory(P + 34) = 1
                 Limits(P + 36, 0, 100) : Limits(P + 48, -40, 60) : Limits(P + 60, -40, 60)
                 PutSingle(1013.25F, P + 72)
