@@ -69,8 +69,8 @@ Partial Public Class frmPF4
             StatusInfoBinding.DataSource = Device.StatusInfo
             MeasureBinding.DataSource = Device.Measure
             MFGBinding.DataSource = Device.MFG
-            ' Offline, the probe page always shows the element at index 1.
-            ProbeBinding.DataSource = Device.Measure.Probe(1)
+            ' Offline, the probe page shows the device's only probe element (index 0).
+            ProbeBinding.DataSource = Device.Measure.Probe(0)
 
             InitTextBoxValidation(Me)
             FillCalcComboBox()

@@ -1,0 +1,29 @@
+Imports System.IO
+Imports HW4
+
+''' <summary>frmPF4 on a settings file, as frmMain's Datei > Öffnen opens it (New frmPF4(file)).</summary>
+Public Class Pf4FileTests
+
+    ''' <summary>The file-mode dialog builds without an error and its probe page shows the probe element.</summary>
+    <Fact>
+    Public Sub SavedSettingsOpenAndShowTheProbePage()
+        LoadSettings()
+        Dim FileName As String = Path.Combine(Path.GetTempPath(), "Pf4FileTests.DAT")
+        Dim LogFile As String = Path.Combine(Var.AppDirectory, "HW4_Error.log")
+        Dim LogBefore As String = If(File.Exists(LogFile), File.ReadAllText(LogFile), "")
+        Try
+            IxlaVia.DeviceBase.SaveToXML(FileName, New IxlaVia.PF4.DeviceProperties)
+            Using Dlg As New frmPF4(FileName)
+                Dlg.Show()
+                Dim Tree As TreeView = C(Of TreeView)(Dlg, "TreeView1")
+                Tree.SelectedNode = Tree.Nodes.Find("pnlProbe", True).First
+                Application.DoEvents()
+                Assert.Equal("?", C(Of Label)(Dlg, "lblProbeVersionData").Text)
+            End Using
+            Assert.Equal("", If(File.Exists(LogFile), File.ReadAllText(LogFile), "").Substring(LogBefore.Length))
+        Finally
+            File.Delete(FileName)
+        End Try
+    End Sub
+
+End Class
