@@ -257,6 +257,12 @@ Public Module Var
     ''' <summary>True once the licence check of the start dialog has passed.</summary>
     Public IDOK As Boolean
     Public ValidatedTXT As String = ""
+    ''' <summary>
+    ''' Encoding.Default with no preamble, for the text header of a LOG file, which OpenBinaryFile
+    ''' reads only when it begins with "[#". Windows' ANSI code page has none; under Mono the default
+    ''' is UTF-8, whose StreamWriter would write a BOM first.
+    ''' </summary>
+    Public ReadOnly LogEncoding As Encoding = If(Encoding.Default.CodePage = 65001, New UTF8Encoding(False), Encoding.Default)
 
     ' The current user. sMeName stays Nothing while nobody has logged in.
     Public sMeName As String

@@ -728,7 +728,7 @@ Public Class frmAZHLLog
             If fi.Exists = True Then fi.Attributes = IO.FileAttributes.Normal
             ' Append is False, so the header always starts a new file. GenerateData must run after
             ' this because it only appends.
-            Dim HdrFile As IO.StreamWriter = New System.IO.StreamWriter(fileName, False, System.Text.Encoding.Default)
+            Dim HdrFile As IO.StreamWriter = New System.IO.StreamWriter(fileName, False, Var.LogEncoding)
             HdrFile.WriteLine("[#I]" & LNG("$200Gerätebeschreibung"))
             HdrFile.WriteLine(prop.Description)
             HdrFile.WriteLine()

@@ -237,7 +237,7 @@ Public Class frmGplLog
                 fDevice.Attributes = IO.FileAttributes.Normal
             End If
 
-            Dim LogFile As New System.IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
+            Dim LogFile As New System.IO.StreamWriter(FileName, False, Var.LogEncoding)
 
             '                [#I]mt28                   *) Nur 'border' und '|', Zeichen zur Kenzeichnung
             '                [#S]1234-56     Info lehr  *) wenn die Werte auf der HW4 angezeigt werden.

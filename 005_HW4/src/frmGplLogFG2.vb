@@ -229,7 +229,7 @@ Partial Public Class frmGplLogFG2
                 oFileInfo.Attributes = IO.FileAttributes.Normal
             End If
 
-            Dim writer As New IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
+            Dim writer As New IO.StreamWriter(FileName, False, Var.LogEncoding)
             writer.WriteLine("[#I]" & LNG("$200Gerätebeschreibung"))
             writer.WriteLine(DalreFenFG2.Devices(serial).Description)
             writer.WriteLine()

@@ -729,7 +729,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
 
             ' Append is False, so any earlier content is replaced. GenerateHeader must run before
             ' GenerateData, which only appends.
-            file = New StreamWriter(fileName, False, System.Text.Encoding.Default)
+            file = New StreamWriter(fileName, False, Var.LogEncoding)
 
             'Gerätebeschreibung
             file.WriteLine("[#I]" & LNG("$200Gerätebeschreibung"))

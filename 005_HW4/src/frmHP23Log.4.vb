@@ -396,7 +396,7 @@ Partial Public Class frmHP23Log
             Dim myFile As New FileInfo(FileName)
             If myFile.Exists Then myFile.Attributes = FileAttributes.Normal
             Dim MemStream As New MemoryStream()
-            Dim AppStream As New StreamWriter(MemStream, System.Text.Encoding.Default)
+            Dim AppStream As New StreamWriter(MemStream, Var.LogEncoding)
 
             AppendHeader(Device, FileNameWoPath, AppStream, Batch, 0)
             ' Without this Flush the header text is still buffered in the StreamWriter, so the
@@ -434,7 +434,7 @@ Partial Public Class frmHP23Log
             Dim myFile As New FileInfo(fileName)
             If myFile.Exists Then myFile.Attributes = FileAttributes.Normal
             Dim MemStream As New MemoryStream()
-            Dim AppStream As New StreamWriter(MemStream, Encoding.Default)
+            Dim AppStream As New StreamWriter(MemStream, Var.LogEncoding)
 
 
             If Prob1 = True And Prob2 = False Then
@@ -467,7 +467,7 @@ Partial Public Class frmHP23Log
 
                 'Probe 2
                 Dim MemStream2 As New MemoryStream()
-                Dim AppStream2 As New StreamWriter(MemStream2, System.Text.Encoding.Default)
+                Dim AppStream2 As New StreamWriter(MemStream2, Var.LogEncoding)
                 AppendHeader(device, fileNameWoPath, AppStream2, -1, 1)
                 AppStream2.Flush()
                 AppendCheckSum(MemStream2)

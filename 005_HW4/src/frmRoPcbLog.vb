@@ -834,7 +834,7 @@ Public Class frmRoPcbLog
             If fi.Exists Then fi.Attributes = FileAttributes.Normal
 
             ' Overwrites any earlier file and uses the system ANSI encoding.
-            sw = New StreamWriter(FileName, False, System.Text.Encoding.Default)
+            sw = New StreamWriter(FileName, False, Var.LogEncoding)
 
             ' Device Info
             sw.WriteLine("[#I]" + LNG("$200Gerätebeschreibung"))
