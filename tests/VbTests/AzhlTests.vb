@@ -73,11 +73,7 @@ Public Class AzhlTests
             Var.StrTrv_.iMem = 1
             IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
             Dlg = CType(GetType(MyBaseForm).Assembly.CreateInstance("HW4." & DialogName), MyBaseForm)
-            Dim Until As Date = Date.Now.AddSeconds(20)
-            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
-                Application.DoEvents()
-            Loop
-            Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+            AwaitRead(Dlg)
             Dlg.Show()
             Application.DoEvents()
             Job(Dlg, Stub.Port)

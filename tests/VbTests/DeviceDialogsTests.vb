@@ -10,10 +10,6 @@ Public Class DeviceDialogsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
-    End Function
-
     ''' <summary>
     ''' frmAWD, read from an AWD with the humidity limits 0 and 100 %rh: its own Datei > Öffnen
     ''' loads a file with 5 and 85, and OK writes these to the unit.

@@ -45,11 +45,7 @@ Public Class FollowUpsTests
     Private Shared Function Open(ByVal Name As String, ByVal Probe As Integer) As MyBaseForm
         MyBaseForm.SelectedProbeNumber = Probe
         Dim Dialog As MyBaseForm = DirectCast(GetType(MyBaseForm).Assembly.CreateInstance("HW4." & Name), MyBaseForm)
-        Dim Until As Date = Date.Now.AddSeconds(20)
-        Do While Dialog.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
-            Application.DoEvents()
-        Loop
-        Assert.Equal(MyBaseForm.eStatus.Success, Dialog.CommunicationStatus)
+        AwaitRead(Dialog)
         Dialog.Show()
         Application.DoEvents()
         Return Dialog

@@ -10,11 +10,7 @@ Public Class Hp23LogTests
     ''' <summary>frmHP23Log for unit 1, as a click on its node makes it, read to its end and shown.</summary>
     Private Shared Function Opened() As frmHP23Log
         Dim Dlg As New frmHP23Log(1)
-        Dim Until As Date = Date.Now.AddSeconds(20)
-        Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
-            Application.DoEvents()
-        Loop
-        Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+        AwaitRead(Dlg)
         Dlg.Show()
         Application.DoEvents()
         Return Dlg

@@ -29,10 +29,7 @@ Public Class LogFormatTests
             Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Probe.Write(Probe.LoggSettings, -1))
 
             Dlg = New frmRoPcbLog(1)
-            Dim Until As Date = Date.Now.AddSeconds(20)
-            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
-                Application.DoEvents()
-            Loop
+            AwaitRead(Dlg)
             Dim Device As IxlaVia.HygroClip = CType(GetType(frmRoPcbLog).GetField("_Device", Flags).GetValue(Dlg), IxlaVia.HygroClip)
             Device.LoggFile.StatusInfo = Device.LoggSettings
             Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Device.LoggFile))

@@ -68,10 +68,6 @@ Public Class OpenFileTests
         Return ""
     End Function
 
-    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
-    End Function
-
     Private Shared Function ErrorLog() As String
         Dim LogFile As String = Path.Combine(Var.AppDirectory, "HW4_Error.log")
         Return If(File.Exists(LogFile), File.ReadAllText(LogFile), "")

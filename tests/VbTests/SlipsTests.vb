@@ -15,15 +15,6 @@ Public Class SlipsTests
         Return If(File.Exists(LogFile), File.ReadAllText(LogFile), "")
     End Function
 
-    ''' <summary>Runs the form's read on the stand-in to its end.</summary>
-    Private Shared Sub AwaitRead(ByVal Dlg As MyBaseForm)
-        Dim Until As Date = Date.Now.AddSeconds(20)
-        Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
-            Application.DoEvents()
-        Loop
-        Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
-    End Sub
-
     ''' <summary>
     ''' frmHP23 on the HP23 stand-in shows the humidity limits of probe 1 (0 / 100 / 1), and a new
     ''' high limit goes to the device through Adopt.

@@ -34,11 +34,7 @@ Public Class StandInJobsTests
             IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
             Dlg = New frmRoPcb(1)
             Dim Pages As TreeNode() = C(Of TreeView)(Dlg, "TreeView1").Nodes.Cast(Of TreeNode).ToArray
-            Dim Until As Date = Date.Now.AddSeconds(20)
-            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
-                Application.DoEvents()
-            Loop
-            Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+            AwaitRead(Dlg)
             Dlg.Show()
             Application.DoEvents()
             ' the pages follow the probe's build (MFG): display, but no outputs and no relays
@@ -134,10 +130,6 @@ Public Class StandInJobsTests
         Return T
     End Function
 
-    Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
     ''' <summary>
     ''' frmRoPcb's File > Save as and File > Open with a file chosen by a path with "/": the settings
     ''' are written, the folder is remembered for the next dialog, and opening the file again brings
@@ -156,10 +148,7 @@ Public Class StandInJobsTests
         Try
             SetUnit(Stub)
             Dlg = New frmRoPcb(1)
-            Dim Until As Date = Date.Now.AddSeconds(20)
-            Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
-                Application.DoEvents()
-            Loop
+            AwaitRead(Dlg)
             Dlg.Show()
             Application.DoEvents()
             Dim Description As TextBox = C(Of TextBox)(Dlg, "txtDeviceDescription")

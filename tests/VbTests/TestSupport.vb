@@ -22,6 +22,20 @@ Friend Module TestSupport
         End If
     End Sub
 
+    ''' <summary>Runs the form's read on the stand-in to its end.</summary>
+    Friend Sub AwaitRead(ByVal Dlg As MyBaseForm)
+        Dim Until As Date = Date.Now.AddSeconds(20)
+        Do While Dlg.CommunicationStatus = MyBaseForm.eStatus.InProgress AndAlso Date.Now < Until
+            Application.DoEvents()
+        Loop
+        Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
+    End Sub
+
+    ''' <summary>Every control of Parent, at any depth.</summary>
+    Friend Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
+    End Function
+
     ''' <summary>The control Name of a form (the designer's fields are Friend to HW4).</summary>
     Friend Function C(Of T As Control)(ByVal F As Control, ByVal Name As String) As T
         Return CType(F.Controls.Find(Name, True).First, T)
