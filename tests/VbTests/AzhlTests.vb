@@ -125,20 +125,7 @@ Public Class AzhlTests
                 Assert.InRange(Log.Entries.Count, 120, 125)
 
                 Dim File As String = Path.Combine(Path.GetTempPath(), "azhl_" & Guid.NewGuid().ToString("N") & ".xls")
-                Dlg.GetType.GetField("DownloadFileName", Flags).SetValue(Dlg, File)
-                Dim Worker = CType(Dlg.GetType.GetProperty("DownloadWorker", Flags).GetValue(Dlg), ComponentModel.BackgroundWorker)
-                Worker.RunWorkerAsync()
-                Dim Until As Date = Date.Now.AddSeconds(20)
-                Do While (Worker.IsBusy OrElse Not IO.File.Exists(File)) AndAlso Date.Now < Until
-                    Application.DoEvents()
-                Loop
-                For Each Viewer In Application.OpenForms.OfType(Of frmViewData2).ToList
-                    Viewer.Close()
-                Next
-
-                Dim Result = frmViewData2.OpenXLSCSVFile(File)
-                Assert.True(Result.OpenOkay, Result.ErrorMsg)
-                Dim Viewed As frmViewData2.LogFile = Result.Data(0)
+                Dim Viewed As frmViewData2.LogFile = Downloaded(Dlg, File)
                 Assert.Equal(Log.Entries.Count, Viewed.Data.Count)
                 Dim Last As IxlaVia.HL1.HL1DeviceLogFile.LogFileEntry = Log.Entries.Last
                 Assert.Equal(Last.TimeStamp, Viewed.Data.Last.TimeStamp)

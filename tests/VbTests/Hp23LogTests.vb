@@ -49,21 +49,8 @@ Public Class Hp23LogTests
 
                 ' what the button does after the file dialog
                 Device.LoggFile.StatusInfo = Device.LoggSettings
-                Dlg.GetType.GetField("DownloadFileName", Flags).SetValue(Dlg, File)
                 Dlg.GetType.GetProperty("DownloadTimer", Flags).SetValue(Dlg, New Timer)
-                Dim Worker = CType(Dlg.GetType.GetProperty("DownloadWorker", Flags).GetValue(Dlg), ComponentModel.BackgroundWorker)
-                Worker.RunWorkerAsync()
-                Dim Until As Date = Date.Now.AddSeconds(20)
-                Do While (Worker.IsBusy OrElse Not IO.File.Exists(File)) AndAlso Date.Now < Until
-                    Application.DoEvents()
-                Loop
-                For Each Viewer In Application.OpenForms.OfType(Of frmViewData2).ToList
-                    Viewer.Close()
-                Next
-
-                Dim Result = frmViewData2.OpenXLSCSVFile(File)
-                Assert.True(Result.OpenOkay, Result.ErrorMsg)
-                Dim Viewed As frmViewData2.LogFile = Result.Data(0)
+                Dim Viewed As frmViewData2.LogFile = Downloaded(Dlg, File)
                 Assert.Equal(Records, Viewed.Data.Count)
                 Assert.Equal(TimeSpan.FromSeconds(5), Viewed.Data(1).TimeStamp - Viewed.Data(0).TimeStamp)
                 Assert.InRange(Date.Now - Viewed.Data.Last.TimeStamp, TimeSpan.Zero, TimeSpan.FromSeconds(10))

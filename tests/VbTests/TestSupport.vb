@@ -31,6 +31,28 @@ Friend Module TestSupport
         Assert.Equal(MyBaseForm.eStatus.Success, Dlg.CommunicationStatus)
     End Sub
 
+    ''' <summary>
+    ''' A logger dialog's download as its button runs it after the file dialog: its worker writes
+    ''' File (an XLS), the viewer it opens is closed, and the file is read as the viewer reads it.
+    ''' </summary>
+    Friend Function Downloaded(ByVal Dlg As Form, ByVal File As String) As frmViewData2.LogFile
+        Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dlg.GetType.GetField("DownloadFileName", Flags).SetValue(Dlg, File)
+        Dim Worker = CType(Dlg.GetType.GetProperty("DownloadWorker", Flags).GetValue(Dlg), ComponentModel.BackgroundWorker)
+        Worker.RunWorkerAsync()
+        Dim Until As Date = Date.Now.AddSeconds(20)
+        Do While (Worker.IsBusy OrElse Not IO.File.Exists(File)) AndAlso Date.Now < Until
+            Application.DoEvents()
+        Loop
+        For Each Viewer In Application.OpenForms.OfType(Of frmViewData2).ToList
+            Viewer.Close()
+        Next
+
+        Dim Result = frmViewData2.OpenXLSCSVFile(File)
+        Assert.True(Result.OpenOkay, Result.ErrorMsg)
+        Return Result.Data(0)
+    End Function
+
     ''' <summary>Every control of Parent, at any depth.</summary>
     Friend Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
         Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
