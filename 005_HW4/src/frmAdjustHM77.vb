@@ -129,7 +129,7 @@ Public Class frmAdjustHM77
 
           'check if sensor data are requested and send it to progresschanged
           If (Now > TimeOutCode) Then
-            If (SplitContainer1.Panel2.Tag = "pnlTempAdjust" Or SplitContainer1.Panel2.Tag = "pnlNewSensor") Then
+            If (SplitContainer1.Panel2.Tag = "pnlTempAdjust" Or SplitContainer1.Panel2.Tag = "pnlHumiAdjust" Or SplitContainer1.Panel2.Tag = "pnlNewSensor") Then
               HMDevice.Read(HMDevice.Measure)
               Me.ThreadWorker.ReportProgress(3)
             End If

@@ -425,7 +425,7 @@ Partial Public Class frmExtraMain
 
             ' The filter has the form "description|pattern", so the language text 000211 is shown
             ' in front of the pattern.
-            aFilter = INI.ReadLanguageFile("[form.optionHW4]", "000211").Trim & "*.TXT |*.TXT"
+            aFilter = INI.ReadLanguageFile("[form.optionHW4]", "000211").Trim & "*.TXT |*.TXT;*.txt"
 
             OpenFileDialog1.InitialDirectory = AppDirectory & "\language"
             OpenFileDialog1.Filter = aFilter
@@ -462,24 +462,12 @@ Partial Public Class frmExtraMain
     End Sub
 
     ''' <summary>
-    ''' Returns the file name between the last "\" and the end, with its last four characters
-    ''' dropped. For example, "C:\App\language\Deutsch.txt" gives "Deutsch". With no "\" the scan
-    ''' reaches Mid with start 0, which throws, so the result is "".
+    ''' Returns the file name without its folder and extension. For example,
+    ''' "C:\App\language\Deutsch.txt" gives "Deutsch".
     ''' </summary>
     Private Function meNewLanquage(ByVal NewFile As String) As String
         Try
-            meNewLanquage = ""
-            Dim i As Integer = 0
-            Do
-                ' Mid is 1-based, so i = 0 tests the last character and each step moves one
-                ' character left.
-                If Mid(NewFile, Len(NewFile) - i, 1) = "\" Then
-                    Dim sNewLangFile As String = Mid(NewFile, Len(NewFile) - i + 1, i)
-                    meNewLanquage = Mid(sNewLangFile, 1, Len(sNewLangFile) - 4)
-                    Exit Do
-                End If
-                i += 1
-            Loop Until (i = Len(NewFile) + 1)
+            meNewLanquage = IO.Path.GetFileNameWithoutExtension(NewFile)
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
             meNewLanquage = ""

@@ -46,7 +46,7 @@ Partial Public Class frmHP23Log
             '***** Feuchte = 1 *****
             If Probe = 0 And (device.LoggSettings.Probe1Humi Or BatchNumber >= 0) Then
                 Writer.WriteLine("[#1]")
-                Writer.WriteLine(LNG("$206Feuchte") & " = " & device.Properties.UnitHumiString)
+                Writer.WriteLine(LNG("$206Feuchte") & " = %" & device.Properties.UnitHumiString)
                 If device.Properties.Probes(0).Alarm1Enable Then
                     Writer.WriteLine(LNG("$207Alarm unten") & " = " & device.Properties.Probes(0).Alarm1Low.ToString())
                     Writer.WriteLine(LNG("$208Alarm oben") & " = " & device.Properties.Probes(0).Alarm1Hi.ToString())
@@ -59,7 +59,7 @@ Partial Public Class frmHP23Log
 
             If Probe = 1 And (device.LoggSettings.Probe2Humi Or BatchNumber >= 0) Then
                 Writer.WriteLine("[#1]")
-                Writer.WriteLine(LNG("$206Feuchte") & " = " & device.Properties.UnitHumiString)
+                Writer.WriteLine(LNG("$206Feuchte") & " = %" & device.Properties.UnitHumiString)
                 If device.Properties.Probes(1).Alarm1Enable Then
                     Writer.WriteLine(LNG("$207Alarm unten") & " = " & device.Properties.Probes(1).Alarm1Low.ToString())
                     Writer.WriteLine(LNG("$208Alarm oben") & " = " & device.Properties.Probes(1).Alarm1Hi.ToString())

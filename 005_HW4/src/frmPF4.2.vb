@@ -71,6 +71,7 @@ Partial Public Class frmPF4
             MFGBinding.DataSource = Device.MFG
             ' Offline, the probe page shows the device's only probe element (index 0).
             ProbeBinding.DataSource = Device.Measure.Probe(0)
+            UpdateProbeView()
 
             InitTextBoxValidation(Me)
             FillCalcComboBox()

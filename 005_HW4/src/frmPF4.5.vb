@@ -354,6 +354,7 @@ Partial Public Class frmPF4
 
       If sdlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
         Dim fname As String = sdlg.FileName
+        ApplyRelaisAlarmSource()
         DeviceBase.SaveToXML(fname, Device.Properties)
       End If
     Catch ex As Exception

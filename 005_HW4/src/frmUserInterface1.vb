@@ -47,7 +47,7 @@ Public Class frmUserInterface1
     Private Sub firstLanguage()
         Dim tmfilter As String = ""
         Try
-            tmfilter = HW4.Var.INI.ReadLanguageFile("[form.optionHW4]", "000211").Trim & "*.TXT |*.TXT"
+            tmfilter = HW4.Var.INI.ReadLanguageFile("[form.optionHW4]", "000211").Trim & "*.TXT |*.TXT;*.txt"
 
             OpenFileDialog1.InitialDirectory = HW4.Var.AppDirectory & "\language"
             OpenFileDialog1.Filter = tmfilter
@@ -76,17 +76,7 @@ Public Class frmUserInterface1
 
     Private Function meNewLanquage(ByVal NewFile As String) As String
         Try
-            Dim mstring As String = ""
-            Dim i As Integer = 0
-            Do
-                If Mid(NewFile, Len(NewFile) - i, 1) = "\" Then
-                    Dim tstring As String = Mid(NewFile, Len(NewFile) - i + 1, i)
-                    mstring = Mid(tstring, 1, Len(tstring) - 4)
-                    Exit Do
-                End If
-                i = i + 1
-            Loop While i < Len(NewFile) + 1
-            Return mstring
+            Return IO.Path.GetFileNameWithoutExtension(NewFile)
 
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
