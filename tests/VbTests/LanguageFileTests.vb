@@ -35,6 +35,43 @@ Public Class LanguageFileTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Optionen > Ländereinstellungen > Sprache as a user picks the file: Mono's dialog lists
+    ''' Deutsch.txt in language/, the file is accepted and the label, which OK stores as the
+    ''' language, holds its name.
+    ''' </summary>
+    <Fact>
+    Public Sub ChoosingTheLanguageFile_ListsAcceptsAndNamesIt()
+        LoadSettings()
+        Dim Listed As New List(Of String)
+        Using Options As New frmExtraMain
+            Dim Label As LinkLabel = C(Of LinkLabel)(Options, "LLLQ")
+            Label.Text = ""
+            Dim Driver As New Timer With {.Interval = 300}
+            AddHandler Driver.Tick,
+                Sub()
+                    For Each Shown As Form In Application.OpenForms.Cast(Of Form).ToArray
+                        Dim Ok As Button = AllControls(Shown).OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Open")
+                        If Ok IsNot Nothing Then
+                            Listed.AddRange(AllControls(Shown).OfType(Of ListView).SelectMany(Function(V) V.Items.Cast(Of ListViewItem)).Select(Function(I) I.Text))
+                            AllControls(Shown).OfType(Of ComboBox).First(Function(B) B.DropDownStyle = ComboBoxStyle.DropDown).Text = "Deutsch.txt"
+                            Ok.PerformClick()
+                        ElseIf Shown.GetType.Name.Contains("MessageBox") Then
+                            Shown.Close()
+                        End If
+                    Next
+                End Sub
+            Driver.Start()
+            Try
+                GetType(frmExtraMain).GetMethod("LLLQ_LinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Options, {Label, Nothing})
+            Finally
+                Driver.Dispose()
+            End Try
+            Assert.Contains("Deutsch.txt", Listed)
+            Assert.Equal("Deutsch", Label.Text)
+        End Using
+    End Sub
+
     ''' <summary>"[section]|key" of every "key=text" line, as IniFile reads the file.</summary>
     Private Shared Function LoadLanguageFile(ByVal FileName As String) As Dictionary(Of String, String)
         Dim Texts As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
