@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports HW4
 
 ''' <summary>
-''' The low dew-point adjustment dialog (frmAdjustLowDp) of unit 1 on the instrument stand-in
-''' (stubs/DeviceStub, kind lowdp) started in-process on a free loopback port.
+''' The low dew-point and HM77 adjustment dialogs (frmAdjustLowDp, frmAdjustHM77) of unit 1 on the
+''' instrument stand-in (stubs/DeviceStub, kinds lowdp and hm77) started in-process on a free loopback port.
 ''' </summary>
 Public Class AdjustDialogsTests
 
@@ -47,6 +47,37 @@ Public Class AdjustDialogsTests
             Var.ComportIsUsed = False
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
             IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
+        End Try
+    End Sub
+
+    ''' <summary>The HM77's humidity page, where the dialog opens, shows the unit's next reading.</summary>
+    <Fact>
+    Public Sub HM77HumidityPageFollowsTheUnit()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hm77"))
+        Stub.Start(0)
+        Try
+            SetUnit(Stub)
+            Using Dlg As New frmAdjustHM77(1)
+                Dlg.Show()
+                Dim Until As Date = Date.Now.AddSeconds(20)
+                Do Until Dlg.CommunicationStatus = MyBaseForm.eStatus.Completed OrElse Date.Now > Until
+                    Application.DoEvents()
+                Loop
+                Assert.Equal("pnlHumiAdjust", C(Of SplitContainer)(Dlg, "SplitContainer1").Panel2.Tag)
+                Dim Shown As String = C(Of Label)(Dlg, "Label32").Text
+                Until = Date.Now.AddSeconds(12)
+                Do While C(Of Label)(Dlg, "Label32").Text = Shown AndAlso Date.Now < Until
+                    Application.DoEvents()
+                Loop
+
+                Assert.NotEqual(Shown, C(Of Label)(Dlg, "Label32").Text)
+            End Using
+        Finally
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
         End Try
     End Sub
 
