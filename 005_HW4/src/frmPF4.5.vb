@@ -354,7 +354,8 @@ Partial Public Class frmPF4
 
       If sdlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
         Dim fname As String = sdlg.FileName
-        ApplyRelaisAlarmSource()
+        ' Offline the relay list is empty (no unit read), so the file's relay flags stay as loaded.
+        If Not OfflineMode Then ApplyRelaisAlarmSource()
         DeviceBase.SaveToXML(fname, Device.Properties)
       End If
     Catch ex As Exception

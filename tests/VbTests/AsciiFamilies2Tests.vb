@@ -72,6 +72,22 @@ Public Class AsciiFamilies2Tests
             End Sub)
     End Sub
 
+    ''' <summary>frmPF4's Datei > Speichern unter: the relay alarm source chosen on the relay page is in the file.</summary>
+    <Fact>
+    Public Sub PF4SaveAsHoldsTheChosenRelaySource()
+        WithDialog(New DeviceStub.Transmitter("pf4"), Function() New frmPF4(1),
+            Sub(Dlg, Address)
+                Dim FileName As String = Path.Combine(Path.GetTempPath, "hw4-pf4-" & Guid.NewGuid.ToString("N") & ".DAT")
+                C(Of ComboBox)(Dlg, "cbAlarmSource").SelectedValue = IxlaVia.PF4.DeviceProperties.eDataSelect.PT100
+                FillFileDialog(FileName)
+                Dlg.GetType.GetMethod("tsmSaveAs_Click", Flags).Invoke(Dlg, {Nothing, EventArgs.Empty})
+                Dim Saved As New IxlaVia.PF4.DeviceProperties
+                Assert.True(IxlaVia.DeviceBase.LoadFromXML(FileName, Saved))
+                File.Delete(FileName)
+                Assert.True(Saved.RelaisOnPT100Alarm)
+            End Sub)
+    End Sub
+
     ''' <summary>frmAWD: the description read, edited and adopted; the AWD's settings hold it.</summary>
     <Fact>
     Public Sub AWDDialogWritesTheDescription()

@@ -113,24 +113,6 @@ Public Class StandInJobsTests
     End Sub
 
     ''' <summary>
-    ''' Mono's file dialog as a user fills it: the file name typed into its name box and its Open or
-    ''' Save button pressed, from a timer while the dialog runs.
-    ''' </summary>
-    Private Shared Function FillFileDialog(ByVal FileName As String) As Timer
-        Dim T As New Timer With {.Interval = 300}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                   Dim All = AllControls(F).ToList
-                                   Dim Ok = All.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save")
-                                   Dim Name = All.OfType(Of ComboBox).FirstOrDefault(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
-                                   If Ok IsNot Nothing AndAlso Name IsNot Nothing Then T.Stop() : Name.Text = FileName : Ok.PerformClick()
-                               Next
-                           End Sub
-        T.Start()
-        Return T
-    End Function
-
-    ''' <summary>
     ''' frmRoPcb's File > Save as and File > Open with a file chosen by a path with "/": the settings
     ''' are written, the folder is remembered for the next dialog, and opening the file again brings
     ''' its description back into the form.
