@@ -75,7 +75,7 @@ Public Class Transmitter
                 BitConverter.GetBytes(CUShort(2500)).CopyTo(Memory, 34)
                 ' settings: trend and menu, %rh, °C, hPa, kJ/kg, g/m3, g/kg, backlight, contrast
                 Memory(P) = 3
-                Memory(P + 2) = 1 : PutText("%r", P + 3, 2) : Memory(P + 5) = 3 : Memory(P + 6) = 5 : Memory(P + 7) = 8 : Memory(P + 8) = 10 : Memory(P + 9) = 12
+                Memory(P + 2) = 1 : PutText("rh", P + 3, 2) : Memory(P + 5) = 3 : Memory(P + 6) = 5 : Memory(P + 7) = 8 : Memory(P + 8) = 10 : Memory(P + 9) = 12
                 Memory(P + 10) = 30 : Memory(P + 11) = 50 : Memory(P + 12) = 2
                 PutText("Pressure", P + 25, 12) : PutText("PT100", P + 37, 12) : PutText("Relay", P + 49, 12) : PutText("HC2", P + 61, 12)
                 Memory(P + 109) = 1
