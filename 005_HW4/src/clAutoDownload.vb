@@ -745,6 +745,8 @@ Public Class clAutoDownload
                     Application.DoEvents()
                 End If
 
+                ' DoEvents runs the queued calls, the download's end (which closes the form) among them.
+                If _AutoDownloadProgressForm Is Nothing Then Exit Sub
                 _AutoDownloadProgressForm.SetProgressBar(percent)
                 _AutoDownloadProgressForm.Refresh()
                 Application.DoEvents()

@@ -56,7 +56,7 @@ Public Class Hp23LogTests
                 Assert.InRange(Date.Now - Viewed.Data.Last.TimeStamp, TimeSpan.Zero, TimeSpan.FromSeconds(10))
                 Assert.InRange(Viewed.Data.Last.Values(0), 30.0F, 70.0F)
                 Assert.InRange(Viewed.Data.Last.Values(1), 18.0F, 26.0F)
-                Assert.Equal({"rh", "°C"}, Viewed.UnitInfos.Select(Function(u) u.Unit).ToArray)
+                Assert.Equal({"%rh", "°C"}, Viewed.UnitInfos.Select(Function(u) u.Unit).ToArray)
             End Using
         Finally
             For Each Viewer In Application.OpenForms.OfType(Of frmViewData2).ToList
