@@ -28,12 +28,7 @@ Public Class AdjustDialogsTests
             IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
             IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
             Using Dlg As New frmAdjustLowDp(1)
-                Dlg.Show()
-                Dim Until As Date = Date.Now.AddSeconds(20)
-                Do Until Dlg.CommunicationStatus = MyBaseForm.eStatus.Completed OrElse Date.Now > Until
-                    Application.DoEvents()
-                Loop
-                Assert.Equal(MyBaseForm.eStatus.Completed, Dlg.CommunicationStatus)
+                AwaitCompleted(Dlg)
                 C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
                 ClickLink(Dlg, "llHumiAquire")
                 Assert.Equal(1, C(Of ListView)(Dlg, "lwHumi").Items.Count)
@@ -50,6 +45,16 @@ Public Class AdjustDialogsTests
         End Try
     End Sub
 
+    ''' <summary>Shows the dialog and runs its read of the unit and the sensor data to its end.</summary>
+    Private Shared Sub AwaitCompleted(ByVal Dlg As MyBaseForm)
+        Dlg.Show()
+        Dim Until As Date = Date.Now.AddSeconds(20)
+        Do Until Dlg.CommunicationStatus = MyBaseForm.eStatus.Completed OrElse Date.Now > Until
+            Application.DoEvents()
+        Loop
+        Assert.Equal(MyBaseForm.eStatus.Completed, Dlg.CommunicationStatus)
+    End Sub
+
     ''' <summary>The HM77's humidity page, where the dialog opens, shows the unit's next reading.</summary>
     <Fact>
     Public Sub HM77HumidityPageFollowsTheUnit()
@@ -60,14 +65,10 @@ Public Class AdjustDialogsTests
         Try
             SetUnit(Stub)
             Using Dlg As New frmAdjustHM77(1)
-                Dlg.Show()
-                Dim Until As Date = Date.Now.AddSeconds(20)
-                Do Until Dlg.CommunicationStatus = MyBaseForm.eStatus.Completed OrElse Date.Now > Until
-                    Application.DoEvents()
-                Loop
+                AwaitCompleted(Dlg)
                 Assert.Equal("pnlHumiAdjust", C(Of SplitContainer)(Dlg, "SplitContainer1").Panel2.Tag)
                 Dim Shown As String = C(Of Label)(Dlg, "Label32").Text
-                Until = Date.Now.AddSeconds(12)
+                Dim Until As Date = Date.Now.AddSeconds(12)
                 Do While C(Of Label)(Dlg, "Label32").Text = Shown AndAlso Date.Now < Until
                     Application.DoEvents()
                 Loop
