@@ -31,13 +31,7 @@ Public Class BinaryUnitsTests
         Dim Stub As New DeviceStub.Server(Device)
         Stub.Start(0)
         Dim Boxes As Integer = 0
-        Dim Guard As New Timer With {.Interval = 300}
-        AddHandler Guard.Tick, Sub()
-                                   For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                       If F.GetType.Name.Contains("MessageBox") Then Boxes += 1 : F.Close()
-                                   Next
-                               End Sub
-        Guard.Start()
+        Dim Guard As Timer = CloseMessageBoxes(Sub() Boxes += 1)
         Try
             Dim Unit As DeviceSettings = SetUnit("127.0.0.1:" & Stub.Port, Device.ID, CByte(Device.Address), Device.SerialNumber)
             Var.StrTrv_.iMem = 1

@@ -9,21 +9,6 @@ Imports HW4
 ''' </summary>
 Public Class FormsTests
 
-    ''' <summary>
-    ''' A message box that a form shows on a failed device read would block the test: a timer
-    ''' closes any that opens and counts it.
-    ''' </summary>
-    Private Shared Function CloseMessageBoxes(ByVal Count As Action) As Timer
-        Dim T As New Timer With {.Interval = 300}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                   If F.GetType.Name.Contains("MessageBox") Then Count() : F.Close()
-                               Next
-                           End Sub
-        T.Start()
-        Return T
-    End Function
-
 #Region "Log-in"
 
     Private Shared Function SaveLogIn() As Object()

@@ -18,13 +18,7 @@ Public Class PathsMailTreeTests
     Public Sub EmailTestRefusesAWrongSecondLine()
         LoadSettings()
         Dim Boxes As Integer = 0
-        Dim Closer As New Timer With {.Interval = 200}
-        AddHandler Closer.Tick, Sub()
-                                    For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                        If F.GetType.Name.Contains("MessageBox") Then Boxes += 1 : F.Close()
-                                    Next
-                                End Sub
-        Closer.Start()
+        Dim Closer As Timer = CloseMessageBoxes(Sub() Boxes += 1)
         Try
             Using Config As New uCtrlAlarmConfig()
                 Config.Init(Alarm.CreateDefaultAlarmSettings())

@@ -71,6 +71,21 @@ Friend Module TestSupport
         Return T
     End Function
 
+    ''' <summary>
+    ''' A message box that a form shows on a failed device read would block the test: a timer
+    ''' closes any that opens and counts it.
+    ''' </summary>
+    Friend Function CloseMessageBoxes(ByVal Count As Action) As Timer
+        Dim T As New Timer With {.Interval = 300}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
+                                   If F.GetType.Name.Contains("MessageBox") Then Count() : F.Close()
+                               Next
+                           End Sub
+        T.Start()
+        Return T
+    End Function
+
     ''' <summary>Every control of Parent, at any depth.</summary>
     Friend Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
         Return Parent.Controls.Cast(Of Control).SelectMany(Function(C) {C}.Concat(AllControls(C)))
