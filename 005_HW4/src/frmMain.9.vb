@@ -51,7 +51,7 @@ Partial Friend Class frmMain
     Private Sub mnuGenerateCRC_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGenerateCRC.Click
 
         Try
-            ofd.Filter = "Sprachdateien (*.TXT)|*.TXT"
+            ofd.Filter = "Sprachdateien (*.TXT)|*.TXT;*.txt"
             ofd.InitialDirectory = AppDirectory & "\language"
             ofd.Multiselect = True
             If Not ofd.ShowDialog = DialogResult.OK Then Exit Sub

@@ -47,21 +47,7 @@ Public Class LanguageFileTests
         Using Options As New frmExtraMain
             Dim Label As LinkLabel = C(Of LinkLabel)(Options, "LLLQ")
             Label.Text = ""
-            Dim Driver As New Timer With {.Interval = 300}
-            AddHandler Driver.Tick,
-                Sub()
-                    For Each Shown As Form In Application.OpenForms.Cast(Of Form).ToArray
-                        Dim Ok As Button = AllControls(Shown).OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Open")
-                        If Ok IsNot Nothing Then
-                            Listed.AddRange(AllControls(Shown).OfType(Of ListView).SelectMany(Function(V) V.Items.Cast(Of ListViewItem)).Select(Function(I) I.Text))
-                            AllControls(Shown).OfType(Of ComboBox).First(Function(B) B.DropDownStyle = ComboBoxStyle.DropDown).Text = "Deutsch.txt"
-                            Ok.PerformClick()
-                        ElseIf Shown.GetType.Name.Contains("MessageBox") Then
-                            Shown.Close()
-                        End If
-                    Next
-                End Sub
-            Driver.Start()
+            Dim Driver As Timer = PickFile("Deutsch.txt", Listed)
             Try
                 GetType(frmExtraMain).GetMethod("LLLQ_LinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Options, {Label, Nothing})
             Finally
@@ -71,6 +57,55 @@ Public Class LanguageFileTests
             Assert.Equal("Deutsch", Label.Text)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Extras > Signatur für Sprachdatei generieren (editions 99/98): Mono's dialog lists a .txt
+    ''' language file, and the signature written for it is the one HW4 checks.
+    ''' </summary>
+    <Fact>
+    Public Sub SigningALanguageFile_ListsItAndWritesTheSignatureHW4Checks()
+        LoadSettings()
+        Dim Name As String = "SignTest_" & Guid.NewGuid.ToString("N")
+        Dim FileName As String = Path.Combine(Path.Combine(Var.AppDirectory, "language"), Name & ".txt")
+        Dim OldName As String = IniFile.Languagefile
+        Dim Listed As New List(Of String)
+        File.WriteAllText(FileName, "[HW4.Global]" & vbCrLf & "000003=HW4" & vbCrLf & "[SIGNATURE]" & vbCrLf & "00000000" & vbCrLf, Text.Encoding.Default)
+        Dim Driver As Timer = PickFile(Name & ".txt", Listed)
+        Try
+            Dim Main As Form = NewMain()
+            Main.GetType.GetMethod("mnuGenerateCRC_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main, {Nothing, EventArgs.Empty})
+            Assert.Contains(Name & ".txt", Listed)
+            IniFile.Languagefile = Name
+            Assert.False(IniFile.CheckLanguageFile())
+        Finally
+            Driver.Dispose()
+            IniFile.Languagefile = OldName
+            File.Delete(FileName)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next open dialog as a user does: collects what it lists, types Name and opens
+    ''' it; message boxes are closed.
+    ''' </summary>
+    Private Shared Function PickFile(ByVal Name As String, ByVal Listed As List(Of String)) As Timer
+        Dim Driver As New Timer With {.Interval = 300}
+        AddHandler Driver.Tick,
+            Sub()
+                For Each Shown As Form In Application.OpenForms.Cast(Of Form).ToArray
+                    Dim Ok As Button = AllControls(Shown).OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Open")
+                    If Ok IsNot Nothing Then
+                        Listed.AddRange(AllControls(Shown).OfType(Of ListView).SelectMany(Function(V) V.Items.Cast(Of ListViewItem)).Select(Function(I) I.Text))
+                        AllControls(Shown).OfType(Of ComboBox).First(Function(B) B.DropDownStyle = ComboBoxStyle.DropDown).Text = Name
+                        Ok.PerformClick()
+                    ElseIf Shown.GetType.Name.Contains("MessageBox") Then
+                        Shown.Close()
+                    End If
+                Next
+            End Sub
+        Driver.Start()
+        Return Driver
+    End Function
 
     ''' <summary>"[section]|key" of every "key=text" line, as IniFile reads the file.</summary>
     Private Shared Function LoadLanguageFile(ByVal FileName As String) As Dictionary(Of String, String)
