@@ -324,6 +324,8 @@ Partial Public Class frmPF4
         ' fails, only the status label reports it and the bindings stay unchanged.
         If DeviceBase.LoadFromXML(fname, Device.Properties) = True Then
           PropertiesBinding.DataSource = Device.Properties
+          ' The relay alarm source is not bound: online its list is refilled from the loaded flags.
+          If Not OfflineMode Then FillRelaisAlarmSource()
           lblStatus.Text = LNG("$002OK")
         Else
           lblStatus.Text = LNG("$058Fehler in der Datei")
