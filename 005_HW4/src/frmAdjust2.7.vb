@@ -342,9 +342,9 @@ Partial Public Class frmAdjust2
 
 					AddHandler Device.WriteDataProgress, AddressOf Device_WriteDataProgress 'Ramfehler melden
 
-					' The sensor data is written with RAM write mode. Progress events are reported
-					' only during this write.
-					Device.SensorData.WriteMode = HygroClip.DeviceSensorData.eWriteMode.WRITE_DEFAULT
+					' The sensor data is written with both tables, the new factory table and the
+					' zeroed adjust values. Progress events are reported only during this write.
+					Device.SensorData.WriteMode = HygroClip.DeviceSensorData.eWriteMode.OHNE_GEW_UND_TRIM
 					Device.Write(Device.SensorData, -1)
 
 					RemoveHandler Device.WriteDataProgress, AddressOf Device_WriteDataProgress 'von Ramfehler melden

@@ -316,7 +316,7 @@ Partial Public Class frmAdjust2
                 Thread.Sleep(2000)
             End If
             Dim AqReq As New HygroClip.AquiredPoints
-            AqReq.WriteMode = HygroClip.AquiredPoints.eWriteMode.All
+            AqReq.WriteMode = HygroClip.AquiredPoints.eWriteMode.CountOnly
             AqReq.Count = AdjustCount
             ret = Device.Write(AqReq)
             If ret = AsciiProtocol.eCODE.SUCCESS Then

@@ -498,6 +498,8 @@ Public Class Instrument
     ''' factory state. Acquiring (0) a humidity point stores its raw value, reference (hundredths)
     ''' and temperature in the point tables and counts it; with points, a humidity adjustment
     ''' takes their mean difference instead of the value; adjusting and clearing (3) drop them.
+    ''' A humidity adjustment adds its correction (hundredths) to the probe's adjustment curve, the
+    ''' 101 words at 0..100 %rh (AdjustValues at SENSOR_DATA + &amp;HDC); action 2 clears it.
     ''' </summary>
     Private Function Adjust(ByVal Data As String) As String
         Dim f() As String = Fields(Data)
@@ -516,6 +518,7 @@ Public Class Instrument
                     Memory(SENSOR_DATA + &H402) = CByte(Count + 1)
                 End If
             Case 1
+                Dim Before As Double = HumiOffset
                 If (Parameter = 0 OrElse Parameter = 1) AndAlso Count > 0 Then
                     ' the acquired points: their mean difference between reference and reading
                     For i As Integer = 0 To Count - 1
@@ -529,8 +532,12 @@ Public Class Instrument
                 Else
                     Return "ERR"
                 End If
+                For i As Integer = SENSOR_DATA + &HDC To SENSOR_DATA + &HDC + 200 Step 2
+                    Array.Copy(BitConverter.GetBytes(CShort(BitConverter.ToInt16(Memory, i) + (HumiOffset - Before) * 100)), 0, Memory, i, 2)
+                Next
             Case 2
                 HumiOffset = 0 : TempOffset = 0
+                Array.Clear(Memory, SENSOR_DATA + &HDC, 202)
             Case 3
                 If Parameter <= 1 Then Memory(SENSOR_DATA + &H402) = 0
         End Select

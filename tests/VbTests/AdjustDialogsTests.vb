@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports HW4
 
 ''' <summary>
-''' The low dew-point and HM77 adjustment dialogs (frmAdjustLowDp, frmAdjustHM77) of unit 1 on the
-''' instrument stand-in (stubs/DeviceStub, kinds lowdp and hm77) started in-process on a free loopback port.
+''' The adjustment dialogs (frmAdjust2, frmAdjustLowDp, frmAdjustHM77) of unit 1 on the instrument
+''' stand-in (stubs/DeviceStub, kinds hc2, lowdp and hm77) started in-process on a free loopback port.
 ''' </summary>
 Public Class AdjustDialogsTests
 
@@ -53,6 +53,85 @@ Public Class AdjustDialogsTests
             Application.DoEvents()
         Loop
         Assert.Equal(MyBaseForm.eStatus.Completed, Dlg.CommunicationStatus)
+    End Sub
+
+    ''' <summary>
+    ''' frmAdjust2 on an HC2 after a two-point humidity adjustment made in it (two points acquired,
+    ''' adjusted), then Job; the questions that Job's menu item asks are answered Yes.
+    ''' </summary>
+    Private Shared Sub AfterTwoPointAdjustment(ByVal Job As Action(Of frmAdjust2))
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Yes As Timer = CloseMessageBoxes(Sub()
+                                                 For Each Box In Application.OpenForms.Cast(Of Form).Where(Function(F) F.GetType.Name.Contains("MessageBox")).ToArray
+                                                     AllControls(Box).OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Yes")?.PerformClick()
+                                                 Next
+                                             End Sub)
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            Using Dlg As New frmAdjust2(1)
+                AwaitCompleted(Dlg)
+                For Each Reference As String In {"75", "80"}
+                    C(Of TextBox)(Dlg, "txbHumiRef").Text = Reference
+                    ClickLink(Dlg, "llHumiAquire")
+                Next
+                ClickLink(Dlg, "llHumiAdjust")
+                Job(Dlg)
+            End Using
+        Finally
+            Yes.Stop()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1)
+        End Try
+    End Sub
+
+    Private Shared Sub ClickMenu(ByVal Dlg As Form, ByVal Name As String)
+        CType(GetType(frmAdjust2).GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg), ToolStripMenuItem).PerformClick()
+    End Sub
+
+    ''' <summary>A new read of unit 1's sensor data (adjustment tables and acquired points).</summary>
+    Private Shared Function UnitSensorData() As IxlaVia.HygroClip.DeviceSensorData
+        Dim Unit As New IxlaVia.HygroClip("F"c)
+        frmAdjust2.SetRoPCBPortSettings(1, Unit)
+        Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Unit.Read(Unit.SensorData))
+        Return Unit.SensorData
+    End Function
+
+    ''' <summary>Kalibrierwerte wiederherstellen sets the unit's point count back to the adjustment's two points.</summary>
+    <Fact>
+    Public Sub RestoreCalibrationSetsTheAdjustmentsPointCount()
+        AfterTwoPointAdjustment(Sub(Dlg)
+                                    Assert.Equal(0, CInt(UnitSensorData().AquireCount))
+
+                                    ClickMenu(Dlg, "tsmRestoreKalibration")
+
+                                    Assert.Equal(2, CInt(UnitSensorData().AquireCount))
+                                End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Werkjustierung erstellen moves the unit's adjustment curve into its factory table: the curve
+    ''' is zero afterwards and the factory correction alone gives the corrected value it gave before.
+    ''' </summary>
+    <Fact>
+    Public Sub GenerateDefaultMovesTheCurveIntoTheFactoryTable()
+        AfterTwoPointAdjustment(Sub(Dlg)
+                                    Dim Before = UnitSensorData()
+                                    Assert.NotEqual(0S, Before.AdjustValues(40))
+                                    Dim Corrected As Single = Before.CalcA1(40) + Before.CalcA2(40 + Before.CalcA1(40))
+
+                                    ClickMenu(Dlg, "tsmGenerateDefault")
+
+                                    Dim After = UnitSensorData()
+                                    Assert.All(After.AdjustValues, Sub(V) Assert.Equal(0S, V))
+                                    Assert.Equal(Corrected, After.CalcA1(40), 1)
+                                End Sub)
     End Sub
 
     ''' <summary>The HM77's humidity page, where the dialog opens, shows the unit's next reading.</summary>
