@@ -605,7 +605,9 @@ Partial Public Class frmAdjustLowDp
                 ShowFDAInfo()
 
                 ' as frmAdjust2: the sensor data read again, so its count of acquired points (none
-                ' after an adjustment) is the one ShowHumiPoints lists
+                ' after an adjustment) is the one ShowHumiPoints lists, and the new adjustment curve
+                ' the one Werkjustierung erstellen takes over
+                Device.Read(DeviceSensorData)
                 Device.Read(DeviceInternalSensorData)
                 Device.Read(DeviceAquiredData)
 

@@ -14,7 +14,7 @@ Public Class AdjustDialogsTests
 
     ''' <summary>
     ''' A humidity adjustment uses up the acquired point: the dialog lists none afterwards, as the
-    ''' probe has none.
+    ''' probe has none, and holds the probe's new adjustment curve.
     ''' </summary>
     <Fact>
     Public Sub LowDpAdjustmentLeavesNoAcquiredPointListed()
@@ -36,6 +36,9 @@ Public Class AdjustDialogsTests
                 ClickLink(Dlg, "llHumiAdjust")
 
                 Assert.Equal(0, C(Of ListView)(Dlg, "lwHumi").Items.Count)
+                ' the new curve, which Werkjustierung erstellen takes over
+                Dim Curve As IxlaVia.LowDp.HumiAdjustData = GetType(frmAdjustLowDp).GetField("DeviceSensorData", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
+                Assert.NotEqual(0S, Curve.AdjustValues(50))
             End Using
         Finally
             Stub.Stop()
