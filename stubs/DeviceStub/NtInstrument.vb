@@ -3,7 +3,8 @@
 ' HygroClip 2 probes; with a type, a HygroLog NT2: unit ID "K" with that type code, which HW4 reads
 ' as it reads an NT). Written from those classes only: the frames they send and the byte layouts
 ' they decode. The unit keeps the property block (896 bytes), the factory blocks and the eight
-' log configurations that the write commands change and the reads return; humidity and
+' log configurations that the write commands change and the reads return, and the display's
+' logo (1408 bytes) that command 17 writes; humidity and
 ' temperature come from Climate (changing over time) with the calculated value chosen in the
 ' properties; the status block, adjustment, clock, lock and address commands act on that state.
 ' The flash card holds one text log file (.XLS) per probe that logs, filled from the log
@@ -30,6 +31,8 @@ Public Class NtInstrument
     Private ReadOnly LogConfig(639) As Byte
     Private ServiceInfo() As Byte = {}
     Private ReadOnly Relays(1) As Byte
+    ''' <summary>The display's logo as command 17 writes it: 11 pages of 128 columns.</summary>
+    Public ReadOnly Logo(1407) As Byte
     Private ReadOnly Clips() As Instrument = {New Instrument("hc2"), New Instrument("hc2")}
     Private ReadOnly Events As New List(Of Byte())
     Private ReadOnly Changes(9)() As Byte
@@ -98,7 +101,7 @@ Public Class NtInstrument
         Dim Reply() As Byte = {}
         Select Case Command
             Case 2 : Reply = Measurement(Now)
-            Case 4, 10, 12 ' log configuration, properties, factory blocks
+            Case 4, 10, 12, 17 ' log configuration, properties, factory blocks, logo
                 If Locked Then
                     Code = DATA_ERROR
                 Else
@@ -158,7 +161,8 @@ Public Class NtInstrument
 
     ''' <summary>
     ''' A write of the properties (4 blocks of 224 bytes), the log configuration (blocks of 240
-    ''' bytes) or a factory block (80 bytes, the option block 32), the block number as sub-code.
+    ''' bytes), a factory block (80 bytes, the option block 32) or the logo (blocks of 246 bytes,
+    ''' of the sixth the 178 that fit), the block number as sub-code.
     ''' A log configuration that changes begins a new file.
     ''' </summary>
     Private Function WriteBlock(ByVal Command As Byte, ByVal Param As Byte, ByVal Data() As Byte) As Byte
@@ -197,6 +201,9 @@ Public Class NtInstrument
                 Else
                     Return DATA_ERROR
                 End If
+            Case 17
+                If Param > 5 Then Return DATA_ERROR
+                Array.Copy(Data, 0, Logo, Param * 246, Math.Min(Data.Length, 1408 - Param * 246))
         End Select
         Return 0
     End Function

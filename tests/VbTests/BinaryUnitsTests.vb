@@ -24,7 +24,7 @@ Public Class BinaryUnitsTests
     ''' port flag are restored.
     ''' A message box (a failed read asks to retry) is closed and counted as a failure.
     ''' </summary>
-    Private Shared Sub WithUnit(ByVal Kind As String, ByVal Job As Action)
+    Private Shared Sub WithUnit(ByVal Kind As String, ByVal Job As Action(Of DeviceStub.BinaryInstrument))
         LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem
         Dim Device As DeviceStub.BinaryInstrument = DeviceStub.BinaryInstrument.OfKind(Kind)
@@ -36,7 +36,7 @@ Public Class BinaryUnitsTests
             Dim Unit As DeviceSettings = SetUnit("127.0.0.1:" & Stub.Port, Device.ID, CByte(Device.Address), Device.SerialNumber)
             Var.StrTrv_.iMem = 1
             Assert.Equal(Protocol.eCODE.SUCCESS, Cmd.ReadMeasurementData(Var.INI.GetComSettings(1), Device.ID, CByte(Device.Address), Var.StrMyUnitDB(1).MyData))
-            Job()
+            Job(Device)
             Assert.Equal(0, Boxes)
         Finally
             Guard.Stop()
@@ -160,6 +160,37 @@ Public Class BinaryUnitsTests
                            Click(C(Of Button)(Sys, "BtnOK"))
                            Assert.True(Sys.IsDisposed)
                            Assert.Equal(2, C(Of ComboBox)(Open("frmsys"), "cmb1kData").SelectedIndex)
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Issue 51: frmsys's Logo laden (licence 99) with a 128x88 1-bit BMP picked in the file dialog
+    ''' sends the six blocks of command 17; the NT then holds the 1408 display bytes (11 pages of
+    ''' 128 columns, a column's 8 pixels top-down from bit 0, inverted) made from the picture.
+    ''' </summary>
+    <Fact>
+    Public Sub SysUploadsTheLogoToTheUnit()
+        WithUnit("nt", Sub(Device)
+                           Dim FileName As String = Path.Combine(Path.GetTempPath, "hw4-logo-" & Guid.NewGuid.ToString("N") & ".bmp")
+                           Dim Pixels(1407) As Byte, Header(61) As Byte
+                           Call New Random(51).NextBytes(Pixels)
+                           Header(0) = 66 : Header(1) = 77 : Header(2) = &HBE : Header(3) = 5 : Header(10) = 62 : Header(14) = 40 ' "BM", 1470 bytes, pixels at 62
+                           Header(18) = 128 : Header(22) = 88 : Header(26) = 1 : Header(28) = 1 : Header(58) = 255 : Header(59) = 255 : Header(60) = 255 ' 1 bit, black and white
+                           File.WriteAllBytes(FileName, Header.Concat(Pixels).ToArray)
+                           Dim Licence As Byte = IniFile.StrLiscense.ByLiscenseID
+                           IniFile.StrLiscense.ByLiscenseID = 99
+                           ReDim Var.StrMyUnitDB(1).AlarmSettings(6)
+                           Try
+                               Dim Link As LinkLabel = C(Of LinkLabel)(Open("frmsys"), "LkLLoadLogo")
+                               FillFileDialog(FileName)
+                               GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Link, {New LinkLabelLinkClickedEventArgs(Link.Links(0))})
+                           Finally
+                               IniFile.StrLiscense.ByLiscenseID = Licence
+                               File.Delete(FileName)
+                           End Try
+                           ' the pixel of column x, row y from the top: bottom-up rows of 16 bytes, leftmost pixel in bit 7
+                           Dim Expected = Enumerable.Range(0, 1408).Select(Function(i) CByte(255 - Enumerable.Range(0, 8).Sum(Function(k) ((Pixels((87 - (i \ 128) * 8 - k) * 16 + (i Mod 128) \ 8) >> (7 - i Mod 8)) And 1) << k))).ToArray
+                           Assert.Equal(Expected, DirectCast(Device, DeviceStub.NtInstrument).Logo)
                        End Sub)
     End Sub
 
