@@ -68,11 +68,7 @@ Public Class AdjustDialogsTests
         Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
         Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
         Stub.Start(0)
-        Dim Yes As Timer = CloseMessageBoxes(Sub()
-                                                 For Each Box In Application.OpenForms.Cast(Of Form).Where(Function(F) F.GetType.Name.Contains("MessageBox")).ToArray
-                                                     AllControls(Box).OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Yes")?.PerformClick()
-                                                 Next
-                                             End Sub)
+        Dim Yes As Timer = CloseMessageBoxes(Press:="Yes")
         Try
             SetUnit(Stub)
             IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False

@@ -47,11 +47,11 @@ Public Class LanguageFileTests
         Using Options As New frmExtraMain
             Dim Label As LinkLabel = C(Of LinkLabel)(Options, "LLLQ")
             Label.Text = ""
-            Dim Driver As Timer = PickFile("Deutsch.txt", Listed)
+            Dim Driver As Timer = FillFileDialog("Deutsch.txt", Listed), Boxes As Timer = CloseMessageBoxes()
             Try
                 GetType(frmExtraMain).GetMethod("LLLQ_LinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Options, {Label, Nothing})
             Finally
-                Driver.Dispose()
+                Driver.Dispose() : Boxes.Dispose()
             End Try
             Assert.Contains("Deutsch.txt", Listed)
             Assert.Equal("Deutsch", Label.Text)
@@ -70,7 +70,7 @@ Public Class LanguageFileTests
         Dim OldName As String = IniFile.Languagefile
         Dim Listed As New List(Of String)
         File.WriteAllText(FileName, "[HW4.Global]" & vbCrLf & "000003=HW4" & vbCrLf & "[SIGNATURE]" & vbCrLf & "00000000" & vbCrLf, Text.Encoding.Default)
-        Dim Driver As Timer = PickFile(Name & ".txt", Listed)
+        Dim Driver As Timer = FillFileDialog(Name & ".txt", Listed), Boxes As Timer = CloseMessageBoxes()
         Try
             Dim Main As Form = NewMain()
             Main.GetType.GetMethod("mnuGenerateCRC_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main, {Nothing, EventArgs.Empty})
@@ -78,34 +78,11 @@ Public Class LanguageFileTests
             IniFile.Languagefile = Name
             Assert.False(IniFile.CheckLanguageFile())
         Finally
-            Driver.Dispose()
+            Driver.Dispose() : Boxes.Dispose()
             IniFile.Languagefile = OldName
             File.Delete(FileName)
         End Try
     End Sub
-
-    ''' <summary>
-    ''' Answers the next open dialog as a user does: collects what it lists, types Name and opens
-    ''' it; message boxes are closed.
-    ''' </summary>
-    Private Shared Function PickFile(ByVal Name As String, ByVal Listed As List(Of String)) As Timer
-        Dim Driver As New Timer With {.Interval = 300}
-        AddHandler Driver.Tick,
-            Sub()
-                For Each Shown As Form In Application.OpenForms.Cast(Of Form).ToArray
-                    Dim Ok As Button = AllControls(Shown).OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Open")
-                    If Ok IsNot Nothing Then
-                        Listed.AddRange(AllControls(Shown).OfType(Of ListView).SelectMany(Function(V) V.Items.Cast(Of ListViewItem)).Select(Function(I) I.Text))
-                        AllControls(Shown).OfType(Of ComboBox).First(Function(B) B.DropDownStyle = ComboBoxStyle.DropDown).Text = Name
-                        Ok.PerformClick()
-                    ElseIf Shown.GetType.Name.Contains("MessageBox") Then
-                        Shown.Close()
-                    End If
-                Next
-            End Sub
-        Driver.Start()
-        Return Driver
-    End Function
 
     ''' <summary>"[section]|key" of every "key=text" line, as IniFile reads the file.</summary>
     Private Shared Function LoadLanguageFile(ByVal FileName As String) As Dictionary(Of String, String)

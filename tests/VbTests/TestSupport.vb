@@ -55,16 +55,19 @@ Friend Module TestSupport
 
     ''' <summary>
     ''' Mono's file dialog as a user fills it: the file name typed into its name box and its Open or
-    ''' Save button pressed, from a timer while the dialog runs.
+    ''' Save button pressed, from a timer while the dialog runs; Listed, if given, gets the names the
+    ''' dialog lists.
     ''' </summary>
-    Friend Function FillFileDialog(ByVal FileName As String) As Timer
+    Friend Function FillFileDialog(ByVal FileName As String, Optional ByVal Listed As List(Of String) = Nothing) As Timer
         Dim T As New Timer With {.Interval = 300}
         AddHandler T.Tick, Sub()
                                For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
                                    Dim All = AllControls(F).ToList
                                    Dim Ok = All.OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save")
                                    Dim Name = All.OfType(Of ComboBox).FirstOrDefault(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown)
-                                   If Ok IsNot Nothing AndAlso Name IsNot Nothing Then T.Stop() : Name.Text = FileName : Ok.PerformClick()
+                                   If Ok Is Nothing OrElse Name Is Nothing Then Continue For
+                                   Listed?.AddRange(All.OfType(Of ListView).SelectMany(Function(V) V.Items.Cast(Of ListViewItem)).Select(Function(I) I.Text))
+                                   T.Stop() : Name.Text = FileName : Ok.PerformClick()
                                Next
                            End Sub
         T.Start()
@@ -73,13 +76,16 @@ Friend Module TestSupport
 
     ''' <summary>
     ''' A message box that a form shows on a failed device read would block the test: a timer
-    ''' closes any that opens and counts it.
+    ''' closes any that opens and counts it; with Press, it answers by pressing that button.
     ''' </summary>
-    Friend Function CloseMessageBoxes(ByVal Count As Action) As Timer
+    Friend Function CloseMessageBoxes(Optional ByVal Count As Action = Nothing, Optional ByVal Press As String = Nothing) As Timer
         Dim T As New Timer With {.Interval = 300}
         AddHandler T.Tick, Sub()
                                For Each F As Form In Application.OpenForms.Cast(Of Form).ToArray
-                                   If F.GetType.Name.Contains("MessageBox") Then Count() : F.Close()
+                                   If Not F.GetType.Name.Contains("MessageBox") Then Continue For
+                                   Count?.Invoke()
+                                   Dim Answer = AllControls(F).OfType(Of Button).FirstOrDefault(Function(B) Press IsNot Nothing AndAlso B.Text.Replace("&", "") = Press)
+                                   If Answer IsNot Nothing Then Answer.PerformClick() Else F.Close()
                                Next
                            End Sub
         T.Start()
