@@ -129,7 +129,7 @@ Public Class AdjustDialogsTests
 
                                     Dim After = UnitSensorData()
                                     Assert.All(After.AdjustValues, Sub(V) Assert.Equal(0S, V))
-                                    Assert.Equal(Corrected, After.CalcA1(40), 1)
+                                    Assert.Equal(Corrected, After.CalcA1(40), 0.02F)
                                 End Sub)
     End Sub
 
