@@ -114,6 +114,8 @@ Public Class CommentedFaultsTests
         Stub.Start(0)
         Dim Link As New FailingLink(Stub.Port)
         Dim Sys As frmsys = Nothing
+        Dim Boxes As Integer = 0
+        Dim Guard As Timer = CloseMessageBoxes(Sub() Boxes += 1) ' a failed read asks to retry: a failure, not a wait
         Try
             SetUnit("127.0.0.1:" & Link.Port, "L", 1)
             IniFile.StrUnit(1).sUnitBaudrate = "57600" ' the logger's own rate, so no rate change is written
@@ -121,6 +123,7 @@ Public Class CommentedFaultsTests
             Sys = New frmsys(1)
             Sys.Show()
             Application.DoEvents()
+            Assert.Equal(0, Boxes)
             C(Of ComboBox)(Sys, "cmbUnitTemperature").SelectedIndex = 1
             C(Of TextBox)(Sys, "TxBLT_1").Text = "77"
 
@@ -139,6 +142,7 @@ Public Class CommentedFaultsTests
             Assert.Equal(HygroLogBase.eUnit.UNIT_F, Logger.Properties.UnitTemperature)
             Assert.Equal(77.0F, Logger.Properties.Probe(0).Alert2Low, 1)
         Finally
+            Guard.Stop()
             If Sys IsNot Nothing AndAlso Not Sys.IsDisposed Then Sys.Dispose()
             Link.Stop()
             Stub.Stop()
