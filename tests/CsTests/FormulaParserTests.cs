@@ -1,3 +1,5 @@
+using System.Globalization;
+using System.Linq;
 using CSharpClasses;
 using Xunit;
 
@@ -24,6 +26,55 @@ namespace CsTests
         {
             Assert.Equal(-10000, new FormulaParser().DecodeString("(3+4"));
             Assert.True(new FormulaParser().DecodeString("3+*4") <= 0);
+        }
+
+        private static float Evaluate(FormulaParser parser, string formula)
+        {
+            Assert.True(parser.DecodeString(formula) >= 0);
+            short len = 0;
+            Assert.Equal(0, parser.ScanData(ref len));
+            float result = 0;
+            Assert.Equal(0, parser.Calculate(ref result));
+            return result;
+        }
+
+        [Fact]
+        public void AConstantTakesAPointOrACommaAsItsDecimalMarkInAnyCulture()
+        {
+            CultureInfo before = CultureInfo.CurrentCulture;
+            try
+            {
+                foreach (string culture in new[] { "de-DE", "en-US" })
+                {
+                    CultureInfo.CurrentCulture = new CultureInfo(culture);
+                    Assert.Equal(3f, Evaluate(new FormulaParser(), "1.5*2"));
+                    Assert.Equal(3f, Evaluate(new FormulaParser(), "1,5*2"));
+                }
+            }
+            finally
+            {
+                CultureInfo.CurrentCulture = before;
+            }
+        }
+
+        [Fact]
+        public void AReusedParserForgetsTheEarlierFormula()
+        {
+            var parser = new FormulaParser();
+            Assert.True(parser.DecodeString("1+2+3+") < 0);
+            Assert.Equal(4f, Evaluate(parser, "5-1"));
+            Assert.Equal(14f, Evaluate(parser, "(3+4)*2"));
+            Assert.Equal(4f, Evaluate(parser, "5-1"));
+        }
+
+        [Fact]
+        public void AFormulaTooLongForTheStackIsReported()
+        {
+            var parser = new FormulaParser();
+            string formula = "HU1*HU2" + string.Concat(Enumerable.Repeat("+HU1*HU2", 10));
+            Assert.True(parser.DecodeString(formula) > 0);
+            short len = 0;
+            Assert.Equal(-10003, parser.ScanData(ref len));
         }
 
         [Fact]

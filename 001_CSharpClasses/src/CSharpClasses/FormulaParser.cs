@@ -54,7 +54,8 @@ namespace CSharpClasses
 
         /// <summary>
         /// Copies Length characters starting at StringPos and converts them with Convert.ToSingle.
-        /// That call parses with the current culture and throws on text it cannot read;
+        /// A comma is read as a decimal point, and the call parses with the invariant culture.
+        /// It throws on text it cannot read;
         /// DecodeString catches the throw and returns -10002.
         /// </summary>
         private float ConvertToFloat(ref string buffer, int StringPos, int Length)
@@ -69,7 +70,7 @@ namespace CSharpClasses
             {
                 outs += buffer[i];
             }
-			rc=(float)System.Convert.ToSingle(outs);
+			rc=(float)System.Convert.ToSingle(outs.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture);
             return rc;
         }
 
@@ -211,7 +212,7 @@ namespace CSharpClasses
         /// </summary>
         private void Push(int pos, ref int StackPos)
         {
-            if (FormulaData[pos] > 0)
+            if ((FormulaData[pos] > 0) && (StackPos < MAX_FORMULASTACK))
             {
                 FormulaStack[StackPos] = FormulaData[pos];
                 StackPos = StackPos + 1;
@@ -235,6 +236,7 @@ namespace CSharpClasses
             byte LastValue;
             int Dummy1, Dummy2 = 0;
 
+            Array.Clear(FormulaData, 0, FormulaData.Length);
             i = 0;
             k = 0;
             AnzConst = 0;
@@ -668,6 +670,10 @@ namespace CSharpClasses
                 DataPointer = SetPosition(ref DataPointer);
 
             } // While
+
+            if (StackPointer >= MAX_FORMULASTACK)
+            { rc = (-10003); return rc; }
+            FormulaStack[StackPointer == 0 ? 1 : StackPointer] = 0;
 
             return rc;
         }
