@@ -77,6 +77,17 @@ namespace CsTests
             Assert.Equal(-10003, parser.ScanData(ref len));
         }
 
+        // The HP23 dialog checks the formulas of every device ID but "P" with FormulaParserHF8.
+        [Fact]
+        public void TheHF8ParserRefusesAChannelRightAfterAnOperand()
+        {
+            foreach (string channel in new[] { "DP1", "E1", "FP1", "Q1", "R1" })
+            {
+                Assert.True(new FormulaParserHF8().DecodeString("HU1+" + channel) > 0);
+                Assert.True(new FormulaParserHF8().DecodeString("HU1" + channel) < 0, channel);
+            }
+        }
+
         [Fact]
         public void DivisionByZeroIsReported()
         {

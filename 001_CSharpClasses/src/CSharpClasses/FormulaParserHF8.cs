@@ -30,8 +30,8 @@ namespace CSharpClasses
         const byte MUL_ = 6;
 
         /// <summary>
-        /// Parses the original characters, so a ',' the caller accepted as a decimal point reaches
-        /// Convert.ToSingle unchanged and is read with the current culture.
+        /// Maps a ',' the caller accepted as a decimal point to '.', and parses the result with the
+        /// invariant culture.
         /// </summary>
         private float ConvertToFloat(ref string buffer, int StringPos, int Length)
         {
@@ -41,7 +41,7 @@ namespace CSharpClasses
                 s = s + buffer[i];
             }
 
-            return Convert.ToSingle(s);
+            return Convert.ToSingle(s.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture);
         }
 
         /// <summary>
@@ -185,7 +185,7 @@ namespace CSharpClasses
         /// </summary>
         private void Push(int pos, ref int StackPos)
         {
-            if (FormulaData[pos] > 0)
+            if ((FormulaData[pos] > 0) && (StackPos < MAX_FORMULASTACK))
             {
                 FormulaStack[StackPos] = FormulaData[pos];
                 StackPos++;
@@ -212,6 +212,7 @@ namespace CSharpClasses
             int Komma = 0;
             int KlammerAnz = 0;
 
+            Array.Clear(FormulaData, 0, FormulaData.Length);
             try
             {
                 // The trailing space stops the digit scans before they read past the end of the
@@ -410,7 +411,7 @@ namespace CSharpClasses
                         //----------Druck-----------//
                         case 'D':
                             BufLen = GetKonstLen(ref buffer, Position1);
-                            if (AKZeichen == KLAMMER_ZU) return Position1 + 1;
+                            if (AKZeichen == KLAMMER_ZU) return -1 * (Position1 + 100 * (BufLen - 1));
 
                             if (StringComp(ref buffer, "DP1", Position1, 3) == 1)
                             {
@@ -459,7 +460,7 @@ namespace CSharpClasses
                         //-------------Energie------------//
                         case 'E':
                             BufLen = GetKonstLen(ref buffer, Position1);
-                            if (AKZeichen == KLAMMER_ZU) return Position1 + 1;
+                            if (AKZeichen == KLAMMER_ZU) return -1 * (Position1 + 100 * (BufLen - 1));
 
                             if (StringComp(ref buffer, "E1", Position1, 2) == 1)
                             {
@@ -496,7 +497,7 @@ namespace CSharpClasses
                         //--------------flow-------------//
                         case 'F':
                             BufLen = GetKonstLen(ref buffer, Position1);
-                            if (AKZeichen == KLAMMER_ZU) return Position1 + 1;
+                            if (AKZeichen == KLAMMER_ZU) return -1 * (Position1 + 100 * (BufLen - 1));
 
                             if (StringComp(ref buffer, "FP1", Position1, 3) == 1)
                             {
@@ -521,7 +522,7 @@ namespace CSharpClasses
                         //---------power--------------//
                         case 'Q':
                             BufLen = GetKonstLen(ref buffer, Position1);
-                            if (AKZeichen == KLAMMER_ZU) return Position1 + 1;
+                            if (AKZeichen == KLAMMER_ZU) return -1 * (Position1 + 100 * (BufLen - 1));
 
                             if (StringComp(ref buffer, "Q1", Position1, 2) == 1)
                             {
@@ -546,7 +547,7 @@ namespace CSharpClasses
                         //-----------volume----------------//
                         case 'R':
                             BufLen = GetKonstLen(ref buffer, Position1);
-                            if (AKZeichen == KLAMMER_ZU) return Position1 + 1;
+                            if (AKZeichen == KLAMMER_ZU) return -1 * (Position1 + 100 * (BufLen - 1));
 
                             if (StringComp(ref buffer, "R1", Position1, 2) == 1)
                             {
@@ -740,6 +741,7 @@ namespace CSharpClasses
 
             }
 
+            if (SPos >= MAX_FORMULASTACK) ret = -10003;
 
             return ret;
         } // ScanData
