@@ -37,6 +37,8 @@ namespace JaldaTro
                                 break;
                             }
                         }
+                        if (local == null)
+                            return;
                         // The query is a fixed 12-byte datagram ending in the same 10, 13 pair
                         // that replies must carry.
                         List<byte> _data = new List<byte>();
@@ -51,7 +53,16 @@ namespace JaldaTro
                         // The client binds to this adapter's IPv4 address on port 3384, so the
                         // broadcast leaves through this adapter and replies sent to that port are
                         // received.
-                        using (UdpClient client = new UdpClient(new IPEndPoint(local, 3384)))
+                        UdpClient client;
+                        try
+                        {
+                            client = new UdpClient(new IPEndPoint(local, 3384));
+                        }
+                        catch (SocketException)
+                        {
+                            return;
+                        }
+                        using (client)
                         {
                             client.EnableBroadcast = true;
                             client.Send(data, data.Length, new IPEndPoint(IPAddress.Broadcast, 3384));
