@@ -594,7 +594,7 @@ namespace JaldaTro {
                 // At least 2 s must pass between a disconnect and the next connect. Both values
                 // are TickCount readings, and _LastClose is set by InternalDisconnect.
                 int millisecs = Environment.TickCount - _LastClose;
-                if (millisecs < 2000) {
+                if (millisecs >= 0 && millisecs < 2000) {
                     Thread.Sleep(2000 - millisecs);
                 }
                 _Client = ConnectToServer(_Address, _Port, 5000);
