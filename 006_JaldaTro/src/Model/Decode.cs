@@ -175,9 +175,9 @@ namespace JaldaTro.Model
 
             ms.Read(buffer, 0, buffer.Length);
             Array.Reverse(buffer);
-            int value = BitConverter.ToInt16(buffer, 0);
+            int value = BitConverter.ToUInt16(buffer, 0);
 
-            // ToInt16 sign-extends, so this result falls outside short range. For example, raw
+            // The raw value is read unsigned, so this result stays within short range. For example, raw
             // 0x7FFF (32767) decodes to -1.
             value = value - short.MaxValue - 1;
             return new ChannelEntry() { Nr = nr, ValueInteger = value };
@@ -248,10 +248,10 @@ namespace JaldaTro.Model
                     UseShellExecute = false,
                     RedirectStandardOutput = true
                 });
-            // Output is redirected and only read after the process exits. Large output could fill
-            // the pipe and block the process.
-            decoder.WaitForExit();
+            // Output is redirected and read to the end before waiting for the process to exit, so
+            // large output cannot fill the pipe and block the process.
             decoder.StandardOutput.ReadToEnd();
+            decoder.WaitForExit();
 
             if (File.Exists(outputPath))
             {
@@ -303,8 +303,9 @@ namespace JaldaTro.Model
             foreach (string line in dataLines)
             {
                 // Column 1 holds the timestamp and columns 2 onward hold the values. Column 0 is
-                // not used. A line with fewer than two columns makes items[1] throw.
+                // not used. A line with fewer than two columns is skipped.
                 string[] items = line.Split(new char[] { ';' }, StringSplitOptions.None);
+                if (items.Length < 2) continue;
                 LogItem logItem = new LogItem();
                 // If the timestamp cannot be parsed, it stays at DateTime.MinValue.
                 logItem.TimeStamp = DateTime.MinValue;
