@@ -31,8 +31,9 @@ namespace CSharpClasses
 
 
         /// <summary>
-        /// Copies Length characters starting at StringPos and converts them with Convert.ToSingle
-        /// under the current culture. A failed conversion throws, and DecodeString catches it.
+        /// Copies Length characters starting at StringPos and converts them with Convert.ToSingle,
+        /// a comma read as a decimal point, under the invariant culture. A failed conversion
+        /// throws, and DecodeString catches it.
         /// </summary>
         private float ConvertToFloat(ref string buffer, int StringPos, int Length)
         {
@@ -46,7 +47,7 @@ namespace CSharpClasses
             {
                 outs += buffer[i];
             }
-			rc=(float)System.Convert.ToSingle(outs);
+			rc=(float)System.Convert.ToSingle(outs.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture);
             return rc;
         }
 
@@ -184,7 +185,7 @@ namespace CSharpClasses
         /// </summary>
         private void Push(int pos, ref int StackPos)
         {
-            if (FormulaData[pos] > 0)
+            if ((FormulaData[pos] > 0) && (StackPos < MAX_FORMULASTACK))
             {
                 FormulaStack[StackPos] = FormulaData[pos];
                 StackPos = StackPos + 1;
@@ -208,6 +209,7 @@ namespace CSharpClasses
             int Dummy1, Dummy2 = 0;
 			int rc;
 
+            Array.Clear(FormulaData, 0, FormulaData.Length);
             i = 0;
             k = 0;
             AnzConst = 0;
@@ -725,6 +727,10 @@ namespace CSharpClasses
                 DataPointer = SetPosition(ref DataPointer);
 
             } // While
+
+            if (StackPointer >= MAX_FORMULASTACK)
+            { rc = (-10003); return rc; }
+            FormulaStack[StackPointer == 0 ? 1 : StackPointer] = 0;
 
             return rc;
         }
