@@ -234,7 +234,7 @@ namespace CSharpClasses
             char Zeichen;
             int StringLen, IsRoundBracket1;
             byte LastValue;
-            int Dummy1, Dummy2 = 0;
+            int PointCount, PointPos = 0;
 
             Array.Clear(FormulaData, 0, FormulaData.Length);
             i = 0;
@@ -301,7 +301,7 @@ namespace CSharpClasses
                             if (LastValue == 1)									// '-' als Vorzeichen interpretieren
                             {
                                 StringLen = 0;
-                                Dummy1 = 0;
+                                PointCount = 0;
                                 do
                                 {
                                     StringLen++;
@@ -312,14 +312,14 @@ namespace CSharpClasses
                                     if (Zeichen == ',') Zeichen = '.';
                                     if (Zeichen == '.')
                                     {
-                                        Dummy1++;
-                                        Dummy2 = StringLen;
+                                        PointCount++;
+                                        PointPos = StringLen;
                                     }
-                                    if (Dummy1 == 2)
+                                    if (PointCount == 2)
                                         return (-1 * i);
                                 } while (((Zeichen >= '0') & (Zeichen <= '9')) | (Zeichen == '.'));	// Bis eindeutiges Zeichen kommt, kann keine Fehleingabe erfolgen
 
-                                if (Dummy1 == 0) Dummy2 = StringLen;
+                                if (PointCount == 0) PointPos = StringLen;
 
                                 // A '-' that is not followed by a digit or a point, as in "--" or
                                 // "-(", is rejected here.
@@ -330,11 +330,11 @@ namespace CSharpClasses
                                 if (AnzConst == 20)
                                     return (-1 * (i + 100 * (StringLen - 1)));
 
-                                // Dummy2 == StringLen means the number has no decimal point. The
+                                // PointPos == StringLen means the number has no decimal point. The
                                 // lengths here include the sign, so "-1234567" (8 characters) is
                                 // accepted and "-12345678" is rejected. A number with a point may
                                 // be one character longer.
-                                if (((Dummy2 == StringLen) && (StringLen > 8)) | ((Dummy2 != StringLen) && (StringLen > 9)))
+                                if (((PointPos == StringLen) && (StringLen > 8)) | ((PointPos != StringLen) && (StringLen > 9)))
                                     return (-1 * (i + 100 * (StringLen - 1)));
 
 
@@ -504,7 +504,7 @@ namespace CSharpClasses
                                 return (-1 * i);
 
                             StringLen = 0;
-                            Dummy1 = 0;
+                            PointCount = 0;
                             do
                             {
                                 StringLen++;
@@ -512,17 +512,17 @@ namespace CSharpClasses
                                 if (Zeichen == ',') Zeichen = '.';
                                 if (Zeichen == '.')
                                 {
-                                    Dummy1++;
-                                    Dummy2 = StringLen;
+                                    PointCount++;
+                                    PointPos = StringLen;
                                 }
                                 // The error position here points at the second decimal point, not
                                 // at the start of the number.
-                                if (Dummy1 == 2)
+                                if (PointCount == 2)
                                     return (-1 * (i + StringLen));
                             } while (((Zeichen >= '0') & (Zeichen <= '9')) | (Zeichen == '.'));
 
 
-                            if (Dummy1 == 0) Dummy2 = StringLen;
+                            if (PointCount == 0) PointPos = StringLen;
 
                             if (AnzConst == 20)
                                 return (-1 * (i + 100 * (StringLen - 1)));
@@ -530,7 +530,7 @@ namespace CSharpClasses
                             // These limits have no sign to allow for, so they are one lower than
                             // in the '-' case: "1234567" is accepted, "12345678" is rejected, and
                             // "1234.567" is accepted.
-                            if (((Dummy2 == StringLen) && (StringLen > 7)) | ((Dummy2 != StringLen) && (StringLen > 8)))
+                            if (((PointPos == StringLen) && (StringLen > 7)) | ((PointPos != StringLen) && (StringLen > 8)))
                                 return (-1 * (i + 100 * (StringLen - 1)));
 
 

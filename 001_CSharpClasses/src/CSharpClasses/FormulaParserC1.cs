@@ -206,7 +206,7 @@ namespace CSharpClasses
             char Zeichen;
             int StringLen, IsRoundBracket1;
             byte LastValue;
-            int Dummy1, Dummy2 = 0;
+            int PointCount, PointPos = 0;
 			int rc;
 
             Array.Clear(FormulaData, 0, FormulaData.Length);
@@ -275,7 +275,7 @@ namespace CSharpClasses
                             if (LastValue == 1)									// '-' als Vorzeichen interpretieren
                             {
                                 StringLen = 0;
-                                Dummy1 = 0;
+                                PointCount = 0;
                                 do
                                 {
                                     StringLen++;
@@ -286,14 +286,14 @@ namespace CSharpClasses
                                     if (Zeichen == ',') Zeichen = '.';
                                     if (Zeichen == '.')
                                     {
-                                        Dummy1++;
-                                        Dummy2 = StringLen;
+                                        PointCount++;
+                                        PointPos = StringLen;
                                     }
-                                    if (Dummy1 == 2)
+                                    if (PointCount == 2)
                                     {rc= (-1 * i); return rc;}
                                 } while (((Zeichen >= '0') & (Zeichen <= '9')) | (Zeichen == '.'));	// Bis eindeutiges Zeichen kommt, kann keine Fehleingabe erfolgen
 
-                                if (Dummy1 == 0) Dummy2 = StringLen;
+                                if (PointCount == 0) PointPos = StringLen;
 
                                 // A '-' that is not followed by a digit or a point is rejected.
                                 if (StringLen == 1)
@@ -305,7 +305,7 @@ namespace CSharpClasses
                                 // The lengths include the sign: "-1234567" is accepted and
                                 // "-12345678" is rejected. A number with a decimal point may be
                                 // one character longer.
-                                if (((Dummy2 == StringLen) && (StringLen > 8)) | ((Dummy2 != StringLen) && (StringLen > 9)))
+                                if (((PointPos == StringLen) && (StringLen > 8)) | ((PointPos != StringLen) && (StringLen > 9)))
                                 { rc= (-1 * (i + 100 * (StringLen - 1))); return rc; }
 
 
@@ -564,7 +564,7 @@ namespace CSharpClasses
 					        {rc=(-1 * i); return rc ;}
 
                             StringLen = 0;
-                            Dummy1 = 0;
+                            PointCount = 0;
                             do
                             {
                                 StringLen++;
@@ -572,23 +572,23 @@ namespace CSharpClasses
                                 if (Zeichen == ',') Zeichen = '.';
                                 if (Zeichen == '.')
                                 {
-                                    Dummy1++;
-                                    Dummy2 = StringLen;
+                                    PointCount++;
+                                    PointPos = StringLen;
                                 }
                                 // The error position here points at the second decimal point.
-                                if (Dummy1 == 2)
+                                if (PointCount == 2)
 						   { rc=(-1 * (i + StringLen)); return rc ; }
                             } while (((Zeichen >= '0') & (Zeichen <= '9')) | (Zeichen == '.'));
 
 
-                            if (Dummy1 == 0) Dummy2 = StringLen;
+                            if (PointCount == 0) PointPos = StringLen;
 
                             if (AnzConst == 20)
 					        { rc= (-1 * (i + 100 * (StringLen - 1))); return rc; }
 
                             // The limits are 7 characters without a decimal point and 8 with one:
                             // "1234567" and "1234.567" are accepted, "12345678" is rejected.
-                            if (((Dummy2 == StringLen) && (StringLen > 7)) | ((Dummy2 != StringLen) && (StringLen > 8)))
+                            if (((PointPos == StringLen) && (StringLen > 7)) | ((PointPos != StringLen) && (StringLen > 8)))
 					        {rc=(-1 * (i + 100 * (StringLen - 1))); return rc ; }
 
 
