@@ -238,7 +238,7 @@ Public Class AlarmTests
     End Sub
 
     ''' <summary>
-    ''' Done-when of issue 7: the value of the instrument stand-in, read as the monitoring loop reads
+    ''' The value of the instrument stand-in, read as the monitoring loop reads
     ''' a unit (INI unit, Cmd.ReadMeasurementData, Check with the unit's schema), appears in the
     ''' alarm list that frmMain opens; its acknowledgement there reaches the file and the engine,
     ''' and the end of the alarm keeps it.

@@ -72,7 +72,7 @@ Public Class BinaryUnitsTests
     Private Shared ReadOnly MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
 
     ''' <summary>
-    ''' Issue 19: the NT found by the IP search stays available over two passes of frmMain's own
+    ''' The NT found by the IP search stays available over two passes of frmMain's own
     ''' monitoring, which knows it by its serial number, and each pass renews its values.
     ''' </summary>
     <Fact>
@@ -106,7 +106,7 @@ Public Class BinaryUnitsTests
     End Sub
 
     ''' <summary>
-    ''' Issue 40: the NT's automatic download with "PDF" ticked, due since yesterday, from passes of
+    ''' The NT's automatic download with "PDF" ticked, due since yesterday, from passes of
     ''' frmMain's monitoring on a worker thread while this thread runs the forms as the program's UI
     ''' thread: the first pass writes the log file and its PDF, the next finds no new file and sets
     ''' the next download for tomorrow.
@@ -164,7 +164,7 @@ Public Class BinaryUnitsTests
     End Sub
 
     ''' <summary>
-    ''' Issue 51: frmsys's Logo laden (licence 99) with a 128x88 1-bit BMP picked in the file dialog
+    ''' frmsys's Logo laden (licence 99) with a 128x88 1-bit BMP picked in the file dialog
     ''' sends the six blocks of command 17; the NT then holds the 1408 display bytes (11 pages of
     ''' 128 columns, a column's 8 pixels top-down from bit 0, inverted) made from the picture.
     ''' </summary>

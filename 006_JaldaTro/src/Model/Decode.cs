@@ -177,8 +177,8 @@ namespace JaldaTro.Model
             Array.Reverse(buffer);
             int value = BitConverter.ToUInt16(buffer, 0);
 
-            // The raw value is read unsigned, so this result stays within short range. For example, raw
-            // 0x7FFF (32767) decodes to -1.
+            // The raw value is read unsigned, so this result stays within short range. For
+            // example, raw 0x7FFF (32767) decodes to -1.
             value = value - short.MaxValue - 1;
             return new ChannelEntry() { Nr = nr, ValueInteger = value };
         }
