@@ -66,7 +66,7 @@ Partial Public Class RoChart
 #End Region
 
 #Region "Private variables"
-    ' txtLabelEditor is declared with its initialiser in TelbeDor.vb.
+    ' txtLabelEditor is declared with its initialiser in RoChart.8.vb.
 
     'Labels
     Private NumberOfUserLabels As Integer
@@ -93,12 +93,12 @@ Partial Public Class RoChart
 
 #Region "Yaxis Auto Range"
     ' txtScaleY1Min, txtScaleY1Max and tmrReScaleTimer are declared with their initialisers in
-    ' TelbeDor.vb.
+    ' RoChart.8.vb.
 #End Region
 
 
 #Region "Right click menu"
-    ' ContextMenu1 and its menu items are declared with their initialisers in TelbeDor.vb.
+    ' ContextMenu1 and its menu items are declared with their initialisers in RoChart.8.vb.
 
 #End Region
 
@@ -123,11 +123,11 @@ Partial Public Class RoChart
 #End Region
 
 #Region "ZoomXOnly"
-    ' _ZoomXOnly is declared with its initialiser in TelbeDor.vb.
+    ' _ZoomXOnly is declared with its initialiser in RoChart.8.vb.
 #End Region
 
 #Region "ContextMenuStripDisabled"
-    ' _ContextMenuStripDisabled is declared with its initialiser in TelbeDor.vb.
+    ' _ContextMenuStripDisabled is declared with its initialiser in RoChart.8.vb.
 #End Region
 
 #End Region
