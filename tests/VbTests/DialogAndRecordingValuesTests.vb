@@ -3,10 +3,11 @@ Imports System.Reflection
 Imports HW4
 
 ''' <summary>
-''' Slips met on the stand-ins: the HP23's humidity limits, the HC2 logger's date pickers, the
-''' calculator's first save, the PC recording right after a start and the AwTherm programme's points.
+''' Values shown and kept against the stand-ins: the HP23's humidity limits, the HC2 logger's date
+''' pickers, the calculator's first save, the PC recording right after a start and the AwTherm
+''' programme's points.
 ''' </summary>
-Public Class SlipsTests
+Public Class DialogAndRecordingValuesTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
@@ -91,7 +92,7 @@ Public Class SlipsTests
     Public Sub CalculatorFirstSaveIsReadOnlyAndShown()
         LoadSettings()
         Dim Saved() As Object = {IniFile.StrHW4Set.sDefaultPathProtokollFile, IniFile.StrHW4Set.bNewUnitProcollOpen}
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "SlipsTests_" & Guid.NewGuid.ToString("N"))
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "DialogAndRecordingValuesTests_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Folder)
         Dim LogBefore As String = ErrorLog()
         Dim Calc As New frmCalc
@@ -123,7 +124,7 @@ Public Class SlipsTests
     Public Sub RecordingBeforeTheFirstReadWritesRowsAsLongAsTheHeader()
         If Var.INI Is Nothing Then Var.INI = New IniFile()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "SlipsTests_" & Guid.NewGuid.ToString("N"))
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "DialogAndRecordingValuesTests_" & Guid.NewGuid.ToString("N"))
         Try
             Dim Setting As New ProbeRecordSetting With {.Activated = True, .Ready = True, .Intervall = 5, .SaveDirectory = Folder, .FileName = "rec.xls"}
             Dim Unit As New DeviceSettings With {.sUnitsName = "Room 1", .bAvailable = True, .RecordSettings = New List(Of ProbeRecordSetting) From {Setting}}

@@ -9,7 +9,7 @@ Imports HW4
 ''' port, with unit 1 entered as the IP search enters it: each dialog reads the unit, one setting
 ''' is changed and written through the dialog, and a new read of the unit brings it back.
 ''' </summary>
-Public Class AsciiFamilies2Tests
+Public Class TransmitterDialogsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -7,12 +7,12 @@ Imports HW4
 Imports IxlaVia
 
 ''' <summary>
-''' Jobs of 005 whose faults the code's own comments told of: the LowDp alarm limits of the
-''' monitoring, the HygroLog NT settings dialog's write, the alarm settings' new IDs, the event
-''' viewer's check of a file and the CRP range boxes. Devices are the stand-ins of stubs/DeviceStub
+''' Settings and checks of 005's jobs: the LowDp alarm limits of the monitoring, the HygroLog NT
+''' settings dialog's write, the alarm settings' new IDs, the event viewer's check of a file and
+''' the CRP range boxes. Devices are the stand-ins of stubs/DeviceStub
 ''' started in-process on a free loopback port.
 ''' </summary>
-Public Class CommentedFaultsTests
+Public Class SettingsAndChecksTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 

@@ -3,11 +3,11 @@ Imports System.Reflection
 Imports HW4
 
 ''' <summary>
-''' Follow-ups on the stand-ins (stubs/DeviceStub, started in-process on a free loopback port):
-''' the texts of the HP23 and HygroClip dialogs, the probe settings of an HP23 probe, and the
-''' relay names of the alarm card in the single view.
+''' The texts of the HP23 and HygroClip dialogs, the probe settings of an HP23 probe, and the
+''' relay names of the alarm card in the single view, against the stand-ins (stubs/DeviceStub,
+''' started in-process on a free loopback port).
 ''' </summary>
-Public Class FollowUpsTests
+Public Class Hp23AndAlarmCardTests
 
     Private Shared Function ErrorLog() As String
         Dim LogFile As String = Path.Combine(Var.AppDirectory, "HW4_Error.log")
