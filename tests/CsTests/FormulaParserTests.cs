@@ -9,16 +9,21 @@ namespace CsTests
     // and evaluates it (DecodeString, ScanData, Calculate).
     public class FormulaParserTests
     {
-        [Fact]
-        public void DecodesOrdersAndCalculatesAFormula()
+        // Decodes, orders and calculates the formula, each step succeeding, and returns the result.
+        private static float Evaluate(FormulaParser parser, string formula)
         {
-            var parser = new FormulaParser();
-            Assert.True(parser.DecodeString("(3+4)*2") > 0);
+            Assert.True(parser.DecodeString(formula) > 0);
             short len = 0;
             Assert.Equal(0, parser.ScanData(ref len));
             float result = 0;
             Assert.Equal(0, parser.Calculate(ref result));
-            Assert.Equal(14f, result);
+            return result;
+        }
+
+        [Fact]
+        public void DecodesOrdersAndCalculatesAFormula()
+        {
+            Assert.Equal(14f, Evaluate(new FormulaParser(), "(3+4)*2"));
         }
 
         [Fact]
@@ -26,16 +31,6 @@ namespace CsTests
         {
             Assert.Equal(-10000, new FormulaParser().DecodeString("(3+4"));
             Assert.True(new FormulaParser().DecodeString("3+*4") <= 0);
-        }
-
-        private static float Evaluate(FormulaParser parser, string formula)
-        {
-            Assert.True(parser.DecodeString(formula) >= 0);
-            short len = 0;
-            Assert.Equal(0, parser.ScanData(ref len));
-            float result = 0;
-            Assert.Equal(0, parser.Calculate(ref result));
-            return result;
         }
 
         [Fact]
