@@ -20,7 +20,7 @@ Public Class Hp23AndAlarmCardTests
     ''' </summary>
     Private Shared Sub WithUnit(ByVal Stub As DeviceStub.Server, ByVal ID As Char, ByVal Address As Integer, ByVal Type As String, ByVal Job As Action)
         LoadSettings()
-        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem, OldProbe As Integer = MyBaseForm.SelectedProbeNumber
         Stub.Start(0)
         Try
             Dim Unit As New DeviceSettings With {.iUnitInterface = Protocol.eINTERFACE.ETHERNET, .sUnitInterfaceAdr = "127.0.0.1:" & Stub.Port,
@@ -36,7 +36,7 @@ Public Class Hp23AndAlarmCardTests
             Next
             Stub.Stop()
             Var.ComportIsUsed = False
-            Var.StrTrv_.iMem = OldMem
+            Var.StrTrv_.iMem = OldMem : MyBaseForm.SelectedProbeNumber = OldProbe
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
         End Try
     End Sub
