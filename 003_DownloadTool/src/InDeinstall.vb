@@ -3,7 +3,7 @@ Imports System.IO
 Public Class InDeinstall
     Public Declare Ansi Function MsiInstallProduct Lib "msi.dll" Alias _
     "MsiInstallProductA" (ByVal szPackagePath As String, ByVal _
-    szCommandLine As String) As Long
+    szCommandLine As String) As Integer
 
     '===============================================================
     ' Sub to rewrite .ini-file
@@ -197,6 +197,7 @@ Public Class InDeinstall
                 Case True
                     Dim param As String = "REMOVE=ALL"
                     Res = CInt(MsiInstallProduct(PathMSI, param))
+                    DeInstallMSI = (Res = 0)
             End Select
         Catch ex As Exception
         End Try
