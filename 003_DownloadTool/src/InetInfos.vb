@@ -31,13 +31,13 @@ Public Class InetInfos
             objRequest.ContentType = "application/x-www-form-urlencoded"
             objRequest.Method = "GET"
 
-            Dim objResponse As WebResponse = objRequest.GetResponse
-            Dim sResponse As String
-            Dim sRead As StreamReader = New StreamReader(objResponse.GetResponseStream)
-            sResponse = sRead.ReadToEnd()
-            sRead.Close()
-            objResponse.Close()
-            Return sResponse
+            Using objResponse As WebResponse = objRequest.GetResponse
+                Dim sResponse As String
+                Using sRead As StreamReader = New StreamReader(objResponse.GetResponseStream)
+                    sResponse = sRead.ReadToEnd()
+                End Using
+                Return sResponse
+            End Using
         Catch ex As Exception
         End Try
     End Function
@@ -56,7 +56,7 @@ Public Class InetInfos
                 Select Case Referenz
                     Case "HW4V="
                         Ende = InStr(InputString, "DownloadLinkHW4=", CompareMethod.Binary)
-                        ReadVersion.SollHW4 = Mid(InputString, Start + 1, Ende - 1 - (Start + 1))
+                        ReadVersion.SollHW4 = Mid(InputString, Start, Ende - 1 - Start)
                         ReadVersion.SollHW4 = Trim(ReadVersion.SollHW4)
                         Start = Len("DownloadLinkHW4=") + Ende
                         Ende = InStr(InputString, "HW4Size=", CompareMethod.Binary)
