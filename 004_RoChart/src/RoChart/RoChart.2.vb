@@ -8,6 +8,15 @@ Partial Public Class RoChart
 
 #Region " Declare variables and events "
 
+    Private mCurRollerLeft As System.Windows.Forms.Cursor
+    Private mCurRollerRight As System.Windows.Forms.Cursor
+    Private mCurLupeIn As System.Windows.Forms.Cursor
+
+    Private Function GetResCursor(ByRef Cached As System.Windows.Forms.Cursor, ByVal ResName As String) As System.Windows.Forms.Cursor
+        If Cached Is Nothing Then Cached = New System.Windows.Forms.Cursor(Me.GetType(), ResName)
+        Return Cached
+    End Function
+
 #End Region
 
 #Region " Compress Data "
@@ -166,8 +175,8 @@ Partial Public Class RoChart
                     ' Save Originaldata
                     sOriginalData(Index).XData = XData
                     sOriginalData(Index).YData = YData
-                    ' Thinning uses the X axis range in force before the default-view reset below.
-                    CompressData(XData, YData, Me.ChartArea.AxisX.Min, Me.ChartArea.AxisX.Max)
+                    ' In default view thinning uses the full X range set below, else the current X axis range.
+                    CompressData(XData, YData, If(Zoom.DefaultView, XData(0), Me.ChartArea.AxisX.Min), If(Zoom.DefaultView, XData(XData.Length - 1), Me.ChartArea.AxisX.Max))
                     ' Copy data to serie
                     .X.CopyDataIn(XData)
                     .Y.CopyDataIn(YData)
@@ -515,6 +524,13 @@ Partial Public Class RoChart
                     ' key exactly, so Ctrl+Shift triggers neither.
                     MoveXOnly = (ModifierKeys = Keys.Control) Or ZoomXOnly
 
+                    ' The moving corner is clamped to the plot area, so the zoom cannot go beyond
+                    ' the drawn axes.
+                    If e.X < Me.ChartArea.PlotArea.Location.X Then XPos2 = Me.ChartArea.PlotArea.Location.X
+                    If e.X > Me.ChartArea.PlotArea.Location.X + Me.ChartArea.PlotArea.Size.Width Then XPos2 = Me.ChartArea.PlotArea.Location.X + Me.ChartArea.PlotArea.Size.Width
+                    If e.Y < Me.ChartArea.PlotArea.Location.Y Then YPos2 = Me.ChartArea.PlotArea.Location.Y
+                    If e.Y > Me.ChartArea.PlotArea.Location.Y + Me.ChartArea.PlotArea.Size.Height Then YPos2 = Me.ChartArea.PlotArea.Location.Y + Me.ChartArea.PlotArea.Size.Height
+
                     If (ModifierKeys = Keys.Shift) And Not ZoomXOnly Then
                         XPos1 = Me.ChartArea.PlotArea.Location.X
                         XPos2 = Me.ChartArea.PlotArea.Location.X + Me.ChartArea.PlotArea.Size.Width
@@ -522,13 +538,6 @@ Partial Public Class RoChart
                         YPos1 = Me.ChartArea.PlotArea.Location.Y
                         YPos2 = Me.ChartArea.PlotArea.Location.Y + Me.ChartArea.PlotArea.Size.Height
                     End If
-
-                    ' The moving corner is clamped to the plot area, so the zoom cannot go beyond
-                    ' the drawn axes.
-                    If e.X < Me.ChartArea.PlotArea.Location.X Then XPos2 = Me.ChartArea.PlotArea.Location.X
-                    If e.X > Me.ChartArea.PlotArea.Location.X + Me.ChartArea.PlotArea.Size.Width Then XPos2 = Me.ChartArea.PlotArea.Location.X + Me.ChartArea.PlotArea.Size.Width
-                    If e.Y < Me.ChartArea.PlotArea.Location.Y Then YPos2 = Me.ChartArea.PlotArea.Location.Y
-                    If e.Y > Me.ChartArea.PlotArea.Location.Y + Me.ChartArea.PlotArea.Size.Height Then YPos2 = Me.ChartArea.PlotArea.Location.Y + Me.ChartArea.PlotArea.Size.Height
 
                     ' Redraw to show the new Rectangle
                     Me.Refresh()
@@ -567,17 +576,17 @@ Partial Public Class RoChart
                     ' margin. Inside the plot area, a click places the line.
                     If (e.Y > Me.ChartArea.PlotArea.Location.Y + Me.ChartArea.PlotArea.Size.Height) Or (e.Y < Me.ChartArea.PlotArea.Location.Y) Then
                         If e.X < RollerXPos Then
-                            Me.Cursor = New System.Windows.Forms.Cursor(Me.GetType(), "CursorLeft.cur")
+                            Me.Cursor = GetResCursor(mCurRollerLeft, "CursorLeft.cur")
                             ClickEventMode = eClickEvent.RollerLeft
                         Else
-                            Me.Cursor = New System.Windows.Forms.Cursor(Me.GetType(), "CursorRight.cur")
+                            Me.Cursor = GetResCursor(mCurRollerRight, "CursorRight.cur")
                             ClickEventMode = eClickEvent.RollerRight
                         End If
                     ElseIf e.X < Me.ChartArea.PlotArea.Location.X Then
-                        Me.Cursor = New System.Windows.Forms.Cursor(Me.GetType(), "CursorLeft.cur")
+                        Me.Cursor = GetResCursor(mCurRollerLeft, "CursorLeft.cur")
                         ClickEventMode = eClickEvent.RollerLeft
                     ElseIf e.X > Me.ChartArea.PlotArea.Location.X + Me.ChartArea.PlotArea.Size.Width Then
-                        Me.Cursor = New System.Windows.Forms.Cursor(Me.GetType(), "CursorRight.cur")
+                        Me.Cursor = GetResCursor(mCurRollerRight, "CursorRight.cur")
                         ClickEventMode = eClickEvent.RollerRight
                     Else
                         Me.Cursor = Cursors.Cross
@@ -607,7 +616,7 @@ Partial Public Class RoChart
                             If SearchLabel(e.X, e.Y) >= 0 Then Me.Cursor = Cursors.Hand Else _
                                 If SearchGraph(e.X, e.Y) Then Me.Cursor = Cursors.Hand Else Me.Cursor = Cursors.Default
                         ElseIf CurrentUtil = eUtil.Magnifier Then
-                            Me.Cursor = New System.Windows.Forms.Cursor(Me.GetType(), "LupeIn.cur")
+                            Me.Cursor = GetResCursor(mCurLupeIn, "LupeIn.cur")
                             ClickEventMode = eClickEvent.ZoomMagnifier
                         ElseIf CurrentUtil = eUtil.None Then
                             Me.Cursor = Cursors.Default
@@ -619,7 +628,7 @@ Partial Public Class RoChart
                             If SearchLabel(e.X, e.Y) >= 0 Then Me.Cursor = Cursors.Hand Else _
                                 If SearchGraph(e.X, e.Y) Then Me.Cursor = Cursors.Hand Else Me.Cursor = Cursors.Default
                         ElseIf CurrentUtil = eUtil.Magnifier Then
-                            Me.Cursor = New System.Windows.Forms.Cursor(Me.GetType(), "LupeIn.cur")
+                            Me.Cursor = GetResCursor(mCurLupeIn, "LupeIn.cur")
                             ClickEventMode = eClickEvent.ZoomMagnifier
                         End If
                     End If
