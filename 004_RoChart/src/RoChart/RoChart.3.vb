@@ -687,6 +687,7 @@ Private Sub Chart_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.
                 RollerXPos = CInt(ChartArea.PlotArea.Location.X + ScaleFactorY * ChartArea.PlotArea.Size.Width)
 
                 e.Graphics.DrawLine(Pen1, RollerXPos, ChartArea.PlotArea.Location.Y, RollerXPos, ChartArea.PlotArea.Location.Y + ChartArea.PlotArea.Size.Height)
+                Pen1.Dispose()
 
             End If
             ' A drag may run left or upward, so the corners are ordered to give a non-negative
@@ -713,6 +714,7 @@ Private Sub Chart_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.
                 Pen2.Width = Settings.RectangleStyle.Width
                 Pen2.Color = Settings.RectangleStyle.Color
                 e.Graphics.DrawRectangle(Pen2, Xpos, YPos, Width, Height)
+                Pen2.Dispose()
             End If
 
             If Settings.ManualScale Then
