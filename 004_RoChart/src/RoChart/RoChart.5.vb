@@ -67,6 +67,8 @@ Namespace RoChart
                 If Settings.ManualScale Then
                     tsZoomData.Series0Min = Settings.Y1Min
                     tsZoomData.Series0Max = Settings.Y1Max
+                    tsZoomData.Series1Min = Me.ChartArea.AxisY2.Min
+                    tsZoomData.Series1Max = Me.ChartArea.AxisY2.Max
                     txtScaleY1Min.Text = Settings.Y1Min
                     txtScaleY1Max.Text = Settings.Y1Max
                 Else
