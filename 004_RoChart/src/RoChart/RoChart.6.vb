@@ -467,9 +467,9 @@ Partial Public Class RoChart
 
             'Now search for a point smaller than or equal to the current value where the data
             'is icnreased positively from the start of the array.
-            If Offset > 1 Then
-                ' This walk runs only when the estimate is above 1 and never goes below index 0.
-                Do While XValue < Me.ChartGroups.ChartGroupsCollection(Group).ChartData.SeriesList(Series).X(Offset - 1)
+            If Offset > 0 Then
+                ' This walk runs only when the estimate is above 0 and never goes below index 0.
+                Do While XValue < Me.ChartGroups.ChartGroupsCollection(Group).ChartData.SeriesList(Series).X(Offset)
                     Offset = Offset - 1
                     If Offset = 0 Then
                         Exit Do
