@@ -485,8 +485,8 @@ Partial Public Class RoChart
             ' other mode they do nothing.
             If CurrentUtil = eUtil.Roller Then
                 If e.Shift Then
-                    If e.KeyData = Keys.Left Then MoveRoller(-10)
-                    If e.KeyData = Keys.Right Then MoveRoller(10)
+                    If e.KeyCode = Keys.Left Then MoveRoller(-10)
+                    If e.KeyCode = Keys.Right Then MoveRoller(10)
                 Else
                     If e.KeyData = Keys.Left Then MoveRoller(-1)
                     If e.KeyData = Keys.Right Then MoveRoller(1)
