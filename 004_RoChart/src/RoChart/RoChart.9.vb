@@ -207,13 +207,13 @@ Partial Public Class RoChart
         Try
             If OnOff Then
                 Settings.ManualScale = True
-                txtScaleY1Min.Left = Me.Left + 5
+                txtScaleY1Min.Left = 5
                 ' The boxes are centred on the bottom and top edges of the plot area. With
                 ' PlotArea Y = 20, height 200 and box height 20, Min.Top = 20 + 200 - 10 = 210 and
                 ' Max.Top = 20 - 10 = 10.
                 txtScaleY1Min.Top = CInt(MyBase.ChartArea.PlotArea.Location.Y + MyBase.ChartArea.PlotArea.Size.Height - txtScaleY1Min.Height / 2)
                 txtScaleY1Min.Visible = True
-                txtScaleY1Max.Left = Me.Left + 5
+                txtScaleY1Max.Left = 5
                 txtScaleY1Max.Top = CInt(MyBase.ChartArea.PlotArea.Location.Y - txtScaleY1Min.Height / 2)
                 txtScaleY1Max.Visible = True
             Else
@@ -296,7 +296,7 @@ Partial Public Class RoChart
                         MyBase.ChartLabels.LabelsCollection.AddNewLabel()
                         ' -2 attaches to group 1 without a series, and any other negative value to
                         ' group 0 without a series. 0 maps to series 0 of group 0, and a positive
-                        ' n to series n of group 1. Unattached labels get no connector and offset
+                        ' n to series n of group 0. Unattached labels get no connector and offset
                         ' 0; attached ones get a connector with offset 10.
                         If GraphIndex < 0 Then
                             'Time Axis or No Graph attached
@@ -313,7 +313,7 @@ Partial Public Class RoChart
                             MyBase.ChartLabels.LabelsCollection.Item(LabelIndex).Connected = True
                             MyBase.ChartLabels.LabelsCollection.Item(LabelIndex).Offset = 10
                         Else 'Graph Value
-                            GroupIndex = 1
+                            GroupIndex = 0
                             SeriesIndex = GraphIndex
                             MyBase.ChartLabels.LabelsCollection.Item(LabelIndex).Connected = True
                             MyBase.ChartLabels.LabelsCollection.Item(LabelIndex).Offset = 10
@@ -392,6 +392,7 @@ Partial Public Class RoChart
             If SelectedGraph > -1 Then GraphSettings1(SelectedGraph).VisibleState = GraphSettings.eVisibleState.Visible
 
             For ii = 0 To GraphSettings1.Length - 1
+                If GraphSettings1(ii) Is Nothing Then Continue For
                 Index0 = GraphSettings1(ii).YAxis
                 Index1 = GraphSettings1(ii).SeriesIndex
                 ' Only Visible graphs are shown again and get their labels back. Unvisible graphs
