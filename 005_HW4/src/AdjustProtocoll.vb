@@ -31,9 +31,9 @@ Public Class AdjustProtocoll
             End If
 
             If sResult = "" Then
-                ' Only the three digits are removed, so the fallback keeps the marker, for example
-                ' "$GeräteInfo".
-                sResult = TextConst.Remove(1, 3)
+                ' The marker and the three digits are removed, so the fallback is, for example,
+                ' "GeräteInfo".
+                sResult = TextConst.Remove(0, 4)
             End If
 
             Return sResult
