@@ -222,6 +222,9 @@ Public Class AlarmMail
             Var.Event_Logg(INI.ReadLanguageFile("[form.Alarm]", "000321"), "")
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+        Finally
+            mes.Dispose()
+            client.Dispose()
         End Try
     End Sub
 
