@@ -8,8 +8,9 @@ Public Class AlarmPrint
     Private m_currentAlarm As Alarm.AlarmFileEntry
 
     Public Sub PrintAlarm(ByVal printerName As String, ByVal currentAlarm As Alarm.AlarmFileEntry)
+        Dim pd As PrintDocument = Nothing
         Try
-            Dim pd As New PrintDocument()
+            pd = New PrintDocument()
             ' An empty name keeps the system default printer.
             If (Not String.IsNullOrEmpty(printerName)) Then
                 pd.PrinterSettings.PrinterName = printerName
@@ -29,6 +30,9 @@ Public Class AlarmPrint
         Catch ex As Exception
             ' Failures are only logged, so the caller cannot tell that nothing printed.
             Event_Logg(ex.Message, ex.StackTrace)
+        Finally
+            If pd IsNot Nothing Then pd.Dispose()
+            If PrintFont IsNot Nothing Then PrintFont.Dispose()
         End Try
     End Sub
 
@@ -43,34 +47,34 @@ Public Class AlarmPrint
             ' Each row sits at a whole multiple of the font height below the top margin. Row 3 is
             ' left blank as a gap under the rule.
             y = CType(top + (1 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             s = "-------------------------------------------------------------------------------"
             y = CType(top + (2 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             s = INI.ReadLanguageFile("[form.Alarm]", "000050") + ": " + m_currentAlarm.StartTime.ToString()
             y = CType(top + (4 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             ' The priority name is looked up under an offset key: 200 plus the level, HIGH (4) uses "$203".
             s = INI.ReadLanguageFile("[form.Alarm]", "000098") + ": " + uCtrlAlarmConfig.LNG("$" + Format(IIf(m_currentAlarm.Priority = Alarm.eAlarmLevel.HIGH, 203, CInt(m_currentAlarm.Priority) + 200), "000"))
             y = CType(top + (5 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             s = INI.ReadLanguageFile("[form.Alarm]", "000064") + ": " + m_currentAlarm.SchemaName
             y = CType(top + (6 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             s = m_currentAlarm.Text + " " + m_currentAlarm.Details
             y = CType(top + (7 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             s = INI.ReadLanguageFile("[form.Alarm]", "000054") + ": " + m_currentAlarm.DeviceDescription
             y = CType(top + (8 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             s = INI.ReadLanguageFile("[form.Alarm]", "000055") + ": " + m_currentAlarm.SerialNumber
             y = CType(top + (9 * PrintFont.GetHeight(ev.Graphics)), Single)
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             ' A negative address is treated as absent and leaves row 10 empty.
             If m_currentAlarm.DeviceAddress >= 0 Then
                 s = INI.ReadLanguageFile("[form.Alarm]", "000099") + ": " + CStr(m_currentAlarm.DeviceAddress)
                 y = CType(top + (10 * PrintFont.GetHeight(ev.Graphics)), Single)
-                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
             End If
             If m_currentAlarm.ProbeNumber >= 0 Then
                 ' ProbeNumber is zero-based, so probe 0 prints as 1. A negative number means no
@@ -79,22 +83,22 @@ Public Class AlarmPrint
                 ' Probe rows start at row 12, so row 11 stays blank whether or not an address was
                 ' printed.
                 y = CType(top + (12 * PrintFont.GetHeight(ev.Graphics)), Single)
-                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
                 s = INI.ReadLanguageFile("[form.Alarm]", "000101") + ": " + m_currentAlarm.ProbeDescription
                 y = CType(top + (13 * PrintFont.GetHeight(ev.Graphics)), Single)
-                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
                 s = INI.ReadLanguageFile("[form.Alarm]", "000102") + ": " + m_currentAlarm.ProbeSerialNumber
                 y = CType(top + (14 * PrintFont.GetHeight(ev.Graphics)), Single)
-                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
                 s = INI.ReadLanguageFile("[form.Alarm]", "000103") + ": " + m_currentAlarm.MeasureValue
                 y = CType(top + (15 * PrintFont.GetHeight(ev.Graphics)), Single)
-                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+                ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
 
                 ' A NaN limit means no limit, and row 16 is left out.
                 If Not Single.IsNaN(m_currentAlarm.AlarmLimit) Then
                     s = INI.ReadLanguageFile("[form.Alarm]", "000104") + ": " + Format(m_currentAlarm.AlarmLimit, "0.00")
                     y = CType(top + (16 * PrintFont.GetHeight(ev.Graphics)), Single)
-                    ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+                    ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
                 End If
             End If
             s = INI.ReadLanguageFile("[form.Alarm]", "000080") + ": " + sMeName + " / "
@@ -105,7 +109,7 @@ Public Class AlarmPrint
             ' The footer is anchored one line plus 10 units above the bottom margin, apart from
             ' the body rows.
             y = ev.MarginBounds.Bottom - PrintFont.GetHeight(ev.Graphics) - 10
-            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y, New StringFormat)
+            ev.Graphics.DrawString(s, PrintFont, Brushes.Black, x, y)
 
             ' Just abort after one page
             ev.HasMorePages = False
