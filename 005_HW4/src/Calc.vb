@@ -643,15 +643,15 @@ Public Class Calc
         ' Newton's Iteration Approach
         Do
             f32Ps = f32Calc_PS(f32Dew)
-            If FrostPoint = True Then
-                ' The factor is applied whenever FrostPoint is True, whatever the sign of f32Dew -
-                ' KELVIN, because only the absolute distance is used.
+            If FrostPoint = True AndAlso f32Dew < KELVIN Then
+                ' The factor is applied only when FrostPoint is True and f32Dew is below KELVIN,
+                ' as in FrostPoint.
                 f32Ps = f32Ps * (1 - (0.01154F * CSng((Math.Abs(f32Dew - KELVIN)) ^ 0.9F)))
             End If
             f32Y = f32Ps - f32E
             f32Dew = f32Dew + 0.05F
             f32Ps = f32Calc_PS(f32Dew)
-            If FrostPoint = True Then
+            If FrostPoint = True AndAlso f32Dew < KELVIN Then
                 f32Ps = f32Ps * (1 - (0.01154F * CSng((Math.Abs(f32Dew - KELVIN)) ^ 0.9F)))
             End If
 
