@@ -208,18 +208,19 @@ Public Class ChangeIP
             Dim iCnt As Integer
             Dim iTry As Integer
 
-            CheckIP(sIP)
+            If Not CheckIP(sIP) Then Return ""
 
             Do
 
                 GetNextIP(sIP)
+                iTry += 1
 
                 ' Addresses already configured for Ethernet units are skipped.
                 For iCnt = 0 To UBound(IniFile.StrUnit)
                     If IniFile.StrUnit(iCnt).iUnitInterface = Protocol.eINTERFACE.ETHERNET AndAlso _
                             IniFile.StrUnit(iCnt).sUnitInterfaceAdr = sIP Then
                         GetNextIP(sIP)
-                        iCnt = 0
+                        iCnt = -1
                         Continue For
                     End If
                 Next
@@ -227,6 +228,7 @@ Public Class ChangeIP
                 Dim objPing As New System.Net.NetworkInformation.Ping()
                 ' Waits 100 ms per candidate. A reply sets eCode to Not 0 (-1); no reply sets 0.
                 Dim objReply As PingReply = objPing.Send(sIP, 100)
+                objPing.Dispose()
                 If objReply.Status = IPStatus.Success Then
                     eCode = Not 0
                 Else
