@@ -31,7 +31,9 @@ Public Class ClosableTabControl
     End Class
 
     Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
-        e.Graphics.DrawString(Me.TabPages(e.Index).Text, e.Font, New SolidBrush(Me.TabPages(e.Index).ForeColor), CSng(e.Bounds.Left + IIf(e.State <> DrawItemState.Selected, 0, 4)), e.Bounds.Top + 4)
+        Using textBrush As New SolidBrush(Me.TabPages(e.Index).ForeColor)
+            e.Graphics.DrawString(Me.TabPages(e.Index).Text, e.Font, textBrush, CSng(e.Bounds.Left + IIf(e.State <> DrawItemState.Selected, 0, 4)), e.Bounds.Top + 4)
+        End Using
         If e.Index > 0 Then 'Show the close-box on every page but the first
             e.Graphics.FillRectangle(Brushes.LightGray, e.Bounds.Right - 12, e.Bounds.Top + 2, 12, 12)
             e.Graphics.DrawString("x", e.Font, Brushes.Black, e.Bounds.Right - 10, e.Bounds.Top + 0)
