@@ -190,7 +190,7 @@ Public Class InetUpdate
             'Zeilen zählen
             FileOpen(1, FolderData, OpenMode.Input)
             Do Until EOF(1)
-                Input(1, Data)
+                Data = LineInput(1)
                 Counter1 = Counter1 + 1
             Loop
             FileClose(1)
@@ -203,7 +203,7 @@ Public Class InetUpdate
             Counter1 = 1
             FileOpen(1, FolderData, OpenMode.Input)
             Do Until EOF(1)
-                Input(1, TempData(Counter1))
+                TempData(Counter1) = LineInput(1)
                 If InStr(TempData(Counter1), Adress, CompareMethod.Text) Then
                     TempData(Counter1) = Mid(TempData(Counter1), 1, Position) & " " & OutputData
                 End If
@@ -229,7 +229,7 @@ Public Class InetUpdate
     Public Function inetRead(ByVal sURL As String) As String
         Dim wReq As WebRequest = WebRequest.Create(sURL)
         Dim Response As WebResponse
-        Dim autoLogEntries As StreamReader
+        Dim autoLogEntries As StreamReader = Nothing
         Dim sResponse As String
 
         Try
@@ -250,10 +250,13 @@ Public Class InetUpdate
                 Exit Function
             End Try
 
-            autoLogEntries = New StreamReader(Response.GetResponseStream())
-            sResponse = autoLogEntries.ReadToEnd
-            autoLogEntries.Close()
-            Response.Close()
+            Try
+                autoLogEntries = New StreamReader(Response.GetResponseStream())
+                sResponse = autoLogEntries.ReadToEnd
+            Finally
+                If autoLogEntries IsNot Nothing Then autoLogEntries.Close()
+                Response.Close()
+            End Try
             inetRead = sResponse
 
         Catch ex As Exception
@@ -280,9 +283,9 @@ Public Class InetUpdate
                 Select Case Referenz
                     Case "HW4V="
                         Ende = InStr(InputString, "DownloadLinkHW4=")
-                        ' Skips one character after "HW4V=" and the two characters before
+                        ' Takes the text after "HW4V=" up to the character before
                         ' "DownloadLinkHW4=", then trims.
-                        ReadVersion.SollHW4 = Mid(InputString, Beginn + 1, Ende - 1 - (Beginn + 1))
+                        ReadVersion.SollHW4 = Mid(InputString, Beginn, Ende - 1 - Beginn)
                         ReadVersion.SollHW4 = Trim(ReadVersion.SollHW4)
                         Beginn = Len("DownloadLinkHW4=") + Ende
                         Ende = InStr(InputString, "HW4Size=")
@@ -295,9 +298,9 @@ Public Class InetUpdate
                         ReadVersion.HW4Size = Trim(ReadVersion.HW4Size)
                         Beginn = Len("HW4Comment=") + Ende
 
-                        ' This is the first line break anywhere in the page. If it lies before the
-                        ' comment, HW4Comment keeps its old value.
-                        Ende = InStr(InputString, vbCrLf)
+                        ' This is the first line break after the comment marker. If there is none,
+                        ' HW4Comment keeps its old value.
+                        Ende = InStr(Beginn, InputString, vbCrLf)
 
                         If Ende >= Beginn Then
                             ReadVersion.HW4Comment = Mid(InputString, Beginn, Ende - Beginn)
