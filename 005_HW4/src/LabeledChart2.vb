@@ -84,8 +84,8 @@ Partial Public Class LabeledChart2
     CalcMinX()
     ' A legend is shown only when more than one selection exists.
     _Pane.Legend.IsVisible = _Selection.Count > 1
-    CheckAlarmZonesZoom()
     Me.zgc.ZoomOutAll(Me.zgc.GraphPane)
+    CheckAlarmZonesZoom()
     Me.zgc.AxisChange()
     Me.zgc.Refresh()
   End Sub
@@ -101,7 +101,9 @@ Partial Public Class LabeledChart2
         Dim crv As CurveItem = _Charts(si)
         Dim le As IPointList = crv.Points
         ' An emptied curve (see ClearData) is refilled from the full arrays.
-        If le.Count = 0 Then
+        If dta.XData Is Nothing OrElse dta.YData Is Nothing Then
+          ' The unit returned no data, so the curve is left as it is.
+        ElseIf le.Count = 0 Then
           For i As Integer = 0 To dta.XData.Length - 1
             crv.AddPoint(dta.XData(i), MinMaxToNan(dta.YData(i)))
           Next
@@ -561,9 +563,9 @@ Partial Public Class LabeledChart2
   Private Sub zgc_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles zgc.MouseClick
     If e.Button = Windows.Forms.MouseButtons.Left Then
       Dim p As Point = _MouseDownLocation - e.Location
-      ' The roller moves only on a left click whose press-to-release offsets cancel, so drags
-      ' used for zooming normally leave it alone.
-      If p.X + p.Y = 0 And _Roller IsNot Nothing Then
+      ' The roller moves only on a left click whose press and release points are the same, so
+      ' drags used for zooming leave it alone.
+      If p.X = 0 And p.Y = 0 And _Roller IsNot Nothing Then
         Dim cx As CurveItem = Nothing
         Dim cxIdx As Integer = -1
         _Pane.FindNearestPoint(e.Location, cx, cxIdx)
