@@ -937,11 +937,11 @@ Partial Public Class MultiChartControl
             Dim chS(System.Enum.GetValues(GetType(ChartType)).Length - 1) As String
             For i = 0 To chS.Length - 1
                 If i = chType Then
-                    chS(i) = String.Format("{0};{1}", y1Min, y1Max)
+                    chS(i) = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0};{1}", y1Min, y1Max)
                 Else
                     Dim wmin = GetYMinScale(i)
                     Dim wmax = GetYMaxScale(i)
-                    chS(i) = String.Format("{0};{1}", wmin, wmax)
+                    chS(i) = String.Format(System.Globalization.CultureInfo.InvariantCulture, "{0};{1}", wmin, wmax)
                 End If
             Next
 
