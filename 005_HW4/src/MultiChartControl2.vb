@@ -23,6 +23,8 @@ Public Class MultiChartControl2
     Private Sub MultiChartcontrol2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Grafiken anlegen:
         CreateChartControls()
+        UpdateControlsVisiblity()
+        UpdateChartSelections()
     End Sub
 
     ''' <summary>
@@ -105,6 +107,9 @@ Public Class MultiChartControl2
                     ' auch kein neues layout => weiter
                 End If
             End If
+        Next
+        For Each l_typ As MultiChartControl.ChartType In l_typOld
+            If Not _Selection.ContainsKey(l_typ) Then l_needNewLayout = True
         Next
 
         ' Rebuilding in enum order keeps the charts in a fixed top-to-bottom order. Every row gets
