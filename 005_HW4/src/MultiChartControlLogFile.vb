@@ -59,6 +59,9 @@ Public Class MultiChartControlLogFile
         tlp.Visible = False
         tlp.Controls.Clear()
         tlp.RowStyles.Clear()
+        For Each lch In _Charts.Values
+            lch.Dispose()
+        Next
         _Charts.Clear()
 
         For Each file In files
@@ -188,6 +191,7 @@ Public Class MultiChartControlLogFile
         Dim g = Graphics.FromImage(res)
         g.FillRectangle(Brushes.Silver, New Rectangle(0, 0, width, height))
         g.Flush()
+        g.Dispose()
 
         Dim y = 0
         For Each lch In _Charts.Values
