@@ -107,6 +107,7 @@ Partial Public Class MyBaseForm
             ' Empty text is accepted as "0" instead of being marked invalid.
             If e.Value = "" Then
                 e.Value = "0"
+                txtBox.BackColor = Color.FromName("window")
                 m_BindingValid = True
             Else
                 txtBox.BackColor = Color.Red
