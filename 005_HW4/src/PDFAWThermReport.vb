@@ -20,6 +20,10 @@ Public Class PDFAWThermReport
     ''' Separator of 90 underscores, used between the header, the steps and the footer blocks.
     ''' </summary>
     Private Shared ReadOnly LINE As String = "".PadRight(90, "_"c)
+    ''' <summary>
+    ''' Chart image files written to the temp folder for the current report, removed after saving.
+    ''' </summary>
+    Private _TempImages As New List(Of String)
 
 #End Region
 
@@ -82,6 +86,13 @@ Public Class PDFAWThermReport
         ' flags above limit what a viewer allows.
         renderer.PdfDocument.SecuritySettings.OwnerPassword = IniFile.StrLiscense.lLiscenseKey.ToString()
         renderer.PdfDocument.Save(savePath)
+        For Each tmp As String In _TempImages
+            Try
+                File.Delete(tmp)
+            Catch ex As IOException
+            End Try
+        Next
+        _TempImages.Clear()
         doc = Nothing
     End Sub
 
@@ -415,11 +426,14 @@ Public Class PDFAWThermReport
         ' thin chart lines.
         Dim QualityParam As New System.Drawing.Imaging.EncoderParameter(JpgEncoder, 100L)
         EncoderParams.Param(0) = QualityParam
-        zgc.MasterPane.GetImage().Save(img1, ImageCodec, EncoderParams)
+        Using chartImage As System.Drawing.Bitmap = zgc.MasterPane.GetImage()
+            chartImage.Save(img1, ImageCodec, EncoderParams)
+        End Using
 
         ' The control is disposed here, so callers must not use it after this call.
         zgc.Dispose()
 
+        _TempImages.Add(img1)
         Return img1
     End Function
 
