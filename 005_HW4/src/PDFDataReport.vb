@@ -11,6 +11,7 @@ Public Class PDFDataReport
 
     Private _Data As DataReport
     Private _Options As ReportOptions
+    Private _TempFiles As New List(Of String)
 
     Public Sub New(ByVal data As DataReport, ByVal options As ReportOptions)
         _Data = data
@@ -229,8 +230,8 @@ Public Class PDFDataReport
                 If _Options.UseOriginalLimits Then
                     aLimits(0) = singleVal.AlarmLow
                     aLimits(1) = singleVal.AlarmHigh
-                ElseIf _Options.LimitSettings.ContainsKey(singleVal.ValueName) Then
-                    Dim limSettings As LimitSetting = _Options.LimitSettings.Item(singleVal.ValueName)
+                ElseIf _Options.LimitSettings.ContainsKey(singleVal.ValueName.Trim) Then
+                    Dim limSettings As LimitSetting = _Options.LimitSettings.Item(singleVal.ValueName.Trim)
                     If limSettings.LowActive Then aLimits(0) = limSettings.LowValue
                     If limSettings.HighActive Then aLimits(1) = limSettings.HighValue
                 End If
@@ -815,10 +816,10 @@ Public Class PDFDataReport
 
             'Alle Elemente oben
             Dim line As New ZedGraph.LineObj(0, 0, 0, 0)
-            line.Location.CoordinateFrame = ZedGraph.CoordType.XChartFractionY2Scale
+            line.Location.CoordinateFrame = ZedGraph.CoordType.XScaleYChartFraction
             line.Location.AlignH = ZedGraph.AlignH.Center
             line.Line.Width = 2.5
-            line.Location.X = CSng(_Options.RollerPos.ToOADate)
+            line.Location.X = _Options.RollerPos.ToOADate
             line.Location.Y = 0
             line.Location.Height = 1
             zedGraphControl.GraphPane.GraphObjList.Add(line)
@@ -1243,10 +1244,10 @@ Public Class PDFDataReport
 
             'Alle Elemente oben
             Dim line As New ZedGraph.LineObj(0, 0, 0, 0)
-            line.Location.CoordinateFrame = ZedGraph.CoordType.XChartFractionY2Scale
+            line.Location.CoordinateFrame = ZedGraph.CoordType.XScaleYChartFraction
             line.Location.AlignH = ZedGraph.AlignH.Center
             line.Line.Width = 2.5
-            line.Location.X = CSng(_Options.RollerPos.ToOADate)
+            line.Location.X = _Options.RollerPos.ToOADate
             line.Location.Y = 0
             line.Location.Height = 1
             zedGraphControl.GraphPane.GraphObjList.Add(line)
@@ -1286,7 +1287,7 @@ Public Class PDFDataReport
             ' Values are collected across all curves, and equal values share one label; the
             ' comparison is exact on Single.
             Dim valList As New List(Of Single)
-            For Each valDat In rep.SummaryValueData
+            For Each valDat In valData
                 currDiff = Double.MaxValue
                 currValue = Single.NaN
                 For Each myPoint In valDat.Data
@@ -2004,10 +2005,10 @@ Public Class PDFDataReport
 
             'Alle Elemente oben
             Dim line As New ZedGraph.LineObj(0, 0, 0, 0)
-            line.Location.CoordinateFrame = ZedGraph.CoordType.XChartFractionY2Scale
+            line.Location.CoordinateFrame = ZedGraph.CoordType.XScaleYChartFraction
             line.Location.AlignH = ZedGraph.AlignH.Center
             line.Line.Width = 2.5
-            line.Location.X = CSng(_Options.RollerPos.ToOADate)
+            line.Location.X = _Options.RollerPos.ToOADate
             line.Location.Y = 0
             line.Location.Height = 1
             zedGraphControl.GraphPane.GraphObjList.Add(line)
@@ -2230,10 +2231,10 @@ Public Class PDFDataReport
 
             'Alle Elemente oben
             Dim line As New ZedGraph.LineObj(0, 0, 0, 0)
-            line.Location.CoordinateFrame = ZedGraph.CoordType.XChartFractionY2Scale
+            line.Location.CoordinateFrame = ZedGraph.CoordType.XScaleYChartFraction
             line.Location.AlignH = ZedGraph.AlignH.Center
             line.Line.Width = 2.5
-            line.Location.X = CSng(_Options.RollerPos.ToOADate)
+            line.Location.X = _Options.RollerPos.ToOADate
             line.Location.Y = 0
             line.Location.Height = 1
             zedGraphControl.GraphPane.GraphObjList.Add(line)
@@ -2503,10 +2504,10 @@ Public Class PDFDataReport
             Next
             Return myHeaderInfo
         Catch ex As Exception
-            ' Any exception returns Nothing instead of a partly filled HeaderInfo. This includes a
+            ' Any exception returns the HeaderInfo filled so far. This includes a
             ' section marker too close to the end of the array and an interval TimeSpan.Parse
             ' cannot read.
-            Return Nothing
+            Return myHeaderInfo
         End Try
     End Function
 
@@ -2557,8 +2558,8 @@ Public Class PDFDataReport
     End Sub
 
     ''' <summary>
-    ''' This is the mirror of AddUpperLimitBar. The band lies between the limit and Ceiling(currMin
-    ''' * 4), and the scale is widened by one major step when the limit reaches past the current
+    ''' This is the mirror of AddUpperLimitBar. The band lies between the limit and a point well
+    ''' below currMin, and the scale is widened by one major step when the limit reaches past the current
     ''' range.
     ''' </summary>
     Private Sub AddLowerLimitBar(ByVal zgc As ZedGraph.ZedGraphControl, ByVal limit As Single)
@@ -2586,7 +2587,7 @@ Public Class PDFDataReport
         End If
 
 
-        Dim xMax As Double = Math.Ceiling(currMin * 4)
+        Dim xMax As Double = Math.Floor(currMin - (Math.Abs(currMin) + Math.Abs(currMax - currMin)) * 4)
 
         Dim myBarObj As ZedGraph.BoxObj = New ZedGraph.BoxObj(DateTime.MinValue.ToOADate, limit, DateTime.MaxValue.ToOADate, limit - xMax)
 
@@ -2619,6 +2620,7 @@ Public Class PDFDataReport
         ' GetTempFileName creates an empty .tmp file. The JPEG is written into it under that name,
         ' and MigraDoc reads it when rendering.
         Dim tmpCharFile As String = System.IO.Path.GetTempFileName
+        _TempFiles.Add(tmpCharFile)
         Dim jgpEncoder As System.Drawing.Imaging.ImageCodecInfo = GetEncoder(Drawing.Imaging.ImageFormat.Jpeg)
         Dim myEncoder As System.Drawing.Imaging.Encoder = System.Drawing.Imaging.Encoder.Quality
         Dim myEncoderParameters = New System.Drawing.Imaging.EncoderParameters(1)
@@ -2626,7 +2628,9 @@ Public Class PDFDataReport
         Dim myEncoderParameter = New System.Drawing.Imaging.EncoderParameter(myEncoder, 100L)
         myEncoderParameters.Param(0) = myEncoderParameter
 
-        zgc.MasterPane.GetImage.Save(tmpCharFile, jgpEncoder, myEncoderParameters)
+        Using chartImage = zgc.MasterPane.GetImage
+            chartImage.Save(tmpCharFile, jgpEncoder, myEncoderParameters)
+        End Using
         zgc.Dispose()
 
         Return tmpCharFile
@@ -2669,6 +2673,15 @@ Public Class PDFDataReport
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+
+        'temporäre Diagrammbilder entfernen
+        For Each tmpFile In _TempFiles
+            Try
+                System.IO.File.Delete(tmpFile)
+            Catch ex As Exception
+            End Try
+        Next
+        _TempFiles.Clear()
     End Sub
 
     ''' <summary>
@@ -2685,7 +2698,7 @@ Public Class PDFDataReport
             'entweder per SMTP
             If mSett.EnableSMTP Then
                 'neue SMTP-Verbindung aufbauen
-                Dim cClient = New System.Net.Mail.SmtpClient
+                Using cClient As New System.Net.Mail.SmtpClient
                 ' "host:port" sets both host and port. A port that is not a number throws, and
                 ' that is logged by the general handler.
                 If mSett.ServerName.Contains(":") Then
@@ -2704,15 +2717,16 @@ Public Class PDFDataReport
                 For Each item In _Options.MailReceivers
                     ' Each receiver gets its own message. An exception for one receiver stops the
                     ' loop, so the receivers after it get nothing.
-                    Dim mailMsg As New System.Net.Mail.MailMessage
-                    mailMsg.From = New System.Net.Mail.MailAddress(mSett.SenderAddress)
-                    mailMsg.Subject = _Options.Title
-                    mailMsg.To.Add(item)
-                    mailMsg.Attachments.Add(New System.Net.Mail.Attachment(_Options.SavePath))
-                    cClient.Send(mailMsg)
-                    ' Disposing the message also releases its attachment's handle on the PDF.
-                    mailMsg.Dispose()
+                    Using mailMsg As New System.Net.Mail.MailMessage
+                        mailMsg.From = New System.Net.Mail.MailAddress(mSett.SenderAddress)
+                        mailMsg.Subject = _Options.Title
+                        mailMsg.To.Add(item)
+                        mailMsg.Attachments.Add(New System.Net.Mail.Attachment(_Options.SavePath))
+                        cClient.Send(mailMsg)
+                        ' Disposing the message also releases its attachment's handle on the PDF.
+                    End Using
                 Next
+                End Using
 
             Else
                 'oder per Collaboration
