@@ -63,6 +63,7 @@ Public Class PrintTable
 #Region "Print Table"
     Public Sub PrintData(ByVal ShowDialog As Boolean)
         Try
+            If PrintFont IsNot Nothing Then PrintFont.Dispose()
             PrintFont = New Font("Arial", m_FontSize)
             pd = New Printing.PrintDocument
 
@@ -76,7 +77,7 @@ Public Class PrintTable
             LinesPerPage = Math.Round((pd.DefaultPageSettings.Bounds.Height - pd.DefaultPageSettings.Margins.Top - pd.DefaultPageSettings.Margins.Bottom) / PrintFont.Height, 0)
             ' This count covers all rows, and the dialog's page limits are based on it. It is
             ' counted again only if the user picks Selection.
-            PageCount = CalcPageCount(False)
+            PageCount = Math.Max(CalcPageCount(False), 1)
             PrintDate = Now
 
             If ShowDialog = True Then
@@ -246,14 +247,13 @@ Public Class PrintTable
             End With
 
             If ev.PageSettings.PrinterSettings.PrintRange = Printing.PrintRange.SomePages Then
-                If StartPage < ev.PageSettings.PrinterSettings.FromPage Then
+                Do While StartPage < ev.PageSettings.PrinterSettings.FromPage
                     StartPage += 1
                     ' Pages before FromPage are skipped by moving ahead one full page of lines.
                     ' The step must match the loop's limit so later pages start on the right line.
                     CurDataLine += (LinesPerPage - 2)
-                    ev.HasMorePages = True
-                    Exit Sub
-                ElseIf StartPage > ev.PageSettings.PrinterSettings.ToPage Then
+                Loop
+                If StartPage > ev.PageSettings.PrinterSettings.ToPage Then
                     ev.HasMorePages = False
                     CurDataLine = 0
                     StartPage = 1
@@ -293,7 +293,7 @@ Public Class PrintTable
             StartPage += 1
 
             'Determine whether are more pages to print and setup for next page
-            If CurDataLine < DataToPrint.Count Then
+            If CurDataLine < DataToPrint.Count AndAlso Not (ev.PageSettings.PrinterSettings.PrintRange = Printing.PrintRange.SomePages AndAlso StartPage > ev.PageSettings.PrinterSettings.ToPage) Then
                 'there are more lines to print so more pages so continue
                 ev.HasMorePages = True
             Else
