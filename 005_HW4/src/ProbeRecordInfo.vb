@@ -23,14 +23,18 @@ Imports System.ComponentModel
         End Set
     End Property
 
+    Private Shared s_OKImage As Image
+    Private Shared s_StopImage As Image
     Public ReadOnly Property ActivatedImage() As Image
         Get
-            ' Every read builds a new Bitmap from an embedded resource scoped to this type's
-            ' namespace.
+            ' The first read of each state builds a Bitmap from an embedded resource scoped to
+            ' this type's namespace; later reads return that same Bitmap.
             If (m_Activated) Then
-                ActivatedImage = New Bitmap(Me.GetType, "OK.bmp")
+                If s_OKImage Is Nothing Then s_OKImage = New Bitmap(Me.GetType, "OK.bmp")
+                ActivatedImage = s_OKImage
             Else
-                ActivatedImage = New Bitmap(Me.GetType, "Stop.bmp")
+                If s_StopImage Is Nothing Then s_StopImage = New Bitmap(Me.GetType, "Stop.bmp")
+                ActivatedImage = s_StopImage
             End If
         End Get
     End Property
