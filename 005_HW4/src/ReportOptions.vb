@@ -244,8 +244,8 @@ Public Class ReportOptions
         ' An empty dictionary yields an empty string rather than Nothing.
         For Each KVP As KeyValuePair(Of String, LimitSetting) In LimitSettings
             ' The key is passed through Tools.EncodeBase64String before "_" is used as the field
-            ' separator. Numbers use the current culture's format.
-            Dim Line As String = String.Format("{0}_{1}_{2}_{3}_{4}", _
+            ' separator. Numbers use the invariant culture's format.
+            Dim Line As String = String.Format(Globalization.CultureInfo.InvariantCulture, "{0}_{1}_{2}_{3}_{4}", _
                                                Tools.EncodeBase64String(KVP.Key), _
                                                KVP.Value.HighActive, KVP.Value.HighValue, _
                                                KVP.Value.LowActive, KVP.Value.LowValue)
@@ -268,9 +268,9 @@ Public Class ReportOptions
                     Try
                         Dim Name As String = Tools.DecoceBase64String(Parts(0))
                         Dim HighAct As Boolean = Boolean.Parse(Parts(1))
-                        Dim HighValue As Single = Single.Parse(Parts(2))
+                        Dim HighValue As Single = ParseLimitValue(Parts(2))
                         Dim LowAct As Boolean = Boolean.Parse(Parts(3))
-                        Dim LowValue As Single = Single.Parse(Parts(4))
+                        Dim LowValue As Single = ParseLimitValue(Parts(4))
                         Dim ls As New LimitSetting
                         ls.HighActive = HighAct
                         ls.HighValue = HighValue
@@ -286,4 +286,13 @@ Public Class ReportOptions
             Next
         End If
     End Sub
+
+    Private Shared Function ParseLimitValue(ByVal Text As String) As Single
+        Dim Value As Single
+        If Single.TryParse(Text, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Value) Then
+            Return Value
+        End If
+        ' Text written in the current culture's format.
+        Return Single.Parse(Text)
+    End Function
 End Class
