@@ -127,6 +127,11 @@ Imports System.ComponentModel
                 Else
                     AddSpecialHandlerMonthCalendar(TempControl)
                 End If
+            ElseIf (TypeOf TempControl Is Button) AndAlso TempControl IsNot Me Then
+                If UCase(TempControl.Tag) = "NOMONITORING" Then
+                Else
+                    AddSpecialHandlerButton(TempControl)
+                End If
             ElseIf ((TypeOf TempControl Is Panel) Or (TypeOf TempControl Is GroupBox) Or _
              (TypeOf TempControl Is TabControl) Or (TypeOf TempControl Is TabPage) Or _
              (TypeOf TempControl Is SplitContainer) Or (TypeOf TempControl Is FlowLayoutPanel) Or _
