@@ -62,19 +62,21 @@ Public Class RoListView
             Sel = Data
             ' Replaces Sel with a new one-element array, leaving the caller's array unchanged.
             ReDim Sel(0)
+            Dim n As Integer = 0
             For V As Integer = 0 To Data.Length - 1
                 ' Entries whose row or column lies outside the current items are skipped. The
                 ' column is checked against the first item's sub-item count.
                 If Data(V).Row < Items.Count Then
                     If Data(V).Column < Items(0).SubItems.Count Then
-                        ReDim Preserve Sel(V)
-                        Sel(V) = Data(V)
+                        ReDim Preserve Sel(n)
+                        Sel(n) = Data(V)
+                        n += 1
                     End If
                 End If
             Next
-            ' SelectedCount ends equal to Sel.Length.
+            ' SelectedCount ends equal to the number of entries kept.
             SelectedCount = 0
-            For V As Integer = 0 To Sel.Length - 1
+            For V As Integer = 0 To n - 1
                 SelectedCount += 1
             Next V
         Catch ex As Exception
@@ -345,7 +347,7 @@ Public Class RoListView
                     Else
                         ' A Ctrl-click on a cell that is already selected removes it from the
                         ' selection.
-                        If CtrlPressed And IsSelected(n, Row) Then
+                        If CtrlPressed And IsSelectedIntern(n, Row) Then
                             'Ein markiertes Item ein 2.mail klicken -> Item deaktivieren
                             UnSelectItem(n, Row)
                         Else
@@ -383,6 +385,7 @@ Public Class RoListView
             End If
             If e.KeyCode = System.Windows.Forms.Keys.Up Then
                 If FullRowSelected Or SelectedCount = 1 Then
+                    BeginUpdate()
                     For V = 0 To Sel.Length - 1
                         If Sel(V).Row > 0 Then Sel(V).Row -= 1
                     Next V
