@@ -259,6 +259,7 @@ Friend Class FileListView
           If A = 2 Then arrFIFiles = dirinfo.GetFiles("*.EVT")
           If A = 3 Then arrFIFiles = dirinfo.GetFiles("*.DAT")
           If A = 4 Then arrFIFiles = dirinfo.GetFiles("*.TXT")
+          If A = 5 Then arrFIFiles = dirinfo.GetFiles("*.EXE")
           If A = 6 Then arrFIFiles = dirinfo.GetFiles("*.ERR")
         Catch
           Exit Sub
