@@ -87,7 +87,7 @@ Public Class clAlarm
     Sub LoadAlarmFromDisk(ByVal FileName As String)
         Dim TempAlerts As New tsAlertInfo
         Dim Line As String
-        Dim FileReader As StreamReader
+        Dim FileReader As StreamReader = Nothing
         Dim Index As Integer = -1
         Dim CRCString As String
         Dim CRC As New System.Text.StringBuilder
@@ -229,6 +229,8 @@ Public Class clAlarm
                             ' is still added, so readers must test that field.
                             If Protocol.CRC32(CRC.ToString) <> CRCString Then
                                 TempAlerts.CRC = -1
+                            Else
+                                TempAlerts.CRC = 0
                             End If
                             ' A fresh builder makes the next record's checksum cover only its own
                             ' lines.
@@ -242,6 +244,7 @@ Public Class clAlarm
             FileReader.Close()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            If FileReader IsNot Nothing Then FileReader.Close()
         End Try
     End Sub
 End Class
