@@ -128,7 +128,13 @@ Public Class clAutoDownload
     ''' <summary>Checks if there is a new file on the device, that has not been read yet.</summary>
     ''' <param name="idx"></param>
     Private Function DoHLNTAutoDownload(ByVal idx As Integer) As HLNTAutoDlResult
-        Dim file As Command.DirectoryEntry = GetNextFile(idx)
+        Dim file As Command.DirectoryEntry
+        Try
+            file = GetNextFile(idx)
+        Catch ex As System.ApplicationException
+            Event_Logg(ex.Message, ex.StackTrace)
+            Return HLNTAutoDlResult.Failed
+        End Try
         If file.FileName = "" Then
             DownloadComplete(idx)
             Return HLNTAutoDlResult.NoMoreFiles
@@ -257,7 +263,6 @@ Public Class clAutoDownload
         Try
             Dim FileName As String = GetFileName(Index, File)
             Dim Path As String = strUnit(Index).AutoDownload.FilePath & "\" & FileName
-            downloadedPath = Path.Clone
             Dim MemStream As MemoryStream
             Dim Set_Port As Protocol.tsCommSettings
             Dim Code As Command.eCode
@@ -324,6 +329,7 @@ Public Class clAutoDownload
                     NewFile2.SourceDate = File.WriteTime
                     strUnit(Index).AutoDownload.Files.Add(NewFile2)
                 End If
+                downloadedPath = Path.Clone
             End If
             ' InfoStatus must become True on every exit path, including the failed-download and
             ' exception paths. The progress thread loops until it does.
