@@ -959,7 +959,7 @@ Partial Public Class frmAdjust
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.sys|xAlle Dateien|*.*"
+        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.dat;*.sys|xAlle Dateien|*.*"
         Me.OpenFileDialog1.Title = "xKonfigurationsdatei laden"
         '
         'SaveFileDialog1
