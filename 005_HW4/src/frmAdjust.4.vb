@@ -12,6 +12,7 @@ Partial Public Class frmAdjust
     ''' </summary>
     Private Sub SetAdjust()
 
+        Dim bPortClaimed As Boolean = False
         Try
 
             ' Ice is the default reference selection when the dialog opens.
@@ -169,7 +170,10 @@ Partial Public Class frmAdjust
                 ' True here means the port was still in use when the wait ended, so no probe read
                 ' takes place.
                 Result = Var.ComportIsUsed
-                If Var.ComportIsUsed = False Then Var.ComportIsUsed = True
+                If Var.ComportIsUsed = False Then
+                    Var.ComportIsUsed = True
+                    bPortClaimed = True
+                End If
             End SyncLock
             If Result = True Then
             Else
@@ -219,9 +223,12 @@ Partial Public Class frmAdjust
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            If Var.meRight(Var.eUserRights.Adjust) = False Then
+                BtnOK.Enabled = False
+            End If
         Finally
-            ' Clears the port flag on every exit path, including after an exception.
-            Var.ComportIsUsed = False
+            ' Clears the port flag on every exit path once this dialog claimed it, including after an exception.
+            If bPortClaimed Then Var.ComportIsUsed = False
         End Try
 
 
