@@ -181,13 +181,14 @@ Partial Public Class frmAdjust
         Dim Nfo As String = ""
         Dim bOk As Boolean = False
         Dim bNoAdjust As Boolean = False
+        Dim bComClaimed As Boolean = False
 
         Try
 
             ' Both buttons stay disabled for the whole run because the port wait and the dew-point
             ' search pump messages with DoEvents. Every Exit Sub below still passes through
-            ' Finally, which re-enables them and clears ComportIsUsed, even on exits before the
-            ' port was claimed.
+            ' Finally, which re-enables them and clears ComportIsUsed only if this run claimed
+            ' the port.
             BtnOK.Enabled = False
             BtnCancel.Enabled = False
 
@@ -436,6 +437,7 @@ Partial Public Class frmAdjust
                 WasUsed = ComportIsUsed
                 If ComportIsUsed = False Then
                     ComportIsUsed = True 'will by Release in the finally part at last
+                    bComClaimed = True
                 End If
             End SyncLock
 
@@ -530,7 +532,9 @@ Partial Public Class frmAdjust
             BtnOK.Enabled = True
             BtnCancel.Enabled = True
 
-            ComportIsUsed = False 'Release Com
+            If bComClaimed = True Then
+                ComportIsUsed = False 'Release Com
+            End If
 
         End Try
     End Sub
