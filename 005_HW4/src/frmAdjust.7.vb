@@ -16,9 +16,9 @@ Partial Public Class frmAdjust
     ''' or deletes it.
     ''' </summary>
     Private Sub makeJusProtokoll()
+        Dim TestSW As System.IO.StreamWriter = Nothing
         Try
             Dim i As Integer
-            Dim TestSW As System.IO.StreamWriter
             Dim FName As String
             ' The file name starts with the unit serial number plus "_ADJ". Reports for different
             ' units are therefore numbered separately.
@@ -796,6 +796,7 @@ Partial Public Class frmAdjust
         Catch ex As System.Exception
             ' Any exception ends the export at the step where it happens and is only passed to the
             ' event log. The caller gets no sign that the report is missing or incomplete.
+            If TestSW IsNot Nothing Then TestSW.Dispose()
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
