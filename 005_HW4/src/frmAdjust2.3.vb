@@ -71,7 +71,7 @@ Partial Public Class frmAdjust2
             ' Accepts an optional minus, digits, and an optional fraction with '.' or ','. For
             ' example, "12" and "-3,5" pass, while ".5" and "5." fail. If Konst is Nothing, Trim
             ' throws, the exception is caught, and the result is False.
-            Return Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?$")
+            Return Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?$")
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -83,7 +83,7 @@ Partial Public Class frmAdjust2
 
             ' Like CheckFloat, but it also allows an exponent of one or two digits. For example,
             ' "1.5e-3" passes and "1e100" fails.
-            Return Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?([e|E][-|\+]?[\d]{1,2})?$")
+            Return Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?([eE][-\+]?[\d]{1,2})?$")
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
