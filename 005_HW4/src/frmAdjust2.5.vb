@@ -255,7 +255,7 @@ Partial Public Class frmAdjust2
             Me.lblStatus.Text = LNG("$152Justiere Temperatur...")
             Me.StatusStrip1.Refresh()
 
-            ' The stored points are converted in place, so TempAquire holds Celsius from here on.
+            ' The stored points are converted in place, so TempAquire holds Celsius until a failed write converts them back.
             ' The nominal values are treated as Fahrenheit as well.
             If IsFarenheit = True Then
                 Me.TempAquire.RefValue1 = CSng((Me.TempAquire.RefValue1 - 32) / 1.8)
@@ -341,6 +341,12 @@ Partial Public Class frmAdjust2
             Else
                 Var.INI.WriteUserEvt(Now(), IniFile.eINILogType.AdjustTempError, IniFile.StrUnit(INI_Index).UnitTypeName & " " & Device.Measure.Serialnumber)
                 Me.lblStatus.Text = LNG("$154Fehler beim Temperatur justieren")
+                If IsFarenheit = True Then
+                    Me.TempAquire.RefValue1 = CSng(Me.TempAquire.RefValue1 * 1.8 + 32.0)
+                    Me.TempAquire.RefValue2 = CSng(Me.TempAquire.RefValue2 * 1.8 + 32.0)
+                    Me.TempAquire.NominalValue1 = CSng(Me.TempAquire.NominalValue1 * 1.8 + 32.0)
+                    Me.TempAquire.NominalValue2 = CSng(Me.TempAquire.NominalValue2 * 1.8 + 32.0)
+                End If
             End If
 
         Catch UserEvent
@@ -382,7 +388,7 @@ Partial Public Class frmAdjust2
                 TempAquire.NominalValue2 = Device.Measure.Probe(0).Temp
             End If
             TempAquire.AquireDate = Now()
-            ' The count is raised before the write, so it also advances when the device rejects
+            ' The count is raised before the write and lowered again when the device rejects
             ' the point.
             TempAquire.AquireCount += CByte(1)
             If Device.CommViaHCC = True Or Device.CommViaHygroLog = True Then
@@ -394,6 +400,7 @@ Partial Public Class frmAdjust2
                 Me.txbTempCali.Text = ""
                 Me.lblStatus.Text = LNG("$002OK")
             Else
+                TempAquire.AquireCount -= CByte(1)
                 Me.lblStatus.Text = LNG("$006Fehler")
             End If
         Catch ex As Exception
@@ -407,13 +414,14 @@ Partial Public Class frmAdjust2
                 Exit Sub
             End If
 
-            Dim frm As New frmCalibReportSettings
-            If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim settings As frmCalibReportSettings.ReportCreationOptions = frm.Settings
-                ShowKalibrationProtokoll(False, settings)
-                ' Acquired points are deleted only when the report options ask for it.
-                If settings.DeleteAcquired Then DeleteTempAquired()
-            End If
+            Using frm As New frmCalibReportSettings
+                If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Dim settings As frmCalibReportSettings.ReportCreationOptions = frm.Settings
+                    ShowKalibrationProtokoll(False, settings)
+                    ' Acquired points are deleted only when the report options ask for it.
+                    If settings.DeleteAcquired Then DeleteTempAquired()
+                End If
+            End Using
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
