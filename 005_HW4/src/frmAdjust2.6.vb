@@ -174,7 +174,7 @@ Partial Public Class frmAdjust2
       ' Only whole numbers match. An entry like "<50.5" fails the pattern and is reported as an
       ' invalid range.
       If System.Text.RegularExpressions.Regex.IsMatch(Me.txbAdjustRange.Text.Trim, _
-                                                      "^[\<|>][\d]+$") Then
+                                                      "^[\<>][\d]+$") Then
         Dim sign As Char = Me.txbAdjustRange.Text.Trim.Chars(0)
         Dim fvalue As Single = Var.RoVal(Me.txbAdjustRange.Text.Trim.Remove(0, 1))
 
@@ -368,7 +368,7 @@ Partial Public Class frmAdjust2
           'Sind die Daten keine Punkte werden anschliessend für den Wizzard eingesetzt, welcher nur 2Punkte benötigt.
           '.Points werden verwendet, wenn der Feuchtewert um mehr als 20% vom Feuchtewert der letzten Adjustierung abweicht.
           Dim Points(9) As Single
-          For i = 0 To Me.Device.SensorData.AquireCount - 1
+          For i = 0 To Math.Min(Me.Device.SensorData.AquireCount, Points.Length) - 1
             'Feuchtewert aus Gerät ist in % mit Faktor 100
             Points(i) = CSng(Me.Device.SensorData.NominalValues(i) / 100)
           Next
