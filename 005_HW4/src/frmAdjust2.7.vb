@@ -345,9 +345,15 @@ Partial Public Class frmAdjust2
 					' The sensor data is written with both tables, the new factory table and the
 					' zeroed adjust values. Progress events are reported only during this write.
 					Device.SensorData.WriteMode = HygroClip.DeviceSensorData.eWriteMode.OHNE_GEW_UND_TRIM
-					Device.Write(Device.SensorData, -1)
+					Dim eWriteResult As AsciiProtocol.eCODE = Device.Write(Device.SensorData, -1)
 
 					RemoveHandler Device.WriteDataProgress, AddressOf Device_WriteDataProgress 'von Ramfehler melden
+
+					If eWriteResult <> AsciiProtocol.eCODE.SUCCESS Then
+						lblStatus.Text = LNG("$006Kommunikationsfehler") 'Kommunikationsfehler
+						pbProgress.Visible = False
+						Exit Sub
+					End If
 
 					Device.FDAInfo.OriginalHumiID = IniFile.StrLiscense.lLiscenseSNR
 					Device.FDAInfo.OriginalHumiDate = Now()
@@ -472,6 +478,8 @@ Partial Public Class frmAdjust2
 			End If
 		Catch ex As Exception
 			Var.Event_Logg(ex.Message, ex.StackTrace)
+		Finally
+			FDialog.Dispose()
 		End Try
 	End Sub
 
