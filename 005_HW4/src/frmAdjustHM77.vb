@@ -11,6 +11,7 @@ Public Class frmAdjustHM77
   Private WithEvents HMDevice As IxlaVia.HM77
   Private HM77Password As IxlaVia.HM77.HM77Password
   Private OldTempFDA As IxlaVia.HM77.HM77FDAInfo
+  Private ResetTempDone As Boolean
 
   Public Sub New()
 
@@ -238,6 +239,8 @@ Public Class frmAdjustHM77
           sText &= ", " & Format(Me.Device.FDAInfo.OriginalHumiPoints(i), "0.0") & "%"
         Next
         If (Device.FDAInfo.OriginalHumiCount > 5) Then
+          RemoveHandler Me.lblOriginalHumiPoints.MouseEnter, AddressOf Me.lblOriginalHumiPoints_MouseEnter
+          RemoveHandler Me.lblOriginalHumiPoints.MouseLeave, AddressOf Me.lblOriginalHumiPoints_MouseLeave
           AddHandler Me.lblOriginalHumiPoints.MouseEnter, AddressOf Me.lblOriginalHumiPoints_MouseEnter
           AddHandler Me.lblOriginalHumiPoints.MouseLeave, AddressOf Me.lblOriginalHumiPoints_MouseLeave
           sText &= " ..."
@@ -276,6 +279,8 @@ Public Class frmAdjustHM77
         sText &= ", " & Format(Me.Device.FDAInfo.HumiAdjustPoints(i), "0.0") & "%"
       Next i
       If (Device.FDAInfo.HumiAdjustCount > 5) Then
+        RemoveHandler Me.lblHumiAdjustPoints.MouseEnter, AddressOf Me.lblHumiAdjustPoints_MouseEnter
+        RemoveHandler Me.lblHumiAdjustPoints.MouseLeave, AddressOf Me.lblHumiAdjustPoints_MouseLeave
         AddHandler Me.lblHumiAdjustPoints.MouseEnter, AddressOf Me.lblHumiAdjustPoints_MouseEnter
         AddHandler Me.lblHumiAdjustPoints.MouseLeave, AddressOf Me.lblHumiAdjustPoints_MouseLeave
         sText &= " ..."
@@ -377,6 +382,10 @@ Public Class frmAdjustHM77
         lblStatus.Text = LNG("$152Justiere Temperatur...")
         Me.StatusStrip1.Refresh()
         'Calc Coeff
+        Dim Ref1 As Single = Me.HMDevice.TempAcquire.RefValue1
+        Dim Ref2 As Single = Me.HMDevice.TempAcquire.RefValue2
+        Dim Nom1 As Single = Me.HMDevice.TempAcquire.NominalValue1
+        Dim Nom2 As Single = Me.HMDevice.TempAcquire.NominalValue2
         If (Me.IsFarenheit) Then
           ' Stored Fahrenheit values are converted to °C in place before the device is adjusted.
           ' Example: 77 °F becomes (77 - 32) / 1.8 = 25 °C.
@@ -423,6 +432,12 @@ Public Class frmAdjustHM77
         Else
           Var.INI.WriteUserEvt(Now, 269, IniFile.StrUnit(INI_Index).UnitTypeName & " " & Me.Device.Measure.Serialnumber)
           lblStatus.Text = LNG("$154Fehler beim Temperatur justieren")
+          If (Me.IsFarenheit) Then
+            Me.HMDevice.TempAcquire.RefValue1 = Ref1
+            Me.HMDevice.TempAcquire.RefValue2 = Ref2
+            Me.HMDevice.TempAcquire.NominalValue1 = Nom1
+            Me.HMDevice.TempAcquire.NominalValue2 = Nom2
+          End If
         End If
       End If
     Catch ex As Exception
@@ -485,6 +500,7 @@ Public Class frmAdjustHM77
         ' Resets the temperature curve to defaults first, so the single-point adjustment below
         ' starts from the default coefficients.
         Call Me.tsmResetTemp_Click(Me, Nothing)
+        If (Me.ResetTempDone) Then Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS Else Code = IxlaVia.AsciiProtocol.eCODE.DATA_ERROR
         If (Code = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
           Me.HMDevice.Adjust.Action = IxlaVia.HM77.DeviceAdjust.eAdjAction.Adjust
           Me.HMDevice.Adjust.Parameter = IxlaVia.HM77.DeviceAdjust.eAdjParameter.GewichtungTemp
@@ -646,7 +662,7 @@ Public Class frmAdjustHM77
 
   End Function
 
-  Private Function CalcOffset(ByVal Temp As Single, ByVal Count As Integer) As Single
+  Private Function CalcOffset(ByVal Temp As Single, ByVal Count As Single) As Single
     Try
       Dim C1, C2, RefC1 As Single
       C1 = HMDevice.Coefficients.PT100(0)
@@ -664,14 +680,13 @@ Public Class frmAdjustHM77
 
   End Function
 
-  Private Function CalcCount(ByVal Temp As Single) As Integer
+  Private Function CalcCount(ByVal Temp As Single) As Single
     Try
       Dim C1, C2 As Single
       C1 = HMDevice.Coefficients.PT100(0)
       C2 = HMDevice.Coefficients.PT100(1)
       ' Counts are 100 * (1 + C1*T + C2*T²) times the total gain (factory + user). Example: C1 =
-      ' 0.0039083, C2 = -5.775e-7 and T = 25 give 109.73; with a gain of 1 the Integer return
-      ' rounds this to 110.
+      ' 0.0039083, C2 = -5.775e-7 and T = 25 give 109.73 with a gain of 1.
       CalcCount = (100 * (1 + C1 * Temp + C2 * Temp * Temp) * (HMDevice.Coefficients.TempFactoryAdjust + HMDevice.Coefficients.TempUserAdjust))
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -836,6 +851,7 @@ Public Class frmAdjustHM77
     Dim Temp(2) As Single
 
     Try
+      Me.ResetTempDone = False
       If (Not Me.CheckWriteProtection) Then Exit Sub
       Me.lblStatus.Text = LNG("$169Temperaturkennlinie zurücksetzen")
       Me.StatusStrip1.Refresh()
@@ -859,6 +875,7 @@ Public Class frmAdjustHM77
         Me.txbKoeffizientB.Text = Format(Coff.PT100(1), "0.0000e-00")
         Me.txbKoeffizientC.Text = Format(Coff.PT100(2), "0.0000e-00")
         Me.lblStatus.Text = LNG("$170Temperaturkennlinie zurückgesetzt")
+        Me.ResetTempDone = True
         Call Me.ShowTempGraph()
       Else
         Me.lblStatus.Text = LNG("$006Kommunikationsfehler")
