@@ -497,11 +497,6 @@ Partial Public Class frmAdjustLowDp
                 Exit Sub
             End If
 
-            If Device.Adjust.RefValue < 0.0 Or Device.Adjust.RefValue > 100.0 Then
-                ShowToolTip(LNG("$151Referenzwert ungültig"), txbHumiRef)
-                Exit Sub
-            End If
-
             ' At most 100 points are acquired. Once the count reaches 100, a click does nothing
             ' and shows no status text.
             If DeviceInternalSensorData.AcquiredCount < 100 Then
@@ -530,6 +525,11 @@ Partial Public Class frmAdjustLowDp
                     Device.Adjust.RefValue = frmAdjust2.FpToHumi(TempMess, TempRef)
                 Else
                     Device.Adjust.RefValue = frmAdjust2.DpToHumi(TempMess, TempRef)
+                End If
+
+                If Device.Adjust.RefValue < 0.0 Or Device.Adjust.RefValue > 100.0 Then
+                    ShowToolTip(LNG("$151Referenzwert ungültig"), txbHumiRef)
+                    Exit Sub
                 End If
 
                 Device.Adjust.RefValueResolution = 3
