@@ -70,9 +70,9 @@ Partial Public Class frmAdjustLowDp
             End If
         Next
 
-        ' This fails when no point is visible (-100 > 100) or all visible values are equal, so the
+        ' This fails when no point is visible (-100 >= 100), so the
         ' Y axis keeps its last scale.
-        If iMaxY > iMinY Then
+        If iMaxY >= iMinY Then
 
             Dim iMaxYSicurezza As Single = 100
             Dim iMinYSicurezza As Single = -100
@@ -178,6 +178,7 @@ Partial Public Class frmAdjustLowDp
             result = NewDisc.ShowDialog
             ' The checkbox is saved even when the dialog is cancelled.
             IniFile.StrHW4Set.HideLDPAdjustDisclaimer = NewDisc.cbDisableDisc.Checked
+            NewDisc.Dispose()
             ' Only OK allows the adjustment.
             Return (result = DialogResult.OK)
         End If
