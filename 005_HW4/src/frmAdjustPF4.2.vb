@@ -11,16 +11,16 @@ Partial Public Class frmAdjustPF4
 
     Public Sub New(ByVal index As Integer)
 
+        InitializeComponent()
         Try
             INI_Index = index
             CommunicationStatus = eStatus.InProgress
             Device = New IxlaVia.PF4(IniFile.StrUnit(INI_Index).sUnitID)
             ThreadWorker.WorkerReportsProgress = True
             ThreadWorker.WorkerSupportsCancellation = True
-            ' The worker is started before InitializeComponent, so its work can run while the
-            ' controls are still being created.
+            ' The worker is started before InitForm, so its work can run while the
+            ' form is still being initialised.
             ThreadWorker.RunWorkerAsync()
-            InitializeComponent()
             InitForm()
             InitLanguage(Me)
             ' Context menu strips are not in the form's Controls collection, so the recursion from
@@ -58,14 +58,18 @@ Partial Public Class frmAdjustPF4
             ' ListView are not handled here.
             If Contr.GetType Is GetType(MenuStrip) Then
                 Dim mStrip As MenuStrip = Contr
-                For Each Men As ToolStripMenuItem In mStrip.Items
-                    InitMenu(Men)
+                For Each Men As ToolStripItem In mStrip.Items
+                    If Men.GetType Is GetType(ToolStripMenuItem) Then
+                        InitMenu(Men)
+                    End If
                 Next
             End If
             If Contr.GetType Is GetType(ContextMenuStrip) Then
                 Dim mStrip As ContextMenuStrip = Contr
-                For Each Men As ToolStripMenuItem In mStrip.Items
-                    InitMenu(Men)
+                For Each Men As ToolStripItem In mStrip.Items
+                    If Men.GetType Is GetType(ToolStripMenuItem) Then
+                        InitMenu(Men)
+                    End If
                 Next
             End If
             If Contr.GetType Is GetType(TreeView) Then
@@ -77,7 +81,10 @@ Partial Public Class frmAdjustPF4
             If Contr.GetType Is GetType(ListView) Then
                 Dim mListView As ListView = Contr
                 For Each mColumn As ColumnHeader In mListView.Columns
-                    mColumn.Text = INI.ReadLanguageFile("[form.AdjustPF4]", Format(Val(mColumn.Tag), "000000"))
+                    If Val(mColumn.Tag) > 0 Then
+                        Result = INI.ReadLanguageFile("[form.AdjustPF4]", Format(Val(mColumn.Tag), "000000"))
+                        If Result > "" Then mColumn.Text = Result
+                    End If
                 Next
             End If
 
