@@ -246,7 +246,7 @@ Partial Public Class frmAdjustPF4
             ' Accepts an optional minus, digits, then optionally one separator and more digits:
             ' "12", "-3.5" and "3,5" pass; ".5", "5." and "1e3" fail. On an exception Check stays
             ' False.
-            Check = System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?$")
+            Check = System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?$")
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
