@@ -1301,7 +1301,7 @@ Partial Public Class frmAlarmCard2
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.sys|xAlle Dateien|*.*"
+        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.dat;*.sys|xAlle Dateien|*.*"
         Me.OpenFileDialog1.Title = "xKonfigurationsdatei laden"
         '
         'lblVirtualKey
