@@ -203,7 +203,7 @@ Partial Public Class frmAlarmCard2
     Private Sub llChangeAddress_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llChangeAddress.LinkClicked
         Dim nr As String
         Dim newaddress As Byte
-        ' The regex allows 0..99 and the Val check below cuts that to 0..64.
+        ' The regex allows 0..99 and the Val check below cuts that to 1..64.
         Dim objRegEx As Regex = New Regex("^[0-9]{1,2}$") 'range 0..99
         Dim bServiceBusy As Boolean 'gibt die manuelle prüfung der service verfügbarkeit zurück
         Dim tTimeout As Timeout 'für warteschleifen
@@ -223,7 +223,7 @@ Partial Public Class frmAlarmCard2
 
             ' A cancelled InputBox returns an empty string, so nothing is done.
             If nr > "" Then
-                If objRegEx.IsMatch(nr) = False Or Val(nr) > 64 Then
+                If objRegEx.IsMatch(nr) = False Or Val(nr) < 1 Or Val(nr) > 64 Then
                     Beep()
                 Else
 
@@ -338,7 +338,7 @@ Partial Public Class frmAlarmCard2
     Private Sub llDeviceLock_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llDeviceLock.LinkClicked
         Dim sPassword As String
         Dim bLock As Boolean
-        Dim bServiceBusy As Boolean
+        Dim bServiceBusy As Boolean = True
         Dim eReturn As Command.eCode
         Dim tTimeout As Timeout 'für warteschleifen
 
@@ -389,6 +389,7 @@ Partial Public Class frmAlarmCard2
 
 
             ComportIsUsed = False
+            bServiceBusy = True 'released, so Finally leaves the flag to its next holder
 
             'Was beim Tastendruck auf die Linklabel geschehen soll ?
             If eReturn = Command.eCode.SUCCESS Then
@@ -415,8 +416,8 @@ Partial Public Class frmAlarmCard2
 
         Finally
             ' Finally also runs on the Exit Sub lines inside the Try, so every path out of this
-            ' handler clears the port flag.
-            ComportIsUsed = False
+            ' handler that claimed the port clears the port flag.
+            If Not bServiceBusy Then ComportIsUsed = False
         End Try
     End Sub
 
