@@ -51,6 +51,7 @@ Partial Public Class frmAlarmCard2
 
             If (SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
                 strWriter = New StreamWriter(SaveFileDialog1.FileName, False, System.Text.Encoding.Default)
+                Try
                 ' Written as the first line, ahead of the text box lines.
                 strWriter.WriteLine("[LOGIC]")
 
@@ -58,7 +59,9 @@ Partial Public Class frmAlarmCard2
                     strWriter.WriteLine(txtSource.Lines(i))
                 Next
 
-                strWriter.Close()
+                Finally
+                    strWriter.Close()
+                End Try
 
             End If
         Catch ex As Exception
@@ -112,6 +115,7 @@ Partial Public Class frmAlarmCard2
                 If (fInfo.Exists()) Then fInfo.Attributes = FileAttributes.Normal
 
                 sw = New StreamWriter(sFile, False, System.Text.Encoding.Default)
+                Try
                 sw.WriteLine("[#A]")
                 Dim i As Integer
                 For i = 0 To UserIDs.Length - 1
@@ -152,7 +156,9 @@ Partial Public Class frmAlarmCard2
                 s &= CRC
 
                 sw.WriteLine(s)
-                sw.Close()
+                Finally
+                    sw.Close()
+                End Try
                 sw = Nothing
 
                 fInfo = New FileInfo(sFile)
