@@ -250,8 +250,8 @@ Partial Public Class frmAlarmCard2
                     Index += 5
                 End If
 
-                ' Any opcode above 35 ends decoding, just like a 0 or 255 byte.
-                If Config(Index) > 35 Then Exit Do
+                ' Opcode 25 and any opcode above 35 end decoding, just like a 0 or 255 byte.
+                If Config(Index) > 35 Or Config(Index) = 25 Then Exit Do
 
             Loop
 
