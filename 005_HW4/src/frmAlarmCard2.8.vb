@@ -322,7 +322,7 @@ Partial Public Class frmAlarmCard2
     Private Function ByteToString(ByRef Data() As Byte, ByVal Index As Integer, _
                                   ByVal Length As Integer) As String
         Try
-            Dim I As Byte
+            Dim I As Integer
             For I = 0 To Length - 1
                 ByteToString &= Chr(Data(I + Index))
             Next
