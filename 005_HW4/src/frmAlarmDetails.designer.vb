@@ -229,7 +229,7 @@ Partial Class frmAlarmDetails
         'btnPrint
         '
         Me.btnPrint.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.btnPrint.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnPrint.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnPrint.Location = New System.Drawing.Point(146, 558)
         Me.btnPrint.Name = "btnPrint"
         Me.btnPrint.Size = New System.Drawing.Size(105, 23)
