@@ -205,7 +205,11 @@ Public Class frmAlarmDetails
                         _TemplateItems.Add(txtAlarmCancel.Text)
                         ' The file is created if it is missing. A text with line breaks is read
                         ' back by ReadAllLines as several separate suggestions.
-                        IO.File.AppendAllText(_TemplateFileName, txtAlarmCancel.Text & vbNewLine)
+                        Try
+                            IO.File.AppendAllText(_TemplateFileName, txtAlarmCancel.Text & vbNewLine)
+                        Catch ex As Exception
+                            Event_Logg(ex.Message, ex.StackTrace)
+                        End Try
                     End If
                 End If
             End If
@@ -217,6 +221,14 @@ Public Class frmAlarmDetails
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
+    End Sub
+
+    Private Sub txtAlarmCancel_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAlarmCancel.Enter
+        ' Entering the box by keyboard removes the placeholder as well.
+        If txtAlarmCancel.ForeColor = Color.Gray Then
+            txtAlarmCancel.Text = ""
+            txtAlarmCancel.ForeColor = Color.Black
+        End If
     End Sub
 
     Private Sub txtAlarmCancel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtAlarmCancel.MouseDown
@@ -256,8 +268,7 @@ Public Class frmAlarmDetails
     End Sub
 
     ''' <summary>
-    ''' btnPrint has DialogResult Cancel, so in a modal dialog a click also closes the form after
-    ''' printing.
+    ''' btnPrint has no DialogResult, so the form stays open after printing.
     ''' </summary>
     Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
         Try
@@ -448,7 +459,7 @@ Public Class frmAlarmDetails
             ListBox1.Visible = False
         Else
             ' While the list is shown the form has no CancelButton, so Escape closes only the
-            ' list. CheckKey restores the button afterwards.
+            ' list. The button is restored once the list is hidden.
             Me.CancelButton = Nothing
             ' Remembers the target box for SelectItem.
             ListBox1.Tag = source
@@ -456,6 +467,10 @@ Public Class frmAlarmDetails
             ListBox1.Items.AddRange(content)
             ListBox1.Visible = True
         End If
+    End Sub
+
+    Private Sub ListBox1_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.VisibleChanged
+        If Not ListBox1.Visible Then Me.CancelButton = Me.btnCancel
     End Sub
 
     Private Sub ListBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
