@@ -322,6 +322,7 @@ Partial Public Class frmCRP
             Return filename
 
         Catch ex As Exception
+            If writer IsNot Nothing Then writer.Close()
             Event_Logg(ex)
             Return Nothing
         End Try
