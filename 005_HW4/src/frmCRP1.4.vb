@@ -421,6 +421,7 @@ Partial Public Class frmCRP1
             Return ComSpec
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Dispose()
             Event_Logg(ex)
             ' Callers get Nothing on any failure, including a failure after the file was partly
             ' written.
