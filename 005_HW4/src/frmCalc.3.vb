@@ -348,9 +348,9 @@ Partial Public Class frmCalc
                 Dim frost_min1, frost_max1 As Double
 
 
-                ' Whether DewPoint or FrostPoint is searched depends on the sign of the entry as
-                ' typed, before any Fahrenheit conversion.
-                If CDbl(yy) < (0) Then
+                ' Whether DewPoint or FrostPoint is searched depends on the sign of the entry in
+                ' °C, so a Fahrenheit entry below 32 counts as negative.
+                If CDbl(yy) < (0) Or (IniFile.StrHW4Set.bUnitTemperature = 1 And CDbl(yy) < (32)) Then
                     min1 = True
                     frost_min1 = CDbl(yy)
                 Else
@@ -612,9 +612,9 @@ Partial Public Class frmCalc
                 py = Wert3 'hPa
 
                 u = xx 'w/f
-                ' With bUnitAbsHumi = 1 the entry is divided by 7, for example 70 gives 10. The
+                ' With bUnitConcentration = 1 the entry is divided by 7, for example 70 gives 10. The
                 ' output section multiplies by 7 when bUnitConcentration = 1.
-                If IniFile.StrHW4Set.bUnitAbsHumi = 1 Then u = u / (7) 'f in g/kg
+                If IniFile.StrHW4Set.bUnitConcentration = 1 Then u = u / (7) 'f in g/kg
 
                 ab = Wert2 '°C
 
@@ -720,7 +720,7 @@ Partial Public Class frmCalc
                 py = Wert3
                 '-----------------------------------------------
                 u = xx 'w/ft
-                If IniFile.StrHW4Set.bUnitAbsHumi = 1 Then u = u / (7) 'ft in g/kg
+                If IniFile.StrHW4Set.bUnitConcentration = 1 Then u = u / (7) 'ft in g/kg
 
                 ab = Wert2 '°C
 
@@ -831,7 +831,7 @@ Partial Public Class frmCalc
                 ab = Wert2 '°C
 
                 If IniFile.StrHW4Set.bUnitTemperature = 1 Then
-                    u = (u - 32) / (1.8)
+                    u = (u)
                     ab = (ab - 32) / (1.8)
                 End If
 
@@ -1144,9 +1144,9 @@ Partial Public Class frmCalc
                 py = Wert3 'hPa
                 '-----------------------------------------------
                 u = xx 'h
-                ' With bUnitEnthalpie = 1 the entry becomes 0.4299 * u + 7.68, for example 50
-                ' gives 29.175.
-                If IniFile.StrHW4Set.bUnitEnthalpie = 1 Then u = 0.4299 * u + 7.68 'Kcal/kg
+                ' With bUnitEnthalpie = 1 the entry becomes (u - 7.68) / 0.4299, for example 29.175
+                ' gives 50.
+                If IniFile.StrHW4Set.bUnitEnthalpie = 1 Then u = (u - 7.68) / 0.4299 'Kcal/kg
 
                 ab = Wert2 '°C
 
@@ -1441,7 +1441,7 @@ Partial Public Class frmCalc
                 'kJ/kg'k
                 h = h 'h kJ/kg'k
             End If
-            ' Same formula as the enthalpy input, for example 50 gives 29.175.
+            ' The inverse of the enthalpy input formula, for example 50 gives 29.175.
             If IniFile.StrHW4Set.bUnitEnthalpie = 1 Then
                 'kcal/kg
                 h = 0.4299 * h + (7.68) 'h kJ/kg'k
