@@ -205,7 +205,7 @@ Public Class frmCreateReport
     Private Sub rbSingleMode_CheckedChanged(sender As Object, e As EventArgs) Handles rbSingleMode.CheckedChanged
         Dim bSingle As Boolean = rbSingleMode.Checked
 
-        cbShowLabels.Checked = cbShowLabels.Checked
+        cbShowLabels.Checked = cbShowLabels.Checked And bSingle
         ' Labels are only possible in single mode.
         cbShowLabels.Enabled = bSingle
         ' Single mode turns the legend off. Combined mode keeps its current state.
@@ -465,6 +465,10 @@ Public Class frmCreateReport
                     End If
                 Next
             Next
+        End If
+
+        If clbValueNames.SelectedItem IsNot Nothing Then
+            clbValueNames_SelectedIndexChanged(clbValueNames, EventArgs.Empty)
         End If
 
         'Versteckte Values auf Liste anwenden
