@@ -141,7 +141,7 @@ Partial Public Class frmDigiInterface
             sw.WriteLine(lbl1k_T.Text & " : " & cmbUnitTemperature.Text)
             sw.WriteLine(lbl1k_P.Text & " : " & cmbUnitPressure.Text)
             sw.WriteLine(lbl1k_E.Text & " : " & cmbUnitEnthalpie.Text)
-            sw.WriteLine(lbl1k_DV.Text & " : " & cmbUnitEnthalpie.Text)
+            sw.WriteLine(lbl1k_DV.Text & " : " & cmbUnitConcentration.Text)
             sw.WriteLine(lbl1k_DG.Text & " : " & cmbUnitAbsHumi.Text)
             sw.WriteLine(TMP_OnScreenTitle)
 
@@ -287,6 +287,7 @@ Partial Public Class frmDigiInterface
 
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
+            If sw IsNot Nothing Then sw.Close()
         End Try
 
     End Sub
@@ -546,6 +547,7 @@ Partial Public Class frmDigiInterface
         Dim str As String
         Dim byAdr As Byte
         Dim RegEx As New System.Text.RegularExpressions.Regex("^[0-9]{1,2}$")
+        Dim PortTaken As Boolean = False
 
         Try
 
@@ -578,6 +580,7 @@ Partial Public Class frmDigiInterface
                     End SyncLock
 
                     If IsUsed = False Then
+                        PortTaken = True
 
                         Dim TmpCmSetting As Protocol.tsCommSettings = INI.GetComSettings(INI_Index)
                         TmpCmSetting.MasterOnly = False
@@ -608,8 +611,8 @@ Partial Public Class frmDigiInterface
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ' Runs on every exit from the Try, including the beep and no-input paths.
-            ComportIsUsed = False
+            ' Runs on every exit from the Try. The port is released only if this handler took it.
+            If PortTaken Then ComportIsUsed = False
         End Try
 
     End Sub
