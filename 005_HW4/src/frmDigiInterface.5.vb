@@ -59,6 +59,7 @@ Partial Public Class frmDigiInterface
     End Sub
 
     Private Sub llDeviceLock_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llDeviceLock.LinkClicked
+        Dim bOwnsComport As Boolean = False
         Try
             Dim Timeout As Timeout
             Dim sPassword As String
@@ -103,6 +104,7 @@ Partial Public Class frmDigiInterface
                 bTmpComportIsUsed = Var.ComportIsUsed
                 If Not Var.ComportIsUsed Then
                     Var.ComportIsUsed = True
+                    bOwnsComport = True
                 End If
             End SyncLock
 
@@ -115,6 +117,7 @@ Partial Public Class frmDigiInterface
                 ' The port is released before the UI is updated, so other users can reach the
                 ' device sooner.
                 Var.ComportIsUsed = False
+                bOwnsComport = False
                 ' The label and the stored lock state change only on success. A PASSWORD_ERROR
                 ' shows a message, and any other error leaves everything unchanged without one.
                 If eErr = 0 Then
@@ -137,7 +140,9 @@ Partial Public Class frmDigiInterface
         Catch ex As System.Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            Var.ComportIsUsed = False
+            If bOwnsComport Then
+                Var.ComportIsUsed = False
+            End If
         End Try
     End Sub
 
