@@ -38,9 +38,9 @@ Public Class frmElelctronicSig
         Try
             If CheckPW() Then
                 GenerateSignature()
-                ' Closes only when the check succeeds, so a wrong name or password leaves the
-                ' dialog open to retry.
-                Me.Close()
+                ' Closes only when the check and the signing succeed, so a wrong name or password
+                ' or a failed write leaves the dialog open to retry.
+                If userValidated Then Me.Close()
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -85,8 +85,8 @@ Public Class frmElelctronicSig
             '*** neue Variante zur Archivierung
             sText = sText & "[#e]" & sLan_Sig_End & vbCrLf '"(Ende des Signatureintrags)"
 
-            ' Set before the file is touched, so the block is kept even if the file is missing or
-            ' the write fails.
+            ' Set before the file is touched, so the block is kept even if the file is missing; a
+            ' failed write clears it again.
             m_SignatureString = sText
 
             '*** Konsolidierung ***
@@ -132,6 +132,11 @@ Public Class frmElelctronicSig
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            m_SignatureString = Nothing
+            userValidated = False
+            If IO.File.Exists(CurrentFile) Then
+                IO.File.SetAttributes(CurrentFile, IO.FileAttributes.ReadOnly)
+            End If
         End Try
     End Sub
 
@@ -224,8 +229,8 @@ Public Class frmElelctronicSig
 
             lblSoftwareType.Text = "HW4 " & Var.GetHW4Version() '"Software Version  : "
 
-            ' Named long date format gives the date only, without time.
-            lbldataNow.Text = Format(Now, "Long date")
+            ' Full date/time pattern gives the long date together with the time.
+            lbldataNow.Text = Now.ToString("F")
             TxBUserT.Text = Var.sMeName '"Benutzer      : "
             txtUserComment.Text = ""
             lblError.Text = ""      '"Fehlermeldung"
