@@ -23,7 +23,7 @@ Public Class frmEnterIP
                 sIP = String.Format("{0}.{1}.{2}.{3}", Me.TextBox1.Text, Me.TextBox2.Text, Me.TextBox3.Text, Me.TextBox4.Text)
 
                 If Me.CheckIP(sIP) = True Then
-                    ' This stores the text as typed, so "010" stays "010".
+                    ' CheckIP hands back each part without leading zeros, so "010" becomes "10".
                     NewIPAddress = sIP
                     Me.DialogResult = System.Windows.Forms.DialogResult.OK
                     Me.Close()
@@ -51,7 +51,7 @@ Public Class frmEnterIP
         GetIPAddress = NewIPAddress
     End Function
 
-    Private Function CheckIP(ByVal sIP As String) As Boolean
+    Private Function CheckIP(ByRef sIP As String) As Boolean
         Try
             Dim aIP() As String
             Dim i As Int64
