@@ -216,8 +216,8 @@ Public Class frmExplorer
                 ' These two rows are built from the unit's serial number and are not entries of
                 ' the device directory. Opening them reads the event log or the properties
                 ' directly.
-                LsVUnitSys.Items.Add(StrUnit(Var.StrTrv_.iMem).sUnitSerialNumber + ".EVT").SubItems.Add(Var.INI.ReadLanguageFile("[form.Explorer]", "000001"))
-                LsVUnitSys.Items.Add(StrUnit(Var.StrTrv_.iMem).sUnitSerialNumber + ".DAT").SubItems.Add(Var.INI.ReadLanguageFile("[form.Explorer]", "000000"))
+                LsVUnitSys.Items.Add(StrUnit(INI_Index).sUnitSerialNumber + ".EVT").SubItems.Add(Var.INI.ReadLanguageFile("[form.Explorer]", "000001"))
+                LsVUnitSys.Items.Add(StrUnit(INI_Index).sUnitSerialNumber + ".DAT").SubItems.Add(Var.INI.ReadLanguageFile("[form.Explorer]", "000000"))
                 StatusBarPanel1.Text = ""
             Else
                 CommunicationStatus = eStatus.Failed
@@ -235,7 +235,7 @@ Public Class frmExplorer
             If Not DownloadThread Is Nothing Then
                 ' While the download thread runs, closing is refused. The thread uses DownloadInfo
                 ' and the form's controls until it ends.
-                If DownloadThread.ThreadState = ThreadState.Running Then
+                If DownloadThread.IsAlive Then
                     MsgBox(Var.INI.ReadLanguageFile("[form.Explorer]", "000504"))
                     e.Cancel = True
                     Exit Sub
@@ -379,7 +379,7 @@ Public Class frmExplorer
     Private Function ReadAll() As Protocol.eCODE
         Dim Ecode As Protocol.eCODE = Protocol.eCODE.UNDEFINED
         Try
-            SetComSettings(Var.StrTrv_.iMem)
+            SetComSettings(INI_Index)
             Ecode = Device.DetectInstrument
             If Ecode = Protocol.eCODE.SUCCESS Then
                 System.Threading.Thread.Sleep(200)
@@ -623,6 +623,7 @@ Public Class frmExplorer
                         DownloadThread.Name = "DownloadThread"
                         DownloadThread.Start()
                     Else
+                        Var.ComportIsUsed = False
                         MsgBox(Var.INI.ReadLanguageFile("[form.Explorer]", "000018"))
 
                         DownloadInfo.DownloadStatus = eDownloadStatus.ErrorOccured
@@ -823,8 +824,10 @@ Public Class frmExplorer
             lblTitle.Text = Var.INI.ReadLanguageFile("[form.Explorer]", "000027")
             ' The status is set before the abort request, so that DownloadFile sees WaitForAbort
             ' when DownloadData2 returns and reports AbortOk instead of Terminated.
-            DownloadInfo.DownloadStatus = eDownloadStatus.WaitForAbort
-            Cmd.AbortDownloadProcess()
+            If DownloadInfo.DownloadStatus = eDownloadStatus.InProgress Then
+                DownloadInfo.DownloadStatus = eDownloadStatus.WaitForAbort
+                Cmd.AbortDownloadProcess()
+            End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -856,6 +859,11 @@ Public Class frmExplorer
                 cmCopyFile.Enabled = True
                 cmMoveFile.Enabled = True
                 cmDeleteFile.Enabled = True
+
+                If Not Var.meRight(Var.eUserRights.DownloadData) Then
+                    cmCopyFile.Enabled = False
+                    cmMoveFile.Enabled = False
+                End If
 
             ElseIf flvFiles.SelectedIndices.Count = 1 And flvFiles.Focused = True Then
                 cmOpenFile.Text = Var.INI.ReadLanguageFile("[form.Explorer]", "000110")
@@ -969,6 +977,11 @@ Public Class frmExplorer
                 mnuCopy.Enabled = True
                 mnuMove.Enabled = True
                 mnuDelete.Enabled = True
+
+                If Not Var.meRight(Var.eUserRights.DownloadData) Then
+                    mnuCopy.Enabled = False
+                    mnuMove.Enabled = False
+                End If
 
             ElseIf flvFiles.SelectedIndices.Count >= 1 And flvFiles.Focused = True Then
                 mnuCopy.Enabled = False
@@ -1373,9 +1386,13 @@ Public Class frmExplorer
                 ' message as a failed delete.
                 If iRet = Command.eCode.SUCCESS Then
                     For i = 0 To LsVUnitDir.Items.Count - 1
-                        ' Only the first item with this name is removed; _CfFiles is not changed.
+                        ' Only the first item with this name is removed, here and in _CfFiles.
                         If LsVUnitDir.Items(i).Text = FileName Then
                             LsVUnitDir.Items(i).Remove()
+                            If Not _CfFiles Is Nothing Then
+                                Dim EntryIndex As Integer = _CfFiles.FindIndex(Function(f) f.Filename = FileName)
+                                If EntryIndex >= 0 Then _CfFiles.RemoveAt(EntryIndex)
+                            End If
                             Exit For
                         End If
                     Next
@@ -1533,7 +1550,7 @@ Public Class frmExplorer
         Try
             If LsVUnitDir.SelectedIndices.Count = 1 And LsVUnitDir.Focused = True Then
                 FileName = LsVUnitDir.SelectedItems(0).Text
-                FileSize = Val(LsVUnitDir.SelectedItems(0).SubItems(3).Text)
+                FileSize = Long.Parse(LsVUnitDir.SelectedItems(0).SubItems(2).Text, System.Globalization.NumberStyles.Number)
 
                 Str = Var.INI.ReadLanguageFile("[form.Explorer]", "000501")
                 Str = Str & " " & FileName & " " & Var.INI.ReadLanguageFile("[form.Explorer]", "000502")
@@ -1551,13 +1568,14 @@ Public Class frmExplorer
                     Progress.btnCancel.Text = Var.INI.ReadLanguageFile("[form.Explorer]", "000056")
                     Progress.Show()
 
-                    ' The loop bound is evaluated once, before the first pass. Index 0 is used
-                    ' because a successful DeleteFileOnFlash removes that item from LsVUnitDir,
-                    ' which moves the next selected item to the front.
-                    For i = 0 To LsVUnitDir.SelectedItems.Count - 1
+                    ' The selected items are copied before the first pass, because a successful
+                    ' DeleteFileOnFlash removes that item from LsVUnitDir and changes SelectedItems.
+                    Dim SelectedFiles(LsVUnitDir.SelectedItems.Count - 1) As ListViewItem
+                    LsVUnitDir.SelectedItems.CopyTo(SelectedFiles, 0)
+                    For i = 0 To SelectedFiles.Length - 1
 
-                        FileName = LsVUnitDir.SelectedItems(0).Text
-                        FileSize = Val(LsVUnitDir.SelectedItems(0).SubItems(3).Text)
+                        FileName = SelectedFiles(i).Text
+                        FileSize = Long.Parse(SelectedFiles(i).SubItems(2).Text, System.Globalization.NumberStyles.Number)
 
                         Progress.lblText.Text = Var.INI.ReadLanguageFile("[form.Explorer]", "000055") & " " & FileName
                         Progress.Refresh()
