@@ -96,8 +96,8 @@ Public Class frmExtraHW
 
 					' The text is at most 100 characters, as the text box's MaxLength limits it.
 					Cmd.WriteServiceInfo(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, txtServiceInfo.Text)
+					ComportIsUsed = False
 				End If
-				ComportIsUsed = False
 			End If
 
 
@@ -159,9 +159,8 @@ Public Class frmExtraHW
 					txtServiceInfo.Enabled = False
 					BtnOK.Enabled = False
 				End If
+				ComportIsUsed = False
 			End If
-
-			ComportIsUsed = False
 
 		Catch ex As Exception
 			Event_Logg(ex.Message, ex.StackTrace)
