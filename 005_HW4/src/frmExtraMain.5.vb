@@ -67,9 +67,8 @@ Partial Public Class frmExtraMain
     End Sub
 
     ''' <summary>
-    ''' Any exception here is logged and swallowed, so every setting after the failing step keeps
-    ''' its old value. BtnOK_Click then still writes the file, because it cannot tell that this
-    ''' happened.
+    ''' Any exception here is logged and passed on, so every setting after the failing step keeps
+    ''' its old value. BtnOK_Click then does not write the file and the dialog stays open.
     ''' </summary>
     Private Sub ChangeValues()
         Try
@@ -326,6 +325,7 @@ Partial Public Class frmExtraMain
 
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+            Throw
         End Try
 
     End Sub
