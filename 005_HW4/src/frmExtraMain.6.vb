@@ -30,6 +30,7 @@ Partial Public Class frmExtraMain
                 ' difference in how frmSetGraph is opened between the two.
                 frmSetGraph.meMod = 1
                 meFrmGraph.ShowDialog()
+                meFrmGraph.Dispose()
                 ' The dialog result is not checked. Whatever frmSetGraph.meLabelStyle holds when
                 ' the modal dialog closes is stored for the selected label.
                 LabelX_LineStyle(meSelctedLabel) = frmSetGraph.meLabelStyle
@@ -77,6 +78,7 @@ Partial Public Class frmExtraMain
                 If meSelctedLabel = 24 Then frmSetGraph.meThickness = Graph24.Height
                 frmSetGraph.meMod = 2
                 meFrmGraph.ShowDialog()
+                meFrmGraph.Dispose()
                 ' The dialog value becomes the hovered height. On MouseLeave it shrinks by 6 only
                 ' if it is above 6. Example: keeping 16 gives 10 at rest; choosing 4 stays 4.
                 If meSelctedLabel = 1 Then Graph1.Height = frmSetGraph.meThickness
@@ -135,6 +137,7 @@ Partial Public Class frmExtraMain
             changeLabelX = meLabel
             ' A new menu replaces any earlier one on each click, so the items are never added
             ' twice.
+            If meLabel.ContextMenu IsNot Nothing Then meLabel.ContextMenu.Dispose()
             meLabel.ContextMenu = New ContextMenu()
 
             meLabel.ContextMenu.MenuItems.Add(menuItem11)
