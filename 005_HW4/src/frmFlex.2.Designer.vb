@@ -1498,7 +1498,7 @@ Partial Public Class frmFlex
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.sys|xAlle Dateien|*.*"
+        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.dat;*.sys|xAlle Dateien|*.*"
         Me.OpenFileDialog1.Title = "xKonfigurationsdatei laden"
         '
         'frmFlex
