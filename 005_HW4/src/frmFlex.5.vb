@@ -76,6 +76,7 @@ Partial Public Class frmFlex
         Dim eCode As Command.eCode
         Dim ret As Boolean
         Dim WriteStatus As Boolean
+        Dim bClaimed As Boolean
         Dim sPassword As String
         Try
             If Not Var.meRight(eUserRights.WriteToDevice) Then
@@ -111,6 +112,7 @@ Partial Public Class frmFlex
             SyncLock Me
                 ret = ComportIsUsed
                 If ComportIsUsed = False Then ComportIsUsed = True
+                bClaimed = Not ret
             End SyncLock
 
             If ret = False Then
@@ -118,6 +120,7 @@ Partial Public Class frmFlex
                 ' Release the port as soon as the command returns so other users need not wait for
                 ' the status display.
                 ComportIsUsed = False
+                bClaimed = False
                 ' The lock state and link text change only on OK; codes other than PASSWORD_ERROR
                 ' leave everything unchanged without a message.
                 If eCode = Command.eCode.SUCCESS Then
@@ -138,7 +141,7 @@ Partial Public Class frmFlex
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ComportIsUsed = False
+            If bClaimed Then ComportIsUsed = False
         End Try
     End Sub
 
