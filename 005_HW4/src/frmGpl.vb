@@ -30,6 +30,9 @@ Public Class frmGpl
     Private _PasswordEntered As Boolean = False
     Private _WriteProtectionChanged As Boolean
     Private _LastOkayTempValue As Single
+    Private _WritePending As Boolean
+    Private _AdjustInput As Single
+    Private _AdjustMeasured As Single
 
     Public Sub New()
 
@@ -312,9 +315,12 @@ Public Class frmGpl
         ' The bitmap has the fixed 510 x 300 size of the designer panels. The image is stretched
         ' to that size with nearest-neighbour scaling.
         Dim bild As New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
-        Dim g As Graphics = Graphics.FromImage(bild)
-        g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-        g.DrawImage(Image.FromFile(FileName), New Rectangle(0, 0, 510, 300))
+        Using g As Graphics = Graphics.FromImage(bild)
+            g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
+            Using img As Image = Image.FromFile(FileName)
+                g.DrawImage(img, New Rectangle(0, 0, 510, 300))
+            End Using
+        End Using
         PanelRef.BackgroundImage = bild
     End Sub
 
@@ -537,6 +543,7 @@ Public Class frmGpl
                 Var.StrMyUnitDB(INI_Index).AlarmSettings(1).Enable1 = DalreFen.Devices.Item(_Serial).AlarmCO2Enable
                 pbProgress.Visible = False
                 lblStatus.Text = LNG("$002OK")
+                _WritePending = False
                 btAdopt.Enabled = False
                 If closeAfter Then
                     Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -547,6 +554,7 @@ Public Class frmGpl
                 End If
             Else
                 'Programming failed
+                _WritePending = True
                 pbProgress.Visible = False
                 lblStatus.Text = LNG("$150Error")
             End If
@@ -557,18 +565,27 @@ Public Class frmGpl
 
     Private Function CheckProgrammingRequired() As Boolean
         ' A changed write-protection flag alone forces programming.
-        If _WriteProtectionChanged Then Return True
+        If _WriteProtectionChanged Or _WritePending Then Return True
         If DalreFen.Devices.Item(_Serial).Description <> txtDeviceDescription.Text Then Return True
         If DalreFen.Devices.Item(_Serial).LiveMode <> cbLiveMode.SelectedIndex Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmHumiEnable <> cbHumiAlarmEn.Checked Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmHumiLo <> Var.RoVal(txtHumiLo.Text) Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmHumiHi <> Var.RoVal(txtHumiHi.Text) Then Return True
+        If DalreFen.Devices.Item(_Serial).AlarmHumiHyst <> Var.RoVal(txtHumiHyst.Text) Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmTempEnable <> cbTempAlarmEn.Checked Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmTempLo <> Var.RoVal(txtTempLo.Text) Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmTempHi <> Var.RoVal(txtTempHi.Text) Then Return True
+        If DalreFen.Devices.Item(_Serial).AlarmTempHyst <> Var.RoVal(txtTempHyst.Text) Then Return True
+        If DalreFen.Devices.Item(_Serial).AlarmCalcEnable <> cbCalcAlarmEn.Checked Then Return True
+        If DalreFen.Devices.Item(_Serial).AlarmCalcLo <> Var.RoVal(txtCalcLo.Text) Then Return True
+        If DalreFen.Devices.Item(_Serial).AlarmCalcHi <> Var.RoVal(txtCalcHi.Text) Then Return True
+        If DalreFen.Devices.Item(_Serial).AlarmCalcHyst <> Var.RoVal(txtCalcHyst.Text) Then Return True
+        If DalreFen.Devices.Item(_Serial).Calculation <> cbCalc.SelectedIndex Then Return True
+        If DalreFen.Devices.Item(_Serial).PressureConst <> Var.RoVal(txtPressure.Text) Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmCO2Enable <> cbCO2AlarmEn.Checked Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmCO2Lo <> Var.RoVal(tbCO2AlLow.Text) Then Return True
         If DalreFen.Devices.Item(_Serial).AlarmCO2Hi <> Var.RoVal(tbCO2AlHi.Text) Then Return True
+        If DalreFen.Devices.Item(_Serial).AlarmCO2Hyst <> Var.RoVal(tbCO2AlHy.Text) Then Return True
         Return False
     End Function
 
@@ -674,11 +691,12 @@ Public Class frmGpl
                 Me.ShowToolTip(LNG("$139Referenzwert ungültig"), tbTempAdjustIn)
                 Exit Sub
             End If
-            If Single.Parse(tbTempAdjustIn.Text) < MinTemp Then
+            Dim refValue As Single = Var.RoVal(tbTempAdjustIn.Text)
+            If refValue < MinTemp Then
                 Me.ShowToolTip(LNG("$139Referenzwert ungültig") + String.Format(" (< {0})", MinTemp), tbTempAdjustIn)
                 Exit Sub
             End If
-            If Single.Parse(tbTempAdjustIn.Text) > MaxTemp Then
+            If refValue > MaxTemp Then
                 Me.ShowToolTip(LNG("$139Referenzwert ungültig") + String.Format(" (> {0})", MaxTemp), tbTempAdjustIn)
                 Exit Sub
             End If
@@ -688,6 +706,8 @@ Public Class frmGpl
             ' while one is running.
             llAdjustTemp.Visible = False
             llResetTempAdjust.Visible = False
+            _AdjustInput = refValue
+            _AdjustMeasured = _LastOkayTempValue
             Dim T As New System.Threading.Thread(AddressOf AdjustTempRunnable)
             T.Start()
         Catch ex As Exception
@@ -697,22 +717,27 @@ Public Class frmGpl
 
     Private Sub AdjustTempRunnable()
         Try
-            Dim input As Single = Single.Parse(tbTempAdjustIn.Text)
+            Dim input As Single = _AdjustInput
+            Dim measured As Single = _AdjustMeasured
             If IniFile.StrHW4Set.bUnitTemperature = 1 Then
                 input = (input - 32.0F) / 1.8
-                _LastOkayTempValue = (_LastOkayTempValue - 32.0F) / 1.8
+                measured = (measured - 32.0F) / 1.8
             End If
             ' The offset is the measured value minus the reference, in °C, rounded to two decimals
             ' and added to the offset already stored. Example: shown 23.47, reference 23.00 gives
             ' +0.47. In Fahrenheit both values are converted back first: shown 74.0 and reference
             ' 73.4 become 23.33 and 23.00, so 0.33 is added.
-            Dim tempOffset As Single = _LastOkayTempValue - input
+            Dim tempOffset As Single = measured - input
             tempOffset = System.Math.Round(tempOffset, 2)
 
             DalreFen.AbortMonitoring()
             DalreFen.Devices.Item(_Serial).TempOffset += tempOffset
-            DalreFen.ProgramParameter(_Serial)
-            Me.Invoke(New MethodInvoker(AddressOf EndTempAdjust))
+            If DalreFen.ProgramParameter(_Serial) Then
+                Me.Invoke(New MethodInvoker(AddressOf EndTempAdjust))
+            Else
+                DalreFen.Devices.Item(_Serial).TempOffset -= tempOffset
+                Me.Invoke(New MethodInvoker(AddressOf EndTempAdjustFailed))
+            End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -727,6 +752,20 @@ Public Class frmGpl
             llAdjustTemp.Visible = True
             llResetTempAdjust.Visible = True
             MsgBox(LNG("$140JustierungOkay"), MsgBoxStyle.OkOnly, LNG("$133Justiern"))
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
+    Private Sub EndTempAdjustFailed()
+        Try
+            pbProgress.Visible = False
+            Me.Cursor = Cursors.Default
+            llAdjustTemp.Visible = True
+            llResetTempAdjust.Visible = True
+            llAdjustCO2.Visible = True
+            lblStatus.Text = LNG("$150Error")
+            MsgBox(LNG("$150Error"), MsgBoxStyle.Critical, LNG("$133Justiern"))
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -754,9 +793,14 @@ Public Class frmGpl
             DalreFen.AbortMonitoring()
             ' A zero offset restores the default. It is written with ProgramParameter like any
             ' other parameter.
+            Dim oldOffset As Single = DalreFen.Devices.Item(_Serial).TempOffset
             DalreFen.Devices.Item(_Serial).TempOffset = 0
-            DalreFen.ProgramParameter(_Serial)
-            Me.Invoke(New MethodInvoker(AddressOf EndResetTempAdjust))
+            If DalreFen.ProgramParameter(_Serial) Then
+                Me.Invoke(New MethodInvoker(AddressOf EndResetTempAdjust))
+            Else
+                DalreFen.Devices.Item(_Serial).TempOffset = oldOffset
+                Me.Invoke(New MethodInvoker(AddressOf EndTempAdjustFailed))
+            End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -814,9 +858,11 @@ Public Class frmGpl
             Dim refValueInt As Integer = CInt(param)
 
             DalreFen.AbortMonitoring()
-            DalreFen.AdjustCO2(_Serial, refValueInt)
-
-            Me.Invoke(New MethodInvoker(AddressOf EndCO2Adjust))
+            If DalreFen.AdjustCO2(_Serial, refValueInt) Then
+                Me.Invoke(New MethodInvoker(AddressOf EndCO2Adjust))
+            Else
+                Me.Invoke(New MethodInvoker(AddressOf EndTempAdjustFailed))
+            End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -1002,6 +1048,7 @@ Public Class frmGpl
             Next
 
             Sw = New StreamWriter(sProtokollName, False, System.Text.Encoding.Default)
+            Try
             Sw.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000000")) 'Report / LogRc2Hc Configuration
             Sw.WriteLine(Seperator)
             Sw.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000010")) 'System Information
@@ -1066,7 +1113,9 @@ Public Class frmGpl
             End If
             Sw.WriteLine(Seperator)
             Sw.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000031"))
-            Sw.Close()
+            Finally
+                Sw.Close()
+            End Try
             ' The checksum is added only once the writer is closed, and the file is made read-only
             ' after that.
             Dim ChkSum As String = Var.INI.AddChkSum(sProtokollName, False)
@@ -1145,7 +1194,7 @@ Public Class frmGpl
     End Sub
 
     Private Sub EndUpdate(ByVal result As Integer)
-        If (result >= 0) Then
+        If (result > 0) Then
             Me.lblStatus.Text = LNG("$137Update okay")
             lblDeviceVersionData.Text = DalreFen.Devices(_Serial).Version
             Var.INI.WriteUserEvt(Now, Userevent.deUserEvent_ReflashedOk, DalreFen.Devices(_Serial).Name & " " & Format(_Serial, "X"))
