@@ -19,6 +19,7 @@ Public Class frmGplFG2
     Private _LastOkayTempValue As Single
     Private _PasswordEntered As Boolean = False
     Private _WriteProtectionChanged As Boolean
+    Private _ProgrammingPending As Boolean
 
     ''' <summary>
     ''' Create default from Usb Dongle
@@ -359,7 +360,10 @@ Public Class frmGplFG2
         g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
 
         'Draw the image
-        g.DrawImage(Image.FromFile(FileName), New Rectangle(0, 0, 510, 300))
+        Using src As Image = Image.FromFile(FileName)
+            g.DrawImage(src, New Rectangle(0, 0, 510, 300))
+        End Using
+        g.Dispose()
 
         PanelRef.BackgroundImage = bmp
 
@@ -635,6 +639,7 @@ Public Class frmGplFG2
                 'OK
                 Var.INI.WriteUserEvt(Now, 267, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, CStr("X")))
 
+                _ProgrammingPending = False
                 CheckMakeProtokoll()
 
                 Var.refeshTreeView = True
@@ -686,6 +691,7 @@ Public Class frmGplFG2
                 End If
             Else
                 'Error while programming parameters
+                _ProgrammingPending = True
                 pbProgress.Visible = False
                 lblStatus.Text = LNG("$150Error")
             End If
@@ -699,10 +705,10 @@ Public Class frmGplFG2
     ''' </summary>
     ''' <returns></returns>
     Private Function CheckProgrammingRequired() As Boolean
-        ' Only these fields decide whether the device is written: the write protection toggle,
-        ' description, live mode, and enable, low and high for humidity, temperature and CO2. The
-        ' remaining fields are still copied into DeviceInfo by CheckWriteData.
-        If _WriteProtectionChanged Then Return True
+        ' These fields decide whether the device is written: the write protection toggle, an
+        ' unfinished earlier write, description, live mode, enable, low, high and hysteresis for
+        ' humidity, temperature, calculation and CO2, the calculation type and the pressure constant.
+        If _WriteProtectionChanged OrElse _ProgrammingPending Then Return True
 
         'Description
         If DalreFenFG2.Devices(_Serial).Description <> Me.txtDeviceDescription.Text Then Return True
@@ -714,17 +720,28 @@ Public Class frmGplFG2
         If DalreFenFG2.Devices(_Serial).AlarmHumiEnable <> Me.cbHumiAlarmEn.Checked Then Return True
         If DalreFenFG2.Devices(_Serial).AlarmHumiLo <> Var.RoVal(Me.txtHumiLo.Text) Then Return True
         If DalreFenFG2.Devices(_Serial).AlarmHumiHi <> Var.RoVal(Me.txtHumiHi.Text) Then Return True
+        If DalreFenFG2.Devices(_Serial).AlarmHumiHyst <> Var.RoVal(Me.txtHumiHyst.Text) Then Return True
 
         'CH1-Temp
         If DalreFenFG2.Devices(_Serial).AlarmTempEnable <> Me.cbTempAlarmEn.Checked Then Return True
         If DalreFenFG2.Devices(_Serial).AlarmTempLo <> Var.RoVal(Me.txtTempLo.Text) Then Return True
         If DalreFenFG2.Devices(_Serial).AlarmTempHi <> Var.RoVal(Me.txtTempHi.Text) Then Return True
+        If DalreFenFG2.Devices(_Serial).AlarmTempHyst <> Var.RoVal(Me.txtTempHyst.Text) Then Return True
+
+        'CH1-Calc
+        If DalreFenFG2.Devices(_Serial).AlarmCalcEnable <> Me.cbCalcAlarmEn.Checked Then Return True
+        If DalreFenFG2.Devices(_Serial).AlarmCalcLo <> Var.RoVal(Me.txtCalcLo.Text) Then Return True
+        If DalreFenFG2.Devices(_Serial).AlarmCalcHi <> Var.RoVal(Me.txtCalcHi.Text) Then Return True
+        If DalreFenFG2.Devices(_Serial).AlarmCalcHyst <> Var.RoVal(Me.txtCalcHyst.Text) Then Return True
+        If DalreFenFG2.Devices(_Serial).Calculation <> Me.cbCalc.SelectedIndex Then Return True
+        If DalreFenFG2.Devices(_Serial).PressureConst <> Var.RoVal(Me.txtPressure.Text) Then Return True
 
         'CH2-CO2
 
         If DalreFenFG2.Devices(_Serial).AlarmCO2Enable <> Me.cbCO2AlarmEn.Checked Then Return True
         If DalreFenFG2.Devices(_Serial).AlarmCO2Lo <> Var.RoVal(Me.tbCO2AlLow.Text) Then Return True
         If DalreFenFG2.Devices(_Serial).AlarmCO2Hi <> Var.RoVal(Me.tbCO2AlHi.Text) Then Return True
+        If DalreFenFG2.Devices(_Serial).AlarmCO2Hyst <> Var.RoVal(Me.tbCO2AlHy.Text) Then Return True
 
         Return False
     End Function
@@ -876,12 +893,12 @@ Public Class frmGplFG2
                 Exit Sub
             End If
 
-            If Single.Parse(tbTempAdjustIn.Text) < Tmin Then
+            If Var.RoVal(tbTempAdjustIn.Text) < Tmin Then
                 ShowToolTip(LNG("$139Referenzwert ungültig") & String.Format(" (< {0})", Tmin), tbTempAdjustIn)
                 Exit Sub
             End If
 
-            If Single.Parse(tbTempAdjustIn.Text) > Tmax Then
+            If Var.RoVal(tbTempAdjustIn.Text) > Tmax Then
                 ShowToolTip(LNG("$139Referenzwert ungültig") & String.Format(" (> {0})", Tmax), tbTempAdjustIn)
                 Exit Sub
             End If
@@ -903,19 +920,20 @@ Public Class frmGplFG2
 
     Private Sub AdjustTempRunnable()
         Try
-            Dim refTemp As Single = Single.Parse(tbTempAdjustIn.Text)
+            Dim refTemp As Single = Var.RoVal(tbTempAdjustIn.Text)
+            Dim lastTemp As Single = _LastOkayTempValue
 
             If IniFile.StrHW4Set.bUnitTemperature = 1 Then  'If °F Then
                 ' _LastOkayTempValue is kept in the display unit, so in °F mode both values are
-                ' converted back. Example: 74.12 °F becomes 23.40 °C. The next timer tick
-                ' overwrites the converted value with a fresh reading.
+                ' converted back. Example: 74.12 °F becomes 23.40 °C. Only the local copy is
+                ' converted, so the field keeps the display unit.
                 refTemp = CSng((refTemp - 32.0F) / 1.8)
-                _LastOkayTempValue = CSng((_LastOkayTempValue - 32.0F) / 1.8)
+                lastTemp = CSng((lastTemp - 32.0F) / 1.8)
             End If
 
             ' Both values are in °C here. Example: display 23.40, reference 23.00, offset +0.40,
             ' which is added to the stored TempOffset.
-            Dim offset As Single = _LastOkayTempValue - refTemp
+            Dim offset As Single = lastTemp - refTemp
 
             'Round to 2 decimals (to discard inaccuracy)
             offset = CSng(Math.Round(CDbl(offset), 2))
@@ -925,9 +943,14 @@ Public Class frmGplFG2
 
             ' The offset accumulates, so repeated adjustments add up. Only the reset link returns
             ' it to 0.
+            Dim oldOffset As Single = DalreFenFG2.Devices(_Serial).TempOffset
             DalreFenFG2.Devices(_Serial).TempOffset += offset
 
-            DalreFenFG2.ProgramParameters(_Serial)
+            If Not DalreFenFG2.ProgramParameters(_Serial) Then
+                DalreFenFG2.Devices(_Serial).TempOffset = oldOffset
+                Me.Invoke(New MethodInvoker(AddressOf EndTempAdjustFailed))
+                Exit Sub
+            End If
 
             ' UI cleanup must be marshalled to the UI thread. The links hidden before the thread
             ' started are shown again in EndTempAdjust.
@@ -978,9 +1001,14 @@ Public Class frmGplFG2
 
             ' Sets the offset to 0 instead of subtracting, so all earlier adjustments are
             ' discarded.
+            Dim oldOffset As Single = DalreFenFG2.Devices(_Serial).TempOffset
             DalreFenFG2.Devices(_Serial).TempOffset = 0
 
-            DalreFenFG2.ProgramParameters(_Serial)
+            If Not DalreFenFG2.ProgramParameters(_Serial) Then
+                DalreFenFG2.Devices(_Serial).TempOffset = oldOffset
+                Me.Invoke(New MethodInvoker(AddressOf EndTempAdjustFailed))
+                Exit Sub
+            End If
 
             Me.Invoke(New MethodInvoker(AddressOf EndResetTempAdjust))
         Catch ex As Exception
@@ -996,6 +1024,19 @@ Public Class frmGplFG2
             llAdjustTemp.Visible = True
             llResetTempAdjust.Visible = True
             MsgBox(LNG("$141DefaultWerteWiederhergestellt"), MsgBoxStyle.OkOnly, LNG("$134Justiern"))
+        Catch ex As Exception
+            Var.Event_Logg(ex.Message, ex.StackTrace)
+        End Try
+    End Sub
+
+    Private Sub EndTempAdjustFailed()
+        Try
+            pbProgress.Visible = False
+            Cursor = Cursors.Default
+            llAdjustTemp.Visible = True
+            llResetTempAdjust.Visible = True
+            llAdjustCO2.Visible = True
+            MsgBox(Var.INI.ReadLanguageFile(CStr("[HW4.Main]"), CStr("000041")), MsgBoxStyle.Critical)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -1046,9 +1087,11 @@ Public Class frmGplFG2
             'Stop Monitoring
             DalreFenFG2.AbortMonitoring()
 
-            DalreFenFG2.AdjustCO2(_Serial, refValue)
-
-            Me.Invoke(New MethodInvoker(AddressOf EndCO2Adjust))
+            If DalreFenFG2.AdjustCO2(_Serial, refValue) Then
+                Me.Invoke(New MethodInvoker(AddressOf EndCO2Adjust))
+            Else
+                Me.Invoke(New MethodInvoker(AddressOf EndTempAdjustFailed))
+            End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -1260,6 +1303,7 @@ Public Class frmGplFG2
             'Fu Zeilenvorschub
             Dim fs As System.IO.StreamWriter
             fs = New System.IO.StreamWriter(s, False, System.Text.Encoding.Default)
+            Try
 
             'Header
             fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000000")))
@@ -1352,7 +1396,9 @@ Public Class frmGplFG2
             'Footer
             fs.WriteLine(CStr("__________________________________________________"))
             fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000031")))
-            fs.Close()
+            Finally
+                fs.Close()
+            End Try
 
             Dim ChkS As String
             ' The checksum is added only after the writer is closed, and the file is set read-only
