@@ -140,7 +140,10 @@ Partial Public Class frmGplLogFG2
         Dim g As Graphics
         g = System.Drawing.Graphics.FromImage(BMap)
         g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-        g.DrawImage(Image.FromFile(FileName), New System.Drawing.Rectangle(0, 0, 510, 300))
+        Using img As Image = Image.FromFile(FileName)
+            g.DrawImage(img, New System.Drawing.Rectangle(0, 0, 510, 300))
+        End Using
+        g.Dispose()
         PanelRef.BackgroundImage = BMap
     End Sub
 
@@ -198,15 +201,15 @@ Partial Public Class frmGplLogFG2
 
                 ' The header goes first because GenerateHeader creates or overwrites the file and
                 ' GenerateData appends to it.
-                GenerateHeader(_Serial, _DownloadFileName)
-                GenerateData(_Serial, _DownloadFileName, CType(e.Result, LogFile))
+                If GenerateHeader(_Serial, _DownloadFileName) AndAlso GenerateData(_Serial, _DownloadFileName, CType(e.Result, LogFile)) Then
 
-                'Open file
-                Dim frm As New frmViewData2
-                frm.Show()
-                frm.LoadFiles(New String() {_DownloadFileName})
+                    'Open file
+                    Dim frm As New frmViewData2
+                    frm.Show()
+                    frm.LoadFiles(New String() {_DownloadFileName})
 
-                Var.INI.WriteUserEvt(Now, 314, DalreFenFG2.Devices(_Serial).DeviceName & "/" & Format(_Serial, "X") & " " & _DownloadFileName)
+                    Var.INI.WriteUserEvt(Now, 314, DalreFenFG2.Devices(_Serial).DeviceName & "/" & Format(_Serial, "X") & " " & _DownloadFileName)
+                End If
             Else
                 MsgBox(Var.INI.ReadLanguageFile("[form.HP23Log]", "000114"), MsgBoxStyle.OkOnly, Var.INI.ReadLanguageFile("[form.HP23Log]", "000113"))
                 SetupDownloadTime()
@@ -553,8 +556,10 @@ Partial Public Class frmGplLogFG2
         DalreFenFG2.AbortMonitoring()
         ' The new interval goes into the device model first, because ProgramParameters writes the
         ' parameters held there.
+        Dim oldInterval As TimeSpan = DalreFenFG2.Devices(_Serial).LogginInterval
         DalreFenFG2.Devices(_Serial).LogginInterval = New TimeSpan(0, 0, newInterval)
         _ProgramIntervalStatus = DalreFenFG2.ProgramParameters(_Serial)
+        If Not _ProgramIntervalStatus Then DalreFenFG2.Devices(_Serial).LogginInterval = oldInterval
     End Sub
 
     ''' <summary>
@@ -672,6 +677,7 @@ Partial Public Class frmGplLogFG2
 
             DalreFenFG2.AbortMonitoring()
             If Not DalreFenFG2.ProgramParameters(_Serial) Then
+                DalreFenFG2.Devices(_Serial).LogginEnabled = Not DalreFenFG2.Devices(_Serial).LogginEnabled
                 MsgBox(Var.INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical + MsgBoxStyle.OkOnly)
             Else
                 CheckMakeProtokoll()
