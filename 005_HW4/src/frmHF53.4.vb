@@ -154,6 +154,7 @@ Partial Public Class frmHF53
     Private Function GenerateProtocoll(ByVal UserEvent As Boolean) As String
         Dim ProtocollPathName As String = ""
         Dim i As Int32
+        Dim mySw As System.IO.StreamWriter = Nothing
         Try
             GenerateProtocoll = ""
 
@@ -173,7 +174,7 @@ Partial Public Class frmHF53
                 If Not System.IO.File.Exists(ProtocollPathName) Then Exit For
             Next i
 
-            Dim mySw As New System.IO.StreamWriter(ProtocollPathName, False, System.Text.Encoding.Default)
+            mySw = New System.IO.StreamWriter(ProtocollPathName, False, System.Text.Encoding.Default)
             Dim sULine As String = "__________________________________________________"
 
             mySw.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000000"))
@@ -309,6 +310,7 @@ Partial Public Class frmHF53
             GenerateProtocoll = ProtocollPathName
 
         Catch ex As Exception
+            If mySw IsNot Nothing Then mySw.Close()
             GenerateProtocoll = ""
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
