@@ -196,7 +196,8 @@ Partial Public Class frmHF53
                         Refresh()
                         ' The 2 s pause before writing properties runs only after a successful
                         ' flash. A failed write gets one retry after another 2 s, and the labels
-                        ' are set whatever that retry returns.
+                        ' are set only if the properties were stored. The flash is logged in either
+                        ' case.
                         If Device.FirmwareUpdate(ofd.FileName) = True Then
                             Threading.Thread.Sleep(2000)
                             Device.Properties.UpdateDate = Now ' es wird separat geschrieben
@@ -208,7 +209,13 @@ Partial Public Class frmHF53
                             If Device.Write(Device.Properties, -1) = AsciiProtocol.eCODE.SUCCESS Then
                             Else
                                 Threading.Thread.Sleep(2000)
-                                Device.Write(Device.Properties, -1)
+                                If Device.Write(Device.Properties, -1) <> AsciiProtocol.eCODE.SUCCESS Then
+                                    Device.Properties.WriteMode = HF5.DeviceProperties.eWriteMode.WRITE_PROPERTIES
+                                    lblStatus.Text = LNG("$061Error")
+                                    Var.INI.WriteUserEvt(Now, 344, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & outFileName)
+                                    Cursor = Cursors.Default
+                                    Exit Sub
+                                End If
                             End If
                             Device.Properties.WriteMode = HF5.DeviceProperties.eWriteMode.WRITE_PROPERTIES
                             lblFWUpdDate.Text = Device.Properties.UpdateDate.ToShortDateString & " " & Device.Properties.UpdateDate.ToShortTimeString
