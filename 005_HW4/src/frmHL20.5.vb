@@ -312,6 +312,7 @@ Partial Public Class frmHL20
         Dim vFrmAbout As frmabout
         vFrmAbout = New frmabout()
         vFrmAbout.ShowDialog()
+        vFrmAbout.Dispose()
     End Sub
 
 #End Region
