@@ -129,6 +129,7 @@ Partial Public Class frmHM77
     Private Function GenerateProtocoll(ByVal UserEvent As Boolean) As String
         Dim Filename As String = ""
         Dim Linestring As String = "__________________________________________________"
+        Dim Sw As StreamWriter = Nothing
         Try
             GenerateProtocoll = ""
             Dim FileName_PRT As String = IniFile.StrUnit(INI_Index).sUnitSerialNumber + "_CNF"
@@ -141,7 +142,7 @@ Partial Public Class frmHM77
                 Filename = sFolder + FileName_PRT + "_" + itext + sEnd
                 If Not File.Exists(Filename) Then Exit For
             Next
-            Dim Sw As New StreamWriter(Filename, False, System.Text.Encoding.Default)
+            Sw = New StreamWriter(Filename, False, System.Text.Encoding.Default)
             Sw.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000000"))
             Sw.WriteLine(Linestring)
             Sw.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000010"))
@@ -267,6 +268,7 @@ Partial Public Class frmHM77
             End If
             Return Filename
         Catch ex As Exception
+            If Sw IsNot Nothing Then Sw.Close()
             GenerateProtocoll = ""
             Call Event_Logg(ex.Message, ex.StackTrace)
         End Try
