@@ -24,6 +24,7 @@ Partial Public Class frmHP23
     ''' </summary>
     Private Function GenerateProtocoll(ByVal UserEvent As Boolean) As String
         Dim sReturn As String = ""
+        Dim FileWriter As StreamWriter = Nothing
         Try
             sReturn = ""
             Dim i As Integer
@@ -56,7 +57,7 @@ Partial Public Class frmHP23
             ' Encoding.Default is the system ANSI code page, so the bytes written depend on the
             ' machine's regional settings. False means a file with the same name would be
             ' overwritten rather than appended to.
-            Dim FileWriter As New StreamWriter(sReturn, False, System.Text.Encoding.Default)
+            FileWriter = New StreamWriter(sReturn, False, System.Text.Encoding.Default)
 
             FileWriter.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000000"))
             FileWriter.WriteLine(sLine)
@@ -335,6 +336,13 @@ Partial Public Class frmHP23
             ' rethrown.
             sReturn = ""
             Event_Logg(ex.Message, ex.StackTrace)
+            If FileWriter IsNot Nothing Then
+                Try
+                    FileWriter.Close()
+                Catch exClose As Exception
+                    Event_Logg(exClose.Message, exClose.StackTrace)
+                End Try
+            End If
         End Try
         Return sReturn
     End Function
