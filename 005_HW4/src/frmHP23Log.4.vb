@@ -258,18 +258,20 @@ Partial Public Class frmHP23Log
             ' Files are left read-only at the end, so the attribute is cleared first; opening a
             ' read-only file for writing throws.
             If myFile.Exists Then myFile.Attributes = FileAttributes.Normal
-            Dim AppStream As New StreamWriter(FileName, False, System.Text.Encoding.Default)
+            Using AppStream As New StreamWriter(FileName, False, System.Text.Encoding.Default)
 
             AppendHeader(Device, FileNameWoPath, AppStream, Batch, 0)
             AppendBatchData(AppStream)
             AppStream.Flush()
             AppStream.Close()
+            End Using
             ' myFile was made before the file existed: it reads the file anew first.
             myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            Throw
         End Try
     End Sub
 
@@ -321,7 +323,7 @@ Partial Public Class frmHP23Log
 
             Dim myFile As New FileInfo(fileName)
             If myFile.Exists Then myFile.Attributes = FileAttributes.Normal
-            Dim AppStream As New StreamWriter(fileName, False, Encoding.Default)
+            Using AppStream As New StreamWriter(fileName, False, Encoding.Default)
 
             ' With no probe enabled, none of these branches runs and the file is written empty.
             If Prob1 = True And Prob2 = False Then
@@ -357,6 +359,7 @@ Partial Public Class frmHP23Log
 
             AppStream.Flush()
             AppStream.Close()
+            End Using
             myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
 
@@ -406,11 +409,12 @@ Partial Public Class frmHP23Log
             AppendCheckSum(MemStream)
             AppendBinBatchData(MemStream)
 
-            Dim MyFileStream As New FileStream(FileName, FileMode.Create, FileAccess.Write)
+            Using MyFileStream As New FileStream(FileName, FileMode.Create, FileAccess.Write)
             MemStream.WriteTo(MyFileStream)
             MemStream.Close()
             MyFileStream.Flush()
             MyFileStream.Close()
+            End Using
 
             myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
@@ -418,6 +422,7 @@ Partial Public Class frmHP23Log
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            Throw
         End Try
     End Sub
 
@@ -478,11 +483,12 @@ Partial Public Class frmHP23Log
             End If
 
             ' Create truncates an existing file, so no old bytes remain after the new content.
-            Dim MyFileStream As New FileStream(fileName, FileMode.Create, FileAccess.Write)
+            Using MyFileStream As New FileStream(fileName, FileMode.Create, FileAccess.Write)
             MemStream.WriteTo(MyFileStream)
             MemStream.Close()
             MyFileStream.Flush()
             MyFileStream.Close()
+            End Using
 
             myFile.Refresh()
             myFile.Attributes = FileAttributes.ReadOnly
