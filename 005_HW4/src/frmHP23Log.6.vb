@@ -45,7 +45,7 @@ Partial Public Class frmHP23Log
             Next
 
             'Datei Anlegen
-            Dim sw As New IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
+            Using sw As New IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
 
             'System Info
 
@@ -115,6 +115,7 @@ Partial Public Class frmHP23Log
             ' The writer is closed so every line is flushed before the checksum is taken over the
             ' file. Read-only is set only after that.
             sw.Close()
+            End Using
 
             Dim ChkSumData As String = Var.INI.AddChkSum(FileName, False)
 
@@ -292,6 +293,7 @@ Partial Public Class frmHP23Log
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$010Error"))
         End Try
 
     End Sub
