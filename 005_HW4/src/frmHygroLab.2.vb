@@ -244,12 +244,15 @@ Partial Public Class frmHygroLab
         ' Every background is scaled to 510 x 300 with nearest-neighbour sampling, which keeps
         ' hard pixel edges.
         Dim Bmp As New Bitmap(510, 300, PixelFormat.Format32bppPArgb)
-        Dim Gfx As Graphics = Graphics.FromImage(Bmp)
-        Gfx.InterpolationMode = InterpolationMode.NearestNeighbor
-        ' Image.FromFile throws if the file is missing. In InitForm that exception is caught once
-        ' for the whole method, so any combo boxes not yet set up stay empty.
-        Gfx.DrawImage(Image.FromFile(FileName), _
-        New Rectangle(0, 0, 510, 300))
+        Using Gfx As Graphics = Graphics.FromImage(Bmp)
+            Gfx.InterpolationMode = InterpolationMode.NearestNeighbor
+            ' Image.FromFile throws if the file is missing. In InitForm that exception is caught once
+            ' for the whole method, so any combo boxes not yet set up stay empty.
+            Using Src As Image = Image.FromFile(FileName)
+                Gfx.DrawImage(Src, _
+                New Rectangle(0, 0, 510, 300))
+            End Using
+        End Using
         PanelRef.BackgroundImage = Bmp
     End Sub
 
