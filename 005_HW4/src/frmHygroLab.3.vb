@@ -556,8 +556,8 @@ Partial Public Class frmHygroLab
                             System.Threading.Thread.Sleep(2000)
                             Device.FDA.UpdateDate = Now
                             Device.FDA.UpdateID = IniFile.StrLiscense.lLiscenseSNR
-                            If Device.Write(Device.FDA) Then
-                                Device.Write(Device.FDA)
+                            ' A failed FDA write is tried once more; the labels show the update only once it is written.
+                            If Device.Write(Device.FDA) = AsciiProtocol.eCODE.SUCCESS OrElse Device.Write(Device.FDA) = AsciiProtocol.eCODE.SUCCESS Then
                                 lblFWUpdDate.Text = Device.FDA.UpdateDate.ToShortDateString & " " & Device.FDA.UpdateDate.ToShortTimeString
                                 lblFWUpdID.Text = Format(Device.FDA.UpdateID, "00000000")
                             End If
@@ -578,6 +578,7 @@ Partial Public Class frmHygroLab
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Var.Event_Logg(ex.Message, ex.StackTrace)
 
         End Try
