@@ -220,7 +220,7 @@ Partial Public Class frmHygroLab
         Dim strHead As String
         Dim sChecksum As String
         Dim i As Integer
-        Dim strFile As StreamWriter
+        Dim strFile As StreamWriter = Nothing
         Dim strLine As String = "__________________________________________________"
         Dim strExt As String
         Dim strPath As String
@@ -438,6 +438,7 @@ Partial Public Class frmHygroLab
 
             GenerateProtocoll = strFilename
         Catch ex As Exception
+            If strFile IsNot Nothing Then strFile.Dispose()
             GenerateProtocoll = ""
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
