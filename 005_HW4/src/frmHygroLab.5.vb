@@ -234,7 +234,7 @@ Partial Public Class frmHygroLab
             If Not Status Then Writer.WriteLine(Text & " : " & LNG("$004Aus"))
             If Status Then Writer.WriteLine(Text & " : " & LNG("$005Ein"))
         Catch ex As Exception
-            ' As in every method here, the error is logged and swallowed, so callers see no
+            ' As in most methods here, the error is logged and swallowed, so callers see no
             ' exception.
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -466,9 +466,9 @@ Partial Public Class frmHygroLab
             End While
             pbProgress.Visible = False
             If errcode = AsciiProtocol.eCODE.SUCCESS Then
-                lblStatus.Text = LNG("$002OK")
                 ' Datei aufbereiten
                 GenerateBatchXLSFile(FN, File)
+                lblStatus.Text = LNG("$002OK")
                 INI.WriteUserEvt(Now, 342, _
                  Device.MFG.DeviceName & "/" & Device.MFG.SerialNumber & " " & GetBatchName(Number) & " " & FN)
                 ' The viewer is owned by the main form rather than this one.
@@ -479,6 +479,7 @@ Partial Public Class frmHygroLab
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            lblStatus.Text = LNG("$006Error")
         End Try
     End Sub
     ''' <summary>
@@ -491,7 +492,7 @@ Partial Public Class frmHygroLab
             ' Only the file name, without its folder, goes into the header.
             Dim sFileName As String = IO.Path.GetFileName(FileName)
             ' FileStream
-            Dim s As New System.IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
+            Using s As New System.IO.StreamWriter(FileName, False, System.Text.Encoding.Default)
 
             ' Append
             AppendHeader(sFileName, s, batchFile.BatchNumber)
@@ -501,12 +502,14 @@ Partial Public Class frmHygroLab
             s.WriteLine(INI.ReadLanguageFile("[form.Option.protocol]", "000032"))
             s.Flush()
             s.Close()
+            End Using
             ' The writer is flushed and closed before the path goes to INI.AddChkSum, so the file
             ' is complete on disk and no longer held open.
             INI.AddChkSum(FileName, False)
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            Throw
         End Try
     End Sub
 
