@@ -73,13 +73,13 @@ Partial Public Class frmHygroStat
             ' Acive Time
             DeviceData.ActTime.OnOff = CByte(Me.ChckBx1.CheckState)
             ' OnTime counts 5-second steps since midnight on 1/1/2000, and 17280 steps make one
-            ' day (86400 / 5). For example, 06:30:00 gives 23400 s \ 5 = 4680. CShort runs before
-            ' the range checks, so a picker date more than about 1.9 days past 1/1/2000 overflows.
-            ' The catch below then skips every field after this one.
-            DeviceData.ActTime.OnTime = CShort(DateDiff(DateInterval.Second, #1/1/2000#, DTP1.Value) \ 5)
+            ' day (86400 / 5). For example, 06:30:00 gives 23400 s \ 5 = 4680. The step count is
+            ' reduced modulo one day before CShort, so any picker date keeps only its time of day.
+            ' The catch below logs and rethrows, so no partly gathered settings are written.
+            DeviceData.ActTime.OnTime = CShort((DateDiff(DateInterval.Second, #1/1/2000#, DTP1.Value) \ 5) Mod 17280)
             If (DeviceData.ActTime.OnTime < 0) Then DeviceData.ActTime.OnTime = 0
             If (DeviceData.ActTime.OnTime > 17280) Then DeviceData.ActTime.OnTime = CShort(DeviceData.ActTime.OnTime Mod 17280)
-            DeviceData.ActTime.OffTime = CShort(DateDiff(DateInterval.Second, #1/1/2000#, DTP2.Value) \ 5)
+            DeviceData.ActTime.OffTime = CShort((DateDiff(DateInterval.Second, #1/1/2000#, DTP2.Value) \ 5) Mod 17280)
             If (DeviceData.ActTime.OffTime < 0) Then DeviceData.ActTime.OffTime = 0
             If (DeviceData.ActTime.OffTime > 17280) Then DeviceData.ActTime.OffTime = CShort(DeviceData.ActTime.OffTime Mod 17280)
 
@@ -112,6 +112,7 @@ Partial Public Class frmHygroStat
 
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+            Throw
         End Try
     End Sub
 
@@ -302,9 +303,9 @@ Partial Public Class frmHygroStat
                 oFile.WriteLine(ChckBx1.Text & " : " & INI.ReadLanguageFile("[form.sys.protocol]", "000030"))
             Else
                 oFile.WriteLine(ChckBx1.Text & " : " & INI.ReadLanguageFile("[form.sys.protocol]", "000029"))
-                ' These times come from DTP3/DTP4, which take the DTP1/DTP2 values only when the
-                ' active-rules node is selected.
-                oFile.WriteLine(INI.ReadLanguageFile("[frm.HygroStat]", "000039") & " : " & DTP3.Value.ToLongTimeString & " - " & DTP4.Value.ToLongTimeString)
+                ' These times come from DTP1/DTP2, the same pickers whose values are sent to the
+                ' unit.
+                oFile.WriteLine(INI.ReadLanguageFile("[frm.HygroStat]", "000039") & " : " & DTP1.Value.ToLongTimeString & " - " & DTP2.Value.ToLongTimeString)
             End If
 
             oFile.WriteLine(Label12.Text)
