@@ -219,7 +219,7 @@ Partial Public Class frmHygroStat
     Private Sub LLbl_newAdr_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLbl_newAdr.LinkClicked
         Dim insAddr As String
         Dim tmpAddr As Byte
-        Dim ComportLocked As Boolean
+        Dim ComportLocked As Boolean = True
 
         Dim StrPattern As New Regex("^[0-9]{1,2}$")
 
@@ -295,7 +295,7 @@ Partial Public Class frmHygroStat
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            Var.ComportIsUsed = False
+            If Not ComportLocked Then Var.ComportIsUsed = False
         End Try
     End Sub
 
@@ -388,7 +388,7 @@ Partial Public Class frmHygroStat
 
     Private Sub llDeviceLock_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llDeviceLock.LinkClicked
         Dim retCode As Command.eCode
-        Dim ComportLocked As Boolean
+        Dim ComportLocked As Boolean = True
         Dim DeviceLockPW As String
         Dim DeviceLOckcmd As Boolean
         Try
@@ -433,8 +433,9 @@ Partial Public Class frmHygroStat
             If Not ComportLocked Then
                 retCode = Cmd.SetDeviceLock(Var.INI.GetComSettings(INI_Index), IniFile.StrUnit(INI_Index).sUnitID, IniFile.StrUnit(INI_Index).byUnitAddress, DeviceLOckcmd, DeviceLockPW)
                 ' The port is released right after the command, before any message box appears.
-                ' Finally clears it again on every path.
+                ' Finally then leaves it alone.
                 Var.ComportIsUsed = False
+                ComportLocked = True
                 ' Only OK flips DeviceLock and the link texts. PASSWORD_ERROR shows a message, and
                 ' any other code leaves the state unchanged without a message.
                 If retCode = Command.eCode.SUCCESS Then
@@ -458,7 +459,7 @@ Partial Public Class frmHygroStat
             Var.Event_Logg(ex.Message, ex.StackTrace)
 
         Finally
-            Var.ComportIsUsed = False
+            If Not ComportLocked Then Var.ComportIsUsed = False
         End Try
     End Sub
 
