@@ -117,7 +117,7 @@ Public Class frmInetUpdate
 
         'Pfad zu temp Folder generieren
         Dim ext = Path.GetExtension(_UpdateInfo.FileName)
-        _TempSavePath = Path.GetTempFileName() & ext
+        _TempSavePath = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ext)
 
         'Progress Bar anzeigen und den Button disablen
         pbDlProgress.Style = ProgressBarStyle.Marquee
@@ -164,7 +164,7 @@ Public Class frmInetUpdate
             saveFileDialog1.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
 
             If saveFileDialog1.ShowDialog() = DialogResult.OK Then
-                File.Copy(_TempSavePath, saveFileDialog1.FileName)
+                File.Copy(_TempSavePath, saveFileDialog1.FileName, True)
                 Me.Close()
             End If
         Catch ex As Exception
@@ -201,13 +201,13 @@ Public Class frmInetUpdate
         If newInfo IsNot Nothing Then
             _UpdateInfo = newInfo
 
-            Dim aktVersion As Integer = Int32.MaxValue
-            Dim availableVersion As Integer = Int32.MinValue
+            Dim aktVersion As Version = Nothing
+            Dim availableVersion As Version = Nothing
 
-            Int32.TryParse(Application.ProductVersion.Replace(".", ""), aktVersion)
-            Int32.TryParse(_UpdateInfo.NewestVersion.Replace(".", "").Replace("V", ""), availableVersion)
+            Version.TryParse(Application.ProductVersion, aktVersion)
+            Version.TryParse(_UpdateInfo.NewestVersion.Replace("V", ""), availableVersion)
 
-            If availableVersion > aktVersion Then
+            If aktVersion IsNot Nothing AndAlso availableVersion IsNot Nothing AndAlso availableVersion > aktVersion Then
 
                 'Dialog muss zentriert erscheinen, damit muss StartPosition überschrieben werden
                 'Da man in InitiializeComponent() die StartPosition nicht gesetzt wurde den Manual-startpos.
@@ -268,8 +268,10 @@ Public Class frmInetUpdate
                             read = st.Read(buff, 0, buff.Length)
                             fs.Write(buff, 0, read)
 
-                            Dim percent As Double = (fs.Length / webRes.ContentLength) * 100
-                            UpdateProgress(CInt(percent))
+                            If webRes.ContentLength > 0 Then
+                                Dim percent As Double = (fs.Length / webRes.ContentLength) * 100
+                                UpdateProgress(CInt(percent))
+                            End If
 
                         Loop While Not _AbortDownload.WaitOne(0) AndAlso read > 0
 
