@@ -167,6 +167,7 @@ Partial Class frmMain
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
+        process.Dispose()
     End Sub
 
     Private Sub MenuItem270_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem270.Click
@@ -188,13 +189,14 @@ Partial Class frmMain
 
     Private Sub MenuItem214_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem214.Click
         Try
-            Dim d As New frmEnterIP
-            d.ShowDialog()
-            ' Searches only when the dialog was confirmed with OK.
-            If d.DialogResult = Windows.Forms.DialogResult.OK Then
-                Dim strIP As String = d.GetIPAddress
-                Me.SearchIPAddress(strIP)
-            End If
+            Using d As New frmEnterIP
+                d.ShowDialog()
+                ' Searches only when the dialog was confirmed with OK.
+                If d.DialogResult = Windows.Forms.DialogResult.OK Then
+                    Dim strIP As String = d.GetIPAddress
+                    Me.SearchIPAddress(strIP)
+                End If
+            End Using
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -280,6 +282,7 @@ Partial Class frmMain
                 Var.ComportIsUsed = False
             End If
         Catch ex As Exception
+            Var.ComportIsUsed = False
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
