@@ -631,8 +631,8 @@ Partial Class frmMain
                             .High2 = Crp.AlarmTempHi
                             .Hysterese2 = Crp.AlarmTempHy
                             ' Set 2 takes the temperature limits and hysteresis, with its enable
-                            ' flag read from Crp.AlarmCalcEnable.
-                            .Enable2 = Crp.AlarmCalcEnable
+                            ' flag read from Crp.AlarmTempEnable.
+                            .Enable2 = Crp.AlarmTempEnable
 
                             .Low3 = Crp.AlarmCalcLow
                             .High3 = Crp.AlarmCalcHi
