@@ -387,6 +387,7 @@ Partial Friend Class frmMain
                     Var.StrMyUnitDB(intIndex).MyData.Probe(ProbeID).Value2Status.Value = Command.eValueStatus.NOT_VALID
                     Var.StrMyUnitDB(intIndex).MyData.Probe(ProbeID).CalcStatus.Value = Command.eValueStatus.NOT_VALID
                 Next
+                mesData = Var.StrMyUnitDB(intIndex).MyData
             End If
 
             '	Use this new date to make the unit online
@@ -655,7 +656,7 @@ Partial Friend Class frmMain
         Catch ex As Exception
             Var.Event_Logg(ex)
         Finally
-            Var.ComportIsUsed = False
+            If Not SearchRS485 Then Var.ComportIsUsed = False
         End Try
     End Sub
 End Class
