@@ -85,6 +85,7 @@ Partial Friend Class frmMain
                 UpdateTreeviewNode()
                 refreshTrvPic()
             End If
+            dlgEnterIP.Dispose()
         Catch ex As Exception
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -156,9 +157,10 @@ Partial Friend Class frmMain
 
         Catch ex As ThreadAbortException
         Catch ex As Exception
+            iCount = a
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
-        ' On an error the count found so far is still returned, so the arrays match the entries
+        ' On an error the count found so far is still returned, so the count matches the entries
         ' already filled.
         Return iCount
     End Function
@@ -267,6 +269,11 @@ Partial Friend Class frmMain
             dlgNetSearch.Close()
             MonitoringTime = Now.AddSeconds(3)
         Catch ex As Exception
+            If dlgNetSearch IsNot Nothing Then
+                dlgNetSearch.Close()
+                dlgNetSearch.Dispose()
+            End If
+            MonitoringTime = Now.AddSeconds(3)
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
