@@ -47,6 +47,7 @@ Partial Friend Class frmMain
                 End If
             Next i
         Catch ex As Exception
+            TimeSynch = False
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Function
@@ -173,6 +174,9 @@ Partial Friend Class frmMain
                     ' at the same time.
                     If ThreadWorker.IsBusy = False And (_DalrefenThread Is Nothing OrElse _DalrefenThread.IsAlive = False) And (_DalrefenFG2Thread Is Nothing OrElse _DalrefenFG2Thread.IsAlive = False) Then
                         ReleaseHW4Synch()
+                    ElseIf _DalrefenThread IsNot Nothing AndAlso _DalrefenThread.IsAlive AndAlso Now() > _DalrefenThreadStartTime.AddMinutes(15) Then
+                        _DalrefenThread.Abort()
+                        _DalrefenThread = Nothing
                     End If
                 ElseIf Now() >= MonitoringTime And ThreadWorker.IsBusy = False Then
                     If StrHW4Set.HW4SynchEnable = True Then
@@ -333,8 +337,11 @@ Partial Friend Class frmMain
                 Dim writeBuffer As Byte() = New ASCIIEncoding().GetBytes(sResult)
                 ' Other workstations compare only the file's write time. The text written
                 ' (computer_user plus seconds:milliseconds) identifies the holder.
-                nFile.Write(writeBuffer, 0, writeBuffer.Length)
-                nFile.Close()
+                Try
+                    nFile.Write(writeBuffer, 0, writeBuffer.Length)
+                Finally
+                    nFile.Close()
+                End Try
                 ' Set only after the open file was written. The tick then releases the lock once
                 ' all reading work is done.
                 HW4SynchStatus = True
@@ -375,8 +382,11 @@ Partial Friend Class frmMain
             Dim sResult As String
             sResult = sMyID + " " + Format(Now.Second, "00") + ":" + Format(Now.Millisecond, "000")
             Dim writeBuffer As Byte() = New ASCIIEncoding().GetBytes(sResult)
-            nFile.Write(writeBuffer, 0, writeBuffer.Length)
-            nFile.Close()
+            Try
+                nFile.Write(writeBuffer, 0, writeBuffer.Length)
+            Finally
+                nFile.Close()
+            End Try
             ' On IOException this stays True, so the next tick tries the release again.
             HW4SynchStatus = False
         Catch ex As IO.IOException
