@@ -275,6 +275,7 @@ Partial Friend Class frmMain
             If regKey IsNot Nothing Then
                 Dim friendlyName = regKey.GetValue("FriendlyName")
                 Dim deviceDesc = regKey.GetValue("DeviceDesc")
+                regKey.Close()
 
                 ' FriendlyName is preferred, and DeviceDesc is the fallback.
                 If friendlyName IsNot Nothing Then
@@ -289,6 +290,7 @@ Partial Friend Class frmMain
     End Function
 
     Private Sub SearchNewUSBPorts()
+        Dim bOwnsPort As Boolean = False
         Try
             ' Monitoring is stopped first so the ports are free for probing.
             AbortMonitoring()
@@ -301,6 +303,7 @@ Partial Friend Class frmMain
                 If ComportIsUsed = False Then ComportIsUsed = True
             End SyncLock
             If bEntered = True Then Exit Sub
+            bOwnsPort = True
 
             Dim lsPorts As List(Of String) = Cmd.GetUSBPorts()
             Dim ldSerials As New List(Of String)
@@ -368,7 +371,7 @@ Partial Friend Class frmMain
         Catch ex As Exception
             Event_Logg(ex)
         Finally
-            ComportIsUsed = False
+            If bOwnsPort Then ComportIsUsed = False
             USBSearchThread = Nothing
         End Try
     End Sub
