@@ -116,6 +116,7 @@ Partial Class frmMain
             Var.AddDebugMessage("Start", 0)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error HW4")
+            Throw
         End Try
     End Sub
 
