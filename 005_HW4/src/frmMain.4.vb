@@ -363,11 +363,17 @@ Partial Friend Class frmMain
             ' than once per node.
             Me.trvMenu.BeginUpdate()
 
-            For Each MyNode As TreeNode In trvMenu.Nodes
-                RefreshTrvPicSingleNode(MyNode)
-            Next
-
-            Me.trvMenu.EndUpdate()
+            Try
+                For Each MyNode As TreeNode In trvMenu.Nodes
+                    Try
+                        RefreshTrvPicSingleNode(MyNode)
+                    Catch exNode As Exception
+                        Event_Logg(exNode.Message, exNode.StackTrace)
+                    End Try
+                Next
+            Finally
+                Me.trvMenu.EndUpdate()
+            End Try
 
             Var.StrTrv_.bOk = False
         Catch ex As Exception
