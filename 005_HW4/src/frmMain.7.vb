@@ -754,6 +754,7 @@ Partial Class frmMain
 		drawing.FillEllipse(brush, x, y, 10, 10)
 		drawing.DrawEllipse(Pens.DarkGray, x, y, 10, 10)
 		drawing.Dispose()
+		brush.Dispose()
 
 		Return image
 
