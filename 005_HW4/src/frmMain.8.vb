@@ -40,6 +40,7 @@ Partial Friend Class frmMain
         g.FillEllipse(brDot, x1, y1, 9, 9)
         g.DrawArc(Pens.DarkGray, x1, y1, 9, 9, 0, 360)
         g.Dispose()
+        brDot.Dispose()
         Return bmpResult
 
     End Function
@@ -228,6 +229,8 @@ Partial Friend Class frmMain
 
                 If (frm.CommunicationStatus = MyBaseForm.eStatus.Unsupported) Then
                     MsgBox(INI.ReadLanguageFile("[HW4.Main]", "000045"), MsgBoxStyle.Exclamation, INI.ReadLanguageFile("[HW4.Main]", "000044"))
+                    frm.Dispose()
+                    frm = Nothing
                     Exit Sub
                 End If
 
@@ -349,6 +352,9 @@ Close_Form:
                 End If
             End If
         Catch ex As Exception
+            RemoveHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
+            AddHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
+            Cursor = Cursors.Default
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
 
@@ -681,9 +687,8 @@ Close_Form:
             ' close keeps them.
             If Not e.Cancel Then
                 UsbNotification.UnregisterUsbDeviceNotification()
+                Trace.Close()
             End If
-
-            Trace.Close()
 
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
