@@ -467,11 +467,16 @@ Partial Friend Class frmMain
             ' The handler is attached only while the dialog is open, so the form can request the
             ' port through AbortMonitoring. It is detached before the form is disposed.
             AddHandler frm.ComPortRequest, AddressOf AbortMonitoring
-            frm.ShowDialog()
-            RemoveHandler frm.ComPortRequest, AddressOf AbortMonitoring
+            Try
+                frm.ShowDialog()
+            Finally
+                RemoveHandler frm.ComPortRequest, AddressOf AbortMonitoring
+                frm.Dispose()
+            End Try
+        Else
             frm.Dispose()
-            frm = Nothing
         End If
+        frm = Nothing
     End Sub
 
     Private Sub cmDeleteGroup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmDeleteGroup.Click
