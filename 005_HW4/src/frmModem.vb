@@ -357,6 +357,7 @@ Public Class frmModem
                     ' Hangs up and closes the form. ConnectionActive is already False by then, so
                     ' that nested close does not ask again.
                     btDisconnect_Click(Nothing, Nothing)
+                    If (ConnectionActive) Then e.Cancel = True
                 Else
                     e.Cancel = True
                 End If
