@@ -576,7 +576,7 @@ Public Class frmOPC
             '-----------------------------------------------------------------++++++++++++++++++++++++++++++++
             If StrHW4Set.bOpcMode Then
                 SNR = SearchName(SNR)
-                If SNR = "" Then Exit Function
+                If SNR = "" Then Return eOPC.NoUserName
                 For Index = 1 To UBound(StrMyUnitDB)
                     If Not MultiDel Then
                         If StrUnit(Index).sUnitsName <> SNR Then Continue For
@@ -1450,6 +1450,8 @@ Public Class frmOPC
                 MyTags.Remove(SNR & ".Alert.LowBatt")
                 MyTags.Remove(SNR & ".Alert.CompactFlash")
                 MyTags.Remove(SNR & ".Alert.PowerSupply")
+            ElseIf ID = "g" Then
+                MyTags.Remove(SNR & ".Alert.LowBatt")
             End If
             Return eOPC.Success
 
@@ -1742,7 +1744,7 @@ Public Class frmOPC
 
         Next
 
-        For Each Index In Errors
+        For Index = 0 To Count - 1
             If Errors(Index) = CInt(NDI.SLIKDA.Interop.SLIKServerResult.slikNoError) Then
                 Result = Errors(Index)
             Else
@@ -1802,7 +1804,7 @@ Public Class frmOPC
                 Next
             Else
                 For ComPort = 1 To UBound(StrMyUnitDB)
-                    If StrMyUnitDB(ComPort).MySerieNummer = tsFileDwnld.SNR Then Exit For
+                    If Trim(StrMyUnitDB(ComPort).MySerieNummer).PadLeft(10, "0"c) = tsFileDwnld.SNR Then Exit For
                 Next
             End If
 
@@ -1838,6 +1840,7 @@ Public Class frmOPC
             If Cmd.DownloadData(Var.INI.GetComSettings(ComPort), CChar(" "), tsFileDwnld.Adress, tsFileDwnld.File, CLng(tsFileDwnld.Size), False, s) = Protocol.ComStatus.Success Then
 
                 Dim FOpcName As String
+                Dim ConvertOk As Boolean = True
 
                 FOpcName = tsFileDwnld.Path
                 Dim fi As New System.IO.FileInfo(tsFileDwnld.Path)
@@ -1848,9 +1851,9 @@ Public Class frmOPC
                 sw = Nothing
 
                 If FOpcName.IndexOfAny("LOG") <> 0 And tsFileDwnld.Convert Then
-                    ConvertBinaryFile(tsFileDwnld.Path)
+                    ConvertOk = ConvertBinaryFile(tsFileDwnld.Path)
                 End If
-                If FOpcName.IndexOfAny("LOG") <> 0 And tsFileDwnld.Convert Then
+                If FOpcName.IndexOfAny("LOG") <> 0 And tsFileDwnld.Convert And ConvertOk Then
                     Kill(FOpcName)
                 End If
 
@@ -1865,7 +1868,7 @@ Public Class frmOPC
 
                 fi = New System.IO.FileInfo(tsFileDwnld.Path)
 
-                If fi.Exists Then
+                If fi.Exists And ConvertOk Then
 
                     fi.CreationTime = Directory(Index).CreateTime
                     fi.LastWriteTime = Directory(Index).WriteTime
@@ -2065,6 +2068,7 @@ Public Class frmOPC
         Dim BinBuffer() As Byte = New Byte(1023) {}
         Dim BinArray As Byte
         Dim sw As System.IO.StreamWriter
+        Dim SR1 As IO.FileStream = Nothing
         Dim HdString As String = ""
         Dim Path As String = ""
         Dim FileNam As String = ""
@@ -2148,7 +2152,6 @@ Public Class frmOPC
 
             Loop
 
-            Dim SR1 As IO.FileStream
             SR1 = New System.IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
 
             'Read in data and test crc
@@ -2322,6 +2325,9 @@ Public Class frmOPC
             Var.Event_Logg(ex.Message, ex.StackTrace)
             Return False
         Finally
+            If Not sr Is Nothing Then sr.Close()
+            If Not SR1 Is Nothing Then SR1.Close()
+            If Not sw Is Nothing Then sw.Close()
             sr = Nothing
             sw = Nothing
             FileName = Path & FileNam & ".XLS"
