@@ -241,6 +241,7 @@ Partial Public Class frmPF4
                 If IniFile.StrHW4Set.bNewUnitProcoll = False Then
                     ' Verschieben des Protokolls hat nicht wunschgemäß funktioniert, wird vorläufig als Kopie im Protokollordner belassen
                     Thread.Sleep(1000) ' um File-Lockfehler zu vermeiden
+                    moveFile = New FileInfo(protocollFilename)
                     If moveFile.Exists Then moveFile.Attributes = FileAttributes.Normal
                     System.IO.File.Delete(protocollFilename)
                 End If
