@@ -18,7 +18,7 @@ Partial Public Class frmPF4
   ''' </summary>
   Private Function GenerateProtocoll(ByVal UserEvent As Boolean) As String
     Dim nr As Integer
-    Dim w As IO.StreamWriter
+    Dim w As IO.StreamWriter = Nothing
     Dim filename As String = ""
     Try
       Dim sSNR As String = IniFile.StrUnit(INI_Index).sUnitSerialNumber & "_CNF"
@@ -159,8 +159,8 @@ Partial Public Class frmPF4
 
 
         Else 'digital
-          ' Only the first HC2 probe in the measurement list is reported. The lines below expect
-          ' that such a probe exists.
+          ' Only the first HC2 probe in the measurement list is reported. The serial and version
+          ' lines are written only when such a probe exists.
           Dim ps As ProbeData = Nothing
           For Each probe As ProbeData In DirectCast(Device, DeviceBase).Measure.Probe
             If probe.Type = ProbeData.eProbeType.DIGITAL Then
@@ -171,8 +171,10 @@ Partial Public Class frmPF4
 
           w.WriteLine(scheider)
           w.WriteLine(LNG("$600FühlerDigital"))
-          w.WriteLine(LNG("$150Serienr") & " : " & ps.ProbeSerialnumber)
-          w.WriteLine(LNG("$151Version") & " : " & ps.ProbeVersion)
+          If ps IsNot Nothing Then
+            w.WriteLine(LNG("$150Serienr") & " : " & ps.ProbeSerialnumber)
+            w.WriteLine(LNG("$151Version") & " : " & ps.ProbeVersion)
+          End If
           w.WriteLine(LNG("$152Beschreibung") & " : " & Device.Properties.DescriptionHC2)
           w.WriteLine(LNG("$153Berechnung") & " : " & cbCalc1.SelectedItem.Name)
           If Device.Properties.Alarm1Enable = False Then
@@ -299,6 +301,8 @@ Partial Public Class frmPF4
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
       Return ""
+    Finally
+      If w IsNot Nothing Then w.Close()
     End Try
   End Function
 
