@@ -14,7 +14,7 @@ Partial Public Class frmRoPcb
     Private Sub backgroundWorker1_completed(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles ThreadWorker.RunWorkerCompleted
         Try
             ' Any result other than ACK counts as a read failure and leaves the bindings unset. If
-            ' the worker threw, reading e.Result itself throws, and the Catch only logs it.
+            ' the worker threw, reading e.Result itself throws, and the Catch logs it and marks the read as failed.
             If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
 
                 Me.CommunicationStatus = eStatus.Success
@@ -289,6 +289,8 @@ Partial Public Class frmRoPcb
             ' An exception ends the setup early. Tree nodes queued so far are then not removed,
             ' since removal happens last.
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            Me.CommunicationStatus = eStatus.Failed
+            Me.lblStatus.Text = Me.LNG("$007Lesefehler")
         End Try
     End Sub
 #End Region
