@@ -21,6 +21,7 @@ Partial Public Class frmRoPcb
     ''' </summary>
     Private Function GenerateProtocoll(ByVal UserEvent As Boolean) As String
         Dim sFilename As String = ""
+        Dim writer As StreamWriter = Nothing
         Try
             Dim sHeader As String
             Dim sResult As String
@@ -57,7 +58,7 @@ Partial Public Class frmRoPcb
                 End If
             Next
 
-            Dim writer As New StreamWriter(sFilename, False, System.Text.Encoding.Default)
+            writer = New StreamWriter(sFilename, False, System.Text.Encoding.Default)
 
             writer.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000000"))
             writer.WriteLine(cLine)
@@ -341,6 +342,7 @@ Partial Public Class frmRoPcb
             ' On failure the exception is logged and the empty name tells the caller that no
             ' report exists.
             GenerateProtocoll = ""
+            If writer IsNot Nothing Then writer.Close()
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
 
@@ -502,6 +504,7 @@ Partial Public Class frmRoPcb
                 End If
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
