@@ -317,8 +317,8 @@ Partial Public Class frmRoPcb
             Dim font2 As New Font(lblRelais1.Font, FontStyle.Underline)
 
             pnlRelais1.BringToFront()
-            lblRelais1.Font = font1
-            lblRelais2.Font = font2
+            SetLabelFont(lblRelais1, font1)
+            SetLabelFont(lblRelais2, font2)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -330,11 +330,21 @@ Partial Public Class frmRoPcb
             Dim font2 As New Font(lblRelais1.Font, FontStyle.Underline)
 
             pnlRelais2.BringToFront()
-            lblRelais2.Font = font1
-            lblRelais1.Font = font2
+            SetLabelFont(lblRelais2, font1)
+            SetLabelFont(lblRelais1, font2)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
+    End Sub
+
+    Private Sub SetLabelFont(ByVal Target As Label, ByVal NewFont As Font)
+        Dim OldFont As Font = Target.Font
+        Target.Font = NewFont
+        If Target.Font IsNot NewFont Then
+            NewFont.Dispose()
+        ElseIf Target.Parent Is Nothing OrElse OldFont IsNot Target.Parent.Font Then
+            OldFont.Dispose()
+        End If
     End Sub
 
     Private Sub UpdateAnalogSollwert(ByVal RelaisNumber As Integer)
@@ -609,8 +619,9 @@ Partial Public Class frmRoPcb
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
-        Dim Frm As New frmabout
-        Frm.ShowDialog()
+        Using Frm As New frmabout
+            Frm.ShowDialog()
+        End Using
     End Sub
 
 
