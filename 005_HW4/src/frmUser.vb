@@ -62,8 +62,8 @@ Public Class frmUser
             Dim sSelName As String
             Dim UserForm As New frmUserDetails
 
-            If Detail = 0 Or Detail = 2 Or Detail = 5 Then
-                For n = 0 To lwUser.Items.Count
+            If (Detail = 0 And lwUser.SelectedIndices.Count > 0) Or Detail = 2 Or Detail = 5 Then
+                For n = 0 To lwUser.Items.Count - 1
                     If lwUser.Items.Item(n).Selected = True Then Exit For
 
                 Next
