@@ -169,6 +169,7 @@ Public Class frmUserDetails
                 objFrmUser.Show()
                 objFrmUser.BringToFront()
                 Me.Close()
+                Exit Sub
             End If
 
             ChangeUserData = True
@@ -206,7 +207,7 @@ Public Class frmUserDetails
                 If (lvFields.Items(0).Checked = False) And ChangeUserData Then
                     Dim ok As Boolean = False
                     For tmpU = 0 To UBound(IniFile.StrUser)
-                        If (Mid(IniFile.StrUser(tmpU).Userright, 1, 1) = "1") And (IniFile.StrUser(tmpU).sName <> "HW4") And (IniFile.StrUser(tmpU).lCode <> "0") Then
+                        If (Mid(IniFile.StrUser(tmpU).Userright, 1, 1) = "1") And (IniFile.StrUser(tmpU).sName <> "HW4") And (IniFile.StrUser(tmpU).sName <> TxBUserN.Text) And (IniFile.StrUser(tmpU).lCode <> "0") Then
                             ok = True
                             Exit For
                         End If
