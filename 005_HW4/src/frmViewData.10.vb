@@ -320,8 +320,8 @@ Partial Public Class frmViewData
                 Else : aHeader(20) = ""
                 End If
             End If
-            ' Exactly six columns are required, and any further columns are not shown.
-            If Table.Columns.Count = 6 Then
+            ' At least six columns are required, and any further columns are not shown.
+            If Table.Columns.Count >= 6 Then
                 ReDim Preserve aHeader(27)
                 aHeader(21) = ""
                 aHeader(22) = Table.Columns(5).Text
