@@ -101,12 +101,12 @@ Partial Public Class frmViewData
 							' A period closes on the first row after endTime, on a row that is not
 							' on, or on the very last row. Only an open period is closed.
 							If (Not IsBeforeOrEqualEndTime Or Not IsOn Or IsLastElement) AndAlso InputOn(i) Then
-								' If the closing row is no longer coloured, the period ends at
-								' that row's time. If the row is still coloured (last row, or past
-								' endTime), one interval is added so the last sample counts in
+								' If the closing row is not counted (off, or past endTime), the
+								' period ends at that row's time. If the row is counted (last row),
+								' one interval is added so the last sample counts in
 								' full. Example: rows 10:00 to 10:20 coloured, interval 10 min,
 								' data ends: end 10:30, duration 30 min.
-								If DataTable.Items(LineIndex).SubItems(InputChannel).BackColor.ToArgb <> ColorValue(i) Then
+								If Not (IsOn AndAlso IsWithinRange) Then
 									InputEndTime(i) = TimeStep
 								Else
 									InputEndTime(i) = TimeStep.AddSeconds(Interval.TotalSeconds)
@@ -375,8 +375,8 @@ Partial Public Class frmViewData
 		Dim lv1, lv2 As ListViewItem
 
 		Try
-			' With a single tab nothing is merged or trimmed.
-			If TabPages.Length > 1 Then
+			' With a single tab nothing is merged, the rows are only trimmed.
+			If TabPages.Length >= 1 Then
 				Me.Cursor = Cursors.WaitCursor
 				' Virtual view is emptied and detached while table 0 is rebuilt. It is reattached
 				' with the new row count after trimming.
@@ -453,7 +453,7 @@ Partial Public Class frmViewData
 
 				If Chart1.ChartLabels.LabelsCollection.Count > 0 Then
 					'erfasste Textzeilen löschen und erneut in der Graphik auftragen(Von 1-AnzahlLines werden die Eigenschaften als Text zwischengespeichert)
-					ReDim ChartLines(100) : ChartLines(0) = "[#L]"
+					ReDim ChartLines(Math.Max(100, Chart1.ChartLabels.LabelsCollection.Count * 6)) : ChartLines(0) = "[#L]"
 					Dim Index, Left, Right As Integer
 
 					For i = 0 To Chart1.ChartLabels.LabelsCollection.Count - 1
