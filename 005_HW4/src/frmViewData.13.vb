@@ -67,8 +67,8 @@ Partial Public Class frmViewData
 #End Region
 
     Private Sub PrintTabs(ByVal toPrintPages As List(Of TabPage))
-        Dim pdialog As New PrintDialog()
-        Dim pdoc As New PrintDocument()
+        Using pdialog As New PrintDialog()
+        Using pdoc As New PrintDocument()
         pdialog.Document = pdoc
         ' Page range, selection and current page are disabled because the precounted total
         ' always covers every selected tab.
@@ -78,6 +78,7 @@ Partial Public Class frmViewData
         pdialog.AllowPrintToFile = False
         pdialog.UseEXDialog = True
 
+        If printFont IsNot Nothing Then printFont.Dispose()
         printFont = New Font("Arial", 10)
 
         Dim result As DialogResult = pdialog.ShowDialog()
@@ -167,6 +168,8 @@ Partial Public Class frmViewData
                                        End Sub
             pdoc.Print()
         End If
+        End Using
+        End Using
 
     End Sub
     Private Function CalcLinesPerPageForTablePage(ByVal pageHeight As Integer, ByVal topMargin As Integer, ByVal bottomMargin As Integer, ByVal fontHeight As Integer) As Integer
