@@ -485,6 +485,8 @@ Partial Public Class frmViewData
             IniFile.StrHW4Set.DataFileSaveAsPath = IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
 
             SaveChartToFile(SaveFileDialog1.FileName)
+            ' SaveChartToFile logs a failed write itself and then leaves AskToSaveCurrentFile set.
+            If AskToSaveCurrentFile Then Return False
 
             fn = IO.Path.GetFileName(SaveFileDialog1.FileName)
             Me.Text = Var.INI.ReadLanguageFile("[form.frmViewData]", "000003") + " - " + fn
@@ -496,6 +498,7 @@ Partial Public Class frmViewData
             FileSaveAs = False
          End If
       Catch ex As Exception
+         FileSaveAs = False
          Var.Event_Logg(ex.Message, ex.StackTrace)
       End Try
    End Function
