@@ -69,6 +69,7 @@ Partial Public Class frmViewData
     ' *** mainFct
     Public Function ShowBinaryFile(ByVal Filename As String) As Boolean
         Dim CheckFile As Byte() = New Byte(1) {}
+        Dim BinaryFile As FileStream = Nothing
         Try
             Cursor = Cursors.WaitCursor
             Dim nametoshow As String = IO.Path.GetFileName(Filename)
@@ -77,7 +78,7 @@ Partial Public Class frmViewData
                 CurrentFileName = Filename
             End If
 
-            Dim BinaryFile As FileStream = New FileStream(Filename, FileMode.Open, FileAccess.Read)
+            BinaryFile = New FileStream(Filename, FileMode.Open, FileAccess.Read)
             CheckFile(0) = CByte(BinaryFile.ReadByte)
             CheckFile(1) = CByte(BinaryFile.ReadByte)
             ' The file must start with the bytes "[#", otherwise nothing is read or shown.
@@ -105,16 +106,22 @@ Partial Public Class frmViewData
                 ShowBinaryFile(BinaryFile)
             End If
 
+            ' The signature reader closes the stream, so a closed stream means this file is signed.
+            Dim SignedFile As Boolean = Not BinaryFile.CanRead
             BinaryFile.Close()
-            If SignatureTab IsNot Nothing Then
+            If SignatureTab IsNot Nothing AndAlso SignedFile Then
                 ' Verification only runs when a signature record was found. A failed check colours
                 ' the signature box red.
                 If Not INI.TestChkSum(Filename, True) Then SignatureText.BackColor = Color.Red
             End If
 
             Cursor = Cursors.Default
+            Return True
         Catch Exc As Exception
             Event_Logg(Exc.Message, Exc.StackTrace)
+        Finally
+            Cursor = Cursors.Default
+            If BinaryFile IsNot Nothing Then BinaryFile.Close()
         End Try
     End Function
     Public Function ShowBinaryFile(ByVal BinaryFile As FileStream) As Boolean
@@ -205,9 +212,9 @@ Partial Public Class frmViewData
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
                     'here we have a short header, so always add an empty threshold
-                    If Not (HeaderLines(i + 4) & HeaderLines(i + 5) & HeaderLines(i + 6) & HeaderLines(i + 7)).Contains("#") Then
+                    If Not NextHeaderLines(HeaderLines, i + 4).Contains("#") Then
                         PreAdd = True
-                        If HeaderLines.Length > i + 3 Then ' and add Shoft threshold
+                        If HeaderLines.Length > i + 5 Then ' and add Shoft threshold
                             TempUnit = HeaderLines(i + 4).Split("=")
                             Alerts(0, 1, 0) = RoVal(TempUnit(1))
                             Status(0, 1, 0) = (TempUnit(1).Trim <> "-.-")
@@ -217,7 +224,7 @@ Partial Public Class frmViewData
                             Status(0, 1, 1) = (TempUnit(1).Trim <> "-.-")
                         End If
 
-                        If HeaderLines.Length > i + 5 Then ' and add long threshold
+                        If HeaderLines.Length > i + 7 Then ' and add long threshold
                             TempUnit = HeaderLines(i + 6).Split("=")
                             Alerts(0, 0, 0) = RoVal(TempUnit(1))
                             Status(0, 0, 0) = (TempUnit(1).Trim <> "-.-")
@@ -257,9 +264,9 @@ Partial Public Class frmViewData
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
                     'here we have a short header, so always add an empty threshold
-                    If Not (HeaderLines(i + 4) & HeaderLines(i + 5) & HeaderLines(i + 6) & HeaderLines(i + 7)).Contains("#") Then
+                    If Not NextHeaderLines(HeaderLines, i + 4).Contains("#") Then
                         PreAdd = True
-                        If HeaderLines.Length > i + 3 Then ' and add Shoft threshold
+                        If HeaderLines.Length > i + 5 Then ' and add Shoft threshold
                             TempUnit = HeaderLines(i + 4).Split("=")
                             Alerts(1, 1, 0) = RoVal(TempUnit(1))
                             Status(1, 1, 0) = (TempUnit(1).Trim <> "-.-")
@@ -269,7 +276,7 @@ Partial Public Class frmViewData
                             Status(1, 1, 1) = (TempUnit(1).Trim <> "-.-")
                         End If
 
-                        If HeaderLines.Length > i + 5 Then ' and add long threshold
+                        If HeaderLines.Length > i + 7 Then ' and add long threshold
                             TempUnit = HeaderLines(i + 6).Split("=")
                             Alerts(1, 0, 0) = RoVal(TempUnit(1))
                             Status(1, 0, 0) = (TempUnit(1).Trim <> "-.-")
@@ -327,9 +334,9 @@ Partial Public Class frmViewData
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
                     'here we have a short header, so always add an empty threshold
-                    If Not (HeaderLines(i + 4) & HeaderLines(i + 5) & HeaderLines(i + 6) & HeaderLines(i + 7)).Contains("#") Then
+                    If Not NextHeaderLines(HeaderLines, i + 4).Contains("#") Then
                         PreAdd = True
-                        If HeaderLines.Length > i + 3 Then ' and add Shoft threshold
+                        If HeaderLines.Length > i + 5 Then ' and add Shoft threshold
                             TempUnit = HeaderLines(i + 4).Split("=")
                             Alerts(2, 1, 0) = RoVal(TempUnit(1))
                             Status(2, 1, 0) = (TempUnit(1).Trim <> "-.-")
@@ -339,7 +346,7 @@ Partial Public Class frmViewData
                             Status(2, 1, 1) = (TempUnit(1).Trim <> "-.-")
                         End If
 
-                        If HeaderLines.Length > i + 5 Then ' and add long threshold
+                        If HeaderLines.Length > i + 7 Then ' and add long threshold
                             TempUnit = HeaderLines(i + 6).Split("=")
                             Alerts(2, 0, 0) = RoVal(TempUnit(1))
                             Status(2, 0, 0) = (TempUnit(1).Trim <> "-.-")
@@ -447,6 +454,15 @@ Partial Public Class frmViewData
         End Try
         ' True tells the caller that a second header block follows in the stream.
         Return foundheader
+    End Function
+
+    ' *** joins up to four header lines from Start, as far as they exist
+    Private Function NextHeaderLines(ByVal Lines() As String, ByVal Start As Integer) As String
+        Dim s As String = ""
+        For n As Integer = Start To Math.Min(Start + 3, Lines.Length - 1)
+            s &= Lines(n)
+        Next
+        Return s
     End Function
 
     ' *** display the signature of the file
