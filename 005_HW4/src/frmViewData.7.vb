@@ -50,8 +50,8 @@ Partial Public Class frmViewData
                 Exit Sub
             End If
 
-            ' Info-Text aus letztem TextBox-Feld holen
-            Dim Lines() As String = txtDataHeader(txtDataHeader.Length - 1).Lines
+            ' Info-Text aus TextBox-Feld der gewählten Tabelle holen
+            Dim Lines() As String = txtDataHeader(tableIndex).Lines
 
 
             ' Get Value 1
@@ -132,6 +132,7 @@ Partial Public Class frmViewData
 
             Dim dtcheck As String
             For Each i0 As ListViewItem In lwDataTables(tableIndex).Items
+                If i0.SubItems(1).Text = "error" Then Continue For
                 dtcheck = i0.SubItems(1).Text & " " & i0.SubItems(2).Text
                 If DateTime.TryParse(dtcheck, dtMin) = False Then
                     bDateTimeFormat = False
@@ -144,14 +145,15 @@ Partial Public Class frmViewData
             Dim dtprovider As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
             Dim bDateTimeFormatEN As Boolean = False
             ' The second pass retries with the invariant culture only when the current culture
-            ' failed on some row. Both passes scan every row, so one unparsable date and time
-            ' rejects that culture for the whole table.
+            ' failed on some row. Both passes scan every row not marked as error, so one
+            ' unparsable date and time rejects that culture for the whole table.
             If bDateTimeFormat = False Then
                 bDateTimeFormatEN = True
                 dtMin = DateTime.MaxValue
                 dtMax = DateTime.MinValue
 
                 For Each i0 As ListViewItem In lwDataTables(tableIndex).Items
+                    If i0.SubItems(1).Text = "error" Then Continue For
                     dtcheck = i0.SubItems(1).Text & " " & i0.SubItems(2).Text
                     If DateTime.TryParse(dtcheck, dtprovider, System.Globalization.DateTimeStyles.None, dtMin) = False Then
                         bDateTimeFormatEN = False
@@ -533,12 +535,15 @@ Partial Public Class frmViewData
     Private Sub PrintText(ByVal ShowDialog As Boolean, ByVal TabTag As String)
         ' Prints the notes, statistics or signature page chosen by TabTag; any other tag prints
         ' nothing. With ShowDialog False the printer defaults are used without asking.
+        Dim prntdoc As PrintDocument = Nothing
+        Dim mpd As PrintDialog = Nothing
         Try
-            Dim prntdoc As New PrintDocument()
+            prntdoc = New PrintDocument()
 
+            If printFont IsNot Nothing Then printFont.Dispose()
             printFont = New Font("Arial", 10)
 
-            Dim mpd As New PrintDialog()
+            mpd = New PrintDialog()
             mpd.Document = prntdoc
             ' Margins are in hundredths of an inch: one inch on the left and half an inch on the
             ' other sides.
@@ -582,6 +587,9 @@ Partial Public Class frmViewData
             ' Any error is logged and a translated message is shown.
             Var.Event_Logg(ex.Message, ex.StackTrace)
             MessageBox.Show(Var.INI.ReadLanguageFile("[form.frmViewData]", "000008"))
+        Finally
+            If mpd IsNot Nothing Then mpd.Dispose()
+            If prntdoc IsNot Nothing Then prntdoc.Dispose()
         End Try
     End Sub
 #End Region
