@@ -30,7 +30,7 @@ Partial Public Class frmViewData
             End If
 
             ' Leaves room below the image for every footer line plus four more line heights.
-            Dim availablePageHeight As Integer = ev.MarginBounds.Height - ((ChartFooterLines.Count + 4) * printFont.GetHeight(ev.Graphics))
+            Dim availablePageHeight As Integer = ev.MarginBounds.Height - ((If(ChartFooterLines Is Nothing, 0, ChartFooterLines.Count) + 4) * printFont.GetHeight(ev.Graphics))
             Dim bmp As New Bitmap(Chart1.Width, Chart1.Height)
             Chart1.DrawToBitmap(bmp, New Rectangle(0, 0, Chart1.Width, Chart1.Height))
             ' Rotated a quarter turn so the wide chart runs along the long side of the page.
@@ -40,6 +40,7 @@ Partial Public Class frmViewData
             ' 1.25 = 750, and a 1000 x 900 chart gives 900, capped to 780.
             Dim width As Integer = CInt(Math.Min(Chart1.Height * (1000 / Chart1.Width), 780))
             ev.Graphics.DrawImage(bmp, New Rectangle(50, CInt(yPos + 30), width, availablePageHeight))
+            bmp.Dispose()
             yPos += 30 + availablePageHeight + printFont.GetHeight(ev.Graphics)
 
             If Not ChartFooterLines Is Nothing Then
@@ -126,6 +127,7 @@ Partial Public Class frmViewData
                 bmp.RotateFlip(RotateFlipType.Rotate270FlipNone)
                 Dim width As Integer = CInt(Math.Min(Chart1.Height * (1000 / Chart1.Width), 780))
                 ev.Graphics.DrawImage(bmp, New Rectangle(50, CInt(yPos + 30), width, ev.MarginBounds.Height - 60))
+                bmp.Dispose()
             End If
 
             'Footer
