@@ -16,6 +16,7 @@ Partial Public Class frmViewData2
   Public Shared Function OpenBinaryFile(fn As String) As OpenLogfileResult
     Dim files As New List(Of LogFile)()
     Dim fs As New IO.FileStream(fn, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+    Try
     Dim data As Integer = fs.ReadByte()
     Dim int As Integer
     Dim morefiles As Boolean
@@ -67,7 +68,7 @@ Partial Public Class frmViewData2
             Dim lblsb As New Text.StringBuilder
             Dim j As Integer = 1
             Do
-              line = lines(i + j)
+              line = If(i + j < lines.Count, lines(i + j), Nothing)
               If line Is Nothing OrElse line.StartsWith("[#") Then
                 Exit Do
               End If
@@ -102,7 +103,7 @@ Partial Public Class frmViewData2
             Dim noticesb As New Text.StringBuilder
             Dim j As Integer = 1
             Do
-              line = lines(i + j)
+              line = If(i + j < lines.Count, lines(i + j), Nothing)
               If line Is Nothing OrElse line.StartsWith("[#") Then
                 Exit Do
               End If
@@ -363,6 +364,9 @@ Partial Public Class frmViewData2
       End Try
       Return New OpenLogfileResult(files.ToArray)
     End If
+    Finally
+      fs.Dispose()
+    End Try
   End Function
 
   ''' <summary>
@@ -388,6 +392,7 @@ Partial Public Class frmViewData2
         If l Is Nothing Then
           ' Reaching the end of the file before "[#D]" returns the error result, even if earlier
           ' logs were read.
+          sr.Close()
           Return New OpenLogfileResult(Var.INI.ReadLanguageFile("[form.frmViewData]", "000004"))
         End If
         ' "[#T" lines that separate several logs are left out of the header.
@@ -459,8 +464,11 @@ Partial Public Class frmViewData2
         Dim line As String = sr.ReadLine
         If line Is Nothing Then Exit Do
         If line.StartsWith("[#/T") Then
-          ' Another log is read only if more than 50 bytes of the stream remain.
-          morefiles = sr.BaseStream.Length - sr.BaseStream.Position > 50
+          ' Another log is read only if more than blank space remains in the stream.
+          Do While sr.Peek() >= 0 AndAlso Char.IsWhiteSpace(ChrW(sr.Peek()))
+            sr.Read()
+          Loop
+          morefiles = sr.Peek() >= 0
           Exit Do
         End If
 
@@ -575,7 +583,7 @@ Partial Public Class frmViewData2
       alarms(1) = Var.RoVal(namevalue(1))
     End If
     'Gegencheckkriterum: Falls Komma fehlt werden von hier noch die Zahlenwerte von "[#Commands]" und von "[#D]" als Alarmlimits gelesen
-    If lines.Length() > start + 6 AndAlso Not String.Join("", lines, start + 2, 4).Contains("#") Then
+    If lines.Length() > start + 5 AndAlso Not String.Join("", lines, start + 2, 4).Contains("#") Then
       namevalue = lines(start + 2).Split(New Char() {"="c})
       If namevalue(1).Trim <> "-.-" Then
         alarms(2) = Var.RoVal(namevalue(1))
@@ -645,6 +653,7 @@ Partial Public Class frmViewData2
     End If
     'Datei neu anlegen
     Dim sw As New System.IO.StreamWriter(fileName, False, System.Text.Encoding.Default)
+    Try
     Dim multiLogFile As Boolean = (files.Count > 1)
     For Each file In files
       ' The "[#T n]" and "[#/T n]" wrappers, numbered from 1, are written only when there are
@@ -695,7 +704,9 @@ Partial Public Class frmViewData2
         sw.WriteLine(String.Format("[#/T{0}]{1}", files.IndexOf(file) + 1, Environment.NewLine))
       End If
     Next
-    sw.Close()
+    Finally
+      sw.Close()
+    End Try
     Return New SaveLogResult(True, Nothing)
   End Function
 
