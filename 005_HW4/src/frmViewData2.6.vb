@@ -9,6 +9,9 @@ Imports MigraDocCore.Rendering
 Partial Public Class frmViewData2
     Inherits System.Windows.Forms.Form
 
+    ' Temporary chart images that the document refers to until it has been printed.
+    Private mTempImageFiles As New List(Of String)
+
     ''' <summary>Saves the content of the ViewData2 as a LOG-File with multiple LogFile sections</summary>
     ''' <param name="files">Die zu speichernden LogFiles.</param>
     ''' <param name="fileName">Der Dateipfad der Log-Datei</param>
@@ -206,6 +209,13 @@ Partial Public Class frmViewData2
             doc.PrinterSettings = pDialog.PrinterSettings
             doc.Renderer = renderer
             doc.Print()
+            For Each tmpFile As String In mTempImageFiles
+                Try
+                    File.Delete(tmpFile)
+                Catch ex As IOException
+                End Try
+            Next
+            mTempImageFiles.Clear()
             Cursor = Cursors.Default
         End If
     End Sub
@@ -272,6 +282,8 @@ Partial Public Class frmViewData2
         Dim encoderParameterQuality As New System.Drawing.Imaging.EncoderParameter(encoder, CLng(100))
         encoderParameters.Param(0) = encoderParameterQuality
         b.Save(tmpImgFileName, imgEncoder, encoderParameters)
+        b.Dispose()
+        mTempImageFiles.Add(tmpImgFileName)
 
         Dim img As MigraDocCore.DocumentObjectModel.Shapes.Image = p.AddImage(ReportImage.FromFile(tmpImgFileName))
         img.LockAspectRatio = True
