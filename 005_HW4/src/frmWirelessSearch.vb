@@ -314,7 +314,9 @@ Public Class frmWirelessSearch
                     ' Takes the text from the first "V" up to the next space, e.g. "Boot V1.2 x"
                     ' gives "V1.2". Without a "V" the version stays "?".
                     bootVersion = bootVersion.Substring(bootVersion.IndexOf("V"))
-                    bootVersion = bootVersion.Substring(0, bootVersion.IndexOf(" "))
+                    If bootVersion.IndexOf(" ") >= 0 Then
+                        bootVersion = bootVersion.Substring(0, bootVersion.IndexOf(" "))
+                    End If
                     DongleVersion = bootVersion
                 End If
                 ' The dongle goes in at index 0 with the loopback address. ShowInterfaces,
@@ -576,9 +578,9 @@ Public Class frmWirelessSearch
 
     Private Sub DoEditInterface(ByVal parameter As IndexIpAddress)
         Try
-            ' When ProgramInterface returns True, the stored address is set back to the pre-edit
+            ' When ProgramInterface returns False, the stored address is set back to the pre-edit
             ' one. The status check below uses whichever address is stored.
-            If DalreFen.ProgramInterface(_LanInterfaces(parameter.Index)) Then
+            If Not DalreFen.ProgramInterface(_LanInterfaces(parameter.Index)) Then
                 _LanInterfaces(parameter.Index).IpAdress = parameter.IpAddress
             End If
             ' Waits 6 s before the check. The check itself can add about 3 s more for the ping
@@ -880,7 +882,7 @@ Public Class frmWirelessSearch
         ' Back to Blocks so the Value steps of the interface search show again.
         ProgressBar2.Style = ProgressBarStyle.Blocks
         Me.Cursor = Cursors.Default
-        If (result >= 0) Then
+        If (result > 0) Then
             lblProgressStatus.Text = LNG("$039Update okay")
             ' Re-runs the interface search so the list shows the new firmware version; that
             ' handler hides Panel1.
