@@ -29,6 +29,7 @@ Partial Public Class frmsys
     Private Sub LLbl_newAdr_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLbl_newAdr.LinkClicked
         Dim strBuffer As String
         Dim byBuffer As Byte
+        Dim PortClaimed As Boolean
         ' The pattern allows only one or two digits, so 0..99 passes. The Val > 63 test below
         ' narrows this to 0..63. For example, "64" matches the pattern but is refused, and "7a"
         ' fails the pattern.
@@ -62,6 +63,7 @@ Partial Public Class frmsys
                     SyncLock Me
                         FirstToUseCommPort = ComportIsUsed
                         If Not ComportIsUsed Then ComportIsUsed = True
+                        PortClaimed = Not FirstToUseCommPort
                     End SyncLock
                     If Not FirstToUseCommPort Then
                         Dim uTS As Protocol.tsCommSettings = INI.GetComSettings(INI_Index)
@@ -98,12 +100,14 @@ Partial Public Class frmsys
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
             ' Runs on every exit path, including the DeviceLock and duplicate-address Exit Sub
-            ' returns, so ComportIsUsed is cleared after the command or after any error.
-            ComportIsUsed = False
+            ' returns, so ComportIsUsed is cleared after the command or after any error when this
+            ' call claimed the port.
+            If PortClaimed Then ComportIsUsed = False
         End Try
     End Sub
 
     Private Sub LLblsendNew_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLblsendNew.LinkClicked
+        Dim PortClaimed As Boolean
         Try
             'IF INSTRUMENT IS PROGRAMMED WITHOUT HW4 SOFTWARE AND OPENED BY PERSONAL COMPUTER
             If DeviceLock Then
@@ -119,6 +123,7 @@ Partial Public Class frmsys
                 SyncLock Me
                     FirstToUseCommPort = ComportIsUsed
                     If Not ComportIsUsed Then ComportIsUsed = True
+                    PortClaimed = Not FirstToUseCommPort
                 End SyncLock
                 If Not FirstToUseCommPort Then
 
@@ -150,7 +155,7 @@ Partial Public Class frmsys
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ComportIsUsed = False
+            If PortClaimed Then ComportIsUsed = False
         End Try
     End Sub
     Private Sub LLbl1kUnitMetrish_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLbl1kUnitMetrish.LinkClicked
@@ -178,6 +183,7 @@ Partial Public Class frmsys
         End Try
     End Sub
     Private Sub LLbl1kLanguage_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLbl1kLanguage.LinkClicked
+        Dim PortClaimed As Boolean
         Dim strFilter As String ' file filter for the file dialog
         '-----------------------------------------------------------------------------
         Try
@@ -207,6 +213,7 @@ Partial Public Class frmsys
                 SyncLock Me
                     FirstToUseCommPort = ComportIsUsed
                     If Not ComportIsUsed Then ComportIsUsed = True
+                    PortClaimed = Not FirstToUseCommPort
                 End SyncLock
                 If Not FirstToUseCommPort Then
 
@@ -227,7 +234,7 @@ Partial Public Class frmsys
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ComportIsUsed = False
+            If PortClaimed Then ComportIsUsed = False
         End Try
 
     End Sub
@@ -275,6 +282,7 @@ Partial Public Class frmsys
     ''' first to claim it.
     ''' </summary>
     Private Sub StartTest(ByVal TestNumber As Integer)
+        Dim PortClaimed As Boolean
         Try
             RequestComPort()
             Dim tmOut As New Timeout(8000)
@@ -285,6 +293,7 @@ Partial Public Class frmsys
             SyncLock Me
                 FirstToUseCommPort = ComportIsUsed
                 If Not ComportIsUsed Then ComportIsUsed = True
+                PortClaimed = Not FirstToUseCommPort
             End SyncLock
             If Not FirstToUseCommPort Then
 
@@ -297,7 +306,7 @@ Partial Public Class frmsys
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ComportIsUsed = False
+            If PortClaimed Then ComportIsUsed = False
         End Try
 
     End Sub
