@@ -216,6 +216,7 @@ Partial Public Class frmsys
 
         Dim BinReader As BinaryReader
         Dim BinWriter As BinaryWriter
+        Dim PortClaimed As Boolean = False
 
         Try
             'Dim Benötigten Variablen
@@ -312,6 +313,7 @@ Partial Public Class frmsys
                 PortInUse = Var.ComportIsUsed
                 If Var.ComportIsUsed = False Then
                     Var.ComportIsUsed = True
+                    PortClaimed = True
                 End If
             End SyncLock
 
@@ -324,7 +326,7 @@ Partial Public Class frmsys
             Var.Event_Logg(ex.Message, ex.StackTrace)
             Exit Sub
         Finally
-            Var.ComportIsUsed = False
+            If PortClaimed = True Then Var.ComportIsUsed = False
         End Try
     End Sub
     ''' <summary>
@@ -718,7 +720,7 @@ Partial Public Class frmsys
     Private Sub ckbEnablePowerSupplyAlert_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbEnablePowerSupplyAlert.CheckedChanged
         ' The tag marks firmware that does not support this alert, so the box is forced back to
         ' unchecked after the message.
-        If ckbEnablePowerSupplyAlert.Tag = "FW-INVALID" Then
+        If ckbEnablePowerSupplyAlert.Tag = "FW-INVALID" AndAlso ckbEnablePowerSupplyAlert.Checked = True Then
             MsgBox(Var.INI.ReadLanguageFile("[form.sys]", "000043"))
             ckbEnablePowerSupplyAlert.Checked = False
         End If
