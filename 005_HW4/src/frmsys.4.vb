@@ -596,7 +596,7 @@ Partial Public Class frmsys
         Me.Label81.BackColor = System.Drawing.Color.Transparent
         Me.Label81.Font = New System.Drawing.Font("Arial", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label81.ForeColor = System.Drawing.Color.Navy
-        Me.Label81.Location = New System.Drawing.Point(144, 248)
+        Me.Label81.Location = New System.Drawing.Point(176, 248)
         Me.Label81.Name = "Label81"
         Me.Label81.Size = New System.Drawing.Size(17, 22)
         Me.Label81.TabIndex = 29
@@ -765,9 +765,9 @@ Partial Public Class frmsys
         Me.ChBx2.BackColor = System.Drawing.Color.Transparent
         Me.ChBx2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ChBx2.ForeColor = System.Drawing.Color.Navy
-        Me.ChBx2.Location = New System.Drawing.Point(176, 256)
+        Me.ChBx2.Location = New System.Drawing.Point(193, 256)
         Me.ChBx2.Name = "ChBx2"
-        Me.ChBx2.Size = New System.Drawing.Size(488, 24)
+        Me.ChBx2.Size = New System.Drawing.Size(471, 24)
         Me.ChBx2.TabIndex = 18
         Me.ChBx2.Text = "xBeim Aufzeichnen mitspeichern"
         Me.ChBx2.UseVisualStyleBackColor = False
@@ -3763,7 +3763,7 @@ Partial Public Class frmsys
         '
         'OpenFileDialog1
         '
-        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.sys|xAlle Dateien|*.*"
+        Me.OpenFileDialog1.Filter = "xKonfigurationsdateien|*.dat;*.sys|xAlle Dateien|*.*"
         Me.OpenFileDialog1.Title = "xKonfigurationsdatei laden"
         '
         'frmsys
