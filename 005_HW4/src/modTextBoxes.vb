@@ -120,7 +120,7 @@ Module modTextBoxes
             sNow = tBox.Text
             If Not minusPlusOK Then
                 For i = 1 To Len(sNow)
-                    If InStr(sValid, Mid(sNow, i, 1)) = 0 Then
+                    If InStr(sValid, Mid(sNow, i, 1)) = 0 Or InStr("-+", Mid(sNow, i, 1)) > 0 Then
                         ReverseUsersTypingAndPositionCaret(tBox, sWas)
                         Exit Function
                     End If
