@@ -256,6 +256,7 @@ Private Sub ShowAll_Click(ByVal sender As System.Object, ByVal e As System.Event
             ' that remains.
             UndoShowExclusive()
             For Index = 0 To GraphSettings1.Length - 1
+                If GraphSettings1(Index) Is Nothing Then Continue For
                 GroupIndex = GraphSettings1(Index).YAxis
                 SerieIndex = GraphSettings1(Index).SeriesIndex
                 GraphSettings1(Index).VisibleState = GraphSettings.eVisibleState.Visible
@@ -718,8 +719,8 @@ Private Sub Chart_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.
             End If
 
             If Settings.ManualScale Then
-                Me.txtScaleY1Min.Left = Me.Left + 5
-                Me.txtScaleY1Max.Left = Me.Left + 5
+                Me.txtScaleY1Min.Left = 5
+                Me.txtScaleY1Max.Left = 5
                 ' Each box is centred on its plot edge, Min on the bottom and Max on the top. With
                 ' the plot at Y 30, 300 high and a box 20 high, Min gets Top 320 and Max gets Top
                 ' 20. Both use the Min box height, so the boxes are expected to be the same size.
