@@ -10,21 +10,21 @@ Partial Public Class frmsys
     Private Sub ckbEnableLowBattAlert_CheckedChanged(sender As Object, e As EventArgs) Handles ckbEnableLowBattAlert.CheckedChanged
         ' A "FW-INVALID" Tag marks an option the device firmware cannot support, so any change is
         ' undone.
-        If ckbEnableLowBattAlert.Tag = "FW-INVALID" Then
+        If ckbEnableLowBattAlert.Tag = "FW-INVALID" And ckbEnableLowBattAlert.Checked = True Then
             MsgBox(Var.INI.ReadLanguageFile("[form.sys]", "000043"))
             ckbEnableLowBattAlert.Checked = False
         End If
     End Sub
 
     Private Sub ckbEnableFlashAlert_CheckedChanged(sender As Object, e As EventArgs) Handles ckbEnableFlashAlert.CheckedChanged
-        If ckbEnableFlashAlert.Tag = "FW-INVALID" Then
+        If ckbEnableFlashAlert.Tag = "FW-INVALID" And ckbEnableFlashAlert.Checked = True Then
             MsgBox(Var.INI.ReadLanguageFile("[form.sys]", "000043"))
             ckbEnableFlashAlert.Checked = False
         End If
     End Sub
 
     Private Sub ckbInput1Enable_CheckedChanged(sender As Object, e As EventArgs) Handles ckbInput1Enable.CheckedChanged
-        If ckbInput1Enable.Tag = "FW-INVALID" Then
+        If ckbInput1Enable.Tag = "FW-INVALID" And ckbInput1Enable.Checked = True Then
             MsgBox(Var.INI.ReadLanguageFile("[form.sys]", "000043"))
             ckbInput1Enable.Checked = False
         End If
@@ -32,7 +32,7 @@ Partial Public Class frmsys
 
 
     Private Sub ckbInput2Enable_CheckedChanged(sender As Object, e As EventArgs) Handles ckbInput2Enable.CheckedChanged
-        If ckbInput2Enable.Tag = "FW-INVALID" Then
+        If ckbInput2Enable.Tag = "FW-INVALID" And ckbInput2Enable.Checked = True Then
             MsgBox(Var.INI.ReadLanguageFile("[form.sys]", "000043"))
             ckbInput2Enable.Checked = False
         End If
@@ -43,14 +43,14 @@ Partial Public Class frmsys
     ''' Index 0 is the value restored when the firmware cannot support this alert.
     ''' </summary>
     Private Sub cbDIAlert1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbDIAlert1.SelectedIndexChanged
-        If cbDIAlert1.Tag = "FW-INVALID" Then
+        If cbDIAlert1.Tag = "FW-INVALID" And cbDIAlert1.SelectedIndex <> 0 Then
             MsgBox(Var.INI.ReadLanguageFile("[form.sys]", "000043"))
             cbDIAlert1.SelectedIndex = 0
         End If
     End Sub
 
     Private Sub cbDIAlert2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbDIAlert2.SelectedIndexChanged
-        If cbDIAlert2.Tag = "FW-INVALID" Then
+        If cbDIAlert2.Tag = "FW-INVALID" And cbDIAlert2.SelectedIndex <> 0 Then
             MsgBox(Var.INI.ReadLanguageFile("[form.sys]", "000043"))
             cbDIAlert2.SelectedIndex = 0
         End If
