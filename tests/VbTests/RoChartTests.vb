@@ -192,6 +192,27 @@ Public Class RoChartTests
     End Sub
 
     <Fact>
+    Public Sub Roller_OnASeriesWithAGap_ShowsThePointBeforeIt()
+        Using chart As RoChart.RoChart = NewChart(False)
+            chart.AddGraph(Graph("Humidity", "%rh"), Times(100), Values(100, 50))
+            ' One point at the start, then ten after a gap of 90 minutes.
+            Dim x() As Double = Times(100).Skip(89).ToArray()
+            x(0) = Start.ToOADate()
+            Dim y() As Single = Enumerable.Repeat(30.0F, 11).ToArray()
+            y(0) = 20.0F
+            chart.AddGraph(Graph("Temperature", "°C"), x, y)
+            chart.ZoomInit()
+
+            ' The roller lands mid plot, inside the gap, so the temperature shown is the
+            ' point before it.
+            chart.Util = RoChart.RoChart.eUtil.Roller
+            Assert.InRange(chart.GetRollerPos(), x(0), x(1))
+            Dim tempLabel = Enumerable.Range(1, 2).Select(Function(i) chart.ChartLabels(i)).Single(Function(l) l.AttachMethodData.SeriesIndex = 1)
+            Assert.Equal(Format(20.0F, "0.00") & "°C", tempLabel.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReadLabels_RestoresTheLabelsSavedWithTheData()
         Using chart As RoChart.RoChart = NewChart(False)
             Dim x() As Double = Times(180)
