@@ -199,6 +199,76 @@ Public Class FormsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Benutzer löschen (frmUserDetails in mode 3, after the password) for another user who logs
+    ''' in through Active Directory: the user stays blocked (code "0") and is not stored again.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletedActiveDirectoryUserStaysBlocked()
+        LoadSettings()
+        Dim Saved = SaveLogIn()
+        Dim OldDetail As Byte = frmUserDetails.UserDetail
+        Dim Details As New frmUserDetails
+        Try
+            SetUser()
+            ReDim Preserve IniFile.StrUser(3)
+            IniFile.StrUser(3).sName = "Huber"
+            IniFile.StrUser(3).Userright = "0100000000"
+            IniFile.StrUser(3).bUseActiveDir = True
+            IniFile.StrUser(3).lCode = Var.CalcPasswordHash(3, "ACTIVEDIR", True)
+            Var.sMeName = "Meier"
+            frmUserDetails.UserDetail = 3
+            C(Of TextBox)(Details, "TxBUserN").Text = "Huber"
+            C(Of TextBox)(Details, "TxBUserN").Enabled = False
+            C(Of CheckBox)(Details, "cbActiveDirLogin").Checked = True
+            GetType(frmUserDetails).GetMethod("Change", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Details, Nothing)
+
+            Assert.Equal("0", IniFile.StrUser(3).lCode)
+        Finally
+            frmUserDetails.UserDetail = OldDetail
+            Details.Dispose()
+            For Each F In Application.OpenForms.OfType(Of frmUser).ToArray
+                F.Dispose()
+            Next
+            RestoreLogIn(Saved)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The only administrator edits his own account (mode 0) and unticks the administrator right:
+    ''' that is refused, so one administrator is kept.
+    ''' </summary>
+    <Fact>
+    Public Sub OnlyAdministratorCannotTakeHisOwnRightAway()
+        LoadSettings()
+        Dim Saved = SaveLogIn()
+        Dim OldDetail As Byte = frmUserDetails.UserDetail
+        Dim Details As New frmUserDetails
+        Try
+            SetUser()
+            IniFile.StrUser(2).Userright = "1100000000"
+            IniFile.StrUser(2).bAdministrator = "True"
+            Var.sMeName = "Meier"
+            frmUserDetails.UserDetail = 0
+            C(Of TextBox)(Details, "TxBUserN").Text = "Meier"
+            C(Of TextBox)(Details, "TxBUserN").Enabled = False
+            C(Of TextBox)(Details, "TxBPW1").Text = "neuGeheim9"
+            C(Of TextBox)(Details, "TxBPW2").Text = "neuGeheim9"
+            C(Of ListView)(Details, "lvFields").Items(0).Checked = False
+            GetType(frmUserDetails).GetMethod("Change", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Details, Nothing)
+
+            Assert.Equal("1100000000", IniFile.StrUser(2).Userright)
+            Assert.Equal(Var.INI.ReadLanguageFile("[form.UserKey]", "000510"), C(Of StatusBar)(Details, "StatusBar1").Panels(0).Text)
+        Finally
+            frmUserDetails.UserDetail = OldDetail
+            Details.Dispose()
+            For Each F In Application.OpenForms.OfType(Of frmUser).ToArray
+                F.Dispose()
+            Next
+            RestoreLogIn(Saved)
+        End Try
+    End Sub
+
 #End Region
 
 
