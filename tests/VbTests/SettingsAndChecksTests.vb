@@ -102,6 +102,37 @@ Public Class SettingsAndChecksTests
     End Sub
 
     ''' <summary>
+    ''' The same refresh for a CRP with its temperature alarm on and its calculated-value alarm off:
+    ''' set 2 of the humidity probe takes the temperature alarm's flag, set 3 the calculated one's.
+    ''' </summary>
+    <Fact>
+    Public Sub CrpAlarmEnablesReadBackInTheirOwnSets()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Transmitter("crp"))
+        Stub.Start(0)
+        Try
+            SetUnit("127.0.0.1:" & Stub.Port, "C", 0)
+            Var.StrMyUnitDB(1).MyData.DeviceID = "C"c
+            Dim Device As New CRP(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "C"c, 0, False)
+            Dim Props As New CRP.DeviceProperties
+            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
+            Props.AlarmTempEnable = True : Props.AlarmCalcEnable = False
+            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Device.Write(Props))
+
+            Dim MainType As Type = GetType(IniFile).Assembly.GetType("HW4.frmMain")
+            Dim Main As Object = FormatterServices.GetUninitializedObject(MainType)
+            MainType.GetMethod("ReadAlarmSettings", Flags).Invoke(Main, {New Protocol.tsCommSettings, 1, True})
+
+            Assert.True(Var.StrMyUnitDB(1).AlarmSettings(1).Enable2)
+            Assert.False(Var.StrMyUnitDB(1).AlarmSettings(1).Enable3)
+        Finally
+            Stub.Stop()
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmsys on a HygroLog NT in °F: OK while another job holds the port writes nothing, keeps
     ''' the dialog open with the failure text and leaves that job its port; a write whose first try
     ''' fails on the link is retried with the dialog's values, so 77 °F reach the logger as 25 °C.
