@@ -257,16 +257,16 @@ Public Class frmCreateReport
                 If bFound Then Exit For
                 'Diesen Wert nur berücksichtigen, wenn beide Grenzen vorhanden sind
                 If Not Single.IsNaN(item.AlarmLow) And Not Single.IsNaN(item.AlarmHigh) Then
-                    If Not _Options.LimitSettings.ContainsKey(item.ValueName) Then
+                    If Not _Options.LimitSettings.ContainsKey(item.ValueName.Trim) Then
                         Dim lSet As New LimitSetting
                         lSet.LowActive = True
                         lSet.HighActive = True
                         lSet.LowValue = item.AlarmLow
                         lSet.HighValue = item.AlarmHigh
-                        _Options.LimitSettings.Add(item.ValueName, lSet)
+                        _Options.LimitSettings.Add(item.ValueName.Trim, lSet)
                     Else
                         'Alle LogFiles müssen die selben Grenzwerte haben
-                        Dim lSet As LimitSetting = _Options.LimitSettings(item.ValueName)
+                        Dim lSet As LimitSetting = _Options.LimitSettings(item.ValueName.Trim)
                         ' The Single values are compared exactly, so any difference at all counts
                         ' as a mismatch.
                         If lSet.LowValue <> item.AlarmLow OrElse
