@@ -429,6 +429,7 @@ Partial Public Class frmAWD
             GenerateProtocoll = strTempFile
 
         Catch ex As Exception
+            If file IsNot Nothing Then file.Close()
             GenerateProtocoll = ""
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
