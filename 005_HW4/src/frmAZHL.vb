@@ -591,6 +591,7 @@ Public Class frmAZHL
     End Sub
 
     Private Function GenerateProtocoll(ByVal UserEvent As Boolean) As String
+        Dim bReportWriter As StreamWriter = Nothing
         Try
             Dim ProtocollPath As String = ""
             Dim TempFileName As String
@@ -617,7 +618,7 @@ Public Class frmAZHL
                 If System.IO.File.Exists(ProtocollPath) = False Then Exit For
             Next
 
-            Dim bReportWriter As New StreamWriter(ProtocollPath, False, System.Text.Encoding.Default)
+            bReportWriter = New StreamWriter(ProtocollPath, False, System.Text.Encoding.Default)
             bReportWriter.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000000"))
             bReportWriter.WriteLine(TopicLine)
             bReportWriter.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000010")) ' CNF Protokoll
@@ -690,6 +691,7 @@ Public Class frmAZHL
             Return ProtocollPath
 
         Catch ex As Exception
+            If bReportWriter IsNot Nothing Then bReportWriter.Close()
             Event_Logg(ex.Message, ex.StackTrace)
             ' Any error returns an empty path, which tsmGenerateProtocol checks before opening a
             ' viewer.
