@@ -772,6 +772,7 @@ Public Class frmAwTherm
 
             Return strFilenameTest
         Catch ex As Exception
+            If writer IsNot Nothing Then writer.Close()
             Var.Event_Logg(ex)
             Return Nothing
         End Try
