@@ -343,6 +343,7 @@ Partial Public Class frmFlex
             INI.WriteUserEvt(Now, Var.SystemEvent.protocol_md5, copyfile)
 
         Catch ex As Exception
+            If sf IsNot Nothing Then sf.Close()
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
 
