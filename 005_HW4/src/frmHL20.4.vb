@@ -335,6 +335,7 @@ Partial Public Class frmHL20
             End If
             Result = Filename
         Catch ex As Exception
+            If SW IsNot Nothing Then SW.Close()
             Result = ""
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
