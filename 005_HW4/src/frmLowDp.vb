@@ -661,6 +661,7 @@ Public Class frmLowDp
 
 
     Private Function GenerateProtocoll(ByVal UserEvent As Boolean) As String
+        Dim wFile As System.IO.StreamWriter = Nothing
         Try
             GenerateProtocoll = ""
             Dim Filename As String = ""
@@ -686,7 +687,7 @@ Public Class frmLowDp
                 If Not System.IO.File.Exists(Filename) Then Exit For
             Next
             ' Encoding.Default writes in the system ANSI code page.
-            Dim wFile As New System.IO.StreamWriter(Filename, False, System.Text.Encoding.Default)
+            wFile = New System.IO.StreamWriter(Filename, False, System.Text.Encoding.Default)
             wFile.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000000"))         '#1a START
             wFile.WriteLine(s)
             wFile.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000010"))         '#1b Programm
@@ -773,6 +774,7 @@ Public Class frmLowDp
             Return Filename
 
         Catch ex As Exception
+            If wFile IsNot Nothing Then wFile.Close()
             ' Callers treat "" as failure.
             GenerateProtocoll = ""
             Event_Logg(ex.Message, ex.StackTrace)
