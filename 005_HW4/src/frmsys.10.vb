@@ -16,10 +16,10 @@ Partial Public Class frmsys
     ''' cannot tell from this method whether a file was written.
     ''' </summary>
     Private Sub makeSysProtokoll()
+        Dim swProtokollFile As StreamWriter = Nothing
         Try
             Dim num As Integer
             Dim sFile As String
-            Dim swProtokollFile As StreamWriter
             Dim sSanso As String
             ' The base name is the unit serial number plus "_CNF"; the numbered suffix and the
             ' extension are added in the loop below.
@@ -519,6 +519,7 @@ Jump1:
         Catch ex As Exception
             ' Message and stack trace go to the event log. A failure before Close returns without
             ' the checksum, the audit entries or the read-only attribute.
+            If swProtokollFile IsNot Nothing Then swProtokollFile.Close()
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
