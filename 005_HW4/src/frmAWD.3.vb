@@ -230,8 +230,8 @@ Partial Public Class frmAWD
     ''' <summary>
     ''' TextConst is "$" plus a three-digit ID plus fallback text; "$110Keine" gives ID 110 and key
     ''' "000110". When the ID is 0 NewText stays Nothing, which VB compares equal to "", so the
-    ''' fallback (the text with its three ID characters removed) is returned. Strings shorter than
-    ''' four characters throw and return "???".
+    ''' fallback (the text without "$" and its three ID characters) is returned. Strings shorter
+    ''' than four characters throw and return "???".
     ''' </summary>
     Private Function LNG(ByVal TextConst As String) As String
         Try
@@ -242,7 +242,7 @@ Partial Public Class frmAWD
             If LNGTextID > 0 Then
                 NewText = Var.INI.ReadLanguageFile("[form.AWD]", Format(LNGTextID, "000000"))
             End If
-            If NewText = "" Then NewText = TextConst.Remove(1, 3)
+            If NewText = "" Then NewText = TextConst.Remove(0, 4)
 
             Return NewText
 
