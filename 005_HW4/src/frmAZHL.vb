@@ -317,8 +317,8 @@ Public Class frmAZHL
     ''' <summary>
     ''' Text constants have the form "$NNNtext", where characters 1 to 3 give the language key. For
     ''' example, "$050Writing" reads key "000050". When the number is 0 or the entry is empty, the
-    ''' digits are removed and "$Writing" is returned. A string too short for the three digits
-    ''' throws and gives "???".
+    ''' "$" and the digits are removed and "Writing" is returned. A string too short for the three
+    ''' digits throws and gives "???".
     ''' </summary>
     Public Shared Function LNG(ByVal TextConst As String) As String
         Try
@@ -326,7 +326,7 @@ Public Class frmAZHL
             Dim tmpStr As String
             If tmpVal > 0 Then tmpStr = INI.ReadLanguageFile("[form.AZHL]", Format(tmpVal, "000000"))
             If tmpStr = "" Then
-                tmpStr = TextConst.Remove(1, 3)
+                tmpStr = TextConst.Remove(0, 4)
             End If
             Return tmpStr
         Catch ex As Exception
