@@ -304,13 +304,13 @@ Public Class frmAZHLLog
         Try
             ' The three characters after the first are the text ID, e.g. "$102Aktiv" reads key
             ' "000102" of [form.AZHLLog]. If that entry is empty or the ID is 0, the constant
-            ' without its ID is returned, here "$Aktiv".
+            ' without its "$" and ID is returned, here "Aktiv".
             Dim ID As Integer = CInt(Val(TextConst.Substring(1, 3)))
             Dim Result As String
             If ID > 0 Then
                 Result = Var.INI.ReadLanguageFile("[form.AZHLLog]", Format(ID, "000000"))
             End If
-            If Result = "" Then Result = TextConst.Remove(1, 3)
+            If Result = "" Then Result = TextConst.Remove(0, 4)
             Return Result
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
