@@ -265,7 +265,7 @@ Partial Public Class frmAdjust2
 
     ''' <summary>
     ''' TextConst has one leading character, a three-digit text number, then the fallback text.
-    ''' "X012Save" reads key "000012" and falls back to "XSave".
+    ''' "X012Save" reads key "000012" and falls back to "Save".
     ''' </summary>
     Protected Function LNG(ByVal TextConst As String) As String
         Try
@@ -276,7 +276,7 @@ Partial Public Class frmAdjust2
             End If
             ' LNG starts as Nothing, which compares equal to "". So a number of 0 or a missing
             ' entry both give the fallback text.
-            If LNG = "" Then LNG = TextConst.Remove(1, 3)
+            If LNG = "" Then LNG = TextConst.Remove(0, 4)
         Catch Ex As Exception
             Var.Event_Logg(Ex.Message, Ex.StackTrace)
             LNG = "???"
