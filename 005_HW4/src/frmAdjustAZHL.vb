@@ -177,9 +177,9 @@ Public Class frmAdjustAZHL
             If ConstNo > 0 Then
                 TextVar = Var.INI.ReadLanguageFile("[form.AdjustAZHL]", Format(ConstNo, "000000"))
             End If
-            ' If there is no translation, the literal is returned with the three digits removed,
-            ' so "$058min" falls back to "$min".
-            If TextVar = "" Then TextVar = TextConst.Remove(1, 3)
+            ' If there is no translation, the literal is returned with the "$" and the three digits
+            ' removed, so "$058min" falls back to "min".
+            If TextVar = "" Then TextVar = TextConst.Remove(0, 4)
 
             Return TextVar
         Catch ex As Exception
