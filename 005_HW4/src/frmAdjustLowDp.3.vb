@@ -39,9 +39,9 @@ Partial Class frmAdjustLowDp
             Dim ConstNr As Integer = Val(TextConst.Substring(1, 3))
             Dim MyText As String
             If ConstNr > 0 Then MyText = INI.ReadLanguageFile("[form.AdjustLowDp]", Format(ConstNr, "000000"))
-            ' Fallback when no translation exists or the number is 0: the constant with its three
-            ' digits cut out.
-            If MyText = "" Then MyText = TextConst.Remove(1, 3)
+            ' Fallback when no translation exists or the number is 0: the constant with its first
+            ' character and three digits cut out.
+            If MyText = "" Then MyText = TextConst.Remove(0, 4)
             Return MyText
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
