@@ -25,11 +25,11 @@ Partial Public Class frmAdjustPF4
             If TextID > 0 Then
                 Name = Var.INI.ReadLanguageFile("[form.AdjustPF4]", Format(TextID, "000000"))
             End If
-            ' If no translation is found, the fallback drops the three ID digits and keeps the
-            ' rest of the constant. A constant shorter than four characters throws and returns
-            ' "???".
+            ' If no translation is found, the fallback drops the marker and the three ID digits
+            ' and keeps the rest of the constant. A constant shorter than four characters throws
+            ' and returns "???".
             If Name = "" Then
-                Name = TextConst.Remove(1, 3)
+                Name = TextConst.Remove(0, 4)
             End If
             Return Name
         Catch ex As Exception
