@@ -73,13 +73,13 @@ Public Class frmCalcSelect
 
     ''' <summary>
     ''' "$001Berechnung" reads key 000001 of [form.frmCalcSelect]; a missing entry gives the text
-    ''' after the number, with the "$" kept.
+    ''' after the number, without the "$".
     ''' </summary>
     Private Function LNG(ByVal TextConst As String) As String
         Try
             Dim LNG_NR As Integer = CInt(Val(TextConst.Substring(1, 3)))
             LNG = Var.INI.ReadLanguageFile("[form.frmCalcSelect]", Format(LNG_NR, "000000"))
-            If LNG = "" Then LNG = TextConst.Remove(1, 3)
+            If LNG = "" Then LNG = TextConst.Remove(0, 4)
         Catch Ex As Exception
             Var.Event_Logg(Ex.Message, Ex.StackTrace)
             LNG = "???"
