@@ -78,13 +78,13 @@ Public Class frmCalibReportSettings
 
     ''' <summary>
     ''' "$305VorJustierung" reads key 000305 of the given section; a missing entry gives the text
-    ''' after the number, with the "$" kept.
+    ''' after the number, without the "$".
     ''' </summary>
     Private Function LNG(ByVal Section As String, ByVal TextConst As String) As String
         Try
             Dim LNG_NR As Integer = CInt(Val(TextConst.Substring(1, 3)))
             LNG = Var.INI.ReadLanguageFile(Section, Format(LNG_NR, "000000"))
-            If LNG = "" Then LNG = TextConst.Remove(1, 3)
+            If LNG = "" Then LNG = TextConst.Remove(0, 4)
         Catch Ex As Exception
             Var.Event_Logg(Ex.Message, Ex.StackTrace)
             LNG = "???"
