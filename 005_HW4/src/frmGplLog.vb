@@ -952,11 +952,11 @@ Public Class frmGplLog
                 _LNG = INI.ReadLanguageFile("[form.GplLog]", Format(Index, "000000"))
             End If
 
-            ' The fallback drops only the digits and keeps the leading character. Example:
-            ' "$109LoggDatei" becomes "$LoggDatei", and "$252" becomes "$". A non-numeric or zero
+            ' The fallback drops the leading character and the digits. Example:
+            ' "$109LoggDatei" becomes "LoggDatei", and "$252" becomes "". A non-numeric or zero
             ' index skips the lookup.
             If _LNG = "" Then
-                _LNG = TextConst.Remove(1, 3)
+                _LNG = TextConst.Remove(0, 4)
             End If
 
             Return _LNG
