@@ -368,12 +368,12 @@ Partial Public Class frmHF53
         Try
             ' TextConst is expected as "$" plus three digits plus the fallback text. For example
             ' "$058Fehler in der Datei" looks up key "000058". If that key is missing, it falls
-            ' back to "$Fehler in der Datei". Strings shorter than four characters throw and
+            ' back to "Fehler in der Datei". Strings shorter than four characters throw and
             ' return "???".
             Dim index As Integer = CInt(Val(TextConst.Substring(1, 3)))
             Dim msg As String = Nothing
             If index > 0 Then msg = INI.ReadLanguageFile("[form.HF53]", Format(index, "000000"))
-            If msg = "" Then msg = TextConst.Remove(1, 3)
+            If msg = "" Then msg = TextConst.Remove(0, 4)
             Return msg
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
