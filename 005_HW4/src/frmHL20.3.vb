@@ -268,10 +268,10 @@ Partial Public Class frmHL20
             If intLen > 0 Then
                 strTmp = Var.INI.ReadLanguageFile("[form.RoPcb]", Format(intLen, "000000"))
             End If
-            ' In VB, comparing with "" also matches Nothing. The fallback removes only the key
-            ' digits and keeps the first character, so "$050Writing" becomes "$Writing".
+            ' In VB, comparing with "" also matches Nothing. The fallback removes the first
+            ' character and the key digits, so "$050Writing" becomes "Writing".
             If strTmp = "" Then
-                strTmp = TextConst.Remove(1, 3)
+                strTmp = TextConst.Remove(0, 4)
             End If
             Return strTmp
         Catch ex As Exception
