@@ -361,11 +361,11 @@ Public Class frmHL20Log : Inherits MyBaseForm
         Dim RetValue As String
         Try
             ' The 3 characters after the first are the language key. For example, "$100Lesefehler"
-            ' reads key "000100". If it is missing, those digits are removed and "$Lesefehler" is
-            ' returned. Any exception returns "???".
+            ' reads key "000100". If it is missing, the first character and those digits are
+            ' removed and "Lesefehler" is returned. Any exception returns "???".
             Index = CInt(Val(TextConst.Substring(1, 3)))
             If Index > 0 Then RetValue = INI.ReadLanguageFile("[form.RoPcbLog]", Format(Index, "000000"))
-            If RetValue = "" Then RetValue = TextConst.Remove(1, 3)
+            If RetValue = "" Then RetValue = TextConst.Remove(0, 4)
             Return RetValue
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
