@@ -338,9 +338,9 @@ Partial Public Class frmHM77 : Inherits MyBaseForm
 
     ''' <summary>
     ''' TextConst is "$" plus a three-digit key plus fallback text. For example, "$058Fehler in der
-    ''' Datei" looks up key "000058". If that entry is empty, the result is "$Fehler in der Datei",
-    ''' because Remove(1, 3) keeps the leading "$". A string shorter than four characters throws and
-    ''' yields "???".
+    ''' Datei" looks up key "000058". If that entry is empty, the result is "Fehler in der Datei",
+    ''' because Remove(0, 4) drops the leading "$" and the key. A string shorter than four
+    ''' characters throws and yields "???".
     ''' </summary>
     Private Function LNG(ByVal TextConst As String) As String
         Dim str As String
@@ -354,7 +354,7 @@ Partial Public Class frmHM77 : Inherits MyBaseForm
                 Text = Var.INI.ReadLanguageFile("[form.HM77]", Format(num, "000000"))
             End If
             If (Text = "") Then
-                Text = TextConst.Remove(1, 3)
+                Text = TextConst.Remove(0, 4)
             End If
             str = Text
 
