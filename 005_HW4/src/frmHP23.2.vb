@@ -412,9 +412,9 @@ Partial Public Class frmHP23
             If Value > 0 Then
                 Text = INI.ReadLanguageFile("[form.HP23]", Format(Value, "000000"))
             End If
-            ' The fallback always removes characters 1 to 3 and keeps the leading "$". For
-            ' example, "$058Fehler in der Datei" becomes "$Fehler in der Datei".
-            If Text = "" Then Text = TextConst.Remove(1, 3)
+            ' The fallback always removes characters 0 to 3, the leading "$" and the key. For
+            ' example, "$058Fehler in der Datei" becomes "Fehler in der Datei".
+            If Text = "" Then Text = TextConst.Remove(0, 4)
             Return Text
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
