@@ -364,15 +364,15 @@ Partial Public Class frmHP23Log
     Private Shared Function LNG(ByVal TextConst As String) As String
         Try
             ' A text constant holds a three-digit key after its first character. For example,
-            ' "$102Aktiv" looks up key 000102. If the lookup yields nothing, the three digits
-            ' are cut out and the rest of the constant is shown. A constant shorter than four
-            ' characters ends in the catch and returns "???".
+            ' "$102Aktiv" looks up key 000102. If the lookup yields nothing, the first character
+            ' and the three digits are cut out and the rest of the constant is shown. A constant
+            ' shorter than four characters ends in the catch and returns "???".
             Dim Index As Integer = Val(TextConst.Substring(1, 3))
             Dim Text As String
             If Index > 0 Then
                 Text = Var.INI.ReadLanguageFile("[form.HP23Log]", Format(Index, "000000"))
             End If
-            If Text = "" Then Text = TextConst.Remove(1, 3)
+            If Text = "" Then Text = TextConst.Remove(0, 4)
             Return Text
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
