@@ -385,14 +385,14 @@ Public Class frmLowDp
     End Sub
     ''' <summary>
     ''' TextConst is "$", a three-digit key and a fallback text. "$002OK" looks up "000002". If that
-    ''' entry is missing or empty, the three digits are cut out and "$OK" is returned. A string too
-    ''' short to hold the key throws and yields "???".
+    ''' entry is missing or empty, the "$" and the three digits are cut out and "OK" is returned. A
+    ''' string too short to hold the key throws and yields "???".
     ''' </summary>
     Private Function LNG(ByVal TextConst As String) As String
         Try
             Dim Index As Integer = Val(TextConst.Substring(1, 3))
             If Index > 0 Then LNG = INI.ReadLanguageFile("[form.LowDp]", Format(Index, "000000"))
-            If LNG = "" Then LNG = TextConst.Remove(1, 3)
+            If LNG = "" Then LNG = TextConst.Remove(0, 4)
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
             Return "???"
