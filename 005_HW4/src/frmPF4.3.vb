@@ -49,9 +49,8 @@ Partial Public Class frmPF4
 			' Number 0 leaves sText Nothing, which equals "" in a VB string comparison, so the
 			' fallback is used then as well as for a missing entry.
 			If sText = "" Then
-				' Only the three digits at index 1 are removed; the leading character and the text
-				' stay.
-				sText = TextConst.Remove(1, 3)
+				' The leading character and the three digits are removed; the text stays.
+				sText = TextConst.Remove(0, 4)
 			End If
 			Return sText
 		Catch ex As Exception
