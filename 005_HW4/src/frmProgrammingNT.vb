@@ -111,13 +111,13 @@ Partial Public Class frmProgrammingNT
 
     ''' <summary>
     ''' "$005Fühler" reads key 000005 of [form.ProgrammingNT]; a missing entry gives the text after
-    ''' the number, with the "$" kept.
+    ''' the number, without the "$".
     ''' </summary>
     Private Function LNG(ByVal TextConst As String) As String
         Try
             Dim LNG_NR As Integer = CInt(Val(TextConst.Substring(1, 3)))
             LNG = Var.INI.ReadLanguageFile("[form.ProgrammingNT]", Format(LNG_NR, "000000"))
-            If LNG = "" Then LNG = TextConst.Remove(1, 3)
+            If LNG = "" Then LNG = TextConst.Remove(0, 4)
         Catch Ex As Exception
             Var.Event_Logg(Ex.Message, Ex.StackTrace)
             LNG = "???"
