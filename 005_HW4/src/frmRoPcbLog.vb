@@ -432,13 +432,13 @@ Public Class frmRoPcbLog
         Dim iConst As Integer
         Try
             ' The three characters after the leading "$" are the text number. For example,
-            ' "$100Lesefehler" looks up key "000100". If no text is found, the digits are removed
-            ' and "$Lesefehler" is returned.
+            ' "$100Lesefehler" looks up key "000100". If no text is found, the "$" and the digits
+            ' are removed and "Lesefehler" is returned.
             iConst = Val(TextConst.Substring(1, 3))
             If iConst > 0 Then
                 sLanguageText = INI.ReadLanguageFile("[form.RoPcbLog]", Format(iConst, "000000"))
             End If
-            If sLanguageText = "" Then sLanguageText = TextConst.Remove(1, 3)
+            If sLanguageText = "" Then sLanguageText = TextConst.Remove(0, 4)
             Return sLanguageText
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
