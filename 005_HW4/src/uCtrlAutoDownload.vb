@@ -260,9 +260,9 @@ Public Class uCtrlAutoDownload
             End If
 
             ' With key 000 no lookup happens and LngText stays Nothing, which VB treats as equal
-            ' to "". The fallback then drops the digits and keeps the "$", as in "$Beenden".
+            ' to "". The fallback then drops the "$" and the digits, as in "Beenden".
             If LngText = "" Then
-                LngText = TextConst.Remove(1, 3)
+                LngText = TextConst.Remove(0, 4)
             End If
 
             Return LngText
