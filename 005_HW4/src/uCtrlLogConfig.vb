@@ -643,7 +643,7 @@ Public Class uCtrlLogConfig
     ''' <summary>
     ''' TextConst has the form "$" + three-digit id + default text. For example "$100Filename fehlt"
     ''' looks up key "000100" in section [uctrlLogConfig]. If that key is missing the result is
-    ''' "$Filename fehlt", with the "$" kept. A non-numeric id gives 0 and skips the lookup. Any
+    ''' "Filename fehlt", without the "$". A non-numeric id gives 0 and skips the lookup. Any
     ''' exception returns "???".
     ''' </summary>
     Friend Shared Function LNG(ByVal TextConst As String) As String
@@ -658,7 +658,7 @@ Public Class uCtrlLogConfig
             If id > 0 Then lngString = INI.ReadLanguageFile("[uctrlLogConfig]", Format(id, "000000"))
 
             ' wenn der Schlüssel nicht in der Datei, 
-            If lngString = "" Then lngString = TextConst.Remove(1, 3)
+            If lngString = "" Then lngString = TextConst.Remove(0, 4)
 
             Return lngString
 
