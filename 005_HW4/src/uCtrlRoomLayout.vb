@@ -430,11 +430,11 @@ Public Class uCtrlRoomLayout
             If CompIndex > 0 Then
                 ret = Var.INI.ReadLanguageFile("[uctrlRoomLayout]", Format(CompIndex, "000000"))
             End If
-            ' With key 0, ret is still Nothing, which also equals "" here. The fallback keeps the
-            ' prefix character, giving "$Hintergrundbild entfernen". A text shorter than four
-            ' characters ends in the Catch and returns "???".
+            ' With key 0, ret is still Nothing, which also equals "" here. The fallback drops the
+            ' prefix character and the key, giving "Hintergrundbild entfernen". A text shorter than
+            ' four characters ends in the Catch and returns "???".
             If ret = "" Then
-                ret = TextConst.Remove(1, 3)
+                ret = TextConst.Remove(0, 4)
             End If
             Return ret
         Catch ex As Exception
