@@ -33,9 +33,9 @@ Partial Public Class uCtrlAlarmConfig
             NID = Val(TextConst.Substring(1, 3))
             If NID > 0 Then Txt = Var.INI.ReadLanguageFile("[uctrlAlarm]", Format(NID, "000000"))
             ' When NID is 0, Txt is still Nothing, and Nothing = "" is True in VB, so the fallback
-            ' runs. The fallback drops only the three digits and keeps the leading character:
-            ' "$260Gerät" gives "$Gerät" when the language file has no entry 000260.
-            If Txt = "" Then Txt = TextConst.Remove(1, 3)
+            ' runs. The fallback drops the leading character and the three digits:
+            ' "$260Gerät" gives "Gerät" when the language file has no entry 000260.
+            If Txt = "" Then Txt = TextConst.Remove(0, 4)
             Return Txt
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
