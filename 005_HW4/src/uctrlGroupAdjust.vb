@@ -1628,8 +1628,8 @@ Public Class uctrlGroupAdjust
 
     ''' <summary>
     ''' TextConst is "$NNNtext". NNN selects key "000NNN" in the [uctrlGroupAdjust] section.
-    ''' Example: "$120..." looks up "000120". If the key is missing or NNN is 0, the text minus NNN
-    ''' is returned, still starting with "$". Strings shorter than four characters end in "???".
+    ''' Example: "$120..." looks up "000120". If the key is missing or NNN is 0, the text minus "$"
+    ''' and NNN is returned. Strings shorter than four characters end in "???".
     ''' </summary>
     Private Function LNG(ByVal TextConst As String) As String
         Try
@@ -1639,7 +1639,7 @@ Public Class uctrlGroupAdjust
                 retStr = Var.INI.ReadLanguageFile("[uctrlGroupAdjust]", Format(LngNumber, "000000"))
             End If
             If retStr = "" Then
-                retStr = TextConst.Remove(1, 3)
+                retStr = TextConst.Remove(0, 4)
             End If
             Return retStr
         Catch ex As Exception
