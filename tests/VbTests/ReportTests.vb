@@ -66,6 +66,27 @@ Public Class ReportTests
         End Try
     End Sub
 
+    ''' <summary>A report template's limits, saved under a German regional format, read back under an English one.</summary>
+    <Fact>
+    Public Sub ReportTemplateKeepsItsLimitsUnderAnotherRegionalFormat()
+        Dim savedCulture = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            Dim saved As New ReportOptions
+            saved.LimitSettings.Add("Temperature [°C]", New LimitSetting With {.LowActive = True, .LowValue = 18.5F, .HighActive = True, .HighValue = 25.5F})
+            saved.PrepareSerlialzation()
+
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+            Dim loaded As New ReportOptions With {.LimitSettingsBack = saved.LimitSettingsBack}
+            loaded.RestoreSerialization()
+
+            Assert.Equal(18.5F, loaded.LimitSettings("Temperature [°C]").LowValue)
+            Assert.Equal(25.5F, loaded.LimitSettings("Temperature [°C]").HighValue)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = savedCulture
+        End Try
+    End Sub
+
     ''' <summary>
     ''' frmOPC as frmMain starts it (StartRAGOpc, CreateSecurity, CreateTags of each unit) for a logger
     ''' with OPC file access; runs the test with it and puts the settings back.
