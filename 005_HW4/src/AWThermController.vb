@@ -351,7 +351,7 @@ Public Class AWThermController
         If (sendMail AndAlso mailAddresses IsNot Nothing AndAlso mailAddresses.Count > 0) Then
             Dim settings As Alarm.MailSettings = DirectCast(frmMain.GetMainRef, frmMain).Alarm.Settings.EmailSettings
             If (settings.EnableSMTP) Then
-                Dim c As New Mail.SmtpClient()
+                Using c As New Mail.SmtpClient()
                 ' A "host:port" value is split, so "server:587" gives Host "server" and Port 587.
                 ' A non-numeric port makes CInt throw.
                 If (settings.ServerName.Contains(":")) Then
@@ -369,15 +369,16 @@ Public Class AWThermController
                 ' Each recipient gets a separate message. An exception from Send stops the loop,
                 ' leaves later recipients unsent and propagates to the caller.
                 For Each recip As String In mailAddresses
-                    Dim mail As New Mail.MailMessage()
-                    mail.From = New System.Net.Mail.MailAddress(settings.SenderAddress)
-                    mail.Subject = IO.Path.GetFileNameWithoutExtension(fileName)
-                    mail.To.Add(recip)
-                    mail.Attachments.Add(New Mail.Attachment(fileName))
-                    c.Send(mail)
-                    ' Disposing the message also releases its attachment's hold on the PDF file.
-                    mail.Dispose()
+                    Using mail As New Mail.MailMessage()
+                        mail.From = New System.Net.Mail.MailAddress(settings.SenderAddress)
+                        mail.Subject = IO.Path.GetFileNameWithoutExtension(fileName)
+                        mail.To.Add(recip)
+                        mail.Attachments.Add(New Mail.Attachment(fileName))
+                        c.Send(mail)
+                        ' Disposing the message also releases its attachment's hold on the PDF file.
+                    End Using
                 Next
+                End Using
             Else
                 ' The MAPI path runs later on the main form's thread. It sends one message to all
                 ' recipients, and its errors are only logged, never returned to this caller.
