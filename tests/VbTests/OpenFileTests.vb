@@ -210,4 +210,29 @@ Public Class OpenFileTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Two logs that the viewer saves as one XLS (SaveToXLS, "[#T1]" to "[#/T2]") open again as
+    ''' two logs, the second with its row.
+    ''' </summary>
+    <Fact>
+    Public Sub TwoLogsSavedAsOneXlsOpenAgainAsTwo()
+        LoadSettings()
+        Dim Xls As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_one.xls")
+        Dim Both As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_two.xls")
+        Try
+            File.WriteAllLines(Xls, {"[#I]Test unit", "[#1]", "Feuchte = %rh", "Alarm low = -.-", "Alarm high = -.-", "[#H]",
+                                     "Datum" & vbTab & "Zeit" & vbTab & "Feuchte", "[#D]",
+                                     "01/02/2020" & vbTab & "10:00:00" & vbTab & "45.5"}, Text.Encoding.Default)
+            Dim Logs As New List(Of frmViewData2.LogFile) From {frmViewData2.OpenXLSCSVFile(Xls).Data.Single, frmViewData2.OpenXLSCSVFile(Xls).Data.Single}
+            Assert.True(frmViewData2.SaveToXLS(Logs, Both).SaveOkay)
+
+            Dim Again = frmViewData2.OpenXLSCSVFile(Both)
+            Assert.True(Again.OpenOkay, Again.ErrorMsg)
+            Assert.Equal(2, Again.Data.Count)
+            Assert.Equal(45.5F, Again.Data(1).Data.Single.Values(0))
+        Finally
+            File.Delete(Xls) : File.Delete(Both)
+        End Try
+    End Sub
+
 End Class
