@@ -176,6 +176,7 @@ Partial Public Class frmAWD
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
