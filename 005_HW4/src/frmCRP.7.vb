@@ -332,6 +332,7 @@ Partial Public Class frmCRP
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
