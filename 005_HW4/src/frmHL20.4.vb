@@ -496,6 +496,7 @@ Partial Public Class frmHL20
                 End If
             End If
         Catch ex As Exception
+            Cursor = Windows.Forms.Cursors.Default
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
