@@ -91,6 +91,7 @@ Partial Public Class frmHM77
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
@@ -174,6 +175,7 @@ Partial Public Class frmHM77
             End If
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
