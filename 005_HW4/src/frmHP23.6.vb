@@ -148,6 +148,7 @@ Partial Public Class frmHP23
                 pbProgress.Visible = False
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Event_Logg(ex.Message, ex.StackTrace)
 
         End Try
