@@ -939,6 +939,7 @@ Public Class frmLowDp
                 End If
             End If
         Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
