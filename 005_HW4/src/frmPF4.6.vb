@@ -296,6 +296,7 @@ Partial Public Class frmPF4
 			End If
 
 		Catch ex As Exception
+			Cursor = System.Windows.Forms.Cursors.Default
 			Event_Logg(ex.Message, ex.StackTrace)
 		End Try
 
