@@ -1012,6 +1012,7 @@ Public Class frmGplLog
         '40        Name Datum Uhrzeit Timeshift mit Uhrzeit  User Pfad & Dateiname Signatur
         Dim Zeile1 As String = "__________________________________________________"
 
+        Dim LogFile As System.IO.StreamWriter = Nothing
         Try
             'Generate Data
             Dim strTemp1 As String
@@ -1038,7 +1039,7 @@ Public Class frmGplLog
                 End If
             Next
 
-            Dim LogFile As New System.IO.StreamWriter(LogFileName, False, System.Text.Encoding.Default)
+            LogFile = New System.IO.StreamWriter(LogFileName, False, System.Text.Encoding.Default)
 
             LogFile.WriteLine(LNG("$190Programmierprotokoll"))
             LogFile.WriteLine(Zeile1)
@@ -1092,6 +1093,7 @@ Public Class frmGplLog
 
             Return LogFileName
         Catch ex As Exception
+            If LogFile IsNot Nothing Then LogFile.Close()
             Event_Logg(ex.Message, ex.StackTrace)
             Return ""
         End Try
