@@ -1008,7 +1008,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
     End Sub
 
     Private Function GenerateProtocoll() As String
-        Dim OutFile As StreamWriter
+        Dim OutFile As StreamWriter = Nothing
         Dim i As Integer
         Dim ProtokollFileInfo As FileInfo
         Dim DefaultText As String = ""
@@ -1087,6 +1087,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
 
             GenerateProtocoll = DefaultText
         Catch ex As Exception
+            If OutFile IsNot Nothing Then OutFile.Close()
             Event_Logg(ex.Message, ex.StackTrace)
             GenerateProtocoll = ""
         End Try
