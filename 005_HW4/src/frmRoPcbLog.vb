@@ -1165,7 +1165,7 @@ Public Class frmRoPcbLog
     End Sub
 
     Private Function GenerateProtocoll() As String
-        Dim sw As System.IO.StreamWriter
+        Dim sw As System.IO.StreamWriter = Nothing
         Dim UnitFileNameHeader As String, UnitFileName As String = "", Line As String, UnitFileExt As String, TextFilePath As String, i As Integer
         Dim sAbzeichungsString As String = "__________________________________________________", sFormatNumber As String
         Try
@@ -1280,6 +1280,7 @@ Public Class frmRoPcbLog
             GenerateProtocoll = UnitFileName
 
         Catch ex As Exception
+            If sw IsNot Nothing Then sw.Close()
             Var.Event_Logg(ex.Message, ex.StackTrace)
             GenerateProtocoll = ""
         End Try
