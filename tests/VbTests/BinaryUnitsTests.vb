@@ -299,6 +299,21 @@ Public Class BinaryUnitsTests
                        End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The explorer that a unit's label opens (frmMain: New frmExplorer(unit)) while the tree shows
+    ''' another node reads that unit's card and names its event file by that unit's serial number.
+    ''' </summary>
+    <Fact>
+    Public Sub ExplorerOpenedForAUnitReadsThatUnit()
+        WithUnit("nt", Sub(Device)
+                           Var.StrTrv_.iMem = 0
+                           Dim Explorer As New frmExplorer(1)
+                           Explorer.Show()
+                           Assert.Equal(MyBaseForm.eStatus.Success, Explorer.CommunicationStatus)
+                           Assert.Equal(Device.SerialNumber & ".EVT", C(Of ListView)(Explorer, "LsVUnitSys").Items(0).Text)
+                       End Sub)
+    End Sub
+
     ''' <summary>frmAlarmCard2: the name of relay 1, a list in the configuration beside the 1720-byte logic, comes back.</summary>
     <Fact>
     Public Sub AlarmCardDialogWritesTheRelayName()
