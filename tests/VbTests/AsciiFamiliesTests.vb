@@ -108,6 +108,26 @@ Public Class AsciiFamiliesTests
             End Sub)
     End Sub
 
+    ''' <summary>A batch that cannot be written (its export folder is missing) is reported as an error, not as OK.</summary>
+    <Fact>
+    Public Sub HygroLabBatchThatCannotBeWrittenIsReportedAsAnError()
+        WithDialog(New DeviceStub.Instrument("hygrolab"), "frmHygroLab",
+            Sub(Dlg, Port)
+                Dim Folder As String = IniFile.StrHW4Set.sDefaultPathSaveLogFile
+                IniFile.StrHW4Set.sDefaultPathSaveLogFile = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+                Try
+                    DirectCast(Dlg, frmHygroLab).DownloadBatch(0)
+                    Dim Text As String = CStr(Dlg.GetType.GetMethod("LNG", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dlg, {"$006Error"}))
+                    Assert.Equal(Text, C(Of StatusStrip)(Dlg, "StatusStrip1").Items("lblStatus").Text)
+                Finally
+                    IniFile.StrHW4Set.sDefaultPathSaveLogFile = Folder
+                    For Each Viewer In Application.OpenForms.OfType(Of frmShowTextFile).ToList
+                        Viewer.Close()
+                    Next
+                End Try
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub HygroLabDialogWritesTheTemperatureUnit()
         WithDialog(New DeviceStub.Instrument("hygrolab"), "frmHygroLab",
