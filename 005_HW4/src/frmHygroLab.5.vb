@@ -325,10 +325,10 @@ Partial Public Class frmHygroLab
                 Temp = INI.ReadLanguageFile("[form.HygroLab]", Format(PageNo, "000000"))
             End If
             If Temp = "" Then
-                ' Keeps the leading character and drops the three digits, so "$004Aus" falls back
-                ' to "$Aus". This branch is also reached when the page is 0, because an unset
+                ' Drops the leading character and the three digits, so "$004Aus" falls back
+                ' to "Aus". This branch is also reached when the page is 0, because an unset
                 ' string equals "" in Visual Basic.
-                Temp = TextConst.Remove(1, 3)
+                Temp = TextConst.Remove(0, 4)
             End If
             Return Temp
         Catch ex As Exception
