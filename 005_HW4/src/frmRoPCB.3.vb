@@ -432,8 +432,8 @@ Partial Public Class frmRoPcb
             If Index > 0 Then
                 TextString = Var.INI.ReadLanguageFile("[form.RoPcb]", Format(Index, "000000"))
             End If
-            ' Without a translation, the constant is returned with its three digits removed.
-            If TextString = "" Then TextString = TextConst.Remove(1, 3)
+            ' Without a translation, the constant is returned without its marker and three digits.
+            If TextString = "" Then TextString = TextConst.Remove(0, 4)
             Return TextString
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
