@@ -1062,7 +1062,7 @@ Public Class frmExplorer
 #Region "Property Dialog + FDA"
     Public Function SavePropertiesToFile(ByVal FileName As String) As Boolean
 
-        Dim PortIsUsed As Boolean
+        Dim PortIsUsed As Boolean = True
         Dim PropertyData As Command.tsProperties
         Dim StatusData As Command.tsStatus
         Dim iErrorCode As Command.eCode
@@ -1104,9 +1104,9 @@ Public Class frmExplorer
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
-            Var.ComportIsUsed = False
+            If Not PortIsUsed Then Var.ComportIsUsed = False
         Finally
-            Var.ComportIsUsed = False
+            If Not PortIsUsed Then Var.ComportIsUsed = False
             SavePropertiesToFile = iErrorCode
         End Try
     End Function
@@ -1360,7 +1360,7 @@ Public Class frmExplorer
     Private Sub DeleteFileOnFlash(ByVal FileName As String, ByVal FileSize As Long)
 
         Dim i As Integer
-        Dim PortIsUsed As Boolean
+        Dim PortIsUsed As Boolean = True
         Dim iRet As Command.eCode = Command.eCode.UNDEFINED
 
         Try
@@ -1407,7 +1407,7 @@ Public Class frmExplorer
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            Var.ComportIsUsed = False
+            If Not PortIsUsed Then Var.ComportIsUsed = False
         End Try
     End Sub
 
