@@ -146,11 +146,17 @@ Partial Public Class frmAWD
                             Device.Properties.Update_ID = IniFile.StrLiscense.lLiscenseSNR
                             Device.Properties.WriteMode = 1
                             ' A failed write of the update date and ID is retried once after 2 s.
-                            ' The retry's result is not checked, and the status still reports the
-                            ' update as finished.
+                            ' If the retry fails too, the labels are left as they are and the
+                            ' status shows the error; the flash is logged in either case.
                             If Device.Write(Device.Properties, -1) <> 0 Then
                                 System.Threading.Thread.Sleep(2000)
-                                Device.Write(Device.Properties, -1)
+                                If Device.Write(Device.Properties, -1) <> 0 Then
+                                    Device.Properties.WriteMode = 0
+                                    lblStatus.Text = LNG("$061Error")
+                                    Var.INI.WriteUserEvt(Now, Var.eUserEventType.SOFTWAREUPDATE, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & FileName)
+                                    Me.Cursor = Cursors.Default
+                                    Exit Sub
+                                End If
                             End If
 
                             ' WriteMode 1 applies only to the writes above, so Properties leaves
