@@ -469,11 +469,16 @@ Partial Public Class frmHL20
                             ' The update is recorded under the licence serial number, shown with
                             ' eight digits below.
                             Device.FDAInfo.UpdateID = StrLiscense.lLiscenseSNR
-                            ' One retry after a further second. The second result is not checked,
-                            ' and the labels below show the in-memory values either way.
+                            ' One retry after a further second. If it fails too, the labels are left
+                            ' as they are and the status shows the error; the flash is still logged.
                             If Device.Write(Device.FDAInfo) <> AsciiProtocol.eCODE.SUCCESS Then
                                 Sleep(1000)
-                                Device.Write(Device.FDAInfo)
+                                If Device.Write(Device.FDAInfo) <> AsciiProtocol.eCODE.SUCCESS Then
+                                    lblStatus.Text = LNG("$061Error")
+                                    INI.WriteUserEvt(Now(), eEvtID.evt_FirmwareUpdate, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & FileName)
+                                    Cursor = Windows.Forms.Cursors.Default
+                                    Exit Sub
+                                End If
                             End If
                             lblFWUpdDate.Text = Device.FDAInfo.UpdateDate.ToShortDateString & " " & Device.FDAInfo.UpdateDate.ToShortTimeString
                             lblFWUpdID.Text = Format(Device.FDAInfo.UpdateID, "00000000")
