@@ -128,7 +128,15 @@ Partial Public Class frmHP23
                     Device.FDA.UpdateDate = Now
                     Device.FDA.UpdateID = CInt(IniFile.StrLiscense.lLiscenseSNR)
                     If Device.Write(Device.FDA, -1) <> eCODE.SUCCESS Then
-                        Device.Write(Device.FDA, -1)
+                        If Device.Write(Device.FDA, -1) <> eCODE.SUCCESS Then
+                            ' Not stored: the labels stay, the status shows the error and the
+                            ' flash is still logged.
+                            lblStatus.Text = LNG("$061Error")
+                            INI.WriteUserEvt(Now, 344, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & Filename) '"Firmware Update"
+                            Me.Cursor = Cursors.Default
+                            pbProgress.Visible = False
+                            Exit Sub
+                        End If
                         lblFWUpdDate.Text = Device.FDA.UpdateDate.ToShortDateString() & " " & Device.FDA.UpdateDate.ToShortTimeString
                         lblFWUpdID.Text = Format$(Device.FDA.UpdateID, "00000000")
                     End If
