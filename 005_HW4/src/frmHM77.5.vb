@@ -69,10 +69,16 @@ Partial Public Class frmHM77
                     ' this installation.
                     fdaInfo.UpdateDate = Now()
                     fdaInfo.UpdateID = IniFile.StrLiscense.lLiscenseSNR
-                    ' A failed write is repeated once after 2 s.
+                    ' A failed write is repeated once after 2 s. If the repeat fails too, the
+                    ' labels are left as they are and the status shows the error.
                     If Device.Write(fdaInfo) <> eCODE.SUCCESS Then
                         System.Threading.Thread.Sleep(2000)
-                        Device.Write(fdaInfo)
+                        If Device.Write(fdaInfo) <> eCODE.SUCCESS Then
+                            lblStatus.Text = LNG("$061Error")
+                            INI.WriteUserEvt(Now, eUserEventType.SOFTWAREUPDATE, String.Format("{0} {1} {2}", Device.MFG.DeviceName, Device.MFG.SerialNumber, sFilename))
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
+                        End If
                     End If
                 End If
 
@@ -159,7 +165,12 @@ Partial Public Class frmHM77
                     fdaInfo.UpdateID = IniFile.StrLiscense.lLiscenseSNR
                     If Device.Write(fdaInfo) <> eCODE.SUCCESS Then
                         System.Threading.Thread.Sleep(2000)
-                        Device.Write(fdaInfo)
+                        If Device.Write(fdaInfo) <> eCODE.SUCCESS Then
+                            lblStatus.Text = LNG("$061Error")
+                            INI.WriteUserEvt(Now, eUserEventType.SOFTWAREUPDATE, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & sFilename)
+                            Me.Cursor = Cursors.Default
+                            Exit Sub
+                        End If
                     End If
                 End If
                 ' This label uses the local fdaInfo, while the ID label below reads
