@@ -915,7 +915,7 @@ Partial Public Class frmFlex
         '
         Me.cmbUnitConcentration.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbUnitConcentration.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.cmbUnitConcentration.Items.AddRange(New Object() {"g/m3", "gr/ft2"})
+        Me.cmbUnitConcentration.Items.AddRange(New Object() {"g/m3", "gr/ft3"})
         Me.cmbUnitConcentration.Location = New System.Drawing.Point(448, 208)
         Me.cmbUnitConcentration.Name = "cmbUnitConcentration"
         Me.cmbUnitConcentration.Size = New System.Drawing.Size(104, 22)
