@@ -273,6 +273,20 @@ Public Class BinaryUnitsTests
         WithUnit("stat", Sub() Assert.Equal("45.5", WriteAndReadBack("frmHygroStat", "TxtBx1", "45.5")))
     End Sub
 
+    ''' <summary>frmHygroStat: with a limit that is no number, OK writes nothing, not even the set point before it, and keeps the form open.</summary>
+    <Fact>
+    Public Sub HygroStatDialogWithALimitThatIsNoNumberWritesNothing()
+        WithUnit("stat", Sub()
+                             Dim Dialog As Form = Open("frmHygroStat")
+                             C(Of TextBox)(Dialog, "TxtBx1").Text = "45.5"
+                             C(Of TextBox)(Dialog, "txbHumiHi1").Text = "high"
+                             Click(C(Of Button)(Dialog, "BtnOK"))
+                             Assert.False(Dialog.IsDisposed)
+                             Dialog.Dispose()
+                             Assert.NotEqual("45.5", C(Of TextBox)(Open("frmHygroStat"), "TxtBx1").Text)
+                         End Sub)
+    End Sub
+
     ''' <summary>
     ''' The NT's event file as the explorer's Ereignisse entry reads it (LoadFDA: test 27 puts the
     ''' event memory on the card as its .EV2 file) and frmEvent lists it, each event with its text
