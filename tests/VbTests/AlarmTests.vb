@@ -238,6 +238,32 @@ Public Class AlarmTests
     End Sub
 
     ''' <summary>
+    ''' The acknowledgement typed into the alarm's detail dialog after reaching its text box with
+    ''' the keyboard, not the mouse, is the text that OK passes on.
+    ''' </summary>
+    <Fact>
+    Public Sub DetailDialogPassesOnTheTextTypedAfterTabbingToTheBox()
+        Dim OldRights As String = Var.sUserright
+        Var.sUserright = New String("1"c, 40)
+        Try
+            Using details As New frmAlarmDetails
+                details.ShowInfo(New Alarm.AlarmFileEntry, False)
+                details.Show()
+                Dim passed As String = Nothing
+                AddHandler details.FormIsClosed, Sub(item, lines) passed = lines
+                Dim box As TextBox = C(Of TextBox)(details, "txtAlarmCancel")
+                box.Select()
+                Application.DoEvents()
+                box.Text = "probe checked"
+                C(Of Button)(details, "btnOK").PerformClick()
+                Assert.Equal("probe checked", passed)
+            End Using
+        Finally
+            Var.sUserright = OldRights
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The value of the instrument stand-in, read as the monitoring loop reads
     ''' a unit (INI unit, Cmd.ReadMeasurementData, Check with the unit's schema), appears in the
     ''' alarm list that frmMain opens; its acknowledgement there reaches the file and the engine,
