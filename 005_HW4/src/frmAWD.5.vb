@@ -328,6 +328,7 @@ Partial Public Class frmAWD
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim frm As New frmabout
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
 #End Region
