@@ -794,6 +794,7 @@ Public Class frmAZHL
     Private Sub tsmAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAbout.Click
         Dim version As New frmabout
         version.ShowDialog()
+        version.Dispose()
     End Sub
     Private Sub tsmFactory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmFactory.Click
         AskFactoryDefaults()
