@@ -485,6 +485,7 @@ Public Class frmAZHLLog
     Private Sub tsmAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsmAbout.Click
         Dim Dialog As New frmabout
         Dialog.ShowDialog()
+        Dialog.Dispose()
     End Sub
 
     Private Sub tsmTextFile_Click(sender As Object, e As EventArgs) Handles tsmTextFile.Click
