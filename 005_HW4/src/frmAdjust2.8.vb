@@ -253,6 +253,7 @@ Partial Public Class frmAdjust2
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim Form As New frmabout
         Form.ShowDialog()
+        Form.Dispose()
     End Sub
 
 #End Region
