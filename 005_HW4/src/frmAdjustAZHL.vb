@@ -781,6 +781,7 @@ Public Class frmAdjustAZHL
     Private Sub tsmAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmAbout.Click
         Dim aboutForm As New frmabout()
         aboutForm.ShowDialog()
+        aboutForm.Dispose()
     End Sub
 
 #Region "Feuchte Kalibrieren"
