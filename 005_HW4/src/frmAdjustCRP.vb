@@ -748,6 +748,7 @@ Public Class frmAdjustCRP
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim aboutForm As New frmabout
         aboutForm.ShowDialog()
+        aboutForm.Dispose()
     End Sub
 
 #End Region
