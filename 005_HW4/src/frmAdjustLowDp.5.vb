@@ -460,6 +460,7 @@ Partial Public Class frmAdjustLowDp
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim dlg As New frmabout
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
 #End Region
