@@ -426,6 +426,7 @@ Partial Public Class frmAlarmCard2
 
             Dim frmAbt As New frmabout()
             frmAbt.ShowDialog()
+            frmAbt.Dispose()
 
 
         Catch ex As Exception
