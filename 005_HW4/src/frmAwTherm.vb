@@ -370,6 +370,7 @@ Public Class frmAwTherm
     Private Sub ÜberHW4ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ÜberHW4ToolStripMenuItem.Click
         Dim frmAbout As New frmabout()
         frmAbout.ShowDialog()
+        frmAbout.Dispose()
     End Sub
 
 #End Region 'Menu
