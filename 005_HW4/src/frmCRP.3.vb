@@ -381,6 +381,7 @@ Partial Public Class frmCRP
     Private Sub ÜberHW4ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ÜberHW4ToolStripMenuItem.Click
         Dim Dlg As New frmabout
         Dlg.ShowDialog()
+        Dlg.Dispose()
     End Sub
 
 
