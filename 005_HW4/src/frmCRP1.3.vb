@@ -392,6 +392,7 @@ Partial Public Class frmCRP1
     Private Sub ÜberHW4ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ÜberHW4ToolStripMenuItem.Click
         Dim About As New frmabout
         About.ShowDialog()
+        About.Dispose()
     End Sub
 #Region "LanguageSupport"
     Private Sub InitLanguage(ByVal Contr As Control)
