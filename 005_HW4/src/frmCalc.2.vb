@@ -226,6 +226,7 @@ Partial Public Class frmCalc
         Dim objAboutInfo As New frmabout
         Try
             objAboutInfo.ShowDialog()
+            objAboutInfo.Dispose()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
