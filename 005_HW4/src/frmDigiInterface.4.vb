@@ -536,6 +536,7 @@ Partial Public Class frmDigiInterface
         Try
             Dim formabout As frmabout = New frmabout
             formabout.ShowDialog()
+            formabout.Dispose()
 
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
