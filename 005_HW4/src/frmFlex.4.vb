@@ -367,6 +367,7 @@ Partial Public Class frmFlex
             Dim frm As New frmabout
 
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
