@@ -831,6 +831,7 @@ Public Class frmGplLog
         Try
             Dim f As New frmabout
             f.ShowDialog()
+            f.Dispose()
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
