@@ -353,6 +353,7 @@ Partial Public Class frmHF53
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim s As New frmabout
         s.ShowDialog()
+        s.Dispose()
     End Sub
 
     Private Sub btnCancel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCancel.MouseUp
