@@ -316,6 +316,7 @@ Partial Public Class frmHM77
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAbout.Click
         Dim frmNew As New frmabout
         frmNew.ShowDialog()
+        frmNew.Dispose()
     End Sub
 
     Private Sub btnCancel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCancel.MouseUp
