@@ -366,6 +366,7 @@ Partial Public Class frmHP23
     Private Sub mnuAbout_Click(sender As System.Object, e As System.EventArgs) Handles mnuAbout.Click
         Dim AboutForm As New frmabout
         AboutForm.ShowDialog()
+        AboutForm.Dispose()
     End Sub
 
 #End Region
