@@ -211,6 +211,7 @@ Partial Public Class frmHygroStat
             Dim Instance_frmabout As New frmabout
 
             Instance_frmabout.ShowDialog()
+            Instance_frmabout.Dispose()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
