@@ -1144,6 +1144,7 @@ Public Class frmLowDp
     Private Sub mnuAbout_Click(sender As Object, e As EventArgs) Handles mnuAbout.Click
         Dim _Dialog As New frmabout
         _Dialog.ShowDialog()
+        _Dialog.Dispose()
     End Sub
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
