@@ -189,6 +189,7 @@ Partial Public Class frmPF4
 	Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
 		Dim AboutScreen As New frmabout
 		AboutScreen.ShowDialog()
+		AboutScreen.Dispose()
 	End Sub
 
 	Private Sub btnCancel_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnCancel.MouseUp
