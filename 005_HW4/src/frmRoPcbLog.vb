@@ -1389,6 +1389,7 @@ Public Class frmRoPcbLog
         Dim aboutscreen As frmabout
         aboutscreen = New frmabout
         aboutscreen.ShowDialog()
+        aboutscreen.Dispose()
     End Sub
 
     Private Sub UpdateStatusText(logActive As Boolean?, statusText As String)
