@@ -341,6 +341,7 @@ Public Class frmUserInterface1
         Try
             Dim frm1 As New frmabout
             frm1.ShowDialog()
+            frm1.Dispose()
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
