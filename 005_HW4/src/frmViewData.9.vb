@@ -363,6 +363,7 @@ Partial Public Class frmViewData
         Try
             Dim InfoForm As New frmabout
             InfoForm.ShowDialog()
+            InfoForm.Dispose()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
