@@ -356,6 +356,7 @@ Partial Public Class frmViewData2
         Try
             Dim ov As New frmabout
             ov.ShowDialog()
+            ov.Dispose()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
