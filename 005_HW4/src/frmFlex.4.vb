@@ -381,7 +381,7 @@ Partial Public Class frmFlex
         Dim Rtc As Protocol.eCODE
         Dim sinstrument As Command.tsInstrument
         Dim regchk As Regex = New Regex("^[0-9]{1,2}$")
-        Dim ComPortStatusOK As Boolean
+        Dim ComPortStatusOK As Boolean = True
         Dim rto As Timeout
 
 
@@ -441,9 +441,9 @@ Partial Public Class frmFlex
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ' ComportIsUsed is cleared on every path out of this handler, including Cancel,
-            ' rejected input and the timeout case.
-            ComportIsUsed = False
+            ' ComportIsUsed is cleared only when this handler claimed the port, not on Cancel,
+            ' rejected input or the timeout case.
+            If Not ComPortStatusOK Then ComportIsUsed = False
         End Try
     End Sub
 
@@ -483,7 +483,7 @@ Partial Public Class frmFlex
     Private Sub LLbl1kLanguage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLbl1kLanguage.LinkClicked
 
         Dim Msg_Open_file As String
-        Dim ComPortStatusOK As Boolean
+        Dim ComPortStatusOK As Boolean = True
         Dim rto As Timeout
 
         Try
@@ -525,8 +525,8 @@ Partial Public Class frmFlex
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         Finally
-            ' The flag is cleared on every exit, including when the dialog is cancelled.
-            ComportIsUsed = False
+            ' The flag is cleared on every exit once this handler claimed the port.
+            If Not ComPortStatusOK Then ComportIsUsed = False
         End Try
 
     End Sub
