@@ -528,11 +528,11 @@ Partial Public Class frmAlarmCard2
     End Sub
 
     Private Sub makeSysProtokoll()
+        Dim swFile As StreamWriter = Nothing
         Try
 
             'Create the Protocoll file
             Dim i As Integer
-            Dim swFile As StreamWriter
             Dim strComment As String
             Dim sFileName As String
             Dim strMarker As String
@@ -767,6 +767,7 @@ Partial Public Class frmAlarmCard2
 
 
         Catch ex As Exception
+            If swFile IsNot Nothing Then swFile.Close()
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
