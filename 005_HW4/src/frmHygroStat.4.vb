@@ -201,6 +201,7 @@ Partial Public Class frmHygroStat
         Dim myMSG As String = ""
         Dim akt_Ext As String
         Dim sExtension As String
+        Dim oFile As System.IO.StreamWriter = Nothing
 
         Try
             ' open protokollfile
@@ -231,7 +232,7 @@ Partial Public Class frmHygroStat
             Next
 
             ' open new protocol file
-            Dim oFile As New System.IO.StreamWriter(myMSG, False, System.Text.Encoding.Default)
+            oFile = New System.IO.StreamWriter(myMSG, False, System.Text.Encoding.Default)
             Dim Sline As String = "__________________________________________________"
             oFile.WriteLine(INI.ReadLanguageFile("[form.sys.protocol]", "000000"))
             oFile.WriteLine(Sline)
@@ -395,6 +396,7 @@ Partial Public Class frmHygroStat
             INI.WriteUserEvt(Now, eEVTCODE.USER_PROTO_SYS_CALIBR_CHKSUM, NewFileName)
 
         Catch ex As Exception
+            If oFile IsNot Nothing Then oFile.Close()
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
