@@ -437,9 +437,10 @@ Partial Public Class frmDigiInterface
             DeviceData.ProgramingDate = Now()
 
         Catch ex As Exception
-            ' On an exception the remaining fields are not collected, and DeviceData keeps the
-            ' values copied up to that point.
+            ' On an exception the remaining fields are not collected. It is logged and rethrown, so
+            ' no partly gathered settings are written or saved.
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            Throw
         End Try
     End Sub
 
