@@ -610,6 +610,7 @@ Public Class frmAdjustHM77
           Me.txbTempCali.Text = ""
           Me.lblStatus.Text = LNG("$002OK")
         Else
+          Me.HMDevice.TempAcquire.AquireCount -= 1
           Me.lblStatus.Text = LNG("$006Fehler")
         End If
       End If
