@@ -402,7 +402,7 @@ Partial Class frmAdjustLowDp
         Try
             ' Accepts "12", "-3.5" and "4,25", but not "1." or ".5". On an exception, for example
             ' a Nothing input, the result is False.
-            Return System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?$")
+            Return System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?$")
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -410,7 +410,7 @@ Partial Class frmAdjustLowDp
     Protected Function CheckFloat2(ByVal Konst As String) As Boolean
         Try
             ' Also accepts an exponent of one or two digits, for example "1.2e-05".
-            Return System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?([e|E][-|\+]?[\d]{1,2})?$")
+            Return System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?([eE][-\+]?[\d]{1,2})?$")
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
         End Try
