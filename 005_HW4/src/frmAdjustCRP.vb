@@ -799,7 +799,7 @@ Public Class frmAdjustCRP
             Dim Test As String = Konst.Trim()
             ' Accepts an optional minus, digits, and an optional part after a point or comma, e.g.
             ' "-12,5" or "3.25". ".5", "5." and "+5" fail.
-            Return System.Text.RegularExpressions.Regex.IsMatch(Test, "^-?[\d]+([\.|,][\d]+)?$")
+            Return System.Text.RegularExpressions.Regex.IsMatch(Test, "^-?[\d]+([\.,][\d]+)?$")
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
