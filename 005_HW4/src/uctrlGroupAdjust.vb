@@ -1508,7 +1508,7 @@ Public Class uctrlGroupAdjust
             ' Accepts an optional minus sign, digits, and an optional decimal part after '.' or
             ' ','. Surrounding blanks are trimmed. "-12,5" passes, while ".5", "+3" and "1e3"
             ' fail.
-            Return System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?$")
+            Return System.Text.RegularExpressions.Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?$")
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
