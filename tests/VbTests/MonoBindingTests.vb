@@ -136,6 +136,44 @@ Public Class MonoBindingTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' frmAdjustLowDp: a reference dew point above the probe's temperature (some 20 °C), which is
+    ''' over 100 %rh, is refused; no point is acquired.
+    ''' </summary>
+    <Fact>
+    Public Sub AdjustLowDpRefusesAReferenceAboveTheProbesTemperature()
+        WithDialog(New DeviceStub.Instrument("lowdp"), Function() New frmAdjustLowDp(1),
+            Sub(Dlg, Address)
+                C(Of TextBox)(Dlg, "txbHumiRef").Text = "40"
+                Dim Acquire As LinkLabel = C(Of LinkLabel)(Dlg, "llHumiAquire")
+                GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Acquire, {New LinkLabelLinkClickedEventArgs(Acquire.Links(0))})
+                Assert.Equal(0, C(Of ListView)(Dlg, "lwHumi").Items.Count)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' frmAdjustLowDp of a probe that shows the frost point: a point acquired at the reference
+    ''' 15 °C Fp, above freezing, is listed at 15 °C.
+    ''' </summary>
+    <Fact>
+    Public Sub AdjustLowDpListsAFrostPointAboveFreezingAsAcquired()
+        WithDialog(New DeviceStub.Instrument("lowdp"),
+            Function()
+                Dim Probe As New IxlaVia.LowDp("f"c) With {.PortType = IxlaVia.Communication.ePortType.TCP, .PortAddress = IniFile.StrUnit(1).sUnitInterfaceAdr}
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.Properties))
+                Probe.Properties.Calculation = IxlaVia.LowDp.DeviceProperties.eCalculation.Frostpunkt
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Probe.Write(Probe.Properties, -1))
+                Return New frmAdjustLowDp(1)
+            End Function,
+            Sub(Dlg, Address)
+                C(Of TextBox)(Dlg, "txbHumiRef").Text = "15"
+                Dim Acquire As LinkLabel = C(Of LinkLabel)(Dlg, "llHumiAquire")
+                GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Acquire, {New LinkLabelLinkClickedEventArgs(Acquire.Links(0))})
+                Dim Point As String = C(Of ListView)(Dlg, "lwHumi").Items.Cast(Of ListViewItem).Single.SubItems(1).Text
+                Assert.InRange(Var.RoVal(Point.Split("°"c)(0)), 14.5, 15.5)
+            End Sub)
+    End Sub
+
     ''' <summary>frmFastConfLogger of an HL20 that does not answer closes after the failed read.</summary>
     <Fact>
     Public Sub FastConfLoggerClosesAfterAFailedRead()
