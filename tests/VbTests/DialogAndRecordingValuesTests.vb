@@ -117,6 +117,33 @@ Public Class DialogAndRecordingValuesTests
     End Sub
 
     ''' <summary>
+    ''' The calculator in °F, humidity from the vapour pressure (hPa): 11.69 hPa at 68 °F (20 °C) is
+    ''' 50 %rh.
+    ''' </summary>
+    <Fact>
+    Public Sub CalculatorFindsTheHumidityOfAVapourPressureInFahrenheit()
+        LoadSettings()
+        Dim Saved() As Byte = {IniFile.StrHW4Set.bUnitTemperature, IniFile.StrHW4Set.bUnitPressure}
+        IniFile.StrHW4Set.bUnitTemperature = 1 : IniFile.StrHW4Set.bUnitPressure = 0
+        Dim Calc As New frmCalc
+        Try
+            Calc.Show()
+            CType(GetType(frmCalc).GetProperty("MenuItem410", Flags).GetValue(Calc), MenuItem).PerformClick()
+            C(Of TextBox)(Calc, "TextBox1").Text = "11.69"
+            C(Of TextBox)(Calc, "TextBox2").Text = "68"
+            C(Of TextBox)(Calc, "TextBox3").Text = "1013.25"
+            Dim Bar As ToolBar = C(Of ToolBar)(Calc, "ToolBar1")
+            Dim Start As ToolBarButton = Bar.Buttons.Cast(Of ToolBarButton).First(Function(B) CStr(B.Tag) = "StartCalculation")
+            GetType(ToolBar).GetMethod("OnButtonClick", Flags).Invoke(Bar, {New ToolBarButtonClickEventArgs(Start)})
+
+            Assert.InRange(Var.RoVal(C(Of Label)(Calc, "lbl_resH").Text), 49.5, 50.5)
+        Finally
+            Calc.Dispose()
+            IniFile.StrHW4Set.bUnitTemperature = Saved(0) : IniFile.StrHW4Set.bUnitPressure = Saved(1)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' PC recording right after a start: the unit has no values yet (no calculation) while its file
     ''' was begun with three channels; the row has "--.-" for each, and the viewer reads it.
     ''' </summary>
