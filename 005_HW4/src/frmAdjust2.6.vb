@@ -163,6 +163,7 @@ Partial Public Class frmAdjust2
           Me.DeleteHumiAquired()
         End If
       End If
+      Report.Dispose()
 
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
