@@ -103,6 +103,7 @@ Partial Public Class frmAdjust
         Try
             Dim OnObj As New frmabout
             OnObj.ShowDialog()
+            OnObj.Dispose()
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try
