@@ -214,6 +214,7 @@ Partial Public Class frmAdjustPF4
         Dim fh As frmabout
         fh = New frmabout
         fh.ShowDialog()
+        fh.Dispose()
     End Sub
 
 #End Region
