@@ -1665,6 +1665,7 @@ Public Class frmExplorer
             Dim Aboutbox As frmabout
             Aboutbox = New frmabout()
             Aboutbox.ShowDialog()
+            Aboutbox.Dispose()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
