@@ -385,6 +385,7 @@ Partial Public Class frmHP23Log
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim AboutDlg As New frmabout
         AboutDlg.ShowDialog()
+        AboutDlg.Dispose()
     End Sub
 
 
