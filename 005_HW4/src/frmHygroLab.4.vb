@@ -119,6 +119,7 @@ Partial Public Class frmHygroLab
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim Form As New frmabout()
         Form.ShowDialog()
+        Form.Dispose()
     End Sub
 
     Private Sub rbAWQ_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbAWQ.CheckedChanged
