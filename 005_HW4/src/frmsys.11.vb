@@ -21,6 +21,7 @@ Partial Public Class frmsys
         Try
             Dim Frm1d As New frmabout
             Frm1d.ShowDialog()
+            Frm1d.Dispose()
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
