@@ -139,7 +139,7 @@ Partial Public Class frmViewData
             ' The pattern accepts an optional minus sign, digits, and an optional fraction after
             ' "." or ",". It does not accept exponents, a leading "+", or a bare ".5". Nothing
             ' makes Trim throw, and the function then returns the default False.
-            CheckFloat = Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?$")
+            CheckFloat = Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?$")
         Catch Ex As Exception
             Event_Logg(Ex.Message, Ex.StackTrace)
         Finally
