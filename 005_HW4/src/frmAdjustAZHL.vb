@@ -631,7 +631,7 @@ Public Class frmAdjustAZHL
             ' Accepts an optional minus sign, then digits, then an optional fraction, for example
             ' "12", "-3,5" or "45.25". There is no leading "+", no exponent, and no bare ".5".
             ' Surrounding spaces are removed by Trim.
-            Dim Pattern As String = "^-?[\d]+([\.|,][\d]+)?$"
+            Dim Pattern As String = "^-?[\d]+([\.,][\d]+)?$"
 
             Return Regex.IsMatch(Konst.Trim, Pattern)
 
