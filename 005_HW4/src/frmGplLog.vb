@@ -201,19 +201,18 @@ Public Class frmGplLog
                 lblDownloadTime.Text = "0s"
                 ProgressBar1.Value = ProgressBar1.Maximum
 
-                ' Order matters. GenerateHeader creates or overwrites the file, and GenerateData
-                ' only appends to it. The data pass then leaves the file read-only.
-                GenerateHeader(_Serial, _DownloadFileName)
-                GenerateData(_Serial, _DownloadFileName, e.Result)
-
                 'Timer
                 _DownloadTimer.Stop()
 
-                Dim frmViewData2 As New frmViewData2()
-                frmViewData2.Show()
-                frmViewData2.LoadFiles(New String() {_DownloadFileName})
+                ' Order matters. GenerateHeader creates or overwrites the file, and GenerateData
+                ' only appends to it. The data pass then leaves the file read-only.
+                If GenerateHeader(_Serial, _DownloadFileName) AndAlso GenerateData(_Serial, _DownloadFileName, e.Result) Then
+                    Dim frmViewData2 As New frmViewData2()
+                    frmViewData2.Show()
+                    frmViewData2.LoadFiles(New String() {_DownloadFileName})
 
-                INI.WriteUserEvt(Date.Now, 314, DalreFen.Devices(_Serial).Name & "/" & Format(_Serial, "X") & " " & _DownloadFileName)
+                    INI.WriteUserEvt(Date.Now, 314, DalreFen.Devices(_Serial).Name & "/" & Format(_Serial, "X") & " " & _DownloadFileName)
+                End If
             Else
                 _DownloadTimer.Stop()
                 MsgBox(INI.ReadLanguageFile("[form.HP23Log]", "000114"), MsgBoxStyle.OkOnly, INI.ReadLanguageFile("[form.HP23Log]", "000113"))
