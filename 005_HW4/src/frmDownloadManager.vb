@@ -333,13 +333,12 @@ Public Class frmDownloadManager
       UpdateStatusBySerial(serial.ToString, LNG(status3, "save"))
 
       Dim filename As String = GetLogFileName(idx)
-      frmGplLogFG2.GenerateHeader(serial, filename)
-      frmGplLogFG2.GenerateData(serial, filename, logFile)
+      Dim saved As Boolean = frmGplLogFG2.GenerateHeader(serial, filename) AndAlso frmGplLogFG2.GenerateData(serial, filename, logFile)
       ' The file name is stored before the existence check and cleared again below if no file was
       ' written.
       UpdateCreatedFileBySerial(serial.ToString, filename)
 
-      If Not File.Exists(filename) Then
+      If Not saved OrElse Not File.Exists(filename) Then
         UpdateCreatedFileBySerial(serial, Nothing)
         UpdateStatusBySerial(serial, "Saving file failed")
         Exit Sub
@@ -404,11 +403,10 @@ Public Class frmDownloadManager
       UpdateStatusBySerial(serial.ToString, LNG(status3, "save"))
 
       Dim filename As String = GetLogFileName(idx)
-      frmGplLog.GenerateHeader(serial, filename)
-      frmGplLog.GenerateData(serial, filename, data)
+      Dim saved As Boolean = frmGplLog.GenerateHeader(serial, filename) AndAlso frmGplLog.GenerateData(serial, filename, data)
       UpdateCreatedFileBySerial(serial.ToString, filename)
 
-      If Not File.Exists(filename) Then
+      If Not saved OrElse Not File.Exists(filename) Then
         UpdateCreatedFileBySerial(serial, Nothing)
         UpdateStatusBySerial(serial, "Saving file failed")
         Exit Sub
