@@ -120,7 +120,10 @@ Public Class frmGplLog
         Dim Graphic As Graphics
         Graphic = Graphics.FromImage(Bmp)
         Graphic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-        Graphic.DrawImage(Image.FromFile(FileName), New Rectangle(0, 0, 510, 300))
+        Using Img As Image = Image.FromFile(FileName)
+            Graphic.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+        End Using
+        Graphic.Dispose()
         PanelRef.BackgroundImage = Bmp
     End Sub
 
@@ -618,10 +621,12 @@ Public Class frmGplLog
     Private Sub DoProgrammIntervall(ByVal newInterval As Integer)
         ' As above, the interval goes into the device record before ProgramParameter is called
         ' with the serial.
+        Dim oldInterval As Integer = DalreFen.Devices(_Serial).Interval
         DalreFen.Devices(_Serial).Interval = newInterval
 
         DalreFen.AbortMonitoring()
         _ProgramIntervalStatus = DalreFen.ProgramParameter(_Serial)
+        If Not _ProgramIntervalStatus Then DalreFen.Devices(_Serial).Interval = oldInterval
     End Sub
 
     Private Sub ApplyLogSettings()
@@ -742,13 +747,15 @@ Public Class frmGplLog
             If DalreFen.Devices(_Serial).StopMode = 123 Then stopMode = 0
 
             'Write updated information
+            Dim oldStopMode As Integer = DalreFen.Devices(_Serial).StopMode
             DalreFen.Devices(_Serial).StopMode = stopMode
 
             ' ProgramParameter receives only the serial, so the new StopMode is placed in the
-            ' device record before the call. On failure, ApplyLogSettings is skipped and the
-            ' controls keep their old state.
+            ' device record before the call. On failure, the record gets its old mode back,
+            ' ApplyLogSettings is skipped and the controls keep their old state.
             DalreFen.AbortMonitoring()
             If Not DalreFen.ProgramParameter(_Serial) Then
+                DalreFen.Devices(_Serial).StopMode = oldStopMode
                 MsgBox(INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical)
                 Exit Sub
             End If
