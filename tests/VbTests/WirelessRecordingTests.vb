@@ -60,6 +60,40 @@ Public Class WirelessRecordingTests
     End Sub
 
     ''' <summary>
+    ''' frmGpl's OK with only the humidity hysteresis changed writes the logger and keeps the new
+    ''' hysteresis for the unit's alarms.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsDialogKeepsAChangedHysteresis()
+        Dim Server As New NetDongle.Dongle(IO.Path.GetTempPath(), NetDongle.Logger.Standard())
+        Server.Start(IPAddress.Loopback, NetDongle.Dongle.PORT)
+        Dim Rights As String = Var.sUserright
+        Try
+            LoadSettings()
+            Var.sUserright = "1111111111"
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            DalreFen.InitInterface("localhost-1-0")
+            DalreFen.SearchDevices()
+            SetUnit("localhost", "G", 0, Serial.ToString)
+            Using Dlg As New frmGpl(1)
+                AwaitRead(Dlg)
+                Dlg.Show()
+                C(Of TextBox)(Dlg, "txtHumiHyst").Text = "2.5"
+                C(Of Button)(Dlg, "btnOK").PerformClick()
+                Dim Until As Date = Date.Now.AddSeconds(20)
+                Do While Dlg.Visible AndAlso Date.Now < Until
+                    Application.DoEvents()
+                Loop
+                Assert.Equal(DialogResult.OK, Dlg.DialogResult)
+                Assert.Equal(2.5F, Var.StrMyUnitDB(1).AlarmSettings(0).Hysterese1)
+            End Using
+        Finally
+            Var.sUserright = Rights
+            Server.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The probe follows from the serial prefix; a logger not heard for ten minutes has no values;
     ''' the settings string stored in the ini file keeps the limits.
     ''' </summary>
