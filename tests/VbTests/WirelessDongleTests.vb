@@ -58,6 +58,44 @@ Public Class WirelessDongleTests
     End Sub
 
     ''' <summary>
+    ''' frmGplFG2's OK with only the humidity hysteresis changed writes the logger and keeps the new
+    ''' hysteresis for the unit's alarms.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsDialogKeepsAChangedHysteresis()
+        Dim Rights As String = Var.sUserright
+        Try
+            LoadSettings()
+            IniFile.StrHW4Set.sDefaultPathINI = Folder
+            Var.sUserright = "1111111111"
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            DalreFenFG2.StartNetDongleServer()
+            Dim Deadline As Date = Date.Now.AddSeconds(10)
+            Do Until DalreFenFG2.DetectUsbDongle() OrElse Date.Now > Deadline
+                Threading.Thread.Sleep(200)
+            Loop
+            DalreFenFG2.InitInterfaces("127.0.0.1-1-1")
+            DalreFenFG2.SearchDevices()
+            SetUnit("127.0.0.1", "g", 0, Serial.ToString)
+            ReDim Var.StrMyUnitDB(1).AlarmSettings(1)
+            Using Dlg As New frmGplFG2(1)
+                AwaitRead(Dlg)
+                Dlg.Show()
+                C(Of TextBox)(Dlg, "txtHumiHyst").Text = "2.5"
+                C(Of Button)(Dlg, "btnOK").PerformClick()
+                Dim Until As Date = Date.Now.AddSeconds(20)
+                Do While Dlg.Visible AndAlso Date.Now < Until
+                    Application.DoEvents()
+                Loop
+                Assert.Equal(DialogResult.OK, Dlg.DialogResult)
+                Assert.Equal(2.5F, Var.StrMyUnitDB(1).AlarmSettings(0).Hysterese1)
+            End Using
+        Finally
+            Var.sUserright = Rights
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A logger's log is downloaded, decoded by decoder3 and written as frmGplLogFG2 writes it, its
     ''' header naming the file; the log viewer reads the decoded records back.
     ''' </summary>

@@ -75,6 +75,7 @@ Public Class WirelessRecordingTests
             DalreFen.InitInterface("localhost-1-0")
             DalreFen.SearchDevices()
             SetUnit("localhost", "G", 0, Serial.ToString)
+            ReDim Var.StrMyUnitDB(1).AlarmSettings(1)
             Using Dlg As New frmGpl(1)
                 AwaitRead(Dlg)
                 Dlg.Show()
