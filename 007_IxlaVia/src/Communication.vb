@@ -166,11 +166,11 @@ Public Class Communication
             End If
 
             ' Maximale Wartezeit mit Abbruchmöglichkeit
-            timeout = Environment.TickCount + Wait
+            timeout = Environment.TickCount
 
             ' Warteschleife, da das Aufbauen der TCP-Verbindung etwas länger dauern kann 
             ' (win 7 pro -> min. 6 Sek.)
-            While Environment.TickCount <= timeout
+            While ((Environment.TickCount - timeout) And &HFFFFFFFFL) <= Wait
 
                 ' Port öffnen
                 Result = Driver(Index).Open(Wait)
