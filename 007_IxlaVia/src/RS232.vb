@@ -230,7 +230,7 @@ Public Class RS232
 
             T = Environment.TickCount
             Do
-                If Environment.TickCount - T > Timeout + m_TimeoutOffset Then Read = -1 : Exit Function
+                If ((CLng(Environment.TickCount) - T) And &HFFFFFFFFL) > Timeout + m_TimeoutOffset Then Read = -1 : Exit Function
             Loop Until ComPort.BytesToRead >= Length
 
             ReadCount = ComPort.Read(Data, 0, Length)
