@@ -216,7 +216,7 @@ Public Class TCP : Implements IPortDriver
                         ' On timeout, any partial reply is returned: Data is resized to the bytes
                         ' received and their count is returned. With nothing received, the result
                         ' is -1.
-                        If Environment.TickCount - TickCount > Timeout Then
+                        If ((CLng(Environment.TickCount) - TickCount) And &HFFFFFFFFL) > Timeout Then
                             Read = -1  ' read timeout
                             AvailBytes = TCPserver.Available
                             If AvailBytes > 0 Then
@@ -265,7 +265,7 @@ Public Class TCP : Implements IPortDriver
                     ' complete once Available stops growing over a 10 ms sleep.
                     While TCPserver.Available = 0
                         Thread.Sleep(10)
-                        If Environment.TickCount - TickCount > Timeout Then
+                        If ((CLng(Environment.TickCount) - TickCount) And &HFFFFFFFFL) > Timeout Then
                             ReadAll = -1
                             Exit Function
                         End If
