@@ -121,7 +121,7 @@ Public Class InetForm
             Me.Show()
             Application.DoEvents()
             BeginTime = Environment.TickCount()
-            While Environment.TickCount - BeginTime < 15000
+            While ((Environment.TickCount - BeginTime) And &HFFFFFFFFL) < 15000
                 If ButtonPressed Then
                     Return True
                 End If
@@ -264,7 +264,7 @@ Public Class InetForm
                         IniFile.brasatraINFO.sHW4Update = Data.SollHW4
                         System.Diagnostics.Process.Start(Chr(34) & Var.AppDirectory & "\tools\HW4-Update.exe" & Chr(34), My.Application.Info.Version.ToString(3) & ";" & Var.MyFolder & ";")
                         BeginTime = Environment.TickCount()
-                        While Environment.TickCount - BeginTime < 3000
+                        While ((CLng(Environment.TickCount) - BeginTime) And &HFFFFFFFFL) < 3000
                             Application.DoEvents()
                             System.Threading.Thread.Sleep(100)
                         End While
