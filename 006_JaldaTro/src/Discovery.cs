@@ -71,7 +71,7 @@ namespace JaldaTro
                             // that and loops until the deadline, so a quiet network returns an
                             // empty list rather than an error.
                             client.Client.ReceiveTimeout = 500;
-                            int end = System.Environment.TickCount + 3000;
+                            int start = System.Environment.TickCount;
                             // A continue inside do-while still evaluates the deadline test, so
                             // skipped datagrams do not extend the 3-second window.
                             do
@@ -141,7 +141,7 @@ namespace JaldaTro
                                 catch
                                 {
                                 }
-                            } while (System.Environment.TickCount < end);
+                            } while (System.Environment.TickCount - start < 3000);
                         }
                     }));
                 thr.Start();
