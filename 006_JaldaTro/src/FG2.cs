@@ -641,14 +641,14 @@ namespace JaldaTro {
                     // readable socket with no bytes available means the other end has closed the
                     // connection.
                     if (Tranceive("x", null, 5000).RESCode == 3) {
-                        int stopwatch = Environment.TickCount + 5000;
+                        int stopwatch = Environment.TickCount;
                         bool read;
                         do {
                             read = _Client.Poll(100, SelectMode.SelectRead);
                             read = read && (_Client.Available == 0);
                             Thread.Sleep(100);
                         }
-                        while (!read && Environment.TickCount < stopwatch);
+                        while (!read && Environment.TickCount - stopwatch < 5000);
                     }
                 }
             } catch (Exception) {
@@ -708,7 +708,7 @@ namespace JaldaTro {
             WriteProtEnt(Encoding.UTF8.GetString(bytes));
             string data = "";
             StringBuilder ssb = new StringBuilder();
-            long stopwatch = Environment.TickCount + timeout;
+            int stopwatch = Environment.TickCount;
             do {
                 data = ReadPendingTCPBytes();
                 WriteProtEnt(data, false);
@@ -718,10 +718,11 @@ namespace JaldaTro {
                 // while such data keeps arriving, and the caller's timeout only limits the wait
                 // for the first such chunk.
                 if (!string.IsNullOrEmpty(data) && ((".#$".Contains(data.Substring(0, 1)) || data.Contains("\n.")) || data.Contains("\r."))) {
-                    stopwatch = Environment.TickCount + 10000;
+                    stopwatch = Environment.TickCount;
+                    timeout = 10000;
                 }
                 UpdateTranceiveProgress(progressCallback, data);
-            } while (!data.Contains("$RES:") && !data.Contains("$ERROR") && Environment.TickCount <= stopwatch && !data.Contains("$RES:"));
+            } while (!data.Contains("$RES:") && !data.Contains("$ERROR") && Environment.TickCount - stopwatch <= timeout && !data.Contains("$RES:"));
             // 100 is reported whenever a callback is given, also after a timeout or error.
             if (progressCallback != null) {
                 progressCallback(100);
