@@ -353,7 +353,7 @@ Public Class frmGpl
         Try
             ' Accepts an optional minus, digits and an optional fraction after '.' or ','. "23.5",
             ' "-4,25" and "12" pass; ".5", "+3" and "1e2" fail.
-            CheckFloat = Regex.IsMatch(Konst.Trim(), "^-?[\d]+([\.|,][\d]+)?$")
+            CheckFloat = Regex.IsMatch(Konst.Trim(), "^-?[\d]+([\.,][\d]+)?$")
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -617,6 +617,7 @@ Public Class frmGpl
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim frmabout As New frmabout
         frmabout.ShowDialog()
+        frmabout.Dispose()
     End Sub
 
     ''' <summary>
@@ -972,15 +973,15 @@ Public Class frmGpl
         Try
             ' Text constants have the form "$NNNtext", where characters 1 to 3 are the language
             ' number. "$067Schreibschutz" reads key "000067" of [form.GPL]. If that text is empty,
-            ' the digits are removed and "$Schreibschutz" is returned. A constant shorter than
-            ' four characters throws and yields "???".
+            ' the "$" and the digits are removed and "Schreibschutz" is returned. A constant
+            ' shorter than four characters throws and yields "???".
             Dim nr As Integer = Val(TextConst.Substring(1, 3))
             Dim TextValue As String
             If nr > 0 Then
                 TextValue = Var.INI.ReadLanguageFile("[form.GPL]", Format(nr, "000000"))
             End If
             If TextValue = "" Then
-                TextValue = TextConst.Remove(1, 3)
+                TextValue = TextConst.Remove(0, 4)
             End If
             Return TextValue
         Catch ex As Exception
