@@ -411,7 +411,7 @@ Public Class frmGplFG2
         Try
             ' Accepts an optional minus, digits, and an optional separator followed by digits.
             ' Example: "-12,5" and "3.25" match, while ".5", "5." and "" do not.
-            CheckFloat = Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.|,][\d]+)?$")
+            CheckFloat = Regex.IsMatch(Konst.Trim, "^-?[\d]+([\.,][\d]+)?$")
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -793,6 +793,7 @@ Public Class frmGplFG2
     Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbout.Click
         Dim AboutBox As New frmabout
         AboutBox.ShowDialog()
+        AboutBox.Dispose()
     End Sub
     ''' <summary>
     ''' show data. Read by monitoring thread.
@@ -1209,9 +1210,9 @@ Public Class frmGplFG2
                 LNG = Var.INI.ReadLanguageFile(CStr("[form.GPL]"), Format(Zahl, "000000"))
             End If
 
-            ' Fallback drops the three digits but keeps the "$". Example: "$065erfolgreich"
-            ' becomes "$erfolgreich".
-            If LNG = "" Then LNG = TextConst.Remove(1, 3)
+            ' Fallback drops the "$" and the three digits. Example: "$065erfolgreich"
+            ' becomes "erfolgreich".
+            If LNG = "" Then LNG = TextConst.Remove(0, 4)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
             LNG = "???"
