@@ -762,6 +762,7 @@ Partial Public Class frmGplLogFG2
         Try
             Dim oAbout As New frmabout
             oAbout.ShowDialog()
+            oAbout.Dispose()
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -866,14 +867,14 @@ Partial Public Class frmGplLogFG2
         Try
             ' Text constants look like "$NNNtext". The three digits are looked up as a six-digit
             ' key in [form.GplLog]; if nothing is found, the digits are cut out. Example:
-            ' "$206Feuchte" reads key 000206, otherwise it returns "$Feuchte". An unset retVal
+            ' "$206Feuchte" reads key 000206, otherwise it returns "Feuchte". An unset retVal
             ' compares equal to "" in VB, so a zero or non-numeric number falls back too.
             Dim NumConst As Integer = CInt(Val(TextConst.Substring(1, 3)))
             Dim retVal As String
             If NumConst > 0 Then
                 retVal = Var.INI.ReadLanguageFile("[form.GplLog]", Format(NumConst, "000000"))
             End If
-            If retVal = "" Then retVal = TextConst.Remove(1, 3)
+            If retVal = "" Then retVal = TextConst.Remove(0, 4)
             Return retVal
 
         Catch ex As Exception
