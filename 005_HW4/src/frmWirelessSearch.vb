@@ -179,7 +179,7 @@ Public Class frmWirelessSearch
 
     ''' <summary>
     ''' TextConst is "$", a three-digit key and an optional fallback, e.g. "$037Falsche Datei" reads
-    ''' key "000037" and falls back to "$Falsche Datei". A string shorter than four characters makes
+    ''' key "000037" and falls back to "Falsche Datei". A string shorter than four characters makes
     ''' Substring raise, and "???" is returned.
     ''' </summary>
     Private Function LNG(ByVal TextConst As String) As String
@@ -189,7 +189,7 @@ Public Class frmWirelessSearch
             i = CInt(Val(TextConst.Substring(1, 3)))
             If i > 0 Then sTmp = Var.INI.ReadLanguageFile("[form.frmWirelessSearch]", Format(i, "000000"))
             ' sTmp is still Nothing when the key is 0, and Nothing compares equal to "" here.
-            If sTmp = "" Then sTmp = TextConst.Remove(1, 3)
+            If sTmp = "" Then sTmp = TextConst.Remove(0, 4)
             Return sTmp
         Catch ex As Exception
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -480,6 +480,7 @@ Public Class frmWirelessSearch
                 _LanInterfaces.Add(iface)
                 ShowInterfaces()
             End If
+            frmAddIp.Dispose()
         Catch ex As Exception
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
