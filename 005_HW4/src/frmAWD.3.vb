@@ -278,25 +278,33 @@ Partial Public Class frmAWD
                 Dim btmp As New Bitmap(510, 300, Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim grTmp As Graphics = Graphics.FromImage(btmp)
                 grTmp.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                grTmp.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1b0.bmp")
+                    grTmp.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSystem.BackgroundImage = btmp
                 grTmp.Dispose()
                 Dim btmp2 As New Bitmap(510, 300, Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim grTmp2 As Graphics = Graphics.FromImage(btmp2)
                 grTmp2.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                grTmp2.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1k0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1k0.bmp")
+                    grTmp2.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlLanguage.BackgroundImage = btmp2
                 grTmp2.Dispose()
                 Dim btmp3 As New Bitmap(510, 300, Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim grTmp3 As Graphics = Graphics.FromImage(btmp3)
                 grTmp3.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                grTmp3.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1h1.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1h1.bmp")
+                    grTmp3.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlProbe.BackgroundImage = btmp3
                 grTmp3.Dispose()
                 Dim btmp4 As New Bitmap(510, 300, Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim grTmp4 As Graphics = Graphics.FromImage(btmp4)
                 grTmp4.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                grTmp4.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp")
+                    grTmp4.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSettings.BackgroundImage = btmp4
                 grTmp4.Dispose()
 
