@@ -344,7 +344,9 @@ Public Class frmAZHL
                 Dim iBitmap As Bitmap = New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim g As Graphics = Graphics.FromImage(iBitmap)
                 g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(AppDirectory & "/picture/" & "picSYS1b0" & ".bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/" & "picSYS1b0" & ".bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSystem.BackgroundImage = iBitmap
                 pnlSettings.BackgroundImage = iBitmap
                 g.Dispose()
