@@ -195,7 +195,10 @@ Public Class frmAdjustAZHL
                 Dim newpicture As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim bmpGraphic As Graphics = Graphics.FromImage(newpicture)
                 bmpGraphic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                bmpGraphic.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As System.Drawing.Image = System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    bmpGraphic.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
+                bmpGraphic.Dispose()
                 Me.pnlHumiAdjust.BackgroundImage = newpicture
                 Me.pnlHumiCalibrate.BackgroundImage = newpicture
                 Me.pnlTempCalibrate.BackgroundImage = newpicture
