@@ -171,8 +171,11 @@ Public Class frmAdjustCRP
                 Dim LCDGraphics As Graphics = Graphics.FromImage(LCD)
                 With LCDGraphics
                     .InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                    .DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                    Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                        .DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                    End Using
                 End With
+                LCDGraphics.Dispose()
                 pnlPressureInfo.BackgroundImage = LCD
                 pnlPressureCalibrate.BackgroundImage = LCD
                 pnlPressureAdjust.BackgroundImage = LCD
