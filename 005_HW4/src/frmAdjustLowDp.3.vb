@@ -58,7 +58,10 @@ Partial Class frmAdjustLowDp
                 Dim Dest = New System.Drawing.Bitmap(w, h, pixelfmt)
                 Dim g As Graphics = Graphics.FromImage(Dest)
                 g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
+                g.Dispose()
                 ' One bitmap, scaled to 510x300, is shared by all five panels.
                 pnlTempAdjust.BackgroundImage = Dest
                 pnlTempExtras.BackgroundImage = Dest
