@@ -47,7 +47,10 @@ Partial Public Class frmAdjustPF4
                 Dim bmpResized As New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g As Graphics = Graphics.FromImage(bmpResized)
                 g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
+                g.Dispose()
 
                 pnlTempInfo.BackgroundImage = bmpResized
                 pnlPressureInfo.BackgroundImage = bmpResized
