@@ -26,7 +26,9 @@ Partial Public Class frmAlarmCard2
 
                 ' If this image cannot be loaded, the exception skips all of the text setup below
                 ' and the form keeps its designer texts.
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
 
                 Me.pnlInfo.BackgroundImage = g
                 Me.pnlInput.BackgroundImage = g
