@@ -483,7 +483,9 @@ Public Class frmAwTherm
             Dim bmp As New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-            g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+            Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+            End Using
 
 
             'Set background image to all Panels
