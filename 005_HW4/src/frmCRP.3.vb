@@ -492,7 +492,9 @@ Partial Public Class frmCRP
             Dim backImage = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
             Dim grafic As Graphics = Graphics.FromImage(backImage)
             grafic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-            grafic.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+            Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                grafic.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+            End Using
             For Each ctrl In scMain.Panel2.Controls
                 If TypeOf ctrl Is Panel Then
                     CType(ctrl, Panel).BackgroundImage = backImage
