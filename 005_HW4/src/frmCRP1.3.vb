@@ -483,7 +483,9 @@ Partial Public Class frmCRP1
             Dim combinedImage As New Bitmap(510, 300, Drawing.Imaging.PixelFormat.Format32bppPArgb)
             Dim panelGraphics As Graphics = Graphics.FromImage(combinedImage)
             panelGraphics.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-            panelGraphics.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+            Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                panelGraphics.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+            End Using
 
             For Each control As Object In scMain.Panel2.Controls
                 If TypeOf control Is Panel Then
