@@ -30,8 +30,10 @@ Partial Public Class frmCalc
                 Dim g1b As Graphics = Graphics.FromImage(bmp1b)
                 ' If the file is missing or unreadable this throws, and control jumps to the
                 ' Catch. No caption below is localized and CalcStart is not called.
-                g1b.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory + "/picture/pic_calc1b.bmp"), _
-                                    New System.Drawing.Rectangle(0, 0, 680, 130))
+                Using Img As System.Drawing.Image = System.Drawing.Image.FromFile(Var.AppDirectory + "/picture/pic_calc1b.bmp")
+                    g1b.DrawImage(Img, _
+                                        New System.Drawing.Rectangle(0, 0, 680, 130))
+                End Using
                 Me.PnlInput.BackgroundImage = bmp1b
                 ' Only the Graphics is released. The bitmap is now the panel's background and must
                 ' stay alive.
@@ -39,8 +41,10 @@ Partial Public Class frmCalc
                 ' Same steps for the lower panel, at 680 x 385.
                 Dim bmp1a As New Bitmap(680, 385, PixelFormat.Format32bppPArgb)
                 Dim g1a As Graphics = Graphics.FromImage(bmp1a)
-                g1a.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory + "/picture/pic_calc1a.bmp"), _
-                                    New System.Drawing.Rectangle(0, 0, 680, 385))
+                Using Img As System.Drawing.Image = System.Drawing.Image.FromFile(Var.AppDirectory + "/picture/pic_calc1a.bmp")
+                    g1a.DrawImage(Img, _
+                                        New System.Drawing.Rectangle(0, 0, 680, 385))
+                End Using
                 Me.Panel2.BackgroundImage = bmp1a
                 g1a.Dispose()
             End If
