@@ -25,25 +25,33 @@ Partial Public Class frmDigiInterface
                 ' GDI+ draws quickly. The image file is scaled to that size.
                 Dim bmp As New Bitmap(680, 360, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim g As Graphics = Graphics.FromImage(bmp)
-                g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1b.BackgroundImage = bmp
                 g.Dispose()
 
                 Dim bmp1 As New Bitmap(680, 360, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim g1 As Graphics = Graphics.FromImage(bmp1)
-                g1.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1g0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1g0.bmp")
+                    g1.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1g.BackgroundImage = bmp1
                 g1.Dispose()
 
                 Dim bmp2 As New Bitmap(680, 360, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim g2 As Graphics = Graphics.FromImage(bmp2)
-                g2.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp")
+                    g2.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1h.BackgroundImage = bmp2
                 g2.Dispose()
 
                 Dim bmp3 As New Bitmap(680, 360, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim g3 As Graphics = Graphics.FromImage(bmp3)
-                g3.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp")
+                    g3.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1k.BackgroundImage = bmp3
                 g3.Dispose()
 
