@@ -286,16 +286,20 @@ Partial Public Class frmExtraMain
                 ' The logo comes from the picture folder under Var.AppDirectory and is stretched
                 ' to 220 x 116 for PnlIn. If the file is missing, FromFile throws, the catch logs
                 ' it and none of the following steps run.
-                grahics_1.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/Wlogo1.bmp"), _
-                                    New Rectangle(0, 0, 220, 116))
+                Using Img As System.Drawing.Image = System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/Wlogo1.bmp")
+                    grahics_1.DrawImage(Img, _
+                                        New Rectangle(0, 0, 220, 116))
+                End Using
                 PnlIn.BackgroundImage = bmp
                 grahics_1.Dispose()
                 Dim bmp1 As Bitmap = New Bitmap(336, 176, Imaging.PixelFormat.Format32bppPArgb)
                 Dim grahics_2 As Graphics = Graphics.FromImage(bmp1)
                 ' The same file is stretched again to 336 x 176 into a separate bitmap, so each
                 ' panel gets its own image at its own size.
-                grahics_2.DrawImage(System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/Wlogo1.bmp"), _
-                                    New Rectangle(0, 0, 336, 176))
+                Using Img As System.Drawing.Image = System.Drawing.Image.FromFile(Var.AppDirectory & "/picture/Wlogo1.bmp")
+                    grahics_2.DrawImage(Img, _
+                                        New Rectangle(0, 0, 336, 176))
+                End Using
                 PnlOut.BackgroundImage = bmp1
                 grahics_2.Dispose()
                 ' While the logo is shown the panel colours can't be picked, so both colour links
