@@ -552,7 +552,9 @@ Public Class frmFastConfLogger
             Dim bm As New Bitmap(510, 300, Drawing.Imaging.PixelFormat.Format32bppPArgb)
             Dim g As Graphics = Graphics.FromImage(bm)
             g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-            g.DrawImage(System.Drawing.Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+            Using Img As System.Drawing.Image = System.Drawing.Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+            End Using
             Me.BackgroundImage = bm
             Me.BackgroundImageLayout = ImageLayout.Stretch
             g.Dispose()
