@@ -30,7 +30,9 @@ Partial Public Class frmFlex
 
                     Dim gr As Graphics = Graphics.FromImage(bmp)
 
-                    gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1h1_2.bmp"), New Rectangle(0, 0, 408, 272))
+                    Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1h1_2.bmp")
+                        gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                    End Using
                     FlexProbe(i).BackgroundImage = bmp
                     gr.Dispose()
                 End If
@@ -48,7 +50,9 @@ Partial Public Class frmFlex
                     Dim bmp As New Bitmap(408, 272, Imaging.PixelFormat.Format32bppPArgb)
                     Dim gr As Graphics = Graphics.FromImage(bmp)
 
-                    gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0_2.bmp"), New Rectangle(0, 0, 408, 272))
+                    Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0_2.bmp")
+                        gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                    End Using
                     Output(i).BackgroundImage = bmp
                     gr.Dispose()
                 End If
@@ -60,55 +64,73 @@ Partial Public Class frmFlex
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 Then
                 Dim bmp As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr As Graphics = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1b0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1b.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1d0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1d0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1d.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1f0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1f0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1f.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1g0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1g0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1g.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1h1.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1h1.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1h.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1j0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1j0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1j.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1k0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1k0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Panel1k.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb) ' formular
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 pnlFomula.BackgroundImage = bmp
                 gr.Dispose()
 
                 bmp = New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb) ' Output
                 gr = Graphics.FromImage(bmp)
-                gr.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 pnlOut.BackgroundImage = bmp
                 gr.Dispose()
             End If
