@@ -30,8 +30,10 @@ Partial Public Class frmHF53
                 ' stay hard instead of blurring.
                 g.InterpolationMode =
                 InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp"),
-                    New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp")
+                    g.DrawImage(Img,
+                        New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlSystem.BackgroundImage = bmpScaled
                 g.Dispose()
 
@@ -39,8 +41,10 @@ Partial Public Class frmHF53
                 Dim g1k As Graphics = Graphics.FromImage(bmpScaled1k)
                 g1k.InterpolationMode =
                     InterpolationMode.NearestNeighbor
-                g1k.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp"),
-                    New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp")
+                    g1k.DrawImage(Img,
+                        New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlLanguage.BackgroundImage = bmpScaled1k
                 g1k.Dispose()
 
@@ -48,8 +52,10 @@ Partial Public Class frmHF53
                 Dim g1h1 As Graphics = Graphics.FromImage(bmpScaled1h1)
                 g1h1.InterpolationMode =
                 InterpolationMode.NearestNeighbor
-                g1h1.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp"),
-                    New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp")
+                    g1h1.DrawImage(Img,
+                        New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlProbe.BackgroundImage = bmpScaled1h1
                 g1h1.Dispose()
 
@@ -57,8 +63,10 @@ Partial Public Class frmHF53
                 Dim g1a0 As Graphics = Graphics.FromImage(bmpScaled1a0)
                 g1a0.InterpolationMode =
                 InterpolationMode.NearestNeighbor
-                g1a0.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"),
-                    New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    g1a0.DrawImage(Img,
+                        New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlAnalog.BackgroundImage = bmpScaled1a0
                 g1a0.Dispose()
 
@@ -66,8 +74,10 @@ Partial Public Class frmHF53
                 Dim g1d0 As Graphics = Graphics.FromImage(bmpScaled1d0)
                 g1d0.InterpolationMode =
                 InterpolationMode.NearestNeighbor
-                g1d0.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp"),
-                    New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp")
+                    g1d0.DrawImage(Img,
+                        New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlDisplay.BackgroundImage = bmpScaled1d0
                 g1d0.Dispose()
 
@@ -76,8 +86,10 @@ Partial Public Class frmHF53
                 g1A.InterpolationMode =
                 InterpolationMode.NearestNeighbor
                 ' The settings panel reuses the analog panel's picture, picSYS1a0.
-                g1A.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"),
-                    New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    g1A.DrawImage(Img,
+                        New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSettings.BackgroundImage = bmpScaled1A
                 g1A.Dispose()
             End If
