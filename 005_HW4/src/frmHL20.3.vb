@@ -291,7 +291,9 @@ Partial Public Class frmHL20
                 ' Image.FromFile throws if the file is missing. This shares the Try with all combo
                 ' box setup below, so a missing image leaves the combos unfilled and unbound.
                 ' pnlSystem and pnlSettings share one bitmap.
-                bGraphics.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp")
+                    bGraphics.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlSystem.BackgroundImage = bBild
                 Me.pnlSettings.BackgroundImage = bBild
                 bGraphics.Dispose()
@@ -299,14 +301,18 @@ Partial Public Class frmHL20
                 Dim bBild2 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim bGraphics2 = Graphics.FromImage(bBild2)
                 bGraphics2.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                bGraphics2.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    bGraphics2.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlProbe.BackgroundImage = bBild2
                 bGraphics2.Dispose()
 
                 Dim bBild3 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim bGraphics3 = Graphics.FromImage(bBild3)
                 bGraphics3.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                bGraphics3.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp")
+                    bGraphics3.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 Me.pnlDisplay.BackgroundImage = bBild3
                 bGraphics3.Dispose()
             End If
