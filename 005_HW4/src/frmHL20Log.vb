@@ -382,7 +382,9 @@ Public Class frmHL20Log : Inherits MyBaseForm
                 Dim bmp As New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g As Graphics = Graphics.FromImage(bmp)
                 g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlProgram.BackgroundImage = bmp
                 pnlDownload.BackgroundImage = bmp
                 g.Dispose()
