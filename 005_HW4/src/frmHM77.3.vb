@@ -16,21 +16,27 @@ Partial Public Class frmHM77
                 Dim NewImgSYS As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim Gr_SYS1 As Graphics = Graphics.FromImage(NewImgSYS)
                 Gr_SYS1.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                Gr_SYS1.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp")
+                    Gr_SYS1.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSystem.BackgroundImage = NewImgSYS
                 Gr_SYS1.Dispose()
 
                 Dim NewImgSYS1 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim Gr_SYS2 As Graphics = Graphics.FromImage(NewImgSYS1)
                 Gr_SYS2.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                Gr_SYS2.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp")
+                    Gr_SYS2.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlLanguage.BackgroundImage = NewImgSYS1
                 Gr_SYS2.Dispose()
 
                 Dim NewImgSYS2 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim Gr_SYS3 As Graphics = Graphics.FromImage(NewImgSYS2)
                 Gr_SYS3.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                Gr_SYS3.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp")
+                    Gr_SYS3.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlProbe.BackgroundImage = NewImgSYS2
                 Gr_SYS3.Dispose()
 
@@ -39,35 +45,45 @@ Partial Public Class frmHM77
                 Gr_SYS5.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
                 ' The analog, settings, heat, clean and check panels all use the same picture
                 ' file.
-                Gr_SYS5.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    Gr_SYS5.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlAnalog.BackgroundImage = NewImgSYS4
                 Gr_SYS5.Dispose()
 
                 Dim NewImgSYS5 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim Gr_SYS6 As Graphics = Graphics.FromImage(NewImgSYS5)
                 Gr_SYS6.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                Gr_SYS6.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    Gr_SYS6.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSettings.BackgroundImage = NewImgSYS5
                 Gr_SYS6.Dispose()
 
                 Dim NewImgSYS6 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim Gr_SYS7 As Graphics = Graphics.FromImage(NewImgSYS6)
                 Gr_SYS7.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                Gr_SYS7.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    Gr_SYS7.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlHeat.BackgroundImage = NewImgSYS6
                 Gr_SYS7.Dispose()
 
                 Dim NewImgSYS7 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim Gr_SYS8 As Graphics = Graphics.FromImage(NewImgSYS7)
                 Gr_SYS8.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                Gr_SYS8.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    Gr_SYS8.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlClean.BackgroundImage = NewImgSYS7
                 Gr_SYS8.Dispose()
 
                 Dim NewImgSYS8 As New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 Dim Gr_SYS9 As Graphics = Graphics.FromImage(NewImgSYS8)
                 Gr_SYS9.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                Gr_SYS9.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    Gr_SYS9.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlCheck.BackgroundImage = NewImgSYS8
                 Gr_SYS9.Dispose()
             End If
