@@ -431,7 +431,10 @@ Partial Public Class frmHP23
 
         Dim Gr As Graphics = Graphics.FromImage(Target)
         Gr.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-        Gr.DrawImage(Image.FromFile(FileName), New Rectangle(0, 0, 510, 300))
+        Using Img As Image = Image.FromFile(FileName)
+            Gr.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+        End Using
+        Gr.Dispose()
         PanelRef.BackgroundImage = Target
     End Sub
 
