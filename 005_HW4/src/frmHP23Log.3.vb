@@ -392,7 +392,9 @@ Partial Public Class frmHP23Log
                 Dim bmpBack As New Bitmap(510, 300, PixelFormat.Format32bppPArgb)
                 Dim grg As Graphics = grg.FromImage(bmpBack)
                 grg.InterpolationMode = InterpolationMode.NearestNeighbor
-                grg.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+                    grg.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlProgram.BackgroundImage = bmpBack
                 pnlDownload.BackgroundImage = bmpBack
                 pnlBatchProg.BackgroundImage = bmpBack
