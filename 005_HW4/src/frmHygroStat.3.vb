@@ -26,37 +26,49 @@ Partial Public Class frmHygroStat
                 ' premultiplied ARGB format is the cheapest for GDI+ to draw as a background.
                 Dim bm As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g As Graphics = Graphics.FromImage(bm)
-                g.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1b0.bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1b.BackgroundImage = bm
                 g.Dispose()
 
                 Dim bm1 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g1 As Graphics = Graphics.FromImage(bm1)
-                g1.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1g0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1g0.bmp")
+                    g1.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1g.BackgroundImage = bm1
                 g1.Dispose()
 
                 Dim bm2 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g2 As Graphics = Graphics.FromImage(bm2)
-                g2.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1h1.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1h1.bmp")
+                    g2.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1h.BackgroundImage = bm2
                 g2.Dispose()
 
                 Dim bm3 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g3 As Graphics = Graphics.FromImage(bm3)
-                g3.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1k0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1k0.bmp")
+                    g3.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1k.BackgroundImage = bm3
                 g3.Dispose()
 
                 Dim bm4 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g4 As Graphics = Graphics.FromImage(bm4)
-                g4.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    g4.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1m.BackgroundImage = bm4
                 g4.Dispose()
 
                 Dim bm5 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g5 As Graphics = Graphics.FromImage(bm5)
-                g5.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1d0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1d0.bmp")
+                    g5.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1l.BackgroundImage = bm5
                 g5.Dispose()
 
@@ -64,7 +76,9 @@ Partial Public Class frmHygroStat
                 ' so the two panels do not share one image object.
                 Dim bm6 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g6 As Graphics = Graphics.FromImage(bm6)
-                g6.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    g6.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1n.BackgroundImage = bm6
                 g6.Dispose()
             End If
