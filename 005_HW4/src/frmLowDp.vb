@@ -410,7 +410,9 @@ Public Class frmLowDp
                 Dim grafic As Graphics = Graphics.FromImage(ImgBitmap)
 
                 grafic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                grafic.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1b0.bmp")
+                    grafic.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSystem.BackgroundImage = ImgBitmap
                 pnlSettings.BackgroundImage = ImgBitmap
                 grafic.Dispose()
@@ -419,7 +421,9 @@ Public Class frmLowDp
                 Dim _grafic As Graphics = Graphics.FromImage(_ImgBitmap)
 
                 _grafic.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                _grafic.DrawImage(Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/picSYS1a0.bmp")
+                    _grafic.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlProbe.BackgroundImage = _ImgBitmap
                 _grafic.Dispose()
             End If
