@@ -70,55 +70,73 @@ Partial Public Class frmPF4
 				Dim bitMapSection As New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				Dim g As Graphics = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1b0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlSystem.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlSettings.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlPressure.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlPt100.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlAnalog.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1d0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlDisplay.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1a0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlRelais.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1h1.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlProbe.BackgroundImage = bitMapSection
 				g.Dispose()
 				bitMapSection = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
 				g = System.Drawing.Graphics.FromImage(bitMapSection)
 				g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-				g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp"), New Rectangle(0, 0, 510, 300))
+				Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1k0.bmp")
+					g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+				End Using
 				Me.pnlLanguage.BackgroundImage = bitMapSection
 				g.Dispose()
 			End If
