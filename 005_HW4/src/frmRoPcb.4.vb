@@ -32,7 +32,9 @@ Partial Public Class frmRoPcb
                 ' Nearest-neighbour scaling keeps the source pixels unblended when stretched to
                 ' 510 x 300.
                 g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(AppDirectory & "/picture/" & ("picSYS1b0") & ".bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/" & ("picSYS1b0") & ".bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlSystem.BackgroundImage = newImg
                 pnlSettings.BackgroundImage = newImg
                 g.Dispose()
@@ -40,7 +42,9 @@ Partial Public Class frmRoPcb
                 Dim newImgO As Bitmap = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g1 As Graphics = Graphics.FromImage(newImgO)
                 g1.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g1.DrawImage(Image.FromFile(AppDirectory & "/picture/" & "picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/" & "picSYS1a0.bmp")
+                    g1.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlRelais.BackgroundImage = newImgO
                 pnlProbe.BackgroundImage = newImgO
                 pnlAnalog.BackgroundImage = newImgO
@@ -53,7 +57,9 @@ Partial Public Class frmRoPcb
                 Dim newImgD As Bitmap = New Bitmap(510, 300, Imaging.PixelFormat.Format32bppPArgb)
                 Dim g2 As Graphics = Graphics.FromImage(newImgD)
                 g2.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g2.DrawImage(Image.FromFile(AppDirectory & "/picture/" & "picSYS1d0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/" & "picSYS1d0.bmp")
+                    g2.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlDisplay.BackgroundImage = newImgD
                 g2.Dispose()
 
