@@ -455,7 +455,9 @@ Public Class frmRoPcbLog
                 bmp = New Bitmap(510, 300, System.Drawing.Imaging.PixelFormat.Format32bppPArgb)
                 g = Graphics.FromImage(bmp)
                 g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
-                g.DrawImage(Image.FromFile(AppDirectory & "/picture/" & "picSYS1a0.bmp"), New Rectangle(0, 0, 510, 300))
+                Using Img As Image = Image.FromFile(AppDirectory & "/picture/" & "picSYS1a0.bmp")
+                    g.DrawImage(Img, New Rectangle(0, 0, 510, 300))
+                End Using
                 pnlProgram.BackgroundImage = bmp
                 pnlDownload.BackgroundImage = bmp
                 g.Dispose()
