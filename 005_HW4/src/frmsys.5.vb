@@ -25,7 +25,9 @@ Partial Public Class frmsys
                     ' The picture is scaled to fill a 408 x 272 bitmap, whatever its own size.
                     Dim BackBit As New Bitmap(408, 272, Imaging.PixelFormat.Format32bppPArgb)
                     Dim gr As Graphics = Graphics.FromImage(BackBit)
-                    gr.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp"), New Rectangle(0, 0, 408, 272))
+                    Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
+                        gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                    End Using
                     OptionProbe(i).BackgroundImage = BackBit
                     gr.Dispose()
                 End If
@@ -36,7 +38,9 @@ Partial Public Class frmsys
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 = True Then
                 Dim BackBit As New Bitmap(408, 272, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr As Graphics = Graphics.FromImage(BackBit)
-                gr.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp"), New Rectangle(0, 0, 408, 272))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                End Using
                 Relais1.BackgroundImage = BackBit
                 gr.Dispose()
             End If
@@ -45,7 +49,9 @@ Partial Public Class frmsys
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 = True Then
                 Dim BackBit As New Bitmap(408, 272, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr As Graphics = Graphics.FromImage(BackBit)
-                gr.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp"), New Rectangle(0, 0, 408, 272))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
+                    gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                End Using
                 Relais2.BackgroundImage = BackBit
                 gr.Dispose()
             End If
