@@ -23,7 +23,9 @@ Partial Public Class frmsys
                 ' Image.FromFile throw, which skips every text assignment after it.
                 Dim bmp1a As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1a As Graphics = Graphics.FromImage(bmp1a)
-                gr1a.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp")
+                    gr1a.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1a.BackgroundImage = bmp1a
                 ' Only the Graphics is disposed. The bitmap now belongs to the panel as its
                 ' BackgroundImage and must stay alive while the panel shows it.
@@ -31,37 +33,49 @@ Partial Public Class frmsys
 
                 Dim bmp1b As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1b As Graphics = Graphics.FromImage(bmp1b)
-                gr1b.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1b0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1b0.bmp")
+                    gr1b.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1b.BackgroundImage = bmp1b
                 gr1b.Dispose()
 
                 Dim bmp1c As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1c As Graphics = Graphics.FromImage(bmp1c)
-                gr1c.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1c0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1c0.bmp")
+                    gr1c.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1c.BackgroundImage = bmp1c
                 gr1c.Dispose()
 
                 Dim bmp1d As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1d As Graphics = Graphics.FromImage(bmp1d)
-                gr1d.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1d0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1d0.bmp")
+                    gr1d.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1d.BackgroundImage = bmp1d
                 gr1d.Dispose()
 
                 Dim bmp1e As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1e As Graphics = Graphics.FromImage(bmp1e)
-                gr1e.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1e0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1e0.bmp")
+                    gr1e.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1e.BackgroundImage = bmp1e
                 gr1e.Dispose()
 
                 Dim bmp1f As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1f As Graphics = Graphics.FromImage(bmp1f)
-                gr1f.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1f0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1f0.bmp")
+                    gr1f.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1f.BackgroundImage = bmp1f
                 gr1f.Dispose()
 
                 Dim bmp1g As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1g As Graphics = Graphics.FromImage(bmp1g)
-                gr1g.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1g0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1g0.bmp")
+                    gr1g.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1g.BackgroundImage = bmp1g
                 gr1g.Dispose()
 
@@ -69,37 +83,49 @@ Partial Public Class frmsys
                 ' Panel1h. The file suffix and the panel name do not match one to one.
                 Dim bmp1h0 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1h0 As Graphics = Graphics.FromImage(bmp1h0)
-                gr1h0.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1h0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1h0.bmp")
+                    gr1h0.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1h0.BackgroundImage = bmp1h0
                 gr1h0.Dispose()
 
                 Dim bmp1h1 As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1h1 As Graphics = Graphics.FromImage(bmp1h1)
-                gr1h1.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1h1.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1h1.bmp")
+                    gr1h1.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1h.BackgroundImage = bmp1h1
                 gr1h1.Dispose()
 
                 Dim bmp1i As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1i As Graphics = Graphics.FromImage(bmp1i)
-                gr1i.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1i0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1i0.bmp")
+                    gr1i.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1i.BackgroundImage = bmp1i
                 gr1i.Dispose()
 
                 Dim bmp1j As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1j As Graphics = Graphics.FromImage(bmp1j)
-                gr1j.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1j0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1j0.bmp")
+                    gr1j.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1j.BackgroundImage = bmp1j
                 gr1j.Dispose()
 
                 Dim bmp1k As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1k As Graphics = Graphics.FromImage(bmp1k)
-                gr1k.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1k0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1k0.bmp")
+                    gr1k.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1k.BackgroundImage = bmp1k
                 gr1k.Dispose()
 
                 Dim bmp1l As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr1l As Graphics = Graphics.FromImage(bmp1l)
-                gr1l.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1l0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1l0.bmp")
+                    gr1l.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.Panel1L.BackgroundImage = bmp1l
                 gr1l.Dispose()
 
@@ -107,7 +133,9 @@ Partial Public Class frmsys
                 ' background leaves the other intact.
                 Dim bmpInfo As New Bitmap(680, 360, Imaging.PixelFormat.Format32bppPArgb)
                 Dim grInfo As Graphics = Graphics.FromImage(bmpInfo)
-                grInfo.DrawImage(Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp"), New Rectangle(0, 0, 680, 360))
+                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/" & "picSYS1a0.bmp")
+                    grInfo.DrawImage(Img, New Rectangle(0, 0, 680, 360))
+                End Using
                 Me.pnlInfo.BackgroundImage = bmpInfo
                 grInfo.Dispose()
 
