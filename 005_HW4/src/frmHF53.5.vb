@@ -238,6 +238,7 @@ Partial Public Class frmHF53
                 End If
             End If
         Catch ex As Exception
+            Cursor = Cursors.Default
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
