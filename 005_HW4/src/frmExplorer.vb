@@ -1104,7 +1104,6 @@ Public Class frmExplorer
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
-            If Not PortIsUsed Then Var.ComportIsUsed = False
         Finally
             If Not PortIsUsed Then Var.ComportIsUsed = False
             SavePropertiesToFile = iErrorCode

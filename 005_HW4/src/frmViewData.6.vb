@@ -115,7 +115,6 @@ Partial Public Class frmViewData
                 If Not INI.TestChkSum(Filename, True) Then SignatureText.BackColor = Color.Red
             End If
 
-            Cursor = Cursors.Default
             Return True
         Catch Exc As Exception
             Event_Logg(Exc.Message, Exc.StackTrace)
