@@ -476,11 +476,11 @@ Partial Public Class uCtrlAlarmConfig
 
         FillRelaisListBox()
 
+        ' Detached while the stored relays are being checked. Otherwise each SetItemChecked
+        ' would run clbRelais_ItemCheck, which rebuilds profil.RelaisName from the items
+        ' selected so far and drops entries not yet processed.
+        RemoveHandler clbRelais.ItemCheck, AddressOf clbRelais_ItemCheck
         If profil.RelaisName > "" Then
-            ' Detached while the stored relays are being checked. Otherwise each SetItemChecked
-            ' would run clbRelais_ItemCheck, which rebuilds profil.RelaisName from the items
-            ' selected so far and drops entries not yet processed.
-            RemoveHandler clbRelais.ItemCheck, AddressOf clbRelais_ItemCheck
             For Each s As String In profil.RelaisName.Split(","c)
                 Dim Serial As String = s.Split("-"c)(0)
                 ' Same parsing as the report: the serial is the part before "-", and the relay
