@@ -203,10 +203,10 @@ Public Class uCtrlAlarmConfigTreeView
             If (e.Button = MouseButtons.Left) And (TrvDragDropActive = False) Then
                 ' The node is selected before the flag is set, so OnAfterSelect still reports the
                 ' dragged node. DoDragDrop blocks until the drop or the cancel.
-                Me.SelectedNode = TrvDragNode
+                If TrvDragNode IsNot Nothing Then Me.SelectedNode = TrvDragNode
                 TrvDragDropActive = True
 
-                If Me.SelectedNode IsNot Nothing Then Me.DoDragDrop(SelectedNode, DragDropEffects.Move)
+                If TrvDragNode IsNot Nothing Then Me.DoDragDrop(SelectedNode, DragDropEffects.Move)
             End If
 
             ' A move with no button held clears all drag state, including a flag left set when no
@@ -239,50 +239,49 @@ Public Class uCtrlAlarmConfigTreeView
             ' A drop onto the header moves the node to the top. For schemas OnDragOver refuses the
             ' header, which keeps the first schema at index 0.
             If tgtNode Is DropParent Then
-                DropParent.Nodes.Remove(TrvDragNode)
-                DropParent.Nodes.Insert(0, TrvDragNode)
-            Else
-                ' The upper half of the target row inserts before it and the lower half after it.
-                ' With Top 40 and Height 16 the split is at Y 48. PaintPointer uses the same rule.
-                If Mpt.Y < tgtNode.Bounds.Top + tgtNode.Bounds.Height / 2 Then
-                    after = False
-                Else
-                    after = True
-                End If
-
-                ' OnDragOver allows only nodes with the same Tag type, so the target shares the
-                ' dragged node's parent.
-                idxTarget = DropParent.Nodes.IndexOf(tgtNode)
-                idxNode = DropParent.Nodes.IndexOf(TrvDragNode)
-
-                ' Insert-Position bei tieferen Items erhöhen (nach unten gezogen)
-                If after Then idxTarget += 1
-
-                ' The index is an insertion slot counted before removal, and the same slot is
-                ' applied to the settings list below.
-                MoveListItemToPosition(DropParent.Nodes, idxNode, idxTarget)
-
-                ' passendes Profil-Item mit verschieben
-                Dim profil As ProfilBase = CType(TrvDragNode.Tag, ProfilBase)
-                Dim list As IList
-                If TypeOf profil Is AlarmSchema Then
-                    list = Settings.AlarmSchemas
-                ElseIf TypeOf profil Is UserAlarm Then
-                    list = Settings.UserAlarms
-                ElseIf TypeOf profil Is TimeProfil Then
-                    list = Settings.TimeProfiles
-                    ' The list holds one more entry than the tree, the hidden profile, so both
-                    ' indices shift by one.
-                    idxNode += 1
-                    idxTarget += 1
-                ElseIf TypeOf profil Is EventProfil Then
-                    list = Settings.EventProfiles
-                    idxNode += 1
-                    idxTarget += 1
-                End If
-
-                MoveListItemToPosition(list, idxNode, idxTarget)
+                tgtNode = DropParent.Nodes(0)
+                Mpt = tgtNode.Bounds.Location
             End If
+            ' The upper half of the target row inserts before it and the lower half after it.
+            ' With Top 40 and Height 16 the split is at Y 48. PaintPointer uses the same rule.
+            If Mpt.Y < tgtNode.Bounds.Top + tgtNode.Bounds.Height / 2 Then
+                after = False
+            Else
+                after = True
+            End If
+
+            ' OnDragOver allows only nodes with the same Tag type, so the target shares the
+            ' dragged node's parent.
+            idxTarget = DropParent.Nodes.IndexOf(tgtNode)
+            idxNode = DropParent.Nodes.IndexOf(TrvDragNode)
+
+            ' Insert-Position bei tieferen Items erhöhen (nach unten gezogen)
+            If after Then idxTarget += 1
+
+            ' The index is an insertion slot counted before removal, and the same slot is
+            ' applied to the settings list below.
+            MoveListItemToPosition(DropParent.Nodes, idxNode, idxTarget)
+
+            ' passendes Profil-Item mit verschieben
+            Dim profil As ProfilBase = CType(TrvDragNode.Tag, ProfilBase)
+            Dim list As IList
+            If TypeOf profil Is AlarmSchema Then
+                list = Settings.AlarmSchemas
+            ElseIf TypeOf profil Is UserAlarm Then
+                list = Settings.UserAlarms
+            ElseIf TypeOf profil Is TimeProfil Then
+                list = Settings.TimeProfiles
+                ' The list holds one more entry than the tree, the hidden profile, so both
+                ' indices shift by one.
+                idxNode += 1
+                idxTarget += 1
+            ElseIf TypeOf profil Is EventProfil Then
+                list = Settings.EventProfiles
+                idxNode += 1
+                idxTarget += 1
+            End If
+
+            MoveListItemToPosition(list, idxNode, idxTarget)
 
             ' The flag is cleared before reselecting, so OnAfterSelect reports the moved node.
             Me.EndUpdate()
@@ -413,14 +412,20 @@ Public Class uCtrlAlarmConfigTreeView
                               LineStartPt.X,
                               LineStartPt.Y + 6)
             pointer.CloseFigure()
-            g.FillPath(New SolidBrush(DrawPen.Color), pointer)
+            Using pointerBrush As New SolidBrush(DrawPen.Color)
+                g.FillPath(pointerBrush, pointer)
+            End Using
             pointer.Dispose()
             g.ResetTransform()
 
             ' Linie zeichnen
-            DrawPen.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(LineStartPt, System.Drawing.Point.Add(LineEndPt, New System.Drawing.Size(1, 1)), DrawPen.Color, Color.Transparent)
-
-            g.DrawLine(DrawPen, LineStartPt, LineEndPt)
+            Using lineBrush As New System.Drawing.Drawing2D.LinearGradientBrush(LineStartPt, System.Drawing.Point.Add(LineEndPt, New System.Drawing.Size(1, 1)), DrawPen.Color, Color.Transparent)
+                ' A pen of its own: DrawPen keeps its colour, and no pen holds the brush once it
+                ' is disposed.
+                Using linePen As New Pen(lineBrush, DrawPen.Width)
+                    g.DrawLine(linePen, LineStartPt, LineEndPt)
+                End Using
+            End Using
         End Using
     End Sub
     ' Bewegt ein Item innerhalb einer Liste an eine andere Stelle
