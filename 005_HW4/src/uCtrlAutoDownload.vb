@@ -77,11 +77,11 @@ Public Class uCtrlAutoDownload
 
             cbExtension.Enabled = Not setting.Enable
             cbCreatePDF.Enabled = Not setting.Enable
-            ' This combines with the state UpdatePDFSettings left when the checkboxes above were
-            ' set. Mail stays off unless PDF creation is checked, and all of it is locked while
+            ' This follows the same rule as UpdatePDFSettings for the checkboxes above.
+            ' Mail stays off unless PDF creation is checked, and all of it is locked while
             ' the schedule runs.
-            cbSendPDF.Enabled = cbSendPDF.Enabled And Not setting.Enable
-            tbMailReceivers.Enabled = tbMailReceivers.Enabled And Not setting.Enable
+            cbSendPDF.Enabled = cbCreatePDF.Checked And Not setting.Enable
+            tbMailReceivers.Enabled = cbSendPDF.Checked And Not setting.Enable
 
             cbExtension.SelectedIndex = setting.Extension
 
@@ -342,14 +342,15 @@ Public Class uCtrlAutoDownload
     End Sub
 
     Private Sub EditMailReceivers()
-        Dim frm5MailEdit As New HW4.frm5MailEdit
-        frm5MailEdit.SetAddresses(tbMailReceivers.Text)
-        If frm5MailEdit.ShowDialog = DialogResult.OK Then
-            ' Addresses are stored joined by ";" and the tooltip shows one per line. A cancelled
-            ' dialog leaves them unchanged.
-            tbMailReceivers.Text = String.Join(";", frm5MailEdit.GetAddresses.ToArray)
-            ToolTip1.SetToolTip(tbMailReceivers, tbMailReceivers.Text.Replace(";", vbNewLine))
-        End If
+        Using frm5MailEdit As New HW4.frm5MailEdit
+            frm5MailEdit.SetAddresses(tbMailReceivers.Text)
+            If frm5MailEdit.ShowDialog = DialogResult.OK Then
+                ' Addresses are stored joined by ";" and the tooltip shows one per line. A cancelled
+                ' dialog leaves them unchanged.
+                tbMailReceivers.Text = String.Join(";", frm5MailEdit.GetAddresses.ToArray)
+                ToolTip1.SetToolTip(tbMailReceivers, tbMailReceivers.Text.Replace(";", vbNewLine))
+            End If
+        End Using
     End Sub
 
     Private Sub btnSelectPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectPath.Click
