@@ -3,9 +3,8 @@ Imports System.IO
 Public Class uCtrlAw
     Private _ViewData As List(Of AwGridViewModel)
     ''' <summary>
-    ''' These collections are Shared but the constructor replaces them. Creating another instance of
-    ''' this control therefore discards all running controllers and unselected-probe marks of every
-    ''' instance.
+    ''' These collections are Shared and created once by the first constructor, so all instances of
+    ''' this control share the running controllers and unselected-probe marks.
     ''' </summary>
     Private Shared _AwData As Dictionary(Of String, AwController)
     Private Shared _UnselectedProbes As List(Of String)
@@ -40,8 +39,8 @@ Public Class uCtrlAw
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer, True)
 
         _ViewData = New List(Of AwGridViewModel)
-        _AwData = New Dictionary(Of String, AwController)
-        _UnselectedProbes = New List(Of String)
+        If _AwData Is Nothing Then _AwData = New Dictionary(Of String, AwController)
+        If _UnselectedProbes Is Nothing Then _UnselectedProbes = New List(Of String)
     End Sub
 
     ''' <summary>
@@ -60,6 +59,9 @@ Public Class uCtrlAw
 
             For Each deviceIndex In deviceIndexList
                 For probeIndex = 0 To devices(deviceIndex).DeviceMaxProbeCount - 1
+                    If measurement(deviceIndex).MyData.Probe Is Nothing OrElse probeIndex >= measurement(deviceIndex).MyData.Probe.Length Then
+                        Exit For
+                    End If
                     If devices(deviceIndex).ProbeVisible(probeIndex) Then
                         AddProbe(measurement(deviceIndex).MyData.Probe(probeIndex), deviceIndex, probeIndex)
                     End If
@@ -171,11 +173,11 @@ Public Class uCtrlAw
     ''' </summary>
     Public Shared Sub UpdateMeasurement()
         Try
-            ' Device index 0 is skipped. The scan stops at the first device without a probe array,
-            ' so devices after it are not updated.
+            ' Device index 0 is skipped. Devices without a probe array are skipped, and the scan
+            ' continues with the next device.
             For deviceIndex = 1 To Var.StrMyUnitDB.Length - 1
                 If Var.StrMyUnitDB(deviceIndex).MyData.Probe Is Nothing Then
-                    Exit For
+                    Continue For
                 End If
 
                 Dim key As String
@@ -342,9 +344,9 @@ Public Class uCtrlAw
             Dim key As String
 
             For Each item In _ViewData
-                ' Only the Running status is skipped. Selected rows in DwellPeriod, Completed or
+                ' The Running and DwellPeriod statuses are skipped. Selected rows in Completed or
                 ' Stopped get a fresh controller, and their previous result is discarded.
-                If item.Selected And item.Status <> AwGridViewModel.AwStatus.Running Then
+                If item.Selected And item.Status <> AwGridViewModel.AwStatus.Running And item.Status <> AwGridViewModel.AwStatus.DwellPeriod Then
                     key = item.Serial & "-" & item.ProbeIndex
 
                     If key > "" AndAlso _AwData.ContainsKey(key) Then

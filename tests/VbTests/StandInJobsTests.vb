@@ -159,4 +159,33 @@ Public Class StandInJobsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A water activity measurement started in the Aw view of a unit runs on when another view
+    ''' (a new uCtrlAw, as each device view makes one) is opened.
+    ''' </summary>
+    <Fact>
+    Public Sub AwMeasurementRunsOnWhenAnotherViewOpens()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim View As New uCtrlAw
+        Try
+            SetUnit(Stub).bSeeF1FormProgNT = True ' its probe shown, as the device search sets it
+            Assert.Equal(Protocol.eCODE.SUCCESS, Cmd.ReadMeasurementData(Var.INI.GetComSettings(1), "F"c, 0, Var.StrMyUnitDB(1).MyData))
+            GetType(uCtrlAw).GetMethod("Init", Flags, Nothing, {GetType(Integer), GetType(DeviceSettings()), GetType(Var.StrUnitDB())}, Nothing).Invoke(View, {1, IniFile.StrUnit, Var.StrMyUnitDB})
+            GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(View, "btnStart"), {EventArgs.Empty})
+            Using Other As New uCtrlAw
+                View.UpdateView()
+            End Using
+            Assert.Equal(AwGridViewModel.AwStatus.Running, Field(Of List(Of AwGridViewModel))(View, "_ViewData").Single.Status)
+        Finally
+            GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(View, "btnStop"), {EventArgs.Empty})
+            View.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
 End Class
