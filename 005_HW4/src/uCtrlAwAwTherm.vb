@@ -34,6 +34,12 @@ Public Class uCtrlAwAwTherm
                                     e As System.EventArgs) Handles Me.Load
         InitLanguage(Me)
     End Sub
+    Private Sub uCtrlAwAwTherm_Disposed(sender As Object, _
+                                        e As System.EventArgs) Handles Me.Disposed
+        If Not _Controller Is Nothing Then
+            RemoveHandler _Controller.MeasurementUpdated, AddressOf ControllerUpdated
+        End If
+    End Sub
     ''' <summary>
     ''' Init control.
     ''' </summary>
@@ -293,11 +299,12 @@ Public Class uCtrlAwAwTherm
             If _Controller Is Nothing Then
                 Return
             End If
-            Dim frm As New frmAwThermSetPoint(Var.StrMyUnitDB(_Controller.IniIndex).MyData.Probe(0).Value2Unit)
-            Dim res As DialogResult = frm.ShowDialog()
-            If res = DialogResult.OK Then
-                _Controller.AddPoint(frm.SetPoint)
-            End If
+            Using frm As New frmAwThermSetPoint(Var.StrMyUnitDB(_Controller.IniIndex).MyData.Probe(0).Value2Unit)
+                Dim res As DialogResult = frm.ShowDialog()
+                If res = DialogResult.OK Then
+                    _Controller.AddPoint(frm.SetPoint)
+                End If
+            End Using
         Catch ex As Exception
             Var.Event_Logg(ex)
         End Try
@@ -308,14 +315,15 @@ Public Class uCtrlAwAwTherm
                 Return
             End If
             If dgvProc.SelectedRows.Count = 1 Then
-                Dim frm As New frmAwThermSetPoint(Var.StrMyUnitDB(_Controller.IniIndex).MyData.Probe(0).Value2Unit)
-                ' The grid row index is used directly as the index into Points, because the grid
-                ' list is built in the same order.
-                frm.SetPoint = _Controller.Points(dgvProc.SelectedRows(0).Index)
-                Dim res As DialogResult = frm.ShowDialog()
-                If res = DialogResult.OK Then
-                    UpdateView()
-                End If
+                Using frm As New frmAwThermSetPoint(Var.StrMyUnitDB(_Controller.IniIndex).MyData.Probe(0).Value2Unit)
+                    ' The grid row index is used directly as the index into Points, because the grid
+                    ' list is built in the same order.
+                    frm.SetPoint = _Controller.Points(dgvProc.SelectedRows(0).Index)
+                    Dim res As DialogResult = frm.ShowDialog()
+                    If res = DialogResult.OK Then
+                        UpdateView()
+                    End If
+                End Using
             End If
         Catch ex As Exception
             Var.Event_Logg(ex)
@@ -366,13 +374,14 @@ Public Class uCtrlAwAwTherm
     End Sub
     Private Sub tbMailReceivers_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMailAddresses.Click
         Try
-            Dim dia As New frm5MailEdit
-            dia.SetAddresses(tbMailAddresses.Text)
-            If dia.ShowDialog() = DialogResult.OK Then
-                tbMailAddresses.Text = String.Join(";", dia.GetAddresses().ToArray())
-                ' The tooltip lists one address per line.
-                ToolTip1.SetToolTip(tbMailAddresses, tbMailAddresses.Text.Replace(";", vbCrLf))
-            End If
+            Using dia As New frm5MailEdit
+                dia.SetAddresses(tbMailAddresses.Text)
+                If dia.ShowDialog() = DialogResult.OK Then
+                    tbMailAddresses.Text = String.Join(";", dia.GetAddresses().ToArray())
+                    ' The tooltip lists one address per line.
+                    ToolTip1.SetToolTip(tbMailAddresses, tbMailAddresses.Text.Replace(";", vbCrLf))
+                End If
+            End Using
         Catch ex As Exception
             Var.Event_Logg(ex)
         End Try
