@@ -192,10 +192,9 @@ Public Class uCtrlFlexProbe
                         ByRef ProbeStatus As Flex.tsProbeStatus, ByRef Status As Flex.eOutputType)
         Try
             Dim e As System.EventArgs
-            ' An index past the list end throws, for example after NoCalculation has trimmed the
-            ' list. The Catch only logs it, and every field below stays unset. That is why this
-            ' assignment must stay first only if that loss is acceptable.
-            cbDCalc.SelectedIndex = Calc.Calculation
+            ' An index past the list end, for example after NoCalculation has trimmed the list,
+            ' leaves no calculation selected, and GetData then keeps the incoming value.
+            If Calc.Calculation < cbDCalc.Items.Count Then cbDCalc.SelectedIndex = Calc.Calculation Else cbDCalc.SelectedIndex = -1
             cbDPressure.SelectedIndex = Calc.PressureChannel
             ckbDAlert1.Checked = Alert.HumiEnable
             txtDAlert1Low.Text = Alert.HumiLow
@@ -223,7 +222,7 @@ Public Class uCtrlFlexProbe
             txtA2M1High.Text = Data.Range_High
             txtA2M2Low.Text = Data.Range2_Low
             txtA2M2High.Text = Data.Range2_High
-            cbA2Calc.SelectedIndex = Calc.Calculation
+            If Calc.Calculation < cbA2Calc.Items.Count Then cbA2Calc.SelectedIndex = Calc.Calculation Else cbA2Calc.SelectedIndex = -1
             cbA2Pressure.SelectedIndex = Calc.PressureChannel
             ckbA2Alert1.Checked = Alert.HumiEnable
             txtA2Alert1Low.Text = Alert.HumiLow
@@ -309,7 +308,7 @@ Public Class uCtrlFlexProbe
         Try
             ' With no selection (-1), Data.ProbeTyp keeps its incoming value, and the branch below
             ' follows that value.
-            If cbProbeType.SelectedIndex = 0 Then Data.ProbeTyp = Flex.eFlexProbeType.SENSOR_HYGROCLIP
+            If cbProbeType.SelectedIndex = 0 AndAlso Data.ProbeTyp <> Flex.eFlexProbeType.SENSOR_ANALOG Then Data.ProbeTyp = Flex.eFlexProbeType.SENSOR_HYGROCLIP
             If cbProbeType.SelectedIndex = 1 Then Data.ProbeTyp = Flex.eFlexProbeType.SENSOR_DRUCK
             If cbProbeType.SelectedIndex = 2 Then Data.ProbeTyp = Flex.eFlexProbeType.SENSOR_FREMD
 
@@ -319,7 +318,7 @@ Public Class uCtrlFlexProbe
                 Data.UnitType = Flex.eUnitType.HUMIDITY_rh
                 Data.Unit2Type = Flex.eUnitType.TEMPERATURE_C
 
-                Calc.Calculation = cbDCalc.SelectedIndex
+                If cbDCalc.SelectedIndex >= 0 Then Calc.Calculation = cbDCalc.SelectedIndex
                 Calc.PressureChannel = cbDPressure.SelectedIndex
                 Alert.HumiEnable = ckbDAlert1.Checked
                 Alert.HumiLow = RoVal(txtDAlert1Low.Text)
@@ -345,7 +344,7 @@ Public Class uCtrlFlexProbe
                 Data.Range_High = txtA2M1High.Text
                 Data.Range2_Low = txtA2M2Low.Text
                 Data.Range2_High = txtA2M2High.Text
-                Calc.Calculation = cbA2Calc.SelectedIndex
+                If cbA2Calc.SelectedIndex >= 0 Then Calc.Calculation = cbA2Calc.SelectedIndex
                 Calc.PressureChannel = cbA2Pressure.SelectedIndex
                 Alert.HumiEnable = ckbA2Alert1.Checked
                 Alert.HumiLow = RoVal(txtA2Alert1Low.Text)

@@ -252,6 +252,19 @@ Public Class BinaryUnitsTests
                          End Sub)
     End Sub
 
+    ''' <summary>frmFlex's probe page (ShowData, then GetData on OK) keeps an analog humidity probe, which shares the digital list entry.</summary>
+    <Fact>
+    Public Sub FlexProbePageKeepsAnAnalogProbe()
+        LoadSettings()
+        Using Page As New uCtrlFlexProbe
+            Dim Data As New Flex.tsADCConfig With {.ProbeTyp = Flex.eFlexProbeType.SENSOR_ANALOG}
+            Dim Calc As New Flex.tsCalc, Alert As New Flex.tsAlert
+            Page.ShowData(Data, Calc, Alert, New Flex.tsProbeStatus, Flex.eOutputType.undef)
+            Page.GetData(Data, Calc, Alert)
+            Assert.Equal(Flex.eFlexProbeType.SENSOR_ANALOG, Data.ProbeTyp)
+        End Using
+    End Sub
+
     ''' <summary>frmAdjust of a Flex unit (its service node) reads the unit and stays online for the adjustment.</summary>
     <Fact>
     Public Sub FlexAdjustmentOpensOnline()
