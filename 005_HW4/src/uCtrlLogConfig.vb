@@ -75,7 +75,7 @@ Public Class uCtrlLogConfig
                     ' RecordSettings(ProbeNumber) exists for every listed probe.
                     If (i >= devices(devInd).RecordSettings.Count) Then devices(devInd).RecordSettings.Add(New ProbeRecordSetting)
 
-                    If (i >= measurement(devInd).MyData.Probe.Length) Then Exit For
+                    If (measurement(devInd).MyData.Probe Is Nothing OrElse i >= measurement(devInd).MyData.Probe.Length) Then Exit For
 
                     If devices(devInd).ProbeVisible(i) Then
 
@@ -138,7 +138,7 @@ Public Class uCtrlLogConfig
 
                     If (i >= .RecordSettings.Count) Then .RecordSettings.Add(New ProbeRecordSetting)
 
-                    ' Unlike the group overload, this one also stops on a missing probe array and
+                    ' Like the group overload, this one stops on a missing probe array, but it
                     ' leaves the buttons as they are.
                     If (measurement(dev).MyData.Probe Is Nothing OrElse i >= measurement(dev).MyData.Probe.Length) Then Exit For
 
@@ -792,15 +792,16 @@ Public Class uCtrlLogConfig
     End Sub
     Private Sub EditMailReceivers()
 
-        Dim _frmMailEdit As New frm5MailEdit()
+        Using _frmMailEdit As New frm5MailEdit()
 
-        _frmMailEdit.SetAddresses(tbMailReceivers.Text)
+            _frmMailEdit.SetAddresses(tbMailReceivers.Text)
 
-        If _frmMailEdit.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            ' Addresses are stored ";"-separated. The tooltip lists one per line.
-            tbMailReceivers.Text = String.Join(";", _frmMailEdit.GetAddresses().ToArray())
-            ToolTip1.SetToolTip(Me.tbMailReceivers, tbMailReceivers.Text.Replace(";", vbNewLine))
-        End If
+            If _frmMailEdit.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                ' Addresses are stored ";"-separated. The tooltip lists one per line.
+                tbMailReceivers.Text = String.Join(";", _frmMailEdit.GetAddresses().ToArray())
+                ToolTip1.SetToolTip(Me.tbMailReceivers, tbMailReceivers.Text.Replace(";", vbNewLine))
+            End If
+        End Using
 
     End Sub
 
