@@ -80,6 +80,7 @@ Public Class uCtrlOutput
             Output.Range_High = CInt(txtHigh.Text)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            Throw
         End Try
         Return Output
     End Function
