@@ -384,7 +384,7 @@ Public Class uCtrlProbe
                 ' Inverse of ShowData: index 0..2 becomes 5..7, in the designer order hPa, inch
                 ' Hg, PSI.
                 Getdata.PressureUnit = 5 + cbUnitPressure.SelectedIndex
-                Getdata.Unit = cbUnitPressure.SelectedText
+                Getdata.Unit = cbUnitPressure.SelectedItem.ToString()
                 Getdata.Alert1Enable = ckbAlertP.Checked
                 Getdata.Alert1Low = CSng(txtPressureLow.Text)
                 Getdata.Alert1High = CSng(txtPressureHigh.Text)
