@@ -334,13 +334,14 @@ Public Class uCtrlRelais
                 Points(5).X = 384 : Points(5).Y = 12
                 Points(6).X = 264 : Points(6).Y = 12
             End If
-            Dim objPen As New Pen(System.Drawing.Color.Black, 1)
+            Using objPen As New Pen(System.Drawing.Color.Black, 1)
             objPen.DashStyle = DashStyle.Solid
             objPen.Width = 1
             objPen.Color = System.Drawing.Color.Black
             ' If no panel is visible, Points stays Nothing, and the exception from DrawLines is
             ' caught and ignored.
             e.Graphics.DrawLines(objPen, Points)
+            End Using
         Catch ex As Exception
 
         End Try
