@@ -71,7 +71,7 @@ Public Class uCtrlRoomLayout
                 Me.Label1.Visible = False
                 Me.Label2.Visible = False
                 Me.Label3.Visible = False
-                Me.BackgroundImage = Image.FromFile(value)
+                LoadBackgroundImage(value)
             End If
             m_ImageFileName = value
         End Set
@@ -117,9 +117,9 @@ Public Class uCtrlRoomLayout
             'Remove all labels
             For cntr = Controls.Count - 1 To 0 Step -1
                 If TypeOf (Controls.Item(cntr)) Is uctrlRoomLayoutLabel Then
-                    Controls.Remove(Controls.Item(cntr))
+                    Controls.Item(cntr).Dispose()
                 ElseIf TypeOf (Controls.Item(cntr)) Is uCtrlRoomLayoutTextLabel Then
-                    Controls.Remove(Controls.Item(cntr))
+                    Controls.Item(cntr).Dispose()
                 End If
             Next
             m_DataLabels.Clear()
@@ -225,6 +225,7 @@ Public Class uCtrlRoomLayout
                 ' The same handler moves data labels and text labels.
                 AddHandler ctrl.MouseDown, AddressOf MoveLabel
             Next
+            RemoveHandler device.ProbeVisibleChanged, AddressOf ProbeVisibleChanged
             AddHandler device.ProbeVisibleChanged, AddressOf ProbeVisibleChanged
 
         Catch ex As Exception
@@ -310,10 +311,11 @@ Public Class uCtrlRoomLayout
         Dim startY As Integer = 10000
         Dim p2 As uctrlRoomLayoutLabel
         Dim p1wouldoveralap As Boolean
+        Dim wrapped As Boolean = False
         Try
             ' Searches a grid from (12000, 10000) in steps of 10000. It moves along X up to 92000,
-            ' then to the next row, and wraps back to Y = 5000 after 90000. Only an exact match of
-            ' coordinates counts as taken.
+            ' then to the next row, and wraps back once to Y = 5000 after 90000. Only an exact
+            ' match of coordinates counts as taken. With every cell taken the label keeps X = -1.
             If label.Settings.Visible And label.Settings.X = -1 Then
                 Do
                     p1wouldoveralap = False
@@ -328,6 +330,8 @@ Public Class uCtrlRoomLayout
                         If startX > 92000 Then
                             startY += 10000
                             If startY > 90000 Then
+                                If wrapped Then Exit Do
+                                wrapped = True
                                 startY = 5000
                             End If
                             startX = 12000
@@ -468,11 +472,18 @@ Public Class uCtrlRoomLayout
         Dim fn As String = Application.StartupPath & "/picture/_Wlogo1.bmp"
         ' If the default file is missing, the previous picture stays, but the help texts are still
         ' shown.
-        If System.IO.File.Exists(fn) Then Me.BackgroundImage = Image.FromFile(fn)
+        If System.IO.File.Exists(fn) Then LoadBackgroundImage(fn)
         Label1.Visible = True
         Label2.Visible = True
         Label3.Visible = True
         Return
+    End Sub
+    Private Sub LoadBackgroundImage(ByVal fileName As String)
+        Dim oldImage As Image = Me.BackgroundImage
+        Using loaded As Image = Image.FromFile(fileName)
+            Me.BackgroundImage = New Bitmap(loaded)
+        End Using
+        If Not oldImage Is Nothing Then oldImage.Dispose()
     End Sub
 #End Region
 

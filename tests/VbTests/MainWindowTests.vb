@@ -202,4 +202,35 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The group view's room layout of a group with more visible probes without a saved place than
+    ''' its grid has cells (21 HygroLog NT of 8 probes, 162 cells) is still built.
+    ''' </summary>
+    <Fact>
+    Public Sub RoomLayoutOfMoreProbesThanGridCellsIsBuilt()
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit, OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Try
+            Dim Units(21) As DeviceSettings
+            Units(0) = New DeviceSettings
+            For i As Integer = 1 To 21
+                Units(i) = New DeviceSettings With {.sUnitID = "L", .sUnitSerialNumber = CStr(i), .UnitGroupID = 1, .iUnitPos = i}
+                For Each Shown As String In {"bSeeF1FormProgNT", "bSeeF2FormProgNT", "bSeeF3FormProgNT", "bSeeOF4FormProgNT", "bSeeOF5FormProgNT", "bSeeOF6FormProgNT", "bSeeOF7FormProgNT", "bSeeODFormProgNT"}
+                    CallByName(Units(i), Shown, CallType.Let, True)
+                Next
+            Next
+            IniFile.StrUnit = Units
+            IniFile.StrNetz = New IniFile.StrNetzGroupHW4(1) {}
+            IniFile.StrNetz(1).iNetzGroup = 1
+            Dim Layout As New uCtrlRoomLayout
+            Dim Build As New Threading.Thread(Sub() GetType(uCtrlRoomLayout).GetMethod("InitRoomLayout", Flags).Invoke(Layout, {IniFile.StrNetz(1), Units, New Var.StrUnitDB(21) {}})) With {.IsBackground = True}
+            Build.Start()
+            Assert.True(Build.Join(60000))
+            Assert.Equal(168, Layout.DataLabels.Count)
+            Layout.Dispose()
+        Finally
+            IniFile.StrUnit = OldUnits : IniFile.StrNetz = OldGroups
+        End Try
+    End Sub
+
 End Class
