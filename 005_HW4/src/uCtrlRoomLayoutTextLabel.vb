@@ -206,9 +206,12 @@ Public Class uCtrlRoomLayoutTextLabel
     End Sub
 
     Private Sub UpdateLabelSize()
-        Dim g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As New Bitmap(1, 1)
+        Dim g As Graphics = Graphics.FromImage(bmp)
         Dim lHeight As Integer = Label1.Height
         Dim lWidth As Integer = g.MeasureString(Label1.Text, Label1.Font, 800).Width
+        g.Dispose()
+        bmp.Dispose()
         Me.Height = Math.Max(12, lHeight + 0)
         Me.Width = Label1.Width + 0
     End Sub
@@ -249,6 +252,7 @@ Public Class uCtrlRoomLayoutTextLabel
         Dim tbp As uctrlRoomLayoutTextLabelSettings = ToolWindow.Controls(0)
         tbp.XPos = ToolWindow.Left
         tbp.YPos = ToolWindow.Top
+        ToolWindow.Dispose()
     End Sub
 
     Private Sub tsmFix_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmFix.Click
