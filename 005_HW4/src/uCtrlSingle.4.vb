@@ -203,20 +203,20 @@ Partial Public Class uCtrlSingle
                     If IniFile.StrHW4Set.bTrendVisible Then
                         Trend = ""
                         If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend) = 0 Then Trend = "  "
-                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Trend = " +"
-                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_UP Then Trend = " -"
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Trend = " -"
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_UP Then Trend = " +"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Trend = " ="
 
                         TrendVal2 = ""
                         If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend) = 0 Then TrendVal2 = "   "
-                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_DOWN Then TrendVal2 = " +"
-                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_UP Then TrendVal2 = " -"
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_DOWN Then TrendVal2 = " -"
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_UP Then TrendVal2 = " +"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_STABLE Then TrendVal2 = " ="
 
                         TrendCalc = ""
                         If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend) = 0 Then TrendCalc = "  "
-                        If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_DOWN Then TrendCalc = " +"
-                        If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_UP Then TrendCalc = " -"
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_DOWN Then TrendCalc = " -"
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_UP Then TrendCalc = " +"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_STABLE Then TrendCalc = " ="
                     Else
                         Trend = ""
@@ -524,7 +524,7 @@ Partial Public Class uCtrlSingle
                         ' devices get the language text plus a 1-based number; for example, row 11
                         ' shows relay 3.
                         If StrMyUnitDB(i).MyData.DeviceID = "A" Or StrMyUnitDB(i).MyData.DeviceID = "C" Then
-                            If Not StrMyUnitDB(i).MyData.Relais Is Nothing Then
+                            If Not StrMyUnitDB(i).MyData.Relais Is Nothing AndAlso StrMyUnitDB(i).MyData.Relais.Length > iProbe - 9 Then
                                 DataItem(iProbe).SubItems(COL.Index).Text = StrMyUnitDB(i).MyData.Relais(iProbe - 9).Name.Trim
                             End If
                         Else

@@ -113,6 +113,41 @@ Public Class StandInJobsTests
     End Sub
 
     ''' <summary>
+    ''' The single-device view with trends shown: a rising humidity ("+" from the unit) ends in " +",
+    ''' a falling one in " -".
+    ''' </summary>
+    <Fact>
+    Public Sub SingleViewShowsTheTrendOfTheUnit()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem, OldTrend As Boolean = IniFile.StrHW4Set.bTrendVisible
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Host As New Form
+        Try
+            SetUnit(Stub)
+            Var.StrTrv_.iMem = 1
+            IniFile.StrHW4Set.bTrendVisible = True
+            Dim View As New uCtrlSingle
+            Host.Controls.Add(View)
+            Host.Show()
+            Dim Data As New Command.tsMeasurement
+            Assert.Equal(Protocol.eCODE.SUCCESS, Cmd.ReadMeasurementData(Var.INI.GetComSettings(1), "F"c, 0, Data))
+            Var.StrMyUnitDB(1).MyData = Data
+            View.pickAll() : View.resetMe()
+            Application.DoEvents()
+            Dim Trend As Command.eTrend = Data.Probe(0).Value1Status.Trend
+            Dim Shown As String = Format(Data.Probe(0).Value1, "0.00") & Data.Probe(0).Value1Unit & If(Trend = Command.eTrend.TREND_UP, " +", If(Trend = Command.eTrend.TREND_DOWN, " -", " ="))
+            Assert.Contains(Shown, Field(Of ListViewItem())(View, "DataItem")(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))
+        Finally
+            Host.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            Var.StrTrv_.iMem = OldMem : IniFile.StrHW4Set.bTrendVisible = OldTrend
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmRoPcb's File > Save as and File > Open with a file chosen by a path with "/": the settings
     ''' are written, the folder is remembered for the next dialog, and opening the file again brings
     ''' its description back into the form.
