@@ -220,7 +220,8 @@ Public Class uctrlRoomLayoutLabel
         Dim LineWidth As Integer
 
         ' A 1x1 bitmap supplies a Graphics for MeasureString without needing a window handle.
-        Dim g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As New Bitmap(1, 1)
+        Dim g As Graphics = Graphics.FromImage(bmp)
 
         'Die Anzahl der Zeilen ermitteln
         If Settings.ShowDescription Then
@@ -256,6 +257,9 @@ Public Class uctrlRoomLayoutLabel
             LineWidth = g.MeasureString(Settings.LabelDescription, Label6.Font, 800).Width
             If LineWidth > LinesWidthMax Then LinesWidthMax = LineWidth
         End If
+
+        g.Dispose()
+        bmp.Dispose()
 
         Dim NewWidth As Integer = Math.Max(60, LinesWidthMax + Settings.FontSize)
         ' And binds tighter than Or, so this reads (growOnly And Width < NewWidth) Or Not
@@ -347,6 +351,7 @@ Public Class uctrlRoomLayoutLabel
         Dim ctrl As uctrlRoomLayoutSettings = ToolWindow.Controls.Item(0)
         ctrl.XPos = ToolWindow.Left
         ctrl.YPos = ToolWindow.Top
+        ToolWindow.Dispose()
     End Sub
 
     Private Sub PositionFixierenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PositionFixierenToolStripMenuItem.Click
