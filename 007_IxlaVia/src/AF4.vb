@@ -2106,10 +2106,14 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Device, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                ' Values must be ASCII so that 12 characters make exactly 12 bytes. A longer value
-                ' keeps its first 12 characters.
+                ' A longer value keeps only the leading characters whose UTF-8 bytes fit in 12,
+                ' and the rest of the 12 bytes is padded with spaces.
                 value = value.PadRight(12)
-                System.Text.Encoding.UTF8.GetBytes(value, 0, 12, Me.Data, eAdrDescriptions.D_Device)
+                Dim n As Integer = 12
+                Do While System.Text.Encoding.UTF8.GetByteCount(value.Substring(0, n)) > 12
+                    n -= 1
+                Loop
+                Array.Copy(System.Text.Encoding.UTF8.GetBytes(value.Substring(0, n).PadRight(12)), 0, Me.Data, eAdrDescriptions.D_Device, 12)
             End Set
         End Property
         <Category("Description")> _
