@@ -166,9 +166,9 @@ Namespace AwTherm
 
     Public Function GetData() As String() Implements IWriteProperty.GetData
       Dim data As New List(Of String)
-      ' No culture is passed, so ":" becomes the current culture's time separator. Hours use the
+      ' The quoted ":" stays a literal colon in every culture. Hours use the
       ' 24-hour clock, for example "14:05:09".
-      data.Add(DeviceTime.ToString("HH:mm:ss"))
+      data.Add(DeviceTime.ToString("HH':'mm':'ss"))
       'Prepare final strings
       Dim finalData As String = String.Join(";", data.ToArray)
       Return {finalData}
