@@ -169,7 +169,7 @@ Public Class CL11
     ''' <remarks></remarks>
     Function StopLogging() As Boolean
         Dim bRet As Boolean
-        Dim command(2) As Byte
+        Dim command(1) As Byte
         Try
             ' DownloadData sends this same command to abort a running download.
             command(0) = &H51
