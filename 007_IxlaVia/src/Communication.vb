@@ -294,7 +294,7 @@ Public Class Communication
             ' Only TCP drivers support this call. Other driver types return -2, the same as an
             ' unknown handle.
             If Index >= 0 AndAlso TypeOf Driver(Index) Is TCP Then
-                Return DirectCast(Driver(Index), TCP).ReadAll(Data, 500)
+                Return DirectCast(Driver(Index), TCP).ReadAll(Data, Timeout)
             End If
 
             Return -2
