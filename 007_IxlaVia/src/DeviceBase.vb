@@ -568,7 +568,7 @@ Public Class DeviceBase
                 ' An empty command array skips the loop, makes Commands(j) throw here, and ends in
                 ' EXCEPTION_ERROR. On a match the function value is returned; it stays 0 unless
                 ' set to DATA_ERROR below.
-                If Response.Status = AsciiProtocol.eCODE.SUCCESS And Response.Command = Commands(j).Substring(0, 3).ToLower Then
+                If Response.Status = AsciiProtocol.eCODE.SUCCESS And (Commands(j) = "HCC" Or Response.Command = Commands(j).Substring(0, 3).ToLower) Then
                     If Response.Data <> "OK" Then
                         Write = AsciiProtocol.eCODE.DATA_ERROR
                     End If
@@ -579,6 +579,9 @@ Public Class DeviceBase
                     Return AsciiProtocol.eCODE.DATA_ERROR
                 Else
                     m_DeviceAvailable = False
+                    If CInt(Response.Status) = 0 Then
+                        Return AsciiProtocol.eCODE.DATA_ERROR
+                    End If
                     Return Response.Status
                 End If
             Else
@@ -647,7 +650,7 @@ Public Class DeviceBase
                     ' Success needs Status 0, reply command "ren" and data "OK", also under HCC.
                     If Response.Data = "OK" And Response.Command = "ren" Then
                         If Not Me.CommViaHCC Then
-                            Address = Response.Address
+                            Me.Address = Response.Address
                         End If
                         Return AsciiProtocol.eCODE.SUCCESS
                     Else
@@ -810,6 +813,7 @@ Public Class DeviceBase
             End If
         Catch ex As Exception
             IxlaVia.Communication.Close(DeviceHandle)
+            DeviceHandle = 0
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
             Return AsciiProtocol.eCODE.EXCEPTION_ERROR
         Finally
@@ -829,9 +833,10 @@ Public Class DeviceBase
     ''' reported, not rethrown.
     ''' </summary>
     Public Shared Sub SaveToXML(ByVal Filename As String, ByRef SerializableObject As Object)
+        Dim xmlWriter As XmlTextWriter = Nothing
         Try
             Dim w As New XmlSerializer(SerializableObject.GetType)
-            Dim xmlWriter As New XmlTextWriter(Filename, Nothing)
+            xmlWriter = New XmlTextWriter(Filename, Nothing)
 
             xmlWriter.Formatting = Formatting.Indented
             xmlWriter.Indentation = 4
@@ -842,6 +847,10 @@ Public Class DeviceBase
 
         Catch ex As Exception
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
+        Finally
+            If xmlWriter IsNot Nothing Then
+                If xmlWriter.WriteState <> WriteState.Closed Then xmlWriter.Close()
+            End If
         End Try
     End Sub
 
