@@ -106,21 +106,23 @@ Public Class FirmwareContainer
         If IO.File.Exists(fileName) Then
             Dim zlibStream As IO.Stream
             zlibStream = New FileStream(fileName, FileMode.Open, FileAccess.Read)
+            Try
+                ' add decompression stream with reader
+                zlibStream.ReadByte() ' drop header
+                zlibStream.ReadByte()
+                zlibStream = New DeflateStream(zlibStream, CompressionMode.Decompress)
 
-            ' add decompression stream with reader
-            zlibStream.ReadByte() ' drop header
-            zlibStream.ReadByte()
-            zlibStream = New DeflateStream(zlibStream, CompressionMode.Decompress)
+                ' deserialize the instance from the zlib stream
+                Dim formatter As New XmlSerializer(defaultInstance.GetType)
+                reader = New XmlTextReader(zlibStream)
+                ' Stops DTDs and external entities from being fetched while reading.
+                reader.XmlResolver = Nothing
+                instance = formatter.Deserialize(reader)
 
-            ' deserialize the instance from the zlib stream
-            Dim formatter As New XmlSerializer(defaultInstance.GetType)
-            reader = New XmlTextReader(zlibStream)
-            ' Stops DTDs and external entities from being fetched while reading.
-            reader.XmlResolver = Nothing
-            instance = formatter.Deserialize(reader)
-
-            reader.Close()
-            If zlibStream IsNot Nothing Then zlibStream.Close() ' close explicit so checksum is checked
+                reader.Close()
+            Finally
+                If zlibStream IsNot Nothing Then zlibStream.Close() ' close explicit so checksum is checked
+            End Try
         Else
             instance = Nothing
         End If
