@@ -86,7 +86,7 @@ Public Class HF1
                 Return CType(Data(1) And 1, Unit)
             End Get
             Set(ByVal value As Unit)
-                Data(1) = CByte(value)
+                Data(1) = CByte((Data(1) And &HFE) Or CByte(value))
             End Set
         End Property
         Public ReadOnly Property Type() As OutputType
@@ -106,7 +106,7 @@ Public Class HF1
         End Property
         Public Property TempLow() As Single
             Get
-                Dim temp = CInt(Data(3) * 256 + Data(4))
+                Dim temp = CInt(BitConverter.ToInt16(New Byte() {Data(4), Data(3)}, 0))
                 Return temp / 10
             End Get
             Set(ByVal value As Single)
@@ -118,7 +118,7 @@ Public Class HF1
         End Property
         Public Property TempHigh() As Single
             Get
-                Dim temp = CInt(Data(5) * 256 + Data(6))
+                Dim temp = CInt(BitConverter.ToInt16(New Byte() {Data(6), Data(5)}, 0))
                 Return temp / 10
             End Get
             Set(ByVal value As Single)
@@ -128,7 +128,7 @@ Public Class HF1
         End Property
         Public Property HumiLow() As Single
             Get
-                Dim temp = CInt(Data(7) * 256 + Data(8))
+                Dim temp = CInt(BitConverter.ToInt16(New Byte() {Data(8), Data(7)}, 0))
                 Return temp / 10
             End Get
             Set(ByVal value As Single)
@@ -138,7 +138,7 @@ Public Class HF1
         End Property
         Public Property HumiHigh() As Single
             Get
-                Dim temp = CInt(Data(9) * 256 + Data(10))
+                Dim temp = CInt(BitConverter.ToInt16(New Byte() {Data(10), Data(9)}, 0))
                 Return temp / 10
             End Get
             Set(ByVal value As Single)
@@ -169,6 +169,7 @@ Public Class HF1
 
     Public Function ReadMeasureData() As HF1MeasureData
         Dim handle = Communication.Open(Communication.ePortType.COM, Comport, 0)
+        Dim result As HF1MeasureData = Nothing
 
         If handle > 0 Then
             'Config port in 8N1 mode
@@ -177,10 +178,11 @@ Public Class HF1
             ' the port fails to open or no valid frame is found.
             Dim total = ReadMeasureData(handle, 7)
             If total IsNot Nothing Then
-                Return New HF1MeasureData(total)
+                result = New HF1MeasureData(total)
             End If
         End If
         Communication.Close(handle)
+        Return result
     End Function
     Public Function ReadOutputSettings() As OutputSettings
         Dim tx(1) As Byte
