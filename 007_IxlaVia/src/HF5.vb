@@ -2235,7 +2235,7 @@ Public Class HF5
         Public Function GetData() As String() Implements IWriteProperty.GetData
             Dim i As Integer
             Dim s(0) As String
-            s(0) = "1;179;"
+            s(0) = "0;179;"
             For i = 0 To 7
                 s(0) = s(0) & Format(Me.Data(i), "000") & ";"
             Next
