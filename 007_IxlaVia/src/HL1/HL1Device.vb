@@ -282,6 +282,9 @@ Public Class HL1Device
                     m_DeviceAvailable = True
                 Else
                     m_DeviceAvailable = False
+                    If Response.Status = AsciiProtocol.eCODE.SUCCESS And Commands(WriteIndex) <> "HCC" Then
+                        Return AsciiProtocol.eCODE.DATA_ERROR
+                    End If
                     Return Response.Status
                 End If
             ElseIf Port = -2 Then
