@@ -349,9 +349,9 @@ Public Class HL1DeviceProperties
         fProvider.NumberDecimalSeparator = "."
         sParams.Add(IIf(Me.Alarm1Enable, "1", "0"))
         ' The "0.0" format gives one decimal place. For example, 25.36 is written as "25.4".
-        sParams.Add(Me.Alarm1Low.ToString("0.0", fProvider))
-        sParams.Add(Me.Alarm1Hi.ToString("0.0", fProvider))
-        sParams.Add(Me.Alarm1Hy.ToString("0.0", fProvider))
+        sParams.Add(IIf(Single.IsNaN(Me.Alarm1Low), "--.--", Me.Alarm1Low.ToString("0.0", fProvider)))
+        sParams.Add(IIf(Single.IsNaN(Me.Alarm1Hi), "--.--", Me.Alarm1Hi.ToString("0.0", fProvider)))
+        sParams.Add(IIf(Single.IsNaN(Me.Alarm1Hy), "--.--", Me.Alarm1Hy.ToString("0.0", fProvider)))
         sParams.Add(IIf(Me.Alarm2Enable, "1", "0"))
         sParams.Add(Me.Alarm2Low.ToString("0.0", fProvider))
         sParams.Add(Me.Alarm2Hi.ToString("0.0", fProvider))
