@@ -420,7 +420,7 @@ Public Class HM77
                 Dim Value As UInt32
 
                 Value = BitConverter.ToUInt32(Data, 0)
-                If Value = UInt64.MaxValue Then Value = 0
+                If Value = UInt32.MaxValue Then Value = 0
 
                 ' These dates count units of 5 seconds since 1/1/2000. For example, a stored 17280
                 ' is 86400 s, which is 2000-01-02 00:00.
@@ -498,7 +498,7 @@ Public Class HM77
                 Dim Value As UInt32
 
                 Value = BitConverter.ToUInt32(Data, 13)
-                If Value = UInt64.MaxValue Then Value = 0
+                If Value = UInt32.MaxValue Then Value = 0
 
                 Ret = #1/1/2000#.AddSeconds(Value * 5)
 
@@ -566,7 +566,7 @@ Public Class HM77
                 Dim Value As UInt32
 
                 Value = BitConverter.ToUInt32(Data, 26)
-                If Value = UInt64.MaxValue Then Value = 0
+                If Value = UInt32.MaxValue Then Value = 0
 
                 Ret = #1/1/2000#.AddSeconds(Value * 5)
 
@@ -595,7 +595,7 @@ Public Class HM77
                 Dim Value As UInt32
 
                 Value = BitConverter.ToUInt32(Data, 34)
-                If Value = UInt64.MaxValue Then Value = 0
+                If Value = UInt32.MaxValue Then Value = 0
 
                 Ret = #1/1/2000#.AddSeconds(Value * 5)
 
@@ -2112,7 +2112,7 @@ Public Property HeatDuration() As Byte
             End Get
             Set(ByVal Value As Integer)
                 If Value < -100 Then Value = -100
-                If Value > 200 Then Value = 200
+                If Value > 155 Then Value = 155
                 ' The temperature is stored with an offset of +100 so that negative values fit in
                 ' an unsigned byte. For example, -20 is stored as 80.
                 Data(Eadr.HeatTLow) = Value + 100
@@ -2126,7 +2126,7 @@ Public Property HeatDuration() As Byte
             End Get
             Set(ByVal Value As Integer)
                 If Value < -100 Then Value = -100
-                If Value > 200 Then Value = 200
+                If Value > 155 Then Value = 155
                 Data(Eadr.HeatTHigh) = Value + 100
             End Set
         End Property
