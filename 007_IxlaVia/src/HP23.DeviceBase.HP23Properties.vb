@@ -862,7 +862,7 @@ Partial Public Class HP23
             Dim i As Integer
             Try
                 For i = 0 To LENGTH - 1
-                    If DataString.Length < CType(i * 2, Integer) Then Exit For
+                    If DataString.Length < CType(i * 2 + 2, Integer) Then Exit For
                     Data(i) = CByte(Val("&H0" & DataString.Substring(i * 2, 2)))
                 Next
 
