@@ -94,7 +94,7 @@ Partial Public Class HP23
 
             Try
                 m_LoggData.Clear()
-                For i = 0 To CInt(DataString.Length / 16 - 1)
+                For i = 0 To DataString.Length \ 16 - 1
                     TheTime = GetTime(DataString, Offset)
                     Help(0) = GetValue(DataString, Offset + 8)
                     Help(1) = GetValue(DataString, Offset + 12)
