@@ -177,16 +177,16 @@ Partial Public Class HP23
         End Property
 
         ''' <summary>
-        ''' A reply with fewer than 20 fields is extended to 21 entries, with Nothing in the
+        ''' A reply with fewer than 21 fields is extended to 21 entries, with Nothing in the
         ''' added ones. A leading "X" on the first field is removed.
         ''' </summary>
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
             Data = DataString.Split(CChar(";"))
-            If Data.Length < 20 Then
+            If Data.Length < 21 Then
                 ReDim Preserve Data(20)
             End If
 
-            If Data(0)(0) = "X"c Then
+            If Data(0).Length > 0 AndAlso Data(0)(0) = "X"c Then
                 Data(0) = Data(0).Remove(0, 1)
             End If
         End Sub
