@@ -106,20 +106,20 @@ Partial Public Class HP23
         ''' </summary>
         Public Sub ReadText10FromFile(ByVal FileName As String)
             Dim data As List(Of String) = New List(Of String)
-            Dim r As System.IO.StreamReader
-            r = New System.IO.StreamReader(FileName, System.Text.Encoding.Default)
-            Do While r.Peek >= 0
-                data.Add(r.ReadLine())
-            Loop
+            Using r As New System.IO.StreamReader(FileName, System.Text.Encoding.Default)
+                Do While r.Peek >= 0
+                    data.Add(r.ReadLine())
+                Loop
+            End Using
             m_Text10 = data.ToArray()
         End Sub
         Public Sub ReadText21FromFile(ByVal FileName As String)
             Dim data As List(Of String) = New List(Of String)
-            Dim r As System.IO.StreamReader
-            r = New System.IO.StreamReader(FileName, System.Text.Encoding.Default)
-            Do While r.Peek >= 0
-                data.Add(r.ReadLine())
-            Loop
+            Using r As New System.IO.StreamReader(FileName, System.Text.Encoding.Default)
+                Do While r.Peek >= 0
+                    data.Add(r.ReadLine())
+                Loop
+            End Using
             m_Text21 = data.ToArray()
         End Sub
 
@@ -142,10 +142,12 @@ Partial Public Class HP23
                 buffer.Append(m_Text21(i).Trim() & vbCr)
             Next i
 
-            For i = 0 To m_Text10.Length - 1
-                If m_Text10(i) Is Nothing Then Exit For
-                buffer.Append(m_Text10(i).Trim() & vbCr)
-            Next
+            If m_Text10 IsNot Nothing Then
+                For i = 0 To m_Text10.Length - 1
+                    If m_Text10(i) Is Nothing Then Exit For
+                    buffer.Append(m_Text10(i).Trim() & vbCr)
+                Next
+            End If
             ' Text past 2048 bytes is dropped, and unused bytes stay 0.
             ascEncoding.GetBytes(buffer.ToString, 0, System.Math.Min(buffer.Length, LENGTH), deviceData, 0)
 
