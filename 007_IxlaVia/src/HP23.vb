@@ -649,6 +649,7 @@ NextBlock1:
             Communication.Close(Handle)
 
         Catch ex As Exception
+            If Handle > 0 Then Communication.Close(Handle)
             Call Communication.ExceptionHandling(ex.Message, ex.StackTrace)
         End Try
 
