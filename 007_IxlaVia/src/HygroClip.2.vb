@@ -247,7 +247,7 @@ Partial Public Class HygroClip
 
         ''' <summary>
         ''' m_DACNummer 0 selects output 1, and every other value selects output 2. A stage with no
-        ''' branch here, such as Endstufe_None or Endstufe_4_20mA, leaves the result at its default
+        ''' branch here, such as Endstufe_None, leaves the result at its default
         ''' of 0.
         ''' </summary>
         Public Function GetLowValue() As Integer
@@ -268,6 +268,9 @@ Partial Public Class HygroClip
                 If (m_Endstufe = eEndstufe.Endstufe_0_20mA) Then
                     GetLowValue = Out1_20mA_Low
                 End If
+                If (m_Endstufe = eEndstufe.Endstufe_4_20mA) Then
+                    GetLowValue = Out1_420mA_Low
+                End If
                 ' Zweileiter uses the same value as Endstufe_1V.
                 If (m_Endstufe = eEndstufe.Zweileiter) Then
                     GetLowValue = Out1_1V_Low
@@ -287,6 +290,9 @@ Partial Public Class HygroClip
                 End If
                 If (m_Endstufe = eEndstufe.Endstufe_0_20mA) Then
                     GetLowValue = Out2_20mA_Low
+                End If
+                If (m_Endstufe = eEndstufe.Endstufe_4_20mA) Then
+                    GetLowValue = Out2_420mA_Low
                 End If
                 If (m_Endstufe = eEndstufe.Zweileiter) Then
                     GetLowValue = Out2_1V_Low
@@ -315,6 +321,9 @@ Partial Public Class HygroClip
                 If (m_Endstufe = eEndstufe.Endstufe_0_20mA) Then
                     GetHighValue = Out1_20mA_High
                 End If
+                If (m_Endstufe = eEndstufe.Endstufe_4_20mA) Then
+                    GetHighValue = Out1_420mA_High
+                End If
                 If (m_Endstufe = eEndstufe.Zweileiter) Then
                     GetHighValue = Out1_1V_High
                 End If
@@ -333,6 +342,9 @@ Partial Public Class HygroClip
                 End If
                 If (m_Endstufe = eEndstufe.Endstufe_0_20mA) Then
                     GetHighValue = Out2_20mA_High
+                End If
+                If (m_Endstufe = eEndstufe.Endstufe_4_20mA) Then
+                    GetHighValue = Out2_420mA_High
                 End If
                 If (m_Endstufe = eEndstufe.Zweileiter) Then
                     GetHighValue = Out2_1V_High
