@@ -246,12 +246,12 @@ Public Class HygroClipDI
                     DeviceData.Probe(ProbeIndex).Alert3High = Math.Round(DeviceData.Probe(ProbeIndex).Alert3High * 0.4299 + 7.68, 5)
                     DeviceData.Probe(ProbeIndex).Alert3Hysterese = Math.Round(DeviceData.Probe(ProbeIndex).Alert3Hysterese * 0.4299, 5)
                 End If
-                If DeviceData.UnitPressure = eUnit.UNIT_grft3 AndAlso (DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_VAPOR_CONC_Dv Or DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_CONC_AT_SAT_Dvs) Then
+                If DeviceData.UnitConcentration = eUnit.UNIT_grft3 AndAlso (DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_VAPOR_CONC_Dv Or DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_CONC_AT_SAT_Dvs) Then
                     DeviceData.Probe(ProbeIndex).Alert3Low = Math.Round(DeviceData.Probe(ProbeIndex).Alert3Low * 0.437, 5)
                     DeviceData.Probe(ProbeIndex).Alert3High = Math.Round(DeviceData.Probe(ProbeIndex).Alert3High * 0.437, 5)
                     DeviceData.Probe(ProbeIndex).Alert3Hysterese = Math.Round(DeviceData.Probe(ProbeIndex).Alert3Hysterese * 0.437, 5)
                 End If
-                If DeviceData.UnitPressure = eUnit.UNIT_grlb AndAlso (DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_SPEC_HUMI_Q Or DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_MIXING_RATIO_R) Then
+                If DeviceData.UnitAbsHumi = eUnit.UNIT_grlb AndAlso (DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_SPEC_HUMI_Q Or DeviceData.Probe(ProbeIndex).Calc = eCalculations.CALC_MIXING_RATIO_R) Then
                     DeviceData.Probe(ProbeIndex).Alert3Low = Math.Round(DeviceData.Probe(ProbeIndex).Alert3Low * 7.0F, 5)
                     DeviceData.Probe(ProbeIndex).Alert3High = Math.Round(DeviceData.Probe(ProbeIndex).Alert3High * 7.0F, 5)
                     DeviceData.Probe(ProbeIndex).Alert3Hysterese = Math.Round(DeviceData.Probe(ProbeIndex).Alert3Hysterese * 7.0F, 5)
