@@ -347,6 +347,7 @@ Public Class HygroLab
     ''' opening the port.
     ''' </summary>
     Private Function DeviceFirmwareUpdate(ByVal firmwareData As String, ByVal startChar As Char) As Boolean
+        Dim Handle As Integer
         Try
             Dim Bytebuffer As List(Of Byte)
             ' Both layouts cover the whole 256 KB image: 128 pages of 2048 bytes here, or 8192
@@ -355,7 +356,6 @@ Public Class HygroLab
             Dim BootLoaderPages As Integer = 15
             Dim MaxPages As Integer = 127
             Dim LineLength As Integer = 2048
-            Dim Handle As Integer
             Dim Command As String
             Dim DataString As String
             Dim Response As AsciiProtocol.Response
@@ -504,6 +504,7 @@ Public Class HygroLab
             End If
 
         Catch ex As Exception
+            If Handle > 0 Then Call Communication.Close(Handle)
             Call Communication.ExceptionHandling(ex.Message, ex.StackTrace)
         End Try
     End Function
@@ -1427,6 +1428,7 @@ Public Class HygroLab
             While Reader.Peek >= 0
                 List.Add(Reader.ReadLine)
             End While
+            Reader.Close()
             m_Text10 = List.ToArray()
         End Sub
 
@@ -1437,6 +1439,7 @@ Public Class HygroLab
             While Reader.Peek >= 0
                 List.Add(Reader.ReadLine)
             End While
+            Reader.Close()
             m_Text21 = List.ToArray()
         End Sub
 
@@ -2220,7 +2223,7 @@ Public Class HygroLab
             Try
                 'Daten in ByteArray kopieren
                 For Index = 0 To 847
-                    If DataString.Length < (Index * 2) Then Exit For
+                    If DataString.Length < (Index * 2 + 2) Then Exit For
                     Data(Index) = CByte(Val("&H0" & DataString.Substring(Index * 2, 2)))
                 Next
                 'Hygrolabproperties auslesen 
@@ -2774,10 +2777,10 @@ Public Class HygroLab
 
 #Region "IReadProperty"
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
-            ' Replies with fewer than 10 fields are extended to 11 slots, and the added slots are
+            ' Replies with fewer than 11 fields are extended to 11 slots, and the added slots are
             ' Nothing, not "?".
             Data = DataString.Split(";"c)
-            If Data.Length < 10 Then ReDim Preserve Data(10)
+            If Data.Length < 11 Then ReDim Preserve Data(10)
             ' A leading "X" on the first field is removed before it is read as seconds.
             If Data(0)(0) = "X" Then Data(0) = Data(0).Remove(0, 1)
         End Sub
