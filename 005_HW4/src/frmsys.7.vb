@@ -36,9 +36,9 @@ Partial Public Class frmsys
             eRet = Device.WriteProperties(Device.Properties)
 
             If eRet <> Protocol.eCODE.SUCCESS Then
-                ' A failed write is retried once, with the form's values taken afresh (the write
-                ' converted them to metric in place). If the selected baud rate differs, it is tried
-                ' first, and it is stored only once it is accepted.
+                ' A failed write is retried once, with the form's values taken afresh. If the
+                ' selected baud rate differs, it is tried first, and it is stored only once it is
+                ' accepted.
                 Call GetNewProperties()
                 If Device.DeviceBaudrate <> cbBaudrate.SelectedItem Then
                     ' Ethernet gets no retry. The selected baud rate is saved and the write counts

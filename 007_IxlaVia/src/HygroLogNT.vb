@@ -868,9 +868,9 @@ Public Class HygroLogNT
         Dim Answer As BinaryProtocol.tsProtocol
 
         Dim Result As eCode
+        Dim Handle As Integer
 
         Try
-            Dim Handle As Integer
             ' This stays TIMEOUT_ERROR unless at least one matching entry arrives. So a card with
             ' no XLS, LOG or EV2 file reports TIMEOUT_ERROR and leaves Data as it was passed in.
             ReadDirectory = eCode.TIMEOUT_ERROR
@@ -938,14 +938,13 @@ Public Class HygroLogNT
                     End If
 
                 Loop While Result = 0
-
-                Communication.Close(Handle)
             End If
 
         Catch ex As Exception
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
-            Result = eCode.UNKNOWN_ERROR
-
+            ReadDirectory = eCode.UNKNOWN_ERROR
+        Finally
+            If Handle > 0 Then Communication.Close(Handle)
         End Try
     End Function
 
@@ -977,8 +976,8 @@ Public Class HygroLogNT
                 ' Probe 1 is always reported enabled. Bits 2 and 4 of byte 27 enable probes 2 and
                 ' 3.
                 m_MFG.Probe1Enable = True
-                If (Data.Data(27) And 2) = 2 Then m_MFG.Probe2Enable = True
-                If (Data.Data(27) And 4) = 4 Then m_MFG.Probe3Enable = True
+                m_MFG.Probe2Enable = ((Data.Data(27) And 2) = 2)
+                m_MFG.Probe3Enable = ((Data.Data(27) And 4) = 4)
                 m_MFG.ProductionDate = ByteToTime(Data.Data, 28, 4)
                 m_MFG.ProgrammingDate = ByteToTime(Data.Data, 32, 4)
                 ReDim m_MFG.Menu(9)
@@ -1433,10 +1432,8 @@ Public Class HygroLogNT
         Dim Result As BinaryProtocol.eCODE
         Try
 
-            ' Converts the caller's object in place; the padding and the ProgramingDate stamp
-            ' below also stay in it. After the call the object holds metric values, so writing the
-            ' same object again without re-reading converts a second time. Example: 77 F becomes
-            ' 25 on the first write and -3.9 on the second.
+            ' Converts the caller's object in place and back to the display units once the buffer
+            ' is packed; the padding and the ProgramingDate stamp below stay in it.
             ConvertToMetric(Properties)
 
             ' Text fields are padded to their fixed widths of 160, 8, 8 and 30 characters before
@@ -1600,7 +1597,7 @@ Public Class HygroLogNT
                     End If
 
                     If Properties.Probe(n).Reserve.Length = 12 Then
-                        Array.Copy(Properties.Probe(n).Reserve, 6, Data, debug + 56, 4)
+                        Array.Copy(Properties.Probe(n).Reserve, 8, Data, debug + 56, 4)
                     End If
 
                     If Properties.Probe(n).Reserve.Length = 34 Then
@@ -1664,6 +1661,7 @@ Public Class HygroLogNT
             ' Stamps the caller's object with the write time just before it is packed.
             Properties.ProgramingDate = Now
             DateToArray(Properties.ProgramingDate, Data, 892)
+            ConvertToEnglish(Properties)
 
 
             ' Each block is sent with its index 0..3 as sub-code. A failed write or a non-zero
@@ -1888,6 +1886,7 @@ Public Class HygroLogNT
 
         Catch ex As Exception
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
+            If Reader IsNot Nothing Then Reader.Close()
             Return False
         End Try
 
@@ -2157,7 +2156,6 @@ Public Class HygroLogNT
         Catch ex As Exception
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
             WriteLanguage = eCode.UNKNOWN_ERROR
-            WriteLanguage = Result
         End Try
     End Function
 
@@ -2210,12 +2208,12 @@ Public Class HygroLogNT
                     Debug = (i * 80)
 
                     Config(i).StartTime = ByteToTime(Answer.Data, Debug, 4)
-                    If Config(i).StartTime < New Date(1980, 1, 1) Then Config(i).Interval = New Date(1980, 1, 1)
-                    If Config(i).StartTime > New Date(2079, 12, 31) Then Config(i).Interval = New Date(2079, 12, 31)
+                    If Config(i).StartTime < New Date(1980, 1, 1) Then Config(i).StartTime = New Date(1980, 1, 1)
+                    If Config(i).StartTime > New Date(2079, 12, 31) Then Config(i).StartTime = New Date(2079, 12, 31)
 
                     Config(i).StopTime = ByteToTime(Answer.Data, Debug + 4, 4)
-                    If Config(i).StopTime < New Date(1980, 1, 1) Then Config(i).Interval = New Date(1980, 1, 1)
-                    If Config(i).StopTime > New Date(2079, 12, 31) Then Config(i).Interval = New Date(2079, 12, 31)
+                    If Config(i).StopTime < New Date(1980, 1, 1) Then Config(i).StopTime = New Date(1980, 1, 1)
+                    If Config(i).StopTime > New Date(2079, 12, 31) Then Config(i).StopTime = New Date(2079, 12, 31)
 
                     Config(i).Interval = ByteToTime(Answer.Data, Debug + 8, 2)
                     ' The interval is a time offset from 1 Jan 1980, and a zero interval is shown
@@ -2497,6 +2495,7 @@ Public Class HygroLogNT
         Dim Line As Byte
         Dim Column As Byte
 
+        WriteBitmap = eCode.DATA_ERROR
         Try
             RdHandle = New BinaryReader(Filename, System.Text.Encoding.Default)
             ' 1470 bytes cover a 62-byte header plus 88 rows of 16 bytes (62 + 1408). If the pixel
@@ -2573,6 +2572,7 @@ Public Class HygroLogNT
 
         Catch ex As Exception
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
+            WriteBitmap = eCode.UNKNOWN_ERROR
         End Try
 
     End Function
@@ -2628,6 +2628,7 @@ Public Class HygroLogNT
 
         Catch ex As Exception
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
+            Result = CType(eCode.UNKNOWN_ERROR, BinaryProtocol.eCODE)
         Finally
             WriteLogo = Result
         End Try
@@ -2945,7 +2946,7 @@ Public Class HygroLogNT
                 '---------------------------------------------------------------
                 'F wenn calc dv, dvs gewählt ist muss alert 3 konvertiert weden
                 'v -> grain/ft3
-                If DeviceData.UnitPressure = eUnit.UNIT_grft3 Then
+                If DeviceData.UnitConcentration = eUnit.UNIT_grft3 Then
                     If DeviceData.Probe(i).Calc = eCalculations.CALC_VAPOR_CONC_Dv Or DeviceData.Probe(i).Calc = eCalculations.CALC_CONC_AT_SAT_Dvs Then
                         ' Example: 4.37 grains/ft3 gives 10.
                         DeviceData.Probe(i).Alert3Low = DeviceData.Probe(i).Alert3Low / 0.437
@@ -2956,7 +2957,7 @@ Public Class HygroLogNT
 
                 '---------------------------------------------------------------
                 'v -> grains/lb 
-                If DeviceData.UnitPressure = eUnit.UNIT_grlb Then
+                If DeviceData.UnitAbsHumi = eUnit.UNIT_grlb Then
                     If DeviceData.Probe(i).Calc = eCalculations.CALC_SPEC_HUMI_Q Or
                     DeviceData.Probe(i).Calc = eCalculations.CALC_MIXING_RATIO_R Then   'Alarm 3 
                         ' There are 7 grains per pound per gram per kilogram, so 70 gives 10.
@@ -3086,7 +3087,7 @@ Public Class HygroLogNT
                 '---------------------------------------------------------------
                 'F wenn calc dx, v gewählt ist muss alert 3 konvertiert weden
                 'v -> grain/ft3
-                If DeviceData.UnitPressure = eUnit.UNIT_grft3 Then
+                If DeviceData.UnitConcentration = eUnit.UNIT_grft3 Then
                     If DeviceData.Probe(i).Calc = eCalculations.CALC_VAPOR_CONC_Dv Or DeviceData.Probe(i).Calc = eCalculations.CALC_CONC_AT_SAT_Dvs Then
                         FAlert3Low = Math.Round((DeviceData.Probe(i).Alert3Low * (0.437)), 5)
                         FAlert3High = Math.Round((DeviceData.Probe(i).Alert3High * (0.437)), 5)
@@ -3100,7 +3101,7 @@ Public Class HygroLogNT
 
                 '---------------------------------------------------------------
                 'v -> grains/lb 
-                If DeviceData.UnitPressure = eUnit.UNIT_grlb Then
+                If DeviceData.UnitAbsHumi = eUnit.UNIT_grlb Then
                     If DeviceData.Probe(i).Calc = eCalculations.CALC_SPEC_HUMI_Q Or
                     DeviceData.Probe(i).Calc = eCalculations.CALC_MIXING_RATIO_R Then   'Alarm 3 
                         ' Example: a device value of 10 gives 70.

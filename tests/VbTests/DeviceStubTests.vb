@@ -145,4 +145,26 @@ Public Class DeviceStubTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A HygroLog NT whose properties object is written twice, as a retry does, with the
+    ''' temperature in °F: 77 °F reach the logger once as 25 °C and read back as 77 °F.
+    ''' </summary>
+    <Fact>
+    Public Sub HygroLogNTWrittenTwiceInFahrenheitKeepsItsLimits()
+        Dim Stub As New DeviceStub.Server(New DeviceStub.NtInstrument())
+        Stub.Start(0)
+        Try
+            Dim Logger As New HygroLogNT(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "L"c, 19200, 1, False)
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.ReadProperties())
+            Logger.Properties.UnitTemperature = HygroLogBase.eUnit.UNIT_F
+            Logger.Properties.Probe(0).Alert2Low = 77
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.WriteProperties(Logger.Properties))
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.WriteProperties(Logger.Properties))
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.ReadProperties())
+            Assert.Equal(77.0F, Logger.Properties.Probe(0).Alert2Low, 1)
+        Finally
+            Stub.Stop()
+        End Try
+    End Sub
+
 End Class
