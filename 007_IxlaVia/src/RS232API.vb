@@ -360,6 +360,8 @@ Public Class RS232API
                                 portDcb.Parity = meParity
 
                                 If (SetCommState(mhRS, portDcb) = 0) Then
+                                    CloseHandle(mhRS)
+                                    mhRS = INVALID_HANDLE_VALUE
                                     Close()
                                     Throw New ApplicationException
                                 Else
