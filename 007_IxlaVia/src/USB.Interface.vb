@@ -404,6 +404,8 @@ Public Class USB
 
     Public Function Open(ByVal WaitTime As Integer) As Communication.eOpenResult Implements IPortDriver.Open
         SyncLock Me
+            Dim FlagTaken As Boolean = False
+            Dim SerialPtr As IntPtr = IntPtr.Zero
             Try
                 ' Location 0 means "first listed device". Its real location replaces 0, so later
                 ' opens use it directly.
@@ -416,12 +418,14 @@ Public Class USB
                 Dim PortHandle As New IntPtr(USBLocID)
                 If Not USBSerial = Nothing Then
                     fwOpenFlag = FT_OPEN_BY_SERIAL_NUMBER
-                    PortHandle = Marshal.StringToHGlobalAnsi(USBSerial)
+                    SerialPtr = Marshal.StringToHGlobalAnsi(USBSerial)
+                    PortHandle = SerialPtr
                 End If
 
                 ' Only the caller that moves the flag from 0 to 1 may open. Everyone else gets
                 ' Busy, including repeat calls on an instance that is already open.
                 If Interlocked.CompareExchange(InterlockedValue, 1, 0) = 0 Then
+                    FlagTaken = True
                     If Not m_PortOpen Then
                         Dim Result As Integer = FT_OpenEx(PortHandle, fwOpenFlag, FT_Handle)
                         ' One retry after 10 ms for devices that are not yet found or not yet
@@ -450,11 +454,16 @@ Public Class USB
                 ' The driver DLL lacks an export it was expected to have.
                 Open = Communication.eOpenResult.Unknown
                 m_PortOpen = False
+                If FlagTaken Then Interlocked.Exchange(InterlockedValue, 0)
 
             Catch e As Exception
                 Communication.ExceptionHandling(e.Message, e.StackTrace)
                 Open = Communication.eOpenResult.PortError
                 m_PortOpen = False
+                If FlagTaken Then Interlocked.Exchange(InterlockedValue, 0)
+
+            Finally
+                If SerialPtr <> IntPtr.Zero Then Marshal.FreeHGlobal(SerialPtr)
 
             End Try
         End SyncLock
@@ -512,7 +521,7 @@ Public Class USB
         Try
             If m_PortOpen Then
                 ' Example: "19200,e,7,2" gives baud 19200 (Val stops at the first comma), parity
-                ' code 2, 7 data bits and stop-bit code 1. Tokens must match exactly and in lower
+                ' code 2, 7 data bits and stop-bit code 2. Tokens must match exactly and in lower
                 ' case. Missing fields default to 8 data bits, 1 stop bit and no parity.
                 Dim str As String() = ConfigString.Split(New Char() {","c})
                 FT_SetBaudRate(FT_Handle, CInt(Val(ConfigString)))
@@ -523,9 +532,9 @@ Public Class USB
                     If I = "7" Then ftWordLength = 7
                     If I = "8" Then ftWordLength = 8
 
-                    ' The driver's stop-bit codes are 0 for one stop bit and 1 for two.
+                    ' The driver's stop-bit codes are 0 for one stop bit and 2 for two.
                     If I = "1" Then ftStopBits = 0
-                    If I = "2" Then ftStopBits = 1
+                    If I = "2" Then ftStopBits = 2
                 Next
                 FT_SetDataCharacteristics(FT_Handle, ftWordLength, ftStopBits, ftParity)
             End If
