@@ -132,14 +132,15 @@ Public Class frmDownloadManager
   End Sub
 
   Private Sub tbMailAddresses_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMailAddresses.Click
-    Dim mailEdit As New frm5MailEdit
-    mailEdit.SetAddresses(tbMailAddresses.Text)
-    If mailEdit.ShowDialog() = DialogResult.OK Then
-      ' Addresses are stored separated by ";", and the tooltip shows one address per line.
-      tbMailAddresses.Text = String.Join(";", mailEdit.GetAddresses().ToArray)
+    Using mailEdit As New frm5MailEdit
+      mailEdit.SetAddresses(tbMailAddresses.Text)
+      If mailEdit.ShowDialog() = DialogResult.OK Then
+        ' Addresses are stored separated by ";", and the tooltip shows one address per line.
+        tbMailAddresses.Text = String.Join(";", mailEdit.GetAddresses().ToArray)
 
-      ToolTip1.SetToolTip(tbMailAddresses, tbMailAddresses.Text.Replace(";", vbNewLine))
-    End If
+        ToolTip1.SetToolTip(tbMailAddresses, tbMailAddresses.Text.Replace(";", vbNewLine))
+      End If
+    End Using
   End Sub
 
   Private Sub tbMailAddresses_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMailAddresses.Enter
