@@ -124,7 +124,7 @@ Partial Public Class HP23
 
                 m_LoggData.Clear()
                 Dim Words As New List(Of Short)
-                For i = 0 To CInt(DataString.Length / 4 - 1)
+                For i = 0 To DataString.Length \ 4 - 1
                     WordValue = GetWord(DataString, i * 4)
                     ' -32768 ends the current data, and the words after it are not taken here.
                     If WordValue = -32768 Then Exit For
@@ -136,7 +136,7 @@ Partial Public Class HP23
                 ' the older part and are moved in front. Without a marker the loop is already
                 ' past the end, and nothing moves.
                 If ReadFileSize = 40000 And StatusInfo.Mode = DeviceLogSettings.eLogMode.RingBuffer Then
-                    For i = i + 1 To CInt(DataString.Length / 4 - 1)
+                    For i = i + 1 To DataString.Length \ 4 - 1
                         WordValue = GetWord(DataString, i * 4)
                         Words.Insert(InsertIndex, WordValue)
                         InsertIndex += 1
