@@ -547,9 +547,8 @@ Partial Public Class HygroClip
             ' Short replies are padded to nine fields. Padded entries are Nothing, so Language or
             ' Password may return Nothing.
             If Data.Length < 9 Then ReDim Preserve Data(8)
-            ' The first field may carry a leading "X", dropped before Battery parses it. An empty
-            ' first field has no character 0 and throws here.
-            If Data(0)(0) = "X" Then Data(0) = Data(0).Remove(0, 1)
+            ' The first field may carry a leading "X", dropped before Battery parses it.
+            If Data(0).Length > 0 AndAlso Data(0)(0) = "X" Then Data(0) = Data(0).Remove(0, 1)
         End Sub
 
         Public Sub New()
