@@ -2782,7 +2782,7 @@ Public Class HygroLab
             Data = DataString.Split(";"c)
             If Data.Length < 11 Then ReDim Preserve Data(10)
             ' A leading "X" on the first field is removed before it is read as seconds.
-            If Data(0)(0) = "X" Then Data(0) = Data(0).Remove(0, 1)
+            If Data(0).Length > 0 AndAlso Data(0)(0) = "X" Then Data(0) = Data(0).Remove(0, 1)
         End Sub
 #End Region
 
