@@ -1186,7 +1186,7 @@ Public Module Cmd
           Data(p + 13) = CByte(If(Probe.Alert1Enable, 1, 0) Or If(Probe.Alert2Enable, 2, 0) Or If(Probe.Alert3Enable, 4, 0))
           Dim Unit1 As eUnit = .UnitHumidity
           Dim Unit2 As eUnit = .UnitTemperature
-          Dim Unit3 As eUnit = Alert3Unit(Probe.Calc, .UnitTemperature, .UnitPressure, .UnitEnthalpie)
+          Dim Unit3 As eUnit = Alert3Unit(Probe.Calc, .UnitTemperature, .UnitPressure, .UnitEnthalpie, .UnitConcentration, .UnitAbsHumi)
           Dim Limits() As Single = {ToMetric(Probe.Alert1Low, Unit1, False), ToMetric(Probe.Alert1High, Unit1, False), ToMetric(Probe.Alert1Hysterese, Unit1, True),
                                     ToMetric(Probe.Alert2Low, Unit2, False), ToMetric(Probe.Alert2High, Unit2, False), ToMetric(Probe.Alert2Hysterese, Unit2, True),
                                     ToMetric(Probe.Alert3Low, Unit3, False), ToMetric(Probe.Alert3High, Unit3, False), ToMetric(Probe.Alert3Hysterese, Unit3, True)}
@@ -1217,9 +1217,10 @@ Public Module Cmd
 
   ''' <summary>
   ''' The unit of alert 3, which follows the calculation as in HygroClipDI: dew point, frost point
-  ''' and wet bulb the temperature, enthalpy its own unit, the others the pressure setting.
+  ''' and wet bulb the temperature; enthalpy, pressure, concentration and absolute humidity their
+  ''' own units.
   ''' </summary>
-  Private Function Alert3Unit(ByVal Calc As eCalculations, ByVal Temperature As eUnit, ByVal Pressure As eUnit, ByVal Enthalpie As eUnit) As eUnit
+  Private Function Alert3Unit(ByVal Calc As eCalculations, ByVal Temperature As eUnit, ByVal Pressure As eUnit, ByVal Enthalpie As eUnit, ByVal Concentration As eUnit, ByVal AbsHumi As eUnit) As eUnit
     Select Case Calc
       Case eCalculations.CALC_DEWPOINT_DP, eCalculations.CALC_FROSTPOINT_FP, eCalculations.CALC_WETBULB_Tw
         Return Temperature
@@ -1228,9 +1229,9 @@ Public Module Cmd
       Case eCalculations.CALC_PARTIAL_PR_E, eCalculations.CALC_SATURATION_PR_Ew
         Return If(Pressure = eUnit.UNIT_InHG OrElse Pressure = eUnit.UNIT_PSI, Pressure, eUnit.UNIT_NONE)
       Case eCalculations.CALC_VAPOR_CONC_Dv, eCalculations.CALC_CONC_AT_SAT_Dvs
-        Return If(Pressure = eUnit.UNIT_grft3, Pressure, eUnit.UNIT_NONE)
+        Return If(Concentration = eUnit.UNIT_grft3, Concentration, eUnit.UNIT_NONE)
       Case eCalculations.CALC_SPEC_HUMI_Q, eCalculations.CALC_MIXING_RATIO_R
-        Return If(Pressure = eUnit.UNIT_grlb, Pressure, eUnit.UNIT_NONE)
+        Return If(AbsHumi = eUnit.UNIT_grlb, AbsHumi, eUnit.UNIT_NONE)
       Case Else
         Return eUnit.UNIT_NONE
     End Select
