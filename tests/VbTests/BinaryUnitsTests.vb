@@ -280,6 +280,19 @@ Public Class BinaryUnitsTests
         WithUnit("digi", Sub() Assert.Equal("Room 12", WriteAndReadBack("frmDigiInterface", "txbProbeName1", "Room 12")))
     End Sub
 
+    ''' <summary>frmDigiInterface: an alert 3 limit of a vapour concentration probe in gr/ft3 comes back as it was written.</summary>
+    <Fact>
+    Public Sub DigiDialogKeepsAConcentrationLimitInGrainsPerCubicFoot()
+        WithUnit("digi", Sub()
+                             Dim Dialog As Form = Open("frmDigiInterface")
+                             C(Of ComboBox)(Dialog, "cbCalc1").SelectedIndex = 5               ' vapour concentration
+                             C(Of ComboBox)(Dialog, "cmbUnitConcentration").SelectedIndex = 1  ' gr/ft3
+                             C(Of TextBox)(Dialog, "txbCalcHi1").Text = "50"
+                             Click(C(Of Button)(Dialog, "BtnOK"))
+                             Assert.Equal("50", C(Of TextBox)(Open("frmDigiInterface"), "txbCalcHi1").Text)
+                         End Sub)
+    End Sub
+
     ''' <summary>frmHygroStat: the set point of relay 1 goes into the IM configuration and comes back.</summary>
     <Fact>
     Public Sub HygroStatDialogWritesTheRelaySetPoint()
