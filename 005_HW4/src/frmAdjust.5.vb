@@ -38,8 +38,8 @@ Partial Public Class frmAdjust
                 ' The four comparisons are independent rather than ElseIf. At most one can match,
                 ' because each tests the same Trend value.
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
@@ -47,8 +47,8 @@ Partial Public Class frmAdjust
                 ' For TREND_NONE the Value2 suffix is three spaces, while the Value1 suffix above
                 ' is two.
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
                 ' This runs after the mapping, so the setting overrides any trend. With trends
                 ' hidden, both labels end right after the unit.
@@ -141,14 +141,14 @@ Partial Public Class frmAdjust
                 ' lines below use the literal index 1, so n and the literal must stay equal.
                 n = 1
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
                 If IniFile.StrHW4Set.bTrendVisible = False Then
                     Temp1 = ""
@@ -213,14 +213,14 @@ Partial Public Class frmAdjust
                 ' Probe 3 uses the same steps. n = 2 must match the literal index 2 used below.
                 n = 2
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
                 If IniFile.StrHW4Set.bTrendVisible = False Then
                     Temp1 = ""
@@ -283,14 +283,14 @@ Partial Public Class frmAdjust
                 ' Probe 4 uses the same steps. n = 3 must match the literal index 3 used below.
                 n = 3
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
                 If IniFile.StrHW4Set.bTrendVisible = False Then
                     Temp1 = ""
@@ -352,14 +352,14 @@ Partial Public Class frmAdjust
                 ' Probe 5 uses the same steps. n = 4 must match the literal index 4 used below.
                 n = 4
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
                 If IniFile.StrHW4Set.bTrendVisible = False Then
                     Temp1 = ""
@@ -421,14 +421,14 @@ Partial Public Class frmAdjust
                 ' Probe 6 uses the same steps. n = 5 must match the literal index 5 used below.
                 n = 5
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
                 If IniFile.StrHW4Set.bTrendVisible = False Then
                     Temp1 = ""
@@ -492,14 +492,14 @@ Partial Public Class frmAdjust
                 n = 6
 
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.NO_TREND Then Temp1 = "  "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Temp1 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_UP Then Temp1 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Temp1 = " ="
 
                 tmp2 = ""
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.NO_TREND Then tmp2 = "   "
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " +"
-                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_DOWN Then tmp2 = " -"
+                If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_UP Then tmp2 = " +"
                 If Var.StrMyUnitDB(INI_Index).MyData.Probe(n).Value2Status.Trend = Command.eTrend.TREND_STABLE Then tmp2 = " ="
                 If IniFile.StrHW4Set.bTrendVisible = False Then
                     Temp1 = ""

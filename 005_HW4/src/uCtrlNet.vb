@@ -188,10 +188,10 @@ Public Class UCtrlNet
             myString = "  "
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Trend = Command.eTrend.TREND_DOWN Then
-            myString = " +"
+            myString = " -"
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Trend = Command.eTrend.TREND_UP Then
-            myString = " -"
+            myString = " +"
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Trend = Command.eTrend.TREND_STABLE Then
             myString = " ="
@@ -202,10 +202,10 @@ Public Class UCtrlNet
             myString = "  "
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Trend = Command.eTrend.TREND_DOWN Then
-            myString = " +"
+            myString = " -"
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Trend = Command.eTrend.TREND_UP Then
-            myString = " -"
+            myString = " +"
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Trend = Command.eTrend.TREND_STABLE Then
             myString = " ="
@@ -216,10 +216,10 @@ Public Class UCtrlNet
             myString = "  "
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).CalcStatus.Trend = Command.eTrend.TREND_DOWN Then
-            myString = " +"
+            myString = " -"
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).CalcStatus.Trend = Command.eTrend.TREND_UP Then
-            myString = " -"
+            myString = " +"
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).CalcStatus.Trend = Command.eTrend.TREND_STABLE Then
             myString = " ="
