@@ -664,10 +664,9 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Device, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                ' Description slots sit 12 bytes apart from &H40 to &HE8. A two-byte UTF-8
-                ' character such as an umlaut pushes the last byte into the next description.
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Device)
+                ' Description slots sit 12 bytes apart from &H40 to &HE8. Only the whole characters
+                ' whose UTF-8 bytes fit in 12 are kept, and the rest is padded with spaces.
+                SetText(value, eAdrDescriptions.D_Device, 12)
             End Set
         End Property
 
@@ -677,8 +676,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_DiffPress, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_DiffPress)
+                SetText(value, eAdrDescriptions.D_DiffPress, 12)
             End Set
         End Property
 
@@ -688,8 +686,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel1, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Rel1)
+                SetText(value, eAdrDescriptions.D_Rel1, 12)
             End Set
         End Property
 
@@ -699,8 +696,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel2, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Rel2)
+                SetText(value, eAdrDescriptions.D_Rel2, 12)
             End Set
         End Property
 
@@ -710,8 +706,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel3, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Rel3)
+                SetText(value, eAdrDescriptions.D_Rel3, 12)
             End Set
         End Property
 
@@ -721,8 +716,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel4, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Rel4)
+                SetText(value, eAdrDescriptions.D_Rel4, 12)
             End Set
         End Property
 
@@ -732,8 +726,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel5, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Rel5)
+                SetText(value, eAdrDescriptions.D_Rel5, 12)
             End Set
         End Property
 
@@ -743,8 +736,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel6, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Rel6)
+                SetText(value, eAdrDescriptions.D_Rel6, 12)
             End Set
         End Property
 
@@ -754,8 +746,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Probe, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_Probe)
+                SetText(value, eAdrDescriptions.D_Probe, 12)
             End Set
         End Property
 
@@ -765,8 +756,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AIn1, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_AIn1)
+                SetText(value, eAdrDescriptions.D_AIn1, 12)
             End Set
         End Property
 
@@ -776,8 +766,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AIn2, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_AIn2)
+                SetText(value, eAdrDescriptions.D_AIn2, 12)
             End Set
         End Property
 
@@ -787,8 +776,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_DIn1, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_DIn1)
+                SetText(value, eAdrDescriptions.D_DIn1, 12)
             End Set
         End Property
 
@@ -798,8 +786,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_DIn2, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_DIn2)
+                SetText(value, eAdrDescriptions.D_DIn2, 12)
             End Set
         End Property
 
@@ -809,10 +796,24 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AmbiPressure, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(12)
-                Encoding.UTF8.GetBytes(value, 0, 12, Data, eAdrDescriptions.D_AmbiPressure)
+                SetText(value, eAdrDescriptions.D_AmbiPressure, 12)
             End Set
         End Property
+
+        ''' <summary>
+        ''' Fills the Size bytes at Offset with spaces, then encodes only as many whole characters
+        ''' as fit in Size bytes of UTF-8, so the next field stays untouched.
+        ''' </summary>
+        Private Sub SetText(ByVal Value As String, ByVal Offset As Integer, ByVal Size As Integer)
+            Dim n As Integer = Math.Min(Value.Length, Size)
+            Do While Encoding.UTF8.GetByteCount(Value.Substring(0, n)) > Size
+                n -= 1
+            Loop
+            For i As Integer = Offset To Offset + Size - 1
+                Data(i) = 32
+            Next
+            Encoding.UTF8.GetBytes(Value, 0, n, Data, Offset)
+        End Sub
 
 #End Region
 
@@ -2343,8 +2344,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn1DescriptLo, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(20)
-                Encoding.UTF8.GetBytes(value, 0, 20, Data, eAdrDigitalIn.D_DIn1DescriptLo)
+                SetText(value, eAdrDigitalIn.D_DIn1DescriptLo, 20)
             End Set
         End Property
 
@@ -2354,8 +2354,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn1DescriptHi, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(20)
-                Encoding.UTF8.GetBytes(value, 0, 20, Data, eAdrDigitalIn.D_DIn1DescriptHi)
+                SetText(value, eAdrDigitalIn.D_DIn1DescriptHi, 20)
             End Set
         End Property
 
@@ -2365,8 +2364,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn2DescriptLo, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(20)
-                Encoding.UTF8.GetBytes(value, 0, 20, Data, eAdrDigitalIn.D_DIn2DescriptLo)
+                SetText(value, eAdrDigitalIn.D_DIn2DescriptLo, 20)
             End Set
         End Property
 
@@ -2377,8 +2375,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn2DescriptHi, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                value = value.PadRight(20)
-                Encoding.UTF8.GetBytes(value, 0, 20, Data, eAdrDigitalIn.D_DIn2DescriptHi)
+                SetText(value, eAdrDigitalIn.D_DIn2DescriptHi, 20)
             End Set
         End Property
 

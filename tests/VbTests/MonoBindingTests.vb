@@ -86,6 +86,23 @@ Public Class MonoBindingTests
             End Sub)
     End Sub
 
+    ''' <summary>frmCRP: a description with umlauts stays in its 12 bytes; the next one is kept.</summary>
+    <Fact>
+    Public Sub CRPDialogKeepsAnUmlautDescriptionInItsField()
+        WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmCRP(1),
+            Sub(Dlg, Address)
+                Dim Description As TextBox = C(Of TextBox)(Dlg, "tbDevDescription")
+                Description.Text = "Kühlraum Süd"
+                Description.DataBindings("Text").WriteValue()
+                Click(Dlg, "btAdopt")
+                Dim Device As New IxlaVia.CRP(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False)
+                Dim Props As New IxlaVia.CRP.DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
+                Assert.Equal("Kühlraum S", Props.Description)
+                Assert.Equal("Diff. press.", Props.DescriptionPressure)
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub CRP1DialogWritesAnEditedDescription()
         WithDialog(New DeviceStub.Transmitter("crp1"), Function() New frmCRP1(1),
