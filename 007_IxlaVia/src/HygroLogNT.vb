@@ -2316,6 +2316,7 @@ Public Class HygroLogNT
 
         Catch ex As Exception
             Communication.ExceptionHandling(ex.Message, ex.StackTrace)
+            If Reader IsNot Nothing Then Reader.Close()
             Return False
         End Try
 
