@@ -2108,7 +2108,7 @@ Public Class AF4
             Set(ByVal value As String)
                 ' A longer value keeps only the leading characters whose UTF-8 bytes fit in 12,
                 ' and the rest of the 12 bytes is padded with spaces.
-                SetText(value, eAdrDescriptions.D_Device, 12)
+                SetText(Data, value, eAdrDescriptions.D_Device, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2117,7 +2117,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Flow, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Flow, 12)
+                SetText(Data, value, eAdrDescriptions.D_Flow, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2126,7 +2126,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_VFlow, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_VFlow, 12)
+                SetText(Data, value, eAdrDescriptions.D_VFlow, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2135,7 +2135,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_MFlow, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_MFlow, 12)
+                SetText(Data, value, eAdrDescriptions.D_MFlow, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2144,7 +2144,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_CVol, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_CVol, 12)
+                SetText(Data, value, eAdrDescriptions.D_CVol, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2153,7 +2153,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_CMass, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_CMass, 12)
+                SetText(Data, value, eAdrDescriptions.D_CMass, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2162,7 +2162,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Temp, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Temp, 12)
+                SetText(Data, value, eAdrDescriptions.D_Temp, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2171,7 +2171,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_ProcP, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_ProcP, 12)
+                SetText(Data, value, eAdrDescriptions.D_ProcP, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2180,7 +2180,7 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AmbiP, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AmbiP, 12)
+                SetText(Data, value, eAdrDescriptions.D_AmbiP, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -2189,24 +2189,9 @@ Public Class AF4
                 Return System.Text.Encoding.UTF8.GetString(Data, eAdrDescriptions.D_OpTime, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_OpTime, 12)
+                SetText(Data, value, eAdrDescriptions.D_OpTime, 12)
             End Set
         End Property
-
-        ''' <summary>
-        ''' Fills the Size bytes at Offset with spaces, then encodes only as many whole characters
-        ''' as fit in Size bytes of UTF-8, so the next field stays untouched.
-        ''' </summary>
-        Private Sub SetText(ByVal Value As String, ByVal Offset As Integer, ByVal Size As Integer)
-            Dim n As Integer = Math.Min(Value.Length, Size)
-            Do While System.Text.Encoding.UTF8.GetByteCount(Value.Substring(0, n)) > Size
-                n -= 1
-            Loop
-            For i As Integer = Offset To Offset + Size - 1
-                Data(i) = 32
-            Next
-            System.Text.Encoding.UTF8.GetBytes(Value, 0, n, Data, Offset)
-        End Sub
 
 #End Region
 

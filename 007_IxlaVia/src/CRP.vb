@@ -666,7 +666,7 @@ Public Class CRP
             Set(ByVal value As String)
                 ' Description slots sit 12 bytes apart from &H40 to &HE8. Only the whole characters
                 ' whose UTF-8 bytes fit in 12 are kept, and the rest is padded with spaces.
-                SetText(value, eAdrDescriptions.D_Device, 12)
+                SetText(Data, value, eAdrDescriptions.D_Device, 12)
             End Set
         End Property
 
@@ -676,7 +676,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_DiffPress, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_DiffPress, 12)
+                SetText(Data, value, eAdrDescriptions.D_DiffPress, 12)
             End Set
         End Property
 
@@ -686,7 +686,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel1, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Rel1, 12)
+                SetText(Data, value, eAdrDescriptions.D_Rel1, 12)
             End Set
         End Property
 
@@ -696,7 +696,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel2, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Rel2, 12)
+                SetText(Data, value, eAdrDescriptions.D_Rel2, 12)
             End Set
         End Property
 
@@ -706,7 +706,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel3, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Rel3, 12)
+                SetText(Data, value, eAdrDescriptions.D_Rel3, 12)
             End Set
         End Property
 
@@ -716,7 +716,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel4, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Rel4, 12)
+                SetText(Data, value, eAdrDescriptions.D_Rel4, 12)
             End Set
         End Property
 
@@ -726,7 +726,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel5, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Rel5, 12)
+                SetText(Data, value, eAdrDescriptions.D_Rel5, 12)
             End Set
         End Property
 
@@ -736,7 +736,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel6, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Rel6, 12)
+                SetText(Data, value, eAdrDescriptions.D_Rel6, 12)
             End Set
         End Property
 
@@ -746,7 +746,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Probe, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Probe, 12)
+                SetText(Data, value, eAdrDescriptions.D_Probe, 12)
             End Set
         End Property
 
@@ -756,7 +756,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AIn1, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AIn1, 12)
+                SetText(Data, value, eAdrDescriptions.D_AIn1, 12)
             End Set
         End Property
 
@@ -766,7 +766,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AIn2, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AIn2, 12)
+                SetText(Data, value, eAdrDescriptions.D_AIn2, 12)
             End Set
         End Property
 
@@ -776,7 +776,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_DIn1, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_DIn1, 12)
+                SetText(Data, value, eAdrDescriptions.D_DIn1, 12)
             End Set
         End Property
 
@@ -786,7 +786,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_DIn2, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_DIn2, 12)
+                SetText(Data, value, eAdrDescriptions.D_DIn2, 12)
             End Set
         End Property
 
@@ -796,24 +796,9 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AmbiPressure, 12).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AmbiPressure, 12)
+                SetText(Data, value, eAdrDescriptions.D_AmbiPressure, 12)
             End Set
         End Property
-
-        ''' <summary>
-        ''' Fills the Size bytes at Offset with spaces, then encodes only as many whole characters
-        ''' as fit in Size bytes of UTF-8, so the next field stays untouched.
-        ''' </summary>
-        Private Sub SetText(ByVal Value As String, ByVal Offset As Integer, ByVal Size As Integer)
-            Dim n As Integer = Math.Min(Value.Length, Size)
-            Do While Encoding.UTF8.GetByteCount(Value.Substring(0, n)) > Size
-                n -= 1
-            Loop
-            For i As Integer = Offset To Offset + Size - 1
-                Data(i) = 32
-            Next
-            Encoding.UTF8.GetBytes(Value, 0, n, Data, Offset)
-        End Sub
 
 #End Region
 
@@ -2344,7 +2329,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn1DescriptLo, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDigitalIn.D_DIn1DescriptLo, 20)
+                SetText(Data, value, eAdrDigitalIn.D_DIn1DescriptLo, 20)
             End Set
         End Property
 
@@ -2354,7 +2339,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn1DescriptHi, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDigitalIn.D_DIn1DescriptHi, 20)
+                SetText(Data, value, eAdrDigitalIn.D_DIn1DescriptHi, 20)
             End Set
         End Property
 
@@ -2364,7 +2349,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn2DescriptLo, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDigitalIn.D_DIn2DescriptLo, 20)
+                SetText(Data, value, eAdrDigitalIn.D_DIn2DescriptLo, 20)
             End Set
         End Property
 
@@ -2375,7 +2360,7 @@ Public Class CRP
                 Return Encoding.UTF8.GetString(Data, eAdrDigitalIn.D_DIn2DescriptHi, 20).Trim({ControlChars.NullChar}).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDigitalIn.D_DIn2DescriptHi, 20)
+                SetText(Data, value, eAdrDigitalIn.D_DIn2DescriptHi, 20)
             End Set
         End Property
 

@@ -826,6 +826,21 @@ Public Class DeviceBase
 #End Region
 
 
+    ''' <summary>
+    ''' Fills the Size bytes of Data at Offset with spaces, then encodes only as many whole
+    ''' characters of Value as fit in Size bytes of UTF-8, so the next field stays untouched.
+    ''' </summary>
+    Protected Shared Sub SetText(ByVal Data As Byte(), ByVal Value As String, ByVal Offset As Integer, ByVal Size As Integer)
+        Dim n As Integer = Math.Min(Value.Length, Size)
+        Do While System.Text.Encoding.UTF8.GetByteCount(Value.Substring(0, n)) > Size
+            n -= 1
+        Loop
+        For i As Integer = Offset To Offset + Size - 1
+            Data(i) = 32
+        Next
+        System.Text.Encoding.UTF8.GetBytes(Value, 0, n, Data, Offset)
+    End Sub
+
 #Region "   Load and Save"
 
     ''' <summary>

@@ -529,7 +529,7 @@ Imports System.Drawing
                 ' The whole field is filled with spaces first, so a shorter new text leaves no
                 ' tail of the old one. Only as many whole characters as fit in 12 bytes are
                 ' encoded. A Nothing value throws NullReferenceException here.
-                SetText(value, eAdrDescriptions.D_Device, 12)
+                SetText(Data, value, eAdrDescriptions.D_Device, 12)
             End Set
         End Property
 
@@ -540,7 +540,7 @@ Imports System.Drawing
             End Get
             Set(ByVal value As String)
                 ' Same 12-byte rules as Description.
-                SetText(value, eAdrDescriptions.D_DiffPress, 12)
+                SetText(Data, value, eAdrDescriptions.D_DiffPress, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -549,7 +549,7 @@ Imports System.Drawing
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Rel, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Rel, 12)
+                SetText(Data, value, eAdrDescriptions.D_Rel, 12)
             End Set
         End Property
         <Category("Description")> _
@@ -558,7 +558,7 @@ Imports System.Drawing
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_Probe, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_Probe, 12)
+                SetText(Data, value, eAdrDescriptions.D_Probe, 12)
             End Set
         End Property
 
@@ -568,7 +568,7 @@ Imports System.Drawing
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AIn, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AIn, 12)
+                SetText(Data, value, eAdrDescriptions.D_AIn, 12)
             End Set
         End Property
 
@@ -578,7 +578,7 @@ Imports System.Drawing
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AirFlF, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AirFlF, 12)
+                SetText(Data, value, eAdrDescriptions.D_AirFlF, 12)
             End Set
         End Property
 
@@ -588,7 +588,7 @@ Imports System.Drawing
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AirFlV, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AirFlV, 12)
+                SetText(Data, value, eAdrDescriptions.D_AirFlV, 12)
             End Set
         End Property
 
@@ -598,7 +598,7 @@ Imports System.Drawing
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_AmbiPressure, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_AmbiPressure, 12)
+                SetText(Data, value, eAdrDescriptions.D_AmbiPressure, 12)
             End Set
         End Property
 
@@ -608,7 +608,7 @@ Imports System.Drawing
                 Return Encoding.UTF8.GetString(Data, eAdrDescriptions.D_PT100, 12).Trim(Chr(0)).Trim
             End Get
             Set(ByVal value As String)
-                SetText(value, eAdrDescriptions.D_PT100, 12)
+                SetText(Data, value, eAdrDescriptions.D_PT100, 12)
             End Set
         End Property
 
@@ -705,7 +705,7 @@ Imports System.Drawing
             Set(ByVal value As String)
                 ' Up to four bytes of text padded with spaces. The field covers 224 to 227, which
                 ' is why U_AirFlF starts at 228.
-                SetText(value, eAdrUnit.U_AIn, 4)
+                SetText(Data, value, eAdrUnit.U_AIn, 4)
             End Set
         End Property
 
@@ -2232,21 +2232,6 @@ Imports System.Drawing
             Return System.BitConverter.GetBytes(((red << 8) And redMask) Or ((green << 3) And greenMask) Or ((blue >> 3) And blueMask))
 
         End Function
-
-        ''' <summary>
-        ''' Fills a text field of Size bytes with spaces, then writes as many whole characters of
-        ''' Value as fit in Size bytes of UTF-8.
-        ''' </summary>
-        Private Sub SetText(ByVal Value As String, ByVal Offset As Integer, ByVal Size As Integer)
-            Dim n As Integer = Math.Min(Value.Length, Size)
-            Do While Encoding.UTF8.GetByteCount(Value.Substring(0, n)) > Size
-                n -= 1
-            Loop
-            For i As Integer = Offset To Offset + Size - 1
-                Data(i) = 32
-            Next
-            Encoding.UTF8.GetBytes(Value, 0, n, Data, Offset)
-        End Sub
 #End Region
 
 #Region "BitEnumeration"
