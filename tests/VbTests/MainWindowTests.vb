@@ -203,31 +203,33 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' The group view's room layout of a group with more visible probes without a saved place than
-    ''' its grid has cells (21 HygroLog NT of 8 probes, 162 cells) is still built.
+    ''' The group view's room layout with every grid cell taken (27 HygroLog NT of 6 visible probes
+    ''' fill the 162 cells): the search for one more probe's place ends, and the probe stays unplaced.
     ''' </summary>
     <Fact>
-    Public Sub RoomLayoutOfMoreProbesThanGridCellsIsBuilt()
+    Public Sub RoomLayoutWithEveryGridCellTakenLeavesAFurtherProbeUnplaced()
         Dim OldUnits() As DeviceSettings = IniFile.StrUnit, OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz
         If Var.INI Is Nothing Then Var.INI = New IniFile()
         Try
-            Dim Units(21) As DeviceSettings
+            Dim Units(27) As DeviceSettings
             Units(0) = New DeviceSettings
-            For i As Integer = 1 To 21
+            For i As Integer = 1 To 27
                 Units(i) = New DeviceSettings With {.sUnitID = "L", .sUnitSerialNumber = CStr(i), .UnitGroupID = 1, .iUnitPos = i}
-                For Each Shown As String In {"bSeeF1FormProgNT", "bSeeF2FormProgNT", "bSeeF3FormProgNT", "bSeeOF4FormProgNT", "bSeeOF5FormProgNT", "bSeeOF6FormProgNT", "bSeeOF7FormProgNT", "bSeeODFormProgNT"}
+                For Each Shown As String In {"bSeeF1FormProgNT", "bSeeF2FormProgNT", "bSeeF3FormProgNT", "bSeeOF4FormProgNT", "bSeeOF5FormProgNT", "bSeeOF6FormProgNT"}
                     CallByName(Units(i), Shown, CallType.Let, True)
                 Next
             Next
             IniFile.StrUnit = Units
             IniFile.StrNetz = New IniFile.StrNetzGroupHW4(1) {}
             IniFile.StrNetz(1).iNetzGroup = 1
-            Dim Layout As New uCtrlRoomLayout
-            Dim Build As New Threading.Thread(Sub() GetType(uCtrlRoomLayout).GetMethod("InitRoomLayout", Flags).Invoke(Layout, {IniFile.StrNetz(1), Units, New Var.StrUnitDB(21) {}})) With {.IsBackground = True}
-            Build.Start()
-            Assert.True(Build.Join(60000))
-            Assert.Equal(168, Layout.DataLabels.Count)
-            Layout.Dispose()
+            Using Layout As New uCtrlRoomLayout, Further As New uctrlRoomLayoutLabel(New RoomLayoutLabel(0, 1) With {.Visible = True})
+                GetType(uCtrlRoomLayout).GetMethod("InitRoomLayout", Flags).Invoke(Layout, {IniFile.StrNetz(1), Units, New Var.StrUnitDB(27) {}})
+                ' Only the search runs on another thread, so an endless one fails the test instead of hanging it.
+                Dim Search As New Threading.Thread(Sub() GetType(uCtrlRoomLayout).GetMethod("CheckPosition", Flags).Invoke(Layout, {Further})) With {.IsBackground = True}
+                Search.Start()
+                Assert.True(Search.Join(10000))
+                Assert.Equal(-1, Further.Settings.X)
+            End Using
         Finally
             IniFile.StrUnit = OldUnits : IniFile.StrNetz = OldGroups
         End Try
