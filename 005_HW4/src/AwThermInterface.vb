@@ -1,6 +1,3 @@
-Imports IxlaVia.CAwLib
-Imports IxlaVia.CCalibrateData
-Imports IxlaVia.CToolbox
 ''' <summary>
 ''' Enumeration of thermocouple measurement points classification status
 ''' </summary>

@@ -1,4 +1,3 @@
-Imports IxlaVia.PROTOCOL
 Imports System.Net.NetworkInformation
 Imports System.Net
 

@@ -1,6 +1,5 @@
 Imports System.Drawing
 Imports System.ComponentModel
-Imports CSharpClasses.Enumeration
 
 Partial Public Class Command
 

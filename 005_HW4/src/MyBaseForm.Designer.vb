@@ -1,4 +1,3 @@
-Imports GlobalTypes.GlobalTypes
 
 Partial Class MyBaseForm
     Inherits System.Windows.Forms.Form

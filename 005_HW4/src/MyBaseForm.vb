@@ -1,6 +1,4 @@
 Imports System.ComponentModel
-Imports GlobalTypes.GlobalTypes
-Imports Language
 
 Partial Public Class MyBaseForm
 

@@ -1,6 +1,4 @@
 Imports CSharpClasses
-Imports GlobalErr
-Imports GlobalForms
 Imports HW4
 
 Partial Public Class frmAdjust

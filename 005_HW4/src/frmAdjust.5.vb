@@ -1,4 +1,3 @@
-Imports IxlaVia.UnitConvert
 Imports System.Drawing.Printing
 Partial Public Class frmAdjust
     Inherits MyBaseForm

@@ -1,4 +1,3 @@
-Imports HW4.HMS.DEW_POINT_TYPE
 Imports System.Threading
 
 Partial Public Class frmAdjust

@@ -1,5 +1,4 @@
 Imports C1.Win.C1Chart
-Imports IxlaVia.Constants
 Imports IxlaVia
 Imports IxlaVia.HygroClip
 

@@ -1,6 +1,5 @@
 Option Strict On
 
-Imports IxlaVia.TranslationHelper.Translator
 
 Imports IxlaVia
 

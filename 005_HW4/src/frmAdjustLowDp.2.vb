@@ -1,10 +1,6 @@
 Option Strict On
-Imports IxlaVia.DeviceTools
 Imports IxlaVia.DeviceBase
 Imports IxlaVia.LowDp
-Imports IxlaVia.Humidity
-Imports HW4.Resources.constFrmAdjustLowDp
-Imports HW4.Resources
 Partial Public Class frmAdjustLowDp
   Inherits HW4.MyBaseForm
 

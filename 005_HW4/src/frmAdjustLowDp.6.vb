@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports IxlaVia
-Imports RoGlobalConst
 
 Partial Public Class frmAdjustLowDp
     Inherits MyBaseForm

@@ -3,8 +3,6 @@ Imports IxlaVia.LowDp
 Imports System.Math
 Imports System.Threading
 Imports RoChart.RoChart
-Imports RoChart.RoChart.ChartAxisLabelType
-Imports RoChart.RoChart.ChartLineStep
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

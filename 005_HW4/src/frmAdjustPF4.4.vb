@@ -1,7 +1,6 @@
 Option Explicit On
 
 Imports IxlaVia
-Imports IxlaVia.CommDevice
 
 Partial Public Class frmAdjustPF4
     Inherits MyBaseForm

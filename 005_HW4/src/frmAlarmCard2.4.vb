@@ -1,5 +1,4 @@
 Imports System.Threading
-Imports Gadgets
 Imports System.Text.RegularExpressions
 Imports System.IO
 

@@ -2,7 +2,6 @@
 
 Imports HW4.Flex
 Imports HW4.Protocol
-Imports HW4.Programming
 Imports System.Runtime.InteropServices
 Imports System.Text.RegularExpressions
 

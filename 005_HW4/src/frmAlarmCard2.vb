@@ -1,4 +1,3 @@
-Imports IxlaVia.Modbus
 
 Partial Public Class frmAlarmCard2
     Inherits MyBaseForm

@@ -5,8 +5,6 @@ Imports IxlaVia.AsciiProtocol
 Imports IxlaVia.CRP
 Imports IxlaVia.CRP.DeviceProperties
 Imports IxlaVia.CRP.DeviceMFG
-Imports IxlaVia.CRP.DeviceProperties.OutputLoad
-Imports IxlaVia.HF.DeviceProperties.FeatureSetMessage
 
 Partial Public Class frmCRP
     Inherits MyBaseForm

@@ -1,8 +1,5 @@
 #Region "Imports"
-Imports IxlaVia.Cmd
 Imports HW4.Command
-Imports ro.Var
-Imports IxlaVia.Var
 Imports System.Threading
 Imports system.IO
 #End Region

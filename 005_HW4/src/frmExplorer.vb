@@ -1,4 +1,3 @@
-Imports Bellefen.Proxies
 Imports System.ComponentModel
 Imports IxlaVia
 Imports Ixlavia.Communication

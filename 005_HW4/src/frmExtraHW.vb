@@ -1,7 +1,6 @@
 Imports System.Threading
 Imports System.Windows.Forms
 Imports HW4.Command
-Imports com.ms.Win32
 
 Public Class frmExtraHW
     Inherits System.Windows.Forms.Form

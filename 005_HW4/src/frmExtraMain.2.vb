@@ -1,4 +1,3 @@
-Imports IxlaVia.Devices.DeviceSettings.BaseSettings
 Imports HW4.DeviceSettings
 
 Partial Public Class frmExtraMain

@@ -1,7 +1,6 @@
 Imports System.Xml.Serialization
 Imports C1.Win.C1Chart
 Imports Microsoft.Win32
-Imports brasatra.Devices
 Imports System.DirectoryServices
 
 

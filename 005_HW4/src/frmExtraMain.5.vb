@@ -2,7 +2,6 @@ Imports System.Runtime.InteropServices
 Imports System.IO
 Imports C1.Win.C1Chart
 Imports System.Security.Permissions
-Imports JaldaTro.FWConstants
 
 Partial Public Class frmExtraMain
     Inherits System.Windows.Forms.Form

@@ -3,7 +3,6 @@ Imports C1.Win.C1Chart
 Imports ZedGraph
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
-Imports HW4.Constants
 Imports Microsoft.Win32
 Imports System.IO.Ports
 Imports System.Runtime.InteropServices

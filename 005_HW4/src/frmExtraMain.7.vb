@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.net
 Imports System.Security.Permissions
-Imports SharedClass
 
 Partial Public Class frmExtraMain
     Inherits System.Windows.Forms.Form

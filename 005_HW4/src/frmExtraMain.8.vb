@@ -1,4 +1,3 @@
-Imports IniFileClass
 Imports Microsoft.Win32
 Imports System.Drawing
 Imports System.ComponentModel

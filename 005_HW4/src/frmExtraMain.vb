@@ -1,10 +1,6 @@
 Imports System.IO
 Imports System.ComponentModel
-Imports HMCalcDll.Sv_InteractionData
 Imports System.Runtime.InteropServices
-Imports HW4.ModuleMain
-Imports HW4.ModuleFarb
-Imports HW4.HMCalcLib
 Imports System.Data.OleDb
 Imports System.Security.permissions
 Imports System.DateTime

@@ -1,5 +1,4 @@
 #Region "Option, Imports"
-Imports HW4.clsDriver
 Imports System.Math
 Imports System.IO.StreamWriter
 

@@ -1,5 +1,4 @@
 Imports System.Threading
-Imports HW4.Common
 
 Partial Public Class frmFlex
     Inherits MyBaseForm

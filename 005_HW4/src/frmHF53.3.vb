@@ -1,15 +1,12 @@
 Imports System.Threading
 Imports System.IO
 Imports IxlaVia
-Imports IxlaVia.Support
-Imports IxlaVia.Unit
 Imports IxlaVia.AsciiProtocol
 Imports System.Text.RegularExpressions
 Imports System.Threading.Thread
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports IxlaVia.HF5
-Imports JaldaTro.Controls.Class
 Partial Public Class frmHF53
     Inherits MyBaseForm
 #Region "Form"

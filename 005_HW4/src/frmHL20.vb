@@ -1,9 +1,6 @@
 Imports System.ComponentModel
 Imports IxlaVia
-Imports RoDefines.SettingsIni
-Imports C1.C1Excel
 Imports RoChart
-Imports CSClasses
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmHL20

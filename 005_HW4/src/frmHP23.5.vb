@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Timers
 Imports System.Threading
 Imports IxlaVia.HP23
-Imports HWSystem
 
 Partial Public Class frmHP23
     Inherits MyBaseForm

@@ -1,7 +1,4 @@
-Imports TheRoFamily.CSharpClasses
 Imports IxlaVia
-Imports TheRoFamily.CSharpClasses.BaseClasses.LogSettings
-Imports TheRoFamily.CSharpClasses.Service
 Imports System.ComponentModel
 Partial Public Class frmHP23Log
     Inherits MyBaseForm

@@ -5,7 +5,6 @@ Imports System.Threading
 Imports System.ComponentModel.Design
 Imports System.Runtime.InteropServices
 
-Imports HW4.Win32
 
 Partial Public Class frmHP23Log
     Inherits MyBaseForm

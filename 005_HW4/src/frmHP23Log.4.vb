@@ -3,7 +3,6 @@ Imports System.ComponentModel
 Imports System.Threading
 Imports IxlaVia
 Imports IxlaVia.AsciiProtocol
-Imports IxlaVia.AsciiProtocol.ParserString
 Imports System.Runtime.InteropServices
 Imports System.Text
 

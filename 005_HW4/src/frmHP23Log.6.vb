@@ -1,6 +1,5 @@
 Option Explicit On
 Imports IxlaVia
-Imports RoSoft
 Imports System.IO
 Imports JaldaTro
 

@@ -2,8 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Math
-Imports CSharpClasses.modCryptor
-Imports CSharpClasses.General
 
 Public Class frmHW4_ID
     Inherits System.Windows.Forms.Form

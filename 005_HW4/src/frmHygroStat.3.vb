@@ -1,9 +1,4 @@
 Imports HW4.Cmd
-Imports HW4.Convert
-Imports HW4.MathTools
-Imports HW4.GlobalFunctions
-Imports HW4.ChartCurveFunc
-Imports HW4.ChartCalendarNew
 
 Partial Public Class frmHygroStat
     Inherits MyBaseForm

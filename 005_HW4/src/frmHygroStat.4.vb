@@ -5,11 +5,7 @@ Imports C1.Win.C1Chart
 
 Imports HW4.Protocol
 Imports HW4.Command
-Imports Device
-Imports Calculations
-Imports GlobalConst
 
-Imports ChartHW4.ChartCls
 
 Partial Public Class frmHygroStat
     Inherits MyBaseForm

@@ -1,12 +1,9 @@
 Imports System.Threading
 
-Imports RoUart.Types
 Imports HW4.Tools
 Imports HW4.Protocol
 Imports System.Text.RegularExpressions
 Imports RoChart
-Imports RoChartAdapter
-Imports RoChartTypes
 
 
 Partial Public Class frmHygroStat

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports SystemHelper
 
 
 Partial Class frmMain

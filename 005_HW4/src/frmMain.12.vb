@@ -16,7 +16,6 @@ Imports System.Drawing
 Imports IxlaVia
 Imports RoChart
 Imports System.Windows.Forms
-Imports GpServer.FG2
 Imports HW4
 
 Partial Class frmMain

@@ -1,8 +1,6 @@
 Imports System.ComponentModel
 Imports System.Threading
-Imports Define.Var.eLanguage
 Imports IxlaVia
-Imports IxlaVia.Factory
 
 
 Partial Friend Class frmMain

@@ -1,14 +1,11 @@
-Imports HW4.HtmlDialog
 Imports System.IO
 Imports System.Data.OleDb
 Imports System.Threading
-Imports RoChartII
 Imports JaldaTro
 Imports System.Text
 Imports IxlaVia
 Imports ZedGraph
 Imports HW4
-Imports OPC_HW40.Globals
 
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,6 @@
 Imports System.Math
 Imports System.Threading
 Imports System.Runtime.InteropServices
-Imports IxlaVia.HW4
 Imports IxlaVia
 Imports System.Data.SqlClient
 Imports MigraDocCore.DocumentObjectModel

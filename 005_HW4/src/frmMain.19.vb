@@ -3,9 +3,6 @@ Imports System.IO.Ports
 Imports System.Threading
 Imports System.Timers
 Imports HW4.my
-Imports GlobalTypes.GlobalTypes
-Imports IniClass
-Imports Config
 Imports CSharpClasses
 Imports MigraDocCore.DocumentObjectModel
 Imports System.IO

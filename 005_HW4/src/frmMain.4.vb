@@ -1,4 +1,3 @@
-Imports CSharpClasses.ClassDrawing
 
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,5 @@
 Imports HW4.Var
 Imports HW4.IniFile
-Imports HW4.UnitTypeManager
 Imports System.Threading
 Imports HW4.uCtrlNet
 Imports System.IO

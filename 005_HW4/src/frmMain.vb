@@ -1,6 +1,5 @@
 Imports System.IO.Ports
 Imports System.ComponentModel
-Imports EZTcp
 
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>

@@ -1,4 +1,3 @@
-Imports CommandII
 Public Class frmNewDevice
 
     Sub New()

@@ -1,7 +1,6 @@
 #Region " Imports "
 Imports System.Drawing
 Imports System.Windows.Forms
-Imports RoHWCIF
 Imports IxlaVia
 Imports IxlaVia.DeviceBase.DeviceMeasurement
 

@@ -1,7 +1,6 @@
 Option Strict On
 
 Imports System.Math
-Imports IxlaViaClass
 Imports CSharpClasses
 Imports HW4
 

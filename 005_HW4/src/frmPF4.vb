@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 Imports IxlaVia
 Imports IxlaVia.PF4
-Imports IxlaVia.Messages.Errors
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmPF4

@@ -1,18 +1,10 @@
 Imports IxlaVia.HygroClip
 Imports IxlaVia.HygroClip.DeviceTest
 Imports IxlaVia.HygroClip.DeviceProperties
-Imports CSharpClasses.IniFile
-Imports CSharpClasses.Help
-Imports CSharpClasses.HwComponentTypes
-Imports CSharpClasses.IniFile.Comp
-Imports IxlaVia.DeviceBase.HwInfo
-Imports IxlaVia.Basics
 
-Imports IxlaVia.CommonDevice.Interval
 Imports HW4.Var.eUserRights
 Imports MigraDocCore.DocumentObjectModel
 Imports MigraDocCore.Rendering
-Imports IxlaVia.CommonDevice
 
 Partial Public Class frmRoPcb
     Inherits MyBaseForm

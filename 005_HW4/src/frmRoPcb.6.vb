@@ -3,9 +3,7 @@ Imports System.IO.Ports
 Imports IxlaVia
 
 
-Imports RoHygroClip2
 Imports IxlaVia.HygroClip
-Imports IxlaVia.HygroClip.Var
 Imports RoChart
 
 

@@ -1,4 +1,3 @@
-Imports HW4.BD
 Imports HW4.Var
 Imports HW4.IniFile
 

@@ -1,6 +1,5 @@
 #Region " References "
 
-Imports HW4.GlobalDeclarations
 Imports System
 Imports System.Data.OleDb
 Imports System.Drawing.Printing
@@ -9,8 +8,6 @@ Imports PdfSharpCore
 Imports PdfSharpCore.Drawing
 Imports PdfSharpCore.Pdf
 Imports RoChart
-Imports IxlaVia.RoAlarmControl
-Imports RoUtils.Classes.Exceptions
 Imports System.Drawing
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Xml.Serialization

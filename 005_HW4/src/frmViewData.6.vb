@@ -5,7 +5,6 @@ Imports System.threading
 Imports System.globalization
 Imports ZedGraph
 Imports System.Drawing.Printing
-Imports C1.C1Excel
 Partial Public Class frmViewData
     Inherits System.Windows.Forms.Form
 

@@ -8,8 +8,6 @@ Imports System.Drawing.Drawing2D
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
-Imports IxlaVia.CurveTypeList
-Imports GPSERVERCLASS
 Imports Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.DateAndTime
 Imports Microsoft.VisualBasic.FileIO

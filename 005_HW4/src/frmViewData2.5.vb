@@ -1,4 +1,3 @@
-Imports RemoteDeviceLib
 Imports System.Globalization
 
 Partial Public Class frmViewData2

@@ -1,6 +1,5 @@
 Imports IxlaVia
 Imports IxlaVia.HygroLogBase
-Imports IxlaVia.Protocol
 
 Partial Public Class frmsys
     Inherits HW4.MyBaseForm

@@ -1,4 +1,3 @@
-Imports IxlaVia.PacketDefine
 Imports HW4.Command
 Imports System.IO
 

@@ -1,4 +1,3 @@
-Imports RoDat
 Imports RoChart
 
 Partial Public Class uCtrlSingle

@@ -3,7 +3,6 @@ Imports MigraDocCore.DocumentObjectModel
 Imports MigraDocCore.DocumentObjectModel.Tables
 Imports MigraDocCore.Rendering
 Imports MigraDocCore.DocumentObjectModel.Styles
-Imports synolia.apps.Win32
 Imports System.ComponentModel
 
 

@@ -4,7 +4,6 @@ Imports System.ComponentModel
 Imports IxlaVia.Communication
 Imports System.Xml.Serialization
 Imports System.Drawing
-Imports IxlaVia.VelneLio
 
 ''' <summary>
 ''' Class for a HygroPalm

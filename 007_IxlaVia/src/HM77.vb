@@ -1,5 +1,4 @@
 Imports IxlaVia.Communication
-Imports IxlaVia.Base
 
 Public Class HM77
 

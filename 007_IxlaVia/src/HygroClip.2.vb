@@ -3,7 +3,6 @@ Option Explicit On
 
 Imports System.ComponentModel
 Imports System.Math
-Imports IxlaVia.IO
 
 Partial Public Class HygroClip
     Inherits DeviceBase
