@@ -47,7 +47,7 @@ namespace CSharpClasses
             {
                 outs += buffer[i];
             }
-			rc=(float)System.Convert.ToSingle(outs.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture);
+			rc=System.Convert.ToSingle(outs.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture);
             return rc;
         }
 

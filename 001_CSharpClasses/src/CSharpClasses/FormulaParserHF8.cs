@@ -737,7 +737,7 @@ namespace CSharpClasses
                 } // if
 
                 // The loop ends only when DPos runs off the end of FormulaData.
-                DPos = (int)SetPosition(ref DPos);
+                DPos = SetPosition(ref DPos);
 
             }
 
