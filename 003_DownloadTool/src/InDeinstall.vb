@@ -196,7 +196,7 @@ Public Class InDeinstall
             Select Case remove
                 Case True
                     Dim param As String = "REMOVE=ALL"
-                    Res = CInt(MsiInstallProduct(PathMSI, param))
+                    Res = MsiInstallProduct(PathMSI, param)
                     DeInstallMSI = (Res = 0)
             End Select
         Catch ex As Exception

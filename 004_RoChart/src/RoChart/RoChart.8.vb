@@ -399,7 +399,7 @@ Partial Public Class RoChart
             Dim series1Count As Integer = Me.ChartGroups.Group1.ChartData.SeriesList.Count()
             Dim seriesTotal As Integer = series0Count + series1Count
 
-            Return CInt(seriesTotal)
+            Return seriesTotal
         End Get
     End Property
 
