@@ -103,8 +103,7 @@ namespace JaldaTro {
             // The log is decoded only when a file was fetched. On any failure logfile is null and
             // false is returned.
             if (GetDeviceLogData(serial, netId, out filePath, progressCallback) && (filePath != null)) {
-                LogFile log = Decode.DecodeLogfile(filePath);
-                logfile = log;
+                logfile = Decode.DecodeLogfile(filePath);
                 return (logfile != null);
             }
             logfile = null;
@@ -114,8 +113,7 @@ namespace JaldaTro {
         public bool ReadLogFileIncrementalMode(uint serial, uint netId, out LogFile logfile, Action<int> progressCallback = null) {
             string filePath = null;
             if (GetDeviceLogDataIncrementalMode(serial, netId, out filePath, progressCallback) && (filePath != null)) {
-                LogFile log = Decode.DecodeLogfile(filePath);
-                logfile = log;
+                logfile = Decode.DecodeLogfile(filePath);
                 return (logfile != null);
             }
             logfile = null;

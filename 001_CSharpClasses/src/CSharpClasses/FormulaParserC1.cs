@@ -40,15 +40,13 @@ namespace CSharpClasses
 
             int i;
             string outs;
-            float rc;
 
             outs = "";
             for (i = StringPos; i < StringPos + Length; i++)
             {
                 outs += buffer[i];
             }
-			rc=System.Convert.ToSingle(outs.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture);
-            return rc;
+			return System.Convert.ToSingle(outs.Replace(',', '.'), System.Globalization.CultureInfo.InvariantCulture);
         }
 
         /// <summary>

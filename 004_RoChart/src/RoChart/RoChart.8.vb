@@ -397,9 +397,8 @@ Partial Public Class RoChart
             ' Group0 and Group1 are counted together, so the total covers curves on both Y axes.
             Dim series0Count As Integer = Me.ChartGroups.Group0.ChartData.SeriesList.Count()
             Dim series1Count As Integer = Me.ChartGroups.Group1.ChartData.SeriesList.Count()
-            Dim seriesTotal As Integer = series0Count + series1Count
 
-            Return seriesTotal
+            Return series0Count + series1Count
         End Get
     End Property
 

@@ -18,8 +18,7 @@ namespace JaldaTro.Model
             // characters make Convert.ToByte throw.
             for (int i = 0; i < (instr.Length / 2); i++)
             {
-                byte tmp = Convert.ToByte(instr.Substring(i * 2, 2), 16);
-                retval.Add(tmp);
+                retval.Add(Convert.ToByte(instr.Substring(i * 2, 2), 16));
             }
             return retval.ToArray();
         }
