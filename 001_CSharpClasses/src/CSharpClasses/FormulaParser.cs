@@ -164,7 +164,7 @@ namespace CSharpClasses
             // A '(' and a ')' that are now next to each other enclose nothing that is left, so
             // both are cleared. The search then widens to the next outer pair. For example,
             // "((a*b))" loses both pairs once a*b has been pushed.
-            while ((FormulaData[vorne] == 1) & (FormulaData[hinten] == 2))
+            while ((FormulaData[vorne] == KLAMMER_AUF) & (FormulaData[hinten] == KLAMMER_ZU))
             {
                 FormulaData[vorne] = 0;
                 FormulaData[hinten] = 0;
@@ -281,7 +281,7 @@ namespace CSharpClasses
                             if (k < 2)
                                 return (-1 * i);
 
-                            if (FormulaData[k - 2] == 1)
+                            if (FormulaData[k - 2] == KLAMMER_AUF)
                                 return (-1 * i);
 
                             IsRoundBracket1--;
@@ -349,7 +349,7 @@ namespace CSharpClasses
                             }
                             else
                             {
-                                FormulaData[k] = 3;
+                                FormulaData[k] = (byte)SUB_;
                                 k++;
                                 i++;
                                 LastValue = 1;
@@ -360,7 +360,7 @@ namespace CSharpClasses
                             if (LastValue == 1)
                                 return (-1 * i);
 
-                            FormulaData[k] = 4;
+                            FormulaData[k] = (byte)ADD_;
                             k++;
                             i++;
                             LastValue = 1;
@@ -370,7 +370,7 @@ namespace CSharpClasses
                             if (LastValue == 1)
                                 return (-1 * i);
 
-                            FormulaData[k] = 5;
+                            FormulaData[k] = (byte)DIV_;
                             k++;
                             i++;
                             LastValue = 1;
@@ -380,7 +380,7 @@ namespace CSharpClasses
                             if (LastValue == 1)
                                 return (-1 * i);
 
-                            FormulaData[k] = 6;
+                            FormulaData[k] = (byte)MUL_;
                             k++;
                             i++;
                             LastValue = 1;
@@ -563,7 +563,7 @@ namespace CSharpClasses
 
                 // A formula that ends in an operator is rejected. The position i - 1 points at the
                 // space that was appended, which is just after the end of the user's text.
-                if ((FormulaData[k - 1] >= 3) & (FormulaData[k - 1] <= 6))
+                if ((FormulaData[k - 1] >= SUB_) & (FormulaData[k - 1] <= MUL_))
                     return (-1 * (i - 1));
 
                 return k - 1;

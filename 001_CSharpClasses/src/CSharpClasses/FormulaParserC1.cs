@@ -138,7 +138,7 @@ namespace CSharpClasses
             // A '(' and a ')' that are now next to each other enclose nothing that is left, so
             // both are cleared and the search widens outward. For example, "((a*b))" loses both
             // pairs once a*b has been pushed.
-            while ((FormulaData[vorne] == 1) & (FormulaData[hinten] == 2))
+            while ((FormulaData[vorne] == KLAMMER_AUF) & (FormulaData[hinten] == KLAMMER_ZU))
             {
                 FormulaData[vorne] = 0;
                 FormulaData[hinten] = 0;
@@ -254,7 +254,7 @@ namespace CSharpClasses
                             if (k < 2)
                             { rc= (-1 * i); return rc; }
 
-                            if (FormulaData[k - 2] == 1)
+                            if (FormulaData[k - 2] == KLAMMER_AUF)
                             { rc= (-1 * i); return rc; }
 
                             IsRoundBracket1--;
@@ -320,7 +320,7 @@ namespace CSharpClasses
                             }
                             else
                             {
-                                FormulaData[k] = 3;
+                                FormulaData[k] = (byte)SUB_;
                                 k++;
                                 i++;
                                 LastValue = 1;
@@ -331,7 +331,7 @@ namespace CSharpClasses
                             if (LastValue == 1)
 							{ rc= (-1 * i); return rc ;}
 
-                            FormulaData[k] = 4;
+                            FormulaData[k] = (byte)ADD_;
                             k++;
                             i++;
                             LastValue = 1;
@@ -341,7 +341,7 @@ namespace CSharpClasses
                             if (LastValue == 1)
 							 { rc= (-1 * i); return rc; }
 
-                            FormulaData[k] = 5;
+                            FormulaData[k] = (byte)DIV_;
                             k++;
                             i++;
                             LastValue = 1;
@@ -351,7 +351,7 @@ namespace CSharpClasses
                             if (LastValue == 1)
 						   {rc= (-1 * i); return rc ; }
 
-                            FormulaData[k] = 6;
+                            FormulaData[k] = (byte)MUL_;
                             k++;
                             i++;
                             LastValue = 1;
@@ -621,7 +621,7 @@ namespace CSharpClasses
 
                 // A formula that ends in an operator is rejected. Here i is already past the
                 // appended space, so the position reported is one beyond it.
-                if ((FormulaData[k - 1] >= 3) & (FormulaData[k - 1] <= 6))
+                if ((FormulaData[k - 1] >= SUB_) & (FormulaData[k - 1] <= MUL_))
 				{ rc= (-1 * i); return rc ; }
 
                 // At this point rc is still 1, so a success is always 1.

@@ -642,7 +642,7 @@ namespace CSharpClasses
                 if (KlammerAnz > 0) return -10000;
 
                 // The formula may not end on an operator (codes 3 to 6).
-                if (((FormulaData[(Position2 - 1)])) >= 3 && (((FormulaData[(Position2 - 1)])) <= MUL_)) return -1 * (Position1 - 1);
+                if (((FormulaData[(Position2 - 1)])) >= SUB_ && (((FormulaData[(Position2 - 1)])) <= MUL_)) return -1 * (Position1 - 1);
 
                 return Position2 - 1;
             }
@@ -684,7 +684,7 @@ namespace CSharpClasses
 
 
                 // Steps over a bracket or an operand to reach the operator that follows it.
-                if (FormulaData[DPos] <= 2)
+                if (FormulaData[DPos] <= KLAMMER_ZU)
                 {
                     DPos++;
                 }
