@@ -26,14 +26,14 @@ namespace CSharpClasses
         public byte[] FormulaStack = new byte[FormulaParser.MAX_FORMULASTACK];
         /// <summary>
         /// Index n holds the value of the constant whose token is 200 + n. At most 20 entries fit,
-        /// which matches the AnzConst == 20 check in DecodeString.
+        /// which matches the AnzConst == MAX_CONST check in DecodeString.
         /// </summary>
         public float[] ConstantBuffer = new float[FormulaParser.MAX_CONST];
 
 
         /// <summary>
-        /// DecodeString, ScanData and SetPosition use the literals 64, 40 and 20 directly. Changing
-        /// these sizes means changing those literals too.
+        /// SetPosition uses 63, the last index of FormulaData, as a literal. Changing
+        /// MAX_FORMULADATA means changing that literal too.
         /// </summary>
         public const short MAX_FORMULADATA = 64;
         public const short MAX_FORMULASTACK = 40;
@@ -171,7 +171,7 @@ namespace CSharpClasses
 
                 do
                 {
-                    if (hinten < 64) hinten++;
+                    if (hinten < MAX_FORMULADATA) hinten++;
                 } while (!((FormulaData[hinten] != 0) | (hinten == 63)));
 
                 do
@@ -186,7 +186,7 @@ namespace CSharpClasses
             if (vorne == 0)							// 1. Element ist der letzte Wert im String
                 pos = hinten;
 
-            else if (hinten == 64)					// 0 ist im Stack letzter Wert
+            else if (hinten == MAX_FORMULADATA)					// 0 ist im Stack letzter Wert
                 pos = vorne;
 
             else if (FormulaData[vorne] == KLAMMER_AUF)
@@ -325,7 +325,7 @@ namespace CSharpClasses
                                     return (-1 * i);
 
                                 // All 20 constant slots are already in use.
-                                if (AnzConst == 20)
+                                if (AnzConst == MAX_CONST)
                                     return (-1 * (i + 100 * (StringLen - 1)));
 
                                 // PointPos == StringLen means the number has no decimal point. The
@@ -522,7 +522,7 @@ namespace CSharpClasses
 
                             if (PointCount == 0) PointPos = StringLen;
 
-                            if (AnzConst == 20)
+                            if (AnzConst == MAX_CONST)
                                 return (-1 * (i + 100 * (StringLen - 1)));
 
                             // These limits have no sign to allow for, so they are one lower than
@@ -552,7 +552,7 @@ namespace CSharpClasses
 
                     // The check runs after every character. The 64th token is refused before any
                     // later write could go past the end of FormulaData.
-                    if (k == 64)
+                    if (k == MAX_FORMULADATA)
                         return -10001;
 
                 } while (i != buffer.Length);
@@ -605,11 +605,11 @@ namespace CSharpClasses
                     DataPointer++;
                     // The loop ends only when it reaches index 64. Reaching that index means every
                     // slot is empty and every token has been moved.
-                    if (DataPointer == 64) break;
+                    if (DataPointer == MAX_FORMULADATA) break;
 
                 }
 
-                if (StackPointer == 40)
+                if (StackPointer == MAX_FORMULASTACK)
                 { rc = (-10003); return rc; }
 
                 // The index moves past a bracket or an operand token so that it lands on the

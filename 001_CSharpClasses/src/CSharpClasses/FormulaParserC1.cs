@@ -145,7 +145,7 @@ namespace CSharpClasses
 
                 do
                 {
-                    if (hinten < 64) hinten++;
+                    if (hinten < MAX_FORMULADATA) hinten++;
                 } while (!((FormulaData[hinten] != 0) | (hinten == 63)));
 
                 do
@@ -159,7 +159,7 @@ namespace CSharpClasses
             if (vorne == 0)							// 1. Element ist der letzte Wert im String
                 pos = hinten;
 
-            else if (hinten == 64)					// 0 ist im Stack letzter Wert
+            else if (hinten == MAX_FORMULADATA)					// 0 ist im Stack letzter Wert
                 pos = vorne;
 
             else if (FormulaData[vorne] == KLAMMER_AUF)
@@ -297,7 +297,7 @@ namespace CSharpClasses
                                 if (StringLen == 1)
                                 {rc= (-1 * i); return rc;}
 
-                                if (AnzConst == 20)
+                                if (AnzConst == MAX_CONST)
                                 {rc= (-1 * (i + 100 * (StringLen - 1))); return rc;}
 
                                 // The lengths include the sign: "-1234567" is accepted and
@@ -581,7 +581,7 @@ namespace CSharpClasses
 
                             if (PointCount == 0) PointPos = StringLen;
 
-                            if (AnzConst == 20)
+                            if (AnzConst == MAX_CONST)
 					        { rc= (-1 * (i + 100 * (StringLen - 1))); return rc; }
 
                             // The limits are 7 characters without a decimal point and 8 with one:
@@ -610,7 +610,7 @@ namespace CSharpClasses
 
                     // The check runs after every character. The 64th token is refused before any
                     // later write could go past the end of FormulaData.
-                    if (k == 64)
+                    if (k == MAX_FORMULADATA)
 					{ rc= -10001; return rc ; }
 
                 } while (i != buffer.Length);
@@ -662,11 +662,11 @@ namespace CSharpClasses
                     DataPointer++;
                     // The loop ends only when it reaches index 64, which means every token has
                     // been moved.
-                    if (DataPointer == 64) break;
+                    if (DataPointer == MAX_FORMULADATA) break;
 
                 }
 
-                if (StackPointer == 40)
+                if (StackPointer == MAX_FORMULASTACK)
                 { rc = (-10003); return rc; }
 
                 // The index moves past a bracket or an operand token so that it lands on the
