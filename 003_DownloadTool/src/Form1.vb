@@ -23,7 +23,7 @@ Public Class Form1
 
         Try
             answer = MsgBox("There was an error during the download of the new HW4." & Chr(13) & "Please note that the programm use access to the Internet." & Chr(13) & "Do you like to try again when you start HW4 next time?", MsgBoxStyle.YesNo, "Download error")
-            If answer = 6 Then
+            If answer = MsgBoxResult.Yes Then
                 DeInstall.ReWriteIni(Path)
             End If
 
