@@ -77,7 +77,7 @@ Public Class frmAZHLLog
                 Case 4
                     ' This step needs DeviceMeasure from case 2. The version is the text before
                     ' the first "-" without its first character, e.g. "x1.20-abc" gives 1.2.
-                    Dim DeviceVersion As Single = CSng(Tools.GetSingleFromString(DeviceMeasure.Version.Split("-"c)(0).Substring(1), 0))
+                    Dim DeviceVersion As Single = Tools.GetSingleFromString(DeviceMeasure.Version.Split("-"c)(0).Substring(1), 0)
                     If DeviceVersion > 1.0 Then
                         ' Der Autostart/Stop Befehl ist nur bei neuerern Versionen implementiert
                         ' frueher wurde die Communication vom Hostlink falsch gebaut und das Uhren 
@@ -976,7 +976,7 @@ Public Class frmAZHLLog
             ' to 2 exist. Str gives positive numbers a leading space, hence Trim.
             For iCout As Integer = 0 To 99999
                 Dim Index As String
-                Index = CStr(Str(iCout)).Trim
+                Index = Str(iCout).Trim
                 DateFile = WirkPath & ProtokollFile & "_" & Index & Datentype
                 If System.IO.File.Exists(DateFile) = False Then
                     Exit For
@@ -1023,7 +1023,7 @@ Public Class frmAZHLLog
                     sw.WriteLine("__________________________________________________")
                     sw.WriteLine(LNG("$198DateiBenutzerüberwachung"))
                     sw.WriteLine(IniFile.StrHW4Set.sDefaultPathSEventUserFile & _
-                        "\HW4USER_" & CStr(Format(Now.Year, "0000")) & ".evt")
+                        "\HW4USER_" & Format(Now.Year, "0000") & ".evt")
                 End If
                 sw.WriteLine("__________________________________________________")
                 sw.WriteLine(LNG("$199Signatur"))

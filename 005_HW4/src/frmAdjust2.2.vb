@@ -492,7 +492,7 @@ Partial Public Class frmAdjust2
 
         ' A date of 01/01/2000 is treated as having no adjust date, so "NV" replaces the date
         ' label.
-        If Device.FDAInfo.HumiAdjustDate = CDate(#01/01/2000#) Then
+        If Device.FDAInfo.HumiAdjustDate = #01/01/2000# Then
           Label21.Visible = False
           lblHumiNa.Text = LNG("$260NV")
           lblHumiNa.Visible = True
@@ -542,7 +542,7 @@ Partial Public Class frmAdjust2
         lblTempAdjDate.Visible = True
         lblTempAdjID.Visible = True
 
-        If Device.FDAInfo.TempAdjustDate = CDate(#01/01/2000#) Then
+        If Device.FDAInfo.TempAdjustDate = #01/01/2000# Then
           lblTempAdjDate.Visible = False
           lblTempNa.Text = LNG("$260NV")
           lblTempNa.Visible = True

@@ -176,8 +176,8 @@ Partial Public Class frmAdjust2
 
         ' Die Werte gelangen bereits umgerechnet hierher! (In  °C bzw. %).
         luftFeuchteA1 = Device.SensorData.CalcA1(RohLuftFeuchte)
-        luftFeuchteA2 = Device.SensorData.CalcA2(CSng(RohLuftFeuchte + luftFeuchteA1))
-        luftFeuchteTK = Device.SensorData.CalcTK(CSng(RohLuftFeuchte + luftFeuchteA2 + luftFeuchteA1), IstTemperaturInDegreeC)
+        luftFeuchteA2 = Device.SensorData.CalcA2(RohLuftFeuchte + luftFeuchteA1)
+        luftFeuchteTK = Device.SensorData.CalcTK(RohLuftFeuchte + luftFeuchteA2 + luftFeuchteA1, IstTemperaturInDegreeC)
         AngezeigteLuftfeuchte = RohLuftFeuchte + luftFeuchteA1 + luftFeuchteA2 + luftFeuchteTK
 
         Return AngezeigteLuftfeuchte

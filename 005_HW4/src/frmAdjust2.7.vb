@@ -426,7 +426,7 @@ Partial Public Class frmAdjust2
 	Protected Sub SetupReadProgress(ByRef ReadObject As IReadProperty)
 		Try
 			Dim Elements() As String
-			Elements = CType(CObj(ReadObject).ReadCommand, String).Split(CStr(";"))
+			Elements = CType(CObj(ReadObject).ReadCommand, String).Split(";")
 			If Elements(0).StartsWith("ERD") Then
 				' Only ERD reads whose third field is above 50 show a bar. For example, 100 gives
 				' a maximum of 410.

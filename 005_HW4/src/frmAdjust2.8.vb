@@ -405,7 +405,7 @@ Partial Public Class frmAdjust2
         If TimeArr Is Nothing OrElse TimeArr.Length < 2 OrElse ValueArr Is Nothing OrElse ValueArr.Length < 2 Then Exit Sub
 
         ' TrackBar1.Value is the span in minutes back from now.
-        Dim StartTime As DateTime = Now.AddMinutes(CInt(TrackBar1.Value) * -1)
+        Dim StartTime As DateTime = Now.AddMinutes(TrackBar1.Value * -1)
 
         Dim cds As C1.Win.C1Chart.ChartDataSeries = RoChart1.ChartGroups.Group0.ChartData.SeriesList(0)
         If ChartMode = 0 Then

@@ -765,7 +765,7 @@ Public Class frmAdjustCRP
     Private Sub ZugangSelectChanged(sender As Object, e As EventArgs)
         Dim combo As ComboBox = DirectCast(sender, ComboBox)
         Dim s As ZugangSelect = DirectCast(combo.SelectedItem, ZugangSelect)
-        Dim newZugang As Zugang = DirectCast(s.Value, Zugang)
+        Dim newZugang As Zugang = s.Value
         ' Because the combos share a position, both raise this event for a single choice. This
         ' comparison keeps the device command from being sent twice.
         If Not newZugang = SelectedZugang Then

@@ -476,7 +476,7 @@ Partial Public Class frmAdjustLowDp
                 ' than 7 days old. Otherwise the new point is added to the current set. "No" keeps
                 ' the old points, and "Cancel" aborts the acquisition.
                 If (Device.FDA.AquireDate < Now.AddDays(-7)) Then
-                    res = CType(MsgBox(LNG("$157Es sind noch alte Messwerte erfasst, sollen diese vorher gelöscht werden?"), MsgBoxStyle.YesNoCancel, LNG("$054Messwert erfassen")), MsgBoxResult)
+                    res = MsgBox(LNG("$157Es sind noch alte Messwerte erfasst, sollen diese vorher gelöscht werden?"), MsgBoxStyle.YesNoCancel, LNG("$054Messwert erfassen"))
 
                     If res = MsgBoxResult.Yes Then
                         DeleteHumiAquired()

@@ -1418,13 +1418,13 @@ Public Class frmAlarm
             ' Reset first, so a header set without a marker is saved as unsorted.
             Me.m_Settings.SortColumn = -1
 
-            For i = 0 To CInt(ColumnOrder.Length - 1)
+            For i = 0 To ColumnOrder.Length - 1
                 If ColumnOrder(i) > 0 Then Neu.Add(Me.m_Settings.FormColumns.Item(ColumnOrder(i) - 1))
                 If i < Me.m_Settings.FormColumns.Count Then
-                    If lvColumns(CInt(Me.m_Settings.FormColumns.Item(i))).Text.StartsWith("<") Then
+                    If lvColumns(Me.m_Settings.FormColumns.Item(i)).Text.StartsWith("<") Then
                         Me.m_Settings.SortColumn = Me.m_Settings.FormColumns.Item(i)
                         Me.m_Settings.SortReversed = False
-                    ElseIf lvColumns(CInt(Me.m_Settings.FormColumns.Item(i))).Text.StartsWith(">") Then
+                    ElseIf lvColumns(Me.m_Settings.FormColumns.Item(i)).Text.StartsWith(">") Then
                         Me.m_Settings.SortColumn = Me.m_Settings.FormColumns.Item(i)
                         Me.m_Settings.SortReversed = True
                     End If

@@ -74,11 +74,11 @@ Public Class frmAwThermSetPoint
             End If
             If Not ok Then Exit Sub
 
-            m_SetPoint.TempSetpoint = CSng(RoVal(txtSetpoint.Text))
+            m_SetPoint.TempSetpoint = RoVal(txtSetpoint.Text)
             m_SetPoint.GuardTime = guard
             m_SetPoint.AwMode = CType(Math.Max(0, cbAwMode.SelectedIndex), AwThermAWMode)
-            m_SetPoint.MinHumiStability = CSng(RoVal(txtHumiStabi.Text))
-            m_SetPoint.MinTempStability = CSng(RoVal(txtTempStabi.Text))
+            m_SetPoint.MinHumiStability = RoVal(txtHumiStabi.Text)
+            m_SetPoint.MinTempStability = RoVal(txtTempStabi.Text)
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
