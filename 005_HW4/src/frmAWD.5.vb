@@ -148,9 +148,9 @@ Partial Public Class frmAWD
                             ' A failed write of the update date and ID is retried once after 2 s.
                             ' If the retry fails too, the labels are left as they are and the
                             ' status shows the error; the flash is logged in either case.
-                            If Device.Write(Device.Properties, -1) <> 0 Then
+                            If Device.Write(Device.Properties, -1) <> AsciiProtocol.eCODE.SUCCESS Then
                                 System.Threading.Thread.Sleep(2000)
-                                If Device.Write(Device.Properties, -1) <> 0 Then
+                                If Device.Write(Device.Properties, -1) <> AsciiProtocol.eCODE.SUCCESS Then
                                     Device.Properties.WriteMode = 0
                                     lblStatus.Text = LNG("$061Error")
                                     Var.INI.WriteUserEvt(Now, Var.eUserEventType.SOFTWAREUPDATE, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & FileName)

@@ -88,11 +88,11 @@ Public Class frmAZHLLog
                         ' Versions up to 1.0 count as success without a read. DeviceAutoLogCfg
                         ' stays Nothing, which hides the auto start/stop controls and skips
                         ' writing them.
-                        Response = 0
+                        Response = AsciiProtocol.eCODE.SUCCESS
                         DeviceAutoLogCfg = Nothing
                     End If
                 End Select
-                If Response = 0 Then
+                If Response = AsciiProtocol.eCODE.SUCCESS Then
                     Thread.Sleep(20)
                     RetryCount = 0
                 Else
@@ -697,7 +697,7 @@ Public Class frmAZHLLog
 
     Private Sub DownloadWorker_completed(sender As Object, e As RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
         Try
-            If CInt(e.Result) = 0 Then
+            If CInt(e.Result) = AsciiProtocol.eCODE.SUCCESS Then
                 lblDownloadTime.Text = "0s"
                 ProgressBar1.Value = ProgressBar1.Maximum
                 ' The header is written first because it creates the file; the data is then

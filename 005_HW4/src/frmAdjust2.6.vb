@@ -227,7 +227,7 @@ Partial Public Class frmAdjust2
     Try
       ' Preset so that an exception caught by the generic Catch returns this code rather than a
       ' Write result, and the caller aborts.
-      ProgramAdjustRange = CType(100, eCODE)
+      ProgramAdjustRange = eCODE.UNDEFINED
       Dim sign As Char = Me.txbAdjustRange.Text.Trim.Chars(0)
       Dim fvalue As Single = _
           Var.RoVal(Me.txbAdjustRange.Text.Trim.Remove(0, 1))

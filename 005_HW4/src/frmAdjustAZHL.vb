@@ -424,7 +424,7 @@ Public Class frmAdjustAZHL
                         DevCommOK = Me.Device.Read(Me.DeviceStatus)
                 End Select
 
-                If DevCommOK = 0 Then
+                If DevCommOK = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(20)
                     FailCounter = 0
                 Else
@@ -440,7 +440,7 @@ Public Class frmAdjustAZHL
             '--
             '-- Communication Check
             '--
-            If DevCommOK = 0 Then
+            If DevCommOK = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Me.ThreadWorker.ReportProgress(1) 'Communication ready, go ahead
                 Do Until Me.ThreadWorker.CancellationPending
                     ' NextTimeCo starts as Date.MinValue, so the first poll happens at once. After

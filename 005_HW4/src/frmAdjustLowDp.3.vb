@@ -160,7 +160,7 @@ Partial Class frmAdjustLowDp
                     ' A Measure reply with both humidity and temperature NaN is treated as a
                     ' failed read, so this step is retried like any other error.
                     If (Single.IsNaN(Device.Measure.Probe(0).Humi) And Single.IsNaN(Device.Measure.Probe(0).Temp)) Then
-                        MyCode = 107 - 5 'Communication error
+                        MyCode = IxlaVia.AsciiProtocol.eCODE.DATA_ERROR 'Communication error
                     End If
                 End If
                 If MyCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then

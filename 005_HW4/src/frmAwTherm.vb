@@ -118,7 +118,7 @@ Public Class frmAwTherm
             'Things that are needed for the overview tab
             While idx = 0
                 state = _Device.Read(_DeviceInfo)
-                If state = 0 Then
+                If state = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     ' Progress 0 is the only value ever reported. It is sent before idx is
                     ' incremented.
                     _ThreadWorker.ReportProgress(idx)
