@@ -680,9 +680,7 @@ Public Class frmAZHLLog
             ' never report progress twice.
             AddHandler Device.ReadLogDataProgress, AddressOf DownloadProgressUpdate
             DeviceLogFile = New HL1.HL1DeviceLogFile
-            Dim Response As AsciiProtocol.eCODE
-            Response = Device.ReadLogFile(DeviceLogFile)
-            e.Result = Response
+            e.Result = Device.ReadLogFile(DeviceLogFile)
         Catch ex As Exception
             Event_Logg(ex)
         Finally
@@ -1072,8 +1070,7 @@ Public Class frmAZHLLog
             MsgString = String.Format("{0}: {1}", LNG("$040Aufzeichnen"), If(logActive.Value, LNG("$102aktiviert"), LNG("$101stoppt")))
         End If
 
-        Dim newText = String.Format("{0}{1}{2}: {3}", MsgString, Environment.NewLine, LNG("$041Status"), statusText)
-        tsslStatus.Text = newText
+        tsslStatus.Text = String.Format("{0}{1}{2}: {3}", MsgString, Environment.NewLine, LNG("$041Status"), statusText)
     End Sub
 
     Private Sub UpdateTimer_Tick(ByVal state As Object)

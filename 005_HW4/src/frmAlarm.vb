@@ -1844,8 +1844,7 @@ Public Class frmAlarm
                     ' builds a string per entry.
                     If (Filter) AndAlso (FilterEntry(AlarmFile.Alarms(i))) Then
                         validCount += 1
-                        Dim Entry As ListViewItem = CreateNewEntry(AlarmFile.Alarms(i))
-                        Entrys.Add(Entry)
+                        Entrys.Add(CreateNewEntry(AlarmFile.Alarms(i)))
                     End If
 
                     If Me.CurrentView.Mode = eViewMode.VIEW_25 And validCount = 25 Then
@@ -2071,8 +2070,7 @@ Public Class frmAlarm
                 If entry.CancelText IsNot Nothing Then R1.Append(entry.CancelText)
             ElseIf column Is Me.lvColumns(6) Then
                 If entry.DeviceID = "X" Then
-                    Dim Name As String = INI.ReadLanguageFile("[form.Alarm]", "000120")
-                    R1.Append(Name)
+                    R1.Append(INI.ReadLanguageFile("[form.Alarm]", "000120"))
                 Else
                     R1.Append(Var.GetDefaultDeviceName(entry.DeviceID, entry.DeviceType))
                 End If

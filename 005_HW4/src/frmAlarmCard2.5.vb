@@ -184,8 +184,7 @@ Partial Public Class frmAlarmCard2
         Try
             ' A locked device may still have its events read, but not cleared.
             If (DeviceLock) Then
-                Dim s As String = Var.INI.ReadLanguageFile("[form.sys1b]", "000025")
-                MsgBox(s)
+                MsgBox(Var.INI.ReadLanguageFile("[form.sys1b]", "000025"))
                 Return
             End If
 

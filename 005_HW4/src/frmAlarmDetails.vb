@@ -419,8 +419,7 @@ Public Class frmAlarmDetails
         If (e.KeyCode = Keys.Right Or e.KeyCode = Keys.Up) And ListBox1.Visible Then
             ListBox1.Focus()
         ElseIf CheckKey(e.KeyCode) Then
-            Dim lst = GetItems(Me.txtAlarmCancel.Text)
-            ShowListbox(lst, sender)
+            ShowListbox(GetItems(Me.txtAlarmCancel.Text), sender)
         End If
     End Sub
 
