@@ -257,8 +257,8 @@ Public Class UCtrlNet
       ' second White, and so on. Rows are repainted with this base before alarm colours are laid
       ' on top.
       For i As Integer = 1 To NetCnf.Length - 1
-        If Not BTDic.ContainsKey(CInt(NetCnf(i).imeIndex)) Then
-          BTDic.Add(CInt(NetCnf(i).imeIndex), IIf((colorCount Mod 2) = 1, Color.White, Color.WhiteSmoke))
+        If Not BTDic.ContainsKey(NetCnf(i).imeIndex) Then
+          BTDic.Add(NetCnf(i).imeIndex, IIf((colorCount Mod 2) = 1, Color.White, Color.WhiteSmoke))
           colorCount += 1
         End If
       Next
@@ -1061,7 +1061,7 @@ Public Class UCtrlNet
           ' Serial numbers shorter than 10 characters are left-padded with zeros, e.g. "12345"
           ' becomes "0000012345". So sUnitSnr is never empty and never equals the placeholder in
           ' NetCnf(0).
-          If NetCnf(TmpNetCnf).sUnitSnr.Length < 10 Then NetCnf(TmpNetCnf).sUnitSnr = NetCnf(TmpNetCnf).sUnitSnr.PadLeft(10, CChar("0"))
+          If NetCnf(TmpNetCnf).sUnitSnr.Length < 10 Then NetCnf(TmpNetCnf).sUnitSnr = NetCnf(TmpNetCnf).sUnitSnr.PadLeft(10, "0"c)
           NetCnf(TmpNetCnf).iunitProbNr = vp
           NetCnf(TmpNetCnf).sUnitName = StrUnit(IndexNr).sUnitsName
           NetCnf(TmpNetCnf).imeIndex = IndexNr
@@ -1233,7 +1233,7 @@ Public Class UCtrlNet
   ''' </summary>
   Private Sub SetSelectedListViewItems(ByVal configString As String)
     If configString IsNot Nothing Then
-      Dim devices As String() = configString.Split(CChar(";"))
+      Dim devices As String() = configString.Split(";"c)
 
       Dim Column As Integer
       Dim Row As Integer

@@ -130,7 +130,7 @@ Partial Public Class uCtrlSingle
         For Each Item As RoListView.tsSelectedInfo In SelectedItems
             ' Each selected cell is packed as Row * 64 + Column and followed by a semicolon; row
             ' 2, column 3 gives "131;". With no selection the result stays Nothing.
-            Result &= Format(CInt(Item.Row * 64 + Item.Column), "0") & ";"
+            Result &= Format(Item.Row * 64 + Item.Column, "0") & ";"
         Next
         Return Result
     End Function

@@ -242,7 +242,7 @@ Partial Public Class uCtrlSingle
                     ' not stack duplicate rows. Its sub-item styles are set apart from the row.
                     If (LsVOPC.Items.Count <> 4) Then
                         Dim tLstViTmp As ListViewItem
-                        tLstViTmp = LsVOPC.Items.Add(CStr(4), 3)
+                        tLstViTmp = LsVOPC.Items.Add("4", 3)
                         tLstViTmp.UseItemStyleForSubItems = False
                         tLstViTmp.SubItems.Add("")
                         tLstViTmp.SubItems.Add("")
