@@ -171,7 +171,7 @@ Public Class uCtrlAutoDownload
                 m_setting.MailPDF = cbSendPDF.Checked
                 m_setting.MailAddresses = tbMailReceivers.Text
 
-                If m_setting.Intervall = 0 Then
+                If m_setting.Intervall = AutoDownloadSetting.DownloadInterval.Daily Then
                     ' Whole days from the base date to today, plus one, gives tomorrow.
                     m_setting.NextDownloadDate = DateDiff(DateInterval.Day, New Date(630822816000000000), Now()) + 1
                 ElseIf m_setting.Intervall = AutoDownloadSetting.DownloadInterval.Weekly Then

@@ -184,7 +184,7 @@ Public Class UCtrlNet
     Try
       If INI.StrHW4Set.bTrendVisible And Probe < 9 Then
         If Value = 0 Then
-          If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Trend = 0 Then
+          If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Trend = Command.eTrend.NO_TREND Then
             myString = "  "
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Trend = Command.eTrend.TREND_DOWN Then
@@ -198,7 +198,7 @@ Public Class UCtrlNet
           End If
         End If
         If Value = 1 Then
-          If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Trend = 0 Then
+          If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Trend = Command.eTrend.NO_TREND Then
             myString = "  "
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Trend = Command.eTrend.TREND_DOWN Then
@@ -212,7 +212,7 @@ Public Class UCtrlNet
           End If
         End If
         If Value = 2 Then
-          If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).CalcStatus.Trend = 0 Then
+          If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).CalcStatus.Trend = Command.eTrend.NO_TREND Then
             myString = "  "
           End If
           If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).CalcStatus.Trend = Command.eTrend.TREND_DOWN Then
@@ -819,7 +819,7 @@ Public Class UCtrlNet
               'Open Digital1
               If LsVOnlineData.Columns(mySelectedInfo(SelCount).Column).Text = INI.ReadLanguageFile("[form.uCtrlNet]", "000011").Trim Or _
                  LsVOnlineData.Columns(mySelectedInfo(SelCount).Column).Text = INI.ReadLanguageFile("[form.uCtrlNet]", "000013").Trim Then
-                If StrUnit(UnitIndex).bSeeODFormProgNT AndAlso (CInt(StrMyUnitDB(UnitIndex).MyData.OptionType) <> 0 Or StrUnit(UnitIndex).sUnitID = "A") Then
+                If StrUnit(UnitIndex).bSeeODFormProgNT AndAlso (StrMyUnitDB(UnitIndex).MyData.OptionType <> Command.eOptionType.OPTION_NONE Or StrUnit(UnitIndex).sUnitID = "A") Then
                   ' Both digital slots are charted with probe number 7.
                   chartSelection.Add(MultiChartControl.ChartType.Dig1, UnitIndex, 7, 0)
                 End If
@@ -828,7 +828,7 @@ Public Class UCtrlNet
               'Open Digital2
               If LsVOnlineData.Columns(mySelectedInfo(SelCount).Column).Text = INI.ReadLanguageFile("[form.uCtrlNet]", "000012").Trim Or _
                  LsVOnlineData.Columns(mySelectedInfo(SelCount).Column).Text = INI.ReadLanguageFile("[form.uCtrlNet]", "000014").Trim Then
-                If StrUnit(UnitIndex).bSeeODFormProgNT AndAlso (CInt(StrMyUnitDB(UnitIndex).MyData.OptionType) <> 0 Or StrUnit(UnitIndex).sUnitID = "A") Then
+                If StrUnit(UnitIndex).bSeeODFormProgNT AndAlso (StrMyUnitDB(UnitIndex).MyData.OptionType <> Command.eOptionType.OPTION_NONE Or StrUnit(UnitIndex).sUnitID = "A") Then
                   chartSelection.Add(MultiChartControl.ChartType.Dig2, UnitIndex, 7, 1)
                 End If
               End If

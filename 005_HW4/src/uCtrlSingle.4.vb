@@ -19,13 +19,13 @@ Partial Public Class uCtrlSingle
     ''' <param name="SubItem">Spaltennummer, in der die Daten dargestellt werden</param>
     ''' <param name="Trend">Trend in der stelle des Sensors</param>
     Private Sub ShowValue1(ByVal UnitIndex As Integer, ByVal Probe As Integer, ByVal SubItem As Integer, ByVal Trend As String)
-        ' Only status value 0 shows the formatted number with unit and trend. NOT_VISIBLE leaves
+        ' Only status VALID shows the formatted number with unit and trend. NOT_VISIBLE leaves
         ' the cell blank and every other status shows "---". The alert colour is set in all three
         ' cases.
         Try
             'Show Value
 
-            If CInt(StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Value) = 0 Then
+            If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Value = Command.eValueStatus.VALID Then
                 DataItem(Probe).SubItems(SubItem).Text = AutoFormat(StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1) + StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Unit & Trend
             Else
                 If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value1Status.Value = Command.eValueStatus.NOT_VISIBLE Then
@@ -56,7 +56,7 @@ Partial Public Class uCtrlSingle
         ' Same rules as ShowValue1, applied to Value2, its unit and its status.
         Try
             'Show Value
-            If CInt(StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Value) = 0 Then
+            If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Value = Command.eValueStatus.VALID Then
                 DataItem(Probe).SubItems(SubItem).Text = AutoFormat(StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2) + StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Unit & Trend
             Else
                 If StrMyUnitDB(UnitIndex).MyData.Probe(Probe).Value2Status.Value = Command.eValueStatus.NOT_VISIBLE Then
@@ -202,19 +202,19 @@ Partial Public Class uCtrlSingle
                     ' directly after its unit.
                     If IniFile.StrHW4Set.bTrendVisible Then
                         Trend = ""
-                        If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend) = 0 Then Trend = "  "
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.NO_TREND Then Trend = "  "
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_DOWN Then Trend = " -"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_UP Then Trend = " +"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Trend = Command.eTrend.TREND_STABLE Then Trend = " ="
 
                         TrendVal2 = ""
-                        If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend) = 0 Then TrendVal2 = "   "
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.NO_TREND Then TrendVal2 = "   "
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_DOWN Then TrendVal2 = " -"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_UP Then TrendVal2 = " +"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Trend = Command.eTrend.TREND_STABLE Then TrendVal2 = " ="
 
                         TrendCalc = ""
-                        If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend) = 0 Then TrendCalc = "  "
+                        If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.NO_TREND Then TrendCalc = "  "
                         If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_DOWN Then TrendCalc = " -"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_UP Then TrendCalc = " +"
                         If StrMyUnitDB(i).MyData.Probe(iProbe).CalcStatus.Trend = Command.eTrend.TREND_STABLE Then TrendCalc = " ="
@@ -234,7 +234,7 @@ Partial Public Class uCtrlSingle
                         DataItem(iProbe).SubItems(COL.Index).BackColor = Color.White
 
                         'KANALNUMMER
-                        If CInt(HeaderKonfig(COL.Index)) = 0 Then 'KANALNUMMER
+                        If HeaderKonfig(COL.Index) = eHeaderType.PROBE_NUMBER Then 'KANALNUMMER
                             If iProbe < 7 Then
 
                                 ' Only rows 0 to 6 get a channel number. Str puts a leading space
@@ -261,7 +261,7 @@ Partial Public Class uCtrlSingle
                         'SENSOR TYPE
                         If HeaderKonfig(COL.Index) = eHeaderType.PROBE_TYPE Then 'Sensor Type
 
-                            If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Type) = 0 Then
+                            If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.HYGROCLIP Then
                                 DataItem(iProbe).SubItems(COL.Index).Text = Var.INI.ReadLanguageFile("[form.uCtrlSingle.measure]", "000060")
                             End If
                             If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.DISABLED Then
@@ -318,9 +318,9 @@ Partial Public Class uCtrlSingle
                         'HUMIDITY (VALUE 1)
                         If HeaderKonfig(COL.Index) = eHeaderType.HUMI Then  'HUMIDITY
                             If iProbe < 7 Then
-                                ' A probe type of 0 is shown in the humidity column in the same
+                                ' A HYGROCLIP probe is shown in the humidity column in the same
                                 ' way as SENSIRION or AZHL probes.
-                                If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Type) = 0 Then ShowValue1(i, iProbe, COL.Index, Trend)
+                                If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.HYGROCLIP Then ShowValue1(i, iProbe, COL.Index, Trend)
                                 If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.AZHL Then ShowValue1(i, iProbe, COL.Index, Trend)
                                 If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.SENSIRION Then ShowValue1(i, iProbe, COL.Index, Trend)
                                 If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.ANALOG_HUMI_TEMP Then ShowValue1(i, iProbe, COL.Index, Trend)
@@ -356,7 +356,7 @@ Partial Public Class uCtrlSingle
                         'TEMP (VALUE 2)
                         If HeaderKonfig(COL.Index) = eHeaderType.TEMP Then
                             If iProbe < 7 Then
-                                If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Type) = 0 Then ShowValue2(i, iProbe, COL.Index, TrendVal2)
+                                If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.HYGROCLIP Then ShowValue2(i, iProbe, COL.Index, TrendVal2)
                                 If StrMyUnitDB(i).MyData.Probe(iProbe).Type = Command.eProbeType.AZHL Then ShowValue2(i, iProbe, COL.Index, TrendVal2)
                                 ' AZTL probes put Value 1, with the Value 1 trend, into the
                                 ' temperature column. Every other type listed here uses Value 2.
@@ -393,7 +393,7 @@ Partial Public Class uCtrlSingle
                         'DIGITAL_INPUT
                         If HeaderKonfig(COL.Index) = eHeaderType.DIGITAL_INPUT1 Or HeaderKonfig(COL.Index) = eHeaderType.VALUE1 Then
                             If iProbe = 7 Then
-                                If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Value) = 0 Then
+                                If StrMyUnitDB(i).MyData.Probe(iProbe).Value1Status.Value = Command.eValueStatus.VALID Then
                                     ' Row 7 shows the raw Value1 with no AutoFormat and no unit.
                                     DataItem(iProbe).SubItems(COL.Index).Text = StrMyUnitDB(i).MyData.Probe(iProbe).Value1
                                 Else
@@ -410,7 +410,7 @@ Partial Public Class uCtrlSingle
 
                         If HeaderKonfig(COL.Index) = eHeaderType.DIGITAL_INPUT2 Or HeaderKonfig(COL.Index) = eHeaderType.VALUE2 Then
                             If iProbe = 7 Then
-                                If CInt(StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Value) = 0 Then
+                                If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Value = Command.eValueStatus.VALID Then
                                     DataItem(iProbe).SubItems(COL.Index).Text = StrMyUnitDB(i).MyData.Probe(iProbe).Value2
                                 Else
                                     If StrMyUnitDB(i).MyData.Probe(iProbe).Value2Status.Value = Command.eValueStatus.NOT_VISIBLE Then
@@ -514,7 +514,7 @@ Partial Public Class uCtrlSingle
                     ' below, and channel-number cells are cleared.
                     DataItem(iProbe).SubItems(COL.Index).BackColor = Color.White
                     'KANALNUMMER
-                    If CInt(HeaderKonfig(COL.Index)) = 0 Then 'KANALNUMMER
+                    If HeaderKonfig(COL.Index) = eHeaderType.PROBE_NUMBER Then 'KANALNUMMER
 
                         DataItem(iProbe).SubItems(COL.Index).Text = ""
                     End If
