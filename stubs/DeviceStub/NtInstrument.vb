@@ -69,7 +69,7 @@ Public Class NtInstrument
         For p As Integer = 0 To 6
             Dim r As Integer = PROBE_RECORD + p * 60
             If p < CONNECTED Then
-                Props(r) = 12 ' HYGROCLIP2
+                Props(r) = HYGROCLIP2
                 PutText("Probe " & (p + 1), Props, r + 1, 12)
                 PutSingle(0, Props, r + 14) : PutSingle(100, Props, r + 18) : PutSingle(1, Props, r + 22)
                 PutSingle(-40, Props, r + 26) : PutSingle(60, Props, r + 30) : PutSingle(1, Props, r + 34)
