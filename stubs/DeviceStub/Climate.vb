@@ -51,8 +51,7 @@ Public Class Climate
                         + 0.00391838 * RH ^ 1.5 * Math.Atan(0.023101 * RH) - 4.686035
             Case 4 ' enthalpy
                 Name = "H" : Unit = "kJ/kg"
-                Value = 1.006 * T + 0.622 * E / (PRESSURE - E) * (2501.0 + 1.86 * T)
-                Return Value
+                Return 1.006 * T + 0.622 * E / (PRESSURE - E) * (2501.0 + 1.86 * T)
             Case 5 ' vapour concentration
                 Name = "Dv" : Unit = "g/m3"
                 Return 216.7 * E / (273.15 + T)
