@@ -749,7 +749,7 @@ Partial Public Class MultiChartControl
                                 grname = Var.StrMyUnitDB(s.DeviceIdx).MyData.InstrumentName
                             End If
                             GraphSettings.Name = grname
-                            GraphSettings.VisibleState = CType(2, RoChart.GraphSettings.eVisibleState)
+                            GraphSettings.VisibleState = RoChart.GraphSettings.eVisibleState.Visible
                             ch.UpdateGraph(i, GraphSettings, xdatD.ToArray, ydatS.ToArray)
                         End If
                     End If
