@@ -490,7 +490,7 @@ Public Class FormelInterpreter
                     If FormulaPos = 51 Then Exit Do
                 End If
                 ' Checked once per round, while a round can push up to three tokens.
-                If StackPos = 25 Then ScanData = -10003 : Exit Function
+                If StackPos = MAX_FORMULASTACK Then ScanData = -10003 : Exit Function
                 If FormulaData(FormulaPos) <= KLAMMER_ZU Then FormulaPos = FormulaPos + 1
                 If FormulaData(FormulaPos) >= 100 Then FormulaPos = FormulaPos + 1
                 If (FormulaData(FormulaPos) = SUB_ Or FormulaData(FormulaPos) = ADD_) Then
@@ -558,7 +558,7 @@ Public Class FormelInterpreter
                 FormulaStack(TempInt) = 0
             Next
 
-            For TempInt = 0 To 10
+            For TempInt = 0 To MAX_CONST
                 ConstantBuffer(TempInt) = 0
             Next
 
