@@ -231,7 +231,7 @@ Public Class ChangeIP
                 If objReply.Status = IPStatus.Success Then
                     eCode = Not 0
                 Else
-                    eCode = 0
+                    eCode = Protocol.eCODE.SUCCESS
                 End If
             Loop Until eCode = Protocol.eCODE.SUCCESS Or iTry = 50
 
