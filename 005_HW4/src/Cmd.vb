@@ -61,9 +61,6 @@ Public Module Cmd
     ReadIMConfig = 64
   End Enum
 
-  ''' <summary>Test numbers of the Test command used here (see IxlaVia.HygroLogNT.eTest).</summary>
-  Private Const TEST_KONTRAST As Integer = 13
-
   ''' <summary>Bytes asked for per ReadFile frame.</summary>
   Private Const FILE_BLOCK As Integer = 512
 
@@ -359,7 +356,7 @@ Public Module Cmd
   Public Function UpdateDisplayContrast(ByVal Settings As Protocol.tsCommSettings, ByVal ID As Char, ByVal Address As Byte, ByVal Contrast As Byte) As eCode
     Try
       Dim Device As Link = Connect(Settings, ID, Address)
-      Dim Parameter As New HygroLogNT.TestCommand With {.TestNumber = CType(TEST_KONTRAST, HygroLogNT.eTest), .Kontrast = Contrast}
+      Dim Parameter As New HygroLogNT.TestCommand With {.TestNumber = HygroLogNT.eTest.Kontrast, .Kontrast = Contrast}
       Return Run(Settings, Function() Device.WriteTest(Parameter))
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
