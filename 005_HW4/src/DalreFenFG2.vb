@@ -634,7 +634,7 @@ Public Class DalreFenFG2
                                     Dim sAddress0 As String = sSplit(0)
                                     ' 8766 is the port used for gateways, the local dongle server
                                     ' and its shutdown socket alike.
-                                    Dim newInterf As New FG2(sAddress0, 8766)
+                                    Dim newInterf As New FG2(sAddress0, FG2.DEFAULT_PORT)
                                     _Interfaces.Add(sAddress0, newInterf)
                                 End If
                             End If
@@ -1154,7 +1154,7 @@ Public Class DalreFenFG2
     ''' </summary>
     Public Shared Function DetectUsbDongle() As Boolean
         If _NetDongleProcess Is Nothing Then Return False
-        Dim interf As New FG2("127.0.0.1", 8766)
+        Dim interf As New FG2("127.0.0.1", FG2.DEFAULT_PORT)
         If interf.Connect() Then
             _NetDongleInfo = interf.ReadInterfaceInfos()
             interf.Disconnect()
@@ -1257,7 +1257,7 @@ Public Class DalreFenFG2
     Private Shared Sub SendNetDongleShutdownSignal()
         'Einfügen am 07.02.2014
         Try
-            Using sock As New System.Net.Sockets.TcpClient("127.0.0.1", 8766)
+            Using sock As New System.Net.Sockets.TcpClient("127.0.0.1", FG2.DEFAULT_PORT)
                 Dim pushData As Byte() = System.Text.Encoding.UTF8.GetBytes(String.Format("Q{0}{0}", Chr(10)))
                 sock.GetStream.Write(pushData, 0, pushData.Length)
                 sock.ReceiveTimeout = 5000
@@ -1292,7 +1292,7 @@ Public Class DalreFenFG2
     ''' </summary>
     Public Shared Function UpdateProBoxNetSettings(ipAdress As Net.IPAddress, setSettings As Discovery.DiscoveryResult) As Boolean
         Monitor.Enter(_Lock)
-        Dim interf As New FG2(ipAdress.ToString(), 8766)
+        Dim interf As New FG2(ipAdress.ToString(), FG2.DEFAULT_PORT)
         Try
             If (interf.Connect()) Then
                 Dim info As Model.InterfaceEntry = interf.ReadInterfaceInfos()
@@ -1366,7 +1366,7 @@ Public Class DalreFenFG2
         _AbortRssi.Reset()
         Do
             Monitor.Enter(_Lock)
-            Dim interf As New FG2(addr, 8766)
+            Dim interf As New FG2(addr, FG2.DEFAULT_PORT)
             Try
                 If interf.Connect() Then
                     Dim helloList As List(Of Model.HelloEntry) = interf.ReadHelloList()
