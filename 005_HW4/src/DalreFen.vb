@@ -597,7 +597,7 @@ Public Class DalreFen
         Try
             For round As Integer = 1 To Math.Max(rounds, 1)
                 For Each res As Discovery.DiscoveryResult In Discovery.Discover()
-                    If [Enum].IsDefined(GetType(Model.InterfaceEntry.EInterfaceType), res.DeviceType) AndAlso res.DeviceType <> 0 Then Continue For
+                    If [Enum].IsDefined(GetType(Model.InterfaceEntry.EInterfaceType), res.DeviceType) AndAlso res.DeviceType <> Model.InterfaceEntry.EInterfaceType.Unknow Then Continue For
                     Dim newIp As New InterfaceInfo(res.IP.ToString, String.Format("V{0:0.0}", res.HFVersion))
                     newIp.SetMac(res.MAC)
                     If result.Exists(Function(i) i.MAC = newIp.MAC) Then Continue For
