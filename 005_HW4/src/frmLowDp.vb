@@ -771,8 +771,8 @@ Public Class frmLowDp
             ' Only the report made with bNewUnitProcoll logs user events; the menu report passes
             ' False.
             If UserEvent Then
-                INI.WriteUserEvt(Now, 264, Filename)     'Protokoll erstellt
-                INI.WriteUserEvt(Now, 266, AddChkResult) 'CheckSumme
+                INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll, Filename)     'Protokoll erstellt
+                INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll_File_Chksum, AddChkResult) 'CheckSumme
             End If
 
             Return Filename
@@ -930,7 +930,7 @@ Public Class frmLowDp
                             If Device.Read(Device.Measure) = AsciiProtocol.eCODE.SUCCESS Then lblDeviceVersionData.Text = Device.Measure.Version
 
                             lblStatus.Text = LNG("$060Update beendet")
-                            INI.WriteUserEvt(Now, 344, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & Filename)
+                            INI.WriteUserEvt(Now, Var.eUserEventType.SOFTWAREUPDATE, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & Filename)
 
                         Else
                             lblStatus.Text = LNG("$061Error")

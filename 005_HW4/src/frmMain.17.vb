@@ -31,7 +31,7 @@ Partial Friend Class frmMain
                             ' Zeit updaten
                             sMeldung = Format(IniFile.StrLiscense.ByLiscenseID, "00") + " " + Format(IniFile.StrLiscense.lLiscenseSNR, "00000000") + " " + Format(IniFile.StrLiscense.lLiscenseKey, "00000")
                             If Cmd.UpdateTime(dCommSettings, IniFile.StrUnit(i).sUnitID, IniFile.StrUnit(i).byUnitAddress, sMeldung, Var.sMeName) = ACK Then
-                                Var.INI.WriteUserEvt(Now(), 271, IniFile.StrUnit(i).sUnitsName + "  " + IniFile.StrUnit(i).sUnitSerialNumber)
+                                Var.INI.WriteUserEvt(Now(), Var.eUserEventType.TIMECHANGE, IniFile.StrUnit(i).sUnitsName + "  " + IniFile.StrUnit(i).sUnitSerialNumber)
                             Else
                                 TimeSynch = False
                             End If

@@ -341,7 +341,7 @@ Partial Public Class frmPF4
 				' address, so later commands reach it. A failed address write does not stop the
 				' property write.
 				If ret = AsciiProtocol.eCODE.SUCCESS Then
-					Var.INI.WriteUserEvt(Now, 273, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
+					Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_AdressOpt, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
 					IniFile.StrUnit(INI_Index).byUnitAddress = NewAddress
 					Device.Address = NewAddress
 				End If
@@ -355,7 +355,7 @@ Partial Public Class frmPF4
 				ret = Device.Read(Device.Measure)
 			End If
 			If ret = AsciiProtocol.eCODE.SUCCESS Then
-				Var.INI.WriteUserEvt(Now, 267, String.Format("{0} {1}", Device.MFG.DeviceName, Device.MFG.SerialNumber))
+				Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_DeviceOpt, String.Format("{0} {1}", Device.MFG.DeviceName, Device.MFG.SerialNumber))
 				Dim AnzahlAlarmSonden As Integer = Device.Measure.Probe.Length
 				' ReDim without Preserve discards all stored alarm entries for this unit; with no
 				' probes the array becomes empty.

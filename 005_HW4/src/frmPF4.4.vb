@@ -87,7 +87,7 @@ Partial Public Class frmPF4
                 If IxlaVia.DeviceBase.LoadFromXML(source, Device.Language) = True Then
                     If Device.Write(Device.Language, -1) = 0 Then
                         lblStatus.Text = LNG("$002OK")
-                        INI.WriteUserEvt(Now, 277, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & ofd.FileName)
+                        INI.WriteUserEvt(Now, Var.eUserEvent.Write_LanguageOpt, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & ofd.FileName)
                     Else
                         lblStatus.Text = LNG("$006Fehler")
                     End If

@@ -79,7 +79,7 @@ Partial Public Class frmRoPcb
                 If IxlaVia.DeviceBase.LoadFromXML(FileToOpen, Device.Language) = True Then
                     If Device.Write(Device.Language) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                         lblStatus.Text = LNG("$002OK")
-                        Var.INI.WriteUserEvt(Now, 277, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " &  openFileDialog1.FileName)
+                        Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_LanguageOpt, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " &  openFileDialog1.FileName)
                     Else
                         lblStatus.Text = LNG("$006Fehler")
                     End If

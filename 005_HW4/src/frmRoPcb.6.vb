@@ -330,8 +330,8 @@ Partial Public Class frmRoPcb
             ' Events 264 and 266 record the file name and the checksum result. The menu handler
             ' passes False, so it skips them.
             If (UserEvent) Then
-                Var.INI.WriteUserEvt(Now, 264, sFilename)                       ' Protokoll Datei erstellt\n%s
-                Var.INI.WriteUserEvt(Now, 266, sN)                              ' ChkSum erstellt\n%s
+                Var.INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll, sFilename)                       ' Protokoll Datei erstellt\n%s
+                Var.INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll_File_Chksum, sN)                              ' ChkSum erstellt\n%s
             End If
 
             sResult = sFilename
@@ -492,7 +492,7 @@ Partial Public Class frmRoPcb
 
                             lblStatus.Text = LNG("$060Update beendet")
 
-                            Var.INI.WriteUserEvt(Now, 344, Device.MFG.DeviceName + " " + Device.MFG.SerialNumber + " " + sFilename)                       ' FW Update
+                            Var.INI.WriteUserEvt(Now, Var.eUserEventType.SOFTWAREUPDATE, Device.MFG.DeviceName + " " + Device.MFG.SerialNumber + " " + sFilename)                       ' FW Update
                         Else
                             lblStatus.Text = LNG("$061Error")
                             Me.pbProgress.Visible = False

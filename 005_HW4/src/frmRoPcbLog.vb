@@ -1277,8 +1277,8 @@ Public Class frmRoPcbLog
             Dim FI2 As New FileInfo(UnitFileName)
             If FI2.Exists = True Then FI2.Attributes = FileAttributes.ReadOnly
 
-            INI.WriteUserEvt(Now, 264, UnitFileName)        ' file created...
-            INI.WriteUserEvt(Now, 266, CheckSumID)
+            INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll, UnitFileName)        ' file created...
+            INI.WriteUserEvt(Now, Var.eUserEvents.Protokoll_File_Chksum, CheckSumID)
             GenerateProtocoll = UnitFileName
 
         Catch ex As Exception

@@ -94,7 +94,7 @@ Partial Public Class frmsys
                         lblInfoProg.ForeColor = Color.Blue
                         lblInfoProg.Visible = True
                         Application.DoEvents()
-                        Var.INI.WriteUserEvt(Now, 267, LblResultGName.Text & " " & LblResultSnr.Text)
+                        Var.INI.WriteUserEvt(Now, Var.INI.UserEvents.sys_SendSysProperties, LblResultGName.Text & " " & LblResultSnr.Text)
                         If IniFile.StrHW4Set.bNewUnitProcollOpen Or IniFile.StrHW4Set.bNewUnitProcoll Then
                             makeSysProtokoll()
                         End If
