@@ -360,7 +360,7 @@ Partial Friend Class frmMain
             Dim Result As IxlaVia.AsciiProtocol.eCODE = roBase.Read(roBase.Measure)
             ' A result of 0 means the measurement read worked. An unsupported device gives 102 and
             ' an exception gives 113. In both cases Data is left unfilled.
-            If Result = 0 Then
+            If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 If Var.DeviceIsSupported(roBase.ReceiveID, roBase.Measure.Typ) Then
                     Data.Address = roBase.ReceiveAddress
                     Data.ID = roBase.ReceiveID
@@ -371,13 +371,13 @@ Partial Friend Class frmMain
                     ' default name.
                     Data.DeviceTypeName = ReadDeviceTypeName(roBase)
                 Else
-                    Result = 102
+                    Result = IxlaVia.AsciiProtocol.eCODE.DATA_ERROR
                 End If
             End If
             Return Result
         Catch ex As System.Exception
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
-            Return 113
+            Return IxlaVia.AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Function
 
@@ -387,7 +387,7 @@ Partial Friend Class frmMain
             Dim Msg As New IxlaVia.HL1.HL1DeviceMeasurement
 
             Dim Result As IxlaVia.AsciiProtocol.eCODE = dev.Read(Msg)
-            If Result = 0 Then
+            If Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ' This device family carries no ID or bus address of its own, so "a" and address 0
                 ' are used.
                 If Var.DeviceIsSupported("a", Msg.Typ) Then
@@ -398,13 +398,13 @@ Partial Friend Class frmMain
                     Data.DeviceType = Msg.Typ
                     Data.DeviceTypeName = Var.GetDefaultDeviceName("a", Msg.Typ)
                 Else
-                    Result = 102
+                    Result = IxlaVia.AsciiProtocol.eCODE.DATA_ERROR
                 End If
             End If
             Return Result
         Catch ex As System.Exception
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
-            Return 113
+            Return IxlaVia.AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Function
 

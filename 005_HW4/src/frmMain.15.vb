@@ -89,7 +89,7 @@ Partial Friend Class frmMain
                         Application.DoEvents()
                         ComSet.Baudrate = "57600"
                         Ret = Cmd.DetectInstrument(ComSet, " "c, 255, Instrument)
-                        If Ret = 0 Then
+                        If Ret = Protocol.eCODE.SUCCESS Then
                             Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
                         End If
                     End If
@@ -98,7 +98,7 @@ Partial Friend Class frmMain
                         ComSet.Baudrate = "19200"
                         Application.DoEvents()
                         Ret = Cmd.DetectInstrument(ComSet, " "c, 255, Instrument)
-                        If Ret = 0 Then
+                        If Ret = Protocol.eCODE.SUCCESS Then
                             Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
                         End If
                     End If
@@ -158,7 +158,7 @@ Partial Friend Class frmMain
                         ' then 19200, then the IxlaVia search, then AZHL. Each step again runs
                         ' only after a TIMEOUT_ERROR.
                         Ret = Cmd.DetectInstrument(ComSet, " "c, 255, Instrument)
-                        If Ret = 0 Then
+                        If Ret = Protocol.eCODE.SUCCESS Then
                             Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
                         End If
                         If Ret = Protocol.eCODE.TIMEOUT_ERROR Then
@@ -166,7 +166,7 @@ Partial Friend Class frmMain
                             Application.DoEvents()
                             ComSet.Baudrate = "19200"
                             Ret = Cmd.DetectInstrument(ComSet, " "c, 255, Instrument)
-                            If Ret = 0 Then
+                            If Ret = Protocol.eCODE.SUCCESS Then
                                 Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
                             End If
                         End If
@@ -255,7 +255,7 @@ Partial Friend Class frmMain
                                 Threading.Thread.Sleep(200)
                                 Application.DoEvents()
                                 Ret = Cmd.DetectInstrument(ComSet, " "c, 255, Instrument)
-                                If Ret = 0 Then
+                                If Ret = Protocol.eCODE.SUCCESS Then
                                     Instrument.DeviceTypeName = Var.GetDefaultDeviceName(CStr(Instrument.ID), Instrument.DeviceType)
                                     ' For IDs "K" and "L" the stored baud rate is taken from the
                                     ' device properties. A UartBaudrate of 6 stores 57600;

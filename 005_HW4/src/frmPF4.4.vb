@@ -85,7 +85,7 @@ Partial Public Class frmPF4
                 source = ofd.FileName
                 '  Language holen und wegschreiben
                 If IxlaVia.DeviceBase.LoadFromXML(source, Device.Language) = True Then
-                    If Device.Write(Device.Language, -1) = 0 Then
+                    If Device.Write(Device.Language, -1) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                         lblStatus.Text = LNG("$002OK")
                         INI.WriteUserEvt(Now, Var.eUserEvent.Write_LanguageOpt, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & ofd.FileName)
                     Else

@@ -129,7 +129,7 @@ Partial Public Class frmProgrammingNT
     Private Function ReadDevice() As Boolean
         Dim SysStatus As HygroLogNT.tsStatus = Nothing
         lblStatus.Text = LNG("$031Lesen...")
-        If Device.ReadLoggConfig(Config, SysStatus) = 0 Then
+        If Device.ReadLoggConfig(Config, SysStatus) = HygroLogNT.eCode.SUCCESS Then
             Me.Text = LNG("$000Programmieren") & " " & IniFile.StrUnit(INI_Index).sUnitsName & " " & IniFile.StrUnit(INI_Index).sUnitSerialNumber
             ShowConfig()
             lblStatus.Text = LNG("$032OK")
@@ -165,7 +165,7 @@ Partial Public Class frmProgrammingNT
             Next
             Cursor = Cursors.WaitCursor
             lblStatus.Text = LNG("$033Schreiben...")
-            If Device.WriteLoggConfig(Config) = 0 Then
+            If Device.WriteLoggConfig(Config) = HygroLogNT.eCode.SUCCESS Then
                 Var.INI.WriteUserEvt(Now, 337, IniFile.StrUnit(INI_Index).sUnitsName & " " & IniFile.StrUnit(INI_Index).sUnitSerialNumber)
                 lblStatus.Text = LNG("$032OK")
             Else

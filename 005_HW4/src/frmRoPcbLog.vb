@@ -181,7 +181,7 @@ Public Class frmRoPcbLog
                         code = Me.Device.Read(Me.DevicePassword)
                 End Select
 
-                If code = 0 Then
+                If code = AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(20)
                     tryCounter = 0
                 Else
@@ -610,7 +610,7 @@ Public Class frmRoPcbLog
 
             ' Dummy read for RoPcb
             If Device.CommViaHCC Or Device.CommViaHygroLog Then
-                If Device.Read(Device.Measure) <> 0 Then
+                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(2000)
                 End If
             End If
@@ -665,7 +665,7 @@ Public Class frmRoPcbLog
 
             ' Dummy read for RoPcb
             If Device.CommViaHCC Or Device.CommViaHygroLog Then
-                If Device.Read(Device.Measure) <> 0 Then
+                If Device.Read(Device.Measure) <> AsciiProtocol.eCODE.SUCCESS Then
                     Threading.Thread.Sleep(2000)
                 End If
             End If

@@ -84,12 +84,12 @@ Partial Public Class frmsys
 
                     ' One retry after a one-second pause; a second failure shows the error text
                     ' and keeps the form open.
-                    If erg <> 0 Then
+                    If erg <> Protocol.eCODE.SUCCESS Then
                         System.Threading.Thread.Sleep(1000)
                         erg = UnitWriteProperties(Me.INI_Index)
                     End If
 
-                    If erg = 0 Then
+                    If erg = Protocol.eCODE.SUCCESS Then
                         lblInfoProg.Text = Var.INI.ReadLanguageFile("[form.sys]", "000037")
                         lblInfoProg.ForeColor = Color.Blue
                         lblInfoProg.Visible = True
