@@ -113,7 +113,7 @@ Partial Friend Class frmMain
                         For pos = 1 To UBound(Var.StrMyUnitDB)
                             ' A unit is identified by serial number and ID together. The same
                             ' serial with a different ID counts as a different unit.
-                            If Instrument.SerialNumber = CStr(IniFile.StrUnit(pos).sUnitSerialNumber) And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
+                            If Instrument.SerialNumber = IniFile.StrUnit(pos).sUnitSerialNumber And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
                                 IniFile.StrUnit(pos).iUnitInterface = Protocol.eInterface.USB
                                 IniFile.StrUnit(pos).sUnitBaudrate = ComSet.Baudrate
                                 IniFile.StrUnit(pos).sUnitInterfaceAdr = ComSet.USB_ID
@@ -185,7 +185,7 @@ Partial Friend Class frmMain
                             SearchForm.ListView1.Items.Item(SearchForm.ListView1.Items.Count - 1).SubItems.Add(Instrument.InstrumentName)
                             'Test if the device is already installed ------------------------------------------------
                             For pos = 1 To UBound(Var.StrMyUnitDB)
-                                If Instrument.SerialNumber = CStr(IniFile.StrUnit(pos).sUnitSerialNumber) And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
+                                If Instrument.SerialNumber = IniFile.StrUnit(pos).sUnitSerialNumber And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
                                     IniFile.StrUnit(pos).iUnitInterface = Protocol.eInterface.UART
                                     IniFile.StrUnit(pos).sUnitBaudrate = ComSet.Baudrate
                                     IniFile.StrUnit(pos).sUnitInterfaceAdr = CStr(nr)
@@ -279,7 +279,7 @@ Partial Friend Class frmMain
                                 SearchForm.ListView1.Items.Item(SearchForm.ListView1.Items.Count - 1).SubItems.Add(Instrument.InstrumentName)
                                 'Test if the device is already instaled -------------------------------------------
                                 For pos = 1 To UBound(Var.StrMyUnitDB)
-                                    If Instrument.SerialNumber = CStr(IniFile.StrUnit(pos).sUnitSerialNumber) And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
+                                    If Instrument.SerialNumber = IniFile.StrUnit(pos).sUnitSerialNumber And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
                                         IniFile.StrUnit(pos).iUnitInterface = Protocol.eInterface.ETHERNET
                                         IniFile.StrUnit(pos).sUnitBaudrate = ComSet.Baudrate
                                         IniFile.StrUnit(pos).sUnitInterfaceAdr = IPAdresses.Item(i)
@@ -452,7 +452,7 @@ Partial Friend Class frmMain
             If Ret = Protocol.eCODE.SUCCESS Then
                 'check the data base for this device
                 For pos = 1 To UBound(Var.StrMyUnitDB)
-                    If Instrument.SerialNumber = CStr(IniFile.StrUnit(pos).sUnitSerialNumber) And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
+                    If Instrument.SerialNumber = IniFile.StrUnit(pos).sUnitSerialNumber And Instrument.ID = IniFile.StrUnit(pos).sUnitID Then
                         IniFile.StrUnit(pos).iUnitInterface = Protocol.eInterface.ETHERNET
                         IniFile.StrUnit(pos).sUnitInterfaceAdr = IPAddress
                         IniFile.StrUnit(pos).byUnitAddress = CByte(Instrument.Address)
@@ -513,7 +513,7 @@ Partial Friend Class frmMain
                 For i = 1 To UBound(Var.StrMyUnitDB)
                     ' A unit that already exists is only marked available. Its stored settings are
                     ' left unchanged.
-                    If instrument.SerialNumber = CStr(IniFile.StrUnit(i).sUnitSerialNumber) And instrument.ID = IniFile.StrUnit(i).sUnitID Then
+                    If instrument.SerialNumber = IniFile.StrUnit(i).sUnitSerialNumber And instrument.ID = IniFile.StrUnit(i).sUnitID Then
                         IniFile.StrUnit(i).bAvailable = True
                         Exit For
                     End If

@@ -173,7 +173,7 @@ Partial Friend Class frmMain
                             If CallByName(MyProbe, ValueStatus, CallType.Get).Value = Command.eValueStatus.VALID Then
                                 Dim ValueVariableName As String = String.Format("Value{0}", l + 1)
                                 If l = 2 Then
-                                    ValueVariableName = CStr("CalcValue")
+                                    ValueVariableName = "CalcValue"
                                 End If
                                 MaxValue = CSng(CallByName(MyProbe, ValueVariableName, CallType.Get))
                             End If

@@ -553,7 +553,7 @@ Public Class frmRoPcbLog
             ' Aktiviere vorhandene Daten
             Device.LoggSettings.Status = HygroClip.DeviceLogSettings.eLogStatus.Started
             ' This is the inverse of the index mapping in ShowData: item 0 gives mode 1.
-            Device.LoggSettings.Mode = CInt(cbMode.SelectedIndex + 1)
+            Device.LoggSettings.Mode = cbMode.SelectedIndex + 1
             Device.LoggSettings.Intervall = TimeSpan.FromSeconds(dtpInterval.Value.TimeOfDay.TotalSeconds)
             ' The start time is cut to the whole minute; for example, 14:37:52 becomes 14:37:00.
             Device.LoggSettings.StartTime = Now.Date.AddHours(Now.Hour).AddMinutes(Now.Minute)

@@ -471,7 +471,7 @@ Partial Public Class frmViewData
 
 						ChartLines(i * 6 + 1) = "Index=" & CStr(Index)
 						ChartLines(i * 6 + 2) = "Orientation=" & CStr(Chart1.ChartLabels(i).Compass)
-						ChartLines(i * 6 + 3) = "Text=" & CStr(Chart1.ChartLabels(i).Text)
+						ChartLines(i * 6 + 3) = "Text=" & Chart1.ChartLabels(i).Text
 						ChartLines(i * 6 + 4) = "XPos=" & Format(Date.FromOADate(Chart1.ChartLabels(i).AttachMethodData.X), "")
 						ChartLines(i * 6 + 5) = "YPos=" & Format(Chart1.ChartLabels(i).AttachMethodData.Y, "0.000")
 						ChartLines(i * 6 + 6) = ""

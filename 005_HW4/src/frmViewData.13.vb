@@ -175,7 +175,7 @@ Partial Public Class frmViewData
     Private Function CalcLinesPerPageForTablePage(ByVal pageHeight As Integer, ByVal topMargin As Integer, ByVal bottomMargin As Integer, ByVal fontHeight As Integer) As Integer
 
         Dim useful As Integer = pageHeight - topMargin - bottomMargin
-        Dim lpp As Double = CDbl(useful / fontHeight)
+        Dim lpp As Double = useful / fontHeight
         ' Two lines are reserved per page. Example: height 1100, margins 100 and 100, font 16
         ' gives 900 / 16 = 56.25, rounded to 56, giving 54 lines.
         CalcLinesPerPageForTablePage = CInt(Math.Round(lpp, 0) - 2)

@@ -70,19 +70,19 @@ Partial Public Class frmsys
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         ' Only the panels' image references are cleared here, for every disposing value; the Image
         ' objects themselves are not disposed by this code.
-        CType(Me.Panel1a, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1b, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1c, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1d, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1e, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1f, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1g, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1h, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1i, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1j, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1k, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(Me.Panel1L, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
-        CType(pnlInfo, System.Windows.Forms.Control).BackgroundImage = Nothing 'nothing
+        Me.Panel1a.BackgroundImage = Nothing 'nothing
+        Me.Panel1b.BackgroundImage = Nothing 'nothing
+        Me.Panel1c.BackgroundImage = Nothing 'nothing
+        Me.Panel1d.BackgroundImage = Nothing 'nothing
+        Me.Panel1e.BackgroundImage = Nothing 'nothing
+        Me.Panel1f.BackgroundImage = Nothing 'nothing
+        Me.Panel1g.BackgroundImage = Nothing 'nothing
+        Me.Panel1h.BackgroundImage = Nothing 'nothing
+        Me.Panel1i.BackgroundImage = Nothing 'nothing
+        Me.Panel1j.BackgroundImage = Nothing 'nothing
+        Me.Panel1k.BackgroundImage = Nothing 'nothing
+        Me.Panel1L.BackgroundImage = Nothing 'nothing
+        pnlInfo.BackgroundImage = Nothing 'nothing
 
         ' components is Nothing when the designer added no components, and is only disposed on the
         ' explicit disposing path.
