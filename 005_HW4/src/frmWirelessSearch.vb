@@ -730,13 +730,13 @@ Public Class frmWirelessSearch
                     DalreFenFG2.RssiData.CopyTo(rssiData, 0)
                 End SyncLock
             Else
-                Dim asd As SortedDictionary(Of UInt32, Integer) = DalreFen.RssiData
-                If (asd Is Nothing) Then
+                Dim rssiDict As SortedDictionary(Of UInt32, Integer) = DalreFen.RssiData
+                If (rssiDict Is Nothing) Then
                     Return
                 End If
-                rssiData = New KeyValuePair(Of UInt32, Integer)(asd.Count - 1) {}
+                rssiData = New KeyValuePair(Of UInt32, Integer)(rssiDict.Count - 1) {}
                 SyncLock Me
-                    asd.CopyTo(rssiData, 0)
+                    rssiDict.CopyTo(rssiData, 0)
                 End SyncLock
             End If
             ' Only the count is compared. The list is rebuilt when a device appears or drops out,
@@ -836,7 +836,7 @@ Public Class frmWirelessSearch
             If dlg.ShowDialog() = DialogResult.OK Then
                 ' The thread is built before the file check and started only when the file name
                 ' passes.
-                Dim asd As New Thread(Sub()
+                Dim updateThread As New Thread(Sub()
                                           UpdateDongleRunnable(dlg.FileName)
                                       End Sub)
                 If Not CheckDongleFirmwareFile(Path.GetFileName(dlg.FileName)) Then
@@ -846,7 +846,7 @@ Public Class frmWirelessSearch
                     ProgressBar2.Style = ProgressBarStyle.Marquee
                     Panel1.Visible = True
                     lblProgressStatus.Text = LNG("$038Update ausführen")
-                    asd.Start()
+                    updateThread.Start()
                 End If
             End If
         Catch ex As Exception

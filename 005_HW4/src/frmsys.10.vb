@@ -20,17 +20,17 @@ Partial Public Class frmsys
         Try
             Dim num As Integer
             Dim sFile As String
-            Dim sSanso As String
+            Dim sSuffix As String
             ' The base name is the unit serial number plus "_CNF"; the numbered suffix and the
             ' extension are added in the loop below.
             Dim sFileName As String = IniFile.StrUnit(INI_Index).sUnitSerialNumber & "_" & "CNF"
-            Dim tpys32 As String
+            Dim sExtension As String
             ' Only the extension changes; the content is always plain text from the StreamWriter.
             ' The match is against "DOC" exactly, and any other setting value gives ".txt".
             If (IniFile.StrHW4Set.sNewProtocoOpenWith = "DOC") Then
-                tpys32 = ".doc"
+                sExtension = ".doc"
             Else
-                tpys32 = ".txt"
+                sExtension = ".txt"
             End If
 
             Dim sPathProtFile As String = IniFile.StrHW4Set.sDefaultPathProtokollFile & "\"
@@ -41,8 +41,8 @@ Partial Public Class frmsys
             ' name-sorted listing _10 comes before _2.
             For num = 0 To 99999
                 'If system file exist create new 
-                sSanso = Str(num).Trim
-                sFile = sPathProtFile & sFileName & "_" & sSanso & tpys32
+                sSuffix = Str(num).Trim
+                sFile = sPathProtFile & sFileName & "_" & sSuffix & sExtension
                 If Not (File.Exists(sFile)) Then
                     ' Leaves the loop with sFile holding the first free name.
                     GoTo Jump1
