@@ -59,8 +59,7 @@ Partial Public Class frmViewData
             ' The title is set before CreateChartFooterLines runs because that call clears
             ' ChartTitleLine when more than one data tab is open. Reversing these two calls would
             ' leave a combined title on multi-file prints.
-            Dim temp As String = CreateChartHeaderText()
-            ChartTitleLine = temp
+            ChartTitleLine = CreateChartHeaderText()
 
             ' The footer line count picks the page layout. For example, with all five info options
             ' and user info on, two data tabs give 2 × 7 + 1 = 15 lines and use pd_PrintChart.
