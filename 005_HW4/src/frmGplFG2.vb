@@ -472,11 +472,11 @@ Public Class frmGplFG2
                 ' After a successful time update the stored deviation is reset, so any display
                 ' based on it starts from zero.
                 DalreFenFG2.Devices(_Serial).TimeDeviation = TimeSpan.Zero
-                Var.INI.WriteUserEvt(Now, 271, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, CStr("X")))
+                Var.INI.WriteUserEvt(Now, 271, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
                 MsgBox(LNG("$065erfolgreich"), MsgBoxStyle.Information, LNG("$066Zeit programmieren"))
             Else
                 Cursor = Cursors.Default
-                MsgBox(Var.INI.ReadLanguageFile(CStr("[HW4.Main]"), CStr("000041")), MsgBoxStyle.Critical)
+                MsgBox(Var.INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical)
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
@@ -497,11 +497,11 @@ Public Class frmGplFG2
                 ' On success the label is set to 100% directly, without reading the device again.
                 If DalreFenFG2.ChangeBattery(_Serial) Then
                     Cursor = Cursors.Default
-                    Var.INI.WriteUserEvt(Now, 352, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, CStr("X")))
+                    Var.INI.WriteUserEvt(Now, 352, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
                     lblBattery.Text = "100%"
                 Else
                     Cursor = Cursors.Default
-                    MsgBox(Var.INI.ReadLanguageFile(CStr("[HW4.Main]"), CStr("000041")), MsgBoxStyle.Critical)
+                    MsgBox(Var.INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical)
                 End If
             End If
         Catch ex As Exception
@@ -637,7 +637,7 @@ Public Class frmGplFG2
             Cursor = Cursors.Default
             If status Then
                 'OK
-                Var.INI.WriteUserEvt(Now, 267, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, CStr("X")))
+                Var.INI.WriteUserEvt(Now, 267, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
 
                 _ProgrammingPending = False
                 CheckMakeProtokoll()
@@ -963,7 +963,7 @@ Public Class frmGplFG2
 
     Private Sub EndTempAdjust()
         Try
-            Var.INI.WriteUserEvt(Now, 270, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, CStr("X")))
+            Var.INI.WriteUserEvt(Now, 270, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
             pbProgress.Visible = False
             tbTempAdjustIn.Text = ""
             Cursor = Cursors.Default
@@ -1019,7 +1019,7 @@ Public Class frmGplFG2
 
     Private Sub EndResetTempAdjust()
         Try
-            Var.INI.WriteUserEvt(Now, 334, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, CStr("X")))
+            Var.INI.WriteUserEvt(Now, 334, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
             pbProgress.Visible = False
             Cursor = Cursors.Default
             llAdjustTemp.Visible = True
@@ -1037,7 +1037,7 @@ Public Class frmGplFG2
             llAdjustTemp.Visible = True
             llResetTempAdjust.Visible = True
             llAdjustCO2.Visible = True
-            MsgBox(Var.INI.ReadLanguageFile(CStr("[HW4.Main]"), CStr("000041")), MsgBoxStyle.Critical)
+            MsgBox(Var.INI.ReadLanguageFile("[HW4.Main]", "000041"), MsgBoxStyle.Critical)
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
@@ -1100,7 +1100,7 @@ Public Class frmGplFG2
 
     Private Sub EndCO2Adjust()
         Try
-            Var.INI.WriteUserEvt(Now, 354, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, CStr("X")))
+            Var.INI.WriteUserEvt(Now, 354, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
             pbProgress.Visible = False
             tbCO2AdjRefValue.Text = ""
             Cursor = Cursors.Default
@@ -1122,7 +1122,7 @@ Public Class frmGplFG2
             ' 000073. Controls with Tag 0 or no numeric Tag keep their designer text.
             If Val(Contr.Tag) > 0 Then
                 'Tag ist die Nummer in der Textdatei frmGPL
-                Dim S As String = Var.INI.ReadLanguageFile(CStr("[form.GPL]"), Format(Val(Contr.Tag), "000000"))
+                Dim S As String = Var.INI.ReadLanguageFile("[form.GPL]", Format(Val(Contr.Tag), "000000"))
                 If S > "" Then Contr.Text = S
             End If
 
@@ -1162,7 +1162,7 @@ Public Class frmGplFG2
         Try
             'Tag ist die Nummer in der Textdatei frmGPL 
             If Val(Node.Tag) > 0 Then
-                Dim S As String = Var.INI.ReadLanguageFile(CStr("[form.GPL]"), Format(Val(Node.Tag), "000000"))
+                Dim S As String = Var.INI.ReadLanguageFile("[form.GPL]", Format(Val(Node.Tag), "000000"))
                 If S > "" Then Node.Text = S
             End If
 
@@ -1184,7 +1184,7 @@ Public Class frmGplFG2
         Try
             'Tag ist die Nummer in der Textdatei frmGPL 
             If Val(Menu.Tag) > 0 Then
-                Dim S As String = Var.INI.ReadLanguageFile(CStr("[form.GPL]"), Format(Val(Menu.Tag), "000000"))
+                Dim S As String = Var.INI.ReadLanguageFile("[form.GPL]", Format(Val(Menu.Tag), "000000"))
                 If S > "" Then Menu.Text = S
             End If
 
@@ -1207,7 +1207,7 @@ Public Class frmGplFG2
             ' in [form.GPL]. A string shorter than four characters throws and yields "???".
             Dim Zahl As Integer = CInt(Val(TextConst.Substring(1, 3)))
             If Zahl > 0 Then
-                LNG = Var.INI.ReadLanguageFile(CStr("[form.GPL]"), Format(Zahl, "000000"))
+                LNG = Var.INI.ReadLanguageFile("[form.GPL]", Format(Zahl, "000000"))
             End If
 
             ' Fallback drops the "$" and the three digits. Example: "$065erfolgreich"
@@ -1307,20 +1307,20 @@ Public Class frmGplFG2
             Try
 
             'Header
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000000")))
-            fs.WriteLine(CStr("__________________________________________________"))
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000000"))
+            fs.WriteLine("__________________________________________________")
 
             'Info
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000010")))
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000011")) & Format(Now, "Long date"))
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000012")) & Format(Now, "Long time"))
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000010"))
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000011") & Format(Now, "Long date"))
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000012") & Format(Now, "Long time"))
 
 
             'Write Content Data Tab1 System info
             If DalreFenFG2.Devices.ContainsKey(_Serial) Then
                 Dim di As DalreFenFG2.DeviceInfo = DalreFenFG2.Devices(_Serial)
 
-                fs.WriteLine(CStr("__________________________________________________"))
+                fs.WriteLine("__________________________________________________")
                 fs.WriteLine(LNG("$030SystemInfo"))
                 fs.WriteLine(LNG("$040Gerät") & " : " & di.DeviceName)
                 fs.WriteLine(LNG("$041Version") & " : " & CStr(di.Version))
@@ -1329,7 +1329,7 @@ Public Class frmGplFG2
                 fs.WriteLine(LNG("$043Batterie") & " : " & lblBattery.Text)
                 fs.WriteLine(LNG("$044Feldstärke") & " : " & Me.lblRssi.Text)
 
-                fs.WriteLine(CStr("__________________________________________________"))
+                fs.WriteLine("__________________________________________________")
                 fs.WriteLine(LNG("$035Einstellungen"))
 
                 fs.WriteLine(LNG("$045Beschreibung") & " : " & di.Description)
@@ -1380,23 +1380,23 @@ Public Class frmGplFG2
             End If
 
             'Software Version
-            fs.WriteLine(CStr("__________________________________________________"))
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000022")) & Var.sMeName)
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000023")) & Var.sMeDescript)
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000026")))
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000015")) & Var.GetHW4Version)
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000028")) & Format(IniFile.StrLiscense.ByLiscenseID, "00") & " " & Format(IniFile.StrLiscense.lLiscenseSNR, "00000000"))
+            fs.WriteLine("__________________________________________________")
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000022") & Var.sMeName)
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000023") & Var.sMeDescript)
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000026"))
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000015") & Var.GetHW4Version)
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000028") & Format(IniFile.StrLiscense.ByLiscenseID, "00") & " " & Format(IniFile.StrLiscense.lLiscenseSNR, "00000000"))
 
             ' Userebene
             If IniFile.StrHW4Set.bUserControl Then
-                fs.WriteLine(CStr("__________________________________________________"))
-                fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.optionHW4]"), CStr("000319")))
-                fs.WriteLine(IniFile.StrHW4Set.sDefaultPathSEventUserFile & "\HW4USER_" & Format(Now.Year, CStr("0000")) & CStr(".evt"))
+                fs.WriteLine("__________________________________________________")
+                fs.WriteLine(Var.INI.ReadLanguageFile("[form.optionHW4]", "000319"))
+                fs.WriteLine(IniFile.StrHW4Set.sDefaultPathSEventUserFile & "\HW4USER_" & Format(Now.Year, "0000") & ".evt")
             End If
 
             'Footer
-            fs.WriteLine(CStr("__________________________________________________"))
-            fs.WriteLine(Var.INI.ReadLanguageFile(CStr("[form.sys.protocol]"), CStr("000031")))
+            fs.WriteLine("__________________________________________________")
+            fs.WriteLine(Var.INI.ReadLanguageFile("[form.sys.protocol]", "000031"))
             Finally
                 fs.Close()
             End Try
