@@ -314,7 +314,7 @@ Partial Public Class frmCRP1
                                 ' ChangeDeviceAddress succeeded, so later communication uses the
                                 ' new address.
                                 IniFile.StrUnit(_IniIdx).byUnitAddress = CType(byAdd, Byte)
-                                _Device.Address = CType(byAdd, Integer)
+                                _Device.Address = byAdd
 
                                 ' Read the flag without blocking before RSAddress is assigned.
                                 ' Setting RSAddress can raise CurrentItemChanged and so set the

@@ -447,10 +447,10 @@ Public Class frmGplLog
                     ' 5 and rounded down, so each unit is 5 s. DateDiff returns a Long, so
                     ' GetBytes yields 8 bytes, and only the first 4 (the low half, little-endian)
                     ' go into bytes 0-3. Example: 2000-01-01 00:01:00 is 60 s, stored as 12.
-                    Array.Copy(BitConverter.GetBytes(DateDiff(DateInterval.Second, New DateTime(2000, 1, 1, 0, 0, 0), Item.DateStamp, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) \ 5), CType(lLogItem, System.Array), 4)
-                    Array.Copy(BitConverter.GetBytes(Item.Humi), 0, CType(lLogItem, System.Array), 4, 4)
-                    Array.Copy(BitConverter.GetBytes(Item.Temp), 0, CType(lLogItem, System.Array), 8, 4)
-                    Array.Copy(BitConverter.GetBytes(Item.CO2), 0, CType(lLogItem, System.Array), 12, 4)
+                    Array.Copy(BitConverter.GetBytes(DateDiff(DateInterval.Second, New DateTime(2000, 1, 1, 0, 0, 0), Item.DateStamp, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) \ 5), lLogItem, 4)
+                    Array.Copy(BitConverter.GetBytes(Item.Humi), 0, lLogItem, 4, 4)
+                    Array.Copy(BitConverter.GetBytes(Item.Temp), 0, lLogItem, 8, 4)
+                    Array.Copy(BitConverter.GetBytes(Item.CO2), 0, lLogItem, 12, 4)
 
                     ' A status byte is 3 when the value is NaN (no reading) and 0 otherwise. The
                     ' NaN bit pattern is still copied into the value bytes.

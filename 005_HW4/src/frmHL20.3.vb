@@ -26,13 +26,13 @@ Partial Public Class frmHL20
                 Me.StatusInfoBinding.DataSource = Device.StatusInfo
                 ' CType to HygroClip throws if Device is another type; the exception is logged and
                 ' all setup below is skipped.
-                Me.SensorQualityBinding.DataSource = CType(Device, IxlaVia.HygroClip).SensorQuality
+                Me.SensorQualityBinding.DataSource = Device.SensorQuality
 
                 'initialisiere TextboxHandler
                 InitTextBoxValidation(Me)
 
                 'Calculation Feuchtesensor
-                If CType(Device, IxlaVia.HygroClip).MFG.DeviceID = 121 Then 'Sensor CF kann keine Calculation --> wird immer ausgeblendet
+                If Device.MFG.DeviceID = 121 Then 'Sensor CF kann keine Calculation --> wird immer ausgeblendet
                     ' No block below re-enables a control, so any block that disables one wins.
                     ' DeviceID 121 turns off all calculation and humidity settings.
                     cbCalc.Enabled = False
@@ -52,7 +52,7 @@ Partial Public Class frmHL20
                 End If
 
                 ''Simulator kann keine Feuchte messen
-                If CType(Device, IxlaVia.HygroClip).MFG.Simulator = True Then
+                If Device.MFG.Simulator = True Then
                     ' The simulator forces both fixed-value checkboxes on and locks them. Later
                     ' blocks may hide or disable them but leave them checked.
                     CheckBox1.Enabled = False
@@ -62,7 +62,7 @@ Partial Public Class frmHL20
                 End If
 
                 'Fixwerte disablen
-                If Not CType(Device, IxlaVia.HygroClip).MFG.FixedValues Then
+                If Not Device.MFG.FixedValues Then
                     CheckBox1.Visible = False
                     CheckBox2.Visible = False
                     txtFix1.Visible = False
@@ -70,13 +70,13 @@ Partial Public Class frmHL20
                 End If
 
                 ' Disable Hummi CheckBox if SW does not measure Humidity
-                If Not CType(Device, IxlaVia.HygroClip).MFG.HumiMeasure Then
+                If Not Device.MFG.HumiMeasure Then
                     CheckBox1.Enabled = False
                     txtFix1.Enabled = False
                 End If
 
                 'Display disable wenn nicht vorhanden
-                If Not CType(Device, IxlaVia.HygroClip).MFG.LCD Then
+                If Not Device.MFG.LCD Then
                     ' This removes the fourth top-level node by position, so the node order in the
                     ' designer must not change. Its panel can then no longer be reached, because
                     ' panels are shown only through matching node names. If the index is out of
@@ -91,7 +91,7 @@ Partial Public Class frmHL20
                 End If
 
                 'Backlight disable wenn nicht vorhanden
-                If Not CType(Device, IxlaVia.HygroClip).MFG.Backlight Then
+                If Not Device.MFG.Backlight Then
                     cbBacklight.Enabled = False
                 End If
 
@@ -112,33 +112,33 @@ Partial Public Class frmHL20
                 End If
 
                 'Eigenschaften Software
-                If CType(Device, IxlaVia.HygroClip).FDAInfo.PropertyDate = #1/1/2000# Then
+                If Device.FDAInfo.PropertyDate = #1/1/2000# Then
                     lblFdaDate.Text = "--"
                     lblFdaId.Text = ""
                 Else
-                    lblFdaDate.Text = CType(Device, IxlaVia.HygroClip).FDAInfo.PropertyDate.ToShortDateString & " " & CType(Device, IxlaVia.HygroClip).FDAInfo.PropertyDate.ToShortTimeString
+                    lblFdaDate.Text = Device.FDAInfo.PropertyDate.ToShortDateString & " " & Device.FDAInfo.PropertyDate.ToShortTimeString
                     ' The ID is padded to eight digits; 1234 shows as "00001234".
-                    lblFdaId.Text = Format(CType(Device, IxlaVia.HygroClip).FDAInfo.PropertyID, "00000000")
+                    lblFdaId.Text = Format(Device.FDAInfo.PropertyID, "00000000")
                 End If
-                If CType(Device, IxlaVia.HygroClip).FDAInfo.UpdateDate = #1/1/2000# Then
+                If Device.FDAInfo.UpdateDate = #1/1/2000# Then
                     lblFWUpdDate.Text = "--"
                     lblFWUpdID.Text = ""
                 Else
-                    lblFWUpdDate.Text = CType(Device, IxlaVia.HygroClip).FDAInfo.UpdateDate.ToShortDateString & " " & CType(Device, IxlaVia.HygroClip).FDAInfo.UpdateDate.ToShortTimeString
-                    lblFWUpdID.Text = Format(CType(Device, IxlaVia.HygroClip).FDAInfo.UpdateID, "00000000")
+                    lblFWUpdDate.Text = Device.FDAInfo.UpdateDate.ToShortDateString & " " & Device.FDAInfo.UpdateDate.ToShortTimeString
+                    lblFWUpdID.Text = Format(Device.FDAInfo.UpdateID, "00000000")
                 End If
 
                 ' Eigenschaften Hardware
-                lblDeviceNameData.Text = CType(Device, IxlaVia.HygroClip).MFG.DeviceName
+                lblDeviceNameData.Text = Device.MFG.DeviceName
                 lblDeviceVersionData.Text = Device.Measure.Version
-                lblHWVersionData.Text = Format(CType(Device, IxlaVia.HygroClip).MFG.HWVersion, "0")
+                lblHWVersionData.Text = Format(Device.MFG.HWVersion, "0")
                 lblDeviceSerialData.Text = Device.Measure.Serialnumber
 
                 ' The ID is ProdID, a dash, then the production time in seconds since the
                 ' reference date in this line. For example, ProdID 5 produced exactly one day
                 ' after it gives "5-86400". DateDiff returns a Long, and earlier dates give a
                 ' negative number.
-                lblDeviceID.Text = Format(CType(Device, IxlaVia.HygroClip).MFG.ProdID, "0") & "-" & Format(DateDiff(DateInterval.Second, #1/1/2007#, CType(Device, IxlaVia.HygroClip).MFG.ProdDate), "0")
+                lblDeviceID.Text = Format(Device.MFG.ProdID, "0") & "-" & Format(DateDiff(DateInterval.Second, #1/1/2007#, Device.MFG.ProdDate), "0")
 
             Else
 
@@ -444,7 +444,7 @@ Partial Public Class frmHL20
                 If .Out2Hi > 9999 Then .Out2Hi = 9999
             End With
 
-            With CType(Device, IxlaVia.HygroClip).SensorQuality
+            With Device.SensorQuality
                 If .HumiSimulation < -999 Then .HumiSimulation = -999
                 If .HumiSimulation > 9999 Then .HumiSimulation = 9999
                 If .TempSimulation < -999 Then .TempSimulation = -999
