@@ -142,14 +142,14 @@ Public Class frmExtraHW
 				udtCommSettings = ini.GetComSettings(StrTrv_.iMem)
 				udtCommSettings.MasterOnly = False
 				' A result of 0 means success; otherwise the labels keep their "{leer}" text.
-				If Cmd.ReadMFG(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, MFG) = 0 Then
+				If Cmd.ReadMFG(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, MFG) = Command.eCode.SUCCESS Then
 					lblProdDate.Text = Format(CDate(MFG.ProductionDate), "d")
 					lblProgDate.Text = Format(CDate(MFG.ProgrammingDate), "d")
 					lblFileName.Text = CStr(MFG.ProgrammingFile)
 				End If
 
 				Dim strServieInfo As String = ""
-				If Cmd.ReadServiceInfo(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, strServieInfo) = 0 Then
+				If Cmd.ReadServiceInfo(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, strServieInfo) = Command.eCode.SUCCESS Then
 					txtServiceInfo.Text = CStr(strServieInfo)
 				End If
 				' Same licence list as in BtnOK_Click; other licences get a read-only note.

@@ -594,13 +594,13 @@ Public Class frmFastConfLogger
 
         ' Code starts at 0 so the property writes below still run when no time update is
         ' requested.
-        Dim code = CType(0, IxlaVia.AsciiProtocol.eCODE)
+        Dim code = IxlaVia.AsciiProtocol.eCODE.SUCCESS
 
         If fcs.DoUpdateTime Then
             UpdateProgress(1, 10)
             Dim timeCfg As New IxlaVia.HL1.HL1DeviceTimeInfo(Now)
             code = dev.Write(timeCfg)
-            If code <> 0 Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 ' One retry after 500 ms. Once the form is closing, the wait ends immediately.
                 _AbortEvent.WaitOne(500)
                 ' The retry takes a fresh timestamp because up to 500 ms have passed since the
@@ -610,7 +610,7 @@ Public Class frmFastConfLogger
             End If
         End If
 
-        If code = 0 Then
+        If code = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             Dim properties() As IxlaVia.IWriteProperty =
                 {
                     props,
@@ -631,18 +631,18 @@ Public Class frmFastConfLogger
 
                 code = dev.Write(writeProp)
 
-                If code <> 0 Then
+                If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     _AbortEvent.WaitOne(500)
                     code = dev.Write(writeProp)
                 End If
 
-                If code <> 0 Then
+                If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     Exit For
                 End If
             Next
         End If
 
-        EndWriteDeviceSettings(code = 0)
+        EndWriteDeviceSettings(code = IxlaVia.AsciiProtocol.eCODE.SUCCESS)
     End Sub
 
     ''' <summary>
@@ -660,19 +660,19 @@ Public Class frmFastConfLogger
         Dim meas As New IxlaVia.HL1.HL1DeviceMeasurement
         Dim logStartStopCfg As IxlaVia.HL1.HL1DeviceLogAutoStartStopConfig = Nothing
         Dim readproperties() As IxlaVia.IReadProperty = {props, status, logCfg, meas}
-        Dim code = CType(0, IxlaVia.AsciiProtocol.eCODE)
+        Dim code = IxlaVia.AsciiProtocol.eCODE.SUCCESS
 
         For Each readProp In readproperties
             UpdateProgress(Array.IndexOf(readproperties, readProp), readproperties.Length + 2)
             code = dev.Read(readProp)
-            If code <> 0 Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 _AbortEvent.WaitOne(500)
                 code = dev.Read(readProp)
             End If
-            If code <> 0 OrElse _AbortEvent.WaitOne(0) Then Exit For
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS OrElse _AbortEvent.WaitOne(0) Then Exit For
         Next
 
-        If code = 0 AndAlso Tools.GetSingleFromString(meas.Version.Split("-"c)(0).Substring(1), 0) > 1.0 Then
+        If code = IxlaVia.AsciiProtocol.eCODE.SUCCESS AndAlso Tools.GetSingleFromString(meas.Version.Split("-"c)(0).Substring(1), 0) > 1.0 Then
             logStartStopCfg = New IxlaVia.HL1.HL1DeviceLogAutoStartStopConfig
             code = dev.Read(logStartStopCfg)
         End If
@@ -681,7 +681,7 @@ Public Class frmFastConfLogger
 
         If _AbortEvent.WaitOne(0) Then Return
 
-        If code = 0 Then
+        If code = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             _ReadedObjects = New List(Of Object)({props, status, logCfg, meas, logStartStopCfg})
 
             Dim fcs As New FastConfigSettings
@@ -923,19 +923,19 @@ Public Class frmFastConfLogger
         Dim loggsetting As New IxlaVia.HygroClip.DeviceLogSettings
         Dim rtc As New IxlaVia.HL20.HL20StatusInfo
         Dim readproperties() As IxlaVia.IReadProperty = {prop, gen, loggsetting, rtc}
-        Dim code = CType(0, IxlaVia.AsciiProtocol.eCODE)
+        Dim code = IxlaVia.AsciiProtocol.eCODE.SUCCESS
 
         For Each readProp In readproperties
             UpdateProgress(Array.IndexOf(readproperties, readProp), readproperties.Length + 1)
 
             code = dev.Read(readProp)
 
-            If code <> 0 Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 _AbortEvent.WaitOne(500)
                 code = dev.Read(readProp)
             End If
 
-            If code <> 0 Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 Exit For
             End If
 
@@ -951,7 +951,7 @@ Public Class frmFastConfLogger
 
         If _AbortEvent.WaitOne(0) Then Return
 
-        If code = 0 Then
+        If code = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
 
             _ReadedObjects = New List(Of Object)(readproperties)
 
@@ -1009,7 +1009,7 @@ Public Class frmFastConfLogger
         props.Alarm3Hy = fcs.AlarmValue3Hy
         props.Alarm3Enable = fcs.AlarmValue3Enable
 
-        Dim code = CType(0, IxlaVia.AsciiProtocol.eCODE)
+        Dim code = IxlaVia.AsciiProtocol.eCODE.SUCCESS
 
         Select Case logCfg.Status
             Case IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.STOPPED, IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow
@@ -1027,7 +1027,7 @@ Public Class frmFastConfLogger
                     End If
                     logCfg.StartTime = Date.Now
                     code = dev.Write(logCfg)
-                    If code <> 0 Then
+                    If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                         _AbortEvent.WaitOne(500)
                         code = dev.Write(logCfg)
                     End If
@@ -1042,22 +1042,22 @@ Public Class frmFastConfLogger
         logCfg.StartTime = Date.Now
         If Not fcs.DoStartLogging Then
             ' Status 0 is written when logging is not to be started.
-            logCfg.Status = CType(0, IxlaVia.HygroClip.DeviceLogSettings.eLogStatus)
+            logCfg.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Stopped
         End If
 
         ' Time is written only if the preliminary log write succeeded, or was skipped and left
         ' code at 0.
-        If code = 0 AndAlso fcs.DoUpdateTime Then
+        If code = IxlaVia.AsciiProtocol.eCODE.SUCCESS AndAlso fcs.DoUpdateTime Then
             UpdateProgress(1, 10)
             Dim timeCfg As New IxlaVia.HL20.HL20TimeInfo(Now)
             code = dev.Write(timeCfg)
-            If code <> 0 Then
+            If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 _AbortEvent.WaitOne(500)
                 timeCfg.Time = DateTime.Now
                 code = dev.Write(timeCfg)
             End If
         End If
-        If code = 0 Then
+        If code = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
             Dim properties() As IxlaVia.IWriteProperty =
                 {
                     props,
@@ -1069,17 +1069,17 @@ Public Class frmFastConfLogger
 
                 code = dev.Write(writeProp)
 
-                If code <> 0 Then
+                If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     _AbortEvent.WaitOne(500)
                     code = dev.Write(writeProp)
                 End If
 
-                If code <> 0 Then
+                If code <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     Exit For
                 End If
             Next
         End If
-        EndWriteDeviceSettings(code = 0)
+        EndWriteDeviceSettings(code = IxlaVia.AsciiProtocol.eCODE.SUCCESS)
     End Sub
 
     Private Sub SetFactorySettings()

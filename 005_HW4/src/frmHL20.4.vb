@@ -41,7 +41,7 @@ Partial Public Class frmHL20
                 If DeviceBase.LoadFromXML(OpenFileDialog.FileName, Device.Language) Then
                     ' Zero from Write counts as success here. Only then is the user event logged,
                     ' with device name, serial number and file path.
-                    If Device.Write(Device.Language) = 0 Then
+                    If Device.Write(Device.Language) = AsciiProtocol.eCODE.SUCCESS Then
                         lblStatus.Text = LNG("$002OK")
                         Var.INI.WriteUserEvt(Now, eEvtID.evt_MsgXXX, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & OpenFileDialog.FileName)
                     Else

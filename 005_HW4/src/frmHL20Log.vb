@@ -140,7 +140,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
                 End Select
 
                 'Auswertung
-                If ret = 0 Then
+                If ret = AsciiProtocol.eCODE.SUCCESS Then
                     System.Threading.Thread.Sleep(20)
                     Count = 0
                 Else
@@ -518,11 +518,11 @@ Public Class frmHL20Log : Inherits MyBaseForm
                 ' is a 2 s wait before the write.
                 If Device.CommViaHCC = True Or Device.CommViaHygroLog Then
                     Ret = Device.Read(Device.Measure)
-                    If Ret <> 0 Then System.Threading.Thread.Sleep(2000)
+                    If Ret <> AsciiProtocol.eCODE.SUCCESS Then System.Threading.Thread.Sleep(2000)
                 End If
 
                 Ret = Device.Write(Device.LoggSettings, -1)
-                If Ret = 0 Then
+                If Ret = AsciiProtocol.eCODE.SUCCESS Then
                     Call INI.WriteUserEvt(Now, 337, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
                     WriteFDAInfo()
                     ' Waits 1.5 s after writing before the settings are read back and shown.
@@ -549,7 +549,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
             Device.LoggSettings.Status = Status
             If Device.LoggSettings.Intervall = TimeSpan.FromSeconds(0) Then
                 ShowToolTip(LNG("$050Intervall darf nicht null sein"), dtpInterval)
-            ElseIf Device.Write(Device.LoggSettings, -1) = 0 Then
+            ElseIf Device.Write(Device.LoggSettings, -1) = AsciiProtocol.eCODE.SUCCESS Then
                 Call INI.WriteUserEvt(Now, 337, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
                 System.Threading.Thread.Sleep(1500)
                 Device.Read(Device.LoggSettings)
@@ -577,11 +577,11 @@ Public Class frmHL20Log : Inherits MyBaseForm
             Device.LoggSettings.StartTime = Now.Date.AddHours(Now.Hour).AddMinutes(Now.Minute)
             If Device.CommViaHCC = True Or Device.CommViaHygroLog Then
                 Ret = Device.Read(Device.Measure)
-                If Ret <> 0 Then System.Threading.Thread.Sleep(2000)
+                If Ret <> AsciiProtocol.eCODE.SUCCESS Then System.Threading.Thread.Sleep(2000)
             End If
 
             Ret = Device.Write(Device.LoggSettings, -1)
-            If Ret = 0 Then
+            If Ret = AsciiProtocol.eCODE.SUCCESS Then
                 Call INI.WriteUserEvt(Now, 338, Device.MFG.DeviceName & " " & Device.Measure.Serialnumber)
                 WriteFDAInfo()
                 System.Threading.Thread.Sleep(1500)
@@ -640,7 +640,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
 #Region " Updater "
     Private Sub UpdateLoggInfo()
         Try
-            If Device.Read(Device.LoggSettings) = 0 Then ShowData()
+            If Device.Read(Device.LoggSettings) = AsciiProtocol.eCODE.SUCCESS Then ShowData()
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try

@@ -190,7 +190,7 @@ Partial Public Class frmHP23Log
 
 
             ' A code of 0 means success. Only a success is written to the user audit trail.
-            If ReadCode = 0 Then
+            If ReadCode = AsciiProtocol.eCODE.SUCCESS Then
                 UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                 Var.INI.WriteUserEvt(Now, 341, Device.MFG.DeviceName & "/" & Device.MFG.SerialNumber)
             Else
@@ -256,7 +256,7 @@ Partial Public Class frmHP23Log
             Device.BatchFile.StatusInfo = Device.StatusInfo
             Device.BatchFile.BatchNumber = Number
             ReadCode = Device.Read(Device.BatchFile)
-            If ReadCode = 0 Then ReadCode = Device.Read(Device.Properties)
+            If ReadCode = AsciiProtocol.eCODE.SUCCESS Then ReadCode = Device.Read(Device.Properties)
 
             While (ProgressWorker.IsBusy)
                 System.Windows.Forms.Application.DoEvents()
@@ -264,7 +264,7 @@ Partial Public Class frmHP23Log
             pbProgress.Visible = False
 
 
-            If ReadCode = 0 Then
+            If ReadCode = AsciiProtocol.eCODE.SUCCESS Then
                 UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                 If FileName.ToUpper.EndsWith("XLS") Then
                     GenerateBatchXLSFile(FileName, Number)
@@ -351,9 +351,9 @@ Partial Public Class frmHP23Log
 
             ' Status is read again after deleting, so the bound batch sizes show the cleared
             ' batch.
-            If ReadCode = 0 Then ReadCode = Device.Read(Device.StatusInfo)
+            If ReadCode = AsciiProtocol.eCODE.SUCCESS Then ReadCode = Device.Read(Device.StatusInfo)
 
-            If ReadCode = 0 Then
+            If ReadCode = AsciiProtocol.eCODE.SUCCESS Then
                 UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
                 DeviceStatusInfoBindingSource.DataSource = Device.StatusInfo
                 DeviceStatusInfoBindingSource.ResetBindings(False)
