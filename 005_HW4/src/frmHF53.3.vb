@@ -177,10 +177,10 @@ Partial Public Class frmHF53
             CalcSettings.Add(New Calc(LNG("$116Wassergehalt gemischt (Q)"), DeviceProperties.eCalculation.CALC_SPEC_HUMI_Q))
             CalcSettings.Add(New Calc(LNG("$117Wassergehalt trocken (R)"), DeviceProperties.eCalculation.CALC_MIXING_RATIO_R))
             CalcSettings.Add(New Calc(LNG("$118Sättigungs-Dampfdichte (Dvs)"), DeviceProperties.eCalculation.CALC_CONC_AT_SAT_Dvs))
-            ' The last two entries cast the plain numbers 9 and 10 to eCalculation. A device value
+            ' The last two entries are the values 9 and 10 of eCalculation. A device value
             ' must equal one entry's Value for the combo to show it.
-            CalcSettings.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), CType(9, DeviceProperties.eCalculation)))
-            CalcSettings.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), CType(10, DeviceProperties.eCalculation)))
+            CalcSettings.Add(New Calc(LNG("$119Sättigungs-Dampfdichte (Dvs)"), DeviceProperties.eCalculation.CALC_PARTIAL_PR_E))
+            CalcSettings.Add(New Calc(LNG("$120Wasserdampf Sättigungsdruck (Ew)"), DeviceProperties.eCalculation.CALC_SATURATION_PR_Ew))
             Me.cbCalc.ValueMember = "Value"
             Me.cbCalc.DisplayMember = "Name"
             Me.cbCalc.DataSource = CalcSettings
@@ -397,8 +397,8 @@ Partial Public Class frmHF53
             Device.TestData.Parameter = CStr(tbContrast.Value)
             Device.TestData.TestNumber = 19
             ' VB's And evaluates both sides, so TestCommand runs before uu is tested. While the
-            ' answer is 110, that means up to six sends, 10 ms apart.
-            Do While Device.TestCommand(Device.TestData, 0) = CType(110, AsciiProtocol.eCODE) And uu < 5
+            ' answer is PORT_BUSY, that means up to six sends, 10 ms apart.
+            Do While Device.TestCommand(Device.TestData, 0) = AsciiProtocol.eCODE.PORT_BUSY And uu < 5
                 uu += 1
                 Thread.Sleep(10)
             Loop
