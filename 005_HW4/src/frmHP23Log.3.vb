@@ -18,22 +18,22 @@ Partial Public Class frmHP23Log
     Private Sub backgroundWorker1_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles ThreadWorker.DoWork
         Try
             SetHP23PortSettings(INI_Index, Device)
-            Dim Counter As IxlaVia.AsciiProtocol.eCODE = 0
+            Dim ReadCode As IxlaVia.AsciiProtocol.eCODE = 0
             Dim Faults As Integer = 0
             For i As Integer = 0 To 4
                 Select Case i
                     Case 0
-                        Counter = Device.Read(Device.LoggSettings)
+                        ReadCode = Device.Read(Device.LoggSettings)
                     Case 1
-                        Counter = Device.Read(Device.FDA)
+                        ReadCode = Device.Read(Device.FDA)
                     Case 2
-                        Counter = Device.Read(Device.StatusInfo)
+                        ReadCode = Device.Read(Device.StatusInfo)
                     Case 3
-                        Counter = Device.Read(Device.Measure)
+                        ReadCode = Device.Read(Device.Measure)
                     Case 4
-                        Counter = Device.Read(Device.MFG)
+                        ReadCode = Device.Read(Device.MFG)
                 End Select
-                If (Counter = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
+                If (ReadCode = IxlaVia.AsciiProtocol.eCODE.SUCCESS) Then
                     System.Threading.Thread.Sleep(20)
                     Faults = 0
                 Else
@@ -46,9 +46,9 @@ Partial Public Class frmHP23Log
                 End If
                 If (Faults = 3) Then Exit For
             Next i
-            ' Counter holds the code of the last read. It is only ECODE_NONE when all five
+            ' ReadCode holds the code of the last read. It is only SUCCESS when all five
             ' blocks were read, because leaving after three faults keeps the failing code.
-            e.Result = Counter
+            e.Result = ReadCode
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
