@@ -120,7 +120,7 @@ Partial Public Class frmDigiInterface
                 bOwnsComport = False
                 ' The label and the stored lock state change only on success. A PASSWORD_ERROR
                 ' shows a message, and any other error leaves everything unchanged without one.
-                If eErr = 0 Then
+                If eErr = eCode.SUCCESS Then
                     ' The link text names the next available action. After unlocking it shows the
                     ' lock title (000018), and after locking it shows the unlock title (000019),
                     ' matching the input box titles above.

@@ -195,7 +195,7 @@ Partial Public Class frmHL20
 
                 ' A result of 0 counts as success. Successful reads are spaced 20 ms apart, and
                 ' failed ones wait 200 ms before the retry.
-                If eRes = 0 Then
+                If eRes = eCODE.SUCCESS Then
 
                     Thread.Sleep(20)
 
