@@ -350,12 +350,12 @@ Partial Public Class frmCalc
 
                 ' Whether DewPoint or FrostPoint is searched depends on the sign of the entry in
                 ' °C, so a Fahrenheit entry below 32 counts as negative.
-                If CDbl(yy) < (0) Or (IniFile.StrHW4Set.bUnitTemperature = 1 And CDbl(yy) < (32)) Then
+                If yy < (0) Or (IniFile.StrHW4Set.bUnitTemperature = 1 And yy < (32)) Then
                     min1 = True
-                    frost_min1 = CDbl(yy)
+                    frost_min1 = yy
                 Else
                     min1 = False
-                    frost_max1 = CDbl(yy)
+                    frost_max1 = yy
                 End If
 
                 ' Var_Tp1 is the target point in °C that the search below must reproduce.
@@ -432,7 +432,7 @@ Partial Public Class frmCalc
                     ElseIf min1 = True Then
                         '--------------------------------------
                         If yy >= (0.1) Then
-                            ma1 = Calc.FrostPoint(CDbl(yy), ab)
+                            ma1 = Calc.FrostPoint(yy, ab)
                         End If
 
                     End If
@@ -1380,13 +1380,13 @@ Partial Public Class frmCalc
 
             Dim Temp_Tp0 As Double = Tp
             If IniFile.StrHW4Set.bUnitTemperature = 1 Then
-                ab = CDbl(ab) * 1.8 + (32) 'Ft
-                Tp = CDbl(Tp) * 1.8 + (32) 'F
+                ab = ab * 1.8 + (32) 'Ft
+                Tp = Tp * 1.8 + (32) 'F
                 ' A temperature difference is only scaled, not offset, for example a 5 °C gap
                 ' gives 9 °F.
-                PD = CDbl(PD) * 1.8 'F
-                Tf = CDbl(Tf) * 1.8 + (32) 'F
-                FP = CDbl(FP) * 1.8 + (32) 'F
+                PD = PD * 1.8 'F
+                Tf = Tf * 1.8 + (32) 'F
+                FP = FP * 1.8 + (32) 'F
             End If
 
             ' py0 and e0 keep the hPa values. The tests below compare against hPa limits whatever
@@ -1450,49 +1450,49 @@ Partial Public Class frmCalc
             ' Below 0.1 % five decimals are shown, so small results from the fine search do not
             ' read as 0.00.
             If xx < 0.1 Then
-                lbl_resH.Text = Format(CDbl(xx), "0.00000")
+                lbl_resH.Text = Format(xx, "0.00000")
             Else
-                lbl_resH.Text = Format(CDbl(xx), "0.00")
+                lbl_resH.Text = Format(xx, "0.00")
             End If
 
-            lbl_resT.Text = Format(CDbl(ab), "0.00")
-            lbl_resP.Text = Format(CDbl(py), "0.00") '
+            lbl_resT.Text = Format(ab, "0.00")
+            lbl_resP.Text = Format(py, "0.00") '
             'Überhöhe passend
-            lbl_resMM.Text = Format(CDbl(z), "0.00")
+            lbl_resMM.Text = Format(z, "0.00")
             ' Outside 230 to 1014 hPa, text 000051 is shown instead of an altitude.
             If py0 > 1014 Or py0 < 230 Then
                 lbl_resMM.Text = Var.INI.ReadLanguageFile("[form.Calc]", "000051")
             End If
-            lbl_resNt.Text = Format(CDbl(Tp), "0.00")
-            lbl_resPD.Text = Format(CDbl(PD), "0.00")
-            lbl_resTp.Text = Format(CDbl(Tf), "0.00")
-            lbl_resFp.Text = Format(CDbl(FP), "0.00")
+            lbl_resNt.Text = Format(Tp, "0.00")
+            lbl_resPD.Text = Format(PD, "0.00")
+            lbl_resTp.Text = Format(Tf, "0.00")
+            lbl_resFp.Text = Format(FP, "0.00")
             ' A frost point is only shown when the dew point in °C is not above 0; otherwise text
             ' 000051 appears.
             If Temp_Tf0 > 0 Then
                 lbl_resFp.Text = Var.INI.ReadLanguageFile("[form.Calc]", "000051") 'Frostpunkt nur bei (-)true
             End If
 
-            lbl_resW.Text = Format(CDbl(w_dl), "0.00")
-            lbl_resWft.Text = Format(CDbl(w_f), "0.00")
+            lbl_resW.Text = Format(w_dl, "0.00")
+            lbl_resWft.Text = Format(w_f, "0.00")
             ' When the vapour pressure reaches the total pressure there is no dry air left, so
             ' this and the next three results show text 000051.
             If (py0 - e0) <= 0 Then
                 lbl_resWft.Text = Var.INI.ReadLanguageFile("[form.Calc]", "000051")
             End If
 
-            lbl_resWt.Text = Format(CDbl(w_ft), "0.00")
+            lbl_resWt.Text = Format(w_ft, "0.00")
             If (py0 - e0) <= 0 Then
                 lbl_resWt.Text = Var.INI.ReadLanguageFile("[form.Calc]", "000051")
             End If
-            lbl_resWp.Text = Format(CDbl(e), "0.00")
-            lbl_resWs.Text = Format(CDbl(es), "0.00")
-            lbl_resSD.Text = Format(CDbl(Sd), "0.00")
-            lbl_resE.Text = Format(CDbl(h), "0.00")
+            lbl_resWp.Text = Format(e, "0.00")
+            lbl_resWs.Text = Format(es, "0.00")
+            lbl_resSD.Text = Format(Sd, "0.00")
+            lbl_resE.Text = Format(h, "0.00")
             If (py0 - e0) <= 0 Then
                 lbl_resE.Text = Var.INI.ReadLanguageFile("[form.Calc]", "000051")
             End If
-            lbl_resV.Text = Format(CDbl(v), "0.00")
+            lbl_resV.Text = Format(v, "0.00")
             If (py0 - e0) <= 0 Then
                 lbl_resV.Text = Var.INI.ReadLanguageFile("[form.Calc]", "000051")
             End If
