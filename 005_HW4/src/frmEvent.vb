@@ -513,11 +513,11 @@ Public Class frmEvent
 
                 ElseIf lwDataTable.SelectedItems(0).SubItems(3).Text.ToUpper.EndsWith(".PDF") Then
                     ' Process.Start hands the path to the program the shell associates with .pdf.
-                    System.Diagnostics.Process.Start(CStr(lwDataTable.SelectedItems(0).SubItems(3).Text))
+                    System.Diagnostics.Process.Start(lwDataTable.SelectedItems(0).SubItems(3).Text)
 
                 ElseIf lwDataTable.SelectedItems(0).SubItems(3).Text.ToUpper.Contains(".PDF") And lwDataTable.SelectedItems(0).SubItems(3).Text.ToUpper.Contains("[ID: ") Then
                     Dim ZeilePDF As String = lwDataTable.SelectedItems(0).SubItems(3).Text
-                    System.Diagnostics.Process.Start(CStr(ZeilePDF.Substring(0, ZeilePDF.IndexOf("[")).Trim))
+                    System.Diagnostics.Process.Start(ZeilePDF.Substring(0, ZeilePDF.IndexOf("[")).Trim)
 
                 End If
             End If

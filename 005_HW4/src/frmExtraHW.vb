@@ -145,12 +145,12 @@ Public Class frmExtraHW
 				If Cmd.ReadMFG(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, MFG) = Command.eCode.SUCCESS Then
 					lblProdDate.Text = Format(CDate(MFG.ProductionDate), "d")
 					lblProgDate.Text = Format(CDate(MFG.ProgrammingDate), "d")
-					lblFileName.Text = CStr(MFG.ProgrammingFile)
+					lblFileName.Text = MFG.ProgrammingFile
 				End If
 
 				Dim strServieInfo As String = ""
 				If Cmd.ReadServiceInfo(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, strServieInfo) = Command.eCode.SUCCESS Then
-					txtServiceInfo.Text = CStr(strServieInfo)
+					txtServiceInfo.Text = strServieInfo
 				End If
 				' Same licence list as in BtnOK_Click; other licences get a read-only note.
 				If StrLiscense.ByLiscenseID = 99 Or StrLiscense.ByLiscenseID = 98 Or StrLiscense.ByLiscenseID = 1 Then

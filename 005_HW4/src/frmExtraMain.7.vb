@@ -543,7 +543,7 @@ Partial Public Class frmExtraMain
         Try
             ' Only the current year's user event file is looked for. Format pads the year to four
             ' digits, so the name is HW4USER_, then the year, then .evt.
-            Dim FileName As String = IniFile.StrHW4Set.sDefaultPathSEventUserFile & "\HW4USER_" & CStr(Format(Now.Year, "0000")) & ".evt"
+            Dim FileName As String = IniFile.StrHW4Set.sDefaultPathSEventUserFile & "\HW4USER_" & Format(Now.Year, "0000") & ".evt"
             Dim info_evt As New FileInfo(FileName)
             ' Without that file only a message is shown and no event window opens.
             If info_evt.Exists = True Then

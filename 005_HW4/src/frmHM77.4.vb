@@ -172,7 +172,7 @@ Partial Public Class frmHM77
             Sw.WriteLine(LNG("$144SimulationT") + " : " + CStr(Device.Properties.FixValue2))
             Sw.WriteLine(Linestring)
             Sw.WriteLine(LNG("$031Ländereinstellungen"))
-            Sw.WriteLine(LNG("$135Feuchte") + " : " + CStr(Device.Properties.UnitHumiString))
+            Sw.WriteLine(LNG("$135Feuchte") + " : " + Device.Properties.UnitHumiString)
             Sw.WriteLine(LNG("$136Temp") + " : " & cmbUnitTemperature.SelectedItem.Name)
             Sw.WriteLine(LNG("$137Druck") + " : " & cmbUnitPressure.SelectedItem.Name)
             Sw.WriteLine(LNG("$138Entalpie") + " : " & cmbUnitEnthalpie.SelectedItem.Name)

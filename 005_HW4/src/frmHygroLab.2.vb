@@ -208,7 +208,7 @@ Partial Public Class frmHygroLab
             If e.Result = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                 CommunicationStatus = eStatus.Success
                 lblStatus.Text = LNG("$002OK")
-                Me.Text = Me.Text & " " & CStr(Device.MFG.DeviceName)
+                Me.Text = Me.Text & " " & Device.MFG.DeviceName
                 ' Index 6 is the AW-Quick node of the full tree, with no node removed before it.
                 If Device.MFG.AwQuick = False Then TreeView1.Nodes(6).Remove()
                 ' AW-Quick without a beeper disables the beeper option and hides its test link.
