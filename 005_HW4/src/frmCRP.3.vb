@@ -135,7 +135,7 @@ Partial Public Class frmCRP
         ' Days are converted back to minutes, for example 3 becomes 4320. Empty, negative or
         ' non-integer text such as "1.5" fails UInteger.TryParse and falls back to 1 day, which is
         ' 1440.
-        _DeviceProps.ValvesZeroAdjustRepeatTime = (CUInt(s) * 24 * 60)
+        _DeviceProps.ValvesZeroAdjustRepeatTime = (s * 24 * 60)
 
     End Sub
 
