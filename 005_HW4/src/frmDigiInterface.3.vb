@@ -218,7 +218,7 @@ Partial Public Class frmDigiInterface
                 If ComportIsUsed = False Then ComportIsUsed = True
             End SyncLock
             If Locked = False Then
-                If ReadDigiInterface(Var.INI.GetComSettings(Index), CChar(IniFile.StrUnit(Index).sUnitID), IniFile.StrUnit(Index).byUnitAddress, DeviceData, DeviceStatus) = 0 Then
+                If ReadDigiInterface(Var.INI.GetComSettings(Index), CChar(IniFile.StrUnit(Index).sUnitID), IniFile.StrUnit(Index).byUnitAddress, DeviceData, DeviceStatus) = Command.eCode.SUCCESS Then
                     'new for ethernet and opc
                     If IniFile.StrUnit(Index).sUnitInterfaceAdr = "" Then
                         DeviceStatus.InterfaceType = "RS485"

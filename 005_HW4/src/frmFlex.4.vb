@@ -515,7 +515,7 @@ Partial Public Class frmFlex
                 If (ComPortStatusOK = False) Then
 
                     If (Flex.WriteLanguage(INI.GetComSettings(INI_Index), _
-                                           CChar(IniFile.StrUnit(INI_Index).sUnitID), IniFile.StrUnit(INI_Index).byUnitAddress, OpenFileDialog1.FileName) = 0) Then
+                                           CChar(IniFile.StrUnit(INI_Index).sUnitID), IniFile.StrUnit(INI_Index).byUnitAddress, OpenFileDialog1.FileName) = Command.eCode.SUCCESS) Then
                         'Events WriteLanguage : Name + SerialNumber + FileName
                         INI.WriteUserEvt(Now, Var.SystemEvent.write_language, LblResultGName.Text + " " + LblResultSnr.Text + " " + OpenFileDialog1.FileName)
                     End If

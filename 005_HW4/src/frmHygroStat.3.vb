@@ -282,7 +282,7 @@ Partial Public Class frmHygroStat
 
             ' ReadHygroStat returning 0 is treated as success. Only then are DeviceStatus and
             ' the True result set.
-            If ReadHygroStat(INI.GetComSettings(Index), StrUnit(Index).sUnitID, StrUnit(Index).byUnitAddress, DeviceData) = 0 Then
+            If ReadHygroStat(INI.GetComSettings(Index), StrUnit(Index).sUnitID, StrUnit(Index).byUnitAddress, DeviceData) = Command.eCode.SUCCESS Then
                 ' An empty interface address means the device is on the RS485 bus. Otherwise
                 ' iUnitInterface 0, 1 and 2 select COM, USB and Ethernet, and any other value
                 ' leaves InterfaceType as it was.
