@@ -264,13 +264,13 @@ Partial Public Class frmHP23
                 ' Rebinding the data sources below can raise change notifications, so the dirty
                 ' flag is saved here and restored afterwards. Switching between probes alone must
                 ' not mark the form as changed.
-                Dim bbb As Boolean = DataIsChanged
+                Dim bChanged As Boolean = DataIsChanged
                 ' PropertiesP1Binding is shared by both probes. Because cbCalc1 is bound to it in
                 ' InitCalcSelect, the calculation choice always follows the probe currently
                 ' selected.
                 Me.PropertiesP1Binding.DataSource = Me.Device.Properties.Probes(0)
                 Me.Probe1Binding.DataSource = Me.Device.Measure.Probe(0)
-                DataIsChanged = bbb
+                DataIsChanged = bChanged
 
                 Me.lblProbe.Text = Me.LNG("$070Probe 1")
                 Me.lblProbeA.Text = Me.LNG("$072Probe 1")
@@ -297,13 +297,13 @@ Partial Public Class frmHP23
                 End If
 
             ElseIf e.Node.Name = "pnlProbe2" Then
-                Dim bbb As Boolean = DataIsChanged
+                Dim bChanged As Boolean = DataIsChanged
                 ' Probe 2 has no panel of its own. It reuses pnlProbe1, rebound to index 1 of the
                 ' probe lists, and the labels below are retitled to show which probe is displayed.
                 pnlProbe1.BringToFront()
                 Me.PropertiesP1Binding.DataSource = Me.Device.Properties.Probes(1)
                 Me.Probe1Binding.DataSource = Me.Device.Measure.Probe(1)
-                DataIsChanged = bbb
+                DataIsChanged = bChanged
 
                 Me.lblProbe.Text = Me.LNG("$076Probe 2")
                 Me.lblProbeA.Text = Me.LNG("$077Probe 2")

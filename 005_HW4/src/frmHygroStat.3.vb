@@ -259,7 +259,7 @@ Partial Public Class frmHygroStat
     ''' </summary>
     Public Function ReadProperties(ByVal Index As Integer) As Boolean
         Try
-            Dim blal As Boolean
+            Dim bTmpComportIsUsed As Boolean
             Dim Counter As New Timeout(8000)
             ' Waits for another user of the port to finish, giving up when the Timeout of 8000
             ' expires. DoEvents keeps the form responsive while it waits.
@@ -269,16 +269,16 @@ Partial Public Class frmHygroStat
             End While
 
             ' The read, test and set of ComportIsUsed happen under one lock, so only one
-            ' caller can claim the port. blal keeps the value seen before claiming: True means
+            ' caller can claim the port. bTmpComportIsUsed keeps the value seen before claiming: True means
             ' another user still holds the port after the wait, and this call must leave
             ' without touching it.
             SyncLock Me
-                blal = ComportIsUsed
+                bTmpComportIsUsed = ComportIsUsed
                 If ComportIsUsed = False Then ComportIsUsed = True
             End SyncLock
             ' The function result is never set on this path, so a port that is still busy
             ' returns False.
-            If blal Then Exit Function
+            If bTmpComportIsUsed Then Exit Function
 
             ' ReadHygroStat returning 0 is treated as success. Only then are DeviceStatus and
             ' the True result set.
