@@ -472,7 +472,7 @@ Public Class frmGplFG2
                 ' After a successful time update the stored deviation is reset, so any display
                 ' based on it starts from zero.
                 DalreFenFG2.Devices(_Serial).TimeDeviation = TimeSpan.Zero
-                Var.INI.WriteUserEvt(Now, 271, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
+                Var.INI.WriteUserEvt(Now, Userevent.deUserEvent_TimeSyncNameSNr, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
                 MsgBox(LNG("$065erfolgreich"), MsgBoxStyle.Information, LNG("$066Zeit programmieren"))
             Else
                 Cursor = Cursors.Default
@@ -637,7 +637,7 @@ Public Class frmGplFG2
             Cursor = Cursors.Default
             If status Then
                 'OK
-                Var.INI.WriteUserEvt(Now, 267, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
+                Var.INI.WriteUserEvt(Now, Userevent.deUserEvent_OkNameSNrText, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
 
                 _ProgrammingPending = False
                 CheckMakeProtokoll()
@@ -963,7 +963,7 @@ Public Class frmGplFG2
 
     Private Sub EndTempAdjust()
         Try
-            Var.INI.WriteUserEvt(Now, 270, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
+            Var.INI.WriteUserEvt(Now, Userevent.deUserEvent_AdjustOkNameSNr, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
             pbProgress.Visible = False
             tbTempAdjustIn.Text = ""
             Cursor = Cursors.Default
@@ -1019,7 +1019,7 @@ Public Class frmGplFG2
 
     Private Sub EndResetTempAdjust()
         Try
-            Var.INI.WriteUserEvt(Now, 334, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
+            Var.INI.WriteUserEvt(Now, Userevent.deUserEvent_AdjustResetNameSNr, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial, "X"))
             pbProgress.Visible = False
             Cursor = Cursors.Default
             llAdjustTemp.Visible = True
@@ -1415,9 +1415,9 @@ Public Class frmGplFG2
             If UserEvent Then
 
                 'Eintrag in der SystemUser-Date HW4USER_YYYY(akt).evt
-                Var.INI.WriteUserEvt(Now, 264, s)
+                Var.INI.WriteUserEvt(Now, IniFile.UserEvent.deUserEvent_ProtocolFileCreate, s)
                 'Eintrag in der SystemUser-Date HW4USER_YYYY(akt).evt
-                Var.INI.WriteUserEvt(Now, 266, ChkS)
+                Var.INI.WriteUserEvt(Now, IniFile.UserEvent.deUserEvent_NewFileChkSum, ChkS)
 
             End If
 
@@ -1513,7 +1513,7 @@ Public Class frmGplFG2
             lblDeviceVersionData.Text = String.Format("V{0:0.0}", DalreFenFG2.Devices(_Serial).Version)
 
             'Write in User file evt
-            Var.INI.WriteUserEvt(Now, 344, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial))
+            Var.INI.WriteUserEvt(Now, Userevent.deUserEvent_ReflashedOk, String.Format("{0} {1:X}", DalreFenFG2.Devices(_Serial).DeviceName, _Serial))
         Else
             lblStatus.Text = LNG("$138Update fehler")
         End If
