@@ -288,13 +288,13 @@ Partial Public Class frmCRP
                         StrUnit(_IniIdx).byUnitAddress = newAdr
                         _Device.Address = newAdr
 
-                        Dim isposition = _ChangedFlag.WaitOne(TimeSpan.Zero) 'request event state = is param list changed by user?
+                        Dim bChanged = _ChangedFlag.WaitOne(TimeSpan.Zero) 'request event state = is param list changed by user?
 
                         _DeviceProps.RS485Address = CUShort(newAdr)
 
                         'reset event state to value before write, because unbound parameter dont controled by Owner form
-                        If isposition Then _ChangedFlag.Set()
-                        If isposition = False Then _ChangedFlag.Reset()
+                        If bChanged Then _ChangedFlag.Set()
+                        If bChanged = False Then _ChangedFlag.Reset()
                         ' And evaluates both sides. Adopt stays enabled only with a pending change
                         ' and the write right.
                         btAdopt.Enabled = _ChangedFlag.WaitOne(0) And meRight(eUserRights.WriteToDevice)

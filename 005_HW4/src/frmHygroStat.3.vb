@@ -260,11 +260,11 @@ Partial Public Class frmHygroStat
     Public Function ReadProperties(ByVal Index As Integer) As Boolean
         Try
             Dim bTmpComportIsUsed As Boolean
-            Dim Counter As New Timeout(8000)
+            Dim waitTimer As New Timeout(8000)
             ' Waits for another user of the port to finish, giving up when the Timeout of 8000
             ' expires. DoEvents keeps the form responsive while it waits.
             While ComportIsUsed = True
-                If Counter.Expired Then Exit While
+                If waitTimer.Expired Then Exit While
                 Application.DoEvents()
             End While
 
