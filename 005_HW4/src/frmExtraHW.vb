@@ -143,8 +143,8 @@ Public Class frmExtraHW
 				udtCommSettings.MasterOnly = False
 				' A result of 0 means success; otherwise the labels keep their "{leer}" text.
 				If Cmd.ReadMFG(udtCommSettings, StrUnit(StrTrv_.iMem).sUnitID, StrUnit(StrTrv_.iMem).byUnitAddress, MFG) = Command.eCode.SUCCESS Then
-					lblProdDate.Text = Format(CDate(MFG.ProductionDate), "d")
-					lblProgDate.Text = Format(CDate(MFG.ProgrammingDate), "d")
+					lblProdDate.Text = Format(MFG.ProductionDate, "d")
+					lblProgDate.Text = Format(MFG.ProgrammingDate, "d")
 					lblFileName.Text = MFG.ProgrammingFile
 				End If
 

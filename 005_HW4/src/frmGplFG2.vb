@@ -585,7 +585,7 @@ Public Class frmGplFG2
             DalreFenFG2.Devices(_Serial).AlarmCO2Lo = Var.RoVal(Me.tbCO2AlLow.Text)
             DalreFenFG2.Devices(_Serial).AlarmCO2Hi = Var.RoVal(Me.tbCO2AlHi.Text)
             DalreFenFG2.Devices(_Serial).AlarmCO2Hyst = Var.RoVal(Me.tbCO2AlHy.Text)
-            DalreFenFG2.Devices(_Serial).Calculation = CInt(Me.cbCalc.SelectedIndex)
+            DalreFenFG2.Devices(_Serial).Calculation = Me.cbCalc.SelectedIndex
             DalreFenFG2.Devices(_Serial).PressureConst = Var.RoVal(Me.txtPressure.Text)
 
             If programmingNecesary Then

@@ -60,9 +60,9 @@ Partial Public Class frmHP23Log
                 Cmdret = Device.Read(Device.LoggSettings)
                 ShowData()
                 CheckMakeProtokoll()
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$006OK"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
             Else
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$010Error"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$010Error"))
             End If
 
         Catch ex As Exception
@@ -94,9 +94,9 @@ Partial Public Class frmHP23Log
                 Cmdret = Device.Read(Device.LoggSettings)
                 ShowData()
                 CheckMakeProtokoll()
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$006OK"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$006OK"))
             Else
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$010Error"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$010Error"))
             End If
 
         Catch ex As Exception
@@ -170,7 +170,7 @@ Partial Public Class frmHP23Log
 
             ' The first report shows the bar and resets it.
             If e.ProgressPercentage = 0 Then
-                UpdateStatusText(CBool(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING), LNG("$009Daten senden"))
+                UpdateStatusText(Device.LoggSettings.Status = HP23.DeviceLogSettings.eLogStatus.LOG_RUNNING, LNG("$009Daten senden"))
                 pbProgress.Visible = True
                 pbProgress.Value = 0
             End If
