@@ -178,7 +178,7 @@ Public Class frmGplFG2
                     Me.lblBattery.Text = CStr(di.Battery) & "%"
                     ' The expected empty date is today plus the span the device computes down to
                     ' the configured low-battery limit.
-                    Dim span As TimeSpan = DalreFenFG2.Devices(_Serial).CalcBattEmptySpan(CInt(Var.INI.AlarmSettings.WirelessAlarmBatteryLowLimit))
+                    Dim span As TimeSpan = DalreFenFG2.Devices(_Serial).CalcBattEmptySpan(Var.INI.AlarmSettings.WirelessAlarmBatteryLowLimit)
 
                     Me.lblEndOfBatt.Text = Date.Now.Add(span).ToShortDateString
                 End If

@@ -83,7 +83,7 @@ Partial Public Class frmHL20
                     ' range it throws, and the rest of this handler is skipped.
                     TreeView1.Nodes(3).Remove()
                 Else
-                    If Not CType(Device.StatusInfo, IxlaVia.HygroClip.DeviceStatusInfo).Display Then
+                    If Not Device.StatusInfo.Display Then
                         ' The note is appended to the existing label text, once per run of this
                         ' handler.
                         lblDisplay.Text &= "  (" & LNG("$064Nicht angeschlossen") & ")"
@@ -105,7 +105,7 @@ Partial Public Class frmHL20
 
                 'Schutz
 
-                If CType(Device.Properties, IxlaVia.HygroClip.DeviceProperties).Protection() = True Then
+                If Device.Properties.Protection() = True Then
                     lblProtectionData.Text = LNG("$005Ein")
                 Else
                     lblProtectionData.Text = LNG("$004Aus")

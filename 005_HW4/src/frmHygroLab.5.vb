@@ -353,7 +353,7 @@ Partial Public Class frmHygroLab
             Or TypeOf (TempControl) Is MaskedTextBox _
             Or TypeOf (TempControl) Is RichTextBox Then
 
-                AddHandler DirectCast(TempControl, System.Windows.Forms.Control).TextChanged, AddressOf Me.HandleControlChange
+                AddHandler TempControl.TextChanged, AddressOf Me.HandleControlChange
 
             ElseIf TypeOf (TempControl) Is ComboBox Then
 
