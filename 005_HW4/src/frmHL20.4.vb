@@ -43,7 +43,7 @@ Partial Public Class frmHL20
                     ' with device name, serial number and file path.
                     If Device.Write(Device.Language) = AsciiProtocol.eCODE.SUCCESS Then
                         lblStatus.Text = LNG("$002OK")
-                        Var.INI.WriteUserEvt(Now, eEvtID.evt_MsgXXX, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & OpenFileDialog.FileName)
+                        Var.INI.WriteUserEvt(Now, eEvtID.evt_LanguageWritten, Device.MFG.DeviceName & " " & Device.MFG.SerialNumber & " " & OpenFileDialog.FileName)
                     Else
                         lblStatus.Text = LNG("$006Fehler")
                     End If

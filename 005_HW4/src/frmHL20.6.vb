@@ -10,7 +10,7 @@ Partial Public Class frmHL20
     Private Enum eEvtID
         evt_UserProtokollPrinted = 264
         evt_1056ProtokollCheckSum = 266
-        evt_MsgXXX = 277
+        evt_LanguageWritten = 277
         evt_FirmwareUpdate = 344
     End Enum
 
