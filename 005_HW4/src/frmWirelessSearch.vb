@@ -421,7 +421,7 @@ Public Class frmWirelessSearch
     ''' called only after a successful Connect.
     ''' </summary>
     Private Function CheckFG2Interface(ByVal address As String) As Boolean
-        Dim fg As New FG2(address, 8766)
+        Dim fg As New FG2(address, FG2.DEFAULT_PORT)
         If fg.Connect() Then
             Dim info As InterfaceEntry = fg.ReadInterfaceInfos()
             fg.Disconnect()
