@@ -1216,10 +1216,10 @@ Public Class DeviceBase
                             command = "FLA"
                             ' Segment entries from ReadHexFile2 go as "P...", and data entries get
                             ' a "W" prefix.
-                            If writeData(CInt(i)).StartsWith("P") Then
-                                Data = writeData(CInt(i))
+                            If writeData(i).StartsWith("P") Then
+                                Data = writeData(i)
                             Else
-                                Data = "W" & writeData(CInt(i))
+                                Data = "W" & writeData(i)
                             End If
                             If Me.CommViaHCC Then MakeHCC(command, Data, 500)
                             System.Threading.Thread.Sleep(50)

@@ -134,7 +134,7 @@ Partial Public Class HygroClip
                     If act = &H3FF Then
                         humi = Single.NaN
                     Else
-                        humi = CType(CSng(act / 10), Single)
+                        humi = CSng(act / 10)
                     End If
                     act = CType((value \ 1024), UInt16)
                     ' Likewise, 0x3FFF marks a missing temperature instead of 0x3FFF / 20 - 100 =
@@ -142,7 +142,7 @@ Partial Public Class HygroClip
                     If act = &H3FFF Then
                         temp = Single.NaN
                     Else
-                        temp = CType(CSng(act / 20 - 100), Single)
+                        temp = CSng(act / 20 - 100)
                     End If
                     m_LoggData.Add(New LoggEntry(time, humi, temp))
                     time = time.Add(m_StatusInfo.Intervall)

@@ -2325,7 +2325,7 @@ Public Property HeatDuration() As Byte
                 Dim ProtokollParts As String() = DataString.Split(";"c)
                 ' A reply of 201 values ends in ";", so Split yields 202 parts, the last one
                 ' empty. Any other count leaves the buffer unchanged and raises no error.
-                If (ProtokollParts.Length = (CInt(WRITELENGTH) + 1)) Then
+                If (ProtokollParts.Length = (WRITELENGTH + 1)) Then
                     Dim Index As Integer
 
                     For Index = 0 To ProtokollParts.Length - 2

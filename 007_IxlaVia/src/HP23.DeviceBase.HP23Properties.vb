@@ -472,14 +472,14 @@ Partial Public Class HP23
         <Category("Language")> _
         Public ReadOnly Property CalcUnitString1() As String
             Get
-                Return GetCalcString(CType(Probes(0).Calculation, ProbeSettings.eCalculation))
+                Return GetCalcString(Probes(0).Calculation)
 
             End Get
         End Property
         <Category("Language")> _
         Public ReadOnly Property CalcUnitString2() As String
             Get
-                Return GetCalcString(CType(Probes(1).Calculation, ProbeSettings.eCalculation))
+                Return GetCalcString(Probes(1).Calculation)
 
             End Get
         End Property
@@ -862,7 +862,7 @@ Partial Public Class HP23
             Dim i As Integer
             Try
                 For i = 0 To LENGTH - 1
-                    If DataString.Length < CType(i * 2 + 2, Integer) Then Exit For
+                    If DataString.Length < i * 2 + 2 Then Exit For
                     Data(i) = CByte(Val("&H0" & DataString.Substring(i * 2, 2)))
                 Next
 
