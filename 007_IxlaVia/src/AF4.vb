@@ -45,8 +45,7 @@ Public Class AF4
             Get
                 ' Example: "ERD 0;21504;1024;". The "000" format pads but never cuts, so 1024
                 ' prints as four digits.
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
@@ -134,8 +133,7 @@ Public Class AF4
         ReadOnly Property ReadCommand() As String
             Get
                 ' Example: "ERD 0;20480;1024;".
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
@@ -223,8 +221,7 @@ Public Class AF4
         ReadOnly Property ReadCommand() As String
             Get
                 ' Example: "ERD 0;19456;1024;".
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
@@ -312,8 +309,7 @@ Public Class AF4
         ReadOnly Property ReadCommand() As String
             Get
                 ' Example: "ERD 0;18432;1024;".
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
@@ -401,8 +397,7 @@ Public Class AF4
         ReadOnly Property ReadCommand() As String
             Get
                 ' Example: "ERD 0;17408;1024;".
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
@@ -499,8 +494,7 @@ Public Class AF4
             Get
                 ' Example: "ERD 0;16384;1024;". The "000" format pads but never cuts, so 1024
                 ' prints as four digits.
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
@@ -823,8 +817,7 @@ Public Class AF4
 #Region "Read/Write - Properties"
         ReadOnly Property ReadCommand() As String
             Get
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         <Browsable(False)> _
@@ -1116,8 +1109,7 @@ Public Class AF4
 #Region "Read/Write - Properties"
         ReadOnly Property ReadCommand() As String
             Get
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         <Browsable(False)> _
@@ -3426,9 +3418,7 @@ Public Class AF4
         ReadOnly Property ReadCommand() As String
             Get
                 ' Example: "ERD 0;01024;1024;".
-                Dim temp As String = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-
-                Return temp
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
         Public Sub SetData(ByRef DataString As String) Implements IReadProperty.SetData
@@ -3599,8 +3589,7 @@ Public Class AF4
 
             Get
                 ' Always 400 for every test in this class.
-                Dim result As Integer = 400
-                Return result
+                Return 400
             End Get
 
         End Property

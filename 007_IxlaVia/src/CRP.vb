@@ -4191,8 +4191,7 @@ Public Class CRP
             Get
                 ' Chr and Asc map through the system ANSI code page, so byte values above 127
                 ' depend on the machine's settings.
-                Dim ret As Char = Chr(Data(eAdr.MFG_ID))
-                Return ret
+                Return Chr(Data(eAdr.MFG_ID))
             End Get
             Set(ByVal value As Char)
                 Data(eAdr.MFG_ID) = Asc(value)
@@ -4202,9 +4201,7 @@ Public Class CRP
         <Category("MFG")> _
         Public Property DeviceType() As Byte
             Get
-                Dim ret As Byte = Data(eAdr.MFG_Device)
-
-                Return ret
+                Return Data(eAdr.MFG_Device)
             End Get
             Set(ByVal value As Byte)
                 Data(eAdr.MFG_Device) = value
@@ -4216,9 +4213,7 @@ Public Class CRP
             Get
                 ' ASCIIEncoding maps one character to one byte, so unlike the UTF-8 fields the
                 ' 12-byte width is exact. Non-ASCII characters are stored as '?'.
-                Dim ret As String = New ASCIIEncoding().GetString(Data, eAdr.MFG_Name, 12).Trim
-
-                Return ret
+                Return New ASCIIEncoding().GetString(Data, eAdr.MFG_Name, 12).Trim
             End Get
             Set(ByVal value As String)
                 value = value.PadRight(12)
@@ -4241,9 +4236,7 @@ Public Class CRP
         <Category("MFG")> _
         Public Property HWVersion() As Byte
             Get
-                Dim ret As Byte = Data(eAdr.MFG_HWVersion)
-
-                Return ret
+                Return Data(eAdr.MFG_HWVersion)
             End Get
             Set(ByVal value As Byte)
                 Data(eAdr.MFG_HWVersion) = value
@@ -4269,9 +4262,7 @@ Public Class CRP
         <Category("MFG")> _
         Public Property ProdID() As Byte
             Get
-                Dim ret As Byte = Data(eAdr.MFG_ProdID)
-
-                Return ret
+                Return Data(eAdr.MFG_ProdID)
             End Get
             Set(ByVal value As Byte)
                 Data(eAdr.MFG_ProdID) = value
@@ -4294,8 +4285,7 @@ Public Class CRP
         <Category("MFG")> _
         Public Property SerialNumber() As String
             Get
-                Dim ret As String = New ASCIIEncoding().GetString(Data, eAdr.MFG_SerialNr, 10).Trim
-                Return ret
+                Return New ASCIIEncoding().GetString(Data, eAdr.MFG_SerialNr, 10).Trim
             End Get
             Set(ByVal value As String)
                 ' Left-padded with zeros to ten characters, so "1234" becomes "0000001234".

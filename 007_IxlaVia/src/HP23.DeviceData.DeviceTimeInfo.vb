@@ -22,9 +22,7 @@ Partial Public Class HP23
         <Browsable(False)> _
        Public ReadOnly Property WriteCommand() As String() Implements IWriteProperty.WriteCommand
             Get
-                Dim myCommand As String() = New String() {"TID"}
-
-                Return myCommand
+                Return New String() {"TID"}
             End Get
         End Property
 

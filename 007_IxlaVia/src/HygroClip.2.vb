@@ -61,8 +61,7 @@ Partial Public Class HygroClip
             Get
                 ' Reads 204 bytes from address 272, matching the size of Data, so SetData fills
                 ' Data(0) from address 272 and Data(2) from address 274.
-                Dim readCommand_ As String = "ERD 0;" & CStr(272) & ";" & CStr(204) & ";"
-                Return readCommand_
+                Return "ERD 0;" & CStr(272) & ";" & CStr(204) & ";"
             End Get
         End Property
 

@@ -20,8 +20,7 @@ Partial Public Class HygroClip
             Get
                 ' The raw byte is in twentieths: 47 reads as 2.35, and 255 gives the largest
                 ' value, 12.75.
-                Dim value As Single = CSng(Data(eAdr.MFG_SensorHub) / 20)
-                Return value
+                Return CSng(Data(eAdr.MFG_SensorHub) / 20)
             End Get
             Set(ByVal value As Single)
                 ' Negative input is stored as its magnitude, and anything above 12.75 is
@@ -1061,8 +1060,7 @@ Partial Public Class HygroClip
             Get
                 ' Trim removes the padding spaces, so leading or trailing spaces given to the
                 ' setter are lost on the round trip.
-                Dim value As String = New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_HumiConstUnit, 2).Trim
-                Return value
+                Return New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_HumiConstUnit, 2).Trim
             End Get
             Set(ByVal value As String)
                 ' PadRight fills short text with spaces, and GetBytes takes only the first 2
@@ -1078,8 +1076,7 @@ Partial Public Class HygroClip
         ''' </summary>
         <Category("Device")> Public Property Description() As String
             Get
-                Dim value As String = New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_Description, 12).Trim
-                Return value
+                Return New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_Description, 12).Trim
             End Get
             Set(ByVal value As String)
                 ' The same fixed-width rule applies with 12 bytes, so "Humidity probe A1" is
@@ -1093,8 +1090,7 @@ Partial Public Class HygroClip
         ''' </summary>
         <Category("Relais")> Public Property Relais1Desc() As String
             Get
-                Dim value As String = New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_Relais1Desc, 12).Trim
-                Return value
+                Return New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_Relais1Desc, 12).Trim
             End Get
             Set(ByVal value As String)
                 ' The text is padded or cut to 12 characters, as in Description.
@@ -1107,8 +1103,7 @@ Partial Public Class HygroClip
         ''' </summary>
         <Category("Relais")> Public Property Relais2Desc() As String
             Get
-                Dim value As String = New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_Relais2Desc, 12).Trim
-                Return value
+                Return New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_Relais2Desc, 12).Trim
             End Get
             Set(ByVal value As String)
                 value = value.PadRight(12)
@@ -1299,8 +1294,7 @@ Partial Public Class HygroClip
             Get
                 ' Only zero bytes are trimmed here, so spaces inside or at the ends of the
                 ' query string are kept.
-                Dim value As String = New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_QueryString, 4).Trim(Chr(0))
-                Return value
+                Return New System.Text.ASCIIEncoding().GetString(Data, eAdr.CFG_QueryString, 4).Trim(Chr(0))
             End Get
             Set(ByVal value As String)
                 ' Pads with zero bytes, not spaces, to fill 4 bytes, and longer text is cut at

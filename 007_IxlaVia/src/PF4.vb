@@ -2439,8 +2439,7 @@ Public Class DeviceFDAInfo
             Public Property Out1_1V_Low() As UInt16
 
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_1_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_1_Low)
 
             End Get
             Set(ByVal value As UInt16)
@@ -2453,8 +2452,7 @@ Public Class DeviceFDAInfo
          Public Property Out1_1V_High() As UInt16
 
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_1_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_1_High)
 
             End Get
             Set(ByVal value As UInt16)
@@ -2467,8 +2465,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_1V_Low() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_1_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_1_Low)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2481,8 +2478,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_1V_High() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_1_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_1_High)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2493,8 +2489,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
         Public Property Out1_5V_Low() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_5_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_5_Low)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2507,8 +2502,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out1_5V_High() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_5_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_5_High)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2520,8 +2514,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_5V_Low() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_5_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_5_Low)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2532,8 +2525,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_5V_High() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_5_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_5_High)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2545,8 +2537,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out1_10V_Low() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_10_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_10_Low)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2559,8 +2550,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out1_10V_High() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_10_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_10_High)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2572,8 +2562,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_10V_Low() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_10_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_10_Low)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2584,8 +2573,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_10V_High() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_10_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_10_High)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2597,8 +2585,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
          Public Property Out1_20mA_Low() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_20_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_20_Low)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2611,8 +2598,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out1_20mA_High() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out1_20_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out1_20_High)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2624,8 +2610,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_20mA_Low() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_20_Low)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_20_Low)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)
@@ -2636,8 +2621,7 @@ Public Class DeviceFDAInfo
         <Category("DAC")> _
             Public Property Out2_20mA_High() As UInt16
             Get
-                Dim val As UInt16 = BitConverter.ToUInt16(Data, eAdr.Out2_20_High)
-                Return val
+                Return BitConverter.ToUInt16(Data, eAdr.Out2_20_High)
             End Get
             Set(ByVal value As UInt16)
                 Dim bdac() As Byte = BitConverter.GetBytes(value)

@@ -3168,8 +3168,7 @@ Imports System.Drawing
         Public Property IDChar() As Char
             Get
                 ' Chr and Asc use the system ANSI code page for values above 127.
-                Dim B As Char = Chr(Data(eAdr.MFG_ID))
-                Return B
+                Return Chr(Data(eAdr.MFG_ID))
             End Get
             Set(ByVal Value As Char)
                 Data(eAdr.MFG_ID) = Asc(Value)
@@ -3179,8 +3178,7 @@ Imports System.Drawing
         <Category("MFG")> _
         Public Property DeviceType() As Byte
             Get
-                Dim B As Byte = Data(eAdr.MFG_Device)
-                Return B
+                Return Data(eAdr.MFG_Device)
             End Get
             Set(ByVal Value As Byte)
                 Data(eAdr.MFG_Device) = Value
@@ -3192,8 +3190,7 @@ Imports System.Drawing
             Get
                 ' ASCII decoding turns bytes above 127 into "?". Trim removes spaces but not NUL
                 ' bytes, unlike the descriptions in DeviceProperties.
-                Dim B As String = New System.Text.ASCIIEncoding().GetString(Data, eAdr.MFG_Name, 12).Trim
-                Return B
+                Return New System.Text.ASCIIEncoding().GetString(Data, eAdr.MFG_Name, 12).Trim
             End Get
             Set(ByVal Value As String)
                 ' Padded with spaces and cut at 12 characters. Characters outside ASCII are
@@ -3206,8 +3203,7 @@ Imports System.Drawing
         <Category("MFG")> _
         Public Property PressSensorTyp() As Byte
             Get
-                Dim B As Byte = Data(eAdr.MFG_PressSensorTyp)
-                Return B
+                Return Data(eAdr.MFG_PressSensorTyp)
             End Get
             Set(ByVal Value As Byte)
                 Data(eAdr.MFG_PressSensorTyp) = Value
@@ -3217,8 +3213,7 @@ Imports System.Drawing
         <Category("MFG")> _
         Public Property HWVersion() As Byte
             Get
-                Dim B As Byte = Data(eAdr.MFG_HWVersion)
-                Return B
+                Return Data(eAdr.MFG_HWVersion)
             End Get
             Set(ByVal Value As Byte)
                 Data(eAdr.MFG_HWVersion) = Value
@@ -3255,8 +3250,7 @@ Imports System.Drawing
         <Category("MFG")> _
         Public Property ProdID() As Byte
             Get
-                Dim B As Byte = Data(eAdr.MFG_ProdID)
-                Return B
+                Return Data(eAdr.MFG_ProdID)
             End Get
             Set(ByVal Value As Byte)
                 Data(eAdr.MFG_ProdID) = Value
@@ -3280,8 +3274,7 @@ Imports System.Drawing
             Get
                 ' Same decoding as DeviceName over 10 bytes. The leading zeros added by the setter
                 ' are kept.
-                Dim B As String = New System.Text.ASCIIEncoding().GetString(Data, eAdr.MFG_SerialNr, 10).Trim
-                Return B
+                Return New System.Text.ASCIIEncoding().GetString(Data, eAdr.MFG_SerialNr, 10).Trim
             End Get
             Set(ByVal Value As String)
                 ' The value is padded on the left with zeros to 10 characters, so "123" is stored
@@ -3296,8 +3289,7 @@ Imports System.Drawing
         <Category("MFG")> _
         Public Property DACCount() As UShort
             Get
-                Dim B As UShort = BitConverter.ToUInt16(Data, eAdr.MFG_DAC_Nr)
-                Return B
+                Return BitConverter.ToUInt16(Data, eAdr.MFG_DAC_Nr)
             End Get
             Set(ByVal Value As UShort)
                 Dim w As Byte() = System.BitConverter.GetBytes(Value)
@@ -3329,9 +3321,7 @@ Imports System.Drawing
                 ' Copies bytes 40 to 45.
                 Array.Copy(Data, eAdr.MFG_MAC, w, 0, w.Length)
 
-                Dim mac1 As New System.Net.NetworkInformation.PhysicalAddress(w)
-
-                Return mac1
+                Return New System.Net.NetworkInformation.PhysicalAddress(w)
             End Get
             Set(ByVal Value As System.Net.NetworkInformation.PhysicalAddress)
 
