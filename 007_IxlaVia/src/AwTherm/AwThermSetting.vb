@@ -9,8 +9,7 @@ Namespace AwTherm
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
         ' Data is unit and setpoint joined by ";", for example "C;025.5".
-        Dim cmd = "02"
-        Return {cmd}
+        Return {"02"}
       End Get
     End Property
 
@@ -22,8 +21,7 @@ Namespace AwTherm
       ' "225.3". Values of 1000 or more get four integer digits.
       data.Add(TempSetpoint.ToString("000.0", System.Globalization.CultureInfo.InvariantCulture))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -35,8 +33,7 @@ Namespace AwTherm
     Public Property TempControl As Boolean
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "03"
-        Return {cmd}
+        Return {"03"}
       End Get
     End Property
 
@@ -45,8 +42,7 @@ Namespace AwTherm
       ' Booleans are sent as "1" or "0".
       data.Add(IIf(TempControl, "1", "0"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -58,8 +54,7 @@ Namespace AwTherm
     Public Property TrendIndicator As Boolean
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "04"
-        Return {cmd}
+        Return {"04"}
       End Get
     End Property
 
@@ -67,8 +62,7 @@ Namespace AwTherm
       Dim data As New List(Of String)
       data.Add(IIf(TrendIndicator, "1", "0"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -80,8 +74,7 @@ Namespace AwTherm
     Public Property ButtonVolume As Integer
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "05"
-        Return {cmd}
+        Return {"05"}
       End Get
     End Property
 
@@ -94,8 +87,7 @@ Namespace AwTherm
       Dim data As New List(Of String)
       data.Add(ButtonVolume.ToString("0"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -107,8 +99,7 @@ Namespace AwTherm
     Public Property ScreenContrast As Integer
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "06"
-        Return {cmd}
+        Return {"06"}
       End Get
     End Property
 
@@ -120,8 +111,7 @@ Namespace AwTherm
       Dim data As New List(Of String)
       data.Add(ScreenContrast.ToString("000"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -133,8 +123,7 @@ Namespace AwTherm
     Public Property PadSensivity As Integer
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "07"
-        Return {cmd}
+        Return {"07"}
       End Get
     End Property
 
@@ -145,8 +134,7 @@ Namespace AwTherm
       Dim data As New List(Of String)
       data.Add(PadSensivity.ToString("0"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -159,8 +147,7 @@ Namespace AwTherm
 
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "08"
-        Return {cmd}
+        Return {"08"}
       End Get
     End Property
 
@@ -170,8 +157,7 @@ Namespace AwTherm
       ' 24-hour clock, for example "14:05:09".
       data.Add(DeviceTime.ToString("HH':'mm':'ss"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -185,8 +171,7 @@ Namespace AwTherm
 
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "09"
-        Return {cmd}
+        Return {"09"}
       End Get
     End Property
 
@@ -195,8 +180,7 @@ Namespace AwTherm
       ' The quoted "/" stays a literal slash in every culture. 28 Jun 2012 gives "28/06/12".
       data.Add(DeviceDate.ToString("dd'/'MM'/'yy"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -209,8 +193,7 @@ Namespace AwTherm
 
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "10"
-        Return {cmd}
+        Return {"10"}
       End Get
     End Property
 
@@ -218,8 +201,7 @@ Namespace AwTherm
       Dim data As New List(Of String)
       data.Add(IIf(DisplayTime, "1", "0"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class
@@ -230,8 +212,7 @@ Namespace AwTherm
 #Region "Write Key"
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "11"
-        Return {cmd}
+        Return {"11"}
       End Get
     End Property
 
@@ -250,8 +231,7 @@ Namespace AwTherm
 
     Public ReadOnly Property WriteCommand As String() Implements IWriteProperty.WriteCommand
       Get
-        Dim cmd = "12"
-        Return {cmd}
+        Return {"12"}
       End Get
     End Property
 
@@ -263,8 +243,7 @@ Namespace AwTherm
       Dim data As New List(Of String)
       data.Add(HWCycleTime.ToString("000"))
       'Prepare final strings
-      Dim finalData As String = String.Join(";", data.ToArray)
-      Return {finalData}
+      Return {String.Join(";", data.ToArray)}
     End Function
 #End Region
   End Class

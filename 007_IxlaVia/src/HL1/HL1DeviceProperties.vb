@@ -364,8 +364,7 @@ Public Class HL1DeviceProperties
         sParams.Add(IIf(Me.DeviceProtectionEnabled, "0", "1"))
         sParams.Add(Me.DeviceProtectionPassword)
         ' All fields are joined with ";" plus a trailing ";" and sent as one string under "PPR".
-        Dim str As String = String.Join(";", sParams.ToArray) & ";"
-        Return New String() {str}
+        Return New String() {String.Join(";", sParams.ToArray) & ";"}
     End Function
 
     Public ReadOnly Property WriteCommand() As String() Implements IWriteProperty.WriteCommand
