@@ -465,7 +465,7 @@ Public Class DeviceBase
                 Else
                     m_DeviceAvailable = False
                     ' A reply with Status 0 that fails the match still counts as a failure.
-                    If CInt(Response.Status) = 0 Then
+                    If Response.Status = AsciiProtocol.eCODE.SUCCESS Then
                         Return AsciiProtocol.eCODE.DATA_ERROR
                     Else
                         Return Response.Status
@@ -553,7 +553,7 @@ Public Class DeviceBase
 
                     ' Needs Status 0, a matching command (or "HCC" when wrapped) and data exactly
                     ' "OK". There is a 50 ms pause between commands but not after the last one.
-                    If CInt(Response.Status) = 0 AndAlso (Commands(j) = "HCC" Or Response.Command = Commands(j).Substring(0, 3).ToLower) AndAlso Response.Data = "OK" Then
+                    If Response.Status = AsciiProtocol.eCODE.SUCCESS AndAlso (Commands(j) = "HCC" Or Response.Command = Commands(j).Substring(0, 3).ToLower) AndAlso Response.Data = "OK" Then
                         If j < Commands.Length - 1 Then
                             System.Threading.Thread.Sleep(50)
                         End If
@@ -579,7 +579,7 @@ Public Class DeviceBase
                     Return AsciiProtocol.eCODE.DATA_ERROR
                 Else
                     m_DeviceAvailable = False
-                    If CInt(Response.Status) = 0 Then
+                    If Response.Status = AsciiProtocol.eCODE.SUCCESS Then
                         Return AsciiProtocol.eCODE.DATA_ERROR
                     End If
                     Return Response.Status
@@ -646,7 +646,7 @@ Public Class DeviceBase
                 IxlaVia.Communication.Close(DeviceHandle)
                 DeviceHandle = 0
 
-                If CInt(Response.Status) = 0 Then
+                If Response.Status = AsciiProtocol.eCODE.SUCCESS Then
                     ' Success needs Status 0, reply command "ren" and data "OK", also under HCC.
                     If Response.Data = "OK" And Response.Command = "ren" Then
                         If Not Me.CommViaHCC Then
@@ -732,7 +732,7 @@ Public Class DeviceBase
                     ReDim TestParameter.Result(0)
                     TestParameter.Result(0) = "[Test has no Answer]"
                     Response.Status = AsciiProtocol.eCODE.SUCCESS
-                ElseIf CInt(Response.Status) = 0 AndAlso Response.Command = "tst" Then
+                ElseIf Response.Status = AsciiProtocol.eCODE.SUCCESS AndAlso Response.Command = "tst" Then
                     ' A trailing ";" yields an empty last entry: "12;34;" gives {"12","34",""}.
                     Dim data() As String = Response.Data.Split(";"c)
                     ReDim TestParameter.Result(data.Length - 1)
@@ -1163,7 +1163,7 @@ Public Class DeviceBase
                 End If
 
                 'Wenn Flash aktiv ist und Baudrate geändert werden soll 
-                If CInt(Response.Status) = 0 AndAlso Me.FlashUpdateBaudrate > 0 AndAlso Me.PortType = Communication.ePortType.USB AndAlso Me.m_DeviceIsSlave = False Then
+                If Response.Status = AsciiProtocol.eCODE.SUCCESS AndAlso Me.FlashUpdateBaudrate > 0 AndAlso Me.PortType = Communication.ePortType.USB AndAlso Me.m_DeviceIsSlave = False Then
                     ' Switches only on USB, not as slave, and only when a rate other than
                     ' Unchanged is set. The reply to the switch command is read at the old rate;
                     ' the port is reconfigured afterwards.
@@ -1182,7 +1182,7 @@ Public Class DeviceBase
                 End If
 
                 'Code löschen
-                If CInt(Response.Status) = 0 Then
+                If Response.Status = AsciiProtocol.eCODE.SUCCESS Then
                     command = "FLA"
                     Data = "E"
                     If Me.CommViaHCC Then MakeHCC(command, Data, 8000)
@@ -1201,10 +1201,10 @@ Public Class DeviceBase
 
                     ' The erase counts only if the reply data contains "OK"; 8000 ms are allowed
                     ' for it.
-                    If CInt(Response.Status) = 0 AndAlso Response.Data.IndexOf("OK") < 0 Then Response.Status = AsciiProtocol.eCODE.COMMAND_ERROR
+                    If Response.Status = AsciiProtocol.eCODE.SUCCESS AndAlso Response.Data.IndexOf("OK") < 0 Then Response.Status = AsciiProtocol.eCODE.COMMAND_ERROR
                 End If
 
-                If CInt(Response.Status) = 0 Then
+                If Response.Status = AsciiProtocol.eCODE.SUCCESS Then
                     Dim strTime As Date = Now()
                     'Daten in Sensor schreiben
                     For i = 0 To writeData.Count - 1
@@ -1234,7 +1234,7 @@ Public Class DeviceBase
                             If (Me.m_DeviceIsSlave) AndAlso (Response.Status = AsciiProtocol.eCODE.SUCCESS) And (Response.Command = command.Substring(0, 3)) Then
                                 Response = Protocol.ReadMessage(DeviceHandle, 4000)
                             End If
-                            If CInt(Response.Status) = 0 Then
+                            If Response.Status = AsciiProtocol.eCODE.SUCCESS Then
                                 If Response.Data.IndexOf("OK") < 0 Then
                                     Response.Status = AsciiProtocol.eCODE.COMMAND_ERROR
                                     Exit For
@@ -1246,13 +1246,13 @@ Public Class DeviceBase
                                 Tries += 1
                                 If Tries = 3 Then Exit For
                             End If
-                        Loop While CInt(Response.Status) <> 0
+                        Loop While Response.Status <> AsciiProtocol.eCODE.SUCCESS
 
                         OnWriteDataProgress(i, writeData.Count - 1)
                     Next
                 End If
 
-                If CInt(Response.Status) = 0 Then
+                If Response.Status = AsciiProtocol.eCODE.SUCCESS Then
                     command = "FLA"
                     Data = "R"
                     If Me.CommViaHCC Then MakeHCC(command, Data, 500)
@@ -1270,7 +1270,7 @@ Public Class DeviceBase
 
                     ' If the first reply fails, "R" is resent once through Protocol.WriteMessage,
                     ' even in HygroLog mode, and that reply decides the result.
-                    If CInt(Response.Status) <> 0 Then
+                    If Response.Status <> AsciiProtocol.eCODE.SUCCESS Then
                         Protocol.WriteMessage(DeviceHandle, command, Data)
                         Response = Protocol.ReadMessage(DeviceHandle, 500)
                     End If
@@ -1279,7 +1279,7 @@ Public Class DeviceBase
                 ' Final progress report after the last step.
                 OnWriteDataProgress(i, writeData.Count - 1)
 
-                If CInt(Response.Status) = 0 Then DeviceFirmwareUpdate = True
+                If Response.Status = AsciiProtocol.eCODE.SUCCESS Then DeviceFirmwareUpdate = True
             End If
 
         Catch ex As Exception

@@ -883,7 +883,7 @@ Public Class HygroLogNT
                 Protocol.WriteMessage(Handle, eCommand.ReadDirectory, 0)
                 Do
                     Result = Protocol.ReadMessage(Handle, 800, Answer)
-                    If Result = 0 Then
+                    If Result = eCode.SUCCESS Then
                         ' A reply with command byte 142 ends the listing. A non-zero read result,
                         ' such as no reply within 800 ms, also ends it.
                         If Answer.Command = 142 Then Exit Do
@@ -937,7 +937,7 @@ Public Class HygroLogNT
                         End If
                     End If
 
-                Loop While Result = 0
+                Loop While Result = eCode.SUCCESS
             End If
 
         Catch ex As Exception
@@ -1180,7 +1180,7 @@ Public Class HygroLogNT
             ' One reply carries the 896-byte properties block followed by a 246-byte status block
             ' at offset 896, so this call also refreshes StatusInfo.
             Result = Read(eCommand.ReadProperties, 0, Answer, 800)
-            If Result = 0 Then
+            If Result = BinaryProtocol.eCODE.SUCCESS Then
 
                 ' An existing Properties object is filled in place. Probe slots whose type matches
                 ' neither branch below keep the values they already had, including Reserve.
@@ -1673,7 +1673,7 @@ Public Class HygroLogNT
                 ' Command 10 is eCommand.WriteProperties.
                 Result = Write(10, i, Block, Answer, 1000)
 
-                If Result = 0 Then
+                If Result = BinaryProtocol.eCODE.SUCCESS Then
                     If Answer.Code = 0 Then
                         Thread.Sleep(100)
                     Else
@@ -2047,7 +2047,7 @@ Public Class HygroLogNT
 
             ' Reply layout: status 0, size 1..4, free space 5..8, card serial 9..18.
             Result = Read(eCommand.GetCFInfo, 0, Answer, 4000)
-            If Result = 0 Then
+            If Result = BinaryProtocol.eCODE.SUCCESS Then
                 Data.Status = Answer.Data(0)
                 Data.Size = ByteToLong(Answer.Data, 1)
                 Data.FreeSpace = ByteToLong(Answer.Data, 5)
@@ -2196,7 +2196,7 @@ Public Class HygroLogNT
             ' One reply holds eight 80-byte records (0..639) followed by the 246-byte status block
             ' at 640.
             Result = Read(eCommand.ReadLoggConfig, 0, Answer, 800)
-            If Result = 0 Then
+            If Result = eCode.SUCCESS Then
 
 
                 For i As Integer = 0 To 7
@@ -2383,7 +2383,7 @@ Public Class HygroLogNT
                 ' rejected block.
                 Result = CType(Write(CType(eCommand.WriteLoggConfig, Byte), CType(BlockCounter, Byte), Block, Answer, 1000), eCode)
 
-                If Result = 0 Then
+                If Result = eCode.SUCCESS Then
                     If Answer.Code = 0 Then
                         Thread.Sleep(100)
                     Else
@@ -2614,7 +2614,7 @@ Public Class HygroLogNT
                 ' follows an acknowledged block.
                 Thread.Sleep(25)
 
-                If Result = 0 Then
+                If Result = BinaryProtocol.eCODE.SUCCESS Then
                     If Answer.Code = 0 Then
                         Thread.Sleep(100)
                     Else
@@ -2660,7 +2660,7 @@ Public Class HygroLogNT
 
             Result = Write(15, 0, Data, Answer, 1000)                                               'Time Write = 15
 
-            If Result = 0 Then
+            If Result = BinaryProtocol.eCODE.SUCCESS Then
                 If Answer.Code > 0 Then Result = BinaryProtocol.eCODE.DATA_ERROR
             End If
 

@@ -136,7 +136,7 @@ Public Class HL1Device
         ' progress events. Any non-zero status from that read is returned unchanged.
         Status = Me.Read(logConfig)
 
-        If Status <> 0 Then
+        If Status <> AsciiProtocol.eCODE.SUCCESS Then
             Return Status ' error
         End If
         Dim Port As Integer = 0
