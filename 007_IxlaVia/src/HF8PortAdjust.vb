@@ -231,10 +231,10 @@ Partial Public Class HP23
             If m_DACNummer = 2 Then myData = m_Output3
             If m_DACNummer = 3 Then myData = m_Output4
 
-            If m_Endstufe = 0 Then GetLowValue = myData.U0_1V_Low
-            If m_Endstufe = 1 Then GetLowValue = myData.U0_5V_Low
-            If m_Endstufe = 2 Then GetLowValue = myData.U0_10V_Low
-            If m_Endstufe = 3 Then GetLowValue = myData.U0_20mA_Low
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_1V Then GetLowValue = myData.U0_1V_Low
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_5V Then GetLowValue = myData.U0_5V_Low
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_10V Then GetLowValue = myData.U0_10V_Low
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_20mA Then GetLowValue = myData.U0_20mA_Low
 
         End Function
 
@@ -246,10 +246,10 @@ Partial Public Class HP23
             If m_DACNummer = 2 Then myData = m_Output3
             If m_DACNummer = 3 Then myData = m_Output4
 
-            If m_Endstufe = 0 Then GetHighValue = myData.U0_1V_High
-            If m_Endstufe = 1 Then GetHighValue = myData.U0_5V_High
-            If m_Endstufe = 2 Then GetHighValue = myData.U0_10V_High
-            If m_Endstufe = 3 Then GetHighValue = myData.U0_20mA_High
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_1V Then GetHighValue = myData.U0_1V_High
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_5V Then GetHighValue = myData.U0_5V_High
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_10V Then GetHighValue = myData.U0_10V_High
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_20mA Then GetHighValue = myData.U0_20mA_High
 
         End Function
 
@@ -265,10 +265,10 @@ Partial Public Class HP23
             If m_DACNummer = 2 Then myData = m_Output3
             If m_DACNummer = 3 Then myData = m_Output4
 
-            If m_Endstufe = 0 Then myData.U0_1V_Low = CUShort(lowValue)
-            If m_Endstufe = 1 Then myData.U0_5V_Low = CUShort(lowValue)
-            If m_Endstufe = 2 Then myData.U0_10V_Low = CUShort(lowValue)
-            If m_Endstufe = 3 Then myData.U0_20mA_Low = CUShort(lowValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_1V Then myData.U0_1V_Low = CUShort(lowValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_5V Then myData.U0_5V_Low = CUShort(lowValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_10V Then myData.U0_10V_Low = CUShort(lowValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_20mA Then myData.U0_20mA_Low = CUShort(lowValue)
 
             If m_DACNummer = 0 Then m_Output1 = myData
             If m_DACNummer = 1 Then m_Output2 = myData
@@ -285,10 +285,10 @@ Partial Public Class HP23
             If m_DACNummer = 2 Then myData = m_Output3
             If m_DACNummer = 3 Then myData = m_Output4
 
-            If m_Endstufe = 0 Then myData.U0_1V_High = CUShort(highValue)
-            If m_Endstufe = 1 Then myData.U0_5V_High = CUShort(highValue)
-            If m_Endstufe = 2 Then myData.U0_10V_High = CUShort(highValue)
-            If m_Endstufe = 3 Then myData.U0_20mA_High = CUShort(highValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_1V Then myData.U0_1V_High = CUShort(highValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_5V Then myData.U0_5V_High = CUShort(highValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_10V Then myData.U0_10V_High = CUShort(highValue)
+            If m_Endstufe = HP23Properties.eEndstufe.Endstufe0_20mA Then myData.U0_20mA_High = CUShort(highValue)
 
             If m_DACNummer = 0 Then m_Output1 = myData
             If m_DACNummer = 1 Then m_Output2 = myData

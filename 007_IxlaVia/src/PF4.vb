@@ -2868,35 +2868,35 @@ Public Class DeviceFDAInfo
         ''' </summary>
         Function GetLowValue() As Integer 'rechnet in Byte um
             If Me.DACNumber = 0 Then
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Return Out1_1V_Low
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Return Out1_5V_Low
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Return Out1_10V_Low
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Return Out1_20mA_Low
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Return Out1_20mA_Low
                 End If
             Else
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Return Out2_1V_Low
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Return Out2_5V_Low
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Return Out2_10V_Low
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Return Out2_20mA_Low
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Return Out2_20mA_Low
                 End If
             End If
@@ -2907,44 +2907,44 @@ Public Class DeviceFDAInfo
         ''' </summary>
         Function GetHighValue() As Integer 'rechnet in Byte um
             If Me.DACNumber = 0 Then
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Return Out1_1V_High
 
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Return Out1_5V_High
 
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Return Out1_10V_High
 
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Return Out1_20mA_High
 
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Return Out1_20mA_High
 
                 End If
             Else
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Return Out2_1V_High
 
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Return Out2_5V_High
 
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Return Out2_10V_High
 
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Return Out2_20mA_High
 
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Return Out2_20mA_High
 
                 End If
@@ -2958,35 +2958,35 @@ Public Class DeviceFDAInfo
         ''' </summary>
         Sub SetLowValue(ByVal lowValue As Integer)
             If Me.DACNumber = 0 Then
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Out1_1V_Low = lowValue
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Out1_5V_Low = lowValue
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Out1_10V_Low = lowValue
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Out1_20mA_Low = lowValue
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Out1_20mA_Low = lowValue
                 End If
             Else
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Out2_1V_Low = lowValue
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Out2_5V_Low = lowValue
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Out2_10V_Low = lowValue
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Out2_20mA_Low = lowValue
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Out2_20mA_Low = lowValue
                 End If
             End If
@@ -2997,44 +2997,44 @@ Public Class DeviceFDAInfo
         ''' </summary>
         Sub SetHighValue(ByVal highValue As Integer)
             If Me.DACNumber = 0 Then
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Out1_1V_High = highValue
 
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Out1_5V_High = highValue
 
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Out1_10V_High = highValue
 
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Out1_20mA_High = highValue
 
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Out1_20mA_High = highValue
 
                 End If
             Else
-                If Me.Endstufe = 0 Then
+                If Me.Endstufe = eEndstufe.Endstufe_1V Then
                     Out2_1V_High = highValue
 
                 End If
-                If Me.Endstufe = 1 Then
+                If Me.Endstufe = eEndstufe.Endstufe_5V Then
                     Out2_5V_High = highValue
 
                 End If
-                If Me.Endstufe = 2 Then
+                If Me.Endstufe = eEndstufe.Endstufe_10V Then
                     Out2_10V_High = highValue
 
                 End If
-                If Me.Endstufe = 3 Then
+                If Me.Endstufe = eEndstufe.Endstufe_20mA Then
                     Out2_20mA_High = highValue
 
                 End If
-                If Me.Endstufe = 4 Then
+                If Me.Endstufe = eEndstufe.Zweileiter Then
                     Out2_20mA_High = highValue
 
                 End If
