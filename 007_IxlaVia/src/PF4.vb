@@ -1222,7 +1222,7 @@ Public Class PF4
             Get
 
                 ' 0 is Pressure_Pa, and any code above Pressure_gcm2 gives '?'.
-                If DPressureUnit = 0 Then
+                If DPressureUnit = ePressureUnit.Pressure_Pa Then
                     Return "Pa"
                 ElseIf DPressureUnit = ePressureUnit.Pressure_inH2O Then
                     Return "inch H2O"
