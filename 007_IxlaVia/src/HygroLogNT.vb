@@ -1283,35 +1283,35 @@ Public Class HygroLogNT
                 Properties.LedRedHoldAlert = Answer.Data(324)
 
 
-                Dim debug As Integer
+                Dim RecordStart As Integer
                 ' There are two relay records of 20 bytes, at 325 and 345. Offset 5 of each record
                 ' is neither read nor written.
                 For n As Integer = 0 To 1
                     ReDim Properties.Relais(n).Reserve(3)
-                    debug = 325 + (n * 20)
-                    Properties.Relais(n).OnProbe1 = Answer.Data(debug)
-                    Properties.Relais(n).OnProbe2 = Answer.Data(debug + 1)
-                    Properties.Relais(n).OnProbe3 = Answer.Data(debug + 2)
-                    Properties.Relais(n).OnDigitalInput = Answer.Data(debug + 3)
-                    Properties.Relais(n).OnHardware = Answer.Data(debug + 4)
+                    RecordStart = 325 + (n * 20)
+                    Properties.Relais(n).OnProbe1 = Answer.Data(RecordStart)
+                    Properties.Relais(n).OnProbe2 = Answer.Data(RecordStart + 1)
+                    Properties.Relais(n).OnProbe3 = Answer.Data(RecordStart + 2)
+                    Properties.Relais(n).OnDigitalInput = Answer.Data(RecordStart + 3)
+                    Properties.Relais(n).OnHardware = Answer.Data(RecordStart + 4)
 
-                    Properties.Relais(n).OffConfig = Answer.Data(debug + 6)
-                    Properties.Relais(n).Weekdays = Answer.Data(debug + 7)
+                    Properties.Relais(n).OffConfig = Answer.Data(RecordStart + 6)
+                    Properties.Relais(n).Weekdays = Answer.Data(RecordStart + 7)
                     ' Start and stop are word counts of 5-second steps from 1 Jan 1980. Only the
                     ' first 65535 * 5 = 327675 seconds, about 3.8 days, can be expressed. Example:
                     ' 5760 gives 08:00 on the base day.
-                    Properties.Relais(n).Starttime = DateAdd(DateInterval.Second, ByteToWord(Answer.Data, debug + 8) * 5, New Date(1980, 1, 1))
-                    Properties.Relais(n).Stoptime = DateAdd(DateInterval.Second, ByteToWord(Answer.Data, debug + 10) * 5, New Date(1980, 1, 1))
+                    Properties.Relais(n).Starttime = DateAdd(DateInterval.Second, ByteToWord(Answer.Data, RecordStart + 8) * 5, New Date(1980, 1, 1))
+                    Properties.Relais(n).Stoptime = DateAdd(DateInterval.Second, ByteToWord(Answer.Data, RecordStart + 10) * 5, New Date(1980, 1, 1))
 
                     ' Delays are stored in 5-second steps and held here in seconds.
                     ' WriteProperties divides by 5 with truncation, so 12 seconds is written as 2
                     ' and reads back as 10.
-                    Properties.Relais(n).OnDelay = ByteToWord(Answer.Data, debug + 12) * 5
-                    Properties.Relais(n).OffDelay = ByteToWord(Answer.Data, debug + 14) * 5
-                    Properties.Relais(n).Reserve(0) = Answer.Data(debug + 16)
-                    Properties.Relais(n).Reserve(1) = Answer.Data(debug + 17)
-                    Properties.Relais(n).Reserve(2) = Answer.Data(debug + 18)
-                    Properties.Relais(n).Reserve(3) = Answer.Data(debug + 19)
+                    Properties.Relais(n).OnDelay = ByteToWord(Answer.Data, RecordStart + 12) * 5
+                    Properties.Relais(n).OffDelay = ByteToWord(Answer.Data, RecordStart + 14) * 5
+                    Properties.Relais(n).Reserve(0) = Answer.Data(RecordStart + 16)
+                    Properties.Relais(n).Reserve(1) = Answer.Data(RecordStart + 17)
+                    Properties.Relais(n).Reserve(2) = Answer.Data(RecordStart + 18)
+                    Properties.Relais(n).Reserve(3) = Answer.Data(RecordStart + 19)
                 Next
 
                 Properties.Reserve2 = New Byte(0 To 58) {}
@@ -1321,56 +1321,56 @@ Public Class HygroLogNT
                 ' layout depends on the type byte at offset 0.
                 For n As Integer = 0 To 6
 
-                    debug = 408 + (n * 60)
-                    Properties.Probe(n).ProbeType = CType(Answer.Data(debug), eProbeType)
+                    RecordStart = 408 + (n * 60)
+                    Properties.Probe(n).ProbeType = CType(Answer.Data(RecordStart), eProbeType)
 
                     ' Humidity and temperature layout: description 1..12, alert enable bits at 13
                     ' (1, 2, 4), nine floats for three alert sets at 14..49, calculation at 50,
                     ' pressure source at 51, constant pressure at 52..55, reserve at 56..59.
                     If Properties.Probe(n).ProbeType = eProbeType.HYGROCLIP Or Properties.Probe(n).ProbeType = eProbeType.HYGROCLIP2 Or Properties.Probe(n).ProbeType = eProbeType.PT100 Then
-                        Properties.Probe(n).Description = ByteToString(Answer.Data, debug + 1, 12)
+                        Properties.Probe(n).Description = ByteToString(Answer.Data, RecordStart + 1, 12)
                         Properties.Probe(n).Description = Properties.Probe(n).Description.TrimEnd
-                        If (Answer.Data(debug + 13) And 1) = 1 Then Properties.Probe(n).Alert1Enable = True Else Properties.Probe(n).Alert1Enable = False
-                        If (Answer.Data(debug + 13) And 2) = 2 Then Properties.Probe(n).Alert2Enable = True Else Properties.Probe(n).Alert2Enable = False
-                        If (Answer.Data(debug + 13) And 4) = 4 Then Properties.Probe(n).Alert3Enable = True Else Properties.Probe(n).Alert3Enable = False
-                        Properties.Probe(n).Alert1Low = ByteToFloat(Answer.Data, debug + 14)
-                        Properties.Probe(n).Alert1High = ByteToFloat(Answer.Data, debug + 18)
-                        Properties.Probe(n).Alert1Hysterese = ByteToFloat(Answer.Data, debug + 22)
-                        Properties.Probe(n).Alert2Low = ByteToFloat(Answer.Data, debug + 26)
-                        Properties.Probe(n).Alert2High = ByteToFloat(Answer.Data, debug + 30)
-                        Properties.Probe(n).Alert2Hysterese = ByteToFloat(Answer.Data, debug + 34)
-                        Properties.Probe(n).Alert3Low = ByteToFloat(Answer.Data, debug + 38)
-                        Properties.Probe(n).Alert3High = ByteToFloat(Answer.Data, debug + 42)
-                        Properties.Probe(n).Alert3Hysterese = ByteToFloat(Answer.Data, debug + 46)
-                        Properties.Probe(n).Calc = Answer.Data(debug + 50)
-                        Properties.Probe(n).PressSource = Answer.Data(debug + 51)
-                        Properties.Probe(n).PressureConst = ByteToFloat(Answer.Data, debug + 52)
+                        If (Answer.Data(RecordStart + 13) And 1) = 1 Then Properties.Probe(n).Alert1Enable = True Else Properties.Probe(n).Alert1Enable = False
+                        If (Answer.Data(RecordStart + 13) And 2) = 2 Then Properties.Probe(n).Alert2Enable = True Else Properties.Probe(n).Alert2Enable = False
+                        If (Answer.Data(RecordStart + 13) And 4) = 4 Then Properties.Probe(n).Alert3Enable = True Else Properties.Probe(n).Alert3Enable = False
+                        Properties.Probe(n).Alert1Low = ByteToFloat(Answer.Data, RecordStart + 14)
+                        Properties.Probe(n).Alert1High = ByteToFloat(Answer.Data, RecordStart + 18)
+                        Properties.Probe(n).Alert1Hysterese = ByteToFloat(Answer.Data, RecordStart + 22)
+                        Properties.Probe(n).Alert2Low = ByteToFloat(Answer.Data, RecordStart + 26)
+                        Properties.Probe(n).Alert2High = ByteToFloat(Answer.Data, RecordStart + 30)
+                        Properties.Probe(n).Alert2Hysterese = ByteToFloat(Answer.Data, RecordStart + 34)
+                        Properties.Probe(n).Alert3Low = ByteToFloat(Answer.Data, RecordStart + 38)
+                        Properties.Probe(n).Alert3High = ByteToFloat(Answer.Data, RecordStart + 42)
+                        Properties.Probe(n).Alert3Hysterese = ByteToFloat(Answer.Data, RecordStart + 46)
+                        Properties.Probe(n).Calc = Answer.Data(RecordStart + 50)
+                        Properties.Probe(n).PressSource = Answer.Data(RecordStart + 51)
+                        Properties.Probe(n).PressureConst = ByteToFloat(Answer.Data, RecordStart + 52)
                         ' A four-byte Reserve tells WriteProperties that the humidity layout
                         ' filled it.
                         ReDim Properties.Probe(n).Reserve(3)
-                        Array.Copy(Answer.Data, debug + 56, Properties.Probe(n).Reserve, 0, 4)
+                        Array.Copy(Answer.Data, RecordStart + 56, Properties.Probe(n).Reserve, 0, 4)
                     ElseIf Properties.Probe(n).ProbeType = eProbeType.ANALOG Or Properties.Probe(n).ProbeType = eProbeType.PRESSURE Then
-                        Properties.Probe(n).Description = ByteToString(Answer.Data, debug + 1, 12)
+                        Properties.Probe(n).Description = ByteToString(Answer.Data, RecordStart + 1, 12)
                         Properties.Probe(n).Description = Properties.Probe(n).Description.TrimEnd
-                        If (Answer.Data(debug + 13) And 1) = 1 Then Properties.Probe(n).Alert1Enable = True Else Properties.Probe(n).Alert1Enable = False
+                        If (Answer.Data(RecordStart + 13) And 1) = 1 Then Properties.Probe(n).Alert1Enable = True Else Properties.Probe(n).Alert1Enable = False
 
-                        Properties.Probe(n).Alert1Low = ByteToFloat(Answer.Data, debug + 14)
-                        Properties.Probe(n).Alert1High = ByteToFloat(Answer.Data, debug + 18)
-                        Properties.Probe(n).Alert1Hysterese = ByteToFloat(Answer.Data, debug + 22)
-                        Properties.Probe(n).LowVoltage = ByteToFloat(Answer.Data, debug + 26)
-                        Properties.Probe(n).HighVoltage = ByteToFloat(Answer.Data, debug + 30)
-                        Properties.Probe(n).LowRange = ByteToFloat(Answer.Data, debug + 34)
-                        Properties.Probe(n).HighRange = ByteToFloat(Answer.Data, debug + 38)
+                        Properties.Probe(n).Alert1Low = ByteToFloat(Answer.Data, RecordStart + 14)
+                        Properties.Probe(n).Alert1High = ByteToFloat(Answer.Data, RecordStart + 18)
+                        Properties.Probe(n).Alert1Hysterese = ByteToFloat(Answer.Data, RecordStart + 22)
+                        Properties.Probe(n).LowVoltage = ByteToFloat(Answer.Data, RecordStart + 26)
+                        Properties.Probe(n).HighVoltage = ByteToFloat(Answer.Data, RecordStart + 30)
+                        Properties.Probe(n).LowRange = ByteToFloat(Answer.Data, RecordStart + 34)
+                        Properties.Probe(n).HighRange = ByteToFloat(Answer.Data, RecordStart + 38)
 
-                        Properties.Probe(n).Unit = ByteToString(Answer.Data, debug + 42, 4)
-                        Properties.Probe(n).PressureUnit = Answer.Data(debug + 46)
+                        Properties.Probe(n).Unit = ByteToString(Answer.Data, RecordStart + 42, 4)
+                        Properties.Probe(n).PressureUnit = Answer.Data(RecordStart + 46)
 
-                        Properties.Probe(n).SetupTime = Answer.Data(debug + 47)
+                        Properties.Probe(n).SetupTime = Answer.Data(RecordStart + 47)
 
                         ' A twelve-byte Reserve tells WriteProperties that the analog layout
                         ' filled it.
                         ReDim Properties.Probe(n).Reserve(11)
-                        Array.Copy(Answer.Data, debug + 48, Properties.Probe(n).Reserve, 0, 12)
+                        Array.Copy(Answer.Data, RecordStart + 48, Properties.Probe(n).Reserve, 0, 12)
                     End If
                 Next
                 ' The device holds metric values, and they are converted to the chosen display
@@ -1540,105 +1540,105 @@ Public Class HygroLogNT
             'Reserve2
             Array.Copy(Properties.Reserve2, 0, Data, 349, 59)
 
-            Dim debug As Integer
+            Dim RecordStart As Integer
             For n As Integer = 0 To 1
-                debug = 325 + n * 20
-                Data(debug) = CType(Properties.Relais(n).OnProbe1, Byte)
-                Data(debug + 1) = CType(Properties.Relais(n).OnProbe2, Byte)
-                Data(debug + 2) = CType(Properties.Relais(n).OnProbe3, Byte)
-                Data(debug + 3) = CType(Properties.Relais(n).OnDigitalInput, Byte)
-                Data(debug + 4) = CType(Properties.Relais(n).OnHardware, Byte)
-                Data(debug + 6) = CType(Properties.Relais(n).OffConfig, Byte)
-                Data(debug + 7) = CType(Properties.Relais(n).Weekdays, Byte)
+                RecordStart = 325 + n * 20
+                Data(RecordStart) = CType(Properties.Relais(n).OnProbe1, Byte)
+                Data(RecordStart + 1) = CType(Properties.Relais(n).OnProbe2, Byte)
+                Data(RecordStart + 2) = CType(Properties.Relais(n).OnProbe3, Byte)
+                Data(RecordStart + 3) = CType(Properties.Relais(n).OnDigitalInput, Byte)
+                Data(RecordStart + 4) = CType(Properties.Relais(n).OnHardware, Byte)
+                Data(RecordStart + 6) = CType(Properties.Relais(n).OffConfig, Byte)
+                Data(RecordStart + 7) = CType(Properties.Relais(n).Weekdays, Byte)
                 ' Relay times go back to 5-second steps since 1 Jan 1980. The integer division
                 ' drops up to 4 seconds, and the result must fit in a word (at most 65535 steps).
-                WordToArray(CType(DateDiff(DateInterval.Second, New Date(1980, 1, 1), Properties.Relais(n).Starttime) \ 5, Integer), Data, debug + 8)
-                WordToArray(CType(DateDiff(DateInterval.Second, New Date(1980, 1, 1), Properties.Relais(n).Stoptime) \ 5, Integer), Data, debug + 10)
-                WordToArray(Properties.Relais(n).OnDelay \ 5, Data, debug + 12)
-                WordToArray(Properties.Relais(n).OffDelay \ 5, Data, debug + 14)
-                Data(debug + 16) = CType(Properties.Relais(n).Reserve(0), Byte)
-                Data(debug + 17) = CType(Properties.Relais(n).Reserve(1), Byte)
-                Data(debug + 18) = CType(Properties.Relais(n).Reserve(2), Byte)
-                Data(debug + 19) = CType(Properties.Relais(n).Reserve(3), Byte)
+                WordToArray(CType(DateDiff(DateInterval.Second, New Date(1980, 1, 1), Properties.Relais(n).Starttime) \ 5, Integer), Data, RecordStart + 8)
+                WordToArray(CType(DateDiff(DateInterval.Second, New Date(1980, 1, 1), Properties.Relais(n).Stoptime) \ 5, Integer), Data, RecordStart + 10)
+                WordToArray(Properties.Relais(n).OnDelay \ 5, Data, RecordStart + 12)
+                WordToArray(Properties.Relais(n).OffDelay \ 5, Data, RecordStart + 14)
+                Data(RecordStart + 16) = CType(Properties.Relais(n).Reserve(0), Byte)
+                Data(RecordStart + 17) = CType(Properties.Relais(n).Reserve(1), Byte)
+                Data(RecordStart + 18) = CType(Properties.Relais(n).Reserve(2), Byte)
+                Data(RecordStart + 19) = CType(Properties.Relais(n).Reserve(3), Byte)
             Next
 
             For n As Integer = 0 To 6
-                debug = 408 + (60 * n)
-                Data(debug) = CType(Properties.Probe(n).ProbeType, Byte)
+                RecordStart = 408 + (60 * n)
+                Data(RecordStart) = CType(Properties.Probe(n).ProbeType, Byte)
 
                 If Properties.Probe(n).ProbeType = eProbeType.HYGROCLIP Or Properties.Probe(n).ProbeType = eProbeType.HYGROCLIP2 Or Properties.Probe(n).ProbeType = eProbeType.PT100 Then
                     If Properties.Probe(n).Description = "" Then Properties.Probe(n).Description = " "
                     Properties.Probe(n).Description = Properties.Probe(n).Description.PadRight(12)
-                    StringToArray(Properties.Probe(n).Description, Data, debug + 1, 12)
+                    StringToArray(Properties.Probe(n).Description, Data, RecordStart + 1, 12)
 
-                    If Properties.Probe(n).Alert1Enable = True Then Data(debug + 13) = 1 Else Data(debug + 13) = 0
-                    If Properties.Probe(n).Alert2Enable = True Then Data(debug + 13) += 2
-                    If Properties.Probe(n).Alert3Enable = True Then Data(debug + 13) += 4
+                    If Properties.Probe(n).Alert1Enable = True Then Data(RecordStart + 13) = 1 Else Data(RecordStart + 13) = 0
+                    If Properties.Probe(n).Alert2Enable = True Then Data(RecordStart + 13) += 2
+                    If Properties.Probe(n).Alert3Enable = True Then Data(RecordStart + 13) += 4
 
-                    FloatToArray(Properties.Probe(n).Alert1Low, Data, debug + 14)
-                    FloatToArray(Properties.Probe(n).Alert1High, Data, debug + 18)
-                    FloatToArray(Properties.Probe(n).Alert1Hysterese, Data, debug + 22)
-                    FloatToArray(Properties.Probe(n).Alert2Low, Data, debug + 26)
-                    FloatToArray(Properties.Probe(n).Alert2High, Data, debug + 30)
-                    FloatToArray(Properties.Probe(n).Alert2Hysterese, Data, debug + 34)
-                    FloatToArray(Properties.Probe(n).Alert3Low, Data, debug + 38)
-                    FloatToArray(Properties.Probe(n).Alert3High, Data, debug + 42)
-                    FloatToArray(Properties.Probe(n).Alert3Hysterese, Data, debug + 46)
-                    Data(debug + 50) = CType(Properties.Probe(n).Calc, Byte)
-                    Data(debug + 51) = CType(Properties.Probe(n).PressSource, Byte)
-                    FloatToArray(Properties.Probe(n).PressureConst, Data, debug + 52)
+                    FloatToArray(Properties.Probe(n).Alert1Low, Data, RecordStart + 14)
+                    FloatToArray(Properties.Probe(n).Alert1High, Data, RecordStart + 18)
+                    FloatToArray(Properties.Probe(n).Alert1Hysterese, Data, RecordStart + 22)
+                    FloatToArray(Properties.Probe(n).Alert2Low, Data, RecordStart + 26)
+                    FloatToArray(Properties.Probe(n).Alert2High, Data, RecordStart + 30)
+                    FloatToArray(Properties.Probe(n).Alert2Hysterese, Data, RecordStart + 34)
+                    FloatToArray(Properties.Probe(n).Alert3Low, Data, RecordStart + 38)
+                    FloatToArray(Properties.Probe(n).Alert3High, Data, RecordStart + 42)
+                    FloatToArray(Properties.Probe(n).Alert3Hysterese, Data, RecordStart + 46)
+                    Data(RecordStart + 50) = CType(Properties.Probe(n).Calc, Byte)
+                    Data(RecordStart + 51) = CType(Properties.Probe(n).PressSource, Byte)
+                    FloatToArray(Properties.Probe(n).PressureConst, Data, RecordStart + 52)
 
                     ' The Reserve length shows where the array came from: 4 from a humidity-probe
                     ' read, 12 from an analog-probe read, 34 from ReadPropertiesFromFile. Each
                     ' length has its own copy. Any other length leaves the reserve bytes zero, and
                     ' an unset array throws.
                     If Properties.Probe(n).Reserve.Length = 4 Then
-                        Array.Copy(Properties.Probe(n).Reserve, 0, Data, debug + 56, 4)
+                        Array.Copy(Properties.Probe(n).Reserve, 0, Data, RecordStart + 56, 4)
                     End If
 
                     If Properties.Probe(n).Reserve.Length = 12 Then
-                        Array.Copy(Properties.Probe(n).Reserve, 8, Data, debug + 56, 4)
+                        Array.Copy(Properties.Probe(n).Reserve, 8, Data, RecordStart + 56, 4)
                     End If
 
                     If Properties.Probe(n).Reserve.Length = 34 Then
-                        Array.Copy(Properties.Probe(n).Reserve, 30, Data, debug + 56, 4)
+                        Array.Copy(Properties.Probe(n).Reserve, 30, Data, RecordStart + 56, 4)
                     End If
 
                 ElseIf Properties.Probe(n).ProbeType = eProbeType.ANALOG Or Properties.Probe(n).ProbeType = eProbeType.PRESSURE Then
                     If Properties.Probe(n).Description = "" Then Properties.Probe(n).Description = " "
                     Properties.Probe(n).Description = Properties.Probe(n).Description.PadRight(12)
-                    StringToArray(Properties.Probe(n).Description, Data, debug + 1, 12)
+                    StringToArray(Properties.Probe(n).Description, Data, RecordStart + 1, 12)
                     If Properties.Probe(n).Alert1Enable = True Then
-                        Data(debug + 13) = 1
+                        Data(RecordStart + 13) = 1
                     Else
-                        Data(debug + 13) = 0
+                        Data(RecordStart + 13) = 0
                     End If
-                    FloatToArray(Properties.Probe(n).Alert1Low, Data, debug + 14)
-                    FloatToArray(Properties.Probe(n).Alert1High, Data, debug + 18)
-                    FloatToArray(Properties.Probe(n).Alert1Hysterese, Data, debug + 22)
-                    FloatToArray(Properties.Probe(n).LowVoltage, Data, debug + 26)
-                    FloatToArray(Properties.Probe(n).HighVoltage, Data, debug + 30)
-                    FloatToArray(Properties.Probe(n).LowRange, Data, debug + 34)
-                    FloatToArray(Properties.Probe(n).HighRange, Data, debug + 38)
+                    FloatToArray(Properties.Probe(n).Alert1Low, Data, RecordStart + 14)
+                    FloatToArray(Properties.Probe(n).Alert1High, Data, RecordStart + 18)
+                    FloatToArray(Properties.Probe(n).Alert1Hysterese, Data, RecordStart + 22)
+                    FloatToArray(Properties.Probe(n).LowVoltage, Data, RecordStart + 26)
+                    FloatToArray(Properties.Probe(n).HighVoltage, Data, RecordStart + 30)
+                    FloatToArray(Properties.Probe(n).LowRange, Data, RecordStart + 34)
+                    FloatToArray(Properties.Probe(n).HighRange, Data, RecordStart + 38)
 
                     If Properties.Probe(n).Unit = "" Then Properties.Probe(n).Unit = " "
                     Properties.Probe(n).Unit = Properties.Probe(n).Unit.PadRight(4)
-                    StringToArray(Properties.Probe(n).Unit, Data, debug + 42, 4)
-                    Data(debug + 46) = CType(Properties.Probe(n).PressureUnit, Byte)
-                    Data(debug + 47) = Properties.Probe(n).SetupTime
+                    StringToArray(Properties.Probe(n).Unit, Data, RecordStart + 42, 4)
+                    Data(RecordStart + 46) = CType(Properties.Probe(n).PressureUnit, Byte)
+                    Data(RecordStart + 47) = Properties.Probe(n).SetupTime
 
                     ' Same length rule as for the humidity layout, with this layout's offsets. The
                     ' 12-byte case fills 48..59, which starts right after SetupTime at 47.
                     If Properties.Probe(n).Reserve.Length = 4 Then
-                        Array.Copy(Properties.Probe(n).Reserve, 0, Data, debug + 56, 4)
+                        Array.Copy(Properties.Probe(n).Reserve, 0, Data, RecordStart + 56, 4)
                     End If
 
                     If Properties.Probe(n).Reserve.Length = 12 Then
-                        Array.Copy(Properties.Probe(n).Reserve, 0, Data, debug + 48, 12)
+                        Array.Copy(Properties.Probe(n).Reserve, 0, Data, RecordStart + 48, 12)
                     End If
 
                     If Properties.Probe(n).Reserve.Length = 34 Then
-                        Array.Copy(Properties.Probe(n).Reserve, 24, Data, debug + 50, 10)
+                        Array.Copy(Properties.Probe(n).Reserve, 24, Data, RecordStart + 50, 10)
                     End If
 
                 End If
