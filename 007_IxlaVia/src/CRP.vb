@@ -2632,14 +2632,14 @@ Public Class CRP
             For p = 0 To anzPakete - 1
                 ' Line p starts at Address + 32 * p, so p = 1 gives "0;01056;". Up to 32 bytes
                 ' follow as three-digit decimals, each ended by ';'.
-                Dim janein As String = String.Format("0;{0:00000};", Address + 32 * p)
+                Dim writeText As String = String.Format("0;{0:00000};", Address + 32 * p)
 
                 For i = 0 To 31
                     ' This guards a short final packet. With 1024 bytes every packet is full.
                     If 32 * p + i >= Data.Length Then Exit For
-                    janein = String.Format("{0}{1:000};", janein, Data(32 * p + i))
+                    writeText = String.Format("{0}{1:000};", writeText, Data(32 * p + i))
                 Next
-                writeTexts(p) = janein
+                writeTexts(p) = writeText
             Next
 
             ' This is the data for the closing TST entry of WriteCommand, sent after the last
@@ -3169,13 +3169,13 @@ Public Class CRP
             Dim anzPakete As Integer = Math.Ceiling(Data.Length / 32)
             Dim writeTexts(anzPakete - 1) As String
             For p = 0 To anzPakete - 1
-                Dim janein As String = String.Format("0;{0:00000};", FlashAddress + 32 * p)
+                Dim writeText As String = String.Format("0;{0:00000};", FlashAddress + 32 * p)
 
                 For i = 0 To 31
                     If 32 * p + i >= Data.Length Then Exit For
-                    janein = String.Format("{0}{1:000};", janein, Data(32 * p + i))
+                    writeText = String.Format("{0}{1:000};", writeText, Data(32 * p + i))
                 Next
-                writeTexts(p) = janein
+                writeTexts(p) = writeText
             Next
 
             Return writeTexts
@@ -3345,13 +3345,13 @@ Public Class CRP
             Dim anzPakete As Integer = Math.Ceiling(Data.Length / 32)
             Dim writeTexts(anzPakete - 1) As String
             For p = 0 To anzPakete - 1
-                Dim janein As String = String.Format("0;{0:00000};", Address + 32 * p)
+                Dim writeText As String = String.Format("0;{0:00000};", Address + 32 * p)
 
                 For i = 0 To 31
                     If 32 * p + i >= Data.Length Then Exit For
-                    janein = String.Format("{0}{1:000};", janein, Data(32 * p + i))
+                    writeText = String.Format("{0}{1:000};", writeText, Data(32 * p + i))
                 Next
-                writeTexts(p) = janein
+                writeTexts(p) = writeText
             Next
 
             Return writeTexts
@@ -3906,13 +3906,13 @@ Public Class CRP
             Dim anzPakete As Integer = Math.Ceiling(Data.Length / 32)
             Dim writeTexts(anzPakete - 1) As String
             For p = 0 To anzPakete - 1
-                Dim janein As String = String.Format("0;{0:00000};", Address + 32 * p)
+                Dim writeText As String = String.Format("0;{0:00000};", Address + 32 * p)
 
                 For i = 0 To 31
                     If 32 * p + i >= Data.Length Then Exit For
-                    janein = String.Format("{0}{1:000};", janein, Data(32 * p + i))
+                    writeText = String.Format("{0}{1:000};", writeText, Data(32 * p + i))
                 Next
-                writeTexts(p) = janein
+                writeTexts(p) = writeText
             Next
 
             Return writeTexts
@@ -4325,13 +4325,13 @@ Public Class CRP
             Dim anzPakete As Integer = Math.Ceiling(Data.Length / 32)
             Dim writeTexts(anzPakete - 1) As String
             For p = 0 To anzPakete - 1
-                Dim janein As String = String.Format("0;{0:00000};", Address + 32 * p)
+                Dim writeText As String = String.Format("0;{0:00000};", Address + 32 * p)
 
                 For i = 0 To 31
                     If 32 * p + i >= Data.Length Then Exit For
-                    janein = String.Format("{0}{1:000};", janein, Data(32 * p + i))
+                    writeText = String.Format("{0}{1:000};", writeText, Data(32 * p + i))
                 Next
-                writeTexts(p) = janein
+                writeTexts(p) = writeText
             Next
 
             Return writeTexts
@@ -4669,13 +4669,13 @@ Public Class CRP
                 For x = 0 To CInt(Math.Ceiling(p.Data.Length / 32)) - 1
                     ' StartAddress + 32 * x widens to Long. {0:00000} only sets a minimum of
                     ' five digits, so larger addresses print in full.
-                    Dim janein As String = String.Format("0;{0:00000};", p.StartAddress + 32 * x)
+                    Dim writeText As String = String.Format("0;{0:00000};", p.StartAddress + 32 * x)
 
                     For i = 0 To 31
                         If 32 * x + i >= p.Data.Length Then Exit For
-                        janein = String.Format("{0}{1:000};", janein, p.Data(32 * x + i))
+                        writeText = String.Format("{0}{1:000};", writeText, p.Data(32 * x + i))
                     Next
-                    writeTexts(linecounter) = janein
+                    writeTexts(linecounter) = writeText
                     linecounter += 1
                 Next
             Next
