@@ -47,10 +47,8 @@ Public Class C1RP
         Private Const Address As Integer = 0
         Public ReadOnly Property ReadCommand() As String
             Get
-                Dim sCommand As String
                 ' The whole map is read in one request: "ERD 0000;042;".
-                sCommand = String.Format("ERD {0:0000};{1:000};", Address, Data.Length)
-                Return sCommand
+                Return String.Format("ERD {0:0000};{1:000};", Address, Data.Length)
             End Get
         End Property
 
@@ -288,11 +286,9 @@ Public Class C1RP
 
         Public ReadOnly Property ReadCommand() As String
             Get
-                Dim sCommand As String
                 ' The request is "ERD 0042;213;". This map starts right after the 42-byte
                 ' manufacturing map and covers device addresses 42..254.
-                sCommand = String.Format("ERD {0:0000};{1:000};", Address, Data.Length)
-                Return sCommand
+                Return String.Format("ERD {0:0000};{1:000};", Address, Data.Length)
             End Get
         End Property
 

@@ -2574,9 +2574,7 @@ Public Class CRP
         ''' </summary>
         Public ReadOnly Property ReadCommand() As String
             Get
-                Dim retValue As String
-                retValue = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return retValue
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
 
@@ -3144,9 +3142,7 @@ Public Class CRP
 
         Public ReadOnly Property ReadCommand() As String
             Get
-                Dim retValue As String
-                retValue = String.Format("ERD 0;{0:00000};{1:000};", FlashAddress, Data.Length)
-                Return retValue
+                Return String.Format("ERD 0;{0:00000};{1:000};", FlashAddress, Data.Length)
             End Get
         End Property
 
@@ -3322,9 +3318,7 @@ Public Class CRP
 
         Public ReadOnly Property ReadCommand() As String
             Get
-                Dim retValue As String
-                retValue = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return retValue
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
 
@@ -3882,9 +3876,7 @@ Public Class CRP
 
         Public ReadOnly Property ReadCommand() As String
             Get
-                Dim retValue As String
-                retValue = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return retValue
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
 
@@ -4272,12 +4264,10 @@ Public Class CRP
         <Category("MFG")> _
         Public ReadOnly Property ProdIDString() As String
             Get
-                Dim ret As String
                 ' Gives the seconds since the production epoch, always a multiple of 5, padded
                 ' to ten digits. ProdID 7 with a stored step count of 1000 gives
                 ' "7-0000005000".
-                ret = ProdID & "-" & Format(DateAndTime.DateDiff(DateInterval.Second, New Date(633032064000000000), ProdDate), "0000000000")
-                Return ret
+                Return ProdID & "-" & Format(DateAndTime.DateDiff(DateInterval.Second, New Date(633032064000000000), ProdDate), "0000000000")
             End Get
         End Property
 
@@ -4302,9 +4292,7 @@ Public Class CRP
 
         Public ReadOnly Property ReadCommand() As String
             Get
-                Dim retValue As String
-                retValue = String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
-                Return retValue
+                Return String.Format("ERD 0;{0:00000};{1:000};", Address, Data.Length)
             End Get
         End Property
 

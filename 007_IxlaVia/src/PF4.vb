@@ -2714,10 +2714,8 @@ Public Class DeviceFDAInfo
 #Region "Read/Write"
         Public Overridable ReadOnly Property ReadCommand() As String
             Get
-                Dim cmd As String
                 ' With ADDRESS 160 and LENGTH 36 this gives 'ERD 0;160;036;'.
-                cmd = "ERD 0;" & Format(ADDRESS, "000") & ";" & Format(LENGTH, "000") & ";"
-                Return cmd
+                Return "ERD 0;" & Format(ADDRESS, "000") & ";" & Format(LENGTH, "000") & ";"
             End Get
         End Property
         <Browsable(False)> _

@@ -3260,12 +3260,10 @@ Imports System.Drawing
         <Category("MFG")> _
         Public ReadOnly Property ProdIDString() As String
             Get
-                Dim B As String
                 ' The number after the dash is the seconds since the ProdDate epoch, always a
                 ' multiple of 5, padded with zeros to 10 digits. Example: ProdID 3 and a raw date
                 ' of 1000 give "3-0000005000".
-                B = ProdID & "-" & Format(DateDiff(DateInterval.Second, New Date(633032064000000000L), ProdDate), "0000000000")
-                Return B
+                Return ProdID & "-" & Format(DateDiff(DateInterval.Second, New Date(633032064000000000L), ProdDate), "0000000000")
             End Get
         End Property
 
