@@ -108,7 +108,7 @@ Partial Public Class RoChart
     ''' </summary>
     Private Const SELECT_GRAPH_DIST As Integer = 16
 
-#Region "I-Beam #44 autozones"
+#Region "Autozones"
     Private m_AlarmZoneSettings As AlarmZoneSettings
 #End Region
 
