@@ -469,7 +469,7 @@ Partial Class frmMain
                 node.Text = INI.ReadLanguageFile("[form.function.NT]", "000005") + " " + Format(probe + 1, "")
                 AddProbeSubNodes(node, memIndex, probe)
             End If
-            'Bugfix 2415: Anzeige der Sensorbezeichnung im Treenode
+            'Anzeige der Sensorbezeichnung im Treenode
             If Not isAnalog And (node.Nodes IsNot Nothing And node.Nodes.Count > 0) And (StrUnit(memIndex).sUnitID = "E" And Val(StrUnit(memIndex).sUnitType) >= 50 And Val(StrUnit(memIndex).sUnitType) <= 59) Then
                 ' The plain label is set again for E units of type 50 to 59, even when the layout
                 ' did not change above.
