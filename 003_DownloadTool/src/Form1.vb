@@ -50,13 +50,13 @@ Public Class Form1
                 ErrorMessage(oldPath)
             End If
 
-            strHTTP = Inet.inetRead("http://www.brasatra.example/div/me/hw4/3001de.htm")
+            strHTTP = Inet.inetRead("https://www.brasatra.example/div/me/hw4/3001de.htm")
             If strHTTP = "" Then
                 ErrorMessage(oldPath)
             End If
             Data = Inet.ReadVersion(strHTTP, "HW4V=", Data)
 
-            NewHW4_Path = HWDown.DownloadFile("http://www.brasatra.example/div/me/hw4/Install_HW4_V3.exe", Data.HW4Size)
+            NewHW4_Path = HWDown.DownloadFile("https://www.brasatra.example/div/me/hw4/Install_HW4_V3.exe", Data.HW4Size)
             If Not File.Exists(NewHW4_Path) Then
                 ErrorMessage(oldPath)
             End If
