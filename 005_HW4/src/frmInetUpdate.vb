@@ -37,7 +37,7 @@ Public Class frmInetUpdate
 #Region "Variablen"
 
     ''' <summary>Pfad zur XML Datei mit aktuellen Versionsinfo</summary>
-    Private ReadOnly _XmlUri As Uri = New Uri("http://www2.example-devices.example/div/me/hw4/update.xml")
+    Private ReadOnly _XmlUri As Uri = New Uri("https://www2.example-devices.example/div/me/hw4/update.xml")
 
     ''' <summary>Informationen über neuste Version</summary>
     Private _UpdateInfo As UpdateInfo
