@@ -256,6 +256,7 @@ Partial Public Class frmAdjust2
           ThreadWorker.ReportProgress(2)
         Else
           ThreadWorker.ReportProgress(99)
+          Exit Sub
         End If
 
         '

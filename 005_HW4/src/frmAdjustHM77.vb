@@ -123,6 +123,7 @@ Public Class frmAdjustHM77
           Me.ThreadWorker.ReportProgress(2)
         Else
           Me.ThreadWorker.ReportProgress(99)
+          Exit Sub
         End If
         ' Loops until the worker is cancelled. Code 3 tells the UI thread that HMDevice.Measure
         ' holds a fresh reading.

@@ -190,6 +190,7 @@ Partial Class frmAdjustLowDp
                     ThreadWorker.ReportProgress(2)
                 Else
                     ThreadWorker.ReportProgress(99)
+                    Exit Sub
                 End If
                 Dim TimeFlag As DateTime
                 ' TimeFlag starts at DateTime.MinValue, so the first pass reads at once. After

@@ -59,6 +59,67 @@ Public Class AdjustDialogsTests
     End Sub
 
     ''' <summary>
+    ''' A probe of Kind that answers the first Answered reads of its sensor data block and misses
+    ''' its answer to the next one, as a disturbed line drops one.
+    ''' </summary>
+    Private Class SensorDataAnswerMissed
+        Inherits DeviceStub.Instrument
+        Private Reads As Integer
+
+        Public Sub New(ByVal Kind As String, ByVal Answered As Integer)
+            MyBase.New(Kind)
+            Reads = -Answered
+        End Sub
+
+        Public Overrides Function Answer(ByVal Frame As String) As String
+            If Frame.Contains("ERD 0;256;1392;") Then
+                Reads += 1
+                If Reads = 1 Then Return Nothing
+            End If
+            Return MyBase.Answer(Frame)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The sensor data read fails after the unit's first reads (which take that block twice on
+    ''' the low dew-point probe): the dialog shows the read error, and Retry, as frmMain offers it,
+    ''' reads the unit again to the end.
+    ''' </summary>
+    <Theory>
+    <InlineData("hc2", 0)>
+    <InlineData("lowdp", 2)>
+    <InlineData("hm77", 0)>
+    Public Sub RetryAfterAFailedSensorDataReadReadsAgain(ByVal Kind As String, ByVal FirstReads As Integer)
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
+        Dim Stub As New DeviceStub.Server(New SensorDataAnswerMissed(Kind, FirstReads))
+        Stub.Start(0)
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
+            Using Dlg As MyBaseForm = If(Kind = "hc2", New frmAdjust2(1), If(Kind = "lowdp", CType(New frmAdjustLowDp(1), MyBaseForm), New frmAdjustHM77(1)))
+                Dlg.Show()
+                Dim Until As Date = Date.Now.AddSeconds(20)
+                Do Until Dlg.CommunicationStatus = MyBaseForm.eStatus.Failed OrElse Date.Now > Until
+                    Application.DoEvents()
+                Loop
+                Assert.Equal(MyBaseForm.eStatus.Failed, Dlg.CommunicationStatus)
+
+                Dlg.DoRetry()
+
+                AwaitCompleted(Dlg)
+            End Using
+        Finally
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmAdjust2 on an HC2 after a two-point humidity adjustment made in it (two points acquired,
     ''' adjusted), then Job; the questions that Job's menu item asks are answered Yes.
     ''' </summary>
