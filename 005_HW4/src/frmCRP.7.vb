@@ -281,7 +281,7 @@ Partial Public Class frmCRP
 
                         bResult = _Device.FirmwareUpdate(strOpenFileD.FileName)
 
-                        Dim eCode As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.SUCCESS
+                        Dim eCode As IxlaVia.AsciiProtocol.eCODE = IxlaVia.AsciiProtocol.eCODE.UNDEFINED
                         If bResult Then
                             Dim dtWait As DateTime
                             ' Polls the device about once a second for up to 20 seconds. The first

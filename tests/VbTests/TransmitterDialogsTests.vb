@@ -128,6 +128,42 @@ Public Class TransmitterDialogsTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' frmCRP's firmware update from a .hex file that ends before its end record, which the unit's
+    ''' update refuses: the dialog reports the update failed and stamps no update date on the unit.
+    ''' </summary>
+    <Fact>
+    Public Sub CRPFirmwareUpdateOfACutOffFileFails()
+        ' a user who may write to units, for whom the dialog offers the update
+        Dim Rights As String = Var.sUserright
+        Var.sUserright = "0100010000"
+        Try
+            WithDialog(New DeviceStub.Transmitter("crp"), Function() New frmCRP(1),
+                Sub(Dlg, Address)
+                    Dim Folder As String = Path.Combine(Path.GetTempPath, "hw4-crp-" & Guid.NewGuid.ToString("N"))
+                    Directory.CreateDirectory(Folder)
+                    Dim FileName As String = Path.Combine(Folder, "CRP_V2.hex")
+                    File.WriteAllText(FileName, ":10000000000102030405060708090A0B0C0D0E0F78" & vbCrLf)
+                    Dim Yes As Timer = CloseMessageBoxes(Press:="Yes")
+                    FillFileDialog(FileName)
+                    Try
+                        CType(GetType(frmCRP).GetProperty("FirmwareUpdateToolStripMenuItem", Flags).GetValue(Dlg), ToolStripMenuItem).PerformClick()
+                    Finally
+                        Yes.Stop()
+                        Directory.Delete(Folder, True)
+                    End Try
+
+                    Assert.Equal("Update fehlerhaft", CType(GetType(frmCRP).GetProperty("tslblStatus", Flags).GetValue(Dlg), ToolStripStatusLabel).Text)
+                    Dim Device As New IxlaVia.CRP(IxlaVia.Communication.ePortType.TCP, Address, "C"c, 0, False)
+                    Dim FDA As New IxlaVia.CRP.DeviceFDAInfo
+                    Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(FDA))
+                    Assert.NotEqual(Date.Today, FDA.UpdateDate.Date)
+                End Sub)
+        Finally
+            Var.sUserright = Rights
+        End Try
+    End Sub
+
     ''' <summary>frmCRP1: the display contrast moved from 50 to 40 and adopted.</summary>
     <Fact>
     Public Sub CRP1DialogWritesTheDisplayContrast()
