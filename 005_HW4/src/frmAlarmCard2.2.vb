@@ -108,6 +108,7 @@ Partial Public Class frmAlarmCard2
     Private WithEvents cbDIAlert2 As System.Windows.Forms.ComboBox
     Private WithEvents cbDIAlert1 As System.Windows.Forms.ComboBox
     Private WithEvents txtInput1 As System.Windows.Forms.TextBox
+    Private WithEvents txtInput2 As System.Windows.Forms.TextBox
     Private WithEvents lblInputDescription As System.Windows.Forms.Label
     Private WithEvents lblDIAlert1 As System.Windows.Forms.Label
     Private WithEvents ckbInput1Enable As System.Windows.Forms.CheckBox
@@ -237,6 +238,7 @@ Partial Public Class frmAlarmCard2
         Me.cbDIAlert2 = New System.Windows.Forms.ComboBox
         Me.cbDIAlert1 = New System.Windows.Forms.ComboBox
         Me.txtInput1 = New System.Windows.Forms.TextBox
+        Me.txtInput2 = New System.Windows.Forms.TextBox
         Me.lblInputDescription = New System.Windows.Forms.Label
         Me.lblDIAlert1 = New System.Windows.Forms.Label
         Me.ckbInput1Enable = New System.Windows.Forms.CheckBox
@@ -1193,6 +1195,7 @@ Partial Public Class frmAlarmCard2
         Me.pnlInput.Controls.Add(Me.cbDIAlert2)
         Me.pnlInput.Controls.Add(Me.cbDIAlert1)
         Me.pnlInput.Controls.Add(Me.txtInput1)
+        Me.pnlInput.Controls.Add(Me.txtInput2)
         Me.pnlInput.Controls.Add(Me.lblInputDescription)
         Me.pnlInput.Controls.Add(Me.lblDIAlert1)
         Me.pnlInput.Controls.Add(Me.ckbInput1Enable)
@@ -1242,6 +1245,16 @@ Partial Public Class frmAlarmCard2
         Me.txtInput1.Size = New System.Drawing.Size(100, 22)
         Me.txtInput1.TabIndex = 23
         Me.txtInput1.Text = "Input 1"
+        '
+        'txtInput2
+        '
+        Me.txtInput2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtInput2.Location = New System.Drawing.Point(384, 112)
+        Me.txtInput2.MaxLength = 12
+        Me.txtInput2.Name = "txtInput2"
+        Me.txtInput2.Size = New System.Drawing.Size(100, 22)
+        Me.txtInput2.TabIndex = 23
+        Me.txtInput2.Text = "Input 2"
         '
         'lblInputDescription
         '

@@ -376,7 +376,7 @@ Partial Public Class frmAlarmCard2
 
             '10.012.A- Input
             txtInput1.Text = Data.InputNames(0)
-            txtInput1.Text = Data.InputNames(1)
+            txtInput2.Text = Data.InputNames(1)
             ckbInput1Enable.Checked = Data.InputAlertEnable(0)
             ckbInput2Enable.Checked = Data.InputAlertEnable(1)
             ' Only values 0 and 1 are applied. Larger values leave the previous selection in
@@ -486,7 +486,7 @@ Partial Public Class frmAlarmCard2
             '10.012.A- Input
             ReDim Data.InputNames(1)
             Data.InputNames(0) = txtInput1.Text
-            Data.InputNames(1) = txtInput1.Text
+            Data.InputNames(1) = txtInput2.Text
 
             ReDim Data.InputAlertEnable(1)
             Data.InputAlertEnable(0) = ckbInput1Enable.Checked

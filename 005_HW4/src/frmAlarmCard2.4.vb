@@ -610,6 +610,7 @@ Partial Public Class frmAlarmCard2
             '--------------------------------------------
             swFile.WriteLine(lblDigInput.Text)
             swFile.WriteLine(lblInputDescription.Text & " : " & txtInput1.Text)
+            swFile.WriteLine(lblInputDescription.Text & " : " & txtInput2.Text)
             If ckbInput1Enable.Checked Then
                 swFile.WriteLine(ckbInput1Enable.Text & ": " & lblDIAlert1.Text & "=" & cbDIAlert1.SelectedItem)
             Else

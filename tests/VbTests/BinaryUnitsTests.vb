@@ -360,4 +360,13 @@ Public Class BinaryUnitsTests
         WithUnit("alarm", Sub() Assert.Equal("Fan", WriteAndReadBack("frmAlarmCard2", "txtRelais1", "Fan")))
     End Sub
 
+    ''' <summary>frmAlarmCard2: each input has its own name box; a new name of input 2 comes back beside input 1's name.</summary>
+    <Fact>
+    Public Sub AlarmCardDialogKeepsEachInputName()
+        WithUnit("alarm", Sub()
+                              Assert.Equal("Window", WriteAndReadBack("frmAlarmCard2", "txtInput2", "Window"))
+                              Assert.Equal("Input 1", C(Of TextBox)(Application.OpenForms("frmAlarmCard2"), "txtInput1").Text)
+                          End Sub)
+    End Sub
+
 End Class
