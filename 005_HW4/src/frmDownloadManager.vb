@@ -229,6 +229,9 @@ Public Class frmDownloadManager
 
       Dim selected As New List(Of DownloadManagerSelectItem)
       For Each item As DownloadManagerSelectItem In DownloadManagerSelectItemBindingSource
+        ' The files of an earlier batch are no result of this one.
+        item.CreatedLogFile = Nothing
+        item.CreatedPDF = Nothing
         If item.Selected Then
           selected.Add(item)
           item.Progress = 0

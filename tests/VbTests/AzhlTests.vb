@@ -137,4 +137,56 @@ Public Class AzhlTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' frmMain's Download Manager downloads the AZHL and unchecks it; checked again while the unit
+    ''' no longer answers, the next batch fails and leaves it checked for another try.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadManagerKeepsALoggerThatFailsInTheNextBatchChecked()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New DeviceStub.AzhlInstrument())
+        Stub.Start(0)
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "azhl_dm_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Dim MainRef As FieldInfo = GetType(IniFile).Assembly.GetType("HW4.frmMain").GetField("MainFormRef", BindingFlags.Static Or BindingFlags.NonPublic)
+        Dim Main As Form = NewMain()
+        Dim Window As IntPtr = Main.Handle ' the window that the results are opened on
+        MainRef.SetValue(Nothing, Main)
+        Dim Before As Form() = Application.OpenForms.Cast(Of Form).ToArray
+        Try
+            SetUnit("127.0.0.1:" & Stub.Port, "a", 0, "0061234575", "0")
+            Dim Dm As New frmDownloadManager
+            Dm.Show()
+            C(Of TextBox)(Dm, "tbDownloadPath").Text = Folder
+            C(Of CheckBox)(Dm, "cbCreatePDF").Checked = False
+            Dim Item = DirectCast(Assert.Single(C(Of DataGridView)(Dm, "dgvDevSel").Rows.Cast(Of DataGridViewRow)).DataBoundItem, frmDownloadManager.DownloadManagerSelectItem)
+            For Batch As Integer = 1 To 2
+                If Batch = 2 Then Stub.Stop()
+                Item.Selected = True ' as a click on its box
+                Click(C(Of Button)(Dm, "btStartDl"))
+                Dim Until As Date = Date.Now.AddSeconds(60)
+                Do Until Dm.Enabled OrElse Date.Now > Until
+                    Threading.Thread.Sleep(20)
+                    Application.DoEvents()
+                Loop
+                Assert.True(Dm.Enabled)
+                Assert.Equal(Batch = 2, Item.Selected)
+            Next
+        Finally
+            For Each F As Form In Application.OpenForms.Cast(Of Form).Except(Before).ToArray
+                F.Dispose()
+            Next
+            MainRef.SetValue(Nothing, Nothing)
+            Main.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            For Each Name As String In Directory.GetFiles(Folder)
+                File.SetAttributes(Name, FileAttributes.Normal)
+            Next
+            Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
 End Class
