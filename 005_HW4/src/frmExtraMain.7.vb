@@ -399,10 +399,11 @@ Partial Public Class frmExtraMain
     End Sub
 
     Private il As String
+    Private ilGroup As String
 
     Private Sub TxBFont_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxSingleFont.TextChanged, TxGroupFont.TextChanged
         Try
-            NumOnlyChange(TxSingleFont, il, False, False)
+            If sender Is TxGroupFont Then NumOnlyChange(TxGroupFont, ilGroup, False, False) Else NumOnlyChange(TxSingleFont, il, False, False)
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try

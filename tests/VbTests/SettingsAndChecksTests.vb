@@ -8,8 +8,8 @@ Imports IxlaVia
 
 ''' <summary>
 ''' Settings and checks of 005's jobs: the LowDp alarm limits of the monitoring, the HygroLog NT
-''' settings dialog's write, the alarm settings' new IDs, the event viewer's check of a file and
-''' the CRP range boxes. Devices are the stand-ins of stubs/DeviceStub
+''' settings dialog's write, the alarm settings' new IDs, the event viewer's check of a file,
+''' the CRP range boxes and the options dialog's font boxes. Devices are the stand-ins of stubs/DeviceStub
 ''' started in-process on a free loopback port.
 ''' </summary>
 Public Class SettingsAndChecksTests
@@ -241,6 +241,18 @@ Public Class SettingsAndChecksTests
         Finally
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
         End Try
+    End Sub
+
+    ''' <summary>Optionen: a letter typed after the group font size is taken back, as in the single font box.</summary>
+    <Fact>
+    Public Sub OptionsGroupFontEntryTakesOnlyDigits()
+        LoadSettings()
+        Using Options As New frmExtraMain
+            Dim Box As TextBox = C(Of TextBox)(Options, "TxGroupFont")
+            Dim Size As String = Box.Text
+            Box.Text = Size & "a"
+            Assert.Equal(Size, Box.Text)
+        End Using
     End Sub
 
 End Class
