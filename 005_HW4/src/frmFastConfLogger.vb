@@ -480,8 +480,9 @@ Public Class frmFastConfLogger
 
     Private Sub UpdateProgress(value As Integer, max As Integer)
         If InvokeRequired Then
-            ' Invoke is synchronous, so the worker waits until the bar has been updated.
-            Invoke(Sub() UpdateProgress(value, max))
+            ' BeginInvoke, as in EndReadDeviceSettings: the worker goes on without waiting for the
+            ' UI thread, which may be blocked in FormClosing's Join.
+            BeginInvoke(Sub() UpdateProgress(value, max))
             Return
         End If
 

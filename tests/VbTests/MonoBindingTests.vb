@@ -6,7 +6,8 @@ Imports HW4
 ''' Bound controls of the device dialogs under Mono, as frmMain opens the dialogs for unit 1 on the
 ''' instrument stand-in (stubs/DeviceStub) started in-process on a free loopback port: an edit that
 ''' a bound control writes reaches the unit by Adopt (frmCRP, frmCRP1, frmAwTherm), the LowDp
-''' service dialog shows the probe's values, and the fast configurer closes after a failed read.
+''' service dialog shows the probe's values, and the fast configurer closes after a failed read
+''' and while it reads.
 ''' </summary>
 Public Class MonoBindingTests
 
@@ -198,6 +199,45 @@ Public Class MonoBindingTests
             Sub(Dlg, Address)
                 Assert.False(Dlg.Visible)
             End Sub, True)
+    End Sub
+
+    ''' <summary>
+    ''' frmFastConfLogger closed by its owner while its read of an HL20 runs, before the window has
+    ''' shown any progress (FormClosing raised as the owner raises it; the form is disabled while
+    ''' it reads, and Mono's Close passes over a disabled form): the closing ends the read and
+    ''' returns. A watchdog ends the read after 20 s.
+    ''' </summary>
+    <Fact>
+    Public Sub FastConfLoggerClosesWhileItReads()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Device As New DeviceStub.Instrument("hl20")
+        Dim Stub As New DeviceStub.Server(Device)
+        Stub.Start(0)
+        Try
+            SetUnit("127.0.0.1:" & Stub.Port, Device.ID, CByte(Device.Address), Device.SerialNumber, CStr(Device.Type))
+            Using Dlg As New frmFastConfLogger(1)
+                Dlg.Show()
+                Threading.Thread.Sleep(500)
+                Dim Worker As Threading.Thread = CType(GetType(frmFastConfLogger).GetField("_Thread", Flags).GetValue(Dlg), Threading.Thread)
+                Dim Hung As Boolean = False
+                Using Watchdog As New Threading.Timer(Sub()
+                                                          Hung = True
+                                                          Worker.Abort()
+                                                      End Sub, Nothing, 20000, Threading.Timeout.Infinite)
+                    GetType(Form).GetMethod("OnFormClosing", Flags).Invoke(Dlg, {New FormClosingEventArgs(CloseReason.FormOwnerClosing, False)})
+                End Using
+                Assert.False(Hung)
+                Assert.False(Worker.IsAlive)
+            End Using
+            For i As Integer = 1 To 50
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Next
+        Finally
+            Stub.Stop()
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
     End Sub
 
 End Class
