@@ -331,7 +331,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
                 If Value > "" Then Node.Text = Value
             End If
             For Each ChildNode As TreeNode In Node.Nodes
-                InitTreeNode(Node)
+                InitTreeNode(ChildNode)
             Next
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
