@@ -93,10 +93,10 @@ Partial Friend Class frmMain
 
             Dim Ar As New SortedList(Of String, Integer)
             For iGroupCounter = 1 To StrNetz.Length - 1
-                ' The index is appended to keep keys unique, so two groups both named "Lab"
-                ' (indices 3 and 5) become "Lab3" and "Lab5" instead of making Add throw. The menu
-                ' is sorted by this string.
-                Ar.Add(StrNetz(iGroupCounter).sNetzName & iGroupCounter, iGroupCounter)
+                ' The index is appended at five digits to keep keys unique, so two groups both
+                ' named "Lab" (indices 3 and 5) become "Lab00003" and "Lab00005" instead of making
+                ' Add throw. The menu is sorted by this string.
+                Ar.Add(StrNetz(iGroupCounter).sNetzName & Format(iGroupCounter, "00000"), iGroupCounter)
             Next
 
             For Each ii As Integer In Ar.Values

@@ -43,11 +43,11 @@ Partial Class frmMain
                 ' Slot 0 is not used as a group, so at least two entries are needed before any
                 ' group exists.
                 For i As Integer = 1 To IniFile.StrNetz.Length - 1
-                    ' The loop index is appended so equal group names still give distinct keys,
-                    ' because SortedList.Add throws on a duplicate key. Example: two groups named
-                    ' "Lab" at slots 3 and 7 become "Lab3" and "Lab7". Keys compare as strings, so
-                    ' "Lab10" sorts before "Lab2".
-                    netSortList.Add(IniFile.StrNetz(i).sNetzName & i, i)
+                    ' The loop index is appended at five digits so every key is distinct, because
+                    ' SortedList.Add throws on a duplicate key. Example: two groups named "Lab" at
+                    ' slots 3 and 7 become "Lab00003" and "Lab00007", and "Hall 1" at slot 12 and
+                    ' "Hall 11" at slot 2 become "Hall 100012" and "Hall 1100002".
+                    netSortList.Add(IniFile.StrNetz(i).sNetzName & Format(i, "00000"), i)
                 Next
                 ' add nodes for groups
                 For Each index As Integer In netSortList.Values
@@ -100,13 +100,13 @@ Partial Class frmMain
                 Dim Sortname As String = ""
                 Select Case StrHW4Set.iTreeSortMode
                     Case IniFile.eTreeSortMode.UnitName
-                        Sortname = strUnit(i).sUnitsName & i
+                        Sortname = strUnit(i).sUnitsName & Format(i, "00000")
                     Case IniFile.eTreeSortMode.UnitType
-                        Sortname = strUnit(i).UnitTypeName & i
+                        Sortname = strUnit(i).UnitTypeName & Format(i, "00000")
                     Case IniFile.eTreeSortMode.UnitSerialNumber
-                        Sortname = strUnit(i).sUnitSerialNumber & i
+                        Sortname = strUnit(i).sUnitSerialNumber & Format(i, "00000")
                     Case IniFile.eTreeSortMode.UnitAddress
-                        Sortname = strUnit(i).sUnitInterfaceAdr & i
+                        Sortname = strUnit(i).sUnitInterfaceAdr & Format(i, "00000")
                 End Select
                 Sortlist2.Add(Sortname, i)
             Next

@@ -1646,10 +1646,10 @@ Public Class UCtrlNet
 
     For i As Integer = 1 To UBound(StrNetz)
       If StrNetz(i).ParentGroupID = groupId Then
-        ' The array index is appended to make keys unique, because SortedList.Add throws on a
-        ' duplicate key. For example, two groups named "Hall" at indices 3 and 7 give "Hall3" and
-        ' "Hall7". Keys compare as text, so "Hall10" sorts before "Hall3".
-        sortedGroups.Add(StrNetz(i).sNetzName & i, StrNetz(i).iNetzGroup)
+        ' The array index is appended at five digits to make keys unique, because SortedList.Add
+        ' throws on a duplicate key. For example, two groups named "Hall" at indices 3 and 7 give
+        ' "Hall00003" and "Hall00007".
+        sortedGroups.Add(StrNetz(i).sNetzName & Format(i, "00000"), StrNetz(i).iNetzGroup)
       End If
     Next
 

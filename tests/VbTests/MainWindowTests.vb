@@ -132,6 +132,74 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' The tree sorted by serial number with unit 1 of serial 1231 and unit 11 of serial 123,
+    ''' whose serial and index run together to the same text: every unit is in the tree, by serial.
+    ''' </summary>
+    <Fact>
+    Public Sub TreeSortedBySerialListsEveryUnit()
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz, OldSort As IniFile.eTreeSortMode = IniFile.StrHW4Set.iTreeSortMode
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Main As Form = NewMain()
+        Try
+            Dim Units(11) As DeviceSettings
+            Units(0) = New DeviceSettings
+            For i As Integer = 1 To 11
+                Units(i) = New DeviceSettings With {.sUnitID = "F", .sUnitSerialNumber = CStr(5000 + i), .sUnitsName = "Unit " & i, .bAvailable = True}
+            Next
+            Units(1).sUnitSerialNumber = "1231" : Units(11).sUnitSerialNumber = "123"
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = New Var.StrUnitDB(11) {}
+            IniFile.StrNetz = New IniFile.StrNetzGroupHW4(0) {}
+            IniFile.StrHW4Set.iTreeSortMode = IniFile.eTreeSortMode.UnitSerialNumber
+
+            MainType.GetMethod("setTreeView", Flags, Nothing, {GetType(TreeNode)}, Nothing).Invoke(Main, New Object() {Nothing})
+
+            Assert.Equal({11, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10}, Tree(Main).Nodes.Cast(Of TreeNode).Select(Function(n) CInt(n.Tag.iMemPos)))
+        Finally
+            Main.Dispose()
+            IniFile.StrUnit = OldUnits : Var.StrMyUnitDB = Db
+            IniFile.StrNetz = OldGroups : IniFile.StrHW4Set.iTreeSortMode = OldSort
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Group "Hall 11" in slot 1 and "Hall 1" in slot 11, whose name and slot run together to the
+    ''' same text: the tree, the unit's move-to-group menu and the group views' device order
+    ''' (uCtrlNet.GetTreeSortedDevices) take every group.
+    ''' </summary>
+    <Fact>
+    Public Sub GroupsWhoseNameAndSlotRunTogetherAreAllListed()
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Main As Form = NewMain()
+        Try
+            SetUnit("127.0.0.1:1", "F", 0).UnitGroupID = 11
+            Dim Groups(11) As IniFile.StrNetzGroupHW4
+            For i As Integer = 1 To 11
+                Groups(i).sNetzName = "Room " & i : Groups(i).iNetzGroup = i
+            Next
+            Groups(1).sNetzName = "Hall 11" : Groups(11).sNetzName = "Hall 1"
+            IniFile.StrNetz = Groups
+
+            MainType.GetMethod("setTreeView", Flags, Nothing, {GetType(TreeNode)}, Nothing).Invoke(Main, New Object() {Nothing})
+            MainType.GetMethod("cmMoveToGroup_DropDownOpening", Flags).Invoke(Main, {Nothing, EventArgs.Empty})
+            Dim Devices As New List(Of Integer)
+            UCtrlNet.GetTreeSortedDevices(0, Devices)
+
+            Assert.Equal(11, Tree(Main).Nodes.Count)
+            Assert.Equal(1, Tree(Main).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Hall 1").Nodes.Count)
+            Dim Menu As ToolStripMenuItem = DirectCast(MainType.GetProperty("cmMoveToGroup", Flags).GetValue(Main, Nothing), ToolStripMenuItem)
+            Assert.Equal(2 + 11, Menu.DropDownItems.Count)
+            Assert.Equal({1}, Devices)
+        Finally
+            Main.Dispose()
+            IniFile.StrUnit = OldUnits : Var.StrMyUnitDB = Db
+            IniFile.StrNetz = OldGroups
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The start-up read can end before the progress dialog is on screen, which frmMain_Load opens
     ''' while the main window is not shown yet: the read's CloseProgressform (invoked from its
     ''' thread) still ends the dialog, so the main window goes on to show.
