@@ -454,7 +454,11 @@ Partial Public Class frmAWD
 
             If fileOP.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Dim sFilenMe As String = fileOP.FileName
+                Dim devProps As IxlaVia.AWD.DeviceProperties = Device.Properties
                 If IxlaVia.DeviceBase.LoadFromXML(sFilenMe, Device.Properties) = True Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    Device.Properties.Protection = devProps.Protection
+                    Device.Properties.Password = devProps.Password
                     'Daten DataGrid übertragen
                     PropertiesBinding.DataSource = Device.Properties
                     cbAWMode.Checked = (Device.Properties.UnitHumi = IxlaVia.AWD.DeviceProperties.eUnit.UNIT_HUMI_AW)

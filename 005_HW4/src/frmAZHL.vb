@@ -735,10 +735,16 @@ Public Class frmAZHL
             End If
 
             If myFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                Dim devProps As IxlaVia.HL1.HL1DeviceProperties = DeviceProps
                 ' On success the folder is remembered for the next dialog. The binding is set
                 ' again so the controls show the loaded values, and any changed control text then
                 ' marks the data as changed.
                 If IxlaVia.DeviceBase.LoadFromXML(myFileDialog.FileName, DeviceProps) Then
+                    ' The connected device's write protection and password stay, not the file's.
+                    If Not OfflineMode Then
+                        DeviceProps.DeviceProtectionEnabled = devProps.DeviceProtectionEnabled
+                        DeviceProps.DeviceProtectionPassword = devProps.DeviceProtectionPassword
+                    End If
                     lblStatus.Text = LNG("$002OK")
                     ' The folder of the chosen file.
                     IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(myFileDialog.FileName)

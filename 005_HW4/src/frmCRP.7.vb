@@ -192,6 +192,9 @@ Partial Public Class frmCRP
             If strOpenFileD.ShowDialog() = DialogResult.OK Then
                 DeviceFromFile = New IxlaVia.CRP.DeviceProperties
                 If IxlaVia.DeviceBase.LoadFromXML(strOpenFileD.FileName, DeviceFromFile) = True Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    DeviceFromFile.Protection = _DeviceProps.Protection
+                    DeviceFromFile.Password = _DeviceProps.Password
                     _DeviceProps = DeviceFromFile
                     DevicePropertiesBindingSource.DataSource = _DeviceProps
 

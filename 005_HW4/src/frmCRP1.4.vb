@@ -130,7 +130,7 @@ Partial Public Class frmCRP1
             End If
 
             ' The password is compared with the Password of the current _DeviceProps. Loading a
-            ' file replaces _DeviceProps, which also replaces the password checked here.
+            ' file keeps the protection and password that _DeviceProps holds for the device.
             If userIn = _DeviceProps.Password Then
                 _PasswordEntered.Set()
                 tslblStatus.Text = ""
@@ -552,7 +552,10 @@ Partial Public Class frmCRP1
                 ' On a failed load the current _DeviceProps and bindings stay unchanged.
                 If IxlaVia.DeviceBase.LoadFromXML(ofg.FileName, devData) = True Then
                     ' A loaded file replaces the whole property set, so the binding source,
-                    ' unbound controls and choice bindings are all refreshed from it.
+                    ' unbound controls and choice bindings are all refreshed from it. The file
+                    ' holds no write protection: the device's protection and password stay.
+                    devData.Protection = _DeviceProps.Protection
+                    devData.Password = _DeviceProps.Password
                     _DeviceProps = devData
                     DevicePropertiesBindingSource.DataSource = _DeviceProps
                     UpdateUnboundDeviceData()

@@ -337,7 +337,11 @@ Partial Public Class frmHF53
 
                 sPropertieFileName = DLGopenPropertie.FileName
 
+                Dim devProps As IxlaVia.HF5.DeviceProperties = Device.Properties
                 If LoadFromXML(sPropertieFileName, Device.Properties) Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    Device.Properties.Protection = devProps.Protection
+                    Device.Properties.Password = devProps.Password
                     PropertiesBinding.DataSource = Device.Properties
                     lblStatus.Text = LNG("$002OK")
                 Else

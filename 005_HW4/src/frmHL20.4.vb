@@ -360,9 +360,13 @@ Partial Public Class frmHL20
                 OpenFileDialog.InitialDirectory = IniFile.StrHW4Set.DirectoryProperties
             End If
             If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Dim devProps As IxlaVia.HL20.HL20Properties = Device.Properties
                 ' Loading fills Device.Properties only. Nothing is written to the device here, so
                 ' no password is asked.
                 If DeviceBase.LoadFromXML(OpenFileDialog.FileName, Device.Properties) Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    Device.Properties.Protection = devProps.Protection
+                    Device.Properties.Password = devProps.Password
                     lblStatus.Text = LNG("$002OK")
                     ' Remembers the folder of the chosen file as the start folder for later dialogs.
                     IniFile.StrHW4Set.DirectoryProperties = IO.Path.GetDirectoryName(OpenFileDialog.FileName)

@@ -290,7 +290,11 @@ Partial Public Class frmHM77
             End If
             If MyFileDialog.ShowDialog() = DialogResult.OK Then
                 Dim strFName As String = MyFileDialog.FileName
+                Dim devProps As IxlaVia.HM77.HM77Properties = Device.Properties
                 If DeviceBase.LoadFromXML(strFName, Device.Properties) = True Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    Device.Properties.Protection = devProps.Protection
+                    Device.Properties.Password = devProps.Password
                     PropertiesBinding.DataSource = Device.Properties
                     lblStatus.Text = LNG("$002OK")
                 Else

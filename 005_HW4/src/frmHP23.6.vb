@@ -20,7 +20,11 @@ Partial Public Class frmHP23
                 OpenFileDialog1.InitialDirectory = IniFile.StrHW4Set.DirectoryProperties
             End If
             If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                Dim devProps As IxlaVia.HP23.HP23Properties = Device.Properties
                 If IxlaVia.DeviceBase.LoadFromXML(OpenFileDialog1.FileName, Device.Properties) = True Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    Device.Properties.Protection = devProps.Protection
+                    Device.Properties.Password = devProps.Password
 
                     ' The loaded file's slave setting is replaced by that of the connected device,
                     ' so a file from another unit cannot change master or slave mode.

@@ -470,7 +470,11 @@ Partial Public Class frmHygroLab
 
             If xmlFile.ShowDialog = DialogResult.OK Then
                 Dim Path As String = xmlFile.FileName
+                Dim devProps As IxlaVia.HygroLab.HygroLabProperties = Device.Properties
                 If HygroLab.LoadFromXML(Path, Device.Properties) = True Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    Device.Properties.Protection = devProps.Protection
+                    Device.Properties.Password = devProps.Password
                     Device.Properties.SlaveMode = Device.Slave
                     ActivateDataBinding()
                     DataIsChanged = True

@@ -323,9 +323,13 @@ Partial Public Class frmPF4
 
       If odlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
         Dim fname As String = odlg.FileName
+        Dim devProps As IxlaVia.PF4.DeviceProperties = Device.Properties
         ' Reassigning the data source makes the bound controls show the loaded values. If the load
         ' fails, only the status label reports it and the bindings stay unchanged.
         If DeviceBase.LoadFromXML(fname, Device.Properties) = True Then
+          ' The file holds no write protection: the device's protection and password stay.
+          Device.Properties.Protection = devProps.Protection
+          Device.Properties.Password = devProps.Password
           PropertiesBinding.DataSource = Device.Properties
           ' The relay alarm source is not bound: online its list is refilled from the loaded flags.
           If Not OfflineMode Then FillRelaisAlarmSource()

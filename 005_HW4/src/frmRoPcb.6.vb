@@ -365,7 +365,11 @@ Partial Public Class frmRoPcb
                 openFileDialog1.InitialDirectory = IniFile.StrHW4Set.DirectoryProperties
             End If
             If openFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+                Dim devProps As IxlaVia.HygroClip.DeviceProperties = Me.Device.Properties
                 If DeviceBase.LoadFromXML(openFileDialog1.FileName, Me.Device.Properties) = True Then
+                    ' The file holds no write protection: the device's protection and password stay.
+                    Me.Device.Properties.Protection = devProps.Protection
+                    Me.Device.Properties.Password = devProps.Password
                     lblStatus.Text = LNG("$002OK")
 
                     ' The folder of the chosen file is remembered for later open, save and update

@@ -112,6 +112,47 @@ Public Class AzhlTests
     End Sub
 
     ''' <summary>
+    ''' frmAZHL on a unit that was write-protected (password "secret") after its settings were saved
+    ''' to a file: the file opened from Datei > Öffnen and adopted asks for the unit's password;
+    ''' cancelled, nothing is written and the unit keeps its protection, password and description.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsDialogAsksTheUnitsPasswordForAnOpenedFile()
+        WithDialog("frmAZHL",
+            Sub(Dlg, Port)
+                Dim Unit As New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Port)
+                Dim Props As New IxlaVia.HL1.HL1DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Unit.Read(Props))
+                Dim FileName As String = Path.Combine(Path.GetTempPath, "hw4-azhl-" & Guid.NewGuid.ToString("N") & ".DAT")
+                Props.Description = "From file"
+                IxlaVia.DeviceBase.SaveToXML(FileName, Props)
+                Props.Description = "Stand-in" : Props.DeviceProtectionEnabled = True : Props.DeviceProtectionPassword = "secret"
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Unit.Write(Props))
+                Dlg.DoRetry()
+                AwaitRead(Dlg)
+                FillFileDialog(FileName)
+                Dlg.GetType.GetMethod("tsmOpen_Click", Flags).Invoke(Dlg, {Nothing, EventArgs.Empty})
+                File.Delete(FileName)
+                Dim Asked As Boolean = False
+                Dim Cancel As New Timer With {.Interval = 300}
+                AddHandler Cancel.Tick, Sub()
+                                            For Each Box As ProtectionInputBox In Application.OpenForms.OfType(Of ProtectionInputBox).ToArray
+                                                Asked = True : Box.DialogResult = DialogResult.Cancel
+                                            Next
+                                        End Sub
+                Cancel.Start()
+                Click(C(Of Button)(Dlg, "btAdopt"))
+                Cancel.Stop()
+                Assert.True(Asked)
+                Dim Again As New IxlaVia.HL1.HL1DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Unit.Read(Again))
+                Assert.True(Again.DeviceProtectionEnabled)
+                Assert.Equal("secret", Again.DeviceProtectionPassword.Trim)
+                Assert.Equal("Stand-in", Again.Description.Trim)
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' frmAZHLLog: Stopp ends the running log, the download (its worker, as the button starts it
     ''' after the file dialog) writes the log's records in °C, as the unit's own log holds them.
     ''' </summary>

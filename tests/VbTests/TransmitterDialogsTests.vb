@@ -182,6 +182,48 @@ Public Class TransmitterDialogsTests
     End Sub
 
     ''' <summary>
+    ''' frmCRP1 on a write-protected unit (password "secret"): a settings file opened from Datei >
+    ''' Öffnen and adopted asks for the unit's password; cancelled, nothing is written and the unit
+    ''' keeps its protection, password and description.
+    ''' </summary>
+    <Fact>
+    Public Sub CRP1DialogAsksTheUnitsPasswordForAnOpenedFile()
+        Dim FileName As String = Path.Combine(Path.GetTempPath, "hw4-crp1-" & Guid.NewGuid.ToString("N") & ".DAT")
+        IxlaVia.DeviceBase.SaveToXML(FileName, New IxlaVia.C1RP.DeviceProperties With {.Description = "From file"})
+        WithDialog(New DeviceStub.Transmitter("crp1"),
+            Function()
+                Dim Unit As New IxlaVia.C1RP(IxlaVia.Communication.ePortType.TCP, IniFile.StrUnit(1).sUnitInterfaceAdr, "c"c, 0, False)
+                Dim Props As New IxlaVia.C1RP.DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Unit.Read(Props))
+                Props.Protection = True : Props.Password = "secret"
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Unit.Write(Props))
+                Return New frmCRP1(1)
+            End Function,
+            Sub(Dlg, Address)
+                FillFileDialog(FileName)
+                Dlg.GetType.GetMethod("ÖffnenToolStripMenuItem_Click", Flags).Invoke(Dlg, {Nothing, EventArgs.Empty})
+                File.Delete(FileName)
+                Dim Asked As Boolean = False
+                Dim Cancel As New Timer With {.Interval = 300}
+                AddHandler Cancel.Tick, Sub()
+                                            For Each Box As ProtectionInputBox In Application.OpenForms.OfType(Of ProtectionInputBox).ToArray
+                                                Asked = True : Box.DialogResult = DialogResult.Cancel
+                                            Next
+                                        End Sub
+                Cancel.Start()
+                Click(Dlg, "btAdopt")
+                Cancel.Stop()
+                Assert.True(Asked)
+                Dim Device As New IxlaVia.C1RP(IxlaVia.Communication.ePortType.TCP, Address, "c"c, 0, False)
+                Dim Props As New IxlaVia.C1RP.DeviceProperties
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Props))
+                Assert.True(Props.Protection)
+                Assert.Equal("secret", Props.Password)
+                Assert.Equal("Stand-in", Props.Description.Trim)
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' frmRoPcb on the probe node of a CRP (probe 2, as frmMain selects it) talks to the CRP's
     ''' HygroClip through the unit (HCC): it shows the probe's serial number, not the unit's, and
     ''' an adopted description goes to the probe, where a new read through the CRP finds it.
