@@ -296,6 +296,8 @@ Partial Public Class frmViewData
                     lwDataTables(lwDataTables.Length - 1).Columns.Add(Line(LineNumber + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(Line(LineNumber + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
+                    ' A block with one limit level has no mid or low limits.
+                    Status(0, 1, 0) = False : Status(0, 1, 1) = False : Status(0, 0, 0) = False : Status(0, 0, 1) = False
                     If IsMultiSend1 Then
                         If Line.Length > LineNumber + 3 Then
 
@@ -363,6 +365,8 @@ Partial Public Class frmViewData
                     lwDataTables(lwDataTables.Length - 1).Columns.Add(Line(LineNumber + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(Line(LineNumber + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
+                    ' A block with one limit level has no mid or low limits.
+                    Status(1, 1, 0) = False : Status(1, 1, 1) = False : Status(1, 0, 0) = False : Status(1, 0, 1) = False
                     If IsMultiSend2 Then
                         If Line.Length > LineNumber + 3 Then
 
@@ -426,6 +430,8 @@ Partial Public Class frmViewData
                     lwDataTables(lwDataTables.Length - 1).Columns.Add(Line(LineNumber + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(Line(LineNumber + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
+                    ' A block with one limit level has no mid or low limits.
+                    Status(2, 1, 0) = False : Status(2, 1, 1) = False : Status(2, 0, 0) = False : Status(2, 0, 1) = False
                     If IsMultiSend3 Then
                         If Line.Length > LineNumber + 3 Then
 
@@ -633,8 +639,8 @@ Partial Public Class frmViewData
                     ' --- ENDE VERGLEICH ---
 
                     MultiAktiv = False
-                    ' Only these flags are reset per table; Alerts and Status keep their values
-                    ' from the previous table.
+                    ' Only these flags are reset per table; each channel block sets the Status of
+                    ' all three levels, so the Alerts of a level it lacks are not used.
                     AdditionnAktiv = False
                     AlarmnAktiv = False
 

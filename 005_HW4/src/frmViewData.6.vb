@@ -209,6 +209,8 @@ Partial Public Class frmViewData
                     lwDataTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
+                    ' A block with one limit level has no mid or low limits.
+                    Status(0, 1, 0) = False : Status(0, 1, 1) = False : Status(0, 0, 0) = False : Status(0, 0, 1) = False
                     'here we have a short header, so always add an empty threshold
                     If Not NextHeaderLines(HeaderLines, i + 4).Contains("#") Then
                         PreAdd = True
@@ -261,6 +263,8 @@ Partial Public Class frmViewData
                     lwDataTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
+                    ' A block with one limit level has no mid or low limits.
+                    Status(1, 1, 0) = False : Status(1, 1, 1) = False : Status(1, 0, 0) = False : Status(1, 0, 1) = False
                     'here we have a short header, so always add an empty threshold
                     If Not NextHeaderLines(HeaderLines, i + 4).Contains("#") Then
                         PreAdd = True
@@ -331,6 +335,8 @@ Partial Public Class frmViewData
                     lwDataTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
                     lwVirtualTables(lwDataTables.Length - 1).Columns.Add(HeaderLines(i + 1).Replace("=", ""), 100, HorizontalAlignment.Center)
 
+                    ' A block with one limit level has no mid or low limits.
+                    Status(2, 1, 0) = False : Status(2, 1, 1) = False : Status(2, 0, 0) = False : Status(2, 0, 1) = False
                     'here we have a short header, so always add an empty threshold
                     If Not NextHeaderLines(HeaderLines, i + 4).Contains("#") Then
                         PreAdd = True

@@ -235,4 +235,35 @@ Public Class OpenFileTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The table viewer (frmViewData) on an XLS of two tables: the first channel block has three
+    ''' limit levels (low upper limit 50), the second only its high level, unset. A value of 60 is
+    ''' coloured in the first table only.
+    ''' </summary>
+    <Fact>
+    Public Sub LaterTableIsColouredByItsOwnLimitLevels()
+        LoadSettings()
+        Dim Xls As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_levels.xls")
+        Dim Row As String = "01/02/2020" & vbTab & "10:00:00" & vbTab & "60"
+        Dim Boxes As Timer = CloseMessageBoxes()
+        Dim Saved As Alarm.AlarmSettings = Var.INI.AlarmSettings
+        ' as the program's start sets them when HW4_AlarmSettings.xml is missing
+        If Saved Is Nothing Then Var.INI.AlarmSettings = Alarm.CreateDefaultAlarmSettings()
+        Try
+            File.WriteAllLines(Xls, {"[#T1]", "One", "[#1]", "Feuchte = %rh", "Alarm low = -.-", "Alarm high = -.-", "Alarm low = -.-",
+                                     "Alarm high = -.-", "Alarm low = -.-", "Alarm high = 50", "[#D]", Row, "[#/T1]", "",
+                                     "[#T2]", "Two", "[#1]", "Feuchte = %rh", "Alarm low = -.-", "Alarm high = -.-", "[#D]", Row, "[#/T2]"}, Text.Encoding.Default)
+            Using Viewer As New frmViewData(Xls, frmViewData.eFileType.TextFile)
+                Dim Tables = CType(GetType(frmViewData).GetField("lwDataTables", F).GetValue(Viewer), ListView())
+                Dim Low As Drawing.Color = Drawing.Color.FromArgb(Var.INI.AlarmSettings.LowPriorityColor)
+                Assert.Equal(Low, Tables(0).Items(0).SubItems(3).BackColor)
+                Assert.NotEqual(Low, Tables(1).Items(0).SubItems(3).BackColor)
+            End Using
+        Finally
+            Boxes.Stop()
+            Var.INI.AlarmSettings = Saved
+            File.Delete(Xls)
+        End Try
+    End Sub
+
 End Class
