@@ -267,7 +267,7 @@ Public Class frmNewDevice
                 Case 50 : DeviceData.ID = "C" : DeviceData.DeviceType = 10
                 Case 51 : DeviceData.ID = "F" : DeviceData.DeviceType = 110
                 Case 52 : DeviceData.ID = "c" : DeviceData.DeviceType = 10
-                Case 53 : DeviceData.ID = "H" : DeviceData.DeviceType = 153
+                Case 53 : DeviceData.ID = "G" : DeviceData.DeviceType = 4
                 Case 54 : DeviceData.ID = "E" : DeviceData.DeviceType = 60
             End Select
 
