@@ -121,7 +121,7 @@ Public Class TCP : Implements IPortDriver
                                 Dim pollRet As Boolean = TCPserver.Poll(10000, SelectMode.SelectRead)
                                 If (pollRet = False) Then
                                 Else
-                                    Close()
+                                    TCPserver.Close()
                                     Open = Communication.eOpenResult.PortError
                                 End If
                             Else

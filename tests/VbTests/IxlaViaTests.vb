@@ -118,6 +118,37 @@ Public Class IxlaViaTests
         Device.Join(5000)
     End Sub
 
+    ''' <summary>
+    ''' A device that sends at once on connect: the open is refused as a port error, and the link
+    ''' is let go (the device sees it end), not left open beside the driver.
+    ''' </summary>
+    <Fact>
+    Public Sub OpenRefusedOnAnEarlyAnswerLetsGoOfTheLink()
+        Dim Listener As New TcpListener(IPAddress.Loopback, 0)
+        Listener.Start()
+        Dim Port As Integer = CType(Listener.LocalEndpoint, IPEndPoint).Port
+        Dim Released As Boolean
+        Dim Device As New Thread(Sub()
+                                     Using Link As Socket = Listener.AcceptSocket()
+                                         Link.Send(New Byte() {2})
+                                         Link.ReceiveTimeout = 3000
+                                         Try
+                                             Released = Link.Receive(New Byte(9) {}) = 0
+                                         Catch ex As SocketException
+                                             Released = ex.SocketErrorCode = SocketError.ConnectionReset
+                                         End Try
+                                     End Using
+                                     Listener.Stop()
+                                 End Sub)
+        Device.IsBackground = True
+        Device.Start()
+        Dim Logger As New HygroLogBase(Communication.ePortType.TCP, "127.0.0.1:" & Port, " "c, 19200, 255, False)
+
+        Assert.NotEqual(HygroLogBase.eCode.SUCCESS, Logger.DetectInstrument())
+        Device.Join(5000)
+        Assert.True(Released)
+    End Sub
+
     ''' <summary>A digital interface's 320-byte settings and status block (command 25).</summary>
     Private Shared Function DigiBlock(ByVal Request() As Byte) As Byte()
         Dim Data(319) As Byte
