@@ -128,6 +128,7 @@ Partial Public Class frmAdjustPF4
             End If
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            ThreadWorker.ReportProgress(99)
         End Try
     End Sub
 
