@@ -204,6 +204,7 @@ Public Class frmRoPcbLog
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = AsciiProtocol.eCODE.EXCEPTION_ERROR
 
         End Try
 
@@ -757,6 +758,7 @@ Public Class frmRoPcbLog
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
 
