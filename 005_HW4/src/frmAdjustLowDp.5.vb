@@ -177,8 +177,9 @@ Partial Public Class frmAdjustLowDp
                 lblStatus.Text = LNG("$167Messwerte löschen")
                 StatusStrip1.Refresh()
                 ' The row index is used as the point index, so the list rows must stay in the
-                ' order of the acquired points. The local copy already lacks the point if the
-                ' write then fails.
+                ' order of the acquired points. The tables are kept, so that a failed write gives
+                ' the local copy its point back and the rows still match it.
+                Dim Raw() As Int16 = DeviceAquiredData.RawValues, Nominal() As UInt16 = DeviceAquiredData.NominalValues, Temp() As Int16 = DeviceAquiredData.TemperatureValues
                 DeviceAquiredData.DeletePoint(lwHumi.SelectedIndices(0))
                 If Device.Write(DeviceAquiredData) = IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
                     ' The local count is taken from the written data only after the device
@@ -187,6 +188,8 @@ Partial Public Class frmAdjustLowDp
                     lblStatus.Text = LNG("$168Messwerte gelöscht")
                     ShowHumiPoints()
                 Else
+                    DeviceAquiredData.RawValues = Raw : DeviceAquiredData.NominalValues = Nominal : DeviceAquiredData.TemperatureValues = Temp
+                    DeviceAquiredData.AcquiredCount += 1
                     lblStatus.Text = LNG("$006Kommunikationsfehler")
                 End If
             End If

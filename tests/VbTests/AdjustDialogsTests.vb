@@ -48,6 +48,72 @@ Public Class AdjustDialogsTests
         End Try
     End Sub
 
+    ''' <summary>A low dew-point probe that drops its answers to writes while Dropping is set, as a disturbed line does.</summary>
+    Private Class WritesDropped
+        Inherits DeviceStub.Instrument
+        Public Dropping As Boolean
+
+        Public Sub New()
+            MyBase.New("lowdp")
+        End Sub
+
+        Public Overrides Function Answer(ByVal Frame As String) As String
+            If Dropping AndAlso Frame.Contains("EWR") Then Return Nothing
+            Return MyBase.Answer(Frame)
+        End Function
+    End Class
+
+    ''' <summary>Selektierter Messpunkt löschen on the first listed point, from the list's context menu.</summary>
+    Private Shared Sub DeleteFirstPoint(ByVal Dlg As frmAdjustLowDp)
+        Dim List As ListView = C(Of ListView)(Dlg, "lwHumi")
+        List.Focus()
+        List.SelectedItems.Clear()
+        List.Items(0).Selected = True
+        Application.DoEvents()
+        CType(GetType(frmAdjustLowDp).GetProperty("cmDeleteItem", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg), ToolStripMenuItem).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' A point delete that the probe does not take leaves the point in the dialog: the first point
+    ''' deleted again, now taken, leaves the two points listed after it.
+    ''' </summary>
+    <Fact>
+    Public Sub LowDpPointWhoseDeleteFailedIsDeletedAgainByItsRow()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
+        Dim Probe As New WritesDropped
+        Dim Stub As New DeviceStub.Server(Probe)
+        Stub.Start(0)
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
+            Using Dlg As New frmAdjustLowDp(1)
+                AwaitCompleted(Dlg)
+                For Each Reference As String In {"-40", "-30", "-20"}
+                    C(Of TextBox)(Dlg, "txbHumiRef").Text = Reference
+                    ClickLink(Dlg, "llHumiAquire")
+                Next
+                Dim List As ListView = C(Of ListView)(Dlg, "lwHumi")
+                Dim Points() As String = List.Items.Cast(Of ListViewItem).Select(Function(I) I.SubItems(1).Text).ToArray
+                Assert.Equal(3, Points.Length)
+
+                Probe.Dropping = True
+                DeleteFirstPoint(Dlg)
+                Probe.Dropping = False
+                DeleteFirstPoint(Dlg)
+
+                Assert.Equal(Points.Skip(1), List.Items.Cast(Of ListViewItem).Select(Function(I) I.SubItems(1).Text))
+            End Using
+        Finally
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
+        End Try
+    End Sub
+
     ''' <summary>Shows the dialog and runs its read of the unit and the sensor data to its end.</summary>
     Private Shared Sub AwaitCompleted(ByVal Dlg As MyBaseForm)
         Dlg.Show()
