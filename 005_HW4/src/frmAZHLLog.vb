@@ -107,6 +107,7 @@ Public Class frmAZHLLog
             e.Result = Response
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
 
@@ -683,6 +684,7 @@ Public Class frmAZHLLog
             e.Result = Device.ReadLogFile(DeviceLogFile)
         Catch ex As Exception
             Event_Logg(ex)
+            e.Result = AsciiProtocol.eCODE.EXCEPTION_ERROR
         Finally
             RemoveHandler Device.ReadLogDataProgress, AddressOf DownloadProgressUpdate
             Me.BeginInvoke(New MethodInvoker(

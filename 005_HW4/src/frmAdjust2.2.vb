@@ -288,6 +288,7 @@ Partial Public Class frmAdjust2
       End If
     Catch ex As Exception
       Event_Logg(ex.Message, ex.StackTrace)
+      ThreadWorker.ReportProgress(99)
     End Try
   End Sub
 

@@ -147,6 +147,7 @@ Public Class frmAdjustHM77
       End If
     Catch ex As Exception
       Var.Event_Logg(ex.Message, ex.StackTrace)
+      Me.ThreadWorker.ReportProgress(99)
     End Try
   End Sub
 

@@ -211,6 +211,7 @@ Partial Class frmAdjustLowDp
             End If
         Catch ex As Exception
             Call Event_Logg(ex.Message, ex.StackTrace)
+            ThreadWorker.ReportProgress(99)
         End Try
     End Sub
 

@@ -158,6 +158,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
             e.Result = ret
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
 
@@ -658,6 +659,7 @@ Public Class frmHL20Log : Inherits MyBaseForm
             e.Result = RetLoggData
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
 

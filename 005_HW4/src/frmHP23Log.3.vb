@@ -51,6 +51,7 @@ Partial Public Class frmHP23Log
             e.Result = ReadCode
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = IxlaVia.AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
 

@@ -206,6 +206,7 @@ Partial Public Class frmHP23Log
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
     Private Sub DownloadWorker_completed(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles DownloadWorker.RunWorkerCompleted
