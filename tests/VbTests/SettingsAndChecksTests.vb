@@ -54,14 +54,19 @@ Public Class SettingsAndChecksTests
             End Get
         End Property
 
+        ''' <summary>
+        ''' Relays one direction on a thread of its own, as the stand-in serves its clients: a
+        ''' thread-pool task can wait behind other tests' blocked work past the read's timeout.
+        ''' </summary>
         Private Shared Sub Pass(ByVal Source As TcpClient, ByVal Target As TcpClient)
-            Threading.Tasks.Task.Run(Sub()
-                                         Try
-                                             Source.GetStream.CopyTo(Target.GetStream)
-                                         Catch ex As Exception
-                                         End Try
-                                         Source.Close() : Target.Close()
-                                     End Sub)
+            Dim Relay As New Threading.Thread(Sub()
+                                                  Try
+                                                      Source.GetStream.CopyTo(Target.GetStream)
+                                                  Catch ex As Exception
+                                                  End Try
+                                                  Source.Close() : Target.Close()
+                                              End Sub) With {.IsBackground = True}
+            Relay.Start()
         End Sub
 
         Public Sub [Stop]()
