@@ -41,9 +41,10 @@ Partial Public Class frmsys
                 ' accepted.
                 Call GetNewProperties()
                 If Device.DeviceBaudrate <> cbBaudrate.SelectedItem Then
-                    ' Ethernet gets no retry. The selected baud rate is saved and the write counts
-                    ' as a success.
+                    ' Ethernet gets no retry. Once the unit no longer answers at its old rate, the
+                    ' selected baud rate is saved and the write counts as a success.
                     If Device.PortType = IxlaVia.Communication.ePortType.TCP Then
+                        If Device.DetectInstrument() = Protocol.eCODE.SUCCESS Then Return eRet
 
                         ' The entry is chosen by the form field INI_Index, not by the Index
                         ' argument.

@@ -188,6 +188,44 @@ Public Class SettingsAndChecksTests
     End Sub
 
     ''' <summary>
+    ''' frmsys on a HygroLog NT over Ethernet, another baud rate chosen: OK whose write fails on the
+    ''' link while the unit still answers at its rate counts as failed and is tried again, so the
+    ''' dialog's values reach the logger.
+    ''' </summary>
+    <Fact>
+    Public Sub NtSettingsDialogOverEthernetRetriesARateChangeThatReachedNothing()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New DeviceStub.NtInstrument())
+        Stub.Start(0)
+        Dim Link As New FailingLink(Stub.Port)
+        Dim Sys As frmsys = Nothing
+        Dim Guard As Timer = CloseMessageBoxes()
+        Try
+            SetUnit("127.0.0.1:" & Link.Port, "L", 1)
+            ReDim Var.StrMyUnitDB(1).AlarmSettings(6)
+            Sys = New frmsys(1)
+            Sys.Show()
+            Application.DoEvents()
+            C(Of ComboBox)(Sys, "cbBaudrate").SelectedIndex = 0 ' 19200, the logger runs at 57600
+            C(Of TextBox)(Sys, "TxBLT_1").Text = "30"
+
+            Link.Countdown = 2 ' the unit's detection passes, the write's link fails
+            Click(Sys, "BtnOK")
+            Dim Logger As New HygroLogNT(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "L"c, 19200, 1, False)
+            Assert.Equal(HygroLogBase.eCode.SUCCESS, Logger.ReadProperties())
+            Assert.Equal(30.0F, Logger.Properties.Probe(0).Alert2Low, 1)
+        Finally
+            Guard.Stop()
+            If Sys IsNot Nothing AndAlso Not Sys.IsDisposed Then Sys.Dispose()
+            Link.Stop()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The alarm settings' Add on the schema category after a drag left the IDs in the order 1, 3,
     ''' 2: the new schema gets an ID that no schema has.
     ''' </summary>
