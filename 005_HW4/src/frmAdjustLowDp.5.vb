@@ -259,8 +259,13 @@ Partial Public Class frmAdjustLowDp
                     ' The handler is attached only around this write, so the progress bar follows
                     ' this transfer alone.
                     AddHandler Device.WriteDataProgress, AddressOf Device_WriteDataProgress
-                    Device.Write(DeviceSensorData)
+                    Dim WriteResult As IxlaVia.AsciiProtocol.eCODE = Device.Write(DeviceSensorData)
                     RemoveHandler Device.WriteDataProgress, AddressOf Device_WriteDataProgress
+                    If WriteResult <> IxlaVia.AsciiProtocol.eCODE.SUCCESS Then
+                        lblStatus.Text = LNG("$006Kommunikationsfehler")
+                        pbProgress.Visible = False
+                        Exit Sub
+                    End If
 
                     '<20070109>
                     Device.FDA.OriginalHumiID = StrLiscense.lLiscenseSNR

@@ -114,6 +114,47 @@ Public Class AdjustDialogsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Werkjustierung erstellen whose sensor data write the probe does not take shows the
+    ''' communication error, not OK, and leaves the dialog's FDA record, which later writes carry
+    ''' to the probe, without the factory adjustment.
+    ''' </summary>
+    <Fact>
+    Public Sub LowDpFactoryAdjustWhoseWriteFailedIsNotShownOrRecordedAsMade()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
+        Dim Probe As New WritesDropped
+        Dim Stub As New DeviceStub.Server(Probe)
+        Stub.Start(0)
+        Dim Yes As Timer = CloseMessageBoxes(Press:="Yes")
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
+            Using Dlg As New frmAdjustLowDp(1)
+                AwaitCompleted(Dlg)
+                C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
+                ClickLink(Dlg, "llHumiAquire")
+                ClickLink(Dlg, "llHumiAdjust")
+
+                Probe.Dropping = True
+                Dim Member = Function(Name As String) GetType(frmAdjustLowDp).GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
+                CType(Member("tsmGenerateDefault"), ToolStripMenuItem).PerformClick()
+
+                Dim CommunicationError As String = GetType(frmAdjustLowDp).GetMethod("LNG", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dlg, {"$006Kommunikationsfehler"})
+                Assert.Equal(CommunicationError, CType(Member("lblStatus"), ToolStripStatusLabel).Text)
+                Assert.Equal(0, CInt(CType(Member("Device"), IxlaVia.LowDp).FDA.OriginalHumiCount))
+            End Using
+        Finally
+            Yes.Stop()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
+        End Try
+    End Sub
+
     ''' <summary>Shows the dialog and runs its read of the unit and the sensor data to its end.</summary>
     Private Shared Sub AwaitCompleted(ByVal Dlg As MyBaseForm)
         Dlg.Show()
