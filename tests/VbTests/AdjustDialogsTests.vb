@@ -18,10 +18,30 @@ Public Class AdjustDialogsTests
     ''' </summary>
     <Fact>
     Public Sub LowDpAdjustmentLeavesNoAcquiredPointListed()
+        OnLowDp(New DeviceStub.Instrument("lowdp"),
+                Sub(Dlg)
+                    C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
+                    ClickLink(Dlg, "llHumiAquire")
+                    Assert.Equal(1, C(Of ListView)(Dlg, "lwHumi").Items.Count)
+
+                    ClickLink(Dlg, "llHumiAdjust")
+
+                    Assert.Equal(0, C(Of ListView)(Dlg, "lwHumi").Items.Count)
+                    ' the new curve, which Werkjustierung erstellen takes over
+                    Dim Curve As IxlaVia.LowDp.HumiAdjustData = GetType(frmAdjustLowDp).GetField("DeviceSensorData", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
+                    Assert.NotEqual(0S, Curve.AdjustValues(50))
+                End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Job on frmAdjustLowDp of unit 1 on Probe, a low dew-point stand-in, once the dialog has read
+    ''' the unit; the units and settings it changes are restored afterwards.
+    ''' </summary>
+    Private Shared Sub OnLowDp(ByVal Probe As DeviceStub.Instrument, ByVal Job As Action(Of frmAdjustLowDp))
         LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
         Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
-        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("lowdp"))
+        Dim Stub As New DeviceStub.Server(Probe)
         Stub.Start(0)
         Try
             SetUnit(Stub)
@@ -29,16 +49,7 @@ Public Class AdjustDialogsTests
             IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
             Using Dlg As New frmAdjustLowDp(1)
                 AwaitCompleted(Dlg)
-                C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
-                ClickLink(Dlg, "llHumiAquire")
-                Assert.Equal(1, C(Of ListView)(Dlg, "lwHumi").Items.Count)
-
-                ClickLink(Dlg, "llHumiAdjust")
-
-                Assert.Equal(0, C(Of ListView)(Dlg, "lwHumi").Items.Count)
-                ' the new curve, which Werkjustierung erstellen takes over
-                Dim Curve As IxlaVia.LowDp.HumiAdjustData = GetType(frmAdjustLowDp).GetField("DeviceSensorData", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
-                Assert.NotEqual(0S, Curve.AdjustValues(50))
+                Job(Dlg)
             End Using
         Finally
             Stub.Stop()
@@ -79,39 +90,24 @@ Public Class AdjustDialogsTests
     ''' </summary>
     <Fact>
     Public Sub LowDpPointWhoseDeleteFailedIsDeletedAgainByItsRow()
-        LoadSettings()
-        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
-        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
         Dim Probe As New WritesDropped
-        Dim Stub As New DeviceStub.Server(Probe)
-        Stub.Start(0)
-        Try
-            SetUnit(Stub)
-            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
-            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
-            Using Dlg As New frmAdjustLowDp(1)
-                AwaitCompleted(Dlg)
-                For Each Reference As String In {"-40", "-30", "-20"}
-                    C(Of TextBox)(Dlg, "txbHumiRef").Text = Reference
-                    ClickLink(Dlg, "llHumiAquire")
-                Next
-                Dim List As ListView = C(Of ListView)(Dlg, "lwHumi")
-                Dim Points() As String = List.Items.Cast(Of ListViewItem).Select(Function(I) I.SubItems(1).Text).ToArray
-                Assert.Equal(3, Points.Length)
+        OnLowDp(Probe,
+                Sub(Dlg)
+                    For Each Reference As String In {"-40", "-30", "-20"}
+                        C(Of TextBox)(Dlg, "txbHumiRef").Text = Reference
+                        ClickLink(Dlg, "llHumiAquire")
+                    Next
+                    Dim List As ListView = C(Of ListView)(Dlg, "lwHumi")
+                    Dim Points() As String = List.Items.Cast(Of ListViewItem).Select(Function(I) I.SubItems(1).Text).ToArray
+                    Assert.Equal(3, Points.Length)
 
-                Probe.Dropping = True
-                DeleteFirstPoint(Dlg)
-                Probe.Dropping = False
-                DeleteFirstPoint(Dlg)
+                    Probe.Dropping = True
+                    DeleteFirstPoint(Dlg)
+                    Probe.Dropping = False
+                    DeleteFirstPoint(Dlg)
 
-                Assert.Equal(Points.Skip(1), List.Items.Cast(Of ListViewItem).Select(Function(I) I.SubItems(1).Text))
-            End Using
-        Finally
-            Stub.Stop()
-            Var.ComportIsUsed = False
-            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
-            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
-        End Try
+                    Assert.Equal(Points.Skip(1), List.Items.Cast(Of ListViewItem).Select(Function(I) I.SubItems(1).Text))
+                End Sub)
     End Sub
 
     ''' <summary>
@@ -121,37 +117,25 @@ Public Class AdjustDialogsTests
     ''' </summary>
     <Fact>
     Public Sub LowDpFactoryAdjustWhoseWriteFailedIsNotShownOrRecordedAsMade()
-        LoadSettings()
-        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
-        Dim Saved() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen, IniFile.StrHW4Set.HideLDPAdjustDisclaimer}
         Dim Probe As New WritesDropped
-        Dim Stub As New DeviceStub.Server(Probe)
-        Stub.Start(0)
         Dim Yes As Timer = CloseMessageBoxes(Press:="Yes")
         Try
-            SetUnit(Stub)
-            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
-            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
-            Using Dlg As New frmAdjustLowDp(1)
-                AwaitCompleted(Dlg)
-                C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
-                ClickLink(Dlg, "llHumiAquire")
-                ClickLink(Dlg, "llHumiAdjust")
+            OnLowDp(Probe,
+                    Sub(Dlg)
+                        C(Of TextBox)(Dlg, "txbHumiRef").Text = "-40"
+                        ClickLink(Dlg, "llHumiAquire")
+                        ClickLink(Dlg, "llHumiAdjust")
 
-                Probe.Dropping = True
-                Dim Member = Function(Name As String) GetType(frmAdjustLowDp).GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
-                CType(Member("tsmGenerateDefault"), ToolStripMenuItem).PerformClick()
+                        Probe.Dropping = True
+                        Dim Member = Function(Name As String) GetType(frmAdjustLowDp).GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Dlg)
+                        CType(Member("tsmGenerateDefault"), ToolStripMenuItem).PerformClick()
 
-                Dim CommunicationError As String = GetType(frmAdjustLowDp).GetMethod("LNG", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dlg, {"$006Kommunikationsfehler"})
-                Assert.Equal(CommunicationError, CType(Member("lblStatus"), ToolStripStatusLabel).Text)
-                Assert.Equal(0, CInt(CType(Member("Device"), IxlaVia.LowDp).FDA.OriginalHumiCount))
-            End Using
+                        Dim CommunicationError As String = GetType(frmAdjustLowDp).GetMethod("LNG", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Dlg, {"$006Kommunikationsfehler"})
+                        Assert.Equal(CommunicationError, CType(Member("lblStatus"), ToolStripStatusLabel).Text)
+                        Assert.Equal(0, CInt(CType(Member("Device"), IxlaVia.LowDp).FDA.OriginalHumiCount))
+                    End Sub)
         Finally
             Yes.Stop()
-            Stub.Stop()
-            Var.ComportIsUsed = False
-            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
-            IniFile.StrHW4Set.bNewUnitProcoll = Saved(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Saved(1) : IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Saved(2)
         End Try
     End Sub
 
