@@ -476,7 +476,7 @@ Partial Public Class uCtrlSingle
                             If (Me.LsVOPC.Items.Count > 3) Then Me.LsVOPC.Items(3).Remove()
                         End If
 
-                        If StrUnit(myNumber).sUnitID = "L" Or StrUnit(myNumber).sUnitID = "K" Then
+                        If (StrUnit(myNumber).sUnitID = "L" Or StrUnit(myNumber).sUnitID = "K") And Me.LsVOPC.Items.Count > 3 Then
                             Me.LsVOPC.Items(3).Checked = False
                         End If
                     Else
@@ -489,7 +489,7 @@ Partial Public Class uCtrlSingle
                             If (Me.LsVOPC.Items.Count > 3) Then Me.LsVOPC.Items(3).Remove()
                         End If
 
-                        If StrUnit(myNumber).sUnitID = "L" Or StrUnit(myNumber).sUnitID = "K" And Me.LsVOPC.Items.Count > 3 Then
+                        If (StrUnit(myNumber).sUnitID = "L" Or StrUnit(myNumber).sUnitID = "K") And Me.LsVOPC.Items.Count > 3 Then
                             Me.LsVOPC.Items(3).Checked = StrUnit(myNumber).bOpcFile
                         End If
 

@@ -148,6 +148,37 @@ Public Class StandInJobsTests
     End Sub
 
     ''' <summary>
+    ''' The single-device view with HW4's OPC server on, as frmMain shows a unit on selecting it: a
+    ''' HygroLog NT (ID L, whose OPC list has a file entry) selected after an AwTherm (whose list has
+    ''' none) gets the rest of its view, here the quick page of a unit that is no AwTherm.
+    ''' </summary>
+    <Fact>
+    Public Sub SingleViewWithOpcShowsALoggerAfterAUnitWithoutFileExport()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldMem As Integer = Var.StrTrv_.iMem, OldOPC As frmOPC = Var.MyOPC
+        Dim Host As New Form
+        Try
+            Dim Logger As DeviceSettings = SetUnit("127.0.0.1:1", "L", 1)
+            IniFile.StrUnit = {New DeviceSettings, SetUnit("127.0.0.1:1", "F", 0, Type:="110"), Logger}
+            Var.StrMyUnitDB = New Var.StrUnitDB(2) {}
+            Var.MyOPC = New frmOPC(Nothing)
+            Dim View As New uCtrlSingle
+            Host.Controls.Add(View)
+            Host.Show()
+            For Each Unit As Integer In {1, 2}
+                Var.StrTrv_.iMem = Unit
+                View.pickAll() : View.resetMe()
+            Next
+            Assert.True(C(Of TabControl)(View, "TabCtrl").TabPages.ContainsKey("TabQuick"))
+        Finally
+            Host.Dispose()
+            Var.MyOPC.Dispose() : Var.MyOPC = OldOPC
+            Var.StrTrv_.iMem = OldMem
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' frmRoPcb's File > Save as and File > Open with a file chosen by a path with "/": the settings
     ''' are written, the folder is remembered for the next dialog, and opening the file again brings
     ''' its description back into the form.
