@@ -142,6 +142,7 @@ Public Class frmAZHL
             e.Result = Result
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+            e.Result = IxlaVia.AsciiProtocol.eCODE.EXCEPTION_ERROR
         End Try
     End Sub
 

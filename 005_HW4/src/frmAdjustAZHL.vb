@@ -460,6 +460,7 @@ Public Class frmAdjustAZHL
 
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
+            Me.ThreadWorker.ReportProgress(99)
         End Try
     End Sub
 

@@ -247,6 +247,7 @@ Public Class frmAdjustCRP
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            ThreadWorker.ReportProgress(99)
         End Try
     End Sub
 
