@@ -1227,9 +1227,9 @@ Public Class UCtrlNet
   End Sub
 
   ''' <summary>
-  ''' Restores a selection saved by SaveSelectedListViewItems. Each entry encodes row + column × 64;
-  ''' e.g. row 5 in column 3 is 197, and 197 Mod 64 = 5, 197 \ 64 = 3. Rows from 64 upward do not
-  ''' survive the round trip: row 64 in column 0 comes back as row 0 in column 1.
+  ''' Restores a selection saved by SaveSelectedListViewItems. Each entry encodes column + row × 64;
+  ''' e.g. column 5 in row 3 is 197, and 197 Mod 64 = 5, 197 \ 64 = 3. The locals Row and Column hold
+  ''' them in the order of SelectItem's parameters (column, row).
   ''' </summary>
   Private Sub SetSelectedListViewItems(ByVal configString As String)
     If configString IsNot Nothing Then
