@@ -2731,6 +2731,7 @@ Public Class CRP
             ID_AIn1Res = &H24
             ID_AIn2Res = &H28
             ID_PressureOffsetMoving = &H2C
+            ID_PressureOffsetOver = &H30
             ID_PressureOffsetZero = &H34
             ID_ScaleHumi = &H38
             ID_ScaleTemp = &H3A
@@ -2836,7 +2837,7 @@ Public Class CRP
         <Category("Pressure")> _
         Public ReadOnly Property OffsetOver() As Single
             Get
-                Return BitConverter.ToSingle(Data, eAdr.ID_PressureOffsetZero)
+                Return BitConverter.ToSingle(Data, eAdr.ID_PressureOffsetOver)
             End Get
         End Property
 

@@ -208,4 +208,19 @@ Public Class IxlaViaTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The CRP's internal block holds the over-offset in the Single at &amp;H30, beside the zero
+    ''' offset at &amp;H34: each property shows its own.
+    ''' </summary>
+    <Fact>
+    Public Sub CrpInternalDataShowsTheOverOffsetApartFromTheZeroOffset()
+        Dim Block(255) As Byte
+        BitConverter.GetBytes(1.5F).CopyTo(Block, &H30)
+        BitConverter.GetBytes(-2.25F).CopyTo(Block, &H34)
+        Dim Internal As New CRP.DeviceInternalData
+        Internal.SetData(String.Join(";", Block) & ";")
+        Assert.Equal(-2.25F, Internal.OffsetZero)
+        Assert.Equal(1.5F, Internal.OffsetOver)
+    End Sub
+
 End Class
