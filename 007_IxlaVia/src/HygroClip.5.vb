@@ -384,12 +384,11 @@ Partial Public Class HygroClip
             UNHWert = ByteToSingle(Data(1051 + 11 * (TempL + 1) + H1L))
             UNRHWert = ByteToSingle(Data(1051 + 11 * (TempL + 1) + H1L + 1))
 
-            XWertNormiert = (H1 Mod 10) / 10
-            ' VB Mod keeps the sign of the dividend, so a negative temperature gives a negative
-            ' fraction. Adding 1 measures it from the lower row. Example: -23 gives TempL 7 (-30
-            ' degrees) and fraction -0.3 + 1 = 0.7.
-            YWertNormiert = (Temp Mod 10) / 10
-            If Temp < 0 Then YWertNormiert = 1 + YWertNormiert
+            ' Both fractions are measured from the left indices, so a capped index (100 %rh,
+            ' 200 degrees) takes its right neighbour in full. Example: -23 gives TempL 7 (-30
+            ' degrees) and fraction 0.7; -10 gives TempL 9 and fraction 0.
+            XWertNormiert = (H1 - 10 * H1L) / 10
+            YWertNormiert = (Temp + 100 - 10 * TempL) / 10
 
 
             Dim Ý1, Ý2 As Single

@@ -223,4 +223,25 @@ Public Class IxlaViaTests
         Assert.Equal(1.5F, Internal.OffsetOver)
     End Sub
 
+    ''' <summary>
+    ''' A HygroClip's temperature compensation at the edges of its table and on a whole negative
+    ''' row: 100 %rh takes the 100 % column, 200 °C the 200 °C row, -10 °C the -10 °C row. The
+    ''' table (31 rows of 11 columns, tenths) holds the row number, plus 5.0 in the 100 % column.
+    ''' </summary>
+    <Theory>
+    <InlineData(100.0F, 20.0F, 6.2)>
+    <InlineData(50.0F, 200.0F, 3.0)>
+    <InlineData(50.0F, -10.0F, 0.9)>
+    Public Sub SensorDataCompensatesAtTheTableEdgesAndOnWholeRows(ByVal H1 As Single, ByVal Temp As Single, ByVal Expected As Double)
+        Dim Data(1391) As Byte
+        For Row As Integer = 0 To 30
+            For Column As Integer = 0 To 10
+                Data(1051 + 11 * Row + Column) = CByte(Row + If(Column = 10, 50, 0))
+            Next
+        Next
+        Dim Sensor As New HygroClip.DeviceSensorData
+        Sensor.SetData(String.Join(";", Data) & ";")
+        Assert.Equal(Expected, CDbl(Sensor.CalcTK(H1, Temp)), 3)
+    End Sub
+
 End Class
