@@ -620,12 +620,18 @@ Partial Public Class frmViewData2
     For Each file In files
       mChart.LabelsToLogfile(file)
     Next
+    Dim r As SaveLogResult = Nothing
     Select Case IO.Path.GetExtension(sfd.FileName).ToLower
       Case ".xls"
-        SaveToXLS(files, sfd.FileName)
+        r = SaveToXLS(files, sfd.FileName)
       Case ".log"
-        SaveToLOG(files, sfd.FileName)
+        r = SaveToLOG(files, sfd.FileName)
     End Select
+    ' A save that failed (e.g. a read-only target) shows its message and leaves the logs as they were.
+    If r IsNot Nothing AndAlso Not r.SaveOkay Then
+      MsgBox(r.ErrorMsg, MsgBoxStyle.Exclamation)
+      Return
+    End If
     ' After saving, every log points at the new file, is no longer marked for saving, and its tab
     ' caption shows the new name.
     For Each file In files

@@ -236,6 +236,43 @@ Public Class OpenFileTests
     End Sub
 
     ''' <summary>
+    ''' Speichern unter onto a read-only XLS (overwrite confirmed) writes nothing, so the log opened
+    ''' in the viewer keeps its own file and tab name.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveAsOntoAReadOnlyFileKeepsTheLogsOwnFile()
+        LoadSettings()
+        Dim Xls As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_saveas.xls")
+        Dim Target As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_readonly.xls")
+        Dim Saved As Alarm.AlarmSettings = Var.INI.AlarmSettings
+        ' as the program's start sets them when HW4_AlarmSettings.xml is missing
+        If Saved Is Nothing Then Var.INI.AlarmSettings = Alarm.CreateDefaultAlarmSettings()
+        Try
+            File.WriteAllLines(Xls, {"[#I]Test unit", "[#1]", "Feuchte = %rh", "Alarm low = -.-", "Alarm high = -.-", "[#H]",
+                                     "Datum" & vbTab & "Zeit" & vbTab & "Feuchte", "[#D]",
+                                     "01/02/2020" & vbTab & "10:00:00" & vbTab & "45.5"}, Text.Encoding.Default)
+            File.WriteAllText(Target, "") : File.SetAttributes(Target, FileAttributes.ReadOnly)
+            Using Viewer As New frmViewData2
+                Viewer.Show()
+                Viewer.LoadFiles(Xls)
+                Dim Dialog As Timer = FillFileDialog(Target), Boxes As Timer = CloseMessageBoxes(Press:="OK")
+                Try
+                    GetType(frmViewData2).GetMethod("SpeichernUnternToolStripMenuItem_Click", F).Invoke(Viewer, {Nothing, EventArgs.Empty})
+                Finally
+                    Dialog.Stop() : Boxes.Stop()
+                End Try
+                Dim Logs = CType(GetType(frmViewData2).GetField("TabPagesLogFileDict", F).GetValue(Viewer), Dictionary(Of TabPage, frmViewData2.LogFile))
+                Assert.Equal(Xls, Logs.Values.Single.FullPath)
+                Assert.Equal("OpenFileTests_saveas.xls", Logs.Keys.Single.Text.Trim)
+            End Using
+        Finally
+            Var.INI.AlarmSettings = Saved
+            File.Delete(Xls)
+            If File.Exists(Target) Then File.SetAttributes(Target, FileAttributes.Normal) : File.Delete(Target)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The table viewer (frmViewData) on an XLS of two tables: the first channel block has three
     ''' limit levels (low upper limit 50), the second only its high level, unset. A value of 60 is
     ''' coloured in the first table only.
