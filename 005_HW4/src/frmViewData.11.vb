@@ -424,19 +424,22 @@ Partial Public Class frmViewData
 				Next
 
 				lwDataTables(0).BeginUpdate()
-				'Alle überflüssigen Zeilen von lwDataTables(0) löschen
-				iCnt = 1 'Start beim ersten Eintrag
-				' Bounds are inclusive. Kept rows are renumbered from 1.
-				For Each lv1 In lwDataTables(0).Items
-					Time2 = CDate(lv1.SubItems(1).Text & " " & lv1.SubItems(2).Text)
-					If Time2 < First Or Time2 > Last Then
-						lwDataTables(0).Items.Remove(lv1)
-					Else
-						lv1.Text = CStr(iCnt)
-						iCnt = iCnt + 1
-					End If
-				Next
-				lwDataTables(0).EndUpdate()
+				Try
+					'Alle überflüssigen Zeilen von lwDataTables(0) löschen
+					iCnt = 1 'Start beim ersten Eintrag
+					' Bounds are inclusive. Kept rows are renumbered from 1.
+					For Each lv1 In lwDataTables(0).Items
+						Time2 = CDate(lv1.SubItems(1).Text & " " & lv1.SubItems(2).Text)
+						If Time2 < First Or Time2 > Last Then
+							lwDataTables(0).Items.Remove(lv1)
+						Else
+							lv1.Text = CStr(iCnt)
+							iCnt = iCnt + 1
+						End If
+					Next
+				Finally
+					lwDataTables(0).EndUpdate()
+				End Try
 
 				lwVirtualTables(0).VirtualListSize = lwDataTables(0).Items.Count
 				AddHandler lwVirtualTables(0).RetrieveVirtualItem, AddressOf listView1_RetrieveVirtualItem

@@ -326,45 +326,48 @@ Partial Public Class frmViewData
                 End If
 
                 Me.lwDataTables(test).BeginUpdate()
+                Try
 
-                For Each item As ListViewItem In lwDataTables(test).Items
+                    For Each item As ListViewItem In lwDataTables(test).Items
 
-                    ' Rows with a missing reading ("--") still get a sixth cell, "--.--", so every
-                    ' row keeps as many cells as there are columns.
-                    If item.SubItems(3).Text.Contains("--") Or item.SubItems(4).Text.Contains("--") Then
-                        If item.SubItems.Count = 5 Then
-                            item.SubItems.Add("--.--")
-                        Else
-                            item.SubItems(5).Text = "--.--"
+                        ' Rows with a missing reading ("--") still get a sixth cell, "--.--", so every
+                        ' row keeps as many cells as there are columns.
+                        If item.SubItems(3).Text.Contains("--") Or item.SubItems(4).Text.Contains("--") Then
+                            If item.SubItems.Count = 5 Then
+                                item.SubItems.Add("--.--")
+                            Else
+                                item.SubItems(5).Text = "--.--"
+                            End If
+                            Continue For
                         End If
-                        Continue For
-                    End If
 
-                    ' CSng parses with the current culture, so the cell text must use the decimal
-                    ' separator of the running system.
-                    humidityValue = CSng(item.SubItems(3).Text)
-                    temperatureValue = CSng(item.SubItems(4).Text)
+                        ' CSng parses with the current culture, so the cell text must use the decimal
+                        ' separator of the running system.
+                        humidityValue = CSng(item.SubItems(3).Text)
+                        temperatureValue = CSng(item.SubItems(4).Text)
 
-                    ' The calculation functions receive Celsius, e.g. 68 °F becomes (68 − 32) /
-                    ' 1.8 = 20 °C. Only temperature-type results are turned back into Fahrenheit
-                    ' in ConvertToEnglish.
-                    If hasFarenheit Then temperatureValue = (temperatureValue - 32) / 1.8       ' Farenheit to Celcius
+                        ' The calculation functions receive Celsius, e.g. 68 °F becomes (68 − 32) /
+                        ' 1.8 = 20 °C. Only temperature-type results are turned back into Fahrenheit
+                        ' in ConvertToEnglish.
+                        If hasFarenheit Then temperatureValue = (temperatureValue - 32) / 1.8       ' Farenheit to Celcius
 
-                    calculatedValue = DoCalc(calcType, humidityValue, temperatureValue, pressureValue)
+                        calculatedValue = DoCalc(calcType, humidityValue, temperatureValue, pressureValue)
 
-                    calculatedValue = ConvertToEnglish(calcType, calculatedValue, hasFarenheit)
+                        calculatedValue = ConvertToEnglish(calcType, calculatedValue, hasFarenheit)
 
-                    ' Only rows with five or six cells are written. A row with any other count
-                    ' keeps its old content.
-                    If item.SubItems.Count = 5 Then
-                        item.SubItems.Add(Format(calculatedValue, "0.000"))
-                    ElseIf item.SubItems.Count = 6 Then
-                        item.SubItems(5).Text = Format(calculatedValue, "0.000")
-                    End If
+                        ' Only rows with five or six cells are written. A row with any other count
+                        ' keeps its old content.
+                        If item.SubItems.Count = 5 Then
+                            item.SubItems.Add(Format(calculatedValue, "0.000"))
+                        ElseIf item.SubItems.Count = 6 Then
+                            item.SubItems(5).Text = Format(calculatedValue, "0.000")
+                        End If
 
-                Next item
+                    Next item
 
-                Me.lwDataTables(test).EndUpdate()
+                Finally
+                    Me.lwDataTables(test).EndUpdate()
+                End Try
 
             Next test
 
