@@ -62,7 +62,9 @@ Public Class Form1
             End If
 
             DeInstall.DeInstallMSI(True, DeInstallCommand)
-            DeInstall.InstallFile(NewHW4_Path)
+            If Not DeInstall.InstallFile(NewHW4_Path) Then
+                ErrorMessage(oldPath)
+            End If
             Kill(NewHW4_Path)
             NewHW4_Path = System.Windows.Forms.Application.StartupPath
             NewHW4_Path = Path.GetDirectoryName(NewHW4_Path)

@@ -206,9 +206,10 @@ Public Class InDeinstall
     '===============================================================
     ' Install File
     '===============================================================
-    Function InstallFile(ByVal File As String)
+    Function InstallFile(ByVal File As String) As Boolean
         Try
             Shell(File, AppWinStyle.NormalFocus, True)
+            InstallFile = True
         Catch ex As Exception
         End Try
     End Function

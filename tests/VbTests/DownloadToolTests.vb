@@ -135,6 +135,17 @@ Public Class DownloadToolTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' InstallFile tells the tool whether the installer ran: an installer that runs reads True, one
+    ''' that cannot be started (gone after the download) reads False, which the tool reports as an error.
+    ''' </summary>
+    <Fact>
+    Public Sub InstallFileReadsFalseWhenTheInstallerCannotBeStarted()
+        Dim DeInstall As New InDeinstall
+        Assert.True(DeInstall.InstallFile("/bin/true"))
+        Assert.False(DeInstall.InstallFile(Path.Combine(Path.GetTempPath(), "missing_" & Guid.NewGuid().ToString("N"), "Install_HW4_V3.exe")))
+    End Sub
+
     <Fact>
     Public Sub ReWriteIniAsksForTheUpdateAgainAndKeepsTheOtherLines()
         Dim folder = Path.Combine(Path.GetTempPath(), "initest_" & Guid.NewGuid().ToString("N"))
