@@ -25,6 +25,9 @@ Partial Public Class frmAWD
                         Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_AdressOpt, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
                         IniFile.StrUnit(INI_Index).byUnitAddress = CByte(NewAddress)
                         Device.Address = NewAddress  'Neue Adresse setzen, weil sonst die alte verwendet wird
+                    Else
+                        lblStatus.Text = LNG("$006Fehler")
+                        Exit Sub
                     End If
                 End If
 

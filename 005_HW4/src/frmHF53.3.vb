@@ -294,7 +294,8 @@ Partial Public Class frmHF53
             ' before the properties, so the following Write already uses the new address.
             If NewAddress >= 0 Then
                 ' If the device does not answer OK, the INI and Device.Address keep the old
-                ' address. The properties are still written to it.
+                ' address, nothing more is written and the dialog shows the error with the
+                ' change still pending.
                 If Device.WriteAddress(Device.Measure.Serialnumber, NewAddress) = AsciiProtocol.eCODE.SUCCESS Then
                     ' Format with an empty pattern gives the plain number, e.g. 12 becomes
                     ' "[Adresse->12]".
@@ -303,6 +304,9 @@ Partial Public Class frmHF53
                         Device.Measure.Description & " " & Device.Measure.Serialnumber)
                     IniFile.StrUnit(INI_Index).byUnitAddress = NewAddress
                     Device.Address = NewAddress
+                Else
+                    Me.lblStatus.Text = LNG("$006Fehler")
+                    Return
                 End If
             End If
             ' The licence serial and the current time are stamped into the properties on every

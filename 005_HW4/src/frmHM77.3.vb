@@ -286,9 +286,9 @@ Partial Public Class frmHM77
             Dim writeResult As AsciiProtocol.eCODE
             ' A negative NewAddress means no address change is pending.
             If NewAddress >= 0 Then
-                ' The result of the address write only decides whether the local records move to
-                ' the new address. The properties write below runs either way and replaces
-                ' writeResult.
+                ' The local records move to the new address only when the device took it. A
+                ' refused address stays in writeResult, so nothing more is written and the
+                ' dialog shows the error with the change still pending.
                 writeResult = Device.WriteAddress(Device.Measure.Serialnumber, NewAddress)
                 If writeResult = AsciiProtocol.eCODE.SUCCESS Then
                     Var.INI.WriteUserEvt(Now, 273, "[" & LNG("$044Adresse") & "->" & Format$(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
@@ -303,7 +303,7 @@ Partial Public Class frmHM77
             ' serial and time.
             Device.FDAInfo.PropertyID = IniFile.StrLiscense.lLiscenseSNR
             Device.FDAInfo.PropertyDate = Now
-            writeResult = Device.Write(Device.Properties, -1)
+            If writeResult = AsciiProtocol.eCODE.SUCCESS Then writeResult = Device.Write(Device.Properties, -1)
             ' FDAInfo is sent only when the properties write succeeded.
             If writeResult = AsciiProtocol.eCODE.SUCCESS Then
                 writeResult = Device.Write(Device.FDAInfo, -1)

@@ -361,8 +361,8 @@ Partial Public Class frmHP23
             Dim lCode As AsciiProtocol.eCODE
             ' A negative NewAddress means no address change was requested. The device is reached
             ' by its serial number, and the ini entry and Device.Address are updated only after
-            ' the device confirms the change. lCode is reassigned at the properties write, so that
-            ' write runs whatever the address result was.
+            ' the device confirms the change. A refused address stays in lCode, so nothing more is
+            ' written and the dialog shows the error with the change still pending.
             If Me.NewAddress >= 0 Then
                 lCode = Me.Device.WriteAddress(Me.Device.Measure.Serialnumber, Me.NewAddress)
                 If lCode = AsciiProtocol.eCODE.SUCCESS Then
@@ -376,7 +376,7 @@ Partial Public Class frmHP23
             End If
 
             ' The index -1 is passed to every Write call in this method.
-            lCode = Me.Device.Write(Device.Properties, -1)
+            If lCode = AsciiProtocol.eCODE.SUCCESS Then lCode = Me.Device.Write(Device.Properties, -1)
             ' The formula interpreter is written only after the properties were written
             ' successfully, and only when the device has one.
             If lCode = AsciiProtocol.eCODE.SUCCESS And Me.HasFormulaInterpreter Then

@@ -26,6 +26,9 @@ Partial Public Class frmLowDp
                         Device.Measure.Description & " " & Device.Measure.Serialnumber)
                     IniFile.StrUnit(INI_Index).byUnitAddress = NewAddress
                     Device.Address = NewAddress
+                Else
+                    Me.lblStatus.Text = LNG("$006Fehler")
+                    Exit Sub
                 End If
             End If
 

@@ -338,8 +338,8 @@ Partial Public Class frmPF4
 			If NewAddress >= 0 Then
 				ret = Device.WriteAddress(Device.Measure.Serialnumber, NewAddress)
 				' The INI entry and Device.Address change only after the device accepts the new
-				' address, so later commands reach it. A failed address write does not stop the
-				' property write.
+				' address, so later commands reach it. A refused address stays in ret, so nothing more
+				' is written and the dialog shows the error with the change still pending.
 				If ret = AsciiProtocol.eCODE.SUCCESS Then
 					Var.INI.WriteUserEvt(Now, Var.eUserEvent.Write_AdressOpt, "[" & LNG("$044Adresse") & "->" & Format(NewAddress, "") & "] " & Device.Measure.Description & " " & Device.Measure.Serialnumber)
 					IniFile.StrUnit(INI_Index).byUnitAddress = NewAddress
@@ -350,7 +350,7 @@ Partial Public Class frmPF4
 			Device.Properties.FDA_ID = IniFile.StrLiscense.lLiscenseSNR
 			Device.Properties.FDADate = Now
 			'Messwerte schreiben
-			ret = Device.Write(Device.Properties, -1)
+			If ret = AsciiProtocol.eCODE.SUCCESS Then ret = Device.Write(Device.Properties, -1)
 			If ret = AsciiProtocol.eCODE.SUCCESS Then
 				ret = Device.Read(Device.Measure)
 			End If

@@ -108,6 +108,55 @@ Public Class AsciiFamiliesTests
             End Sub)
     End Sub
 
+    ''' <summary>A unit of its kind that does not answer an address change (REN).</summary>
+    Private Class AddressRefused
+        Inherits DeviceStub.Instrument
+        Public Sub New(ByVal Kind As String)
+            MyBase.New(Kind)
+        End Sub
+        Public Overrides Function Answer(ByVal Frame As String) As String
+            If Mid(Frame, 5, 3) = "REN" Then Return Nothing
+            Return MyBase.Answer(Frame)
+        End Function
+    End Class
+
+    ''' <summary>A transmitter of its kind that does not answer an address change (REN).</summary>
+    Private Class TransmitterAddressRefused
+        Inherits DeviceStub.Transmitter
+        Public Sub New(ByVal Kind As String)
+            MyBase.New(Kind)
+        End Sub
+        Public Overrides Function Answer(ByVal Frame As String) As String
+            If Mid(Frame, 5, 3) = "REN" Then Return Nothing
+            Return MyBase.Answer(Frame)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A new address entered (as llChangeAddress leaves it) that the unit does not take, then OK:
+    ''' the dialog shows the error and stays open, not OK with the address change lost.
+    ''' </summary>
+    <Theory>
+    <InlineData("hm77", "frmHM77")>
+    <InlineData("lowdp", "frmLowDp")>
+    <InlineData("hf5", "frmHF53")>
+    <InlineData("hp23", "frmHP23")>
+    <InlineData("hc2", "frmRoPcb")>
+    <InlineData("pf4", "frmPF4")>
+    <InlineData("awd", "frmAWD")>
+    Public Sub AddressChangeTheUnitRefusesIsShownAsAnError(ByVal Kind As String, ByVal DialogName As String)
+        Dim Unit As DeviceStub.Instrument = If(DeviceStub.Transmitter.Make(Kind) Is Nothing, New AddressRefused(Kind), New TransmitterAddressRefused(Kind))
+        WithDialog(Unit, DialogName,
+            Sub(Dlg, Port)
+                Dlg.GetType.GetField("NewAddress", Flags).SetValue(Dlg, 5)
+                Dlg.GetType.GetField("DataIsChanged", Flags).SetValue(Dlg, True)
+                Click(C(Of Button)(Dlg, "btnOK"))
+                Dim Failed As String = CStr(Dlg.GetType.GetMethod("LNG", Flags, Nothing, {GetType(String)}, Nothing).Invoke(Dlg, {"$006Fehler"}))
+                Assert.Equal(Failed, CType(Dlg.GetType.GetProperty("lblStatus", Flags).GetValue(Dlg), ToolStripStatusLabel).Text)
+                Assert.False(Dlg.IsDisposed)
+            End Sub)
+    End Sub
+
     ''' <summary>A batch that cannot be written (its export folder is missing) is reported as an error, not as OK.</summary>
     <Fact>
     Public Sub HygroLabBatchThatCannotBeWrittenIsReportedAsAnError()
