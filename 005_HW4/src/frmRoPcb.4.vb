@@ -367,7 +367,8 @@ Partial Public Class frmRoPcb
 
     ''' <summary>
     ''' CheckLimits runs first and clamps values written through data binding. RetrieveHumiValues
-    ''' runs last and writes the text-box values after that clamping.
+    ''' runs last and writes the text-box values, so CheckLimits runs again after it and a typed
+    ''' fixed humidity value is clamped too.
     ''' </summary>
     Private Sub GetUnboundData()
         Try
@@ -421,6 +422,7 @@ Partial Public Class frmRoPcb
             End If
 
             RetrieveHumiValues()
+            CheckLimits()
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         End Try

@@ -63,6 +63,43 @@ Public Class StandInJobsTests
     End Sub
 
     ''' <summary>
+    ''' frmRoPcb on a probe built with fixed values: a fixed humidity value typed in beyond what the
+    ''' dialog allows goes out through Adopt clamped to 9999.99, as its bound fixed value does.
+    ''' </summary>
+    <Fact>
+    Public Sub HygroClipDialogWritesTypedValuesWithinTheirLimits()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Dlg As frmRoPcb = Nothing
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            Dim Probe As New IxlaVia.HygroClip(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.MFG))
+            Probe.MFG.FixedValues = True
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Probe.Write(Probe.MFG))
+            Dlg = New frmRoPcb(1)
+            AwaitRead(Dlg)
+            Dlg.Show()
+            Application.DoEvents()
+            Assert.True(C(Of TextBox)(Dlg, "txtFix1").Visible)
+            C(Of TextBox)(Dlg, "txtFix1").Text = "99999"
+            GetType(Button).GetMethod("OnClick", Flags).Invoke(C(Of Button)(Dlg, "btAdopt"), {EventArgs.Empty})
+
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.Properties))
+            Assert.Equal(9999.99F, Probe.Properties.FixValue1)
+        Finally
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The single-device view: the monitoring's read (Cmd.ReadMeasurementData with the unit's
     ''' port settings, into StrMyUnitDB(i).MyData) and the view as frmMain fills it on selecting the
     ''' unit (pickAll, resetMe) and after each pass (pikData). The humidity row shows the read
