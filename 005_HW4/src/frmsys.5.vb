@@ -25,9 +25,15 @@ Partial Public Class frmsys
                     ' The picture is scaled to fill a 408 x 272 bitmap, whatever its own size.
                     Dim BackBit As New Bitmap(408, 272, Imaging.PixelFormat.Format32bppPArgb)
                     Dim gr As Graphics = Graphics.FromImage(BackBit)
-                    Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
-                        gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
-                    End Using
+                    ' A picture that is missing or cannot be read leaves the panel without it; the
+                    ' setup and the rights restrictions below still run.
+                    Try
+                        Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
+                            gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                        End Using
+                    Catch ex As Exception
+                        Call Var.Event_Logg(ex.Message, ex.StackTrace)
+                    End Try
                     OptionProbe(i).BackgroundImage = BackBit
                     gr.Dispose()
                 End If
@@ -38,9 +44,13 @@ Partial Public Class frmsys
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 = True Then
                 Dim BackBit As New Bitmap(408, 272, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr As Graphics = Graphics.FromImage(BackBit)
-                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
-                    gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
-                End Using
+                Try
+                    Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
+                        gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                    End Using
+                Catch ex As Exception
+                    Call Var.Event_Logg(ex.Message, ex.StackTrace)
+                End Try
                 Relais1.BackgroundImage = BackBit
                 gr.Dispose()
             End If
@@ -49,9 +59,13 @@ Partial Public Class frmsys
             If IniFile.StrHW4Set.bShowBackgroundImageHW4 = True Then
                 Dim BackBit As New Bitmap(408, 272, Imaging.PixelFormat.Format32bppPArgb)
                 Dim gr As Graphics = Graphics.FromImage(BackBit)
-                Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
-                    gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
-                End Using
+                Try
+                    Using Img As Image = Image.FromFile(Var.AppDirectory & "/picture/picSYS1L0_2.bmp")
+                        gr.DrawImage(Img, New Rectangle(0, 0, 408, 272))
+                    End Using
+                Catch ex As Exception
+                    Call Var.Event_Logg(ex.Message, ex.StackTrace)
+                End Try
                 Relais2.BackgroundImage = BackBit
                 gr.Dispose()
             End If
@@ -105,8 +119,9 @@ Partial Public Class frmsys
                 Me.llDeviceLock.Visible = False
             End If
         Catch ex As Exception
-            ' Any exception ends the setup at the step where it occurred and is only logged, so
-            ' the panels and restrictions after that step are not applied.
+            ' The picture loads, SetSys, the file read and ShowProperties catch their own
+            ' failures, so the rights restrictions above are reached; anything else ends the
+            ' setup where it occurred and is only logged.
             Call Var.Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub

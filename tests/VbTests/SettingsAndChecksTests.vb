@@ -226,6 +226,35 @@ Public Class SettingsAndChecksTests
     End Sub
 
     ''' <summary>
+    ''' frmsys with background pictures on, for a user without the write right, where the probe
+    ''' panels' picture is missing: OK is still disabled, as the rights restrictions say.
+    ''' </summary>
+    <Fact>
+    Public Sub NtSettingsDialogWithAMissingPictureStillAppliesTheWriteRight()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Folder As String = Var.AppDirectory
+        Dim Pictures As Boolean = IniFile.StrHW4Set.bShowBackgroundImageHW4, Rights As String = Var.sUserright
+        Dim Install As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Path.Combine(Install, "picture"))
+        For Each Picture As String In Directory.GetFiles(Path.Combine(Folder, "picture"))
+            If Path.GetFileName(Picture) <> "picSYS1L0_2.bmp" Then File.Copy(Picture, Path.Combine(Install, "picture", Path.GetFileName(Picture)))
+        Next
+        Try
+            SetUnit("127.0.0.1:1", "L", 1)
+            Var.AppDirectory = Install
+            IniFile.StrHW4Set.bShowBackgroundImageHW4 = True
+            Var.sUserright = ""
+            Using Sys As New frmsys(1)
+                Assert.False(C(Of Button)(Sys, "BtnOK").Enabled)
+            End Using
+        Finally
+            Var.AppDirectory = Folder : IniFile.StrHW4Set.bShowBackgroundImageHW4 = Pictures : Var.sUserright = Rights
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            Directory.Delete(Install, True)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The alarm settings' Add on the schema category after a drag left the IDs in the order 1, 3,
     ''' 2: the new schema gets an ID that no schema has.
     ''' </summary>
