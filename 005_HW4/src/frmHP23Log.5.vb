@@ -362,7 +362,7 @@ Partial Public Class frmHP23Log
                 retVal = CSng((Value - 32) / 1.8)
 
             End If
-            ' Vel = fpm convert to mps
+            ' Press = inHg convert to hPa (1 inHg = 33.8638 hPa)
             If GetCalcUnit(device, calculation) = HP23.HP23Properties.eUnit.UNIT_InHG Then
                 retVal = CSng(Value * 33.8638)
             End If
