@@ -970,6 +970,10 @@ Public Class uctrlGroupAdjust
                             Continue For
                         Else
                             probe.TempAcquired = probe.TempPoints.AquireCount
+                            If probe.TempAcquired = 0 Then
+                                probe.Info = LNG("$132Temperatur Punkte erfasst") & ": 0"
+                                Continue For
+                            End If
                             ' Stored points are in the probe's display unit. The coefficient math
                             ' works in °C, so they are converted here and converted back after a
                             ' successful write. Example: 77°F becomes (77 - 32) / 1.8 = 25°C.
@@ -979,7 +983,7 @@ Public Class uctrlGroupAdjust
                                 probe.TempPoints.NominalValue1 = (probe.TempPoints.NominalValue1 - 32) / 1.8
                                 probe.TempPoints.NominalValue2 = (probe.TempPoints.NominalValue2 - 32) / 1.8
                             End If
-                            ' Any count other than 1 goes through AdjustTemp2P. That function
+                            ' Any count above 1 goes through AdjustTemp2P. That function
                             ' changes the coefficients only when two points are stored.
                             If probe.TempPoints.AquireCount = 1 Then
                                 If probe.Device.Type = AdjustDeviceInfo.CommType.HC2_HCC Or probe.Device.Type = AdjustDeviceInfo.CommType.HC2_HygroLog Then

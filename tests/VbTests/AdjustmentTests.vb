@@ -127,4 +127,38 @@ Public Class AdjustmentTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The same probe with no temperature point acquired: Adjust of the temperature adjusts
+    ''' nothing, so the probe keeps no temperature adjustment record of today.
+    ''' </summary>
+    <Fact>
+    Public Sub GroupTemperatureAdjustmentWithoutPointsRecordsNothing()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Nets = IniFile.StrNetz
+        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Stub.Start(0)
+        Dim Adjust As New uctrlGroupAdjust()
+        Try
+            SetUnit("127.0.0.1:" & Stub.Port, "F")
+            IniFile.StrUnit(1).sUnitSerialNumber = Stub.Instrument.SerialNumber
+            IniFile.StrUnit(1).UnitGroupID = 1
+            IniFile.StrNetz = New IniFile.StrNetzGroupHW4() {New IniFile.StrNetzGroupHW4}
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            Dim Group As New IniFile.StrNetzGroupHW4 With {.iNetzGroup = 1, .sNetzName = "Test group", .GroupAdjust = "50;;;25;0;0;1"}
+            GetType(uctrlGroupAdjust).GetMethod("InitGroupAdjust", Flags).Invoke(Adjust, {Group, IniFile.StrUnit, Var.StrMyUnitDB})
+
+            Click(Adjust, "btnTempAdjust")
+
+            Dim Probe As New HygroClip(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
+            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
+            Assert.NotEqual(Date.Today, Probe.FDAInfo.TempAdjustDate.Date)
+        Finally
+            Adjust.Dispose()
+            Stub.Stop()
+            IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrNetz = Nets
+        End Try
+    End Sub
+
 End Class
