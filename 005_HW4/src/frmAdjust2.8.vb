@@ -393,8 +393,8 @@ Partial Public Class frmAdjust2
     End Sub
 
     Private Sub UpdateMeasurementChart()
-        Dim MaxW As Single = 100
-        Dim MinW As Single = -100
+        Dim MaxW As Single = Single.MaxValue
+        Dim MinW As Single = Single.MinValue
         ' If Panel2.Tag matches neither name, ChartMode keeps its previous value.
         If SplitContainer1.Panel2.Tag = "pnlHumiChart" Then ChartMode = 0
         If SplitContainer1.Panel2.Tag = "pnlHumiChart_2" Then ChartMode = 1
@@ -417,9 +417,8 @@ Partial Public Class frmAdjust2
         cds.X.CopyDataIn(TimeArr)
         cds.Y.CopyDataIn(ValueArr)
 
-        ' MaxW starts at 100 and ends as the smallest windowed value below 100; MinW starts at
-        ' -100 and ends as the largest windowed value above -100. Points older than StartTime and
-        ' Single.MaxValue entries are left out of the range.
+        ' MaxW ends as the smallest windowed value and MinW as the largest. Points older than
+        ' StartTime and Single.MaxValue entries are left out of the range.
         For n As Integer = 0 To ValueArr.Length - 1
             If TimeArr(n) >= StartTime.ToOADate AndAlso ValueArr(n) <> Single.MaxValue Then
                 If ValueArr(n) < MaxW Then

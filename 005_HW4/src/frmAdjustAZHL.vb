@@ -504,8 +504,8 @@ Public Class frmAdjustAZHL
         End Try
     End Sub
     Private Sub UpdateMeasurementChart()
-        Dim MinValue As Single = 100
-        Dim MaxValue As Single = -100
+        Dim MinValue As Single = Single.MaxValue
+        Dim MaxValue As Single = Single.MinValue
         ' ChartMode changes only when Panel2.Tag names a chart node. When the timer calls this
         ' while another panel is shown, the previous mode is kept.
         If Me.SplitContainer1.Panel2.Tag = "pnlHumiChart" Then Me.ChartMode = 0

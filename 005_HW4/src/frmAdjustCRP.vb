@@ -372,8 +372,8 @@ Public Class frmAdjustCRP
     End Function
 
     Private Sub UpdateMeasurementChart()
-        Dim minY As Single = 100
-        Dim maxY As Single = -100
+        Dim minY As Single = Single.MaxValue
+        Dim maxY As Single = Single.MinValue
 
         ' ChartMode comes from the node name stored in Panel2.Tag. Any other tag leaves the
         ' previous mode in place.
@@ -419,8 +419,8 @@ Public Class frmAdjustCRP
                     If curValue(i) > maxY Then maxY = curValue(i)
                 End If
             Next
-            ' minY and maxY start crossed at 100 and -100. When no sample qualifies, or all are
-            ' equal, the Y axis keeps its last range.
+            ' minY and maxY start crossed at Single.MaxValue and Single.MinValue. When no sample
+            ' qualifies, or all are equal, the Y axis keeps its last range.
             If maxY > minY Then
                 RoChart1.ChartArea.AxisY.Max = 100
                 RoChart1.ChartArea.AxisY.Min = -100

@@ -9,8 +9,8 @@ Partial Public Class frmAdjustLowDp
     Delegate Sub IntegerDelegat(ByVal IntValue As Integer)
 
     Private Sub UpdateMeasurementChart()
-        Dim iMinY As Single = 100
-        Dim iMaxY As Single = -100
+        Dim iMinY As Single = Single.MaxValue
+        Dim iMaxY As Single = Single.MinValue
 
         ' If the tag matches neither name, ChartMode keeps its previous value.
         If SplitContainer1.Panel2.Tag = "pnlHumiChart" Then
@@ -69,8 +69,7 @@ Partial Public Class frmAdjustLowDp
             End If
         Next
 
-        ' This fails when no point is visible (-100 >= 100), so the
-        ' Y axis keeps its last scale.
+        ' This fails when no point is visible, so the Y axis keeps its last scale.
         If iMaxY >= iMinY Then
 
             Dim iMaxYSicurezza As Single = 100

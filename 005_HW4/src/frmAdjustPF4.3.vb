@@ -291,8 +291,8 @@ Partial Public Class frmAdjustPF4
     End Function
 
     Private Sub UpdateMeasurementChart()
-        Dim MinVal As Single = 100
-        Dim MaxVal As Single = -100
+        Dim MinVal As Single = Single.MaxValue
+        Dim MaxVal As Single = Single.MinValue
         '-----------------------------------------------------------------
         If SplitContainer1.Panel2.Tag = "pnlPressureChart" Then
             ChartMode = 0

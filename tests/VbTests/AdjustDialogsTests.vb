@@ -312,4 +312,44 @@ Public Class AdjustDialogsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The measurement chart of the adjustment dialogs (PF4, CRP, AZHL, low dew point, HC2) with
+    ''' recorded values all above 100 (1000 to 1002, as a pressure in mbar): moved, the span bar
+    ''' scales the Y axis to them with the margin of 1/40 of their range.
+    ''' </summary>
+    <Theory>
+    <InlineData("pf4")>
+    <InlineData("crp")>
+    <InlineData("azhl")>
+    <InlineData("lowdp")>
+    <InlineData("hc2")>
+    Public Sub MeasurementChartScalesToValuesAbove100(ByVal Kind As String)
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Disclaimer = IniFile.StrHW4Set.HideLDPAdjustDisclaimer
+        Dim Stub As New DeviceStub.Server(If(Kind = "pf4" OrElse Kind = "crp", New DeviceStub.Transmitter(Kind), If(Kind = "azhl", New DeviceStub.AzhlInstrument(), New DeviceStub.Instrument(Kind))))
+        Stub.Start(0)
+        Try
+            SetUnit(Stub)
+            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = True
+            Var.StrMyUnitDB(1).MyDatumZeit = New List(Of Double) From {Now.AddSeconds(-20).ToOADate, Now.AddSeconds(-10).ToOADate, Now.ToOADate}
+            Var.StrMyUnitDB(1).MyF1MW1 = New List(Of Single) From {1000, 1001, 1002}
+            Dim Dialogs As New Dictionary(Of String, Func(Of MyBaseForm)) From {
+                {"pf4", Function() New frmAdjustPF4(1)}, {"crp", Function() New frmAdjustCRP(1)}, {"azhl", Function() New frmAdjustAZHL(1)},
+                {"lowdp", Function() New frmAdjustLowDp(1)}, {"hc2", Function() New frmAdjust2(1)}}
+            Using Dlg As MyBaseForm = Dialogs(Kind).Invoke()
+                AwaitCompleted(Dlg)
+                GetType(TrackBar).GetMethod("OnScroll", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(C(Of TrackBar)(Dlg, "TrackBar1"), {EventArgs.Empty})
+
+                Dim Axis = C(Of RoChart.RoChart)(Dlg, "RoChart1").ChartArea.AxisY
+                Assert.Equal(999.95, Axis.Min, 3)
+                Assert.Equal(1002.05, Axis.Max, 3)
+            End Using
+        Finally
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            IniFile.StrHW4Set.HideLDPAdjustDisclaimer = Disclaimer
+        End Try
+    End Sub
+
 End Class
