@@ -114,8 +114,8 @@ Public Class UCtrlNet
         TabControl1.TabPages.Remove(TabPage2)
       End If
 
-      ' With monitoring off the chart is never created, so multiChart stays Nothing and the chart
-      ' methods that check for it do nothing.
+      ' With monitoring off the chart is not created here, so multiChart stays Nothing and the chart
+      ' methods that check for it do nothing until MakeNewNet runs with monitoring switched on.
       If StrHW4Set.bOnlineMonitoring = False Then
         Return
       End If
@@ -915,11 +915,19 @@ Public Class UCtrlNet
 
         If multiChart IsNot Nothing Then
           multiChart.Dispose()
+          multiChart = Nothing
         End If
         Return
       Else
         PnlValues.Visible = True
         Splitter_X.Visible = True
+        If multiChart Is Nothing And StrHW4Set.bOnlineViewCart Then
+          multiChart = New MultiChartControl
+          multiChart.Dock = DockStyle.Fill
+          PnlChart.Controls.Add(multiChart)
+          UpdateChartSettings()
+          pikGraphData()
+        End If
       End If
 
       If newNetGroupID = CurrentNet Then Return

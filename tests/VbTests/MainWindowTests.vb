@@ -303,4 +303,49 @@ Public Class MainWindowTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The group view with its chart of a selected humidity, monitoring switched off and on again
+    ''' (the options dialog, then the group chosen): the view shows the chart of that humidity
+    ''' again, in a new chart in place of the one that switching off disposed.
+    ''' </summary>
+    <Fact>
+    Public Sub GroupChartIsBackWhenMonitoringIsSwitchedOnAgain()
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit, Db = Var.StrMyUnitDB, OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz
+        LoadSettings()
+        Dim Saved() As Boolean = {IniFile.StrHW4Set.bOnlineMonitoring, IniFile.StrHW4Set.bOnlineViewCart}
+        Dim Main As Form = NewMain()
+        Dim MainRef As FieldInfo = MainType.GetField("MainFormRef", BindingFlags.Static Or BindingFlags.NonPublic)
+        Try
+            MainRef.SetValue(Nothing, Main) ' the group view takes the main form for its handlers
+            With SetUnit("127.0.0.1:1", "F", 0)
+                .UnitGroupID = 1 : .bSeeF1FormProgNT = True
+            End With
+            Var.StrMyUnitDB(1).MyData.Probe = New Command.tsProbeMeasurementValues(6) {}
+            Dim Groups(1) As IniFile.StrNetzGroupHW4
+            ' the group's saved selection: the humidity cell (column 7) of the first row
+            Groups(1).sNetzName = "Lab" : Groups(1).iNetzGroup = 1 : Groups(1).SelectedItems = "7;"
+            IniFile.StrNetz = Groups
+            IniFile.StrHW4Set.bOnlineMonitoring = True : IniFile.StrHW4Set.bOnlineViewCart = True
+            Using F As New Form With {.Width = 800, .Height = 600}, Net As New UCtrlNet With {.Dock = DockStyle.Fill}
+                F.Controls.Add(Net)
+                F.Show()
+                Net.MakeNewNet(1)
+
+                IniFile.StrHW4Set.bOnlineMonitoring = False
+                Net.MakeNewNet(1)
+                IniFile.StrHW4Set.bOnlineMonitoring = True
+                Net.MakeNewNet(1)
+
+                Dim Chart As MultiChartControl = Net.Controls.Find("PnlChart", True).First.Controls.OfType(Of MultiChartControl).Single
+                Assert.False(Chart.IsDisposed)
+                Assert.Single(Chart.Controls.Find("tlp", True).First.Controls)
+            End Using
+        Finally
+            MainRef.SetValue(Nothing, Nothing)
+            Main.Dispose()
+            IniFile.StrHW4Set.bOnlineMonitoring = Saved(0) : IniFile.StrHW4Set.bOnlineViewCart = Saved(1)
+            IniFile.StrUnit = OldUnits : Var.StrMyUnitDB = Db : IniFile.StrNetz = OldGroups
+        End Try
+    End Sub
+
 End Class
