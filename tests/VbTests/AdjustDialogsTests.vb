@@ -343,6 +343,7 @@ Public Class AdjustDialogsTests
                 Dim Axis = C(Of RoChart.RoChart)(Dlg, "RoChart1").ChartArea.AxisY
                 Assert.Equal(999.95, Axis.Min, 3)
                 Assert.Equal(1002.05, Axis.Max, 3)
+                Dlg.Close()
             End Using
         Finally
             Stub.Stop()
