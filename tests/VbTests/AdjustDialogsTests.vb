@@ -50,6 +50,7 @@ Public Class AdjustDialogsTests
             Using Dlg As New frmAdjustLowDp(1)
                 AwaitCompleted(Dlg)
                 Job(Dlg)
+                Dlg.Close()
             End Using
         Finally
             Stub.Stop()
@@ -201,6 +202,7 @@ Public Class AdjustDialogsTests
                 Dlg.DoRetry()
 
                 AwaitCompleted(Dlg)
+                Dlg.Close()
             End Using
         Finally
             Stub.Stop()
@@ -232,6 +234,7 @@ Public Class AdjustDialogsTests
                 Next
                 ClickLink(Dlg, "llHumiAdjust")
                 Job(Dlg)
+                Dlg.Close()
             End Using
         Finally
             Yes.Stop()
@@ -304,6 +307,7 @@ Public Class AdjustDialogsTests
                 Loop
 
                 Assert.NotEqual(Shown, C(Of Label)(Dlg, "Label32").Text)
+                Dlg.Close()
             End Using
         Finally
             Stub.Stop()
