@@ -42,6 +42,14 @@ Partial Public Class frmAdjust2
     Protected ChartMode As Integer
 
 
+    'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
 #Region "Controls"
 
     ''' <summary>

@@ -55,7 +55,7 @@ Public Class MonoBindingTests
             Application.DoEvents()
             Job(Dlg, Unit.sUnitInterfaceAdr)
         Finally
-            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Dispose()
+            If Dlg IsNot Nothing AndAlso Not Dlg.IsDisposed Then Dlg.Close() : Dlg.Dispose()
             Stub.Stop()
             Var.ComportIsUsed = False
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : Var.sUserright = Rights
