@@ -726,11 +726,12 @@ Public Class uctrlGroupAdjust
                             res = HC2Driver.Write(HC2Driver.Adjust, -1)
                             If res = eCODE.SUCCESS Then
                                 ' After a successful acquire, the acquisition date is stamped into
-                                ' the probe's FDA record. The outcome is then taken from the
-                                ' status read.
-                                HC2Driver.Read(HC2Driver.FDAInfo)
-                                HC2Driver.FDAInfo.AquireDate = Now
-                                HC2Driver.Write(HC2Driver.FDAInfo, -1)
+                                ' the probe's FDA record when that record could be read. The outcome
+                                ' is then taken from the status read.
+                                If HC2Driver.Read(HC2Driver.FDAInfo) = eCODE.SUCCESS Then
+                                    HC2Driver.FDAInfo.AquireDate = Now
+                                    HC2Driver.Write(HC2Driver.FDAInfo, -1)
+                                End If
 
                                 res = HC2Driver.Read(HC2Driver.StatusInfo)
                             End If

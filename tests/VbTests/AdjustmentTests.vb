@@ -127,6 +127,69 @@ Public Class AdjustmentTests
         End Try
     End Sub
 
+    ''' <summary>A HygroClip that misses its answer to the next read of its FDA block while Missing is set, as a disturbed line drops one.</summary>
+    Private Class FdaAnswerMissed
+        Inherits DeviceStub.Instrument
+        Public Missing As Boolean
+
+        Public Sub New()
+            MyBase.New("hc2")
+        End Sub
+
+        Public Overrides Function Answer(ByVal Frame As String) As String
+            If Missing AndAlso Frame.Contains("ERD 0;1698;123;") Then
+                Missing = False
+                Return Nothing
+            End If
+            Return MyBase.Answer(Frame)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' A probe of the group with an adjustment record of its own: when the read of that record
+    ''' misses its answer after a taken humidity acquire, the probe keeps its record instead of
+    ''' getting the program's blank one written over it.
+    ''' </summary>
+    <Fact>
+    Public Sub GroupAcquireKeepsTheProbesRecordItCouldNotRead()
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Nets = IniFile.StrNetz
+        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
+        Dim Instrument As New FdaAnswerMissed
+        Dim Stub As New DeviceStub.Server(Instrument)
+        Stub.Start(0)
+        Dim Adjust As New uctrlGroupAdjust()
+        Try
+            Dim Probe As New HygroClip(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
+            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
+            Probe.FDAInfo.HumiAdjustDate = #3/4/2021 10:00:00 AM#
+            Probe.FDAInfo.HumiAdjustCount = 2
+            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Write(Probe.FDAInfo))
+
+            SetUnit("127.0.0.1:" & Stub.Port, "F")
+            IniFile.StrUnit(1).sUnitSerialNumber = Stub.Instrument.SerialNumber
+            IniFile.StrUnit(1).UnitGroupID = 1
+            IniFile.StrNetz = New IniFile.StrNetzGroupHW4() {New IniFile.StrNetzGroupHW4}
+            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
+            Dim Group As New IniFile.StrNetzGroupHW4 With {.iNetzGroup = 1, .sNetzName = "Test group", .GroupAdjust = "50;;;;0;0;1"}
+            GetType(uctrlGroupAdjust).GetMethod("InitGroupAdjust", Flags).Invoke(Adjust, {Group, IniFile.StrUnit, Var.StrMyUnitDB})
+
+            Click(Adjust, "btnHumiInfo")
+            Instrument.Missing = True
+            Click(Adjust, "btnHumiAcquire")
+
+            Assert.False(Instrument.Missing)
+            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
+            Assert.Equal(#3/4/2021 10:00:00 AM#, Probe.FDAInfo.HumiAdjustDate)
+            Assert.Equal(2, CInt(Probe.FDAInfo.HumiAdjustCount))
+        Finally
+            Adjust.Dispose()
+            Stub.Stop()
+            IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrNetz = Nets
+        End Try
+    End Sub
+
     ''' <summary>
     ''' The same probe with no temperature point acquired: Adjust of the temperature adjusts
     ''' nothing, so the probe keeps no temperature adjustment record of today.
