@@ -164,10 +164,10 @@ Partial Public Class HP23
                 Next
             Else
                 ' Slave mode: Floor(2048/52) = 39 gives 40 chunks (39 of 52, one of 20) from
-                ' &H400.
+                ' the slot base.
                 ReDim myCommand(CInt(Math.Floor(LENGTH / 52) + 1))
                 For i = 0 To CInt(Math.Floor(LENGTH / 52))
-                    myCommand(i) = Format$(ADDRESS + i * 52, "X4")
+                    myCommand(i) = Format$(ADDRESS + m_LanguageNumber * LENGTH + i * 52, "X4")
                     For j = 0 To 51
                         If 52 * i + j >= LENGTH Then Exit For
 

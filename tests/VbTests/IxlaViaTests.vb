@@ -186,6 +186,28 @@ Public Class IxlaViaTests
         Assert.True(Status.DeviceLock)
     End Sub
 
+    ''' <summary>
+    ''' An HP23 reached as a slave takes a language text into the slot it is written for: slot 2
+    ''' (&amp;H400 + 2 * 2048) holds "Deutsch" after the write, as it does for a unit reached directly.
+    ''' </summary>
+    <Fact>
+    Public Sub HP23SlaveWritesTheLanguageIntoItsSlot()
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hp23"))
+        Stub.Start(0)
+        Try
+            Dim Unit As New HP23(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "H"c, 0, False)
+            Unit.Slave = True
+            Unit.Language.LanguageNumber = 2
+            Unit.Language.Text_21Chars = {"Deutsch", "Feuchte"}
+
+            ' the text goes in HWR writes; the closing TST 21 the stand-in answers with its version
+            Unit.Write(Unit.Language)
+            Assert.Contains("hrd 44657574736368", Stub.Instrument.Answer("{H00HRD14000007}" & vbCr))
+        Finally
+            Stub.Stop()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub LowDpSettingsFileKeepsItsValues()
         Dim File As String = IO.Path.Combine(IO.Path.GetTempPath(), "lowdp_" & Guid.NewGuid.ToString("N") & ".xml")
