@@ -132,13 +132,13 @@ Partial Public Class frmHP23Log
             Writer.WriteLine("[#H]")
             Dim ColHeadline As String = LNG("$210Datum") & vbTab & LNG("$211Zeit")
             ' And binds tighter than Or, so in batch mode this adds the humidity column for either
-            ' probe. The Probe 1 checks below have no batch term, so a batch headline gets exactly
-            ' one humidity and one temperature column, matching AppendBatchData. Column order here
-            ' must match the value order of the data lines.
+            ' probe. The Probe 1 checks below hold only outside batch mode, so a batch headline gets
+            ' exactly one humidity and one temperature column, matching AppendBatchData. Column
+            ' order here must match the value order of the data lines.
             If Probe = 0 And device.LoggSettings.Probe1Humi Or BatchNumber >= 0 Then ColHeadline &= vbTab & LNG("$206Feuchte")
-            If Probe = 1 And device.LoggSettings.Probe2Humi Then ColHeadline &= vbTab & LNG("$206Feuchte")
+            If Probe = 1 And device.LoggSettings.Probe2Humi And BatchNumber < 0 Then ColHeadline &= vbTab & LNG("$206Feuchte")
             If Probe = 0 And device.LoggSettings.Probe1Temp Or BatchNumber >= 0 Then ColHeadline &= vbTab & LNG("$209Temperatur")
-            If Probe = 1 And device.LoggSettings.Probe2Temp Then ColHeadline &= vbTab & LNG("$209Temperatur")
+            If Probe = 1 And device.LoggSettings.Probe2Temp And BatchNumber < 0 Then ColHeadline &= vbTab & LNG("$209Temperatur")
             ' machfaktor is assigned only in the calculated-value sections, under the same
             ' conditions as these two checks, so it is always set when read here.
             If Probe = 0 And device.LoggSettings.Probe1Calc And BatchNumber < 0 Then ColHeadline &= vbTab & machfaktor

@@ -70,4 +70,35 @@ Public Class Hp23LogTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A batch file's header written for the second probe (Probe 1) while that probe logs humidity
+    ''' and temperature: the headline has one humidity and one temperature column, as the batch's
+    ''' data lines hold two values.
+    ''' </summary>
+    <Fact>
+    Public Sub BatchHeadlineOfTheSecondProbeMatchesItsTwoValues()
+        LoadSettings()
+        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hp23"))
+        Stub.Start(0)
+        Try
+            Dim Device As New IxlaVia.HP23(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "H"c, 0, False)
+            Dim All As New IxlaVia.HP23.ReadAllClass
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(All))
+            All.SetMFG(Device.MFG) : All.SetProperties(Device.Properties)
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Device.Measure))
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, Device.Read(Device.LoggSettings))
+            Device.LoggSettings.Probe2Humi = True : Device.LoggSettings.Probe2Temp = True
+
+            Dim Header As New MemoryStream
+            Using Writer As New StreamWriter(Header)
+                GetType(frmHP23Log).GetMethod("AppendHeader", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {Device, "batch.xls", Writer, 0, 1})
+            End Using
+            Dim Lines() As String = Text.Encoding.UTF8.GetString(Header.ToArray).Split({vbCrLf, vbLf}, StringSplitOptions.None)
+            ' date, time, humidity, temperature
+            Assert.Equal(4, Lines(Array.IndexOf(Lines, "[#H]") + 1).Split(ControlChars.Tab).Length)
+        Finally
+            Stub.Stop()
+        End Try
+    End Sub
+
 End Class
