@@ -401,6 +401,7 @@ Public Class frmAdjustAZHL
             End If
 
         Catch ex As Exception
+            Event_Logg(ex.Message, ex.StackTrace)
         End Try
     End Sub
 
