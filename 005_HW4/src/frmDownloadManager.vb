@@ -290,6 +290,7 @@ Public Class frmDownloadManager
 
     Catch ex As Exception
       Event_Logg(ex)
+      Me.BeginInvoke(Sub() EndDownload())
     Finally
       ' The flag is released even when the batch throws.
       ComportIsUsed = False
