@@ -511,6 +511,7 @@ Public Class frmDownloadManager
       AddHandler hl1.ReadLogDataProgress, progressHandler
       Dim logFile As New IxlaVia.HL1.HL1DeviceLogFile
       If hl1.ReadLogFile(logFile) <> eCODE.SUCCESS Then
+        If wasEnabled Then log.LoggingEnabled = True : hl1.Write(log, -1)
         UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
         Exit Sub
       End If

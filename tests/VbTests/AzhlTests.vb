@@ -230,4 +230,74 @@ Public Class AzhlTests
         End Try
     End Sub
 
+    ''' <summary>An AZHL that leaves one command unanswered, as a unit on a disturbed line does.</summary>
+    Private Class Unanswering
+        Inherits DeviceStub.AzhlInstrument
+        Private ReadOnly Command As String
+
+        Public Sub New(ByVal Command As String)
+            Me.Command = Command
+        End Sub
+
+        Public Overrides Function Answer(ByVal Frame As String) As String
+            If Frame.StartsWith("{A00" & Command) Then Return Nothing
+            Return MyBase.Answer(Frame)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The Download Manager with delete and restart on the logging AZHL, which leaves the log's read
+    ''' (HRD) unanswered: the unit's row shows the failure, and the unit is logging again afterwards.
+    ''' </summary>
+    <Theory>
+    <InlineData("HRD")>
+    Public Sub DownloadManagerShowsAFailedReadOrClearAndLeavesTheLoggerLogging(ByVal Unanswered As String)
+        LoadSettings()
+        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim Stub As New DeviceStub.Server(New Unanswering(Unanswered))
+        Stub.Start(0)
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "azhl_dm_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        Dim MainRef As FieldInfo = GetType(IniFile).Assembly.GetType("HW4.frmMain").GetField("MainFormRef", BindingFlags.Static Or BindingFlags.NonPublic)
+        Dim Main As Form = NewMain()
+        Dim Window As IntPtr = Main.Handle ' the window that the results are opened on
+        MainRef.SetValue(Nothing, Main)
+        Dim Before As Form() = Application.OpenForms.Cast(Of Form).ToArray
+        Try
+            SetUnit("127.0.0.1:" & Stub.Port, "a", 0, "0061234575", "0")
+            Dim Dm As New frmDownloadManager
+            Dm.Show()
+            C(Of TextBox)(Dm, "tbDownloadPath").Text = Folder
+            C(Of CheckBox)(Dm, "cbCreatePDF").Checked = False
+            C(Of CheckBox)(Dm, "cbDelAfter").Checked = True
+            C(Of CheckBox)(Dm, "cbRestartAfter").Checked = True
+            Dim Item = DirectCast(Assert.Single(C(Of DataGridView)(Dm, "dgvDevSel").Rows.Cast(Of DataGridViewRow)).DataBoundItem, frmDownloadManager.DownloadManagerSelectItem)
+            Item.Selected = True ' as a click on its box
+            Click(C(Of Button)(Dm, "btStartDl"))
+            Dim Until As Date = Date.Now.AddSeconds(60)
+            Do Until Dm.Enabled OrElse Date.Now > Until
+                Threading.Thread.Sleep(20)
+                Application.DoEvents()
+            Loop
+            Assert.True(Dm.Enabled)
+            Assert.Equal(Var.INI.ReadLanguageFile("[form.frmDownloadManager]", "000300").Trim, Item.Status)
+            Dim Log As New IxlaVia.HL1.HL1DeviceLogConfig
+            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port).Read(Log))
+            Assert.True(Log.LoggingEnabled)
+        Finally
+            For Each F As Form In Application.OpenForms.Cast(Of Form).Except(Before).ToArray
+                F.Dispose()
+            Next
+            MainRef.SetValue(Nothing, Nothing)
+            Main.Dispose()
+            Stub.Stop()
+            Var.ComportIsUsed = False
+            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
+            For Each Name As String In Directory.GetFiles(Folder)
+                File.SetAttributes(Name, FileAttributes.Normal)
+            Next
+            Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
 End Class
