@@ -366,7 +366,12 @@ Public Class frmDownloadManager
 
       If wasEnabled And _DlOptions.DeleteAfter And _DlOptions.RestartAfter Then
         DalreFenFG2.Devices.Item(serial).LogginEnabled = True
-        success = DalreFenFG2.ProgramParameters(serial)
+        success = DalreFenFG2.ProgramParameters(serial) AndAlso success
+      End If
+
+      If Not success Then
+        UpdateStatusBySerial(serial.ToString, LNG(statusFail, "communication failed"))
+        Exit Sub
       End If
 
       UpdateStatusBySerial(serial.ToString, LNG(status4, "done"))
@@ -433,7 +438,12 @@ Public Class frmDownloadManager
 
       If wasEnabled And _DlOptions.DeleteAfter And _DlOptions.RestartAfter Then
         DalreFen.Devices.Item(serial).StopMode = 0
-        success = DalreFen.ProgramParameter(serial)
+        success = DalreFen.ProgramParameter(serial) AndAlso success
+      End If
+
+      If Not success Then
+        UpdateStatusBySerial(serial.ToString, LNG(statusFail, "communication failed"))
+        Exit Sub
       End If
 
       UpdateStatusBySerial(serial.ToString, LNG(status4, "done"))
@@ -530,12 +540,18 @@ Public Class frmDownloadManager
       End If
 
       If _DlOptions.DeleteAfter Then
-        hl1.Write(New IxlaVia.HL1.HL1DeviceClearLog, -1)
+        code = hl1.Write(New IxlaVia.HL1.HL1DeviceClearLog, -1)
       End If
 
       If wasEnabled And _DlOptions.RestartAfter Then
         log.LoggingEnabled = True
-        hl1.Write(log, -1)
+        Dim restarted As eCODE = hl1.Write(log, -1)
+        If restarted <> eCODE.SUCCESS Then code = restarted
+      End If
+
+      If code <> eCODE.SUCCESS Then
+        UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
+        Exit Sub
       End If
 
       UpdateStatusBySerial(serial, LNG(status4, "done"))
@@ -625,11 +641,11 @@ Public Class frmDownloadManager
         If wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started Then
           hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Stopped
           hl20.LoggSettings.StartTime = Now
-          hl20.Write(hl20.LoggSettings, -1)
+          code = hl20.Write(hl20.LoggSettings, -1)
         ElseIf wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow Then
           hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Stopped
           hl20.LoggSettings.StartTime = Now
-          hl20.Write(hl20.LoggSettings, -1)
+          code = hl20.Write(hl20.LoggSettings, -1)
         End If
       End If
 
@@ -638,7 +654,13 @@ Public Class frmDownloadManager
       If _DlOptions.RestartAfter And _DlOptions.DeleteAfter And (wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started Or wasStatus = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.StoppedAndOverflow) Then
         hl20.LoggSettings.Status = IxlaVia.HygroClip.DeviceLogSettings.eLogStatus.Started
         hl20.LoggSettings.StartTime = Now
-        hl20.Write(hl20.LoggSettings, -1)
+        Dim restarted As eCODE = hl20.Write(hl20.LoggSettings, -1)
+        If restarted <> eCODE.SUCCESS Then code = restarted
+      End If
+
+      If code <> eCODE.SUCCESS Then
+        UpdateStatusBySerial(serial, LNG(statusFail, "communication failed"))
+        Exit Sub
       End If
 
       UpdateStatusBySerial(serial, LNG(status4, "done"))

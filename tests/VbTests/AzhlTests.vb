@@ -247,10 +247,12 @@ Public Class AzhlTests
 
     ''' <summary>
     ''' The Download Manager with delete and restart on the logging AZHL, which leaves the log's read
-    ''' (HRD) unanswered: the unit's row shows the failure, and the unit is logging again afterwards.
+    ''' (HRD) or its clearing (CLR) unanswered: the unit's row shows the failure instead of done, and
+    ''' the unit is logging again afterwards.
     ''' </summary>
     <Theory>
     <InlineData("HRD")>
+    <InlineData("CLR")>
     Public Sub DownloadManagerShowsAFailedReadOrClearAndLeavesTheLoggerLogging(ByVal Unanswered As String)
         LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
