@@ -188,10 +188,10 @@ Partial Class frmMain
             'Update UnitPositionsForSwitchBoard
             UpdateUnitPositions()
 
-            trvMenu.EndUpdate()
         Catch ex As Exception
             Event_Logg(ex.Message, ex.StackTrace)
         Finally
+            trvMenu.EndUpdate()
             AddHandler trvMenu.AfterSelect, AddressOf trvMenu_AfterSelect
             AddHandler trvMenu.AfterCollapse, AddressOf trvMenu_AfterCollapse
             RemoveHandler trvMenu.AfterExpand, AddressOf trvMenu_AfterExpand ' once, also if attached above

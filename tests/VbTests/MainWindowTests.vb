@@ -132,6 +132,36 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
+    ''' A rebuild that fails on a unit of a group (an E unit of type 30, for which no node is made)
+    ''' still ends the tree's update (BeginUpdate), so the tree draws again.
+    ''' </summary>
+    <Fact>
+    Public Sub TreeRebuildThatFailsStillEndsTheTreeUpdate()
+        Dim OldUnits() As DeviceSettings = IniFile.StrUnit, Db = Var.StrMyUnitDB
+        Dim OldGroups() As IniFile.StrNetzGroupHW4 = IniFile.StrNetz
+        If Var.INI Is Nothing Then Var.INI = New IniFile()
+        Dim Main As Form = NewMain()
+        Try
+            Dim Unit As DeviceSettings = SetUnit("127.0.0.1:1", "E", 0, Type:="30")
+            Unit.UnitGroupID = 1
+            Dim Groups(1) As IniFile.StrNetzGroupHW4
+            Groups(1).sNetzName = "Lab" : Groups(1).iNetzGroup = 1
+            IniFile.StrNetz = Groups
+            Dim Devices As TreeView = Tree(Main)
+            Dim Window As IntPtr = Devices.Handle
+
+            MainType.GetMethod("setTreeView", Flags, Nothing, {GetType(TreeNode)}, Nothing).Invoke(Main, New Object() {Nothing})
+
+            Assert.Equal("Lab", Devices.Nodes(0).Text)
+            Assert.Equal(0, CInt(GetType(TreeView).GetField("update_stack", Flags).GetValue(Devices))) ' Mono's BeginUpdate count
+        Finally
+            Main.Dispose()
+            IniFile.StrUnit = OldUnits : Var.StrMyUnitDB = Db
+            IniFile.StrNetz = OldGroups
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The tree sorted by serial number with unit 1 of serial 1231 and unit 11 of serial 123,
     ''' whose serial and index run together to the same text: every unit is in the tree, by serial.
     ''' </summary>
