@@ -62,9 +62,9 @@ Public Class FormelInterpreter
 
     ''' <summary>
     ''' On success this returns the index of the last token written, which is the token count minus
-    ''' 1. On failure it returns -10000 (unclosed bracket), -10001 (too many tokens), or -(position
-    ''' + 100*(length-1)). For example, "TEMPX" at position 7 has length 5 and gives -407, and the
-    ''' caller recovers 7 with Mod 100.
+    ''' 1. On failure it returns -10000 (unclosed bracket), -10001 (too many tokens), -1 (an
+    ''' exception, e.g. a formula of spaces only), or -(position + 100*(length-1)). For example,
+    ''' "TEMPX" at position 7 has length 5 and gives -407, and the caller recovers 7 with Mod 100.
     ''' </summary>
     Private Function DecodeString(ByRef buffer As String) As Int16
 
@@ -389,6 +389,7 @@ Public Class FormelInterpreter
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            DecodeString = -1
         End Try
 
     End Function
@@ -471,7 +472,7 @@ Public Class FormelInterpreter
 
     ''' <summary>
     ''' Builds postfix order in FormulaStack by consuming FormulaData until the scan runs past slot
-    ''' 50. It returns 0 when done and -10003 when the stack limit is reached.
+    ''' 50. It returns 0 when done, -10003 when the stack limit is reached and -1 on an exception.
     ''' </summary>
     Private Function ScanData(ByRef DataLen As Int16) As Int16
         Dim FormulaPos As Byte
@@ -531,6 +532,7 @@ Public Class FormelInterpreter
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            ScanData = -1
         End Try
 
     End Function
@@ -588,7 +590,7 @@ Public Class FormelInterpreter
     ''' <summary>
     ''' Evaluates FormulaStack with the fixed sample values below and stops at the first 0 entry. It
     ''' returns 0 on success, -10002 on division by zero, and -1 when more than 10 values would be
-    ''' pending.
+    ''' pending or on an exception.
     ''' </summary>
     Private Function Calculate(ByRef Calculation As Single) As Int16
 
@@ -743,6 +745,7 @@ Public Class FormelInterpreter
 
         Catch ex As Exception
             Var.Event_Logg(ex.Message, ex.StackTrace)
+            Calculate = -1
         End Try
 
     End Function

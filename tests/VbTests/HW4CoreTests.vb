@@ -192,4 +192,25 @@ Public Class HW4CoreTests
         Assert.Equal(1.5, Var.RoVal("1.5"))
     End Sub
 
+    ''' <summary>
+    ''' The formula interpreter refuses, with one message each, a formula of a space only and a
+    ''' long bracketed formula whose reordering fails, instead of reporting them as valid; a plain
+    ''' formula still passes.
+    ''' </summary>
+    <Fact>
+    Public Sub Formula_ThatFailsWhileItIsChecked_IsRefused()
+        Dim Boxes As Integer = 0
+        Dim Guard As Timer = CloseMessageBoxes(Sub() Boxes += 1)
+        Try
+            Dim Stack() As Byte = Nothing, Constants() As Single = Nothing
+            Dim Interpreter As New FormelInterpreter
+            Assert.True(Interpreter.GenerateFormula("(TEMP1+HUMI1)/2", Stack, Constants))
+            Assert.False(Interpreter.GenerateFormula(" ", Stack, Constants))
+            Assert.False(Interpreter.GenerateFormula("(TEMP1+HUMI1)/(TEMP1-HUMI2/CALC1)-(TEMP1-HUMI2/CALC1)+(TEMP1+HUMI1)+((TEMP1+HUMI1)*TEMP3)/(TEMP1+HUMI1)+(CALC1*TEMP2)", Stack, Constants))
+            Assert.Equal(2, Boxes)
+        Finally
+            Guard.Stop()
+        End Try
+    End Sub
+
 End Class
