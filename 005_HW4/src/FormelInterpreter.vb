@@ -490,8 +490,9 @@ Public Class FormelInterpreter
                     ' Slot 50 is always 0, so stepping past it ends the scan.
                     If FormulaPos = 51 Then Exit Do
                 End If
-                ' Checked once per round, while a round can push up to three tokens.
-                If StackPos = MAX_FORMULASTACK Then ScanData = -10003 : Exit Function
+                ' Checked once per round, while a round can push up to three tokens, so a round
+                ' that went past the limit is caught on the next one.
+                If StackPos >= MAX_FORMULASTACK Then ScanData = -10003 : Exit Function
                 If FormulaData(FormulaPos) <= KLAMMER_ZU Then FormulaPos = FormulaPos + 1
                 If FormulaData(FormulaPos) >= 100 Then FormulaPos = FormulaPos + 1
                 If (FormulaData(FormulaPos) = SUB_ Or FormulaData(FormulaPos) = ADD_) Then

@@ -193,9 +193,9 @@ Public Class HW4CoreTests
     End Sub
 
     ''' <summary>
-    ''' The formula interpreter refuses, with one message each, a formula of a space only and a
-    ''' long bracketed formula whose reordering fails, instead of reporting them as valid; a plain
-    ''' formula still passes.
+    ''' The formula interpreter refuses, with one message each, a formula of a space only and two
+    ''' long bracketed formulas whose reordering runs past the stack, instead of reporting them as
+    ''' valid or never returning; a plain formula still passes.
     ''' </summary>
     <Fact>
     Public Sub Formula_ThatFailsWhileItIsChecked_IsRefused()
@@ -207,7 +207,8 @@ Public Class HW4CoreTests
             Assert.True(Interpreter.GenerateFormula("(TEMP1+HUMI1)/2", Stack, Constants))
             Assert.False(Interpreter.GenerateFormula(" ", Stack, Constants))
             Assert.False(Interpreter.GenerateFormula("(TEMP1+HUMI1)/(TEMP1-HUMI2/CALC1)-(TEMP1-HUMI2/CALC1)+(TEMP1+HUMI1)+((TEMP1+HUMI1)*TEMP3)/(TEMP1+HUMI1)+(CALC1*TEMP2)", Stack, Constants))
-            Assert.Equal(2, Boxes)
+            Assert.False(Interpreter.GenerateFormula("TEMP1-(TEMP1+HUMI1)*HUMI1*HUMI1-(TEMP1+HUMI1)+(CALC1*TEMP2)-HUMI1*HUMI1*TEMP1*(TEMP1-HUMI2/CALC1)", Stack, Constants))
+            Assert.Equal(3, Boxes)
         Finally
             Guard.Stop()
         End Try
