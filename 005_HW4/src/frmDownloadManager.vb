@@ -535,6 +535,7 @@ Public Class frmDownloadManager
 
       If Not File.Exists(filename) Then
         UpdateCreatedFileBySerial(serial, Nothing)
+        If wasEnabled Then log.LoggingEnabled = True : hl1.Write(log, -1)
         UpdateStatusBySerial(serial, "Saving file failed")
         Exit Sub
       End If

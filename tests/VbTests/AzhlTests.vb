@@ -247,12 +247,14 @@ Public Class AzhlTests
 
     ''' <summary>
     ''' The Download Manager with delete and restart on the logging AZHL, which leaves the log's read
-    ''' (HRD) or its clearing (CLR) unanswered: the unit's row shows the failure instead of done, and
-    ''' the unit is logging again afterwards.
+    ''' (HRD) or its clearing (CLR) unanswered, or answers all while its file can't be written in the
+    ''' folder (SAVE: the file's name is taken by a folder): the unit's row shows the failure instead
+    ''' of done, and the unit is logging again afterwards.
     ''' </summary>
     <Theory>
     <InlineData("HRD")>
     <InlineData("CLR")>
+    <InlineData("SAVE")>
     Public Sub DownloadManagerShowsAFailedReadOrClearAndLeavesTheLoggerLogging(ByVal Unanswered As String)
         LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
@@ -260,6 +262,7 @@ Public Class AzhlTests
         Stub.Start(0)
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "azhl_dm_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Folder)
+        If Unanswered = "SAVE" Then Directory.CreateDirectory(Path.Combine(Folder, "0061234575_Test unit.xls"))
         Dim MainRef As FieldInfo = GetType(IniFile).Assembly.GetType("HW4.frmMain").GetField("MainFormRef", BindingFlags.Static Or BindingFlags.NonPublic)
         Dim Main As Form = NewMain()
         Dim Window As IntPtr = Main.Handle ' the window that the results are opened on
@@ -282,7 +285,7 @@ Public Class AzhlTests
                 Application.DoEvents()
             Loop
             Assert.True(Dm.Enabled)
-            Assert.Equal(Var.INI.ReadLanguageFile("[form.frmDownloadManager]", "000300").Trim, Item.Status)
+            Assert.Equal(If(Unanswered = "SAVE", "Saving file failed", Var.INI.ReadLanguageFile("[form.frmDownloadManager]", "000300").Trim), Item.Status)
             Dim Log As New IxlaVia.HL1.HL1DeviceLogConfig
             Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port).Read(Log))
             Assert.True(Log.LoggingEnabled)
