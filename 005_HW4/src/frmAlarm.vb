@@ -367,7 +367,7 @@ Public Class frmAlarm
 #Region "File"
     ''' <summary>
     ''' Appends one row for the given alarm and may be called from any thread. It fills fields 0 to
-    ''' 14 only.
+    ''' 17, one cell for each column shown.
     ''' </summary>
     Public Sub NewEntry(ByVal sAlertInfo As Alarm.AlarmFileEntry)
         Dim litAlertEntry As New ListViewItem
@@ -468,6 +468,24 @@ Public Class frmAlarm
                     ElseIf column Is Me.lvColumns(14) Then
                         If sAlertInfo.ProbeNumber >= 0 Then
                             litAlertEntry.SubItems.Add(sAlertInfo.ProbeSerialNumber)
+                        Else
+                            litAlertEntry.SubItems.Add("")
+                        End If
+                    ElseIf column Is Me.lvColumns(15) Then
+                        If sAlertInfo.Duration <> TimeSpan.Zero Then
+                            litAlertEntry.SubItems.Add(String.Format("{0}h{1:00}m{2:00}s", Math.Floor(sAlertInfo.Duration.TotalHours), sAlertInfo.Duration.Minutes, sAlertInfo.Duration.Seconds))
+                        Else
+                            litAlertEntry.SubItems.Add("")
+                        End If
+                    ElseIf column Is Me.lvColumns(16) Then
+                        If sAlertInfo.MinValue <> Single.MaxValue Then
+                            litAlertEntry.SubItems.Add(String.Format("{0:0.00}", sAlertInfo.MinValue))
+                        Else
+                            litAlertEntry.SubItems.Add("")
+                        End If
+                    ElseIf column Is Me.lvColumns(17) Then
+                        If sAlertInfo.MaxValue <> Single.MinValue Then
+                            litAlertEntry.SubItems.Add(String.Format("{0:0.00}", sAlertInfo.MaxValue))
                         Else
                             litAlertEntry.SubItems.Add("")
                         End If
@@ -600,18 +618,24 @@ Public Class frmAlarm
                     End If
                 ElseIf column Is Me.lvColumns(15) Then
                     ' A zero duration, MinValue equal to Single.MaxValue and MaxValue equal to
-                    ' Single.MinValue all mean "no value", and then no cell text is added. Hours
+                    ' Single.MinValue all mean "no value", and then an empty cell is added. Hours
                     ' are not wrapped at 24, so 26.5 hours prints as "26h30m00s".
                     If sAlertInfo.Duration <> TimeSpan.Zero Then
                         lsitem.SubItems.Add(String.Format("{0}h{1:00}m{2:00}s", Math.Floor(sAlertInfo.Duration.TotalHours), sAlertInfo.Duration.Minutes, sAlertInfo.Duration.Seconds))
+                    Else
+                        lsitem.SubItems.Add("")
                     End If
                 ElseIf column Is Me.lvColumns(16) Then
                     If sAlertInfo.MinValue <> Single.MaxValue Then
                         lsitem.SubItems.Add(String.Format("{0:0.00}", sAlertInfo.MinValue))
+                    Else
+                        lsitem.SubItems.Add("")
                     End If
                 ElseIf column Is Me.lvColumns(17) Then
                     If sAlertInfo.MaxValue <> Single.MinValue Then
                         lsitem.SubItems.Add(String.Format("{0:0.00}", sAlertInfo.MaxValue))
+                    Else
+                        lsitem.SubItems.Add("")
                     End If
                 End If
 

@@ -336,4 +336,55 @@ Public Class AlarmTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The alarm list with the columns duration, minimum and maximum added in its column dialog: an
+    ''' alarm still active has no duration, so its duration cell stays empty and its minimum and
+    ''' maximum stand under their own headers.
+    ''' </summary>
+    <Fact>
+    Public Sub ActiveAlarmShowsMinimumAndMaximumUnderTheirOwnColumns()
+        Dim engine As Alarm = NewEngine(RoomSettings(Alarm.eAlarmLevel.HIGH))
+        engine.Check(Measured(35), 1)
+        Dim form As frmAlarm = Nothing
+        Try
+            form = New frmAlarm
+            form.Show()
+            Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+            Dim list As ListView = CType(GetType(frmAlarm).GetProperty("lwAlerts", flags).GetValue(form), ListView)
+            Dim headers = CType(GetType(frmAlarm).GetField("lvColumns", flags).GetValue(form), List(Of ColumnHeader))
+            ' Extras, columns: duration, minimum and maximum checked, OK
+            Dim dialog As New Timer With {.Interval = 300}
+            AddHandler dialog.Tick, Sub()
+                                        Dim fields = Application.OpenForms.OfType(Of frmSingleField).FirstOrDefault
+                                        If fields Is Nothing OrElse Not fields.Visible Then Exit Sub
+                                        For i As Integer = 15 To 17
+                                            C(Of ListView)(fields, "lvFields").Items(i).Checked = True
+                                        Next
+                                        GetType(Button).GetMethod("OnClick", flags).Invoke(C(Of Button)(fields, "BtnOK"), {EventArgs.Empty})
+                                    End Sub
+            dialog.Start()
+            GetType(frmAlarm).GetMethod("mnuCollumnConfig_Click", flags).Invoke(form, {Nothing, EventArgs.Empty})
+            dialog.Stop()
+            Dim until As Date = Now.AddSeconds(10)
+            Do While list.Items.Count = 0 AndAlso Now < until
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Dim row As ListViewItem = Assert.Single(list.Items.Cast(Of ListViewItem))
+            Assert.Equal(list.Columns.Count, row.SubItems.Count)
+            Assert.Equal("", row.SubItems(headers(15).Index).Text)
+            Assert.Equal(Format(35.0F, "0.00"), row.SubItems(headers(16).Index).Text)
+            Assert.Equal(Format(35.0F, "0.00"), row.SubItems(headers(17).Index).Text)
+        Finally
+            If form IsNot Nothing Then
+                Dim field = GetType(frmAlarm).GetField("m_UpdateThread", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Dim quiet As Date = Now.AddSeconds(2), ends As Date = Now.AddSeconds(15)
+                Do While (Now < quiet OrElse CType(field.GetValue(form), Threading.Thread)?.IsAlive) AndAlso Now < ends
+                    Application.DoEvents()
+                Loop
+                form.Close()
+            End If
+        End Try
+    End Sub
+
 End Class
