@@ -290,8 +290,10 @@ Public Class frmEvent
                         ' Wenn Kontrollpunkt erreicht ist, dann Zeile hinzufügen
                         If CurrentDate >= FromDate Then
                             ' Once one line reaches FromDate, the date is not checked again, and
-                            ' the loop below adds the rest of the file.
+                            ' the loop below adds the rest of the file. The next year's file then
+                            ' chains on from the last line shown, not from sCRC.
                             AddLine(sLine, sCRC)
+                            sCRC = ""
                             Exit Do
                         End If
                         ' Ansonsten CRC speichern

@@ -296,6 +296,37 @@ Public Class SettingsAndChecksTests
     End Sub
 
     ''' <summary>
+    ''' The user event list from a date in last year's file, after its first event (Weitere
+    ''' Ereignisse laden): last year's later event and this year's first one, which the program
+    ''' chains to last year's last event, both pass their checksum and are not shown red.
+    ''' </summary>
+    <Fact>
+    Public Sub UserEventsFromLastYearOnIntoThisYearPassTheirChecksums()
+        LoadSettings()
+        Dim Folder As String = Path.Combine(Path.GetTempPath, "HW4_userevents_" & Guid.NewGuid.ToString("N"))
+        Dim OldFolder As String = IniFile.StrHW4Set.sDefaultPathSEventUserFile
+        Dim OldControl As Boolean = IniFile.StrHW4Set.bUserControl
+        Dim LastYear As Integer = Now.Year - 1
+        Try
+            IniFile.StrHW4Set.sDefaultPathSEventUserFile = Folder
+            IniFile.StrHW4Set.bUserControl = True
+            Var.INI.WriteUserEvt(New Date(LastYear, 3, 1), 264, "March")
+            Var.INI.WriteUserEvt(New Date(LastYear, 6, 1), 264, "June")
+            Var.INI.WriteUserEvt(New Date(Now.Year, 1, 1), 264, "January")
+            Using Viewer As New frmEvent()
+                Viewer.ShowUserEvents(New Date(LastYear, 5, 1))
+                Dim Rows = C(Of ListView)(Viewer, "lwDataTable").Items.Cast(Of ListViewItem)
+                Assert.Equal(2, Rows.Count)
+                Assert.All(Rows, Sub(Row) Assert.NotEqual(Drawing.Color.Red, Row.BackColor))
+            End Using
+        Finally
+            IniFile.StrHW4Set.sDefaultPathSEventUserFile = OldFolder
+            IniFile.StrHW4Set.bUserControl = OldControl
+            Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The CRP dialog (no unit answers): an analog input range entry of 33000, one digit too many,
     ''' is taken as the limit 3300.
     ''' </summary>
