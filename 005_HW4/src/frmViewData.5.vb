@@ -246,9 +246,9 @@ Partial Public Class frmViewData
                 End If
 
                 If Line(LineNumber).StartsWith("[#T") And Line(LineNumber) > "" Then
-                    ' "[#T1" renames the tab already created from the file name. Every other table
+                    ' "[#T1]" renames the tab already created from the file name. Every other table
                     ' gets a new tab, and the legend is updated once a second tab exists.
-                    If Line(LineNumber).StartsWith("[#T1") Then
+                    If Line(LineNumber).StartsWith("[#T1]") Then
                         Line(LineNumber) = sr.ReadLine()
                         TabPages(0).Text = Line(LineNumber)
                     Else

@@ -303,4 +303,36 @@ Public Class OpenFileTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The table viewer (frmViewData) on an XLS of eleven tables, as it saves them ("[#T1]" to
+    ''' "[#/T11]"): each table gets its own tab with its own title and row, tables 10 and 11 too.
+    ''' </summary>
+    <Fact>
+    Public Sub TablesTenAndElevenGetTheirOwnTabs()
+        LoadSettings()
+        Dim Xls As String = Path.Combine(Path.GetTempPath(), "OpenFileTests_eleven.xls")
+        Dim Boxes As Timer = CloseMessageBoxes()
+        Dim Saved As Alarm.AlarmSettings = Var.INI.AlarmSettings
+        ' as the program's start sets them when HW4_AlarmSettings.xml is missing
+        If Saved Is Nothing Then Var.INI.AlarmSettings = Alarm.CreateDefaultAlarmSettings()
+        Try
+            Dim Lines As New List(Of String)
+            For t As Integer = 1 To 11
+                Lines.AddRange({"[#T" & t & "]", "Table " & t, "[#1]", "Feuchte = %rh", "Alarm low = -.-", "Alarm high = -.-", "[#D]",
+                                "01/02/2020" & vbTab & "10:00:00" & vbTab & t & ".5", "[#/T" & t & "]", ""})
+            Next
+            File.WriteAllLines(Xls, Lines, Text.Encoding.Default)
+            Using Viewer As New frmViewData(Xls, frmViewData.eFileType.TextFile)
+                Dim Tabs = CType(GetType(frmViewData).GetField("TabPages", F).GetValue(Viewer), TabPage())
+                Dim Tables = CType(GetType(frmViewData).GetField("lwDataTables", F).GetValue(Viewer), ListView())
+                Assert.Equal(Enumerable.Range(1, 11).Select(Function(t) "Table " & t), Tabs.Select(Function(p) p.Text))
+                Assert.Equal(Enumerable.Range(1, 11).Select(Function(t) t & ".5"), Tables.Select(Function(l) l.Items.Cast(Of ListViewItem).Single.SubItems(3).Text))
+            End Using
+        Finally
+            Boxes.Stop()
+            Var.INI.AlarmSettings = Saved
+            File.Delete(Xls)
+        End Try
+    End Sub
+
 End Class
