@@ -88,16 +88,15 @@ Public Class AdjustmentTests
     End Sub
 
     ''' <summary>
-    ''' The group view's Adjust tab with one HygroClip of the group on the stand-in: read its state,
-    ''' acquire the reference 50 %rh, adjust. The probe keeps the adjustment's record (date, count
-    ''' and points) in its FDA block.
+    ''' The group view's Adjust tab, built as the group view builds it, with one HygroClip of the
+    ''' group on a stand-in of the given instrument and the group's saved adjust view; the units,
+    ''' groups and protocol settings are restored afterwards.
     ''' </summary>
-    <Fact>
-    Public Sub GroupAdjustmentWritesItsRecordToTheProbe()
+    Private Shared Sub WithGroupAdjust(ByVal Instrument As DeviceStub.Instrument, ByVal SavedView As String, ByVal Body As Action(Of uctrlGroupAdjust, HygroClip))
         LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Nets = IniFile.StrNetz
         Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
-        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
+        Dim Stub As New DeviceStub.Server(Instrument)
         Stub.Start(0)
         Dim Adjust As New uctrlGroupAdjust()
         Try
@@ -106,25 +105,36 @@ Public Class AdjustmentTests
             IniFile.StrUnit(1).UnitGroupID = 1
             IniFile.StrNetz = New IniFile.StrNetzGroupHW4() {New IniFile.StrNetzGroupHW4}
             IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
-            ' the group's saved adjust view: reference 50, typed reference, the probe selected
-            Dim Group As New IniFile.StrNetzGroupHW4 With {.iNetzGroup = 1, .sNetzName = "Test group", .GroupAdjust = "50;;;;0;0;1"}
+            Dim Group As New IniFile.StrNetzGroupHW4 With {.iNetzGroup = 1, .sNetzName = "Test group", .GroupAdjust = SavedView}
             GetType(uctrlGroupAdjust).GetMethod("InitGroupAdjust", Flags).Invoke(Adjust, {Group, IniFile.StrUnit, Var.StrMyUnitDB})
-
-            Click(Adjust, "btnHumiInfo")
-            Click(Adjust, "btnHumiAcquire")
-            Click(Adjust, "btnHumiAdjust")
-
-            Dim Probe As New HygroClip(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
-            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
-            Assert.Equal(Date.Today, Probe.FDAInfo.HumiAdjustDate.Date)
-            Assert.Equal(1, CInt(Probe.FDAInfo.HumiAdjustCount))
-            Assert.Equal(50.0F, Probe.FDAInfo.HumiAdjustPoints(0))
+            Body(Adjust, New HygroClip(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False))
         Finally
             Adjust.Dispose()
             Stub.Stop()
             IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
             IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrNetz = Nets
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The group view's Adjust tab with one HygroClip of the group on the stand-in: read its state,
+    ''' acquire the reference 50 %rh, adjust. The probe keeps the adjustment's record (date, count
+    ''' and points) in its FDA block.
+    ''' </summary>
+    <Fact>
+    Public Sub GroupAdjustmentWritesItsRecordToTheProbe()
+        ' the group's saved adjust view: reference 50, typed reference, the probe selected
+        WithGroupAdjust(New DeviceStub.Instrument("hc2"), "50;;;;0;0;1",
+            Sub(Adjust, Probe)
+                Click(Adjust, "btnHumiInfo")
+                Click(Adjust, "btnHumiAcquire")
+                Click(Adjust, "btnHumiAdjust")
+
+                Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
+                Assert.Equal(Date.Today, Probe.FDAInfo.HumiAdjustDate.Date)
+                Assert.Equal(1, CInt(Probe.FDAInfo.HumiAdjustCount))
+                Assert.Equal(50.0F, Probe.FDAInfo.HumiAdjustPoints(0))
+            End Sub)
     End Sub
 
     ''' <summary>A HygroClip that misses its answer to the next read of its FDA block while Missing is set, as a disturbed line drops one.</summary>
@@ -152,42 +162,23 @@ Public Class AdjustmentTests
     ''' </summary>
     <Fact>
     Public Sub GroupAcquireKeepsTheProbesRecordItCouldNotRead()
-        LoadSettings()
-        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Nets = IniFile.StrNetz
-        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
         Dim Instrument As New FdaAnswerMissed
-        Dim Stub As New DeviceStub.Server(Instrument)
-        Stub.Start(0)
-        Dim Adjust As New uctrlGroupAdjust()
-        Try
-            Dim Probe As New HygroClip(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
-            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
-            Probe.FDAInfo.HumiAdjustDate = #3/4/2021 10:00:00 AM#
-            Probe.FDAInfo.HumiAdjustCount = 2
-            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Write(Probe.FDAInfo))
+        WithGroupAdjust(Instrument, "50;;;;0;0;1",
+            Sub(Adjust, Probe)
+                Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
+                Probe.FDAInfo.HumiAdjustDate = #3/4/2021 10:00:00 AM#
+                Probe.FDAInfo.HumiAdjustCount = 2
+                Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Write(Probe.FDAInfo))
 
-            SetUnit("127.0.0.1:" & Stub.Port, "F")
-            IniFile.StrUnit(1).sUnitSerialNumber = Stub.Instrument.SerialNumber
-            IniFile.StrUnit(1).UnitGroupID = 1
-            IniFile.StrNetz = New IniFile.StrNetzGroupHW4() {New IniFile.StrNetzGroupHW4}
-            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
-            Dim Group As New IniFile.StrNetzGroupHW4 With {.iNetzGroup = 1, .sNetzName = "Test group", .GroupAdjust = "50;;;;0;0;1"}
-            GetType(uctrlGroupAdjust).GetMethod("InitGroupAdjust", Flags).Invoke(Adjust, {Group, IniFile.StrUnit, Var.StrMyUnitDB})
+                Click(Adjust, "btnHumiInfo")
+                Instrument.Missing = True
+                Click(Adjust, "btnHumiAcquire")
 
-            Click(Adjust, "btnHumiInfo")
-            Instrument.Missing = True
-            Click(Adjust, "btnHumiAcquire")
-
-            Assert.False(Instrument.Missing)
-            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
-            Assert.Equal(#3/4/2021 10:00:00 AM#, Probe.FDAInfo.HumiAdjustDate)
-            Assert.Equal(2, CInt(Probe.FDAInfo.HumiAdjustCount))
-        Finally
-            Adjust.Dispose()
-            Stub.Stop()
-            IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
-            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrNetz = Nets
-        End Try
+                Assert.False(Instrument.Missing)
+                Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
+                Assert.Equal(#3/4/2021 10:00:00 AM#, Probe.FDAInfo.HumiAdjustDate)
+                Assert.Equal(2, CInt(Probe.FDAInfo.HumiAdjustCount))
+            End Sub)
     End Sub
 
     ''' <summary>
@@ -196,32 +187,13 @@ Public Class AdjustmentTests
     ''' </summary>
     <Fact>
     Public Sub GroupTemperatureAdjustmentWithoutPointsRecordsNothing()
-        LoadSettings()
-        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB, Nets = IniFile.StrNetz
-        Dim Protocols() As Boolean = {IniFile.StrHW4Set.bNewUnitProcoll, IniFile.StrHW4Set.bNewUnitProcollOpen}
-        Dim Stub As New DeviceStub.Server(New DeviceStub.Instrument("hc2"))
-        Stub.Start(0)
-        Dim Adjust As New uctrlGroupAdjust()
-        Try
-            SetUnit("127.0.0.1:" & Stub.Port, "F")
-            IniFile.StrUnit(1).sUnitSerialNumber = Stub.Instrument.SerialNumber
-            IniFile.StrUnit(1).UnitGroupID = 1
-            IniFile.StrNetz = New IniFile.StrNetzGroupHW4() {New IniFile.StrNetzGroupHW4}
-            IniFile.StrHW4Set.bNewUnitProcoll = False : IniFile.StrHW4Set.bNewUnitProcollOpen = False
-            Dim Group As New IniFile.StrNetzGroupHW4 With {.iNetzGroup = 1, .sNetzName = "Test group", .GroupAdjust = "50;;;25;0;0;1"}
-            GetType(uctrlGroupAdjust).GetMethod("InitGroupAdjust", Flags).Invoke(Adjust, {Group, IniFile.StrUnit, Var.StrMyUnitDB})
+        WithGroupAdjust(New DeviceStub.Instrument("hc2"), "50;;;25;0;0;1",
+            Sub(Adjust, Probe)
+                Click(Adjust, "btnTempAdjust")
 
-            Click(Adjust, "btnTempAdjust")
-
-            Dim Probe As New HygroClip(Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port, "F"c, 0, False)
-            Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
-            Assert.NotEqual(Date.Today, Probe.FDAInfo.TempAdjustDate.Date)
-        Finally
-            Adjust.Dispose()
-            Stub.Stop()
-            IniFile.StrHW4Set.bNewUnitProcoll = Protocols(0) : IniFile.StrHW4Set.bNewUnitProcollOpen = Protocols(1)
-            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db : IniFile.StrNetz = Nets
-        End Try
+                Assert.Equal(AsciiProtocol.eCODE.SUCCESS, Probe.Read(Probe.FDAInfo))
+                Assert.NotEqual(Date.Today, Probe.FDAInfo.TempAdjustDate.Date)
+            End Sub)
     End Sub
 
 End Class

@@ -179,14 +179,13 @@ Public Class AzhlTests
     End Sub
 
     ''' <summary>
-    ''' frmMain's Download Manager downloads the AZHL and unchecks it; checked again while the unit
-    ''' no longer answers, the next batch fails and leaves it checked for another try.
+    ''' frmMain's Download Manager on a stand-in of the given AZHL, as the unit list holds it, saving
+    ''' to a folder of its own without PDF; the units and the folder are removed afterwards.
     ''' </summary>
-    <Fact>
-    Public Sub DownloadManagerKeepsALoggerThatFailsInTheNextBatchChecked()
+    Private Shared Sub WithDownloadManager(ByVal Instrument As DeviceStub.AzhlInstrument, ByVal Body As Action(Of frmDownloadManager, frmDownloadManager.DownloadManagerSelectItem, DeviceStub.Server, String))
         LoadSettings()
         Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
-        Dim Stub As New DeviceStub.Server(New DeviceStub.AzhlInstrument())
+        Dim Stub As New DeviceStub.Server(Instrument)
         Stub.Start(0)
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "azhl_dm_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Folder)
@@ -202,18 +201,7 @@ Public Class AzhlTests
             C(Of TextBox)(Dm, "tbDownloadPath").Text = Folder
             C(Of CheckBox)(Dm, "cbCreatePDF").Checked = False
             Dim Item = DirectCast(Assert.Single(C(Of DataGridView)(Dm, "dgvDevSel").Rows.Cast(Of DataGridViewRow)).DataBoundItem, frmDownloadManager.DownloadManagerSelectItem)
-            For Batch As Integer = 1 To 2
-                If Batch = 2 Then Stub.Stop()
-                Item.Selected = True ' as a click on its box
-                Click(C(Of Button)(Dm, "btStartDl"))
-                Dim Until As Date = Date.Now.AddSeconds(60)
-                Do Until Dm.Enabled OrElse Date.Now > Until
-                    Threading.Thread.Sleep(20)
-                    Application.DoEvents()
-                Loop
-                Assert.True(Dm.Enabled)
-                Assert.Equal(Batch = 2, Item.Selected)
-            Next
+            Body(Dm, Item, Stub, Folder)
         Finally
             For Each F As Form In Application.OpenForms.Cast(Of Form).Except(Before).ToArray
                 F.Dispose()
@@ -228,6 +216,34 @@ Public Class AzhlTests
             Next
             Directory.Delete(Folder, True)
         End Try
+    End Sub
+
+    ''' <summary>Checks the unit's row as a click on its box does, starts the batch and waits until it has ended.</summary>
+    Private Shared Sub RunBatch(ByVal Dm As frmDownloadManager, ByVal Item As frmDownloadManager.DownloadManagerSelectItem)
+        Item.Selected = True
+        Click(C(Of Button)(Dm, "btStartDl"))
+        Dim Until As Date = Date.Now.AddSeconds(60)
+        Do Until Dm.Enabled OrElse Date.Now > Until
+            Threading.Thread.Sleep(20)
+            Application.DoEvents()
+        Loop
+        Assert.True(Dm.Enabled)
+    End Sub
+
+    ''' <summary>
+    ''' frmMain's Download Manager downloads the AZHL and unchecks it; checked again while the unit
+    ''' no longer answers, the next batch fails and leaves it checked for another try.
+    ''' </summary>
+    <Fact>
+    Public Sub DownloadManagerKeepsALoggerThatFailsInTheNextBatchChecked()
+        WithDownloadManager(New DeviceStub.AzhlInstrument(),
+            Sub(Dm, Item, Stub, Folder)
+                For Batch As Integer = 1 To 2
+                    If Batch = 2 Then Stub.Stop()
+                    RunBatch(Dm, Item)
+                    Assert.Equal(Batch = 2, Item.Selected)
+                Next
+            End Sub)
     End Sub
 
     ''' <summary>An AZHL that leaves one command unanswered, as a unit on a disturbed line does.</summary>
@@ -256,53 +272,17 @@ Public Class AzhlTests
     <InlineData("CLR")>
     <InlineData("SAVE")>
     Public Sub DownloadManagerShowsAFailedReadOrClearAndLeavesTheLoggerLogging(ByVal Unanswered As String)
-        LoadSettings()
-        Dim Units = IniFile.StrUnit, Db = Var.StrMyUnitDB
-        Dim Stub As New DeviceStub.Server(New Unanswering(Unanswered))
-        Stub.Start(0)
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "azhl_dm_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Folder)
-        If Unanswered = "SAVE" Then Directory.CreateDirectory(Path.Combine(Folder, "0061234575_Test unit.xls"))
-        Dim MainRef As FieldInfo = GetType(IniFile).Assembly.GetType("HW4.frmMain").GetField("MainFormRef", BindingFlags.Static Or BindingFlags.NonPublic)
-        Dim Main As Form = NewMain()
-        Dim Window As IntPtr = Main.Handle ' the window that the results are opened on
-        MainRef.SetValue(Nothing, Main)
-        Dim Before As Form() = Application.OpenForms.Cast(Of Form).ToArray
-        Try
-            SetUnit("127.0.0.1:" & Stub.Port, "a", 0, "0061234575", "0")
-            Dim Dm As New frmDownloadManager
-            Dm.Show()
-            C(Of TextBox)(Dm, "tbDownloadPath").Text = Folder
-            C(Of CheckBox)(Dm, "cbCreatePDF").Checked = False
-            C(Of CheckBox)(Dm, "cbDelAfter").Checked = True
-            C(Of CheckBox)(Dm, "cbRestartAfter").Checked = True
-            Dim Item = DirectCast(Assert.Single(C(Of DataGridView)(Dm, "dgvDevSel").Rows.Cast(Of DataGridViewRow)).DataBoundItem, frmDownloadManager.DownloadManagerSelectItem)
-            Item.Selected = True ' as a click on its box
-            Click(C(Of Button)(Dm, "btStartDl"))
-            Dim Until As Date = Date.Now.AddSeconds(60)
-            Do Until Dm.Enabled OrElse Date.Now > Until
-                Threading.Thread.Sleep(20)
-                Application.DoEvents()
-            Loop
-            Assert.True(Dm.Enabled)
-            Assert.Equal(If(Unanswered = "SAVE", "Saving file failed", Var.INI.ReadLanguageFile("[form.frmDownloadManager]", "000300").Trim), Item.Status)
-            Dim Log As New IxlaVia.HL1.HL1DeviceLogConfig
-            Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port).Read(Log))
-            Assert.True(Log.LoggingEnabled)
-        Finally
-            For Each F As Form In Application.OpenForms.Cast(Of Form).Except(Before).ToArray
-                F.Dispose()
-            Next
-            MainRef.SetValue(Nothing, Nothing)
-            Main.Dispose()
-            Stub.Stop()
-            Var.ComportIsUsed = False
-            IniFile.StrUnit = Units : Var.StrMyUnitDB = Db
-            For Each Name As String In Directory.GetFiles(Folder)
-                File.SetAttributes(Name, FileAttributes.Normal)
-            Next
-            Directory.Delete(Folder, True)
-        End Try
+        WithDownloadManager(New Unanswering(Unanswered),
+            Sub(Dm, Item, Stub, Folder)
+                If Unanswered = "SAVE" Then Directory.CreateDirectory(Path.Combine(Folder, "0061234575_Test unit.xls"))
+                C(Of CheckBox)(Dm, "cbDelAfter").Checked = True
+                C(Of CheckBox)(Dm, "cbRestartAfter").Checked = True
+                RunBatch(Dm, Item)
+                Assert.Equal(If(Unanswered = "SAVE", "Saving file failed", Var.INI.ReadLanguageFile("[form.frmDownloadManager]", "000300").Trim), Item.Status)
+                Dim Log As New IxlaVia.HL1.HL1DeviceLogConfig
+                Assert.Equal(IxlaVia.AsciiProtocol.eCODE.SUCCESS, New IxlaVia.HL1.HL1Device(IxlaVia.Communication.ePortType.TCP, "127.0.0.1:" & Stub.Port).Read(Log))
+                Assert.True(Log.LoggingEnabled)
+            End Sub)
     End Sub
 
 End Class
